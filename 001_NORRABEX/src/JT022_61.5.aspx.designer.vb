@@ -1,0 +1,4 @@
+Partial Public Class JT022画61
+    Inherits System.Web.UI.Page
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class JT022画61
+    Inherits Global.System.Web.UI.Page
+
+End Class

@@ -1,0 +1,8 @@
+Option Strict On
+Option Explicit On
+
+
+Partial Public Class JT022画63
+    Inherits Global.System.Web.UI.Page
+
+End Class

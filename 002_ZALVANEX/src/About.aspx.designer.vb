@@ -1,0 +1,5 @@
+Option Strict On
+Option Explicit On
+
+Partial Public Class About
+End Class

@@ -1,0 +1,60 @@
+Option Strict On
+Option Explicit On
+
+
+Partial Public Class BCHECK
+
+    '''<summary>
+    '''form1 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルからコード ビハインド ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents form1 As Global.System.Web.UI.HtmlControls.HtmlForm
+
+    '''<summary>
+    '''lbMess コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルからコード ビハインド ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents lbMess As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''ScriptManager1 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルからコード ビハインド ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents ScriptManager1 As Global.System.Web.UI.ScriptManager
+
+    '''<summary>
+    '''UpdatePanel1 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルからコード ビハインド ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents UpdatePanel1 As Global.System.Web.UI.UpdatePanel
+
+    '''<summary>
+    '''Timer1 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルからコード ビハインド ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Timer1 As Global.System.Web.UI.Timer
+
+    '''<summary>
+    '''lbMess2 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルからコード ビハインド ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents lbMess2 As Global.System.Web.UI.WebControls.Label
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class GFDMENU1
+    Inherits Global.System.Web.UI.Page
+
+End Class

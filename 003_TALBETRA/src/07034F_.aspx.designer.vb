@@ -1,0 +1,706 @@
+Partial Public Class J07034F画
+    Inherits System.Web.UI.Page
+
+    '''<summary>
+    '''Label310 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label310 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label311 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label311 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label312 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label312 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label313 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label313 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label314 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label314 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label315 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label315 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label316 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label316 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label317 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label317 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label318 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label318 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label319 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label319 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label320 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label320 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label321 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label321 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label322 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label322 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label323 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label323 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label324 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label324 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label325 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label325 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label326 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label326 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label327 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label327 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label328 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label328 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J000111 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J000111 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J2011MK control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J2011MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label331 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label331 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label332 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label332 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label333 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label333 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label334 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label334 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label335 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label335 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label336 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label336 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label337 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label337 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label338 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label338 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label339 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label339 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label340 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label340 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label341 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label341 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label342 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label342 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label343 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label343 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label344 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label344 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label345 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label345 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label346 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label346 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label347 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label347 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label348 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label348 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J001010 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001010 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001110 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001110 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001210 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001210 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001310 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001310 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001410 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001410 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001510 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001510 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001610 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001610 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001710 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001710 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001810 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001810 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001910 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001910 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J2010MK control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J2010MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J000112 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J000112 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J2021MK control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J2021MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label367 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label367 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label368 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label368 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label369 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label369 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label370 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label370 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label371 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label371 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label372 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label372 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label373 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label373 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label374 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label374 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label375 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label375 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label376 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label376 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J001011 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001011 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001111 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001111 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001211 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001211 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001311 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001311 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001411 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001411 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001511 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001511 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001611 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001611 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001711 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001711 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001811 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001811 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001911 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001911 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J2020MK control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J2020MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J000113 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J000113 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J2031MK control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J2031MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label396 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label396 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label397 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label397 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label398 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label398 As Global.System.Web.UI.WebControls.Label
+
+End Class

@@ -1,0 +1,553 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Data.SqlClient
+Imports Microsoft.Reporting.WebForms
+
+Partial Public Class J08022F画
+    Inherits System.Web.UI.Page
+
+    Private Function Sql_Update_Set_01() As String
+        Dim sql As String = ""
+
+        '***学校教育指導費(都道府県)
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000101.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001001.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001101.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001201.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001301.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001401.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001501.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001601.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001701.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001801.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001901.Text).ToString()
+        sql += ",UPDCHK = '" & gupdchk(0) & "'"
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND UPDCHK = '" & gupdchk(1) & "'"
+        sql += " AND DIV = 1;"
+
+        '***都道府県単独　　　　　　    
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000102.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001002.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001102.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001202.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001302.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001402.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001502.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001602.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001702.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001802.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001902.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 2;"
+
+        '***その他 														
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000103.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001003.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001103.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001203.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001303.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001403.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001503.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001603.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001703.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001803.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001903.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 3;"
+
+        '***教育事務費
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000104.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001004.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001104.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001204.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001304.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001404.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001504.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001604.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001704.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001804.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001904.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 4;"
+
+        '***通学対策費 													
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000105.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001005.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001105.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001205.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001305.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001405.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001505.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001605.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001705.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001805.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001905.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 5;"
+
+        '***高等学校入学者選抜費 														
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000106.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001006.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001106.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001206.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001306.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001406.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001506.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001606.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001706.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001806.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001906.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 6;"
+
+        '***学校災害補償費 														
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000107.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001007.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001107.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001207.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001307.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001407.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001507.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001607.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001707.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001807.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001907.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 7;"
+
+        '***特殊教育就学奨励費 														
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000108.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001008.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001108.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001208.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001308.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001408.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001508.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001608.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001708.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001808.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001908.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 10;"
+
+        '******幼稚園特別支援教育就園奨励費
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000109.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001009.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001109.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001209.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001309.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001409.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001509.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001609.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001709.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001809.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001909.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 11;"
+
+
+        '***補助活動支援員派遣事業補助金 														
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000110.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001010.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001110.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001210.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001310.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001410.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001510.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001610.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001710.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001810.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001910.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 12;"
+
+        '***学力向上対策協議会負担金 														
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000111.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001011.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001111.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001211.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001311.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001411.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001511.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001611.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001711.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001811.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001911.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 13;"
+
+
+        '***職業教育振興費
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000112.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001012.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001112.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001212.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001312.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001412.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001512.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001612.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001712.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001812.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001912.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 14;"
+        '***放課後子ども総合プラン推進事業費
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000113.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001013.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001113.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001213.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001313.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001413.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001513.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001613.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001713.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001813.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001913.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 15;"
+
+        '***子どもの参画促進事業費
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000114.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001014.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001114.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001214.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001314.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001414.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001514.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001614.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001714.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001814.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001914.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 16;"
+
+        '***旧高校通常建設費補助金 														
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000115.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001015.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001115.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001215.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001315.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001415.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001515.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001615.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001715.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001815.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001915.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 19;"
+
+        '***特別支援教育設備整備費														
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000116.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001016.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001116.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001216.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001316.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001416.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001516.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001616.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001716.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001816.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001916.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 20;"
+
+        '***教職員人事研修費														
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000117.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001017.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001117.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001217.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001317.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001417.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001517.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001617.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001717.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001817.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001917.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 21;"
+
+
+        '***教材事務費														
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000118.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001018.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001118.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001218.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001318.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001418.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001518.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001618.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001718.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001818.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001918.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 22;"
+
+
+        '***学校ネットワーク活用教育推進支援事業費
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000119.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001019.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001119.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001219.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001319.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001419.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001519.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001619.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001719.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001819.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001919.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 23;"
+
+        '***ふるさと教育推進事業費
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000120.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001020.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001120.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001220.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001320.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001420.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001520.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001620.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001720.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001820.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001920.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 24;"
+
+        '***高等学校等就学支援金
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000121.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001021.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001121.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001221.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001321.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001421.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001521.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001621.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001721.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001821.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001921.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 25;"
+
+
+        '***教師用指導書費 														
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000122.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001022.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001122.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001222.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001322.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001422.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001522.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001622.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001722.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001822.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001922.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 28;"
+
+        '********教科書購入費
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000123.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001023.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001123.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001223.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001323.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001423.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001523.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001623.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001723.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001823.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001923.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 29;"
+
+        '***学校の指定寄附金														
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000124.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001024.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001124.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001224.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001324.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001424.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001524.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001624.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001724.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001824.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001924.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 30;"
+
+        '***国際バカロレア候補校の認定等に係る支援・協力事業														
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000125.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001025.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001125.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001225.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001325.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001425.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001525.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001625.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001725.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001825.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001925.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 31;"
+
+        '***定時制通信制【高等学校就学支援金】
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000126.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001026.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001126.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001226.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001326.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001426.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001526.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001626.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001726.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001826.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001926.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 32;"
+
+
+        '***学校教育指導諸費（産休払い）														
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000127.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001027.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001127.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001227.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001327.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001427.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001527.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001627.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001727.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001827.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001927.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 33;"
+        '↓前年度　県費単独
+        sql += "UPDATE JISY09F21A SET "
+        sql += " J0001 = '" & cm.SanitizeSQL(J000128.Text) & "'"
+        sql += ",J0010 = '" & cm.SanitizeSQL(J001028.Text) & "'"
+        sql += ",J0011 =  " & Decimal.Parse(J001128.Text).ToString()
+        sql += ",J0012 =  " & Decimal.Parse(J001228.Text).ToString()
+        sql += ",J0013 =  " & Decimal.Parse(J001328.Text).ToString()
+        sql += ",J0014 =  " & Decimal.Parse(J001428.Text).ToString()
+        sql += ",J0015 =  " & Decimal.Parse(J001528.Text).ToString()
+        sql += ",J0016 =  " & Decimal.Parse(J001628.Text).ToString()
+        sql += ",J0017 =  " & Decimal.Parse(J001728.Text).ToString()
+        sql += ",J0018 =  " & Decimal.Parse(J001828.Text).ToString()
+        sql += ",J0019 =  " & Decimal.Parse(J001928.Text).ToString()
+        sql += "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
+        sql += "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        sql += "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
+        sql += "  and   HCD between 300 and 887"
+        sql += " AND DIV = 34;"
+
+        Return sql
+    End Function
+End Class

@@ -1,0 +1,463 @@
+Imports System.Web
+Imports Microsoft.Reporting.WebForms
+Imports System.Data.SqlClient
+Imports Npgsql
+
+Partial Public Class ClsPrintJ
+    Inherits System.Web.UI.Page
+
+#Region "変数定義"
+
+#End Region
+
+#Region "帳票印刷"
+
+    ''' <summary>
+    ''' Builds the DIV 1 query for JB521印 and prints it. All four g fields must be set
+    ''' beforehand, and cm is used without a check. The FROM, join and WHERE text is repeated in
+    ''' JB522印, so change both together.
+    ''' </summary>
+    Public Function JB521印_Print() As Boolean
+        Dim e As Boolean = False
+        Dim s As String = ""
+        s = "select "
+        s &= " tb1.NENDO as tb1_NENDO"
+        s &= ",tb1.TCD as tb1_TCD"
+        s &= ",tb1.JB1011 as tb1_JB1011"
+        s &= ",tb1.JB1012 as tb1_JB1012"
+        s &= ",tb1.JB1013 as tb1_JB1013"
+        s &= ",tb1.JB1015 as tb1_JB1015"
+        s &= ",tb1.JB1016 as tb1_JB1016"
+        s &= ",tb1.JB1017 as tb1_JB1017"
+        s &= ",tb1.JB1019 as tb1_JB1019"
+        s &= ",tb1.JB1021 as tb1_JB1021"
+        s &= ",tb1.JB1022 as tb1_JB1022"
+        s &= ",tb1.JB1023 as tb1_JB1023"
+        s &= ",tb1.JB1025 as tb1_JB1025"
+        s &= ",tb1.JB1026 as tb1_JB1026"
+        s &= ",tb1.JB1027 as tb1_JB1027"
+        s &= ",tb1.JB1029 as tb1_JB1029"
+        s &= ",tb1.JB1031 as tb1_JB1031"
+        s &= ",tb1.JB1032 as tb1_JB1032"
+        s &= ",tb1.JB1033 as tb1_JB1033"
+        s &= ",tb1.JB1035 as tb1_JB1035"
+        s &= ",tb1.JB1036 as tb1_JB1036"
+        s &= ",tb1.JB1037 as tb1_JB1037"
+        s &= ",tb1.JB1039 as tb1_JB1039"
+        s &= ",tb1.JB1041 as tb1_JB1041"
+        s &= ",tb1.JB1042 as tb1_JB1042"
+        s &= ",tb1.JB1043 as tb1_JB1043"
+        s &= ",tb1.JB1045 as tb1_JB1045"
+        s &= ",tb1.JB1046 as tb1_JB1046"
+        s &= ",tb1.JB1047 as tb1_JB1047"
+        s &= ",tb1.JB1049 as tb1_JB1049"
+        s &= ",tb1.JB1051 as tb1_JB1051"
+        s &= ",tb1.JB1052 as tb1_JB1052"
+        s &= ",tb1.JB1053 as tb1_JB1053"
+        s &= ",tb1.JB1055 as tb1_JB1055"
+        s &= ",tb1.JB1056 as tb1_JB1056"
+        s &= ",tb1.JB1057 as tb1_JB1057"
+        s &= ",tb1.JB1059 as tb1_JB1059"
+        s &= ",tb1.JB1061 as tb1_JB1061"
+        s &= ",tb1.JB1062 as tb1_JB1062"
+        s &= ",tb1.JB1063 as tb1_JB1063"
+        s &= ",tb1.JB1065 as tb1_JB1065"
+        s &= ",tb1.JB1066 as tb1_JB1066"
+        s &= ",tb1.JB1067 as tb1_JB1067"
+        s &= ",tb1.JB1069 as tb1_JB1069"
+        s &= ",tb1.JB1071 as tb1_JB1071"
+        s &= ",tb1.JB1072 as tb1_JB1072"
+        s &= ",tb1.JB1073 as tb1_JB1073"
+        s &= ",tb1.JB1075 as tb1_JB1075"
+        s &= ",tb1.JB1076 as tb1_JB1076"
+        s &= ",tb1.JB1077 as tb1_JB1077"
+        s &= ",tb1.JB1079 as tb1_JB1079"
+        s &= ",tb1.JB1081 as tb1_JB1081"
+        s &= ",tb1.JB1082 as tb1_JB1082"
+        s &= ",tb1.JB1083 as tb1_JB1083"
+        s &= ",tb1.JB1085 as tb1_JB1085"
+        s &= ",tb1.JB1086 as tb1_JB1086"
+        s &= ",tb1.JB1087 as tb1_JB1087"
+        s &= ",tb1.JB1089 as tb1_JB1089"
+        s &= ",tb1.JB1091 as tb1_JB1091"
+        s &= ",tb1.JB1092 as tb1_JB1092"
+        s &= ",tb1.JB1093 as tb1_JB1093"
+        s &= ",tb1.JB1095 as tb1_JB1095"
+        s &= ",tb1.JB1096 as tb1_JB1096"
+        s &= ",tb1.JB1097 as tb1_JB1097"
+        s &= ",tb1.JB1099 as tb1_JB1099"
+        s &= ",tb1.JB1101 as tb1_JB1101"
+        s &= ",tb1.JB1102 as tb1_JB1102"
+        s &= ",tb1.JB1103 as tb1_JB1103"
+        s &= ",tb1.JB1105 as tb1_JB1105"
+        s &= ",tb1.JB1106 as tb1_JB1106"
+        s &= ",tb1.JB1107 as tb1_JB1107"
+        s &= ",tb1.JB1109 as tb1_JB1109"
+        ' Every column is aliased with its table prefix, so tb1 and tb2 columns never collide
+        ' in the result set.
+        s &= ",tb1.JB1018 as tb1_JB1018"
+        s &= ",tb1.JB1028 as tb1_JB1028"
+        s &= ",tb1.JB1038 as tb1_JB1038"
+        s &= ",tb1.JB1048 as tb1_JB1048"
+        s &= ",tb1.JB1058 as tb1_JB1058"
+        s &= ",tb1.JB1068 as tb1_JB1068"
+        s &= ",tb1.JB1078 as tb1_JB1078"
+        s &= ",tb1.JB1088 as tb1_JB1088"
+        s &= ",tb1.JB1098 as tb1_JB1098"
+        s &= ",tb1.JB1108 as tb1_JB1108"
+        s &= ",tb2.JB1111 as tb2_JB1111"
+        s &= ",tb2.JB1112 as tb2_JB1112"
+        s &= ",tb2.JB1113 as tb2_JB1113"
+        s &= ",tb2.JB1115 as tb2_JB1115"
+        s &= ",tb2.JB1116 as tb2_JB1116"
+        s &= ",tb2.JB1117 as tb2_JB1117"
+        s &= ",tb2.JB1118 as tb2_JB1118"
+        s &= ",tb2.JB1119 as tb2_JB1119"
+        s &= ",tb2.JB1121 as tb2_JB1121"
+        s &= ",tb2.JB1122 as tb2_JB1122"
+        s &= ",tb2.JB1123 as tb2_JB1123"
+        s &= ",tb2.JB1125 as tb2_JB1125"
+        s &= ",tb2.JB1126 as tb2_JB1126"
+        s &= ",tb2.JB1127 as tb2_JB1127"
+        s &= ",tb2.JB1128 as tb2_JB1128"
+        s &= ",tb2.JB1129 as tb2_JB1129"
+        s &= ",tb2.JB1131 as tb2_JB1131"
+        s &= ",tb2.JB1132 as tb2_JB1132"
+        s &= ",tb2.JB1133 as tb2_JB1133"
+        s &= ",tb2.JB1135 as tb2_JB1135"
+        s &= ",tb2.JB1136 as tb2_JB1136"
+        s &= ",tb2.JB1137 as tb2_JB1137"
+        s &= ",tb2.JB1138 as tb2_JB1138"
+        s &= ",tb2.JB1139 as tb2_JB1139"
+        s &= ",tb2.JB1141 as tb2_JB1141"
+        s &= ",tb2.JB1142 as tb2_JB1142"
+        s &= ",tb2.JB1143 as tb2_JB1143"
+        s &= ",tb2.JB1145 as tb2_JB1145"
+        s &= ",tb2.JB1146 as tb2_JB1146"
+        s &= ",tb2.JB1147 as tb2_JB1147"
+        s &= ",tb2.JB1148 as tb2_JB1148"
+        s &= ",tb2.JB1149 as tb2_JB1149"
+        s &= ",tb2.JB1151 as tb2_JB1151"
+        s &= ",tb2.JB1152 as tb2_JB1152"
+        s &= ",tb2.JB1153 as tb2_JB1153"
+        s &= ",tb2.JB1155 as tb2_JB1155"
+        s &= ",tb2.JB1156 as tb2_JB1156"
+        s &= ",tb2.JB1157 as tb2_JB1157"
+        s &= ",tb2.JB1158 as tb2_JB1158"
+        s &= ",tb2.JB1159 as tb2_JB1159"
+        s &= ",tb2.JB1161 as tb2_JB1161"
+        s &= ",tb2.JB1162 as tb2_JB1162"
+        s &= ",tb2.JB1163 as tb2_JB1163"
+        s &= ",tb2.JB1165 as tb2_JB1165"
+        s &= ",tb2.JB1166 as tb2_JB1166"
+        s &= ",tb2.JB1167 as tb2_JB1167"
+        s &= ",tb2.JB1168 as tb2_JB1168"
+        s &= ",tb2.JB1169 as tb2_JB1169"
+        s &= ",tb2.JB1171 as tb2_JB1171"
+        s &= ",tb2.JB1172 as tb2_JB1172"
+        s &= ",tb2.JB1173 as tb2_JB1173"
+        s &= ",tb2.JB1175 as tb2_JB1175"
+        s &= ",tb2.JB1176 as tb2_JB1176"
+        s &= ",tb2.JB1177 as tb2_JB1177"
+        s &= ",tb2.JB1178 as tb2_JB1178"
+        s &= ",tb2.JB1179 as tb2_JB1179"
+        s &= ",tb2.JB1281 as tb2_JB1281"
+        s &= ",tb2.JB1282 as tb2_JB1282"
+        s &= ",tb2.JB1283 as tb2_JB1283"
+        s &= ",tb2.JB1285 as tb2_JB1285"
+        s &= ",tb2.JB1286 as tb2_JB1286"
+        s &= ",tb2.JB1287 as tb2_JB1287"
+        s &= ",tb2.JB1288 as tb2_JB1288"
+        s &= ",tb2.JB1289 as tb2_JB1289"
+        ' The four era labels cover two years before, the year of, and one year after gﾈﾝﾄﾞ.
+        ' For example, 2023-04-01 yields labels for 2021, 2022, 2023 and 2024. CStr formats
+        ' the date by the thread culture before GetWareki reads it, and spaces are stripped
+        ' from the result.
+        s = s & ",'" & cm.GetWareki(CStr(DateAdd("yyyy", -2, gﾈﾝﾄﾞ))).Replace(" ", "") & "' as Wareki02"
+        s = s & ",'" & cm.GetWareki(CStr(DateAdd("yyyy", -1, gﾈﾝﾄﾞ))).Replace(" ", "") & "' as Wareki01"
+        s = s & ",'" & cm.GetWareki(CStr(gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki"
+        s = s & ",'" & cm.GetWareki(CStr(DateAdd("yyyy", 1, gﾈﾝﾄﾞ))).Replace(" ", "") & "' as Wareki1"
+        s &= ", hm1.TNM as hm1_TNM"
+        s &= ", hm1.HNM as hm1_HNM"
+        s &= ", tm1.TNM as tm1_TNM"
+        ' Prefers oldhcd when it is positive, zero-padded to three digits, so 7 prints as
+        ' "007". With no matching insurer row both values are null and the column is null.
+        s &= ", case when hm1.oldhcd > 0 then to_char(hm1.oldhcd,'FM000') else to_char(hm1.hcd,'FM000') end as hm1_hcd"
+        s &= ", jm1.印刷F as jm1_印刷F"
+        s &= ", jm1.ﾁｪｯｸ日付 as jm1_ﾁｪｯｸ日付"
+        s &= ", to_char(jm1.ﾁｪｯｸ時間,'HH24:MI:SS') as jm1_ﾁｪｯｸ時間"
+        s &= ", gm1.GENGO as gm1_GENGO"
+        s &= ", gm1.SDATE as gm1_SDATE"
+        s &= ", gm2.GENGO as gm2_GENGO"
+        s &= ", gm2.SDATE as gm2_SDATE"
+        s &= ", gm3.GENGO as gm3_GENGO"
+        s &= ", gm3.SDATE as gm3_SDATE"
+        ' VB And binds tighter than Or, so this reads as (1 to 299) Or 0 Or 999: those insurer
+        ' numbers step back three months, any other steps back two. For example, gﾈﾝｹﾞﾂ
+        ' 2024-06-01 gives 2024-03-01 for insurer 150 and 2024-04-01 for insurer 300. IIf
+        ' evaluates both DateAdd calls and returns Object, hence the CDate.
+        Dim t As Date = CDate(IIf(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 299 Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 0 Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 999, DateAdd("m", -3, gﾈﾝｹﾞﾂ), DateAdd("m", -2, gﾈﾝｹﾞﾂ)))
+        ' stuki carries t as culture-formatted text, unlike the yyyyMMdd form used in the era
+        ' joins below.
+        s = s & ",'" & CStr(t) & "' as stuki"
+        s &= " from JB05001 as tb1"
+        ' The inner join drops any tb1 row without a tb2 row of the same NENDO, TCD and DIV,
+        ' so such a year prints nothing.
+        s &= " inner join JB050012 as tb2 on tb1.NENDO =  tb2.NENDO and tb1.TCD =  tb2.TCD and tb1.DIV =  tb2.DIV"
+        ' Left joins keep the row when master data is missing, and the name columns come out
+        ' null instead.
+        s &= " left join 保険者マスタ as hm1 on hm1.TCD = tb1.TCD and  hm1.HCD = tb1.HCD"
+        s &= " left join 都道府県ﾏｽﾀ as tm1 on tm1.TCD = tb1.TCD"
+        ' Grouping by every selected column removes exact duplicate status rows so they do not
+        ' multiply report rows. Rows that differ in 印刷F or check time for the same key still
+        ' produce one report row each. The join ignores tb1.HCD and tb1.DIV and always takes
+        ' the HCD 0, DIV 'J' status row.
+        s &= " left join (select NENDO , TCD , HCD , DIV , 印刷F , ﾁｪｯｸ日付 , ﾁｪｯｸ時間 from 状況県F group by NENDO , TCD , HCD , DIV , 印刷F , ﾁｪｯｸ日付 , ﾁｪｯｸ時間) as jm1 on jm1.NENDO=tb1.NENDO and jm1.TCD=tb1.TCD and jm1.HCD=000 and jm1.DIV='J'"
+        ' Era lookups compare yyyyMMdd text, which sorts in date order only while SDATE and
+        ' EDATE hold the same eight-digit form. gm1 uses gﾈﾝﾄﾞ, gm2 uses gﾈﾝｹﾞﾂ and gm3 uses
+        ' the shifted month t. A date outside every era range leaves that era's columns null,
+        ' and overlapping ranges duplicate rows.
+        s = s & " left join GENGO as gm1 on gm1.SDATE <= '" & gﾈﾝﾄﾞ.ToString("yyyyMMdd") & "' AND gm1.EDATE >= '" & gﾈﾝﾄﾞ.ToString("yyyyMMdd") & "'"
+        s = s & " left join GENGO as gm2 on gm2.SDATE <= '" & gﾈﾝｹﾞﾂ.ToString("yyyyMMdd") & "' AND gm2.EDATE >= '" & gﾈﾝｹﾞﾂ.ToString("yyyyMMdd") & "'"
+        s = s & " left join GENGO as gm3 on gm3.SDATE <= '" & t.ToString("yyyyMMdd") & "' AND gm3.EDATE >= '" & t.ToString("yyyyMMdd") & "'"
+        ' NENDO is matched against the culture-formatted text of gﾈﾝﾄﾞ, not yyyyMMdd, so the
+        ' stored format has to match CStr output. DIV 1 selects this report's rows, and JB522印
+        ' uses DIV 2.
+        s = s & "  where tb1.NENDO =  '" & CStr(gﾈﾝﾄﾞ) & "'  and  tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and  tb1.DIV = 1"
+        s &= ";"
+        Try
+            ' False comes back only when PrintExec returns False. Failures surface as
+            ' exceptions instead.
+            If PrintExec("JB521印", s) Then
+                e = True
+            End If
+        Catch x As Exception
+            ' The report name is prefixed directly onto the message with no separator, and the
+            ' original exception is kept as InnerException.
+            Throw New Exception("JB521印" & x.Message, x)
+        End Try
+        Return e
+    End Function
+
+    ''' <summary>
+    ''' Builds the DIV 2 query for JB522印 and prints it. It selects a wider column set than
+    ''' JB521印 in a different order, but the joins and filters are the same.
+    ''' </summary>
+    Public Function JB522印_Print() As Boolean
+        Dim e As Boolean = False
+        Dim s As String = ""
+        s = "select "
+        s &= " tb1.NENDO as tb1_NENDO"
+        s &= ",tb1.TCD as tb1_TCD"
+        s &= ",tb1.JB1011 as tb1_JB1011"
+        s &= ",tb1.JB1012 as tb1_JB1012"
+        s &= ",tb1.JB1013 as tb1_JB1013"
+        s &= ",tb1.JB1015 as tb1_JB1015"
+        s &= ",tb1.JB1016 as tb1_JB1016"
+        s &= ",tb1.JB1019 as tb1_JB1019"
+        s &= ",tb1.JB1021 as tb1_JB1021"
+        s &= ",tb1.JB1022 as tb1_JB1022"
+        s &= ",tb1.JB1023 as tb1_JB1023"
+        s &= ",tb1.JB1025 as tb1_JB1025"
+        s &= ",tb1.JB1026 as tb1_JB1026"
+        s &= ",tb1.JB1029 as tb1_JB1029"
+        s &= ",tb1.JB1031 as tb1_JB1031"
+        s &= ",tb1.JB1032 as tb1_JB1032"
+        s &= ",tb1.JB1033 as tb1_JB1033"
+        s &= ",tb1.JB1035 as tb1_JB1035"
+        s &= ",tb1.JB1036 as tb1_JB1036"
+        s &= ",tb1.JB1039 as tb1_JB1039"
+        s &= ",tb1.JB1041 as tb1_JB1041"
+        s &= ",tb1.JB1042 as tb1_JB1042"
+        s &= ",tb1.JB1043 as tb1_JB1043"
+        s &= ",tb1.JB1045 as tb1_JB1045"
+        s &= ",tb1.JB1046 as tb1_JB1046"
+        s &= ",tb1.JB1049 as tb1_JB1049"
+        s &= ",tb1.JB1051 as tb1_JB1051"
+        s &= ",tb1.JB1052 as tb1_JB1052"
+        s &= ",tb1.JB1053 as tb1_JB1053"
+        s &= ",tb1.JB1055 as tb1_JB1055"
+        s &= ",tb1.JB1056 as tb1_JB1056"
+        s &= ",tb1.JB1059 as tb1_JB1059"
+        s &= ",tb1.JB1061 as tb1_JB1061"
+        s &= ",tb1.JB1062 as tb1_JB1062"
+        s &= ",tb1.JB1063 as tb1_JB1063"
+        s &= ",tb1.JB1065 as tb1_JB1065"
+        s &= ",tb1.JB1066 as tb1_JB1066"
+        s &= ",tb1.JB1069 as tb1_JB1069"
+        s &= ",tb1.JB1071 as tb1_JB1071"
+        s &= ",tb1.JB1072 as tb1_JB1072"
+        s &= ",tb1.JB1073 as tb1_JB1073"
+        s &= ",tb1.JB1075 as tb1_JB1075"
+        s &= ",tb1.JB1076 as tb1_JB1076"
+        s &= ",tb1.JB1079 as tb1_JB1079"
+        s &= ",tb1.JB1081 as tb1_JB1081"
+        s &= ",tb1.JB1082 as tb1_JB1082"
+        s &= ",tb1.JB1083 as tb1_JB1083"
+        s &= ",tb1.JB1085 as tb1_JB1085"
+        s &= ",tb1.JB1086 as tb1_JB1086"
+        s &= ",tb1.JB1089 as tb1_JB1089"
+        s &= ",tb1.JB1091 as tb1_JB1091"
+        s &= ",tb1.JB1092 as tb1_JB1092"
+        s &= ",tb1.JB1093 as tb1_JB1093"
+        s &= ",tb1.JB1095 as tb1_JB1095"
+        s &= ",tb1.JB1096 as tb1_JB1096"
+        s &= ",tb1.JB1099 as tb1_JB1099"
+        s &= ",tb1.JB1101 as tb1_JB1101"
+        s &= ",tb1.JB1102 as tb1_JB1102"
+        s &= ",tb1.JB1103 as tb1_JB1103"
+        s &= ",tb1.JB1105 as tb1_JB1105"
+        s &= ",tb1.JB1106 as tb1_JB1106"
+        s &= ",tb1.JB1109 as tb1_JB1109"
+        s &= ",tb1.JB1017 as tb1_JB1017"
+        s &= ",tb1.JB1027 as tb1_JB1027"
+        s &= ",tb1.JB1037 as tb1_JB1037"
+        s &= ",tb1.JB1047 as tb1_JB1047"
+        s &= ",tb1.JB1057 as tb1_JB1057"
+        s &= ",tb1.JB1067 as tb1_JB1067"
+        s &= ",tb1.JB1077 as tb1_JB1077"
+        s &= ",tb1.JB1087 as tb1_JB1087"
+        s &= ",tb1.JB1097 as tb1_JB1097"
+        s &= ",tb1.JB1107 as tb1_JB1107"
+        s &= ",tb1.JB1018 as tb1_JB1018"
+        s &= ",tb1.JB1028 as tb1_JB1028"
+        s &= ",tb1.JB1038 as tb1_JB1038"
+        s &= ",tb1.JB1048 as tb1_JB1048"
+        s &= ",tb1.JB1058 as tb1_JB1058"
+        s &= ",tb1.JB1068 as tb1_JB1068"
+        s &= ",tb1.JB1078 as tb1_JB1078"
+        s &= ",tb1.JB1088 as tb1_JB1088"
+        s &= ",tb1.JB1098 as tb1_JB1098"
+        s &= ",tb1.JB1108 as tb1_JB1108"
+        ' These JBxx20 through JB1110 columns, and the matching tb2 ones, are selected only by
+        ' JB522印.
+        s &= ",tb1.JB1020 as tb1_JB1020"
+        s &= ",tb1.JB1030 as tb1_JB1030"
+        s &= ",tb1.JB1040 as tb1_JB1040"
+        s &= ",tb1.JB1050 as tb1_JB1050"
+        s &= ",tb1.JB1060 as tb1_JB1060"
+        s &= ",tb1.JB1070 as tb1_JB1070"
+        s &= ",tb1.JB1080 as tb1_JB1080"
+        s &= ",tb1.JB1090 as tb1_JB1090"
+        s &= ",tb1.JB1100 as tb1_JB1100"
+        s &= ",tb1.JB1110 as tb1_JB1110"
+        s &= ",tb2.JB1111 as tb2_JB1111"
+        s &= ",tb2.JB1112 as tb2_JB1112"
+        s &= ",tb2.JB1113 as tb2_JB1113"
+        s &= ",tb2.JB1115 as tb2_JB1115"
+        s &= ",tb2.JB1116 as tb2_JB1116"
+        s &= ",tb2.JB1119 as tb2_JB1119"
+        s &= ",tb2.JB1121 as tb2_JB1121"
+        s &= ",tb2.JB1122 as tb2_JB1122"
+        s &= ",tb2.JB1123 as tb2_JB1123"
+        s &= ",tb2.JB1125 as tb2_JB1125"
+        s &= ",tb2.JB1126 as tb2_JB1126"
+        s &= ",tb2.JB1129 as tb2_JB1129"
+        s &= ",tb2.JB1131 as tb2_JB1131"
+        s &= ",tb2.JB1132 as tb2_JB1132"
+        s &= ",tb2.JB1133 as tb2_JB1133"
+        s &= ",tb2.JB1135 as tb2_JB1135"
+        s &= ",tb2.JB1136 as tb2_JB1136"
+        s &= ",tb2.JB1139 as tb2_JB1139"
+        s &= ",tb2.JB1141 as tb2_JB1141"
+        s &= ",tb2.JB1142 as tb2_JB1142"
+        s &= ",tb2.JB1143 as tb2_JB1143"
+        s &= ",tb2.JB1145 as tb2_JB1145"
+        s &= ",tb2.JB1146 as tb2_JB1146"
+        s &= ",tb2.JB1149 as tb2_JB1149"
+        s &= ",tb2.JB1151 as tb2_JB1151"
+        s &= ",tb2.JB1152 as tb2_JB1152"
+        s &= ",tb2.JB1153 as tb2_JB1153"
+        s &= ",tb2.JB1155 as tb2_JB1155"
+        s &= ",tb2.JB1156 as tb2_JB1156"
+        s &= ",tb2.JB1159 as tb2_JB1159"
+        s &= ",tb2.JB1161 as tb2_JB1161"
+        s &= ",tb2.JB1162 as tb2_JB1162"
+        s &= ",tb2.JB1163 as tb2_JB1163"
+        s &= ",tb2.JB1165 as tb2_JB1165"
+        s &= ",tb2.JB1166 as tb2_JB1166"
+        s &= ",tb2.JB1169 as tb2_JB1169"
+        s &= ",tb2.JB1171 as tb2_JB1171"
+        s &= ",tb2.JB1172 as tb2_JB1172"
+        s &= ",tb2.JB1173 as tb2_JB1173"
+        s &= ",tb2.JB1175 as tb2_JB1175"
+        s &= ",tb2.JB1176 as tb2_JB1176"
+        s &= ",tb2.JB1179 as tb2_JB1179"
+        s &= ",tb2.JB1281 as tb2_JB1281"
+        s &= ",tb2.JB1282 as tb2_JB1282"
+        s &= ",tb2.JB1283 as tb2_JB1283"
+        s &= ",tb2.JB1285 as tb2_JB1285"
+        s &= ",tb2.JB1286 as tb2_JB1286"
+        s &= ",tb2.JB1289 as tb2_JB1289"
+        s &= ",tb2.JB1117 as tb2_JB1117"
+        s &= ",tb2.JB1127 as tb2_JB1127"
+        s &= ",tb2.JB1137 as tb2_JB1137"
+        s &= ",tb2.JB1147 as tb2_JB1147"
+        s &= ",tb2.JB1157 as tb2_JB1157"
+        s &= ",tb2.JB1167 as tb2_JB1167"
+        s &= ",tb2.JB1177 as tb2_JB1177"
+        s &= ",tb2.JB1287 as tb2_JB1287"
+        s &= ",tb2.JB1118 as tb2_JB1118"
+        s &= ",tb2.JB1128 as tb2_JB1128"
+        s &= ",tb2.JB1138 as tb2_JB1138"
+        s &= ",tb2.JB1148 as tb2_JB1148"
+        s &= ",tb2.JB1158 as tb2_JB1158"
+        s &= ",tb2.JB1168 as tb2_JB1168"
+        s &= ",tb2.JB1178 as tb2_JB1178"
+        s &= ",tb2.JB1288 as tb2_JB1288"
+        s &= ",tb2.JB1120 as tb2_JB1120"
+        s &= ",tb2.JB1130 as tb2_JB1130"
+        s &= ",tb2.JB1140 as tb2_JB1140"
+        s &= ",tb2.JB1150 as tb2_JB1150"
+        s &= ",tb2.JB1160 as tb2_JB1160"
+        s &= ",tb2.JB1170 as tb2_JB1170"
+        s &= ",tb2.JB1180 as tb2_JB1180"
+        s &= ",tb2.JB1290 as tb2_JB1290"
+        ' Same four era labels as JB521印, from two years before to one year after gﾈﾝﾄﾞ. Keep
+        ' the offsets in step between the two reports.
+        s = s & ",'" & cm.GetWareki(CStr(DateAdd("yyyy", -2, gﾈﾝﾄﾞ))).Replace(" ", "") & "' as Wareki02"
+        s = s & ",'" & cm.GetWareki(CStr(DateAdd("yyyy", -1, gﾈﾝﾄﾞ))).Replace(" ", "") & "' as Wareki01"
+        s = s & ",'" & cm.GetWareki(CStr(gﾈﾝﾄﾞ)).Replace(" ", "") & "' as Wareki"
+        s = s & ",'" & cm.GetWareki(CStr(DateAdd("yyyy", 1, gﾈﾝﾄﾞ))).Replace(" ", "") & "' as Wareki1"
+        s &= ", hm1.TNM as hm1_TNM"
+        s &= ", hm1.HNM as hm1_HNM"
+        s &= ", tm1.TNM as tm1_TNM"
+        s &= ", case when hm1.oldhcd > 0 then to_char(hm1.oldhcd,'FM000') else to_char(hm1.hcd,'FM000') end as hm1_hcd"
+        s &= ", jm1.印刷F as jm1_印刷F"
+        s &= ", jm1.ﾁｪｯｸ日付 as jm1_ﾁｪｯｸ日付"
+        s &= ", to_char(jm1.ﾁｪｯｸ時間,'HH24:MI:SS') as jm1_ﾁｪｯｸ時間"
+        s &= ", gm1.GENGO as gm1_GENGO"
+        s &= ", gm1.SDATE as gm1_SDATE"
+        s &= ", gm2.GENGO as gm2_GENGO"
+        s &= ", gm2.SDATE as gm2_SDATE"
+        s &= ", gm3.GENGO as gm3_GENGO"
+        s &= ", gm3.SDATE as gm3_SDATE"
+        ' Same rule as in JB521印: insurer numbers 1 to 299, 0 and 999 go back three months,
+        ' all others go back two. Keep both copies identical.
+        Dim t As Date = CDate(IIf(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 299 Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 0 Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 999, DateAdd("m", -3, gﾈﾝｹﾞﾂ), DateAdd("m", -2, gﾈﾝｹﾞﾂ)))
+        s = s & ",'" & CStr(t) & "' as stuki"
+        s &= " from JB05001 as tb1"
+        s &= " inner join JB050012 as tb2 on tb1.NENDO =  tb2.NENDO and tb1.TCD =  tb2.TCD and tb1.DIV =  tb2.DIV"
+        s &= " left join 保険者マスタ as hm1 on hm1.TCD = tb1.TCD and  hm1.HCD = tb1.HCD"
+        s &= " left join 都道府県ﾏｽﾀ as tm1 on tm1.TCD = tb1.TCD"
+        s &= " left join (select NENDO , TCD , HCD , DIV , 印刷F , ﾁｪｯｸ日付 , ﾁｪｯｸ時間 from 状況県F group by NENDO , TCD , HCD , DIV , 印刷F , ﾁｪｯｸ日付 , ﾁｪｯｸ時間) as jm1 on jm1.NENDO=tb1.NENDO and jm1.TCD=tb1.TCD and jm1.HCD=000 and jm1.DIV='J'"
+        s = s & " left join GENGO as gm1 on gm1.SDATE <= '" & gﾈﾝﾄﾞ.ToString("yyyyMMdd") & "' AND gm1.EDATE >= '" & gﾈﾝﾄﾞ.ToString("yyyyMMdd") & "'"
+        s = s & " left join GENGO as gm2 on gm2.SDATE <= '" & gﾈﾝｹﾞﾂ.ToString("yyyyMMdd") & "' AND gm2.EDATE >= '" & gﾈﾝｹﾞﾂ.ToString("yyyyMMdd") & "'"
+        s = s & " left join GENGO as gm3 on gm3.SDATE <= '" & t.ToString("yyyyMMdd") & "' AND gm3.EDATE >= '" & t.ToString("yyyyMMdd") & "'"
+        ' DIV 2 is the only filter difference from JB521印; the joins and the era and status
+        ' columns are shared.
+        s = s & "  where tb1.NENDO =  '" & CStr(gﾈﾝﾄﾞ) & "'  and  tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " and  tb1.DIV = 2"
+        s &= ";"
+        Try
+            If PrintExec("JB522印", s) Then
+                e = True
+            End If
+        Catch x As Exception
+            Throw New Exception("JB522印" & x.Message, x)
+        End Try
+        Return e
+    End Function
+
+#End Region
+
+End Class

@@ -1,0 +1,366 @@
+Option Strict Off
+Option Explicit On
+
+Partial Public Class FPDCLASSjH30
+
+    '機能：附表読込（様式-Y06012）
+    '引数：g開始年度     ：AS String   ： 〃
+    '      g終了年度     ：AS String   ： 〃
+    '      gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ：AS String   ：都道府県コード
+    Public Function DJIY0601212(ByVal g開始年度 As String, ByVal g終了年度 As String,
+                                ByVal gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String) As Boolean
+        DJIY0601212 = False
+
+        Try
+
+            If JISYFDW2 Is Nothing Then
+                DJIY0601212 = False
+                Exit Function
+            End If
+            '       *************************
+            '       ***  附表作成処理		***
+            '       *************************
+            Dim SQLSTR As String = ""
+            For I As Integer = 0 To JISYFDW2.GetLength(1) - 1
+
+                If JISYFDW2(0, I) Is Nothing Then
+                    Exit For
+                End If
+                If JISYFDW2(0, I) = "" Then
+                    Exit For
+                End If
+                '２年度→西暦４年度
+                Dim wymd As String = (Val(JISYFDW2(0, I)) + 2000).ToString("0000") & "0101"
+                Dim g年度 As String = Date.Parse(wymd.Substring(0, 4) & "/" & wymd.Substring(4, 2) & "/" & wymd.Substring(6, 2))
+
+                If JISYFDW2(7, I) = "Y06012" And
+                        JISYFDW2(3, I) = "02" And
+                        g年度 >= g開始年度 And
+                        g年度 <= g終了年度 Then
+
+                    Dim g保険者番号 As String = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+                    Dim g区分 As String = 1
+                    Dim gCHKKEY As String = Date.Parse(g年度).ToString("yyyy") & "000000" & g保険者番号 & JISYFDW2(2, I) & Integer.Parse(g区分).ToString("00")
+
+
+                    Dim wJ30021 As String = JISYFDW2(10, I)
+                    Dim wJ30022 As String = JISYFDW2(14, I)
+                    Dim wJ30023 As String = JISYFDW2(18, I)
+                    Dim wJ30024 As String = JISYFDW2(22, I)
+
+                    If ワーク有(JISYFDW2(2, I), "保険者マスタ", "HCD", "TCD=" & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And SEL=1") = True Then
+                        Dim wJ30025 As String = JISYFDW2(26, I)
+                        Dim wJ30026 As String = JISYFDW2(30, I)
+                        Dim wJ30027 As String = JISYFDW2(34, I)
+
+                        SQLSTR = ""
+                        SQLSTR += "UPDATE JISY07012"
+                        SQLSTR += "   SET "
+                        SQLSTR += "NENDO = " & "'" & g年度 & "'"
+                        SQLSTR += ",TUKI = null"
+                        SQLSTR += ",TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+                        SQLSTR += ",HCD = " & Val(JISYFDW2(2, I)).ToString("000")
+                        SQLSTR += ",DIV = " & 1 'g区分
+                        SQLSTR += ",CHKKEY = " & "'" & EscapeSqlText(gCHKKEY) & "'"
+                        SQLSTR += ",J3021 = " & Val(JISYFDW2(8, I))
+                        SQLSTR += ",J3031 = " & Val(JISYFDW2(9, I))
+                        SQLSTR += ",J300101 = " & "'" & EscapeSqlText(JISYFDW2(10, I)) & "'"
+                        SQLSTR += ",J300201 = " & "'" & EscapeSqlText(If(wJ30021.Trim = "", "", wJ30021.Substring(0, 2))) & "'"
+                        SQLSTR += ",J300301 = " & "'" & EscapeSqlText(If(wJ30021.Trim = "", "", wJ30021.Substring(2, 2))) & "'"
+                        SQLSTR += ",J300401 = " & "'" & EscapeSqlText(If(wJ30021.Trim = "", "", wJ30021.Substring(4, 2))) & "'"
+                        If wymd.Trim <> "" And wJ30021.Trim <> "" Then
+                            SQLSTR += ",J304001 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30021.Trim) & "'")) & "'"
+                        Else
+                            SQLSTR += ",J304001 = ''"
+                        End If
+                        SQLSTR += ",J304101 = " & Val(JISYFDW2(11, I))
+                        SQLSTR += ",J304401 = " & Val(JISYFDW2(12, I)) / 100000
+                        SQLSTR += ",J304501 = " & Val(JISYFDW2(13, I))
+                        SQLSTR += ",J300102 = " & "'" & EscapeSqlText(JISYFDW2(14, I)) & "'"
+                        SQLSTR += ",J300202 = " & "'" & EscapeSqlText(If(wJ30022.Trim = "", "", wJ30022.Substring(0, 2))) & "'"
+                        SQLSTR += ",J300302 = " & "'" & EscapeSqlText(If(wJ30022.Trim = "", "", wJ30022.Substring(2, 2))) & "'"
+                        SQLSTR += ",J300402 = " & "'" & EscapeSqlText(If(wJ30022.Trim = "", "", wJ30022.Substring(4, 2))) & "'"
+                        If wymd.Trim <> "" And wJ30022.Trim <> "" Then
+                            SQLSTR += ",J304002 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30022.Trim) & "'")) & "'"
+                        Else
+                            SQLSTR += ",J304002 = ''"
+                        End If
+                        SQLSTR += ",J304102 = " & Val(JISYFDW2(15, I))
+                        SQLSTR += ",J304402 = " & Val(JISYFDW2(16, I)) / 100000
+                        SQLSTR += ",J304502 = " & Val(JISYFDW2(17, I))
+                        SQLSTR += ",J300103 = " & "'" & EscapeSqlText(JISYFDW2(18, I)) & "'"
+                        SQLSTR += ",J300203 = " & "'" & EscapeSqlText(If(wJ30023.Trim = "", "", wJ30023.Substring(0, 2))) & "'"
+                        SQLSTR += ",J300303 = " & "'" & EscapeSqlText(If(wJ30023.Trim = "", "", wJ30023.Substring(2, 2))) & "'"
+                        SQLSTR += ",J300403 = " & "'" & EscapeSqlText(If(wJ30023.Trim = "", "", wJ30023.Substring(4, 2))) & "'"
+                        If wymd.Trim <> "" And wJ30023.Trim <> "" Then
+                            SQLSTR += ",J304003 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30023.Trim) & "'")) & "'"
+                        Else
+                            SQLSTR += ",J304003 = ''"
+                        End If
+                        SQLSTR += ",J304103 = " & Val(JISYFDW2(19, I))
+                        SQLSTR += ",J304403 = " & Val(JISYFDW2(20, I)) / 100000
+                        SQLSTR += ",J304503 = " & Val(JISYFDW2(21, I))
+                        SQLSTR += ",J300104 = " & "'" & EscapeSqlText(JISYFDW2(22, I)) & "'"
+                        SQLSTR += ",J300204 = " & "'" & EscapeSqlText(If(wJ30024.Trim = "", "", wJ30024.Substring(0, 2))) & "'"
+                        SQLSTR += ",J300304 = " & "'" & EscapeSqlText(If(wJ30024.Trim = "", "", wJ30024.Substring(2, 2))) & "'"
+                        SQLSTR += ",J300404 = " & "'" & EscapeSqlText(If(wJ30024.Trim = "", "", wJ30024.Substring(4, 2))) & "'"
+                        If wymd.Trim <> "" And wJ30024.Trim <> "" Then
+                            SQLSTR += ",J304004 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30024.Trim) & "'")) & "'"
+                        Else
+                            SQLSTR += ",J304004 = ''"
+                        End If
+                        SQLSTR += ",J304104 = " & Val(JISYFDW2(23, I))
+                        SQLSTR += ",J304404 = " & Val(JISYFDW2(24, I)) / 100000
+                        SQLSTR += ",J304504 = " & Val(JISYFDW2(25, I))
+                        SQLSTR += ",J300105 = " & "'" & EscapeSqlText(JISYFDW2(26, I)) & "'"
+                        SQLSTR += ",J300205 = " & "'" & EscapeSqlText(If(wJ30025.Trim = "", "", wJ30025.Substring(0, 2))) & "'"
+                        SQLSTR += ",J300305 = " & "'" & EscapeSqlText(If(wJ30025.Trim = "", "", wJ30025.Substring(2, 2))) & "'"
+                        SQLSTR += ",J300405 = " & "'" & EscapeSqlText(If(wJ30025.Trim = "", "", wJ30025.Substring(4, 2))) & "'"
+                        If wymd.Trim <> "" And wJ30025.Trim <> "" Then
+                            SQLSTR += ",J304005 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30025.Trim) & "'")) & "'"
+                        Else
+                            SQLSTR += ",J304005 = ''"
+                        End If
+                        SQLSTR += ",J304105 = " & Val(JISYFDW2(27, I))
+                        SQLSTR += ",J304405 = " & Val(JISYFDW2(28, I)) / 100000
+                        SQLSTR += ",J304505 = " & Val(JISYFDW2(29, I))
+                        SQLSTR += ",J300106 = " & "'" & EscapeSqlText(JISYFDW2(30, I)) & "'"
+                        SQLSTR += ",J300206 = " & "'" & EscapeSqlText(If(wJ30026.Trim = "", "", wJ30026.Substring(0, 2))) & "'"
+                        SQLSTR += ",J300306 = " & "'" & EscapeSqlText(If(wJ30026.Trim = "", "", wJ30026.Substring(2, 2))) & "'"
+                        SQLSTR += ",J300406 = " & "'" & EscapeSqlText(If(wJ30026.Trim = "", "", wJ30026.Substring(4, 2))) & "'"
+                        If wymd.Trim <> "" And wJ30026.Trim <> "" Then
+                            SQLSTR += ",J304006 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30026.Trim) & "'")) & "'"
+                        Else
+                            SQLSTR += ",J304006 = ''"
+                        End If
+                        SQLSTR += ",J304106 = " & Val(JISYFDW2(31, I))
+                        SQLSTR += ",J304406 = " & Val(JISYFDW2(32, I)) / 100000
+                        SQLSTR += ",J304506 = " & Val(JISYFDW2(33, I))
+                        SQLSTR += ",J300107 = " & "'" & EscapeSqlText(JISYFDW2(34, I)) & "'"
+                        SQLSTR += ",J300207 = " & "'" & EscapeSqlText(If(wJ30027.Trim = "", "", wJ30027.Substring(0, 2))) & "'"
+                        SQLSTR += ",J300307 = " & "'" & EscapeSqlText(If(wJ30027.Trim = "", "", wJ30027.Substring(2, 2))) & "'"
+                        SQLSTR += ",J300407 = " & "'" & EscapeSqlText(If(wJ30027.Trim = "", "", wJ30027.Substring(4, 2))) & "'"
+                        If wymd.Trim <> "" And wJ30027.Trim <> "" Then
+                            SQLSTR += ",J304007 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30027.Trim) & "'")) & "'"
+                        Else
+                            SQLSTR += ",J304007 = ''"
+                        End If
+                        SQLSTR += ",J304107 = " & Val(JISYFDW2(35, I))
+                        SQLSTR += ",J304407 = " & Val(JISYFDW2(36, I)) / 100000
+                        SQLSTR += ",J304507 = " & Val(JISYFDW2(37, I))
+                        SQLSTR += ",J2191 = " & Val(ワーク参照2("JISYFDW2", "DATA31", "様式=Y06012 AND REC=01 AND NENDO=" & JISYFDW2(0, I) & " AND TCD=" & JISYFDW2(1, I) & " AND HCD=" & JISYFDW2(2, I), 1))
+                        SQLSTR += ",J3191 = " & Val(JISYFDW2(38, I))
+                        SQLSTR += ",J3201 = " & Val(JISYFDW2(39, I))
+                        SQLSTR += ",J3205 = " & Val(JISYFDW2(40, I))
+                        SQLSTR += ",J3211 = " & Val(JISYFDW2(41, I))
+                        SQLSTR += ",J3215 = " & Val(JISYFDW2(42, I))
+                        SQLSTR += ",J5191 = " & Val(JISYFDW2(43, I))
+                        SQLSTR += ",J5211 = " & Val(JISYFDW2(44, I))
+                        SQLSTR += ",J5215 = " & Val(JISYFDW2(45, I))
+                        SQLSTR += ",SEL = " & 0
+                        SQLSTR += ",CDATE = " & "'" & Date.Today & "'"
+                        SQLSTR += " WHERE "
+                        SQLSTR += "CHKKEY = " & "'" & EscapeSqlText(gCHKKEY) & "'"
+                        If dbj.ExecuteSql5(SQLSTR) <= 0 Then
+                            SQLSTR = ""
+                            SQLSTR += "Insert Into JISY07012"
+                            SQLSTR += "  ("
+                            SQLSTR += "NENDO"
+                            SQLSTR += ",TUKI"
+                            SQLSTR += ",TCD"
+                            SQLSTR += ",HCD"
+                            SQLSTR += ",DIV"
+                            SQLSTR += ",CHKKEY"
+                            SQLSTR += ",J3021"
+                            SQLSTR += ",J3031"
+                            SQLSTR += ",J300101"
+                            SQLSTR += ",J300201"
+                            SQLSTR += ",J300301"
+                            SQLSTR += ",J300401"
+                            SQLSTR += ",J304001"
+                            SQLSTR += ",J304101"
+                            SQLSTR += ",J304401"
+                            SQLSTR += ",J304501"
+                            SQLSTR += ",J300102"
+                            SQLSTR += ",J300202"
+                            SQLSTR += ",J300302"
+                            SQLSTR += ",J300402"
+                            SQLSTR += ",J304002"
+                            SQLSTR += ",J304102"
+                            SQLSTR += ",J304402"
+                            SQLSTR += ",J304502"
+                            SQLSTR += ",J300103"
+                            SQLSTR += ",J300203"
+                            SQLSTR += ",J300303"
+                            SQLSTR += ",J300403"
+                            SQLSTR += ",J304003"
+                            SQLSTR += ",J304103"
+                            SQLSTR += ",J304403"
+                            SQLSTR += ",J304503"
+                            SQLSTR += ",J300104"
+                            SQLSTR += ",J300204"
+                            SQLSTR += ",J300304"
+                            SQLSTR += ",J300404"
+                            SQLSTR += ",J304004"
+                            SQLSTR += ",J304104"
+                            SQLSTR += ",J304404"
+                            SQLSTR += ",J304504"
+                            SQLSTR += ",J300105"
+                            SQLSTR += ",J300205"
+                            SQLSTR += ",J300305"
+                            SQLSTR += ",J300405"
+                            SQLSTR += ",J304005"
+                            SQLSTR += ",J304105"
+                            SQLSTR += ",J304405"
+                            SQLSTR += ",J304505"
+                            SQLSTR += ",J300106"
+                            SQLSTR += ",J300206"
+                            SQLSTR += ",J300306"
+                            SQLSTR += ",J300406"
+                            SQLSTR += ",J304006"
+                            SQLSTR += ",J304106"
+                            SQLSTR += ",J304406"
+                            SQLSTR += ",J304506"
+                            SQLSTR += ",J300107"
+                            SQLSTR += ",J300207"
+                            SQLSTR += ",J300307"
+                            SQLSTR += ",J300407"
+                            SQLSTR += ",J304007"
+                            SQLSTR += ",J304107"
+                            SQLSTR += ",J304407"
+                            SQLSTR += ",J304507"
+                            SQLSTR += ",J2191"
+                            SQLSTR += ",J3191"
+                            SQLSTR += ",J3201"
+                            SQLSTR += ",J3205"
+                            SQLSTR += ",J3211"
+                            SQLSTR += ",J3215"
+                            SQLSTR += ",J5191"
+                            SQLSTR += ",J5211"
+                            SQLSTR += ",J5215"
+                            SQLSTR += ",SEL"
+                            SQLSTR += ",CDATE"
+                            SQLSTR += ") Values  ("
+                            SQLSTR += " " & "'" & g年度 & "'"
+                            SQLSTR += ", " & "null"
+                            SQLSTR += "," & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+                            SQLSTR += "," & Val(JISYFDW2(2, I)).ToString("000")
+                            SQLSTR += "," & 1 'g区分
+                            SQLSTR += ",'" & EscapeSqlText(gCHKKEY) & "'"
+                            SQLSTR += "," & Val(JISYFDW2(8, I))
+                            SQLSTR += "," & Val(JISYFDW2(9, I))
+                            SQLSTR += ", '" & EscapeSqlText(JISYFDW2(10, I)) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30021.Trim = "", "", wJ30021.Substring(0, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30021.Trim = "", "", wJ30021.Substring(2, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30021.Trim = "", "", wJ30021.Substring(4, 2))) & "'"
+                            If wymd.Trim <> "" And wJ30021.Trim <> "" Then
+                                SQLSTR += ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30021.Trim) & "'")) & "'"
+                            Else
+                                SQLSTR += ",''"
+                            End If
+                            SQLSTR += "," & Val(JISYFDW2(11, I))
+                            SQLSTR += "," & Val(JISYFDW2(12, I)) / 100000
+                            SQLSTR += "," & Val(JISYFDW2(13, I))
+                            SQLSTR += ", '" & EscapeSqlText(JISYFDW2(14, I)) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30022.Trim = "", "", wJ30022.Substring(0, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30022.Trim = "", "", wJ30022.Substring(2, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30022.Trim = "", "", wJ30022.Substring(4, 2))) & "'"
+                            If wymd.Trim <> "" And wJ30022.Trim <> "" Then
+                                SQLSTR += ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30022.Trim) & "'")) & "'"
+                            Else
+                                SQLSTR += ",''"
+                            End If
+                            SQLSTR += "," & Val(JISYFDW2(15, I))
+                            SQLSTR += "," & Val(JISYFDW2(16, I)) / 100000
+                            SQLSTR += "," & Val(JISYFDW2(17, I))
+                            SQLSTR += ", '" & EscapeSqlText(JISYFDW2(18, I)) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30023.Trim = "", "", wJ30023.Substring(0, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30023.Trim = "", "", wJ30023.Substring(2, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30023.Trim = "", "", wJ30023.Substring(4, 2))) & "'"
+                            If wymd.Trim <> "" And wJ30023.Trim <> "" Then
+                                SQLSTR += ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30023.Trim) & "'")) & "'"
+                            Else
+                                SQLSTR += ",''"
+                            End If
+                            SQLSTR += "," & Val(JISYFDW2(19, I))
+                            SQLSTR += "," & Val(JISYFDW2(20, I)) / 100000
+                            SQLSTR += "," & Val(JISYFDW2(21, I))
+                            SQLSTR += ", '" & EscapeSqlText(JISYFDW2(22, I)) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30024.Trim = "", "", wJ30024.Substring(0, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30024.Trim = "", "", wJ30024.Substring(2, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30024.Trim = "", "", wJ30024.Substring(4, 2))) & "'"
+                            If wymd.Trim <> "" And wJ30024.Trim <> "" Then
+                                SQLSTR += ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30024.Trim) & "'")) & "'"
+                            Else
+                                SQLSTR += ",''"
+                            End If
+                            SQLSTR += "," & Val(JISYFDW2(23, I))
+                            SQLSTR += "," & Val(JISYFDW2(24, I)) / 100000
+                            SQLSTR += "," & Val(JISYFDW2(25, I))
+                            SQLSTR += ", '" & EscapeSqlText(JISYFDW2(26, I)) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30025.Trim = "", "", wJ30025.Substring(0, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30025.Trim = "", "", wJ30025.Substring(2, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30025.Trim = "", "", wJ30025.Substring(4, 2))) & "'"
+                            If wymd.Trim <> "" And wJ30025.Trim <> "" Then
+                                SQLSTR += ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30025.Trim) & "'")) & "'"
+                            Else
+                                SQLSTR += ",''"
+                            End If
+                            SQLSTR += "," & Val(JISYFDW2(27, I))
+                            SQLSTR += "," & Val(JISYFDW2(28, I)) / 100000
+                            SQLSTR += "," & Val(JISYFDW2(29, I))
+                            SQLSTR += ", '" & EscapeSqlText(JISYFDW2(30, I)) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30026.Trim = "", "", wJ30026.Substring(0, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30026.Trim = "", "", wJ30026.Substring(2, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30026.Trim = "", "", wJ30026.Substring(4, 2))) & "'"
+                            If wymd.Trim <> "" And wJ30026.Trim <> "" Then
+                                SQLSTR += ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30026.Trim) & "'")) & "'"
+                            Else
+                                SQLSTR += ",''"
+                            End If
+                            SQLSTR += "," & Val(JISYFDW2(31, I))
+                            SQLSTR += "," & Val(JISYFDW2(32, I)) / 100000
+                            SQLSTR += "," & Val(JISYFDW2(33, I))
+                            SQLSTR += ", '" & EscapeSqlText(JISYFDW2(34, I)) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30027.Trim = "", "", wJ30027.Substring(0, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30027.Trim = "", "", wJ30027.Substring(2, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText(If(wJ30027.Trim = "", "", wJ30027.Substring(4, 2))) & "'"
+                            If wymd.Trim <> "" And wJ30027.Trim <> "" Then
+                                SQLSTR += ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30027.Trim) & "'")) & "'"
+                            Else
+                                SQLSTR += ",''"
+                            End If
+                            SQLSTR += "," & Val(JISYFDW2(35, I))
+                            SQLSTR += "," & Val(JISYFDW2(36, I)) / 100000
+                            SQLSTR += "," & Val(JISYFDW2(37, I))
+                            SQLSTR += "," & Val(ワーク参照2("JISYFDW2", "DATA31", "様式=Y06012 AND REC=01 AND NENDO=" & JISYFDW2(0, I) & " AND TCD=" & JISYFDW2(1, I) & " AND HCD=" & JISYFDW2(2, I), 1))
+                            SQLSTR += "," & Val(JISYFDW2(38, I))
+                            SQLSTR += "," & Val(JISYFDW2(39, I))
+                            SQLSTR += "," & Val(JISYFDW2(40, I))
+                            SQLSTR += "," & Val(JISYFDW2(41, I))
+                            SQLSTR += "," & Val(JISYFDW2(42, I))
+                            SQLSTR += "," & Val(JISYFDW2(43, I))
+                            SQLSTR += "," & Val(JISYFDW2(44, I))
+                            SQLSTR += "," & Val(JISYFDW2(45, I))
+                            SQLSTR += "," & "0"
+                            SQLSTR += ", '" & Date.Today & "'" 'CDATE
+                            SQLSTR += ")"
+                            dbj.ExecuteSql5(SQLSTR)
+                        End If
+                    End If
+                End If
+            Next I
+
+        Catch ex As Exception
+            Throw New Exception("DJIY0601212 " & ex.Message, ex)
+        End Try
+
+        DJIY0601212 = True
+
+        Exit Function
+    End Function
+
+    Private Shared Function EscapeSqlText(ByVal value As Object) As String
+        Return (value & "").Replace("'", "''")
+    End Function
+End Class

@@ -1,0 +1,7 @@
+Option Strict On
+Option Explicit On
+
+
+Partial Public Class J01画2
+    
+End Class

@@ -1,0 +1,12 @@
+Partial Public Class J05H画
+    Inherits System.Web.UI.Page
+    ''' <summary>
+    ''' Upper bound 8 gives nine elements, indexes 0 through 8.
+    ''' </summary>
+    Dim gupdchk(8) As String
+    Dim cm As New ClsCommon
+    Dim pm As New ClsCommon.Param_Struct
+
+    Public Sub New()
+    End Sub
+End Class

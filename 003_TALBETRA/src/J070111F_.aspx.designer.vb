@@ -1,0 +1,22 @@
+Partial Public Class J070111F印
+    
+    '''<summary>
+    '''form1 control.
+    '''</summary>
+    Protected WithEvents form1 As Global.System.Web.UI.HtmlControls.HtmlForm
+    
+    '''<summary>
+    '''ScriptManager1 control.
+    '''</summary>
+    Protected WithEvents ScriptManager1 As Global.System.Web.UI.ScriptManager
+    
+    '''<summary>
+    '''ReportViewer1 control.
+    '''</summary>
+    Protected WithEvents ReportViewer1 As Global.Microsoft.Reporting.WebForms.ReportViewer
+    
+    '''<summary>
+    '''ObjectDataSource1 control.
+    '''</summary>
+    Protected WithEvents ObjectDataSource1 As Global.System.Web.UI.WebControls.ObjectDataSource
+End Class

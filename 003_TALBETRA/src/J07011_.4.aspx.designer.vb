@@ -1,0 +1,688 @@
+Partial Public Class J07011画
+    Inherits System.Web.UI.Page
+
+    '''<summary>
+    '''Label228 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label228 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label229 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label229 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label230 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label230 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label231 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label231 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label232 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label232 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label233 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label233 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label234 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label234 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label235 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label235 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label236 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label236 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0071 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0071 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0072 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0072 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0073 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0073 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0075 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0075 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0076 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0076 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''入力04 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents 入力04 As Global.System.Web.UI.WebControls.CheckBox
+
+    '''<summary>
+    '''J0078 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0078 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0079 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0079 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0081MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0081MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0082MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0082MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0083MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0083MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0085MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0085MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0086MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0086MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0088MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0088MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0089MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0089MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label251 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label251 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label252 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label252 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label253 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label253 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label254 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label254 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label255 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label255 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label256 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label256 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label257 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label257 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label258 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label258 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label259 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label259 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label260 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label260 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label261 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label261 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label262 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label262 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label263 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label263 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label264 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label264 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label265 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label265 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0081 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0081 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0082 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0082 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0083 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0083 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0085 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0085 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0086 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0086 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0088 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0088 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0089 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0089 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0091MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0091MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0092MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0092MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0093MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0093MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label275 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label275 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label276 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label276 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label277 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label277 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label278 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label278 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label279 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label279 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label280 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label280 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label281 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label281 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label282 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label282 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label283 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label283 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label284 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label284 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label285 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label285 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label286 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label286 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label287 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label287 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label288 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label288 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label289 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label289 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0091 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0091 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0092 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0092 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0093 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0093 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0095 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0095 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0096 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0096 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''入力05 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents 入力05 As Global.System.Web.UI.WebControls.CheckBox
+
+    '''<summary>
+    '''J0098 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0098 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0099 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0099 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0101MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0101MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0102MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0102MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0103MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0103MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0105MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0105MK As Global.System.Web.UI.WebControls.Label
+
+End Class

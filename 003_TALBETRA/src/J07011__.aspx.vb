@@ -1,0 +1,798 @@
+Imports System.Data.SqlClient
+Imports System.Web.UI
+Imports System.Web.UI.WebControls
+Imports TALBETRA.Utility
+
+Partial Public Class J07011画
+
+    Inherits System.Web.UI.Page
+
+
+#Region "CheckFunction"
+
+    ''' <summary>
+    ''' 入力項目のチェック
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private Function Gamen_Check() As Boolean
+
+        ' Every field goes through the same steps in a fixed order: narrow to half-width, test,
+        ' then either reformat or reset to 0. Checking does not stop at the first error, so all
+        ' invalid entries are zeroed in one pass. iJFlag only ever moves from False to True.
+        Dim iJFlag As Boolean = False                       'エラーフラグ
+        ' This is set in the same step that sets iJFlag, so it is Nothing exactly when iJFlag is
+        ' False. It holds the first failing field in the order below, and that field gets the
+        ' focus.
+        Dim oError_Object As TextBox = Nothing              'エラーオブジェクト
+
+        ' Full-width digits, signs and commas are converted to half-width first, so IsNumeric and
+        ' Decimal.Parse see ordinary characters. The converted text is written back to the field
+        ' even when the value then proves invalid.
+        J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow, 0)
+
+        ' An empty field fails IsNumeric, so it is treated like any other invalid entry and reset
+        ' to 0. Text already formatted by an earlier pass, such as "1,234", still passes.
+        ' Decimal.Parse accepts group separators, so running the check again leaves valid values
+        ' as they are.
+        If Not (IsNumeric(J0011.Text)) Then
+            ' The Integer 0 is stored as the string "0". That matches what the format gives for a
+            ' valid zero, so a reset field looks the same as a zero the user entered.
+            J0011.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                ' Only the first invalid field is recorded. Once the flag is True, later failures
+                ' leave the earlier target in place.
+                iJFlag = True
+                oError_Object = J0011
+            End If
+        Else
+
+            ' The format drops the fraction and rounds to a whole number, grouping digits with the
+            ' current culture's separator. For example "1234567.89" becomes "1,234,568", "-5000"
+            ' becomes "-5,000" and "0" stays "0". The final 0 placeholder keeps zero from turning
+            ' into an empty string. Integer digits beyond the pattern's length are still shown.
+            ' Parse and format both follow the current culture, so the separator written here is
+            ' the one accepted on the next pass.
+            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+        End If
+
+        ' This block repeats the J0011 steps. The order of these blocks decides which invalid
+        ' field gets the focus. A new field should be placed where it should rank for focus, and
+        ' it needs its own block here to be checked at all.
+        J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0012.Text)) Then
+            J0012.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0012
+            End If
+        Else
+
+            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+        End If
+
+        J0014.Text = StrConv(J0014.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0014.Text)) Then
+            J0014.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0014
+            End If
+        Else
+
+            J0014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0014.Text))
+        End If
+
+        J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0015.Text)) Then
+            J0015.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0015
+            End If
+        Else
+
+            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+        End If
+
+        J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0016.Text)) Then
+            J0016.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0016
+            End If
+        Else
+
+            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+        End If
+
+        J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0017.Text)) Then
+            J0017.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0017
+            End If
+        Else
+
+            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+        End If
+
+        J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0031.Text)) Then
+            J0031.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0031
+            End If
+        Else
+
+            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+        End If
+
+        J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0032.Text)) Then
+            J0032.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0032
+            End If
+        Else
+
+            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+        End If
+
+        J0034.Text = StrConv(J0034.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0034.Text)) Then
+            J0034.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0034
+            End If
+        Else
+
+            J0034.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0034.Text))
+        End If
+
+        J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0035.Text)) Then
+            J0035.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0035
+            End If
+        Else
+
+            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+        End If
+
+        J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0036.Text)) Then
+            J0036.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0036
+            End If
+        Else
+
+            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+        End If
+
+        J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0037.Text)) Then
+            J0037.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0037
+            End If
+        Else
+
+            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+        End If
+
+        J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0051.Text)) Then
+            J0051.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0051
+            End If
+        Else
+
+            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+        End If
+
+        J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0052.Text)) Then
+            J0052.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0052
+            End If
+        Else
+
+            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+        End If
+
+        J0054.Text = StrConv(J0054.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0054.Text)) Then
+            J0054.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0054
+            End If
+        Else
+
+            J0054.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0054.Text))
+        End If
+
+        J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0055.Text)) Then
+            J0055.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0055
+            End If
+        Else
+
+            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+        End If
+
+        J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0056.Text)) Then
+            J0056.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0056
+            End If
+        Else
+
+            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+        End If
+
+        J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0057.Text)) Then
+            J0057.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0057
+            End If
+        Else
+
+            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+        End If
+
+        J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0071.Text)) Then
+            J0071.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0071
+            End If
+        Else
+
+            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+        End If
+
+        J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0072.Text)) Then
+            J0072.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0072
+            End If
+        Else
+
+            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+        End If
+
+        J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0075.Text)) Then
+            J0075.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0075
+            End If
+        Else
+
+            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+        End If
+
+        J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0076.Text)) Then
+            J0076.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0076
+            End If
+        Else
+
+            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+        End If
+
+        J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0091.Text)) Then
+            J0091.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0091
+            End If
+        Else
+
+            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+        End If
+
+        J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0092.Text)) Then
+            J0092.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0092
+            End If
+        Else
+
+            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+        End If
+
+        J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0095.Text)) Then
+            J0095.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0095
+            End If
+        Else
+
+            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+        End If
+
+        J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0096.Text)) Then
+            J0096.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0096
+            End If
+        Else
+
+            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+        End If
+
+        J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0111.Text)) Then
+            J0111.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0111
+            End If
+        Else
+
+            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+        End If
+
+        J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0112.Text)) Then
+            J0112.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0112
+            End If
+        Else
+
+            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+        End If
+
+        J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0115.Text)) Then
+            J0115.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0115
+            End If
+        Else
+
+            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+        End If
+
+        J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0116.Text)) Then
+            J0116.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0116
+            End If
+        Else
+
+            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+        End If
+
+        J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0131.Text)) Then
+            J0131.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0131
+            End If
+        Else
+
+            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+        End If
+
+        J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0132.Text)) Then
+            J0132.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0132
+            End If
+        Else
+
+            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+        End If
+
+        J0134.Text = StrConv(J0134.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0134.Text)) Then
+            J0134.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0134
+            End If
+        Else
+
+            J0134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0134.Text))
+        End If
+
+        J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0135.Text)) Then
+            J0135.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0135
+            End If
+        Else
+
+            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+        End If
+
+        J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0136.Text)) Then
+            J0136.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0136
+            End If
+        Else
+
+            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+        End If
+
+        J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0137.Text)) Then
+            J0137.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0137
+            End If
+        Else
+
+            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+        End If
+
+        J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0141.Text)) Then
+            J0141.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0141
+            End If
+        Else
+
+            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+        End If
+
+        J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0142.Text)) Then
+            J0142.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0142
+            End If
+        Else
+
+            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+        End If
+
+        J0144.Text = StrConv(J0144.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0144.Text)) Then
+            J0144.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0144
+            End If
+        Else
+
+            J0144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0144.Text))
+        End If
+
+        J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0145.Text)) Then
+            J0145.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0145
+            End If
+        Else
+
+            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+        End If
+
+        J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0146.Text)) Then
+            J0146.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0146
+            End If
+        Else
+
+            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+        End If
+
+        J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0147.Text)) Then
+            J0147.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0147
+            End If
+        Else
+
+            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+        End If
+
+        J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0161.Text)) Then
+            J0161.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0161
+            End If
+        Else
+
+            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+        End If
+
+        J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0162.Text)) Then
+            J0162.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0162
+            End If
+        Else
+
+            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+        End If
+
+        J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0165.Text)) Then
+            J0165.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0165
+            End If
+        Else
+
+            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+        End If
+
+        J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0166.Text)) Then
+            J0166.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0166
+            End If
+        Else
+
+            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+        End If
+
+        J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0167.Text)) Then
+            J0167.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0167
+            End If
+        Else
+
+            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+        End If
+
+        J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0171.Text)) Then
+            J0171.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0171
+            End If
+        Else
+
+            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+        End If
+
+        J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0172.Text)) Then
+            J0172.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0172
+            End If
+        Else
+
+            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+        End If
+
+        J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0175.Text)) Then
+            J0175.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0175
+            End If
+        Else
+
+            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+        End If
+
+        J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0176.Text)) Then
+            J0176.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0176
+            End If
+        Else
+
+            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+        End If
+
+        J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow, 0)
+
+        If Not (IsNumeric(J0177.Text)) Then
+            J0177.Text = 0
+            'エラーフラグがFalseであれば
+            If iJFlag = False Then
+                iJFlag = True
+                oError_Object = J0177
+            End If
+        Else
+
+            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+        End If
+
+        'エラーフラグがTrueであればエラー
+        If iJFlag = True Then
+            ' One warning covers any number of invalid fields. The focus and the zeroed values are
+            ' what show the user where to look.
+            JMsgBox("データチェック", "入力内容を確認して下さい。")
+            ' This cannot be Nothing here, because the flag and this reference are always set
+            ' together.
+            oError_Object.Focus()
+            ' By this point every field has been rewritten: valid ones are formatted and invalid
+            ' ones are set to 0. Returning False does not bring back what the user typed.
+            Return False
+        End If
+
+        ' True means every field held a number. The texts now carry group separators, so later
+        ' code reading them must parse with separators allowed.
+        Return True
+
+    End Function
+
+#End Region
+
+
+End Class

@@ -1,0 +1,683 @@
+Option Strict On
+Option Explicit On
+
+
+Partial Public Class J07013F画
+    Inherits Global.System.Web.UI.Page
+
+    '''<summary>
+    '''J001557 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001557 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001757 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001757 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001857 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001857 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001957 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001957 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4120MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4120MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J4131MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4131MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1641 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1641 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1642 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1642 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1643 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1643 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1644 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1644 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1645 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1645 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1646 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1646 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1647 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1647 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1648 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1648 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1649 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1649 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J001058 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001058 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001158 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001158 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001258 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001258 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001358 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001358 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001458 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001458 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001558 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001558 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001758 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001758 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''入力58 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents 入力58 As Global.System.Web.UI.WebControls.CheckBox
+
+    '''<summary>
+    '''J001858 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001858 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001958 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001958 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4130MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4130MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J4141MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4141MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1661 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1661 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1662 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1662 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1663 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1663 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1664 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1664 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1665 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1665 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1666 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1666 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1667 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1667 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1668 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1668 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1669 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1669 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J001059 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001059 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001159 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001159 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001259 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001259 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001359 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001359 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001459 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001459 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001559 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001559 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001759 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001759 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''入力59 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents 入力59 As Global.System.Web.UI.WebControls.CheckBox
+
+    '''<summary>
+    '''J001859 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001859 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001959 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001959 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4140MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4140MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J4151MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4151MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1681 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1681 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1682 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1682 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1683 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1683 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1684 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1684 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1685 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1685 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1686 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1686 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1687 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1687 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1688 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1688 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1689 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1689 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J001060 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001060 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001160 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001160 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001260 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001260 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001360 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001360 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001460 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001460 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001560 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001560 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001760 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001760 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''入力60 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents 入力60 As Global.System.Web.UI.WebControls.CheckBox
+
+    '''<summary>
+    '''J001860 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001860 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001960 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001960 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4150MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4150MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1700 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1700 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1701 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1701 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1702 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1702 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1703 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1703 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1704 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1704 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1705 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1705 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1706 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1706 As Global.System.Web.UI.WebControls.Label
+
+End Class

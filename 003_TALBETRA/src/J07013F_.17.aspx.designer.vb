@@ -1,0 +1,169 @@
+Option Strict On
+Option Explicit On
+
+
+Partial Public Class J07013F画
+    Inherits System.Web.UI.Page
+
+    '''<summary>
+    '''Label1707 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1707 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J4501 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4501 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4502 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4502 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4503 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4503 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4504 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4504 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4505 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4505 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4508 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4508 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4509 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4509 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''登録ボタン コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents 登録ボタン As Global.System.Web.UI.WebControls.Button
+
+    '''<summary>
+    '''ﾁｪｯｸボタン コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents ﾁｪｯｸボタン As Global.System.Web.UI.WebControls.Button
+
+    '''<summary>
+    '''仕様ボタン コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents 仕様ボタン As Global.System.Web.UI.WebControls.Button
+
+    '''<summary>
+    '''戻るボタン コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents 戻るボタン As Global.System.Web.UI.WebControls.Button
+
+    '''<summary>
+    '''TCD コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents TCD As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''TNM コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents TNM As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''HCD コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents HCD As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''HNM コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents HNM As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label462 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label462 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label463 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label463 As Global.System.Web.UI.WebControls.Label
+End Class

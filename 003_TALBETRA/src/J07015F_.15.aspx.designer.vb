@@ -1,0 +1,682 @@
+Option Strict On
+Option Explicit On
+
+
+Partial Public Class J07015F画
+    Inherits System.Web.UI.Page
+
+    '''<summary>
+    '''J4120MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4120MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J4131MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4131MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1637 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1637 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1638 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1638 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1639 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1639 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1640 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1640 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1641 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1641 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1642 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1642 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1643 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1643 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1644 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1644 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1645 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1645 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J001058 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001058 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001158 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001158 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001258 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001258 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001358 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001358 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001458 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001458 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001558 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001558 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001758 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001758 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''入力58 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents 入力58 As Global.System.Web.UI.WebControls.CheckBox
+
+    '''<summary>
+    '''J001858 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001858 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001958 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001958 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4130MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4130MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J4141MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4141MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1657 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1657 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1658 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1658 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1659 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1659 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1660 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1660 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1661 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1661 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1662 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1662 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1663 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1663 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1664 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1664 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1665 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1665 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J001059 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001059 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001159 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001159 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001259 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001259 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001359 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001359 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001459 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001459 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001559 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001559 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001759 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001759 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''入力59 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents 入力59 As Global.System.Web.UI.WebControls.CheckBox
+
+    '''<summary>
+    '''J001859 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001859 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001959 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001959 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4140MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4140MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J4151MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4151MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1677 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1677 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1678 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1678 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1679 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1679 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1680 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1680 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1681 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1681 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1682 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1682 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1683 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1683 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1684 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1684 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1685 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1685 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J001060 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001060 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001160 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001160 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001260 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001260 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001360 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001360 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001460 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001460 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001560 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001560 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001760 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001760 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''入力60 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents 入力60 As Global.System.Web.UI.WebControls.CheckBox
+
+    '''<summary>
+    '''J001860 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001860 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001960 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J001960 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4150MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4150MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1696 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1696 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1697 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1697 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1698 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1698 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1699 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1699 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1700 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1700 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1701 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1701 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1702 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1702 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label1703 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label1703 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J4501 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4501 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4502 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4502 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4503 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J4503 As Global.System.Web.UI.WebControls.TextBox
+End Class

@@ -1,0 +1,701 @@
+Option Strict On
+Option Explicit On
+
+
+Partial Public Class J07015画
+    Inherits Global.System.Web.UI.Page
+
+    '''<summary>
+    '''Label162 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label162 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label163 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label163 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label166 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label166 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label167 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label167 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label168 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label168 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label169 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label169 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label170 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label170 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label171 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label171 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label172 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label172 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label173 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label173 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label174 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label174 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label175 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label175 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label176 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label176 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0051 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0051 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0052 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0052 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0053 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0053 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0055 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0055 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0056 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0056 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0057 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0057 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''入力03 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents 入力03 As Global.System.Web.UI.WebControls.CheckBox
+
+    '''<summary>
+    '''J0058 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0058 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0059 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0059 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''Label186 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label186 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label187 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label187 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label188 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label188 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label189 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label189 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label190 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label190 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label191 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label191 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0061 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0061 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0062 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0062 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''Label194 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label194 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label195 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label195 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label196 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label196 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label197 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label197 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label198 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label198 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label199 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label199 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label200 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label200 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label201 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label201 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label202 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label202 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label203 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label203 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label204 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label204 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label205 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label205 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0071MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0071MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0072MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0072MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0073MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0073MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label208 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label208 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label209 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label209 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label210 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label210 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label211 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label211 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label212 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label212 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label213 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label213 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label214 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label214 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label215 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label215 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label216 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label216 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label217 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label217 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label218 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label218 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label219 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label219 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label220 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label220 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label221 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label221 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label222 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label222 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0071 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0071 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0072 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0072 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0073 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0073 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0075 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0075 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0076 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0076 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''入力04 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents 入力04 As Global.System.Web.UI.WebControls.CheckBox
+
+    '''<summary>
+    '''J0078 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0078 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0079 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0079 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0081MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0081MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0082MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0082MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0083MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0083MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0085MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0085MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0086MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0086MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0088MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0088MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0089MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0089MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label237 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label237 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label238 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label238 As Global.System.Web.UI.WebControls.Label
+
+End Class

@@ -1,0 +1,526 @@
+Imports System.Web.UI.WebControls
+
+Partial Public Class J07021画
+    Inherits System.Web.UI.Page
+
+#Region " 個別 "
+    ''' <summary>
+    ''' Checks and normalizes every amount field in one pass and returns True only when all of them
+    ''' held a number. Processing does not stop at the first bad field, so all bad fields are zeroed
+    ''' and all good ones are reformatted before the warning appears. On failure it warns once,
+    ''' focuses the first bad field and returns False.
+    ''' </summary>
+    Private Function Gamen_Check() As Boolean
+        ' False is the default, so the method reports success only when it reaches the branch
+        ' below with no failure recorded.
+        Gamen_Check = False
+        ' Focus doubles as the failure flag: it is True exactly when at least one field was not
+        ' numeric.
+        Dim Focus As Boolean = False
+        ' FocusK is set only at the same time Focus becomes True, so it is never Nothing when
+        ' Focus is True.
+        Dim FocusK As TextBox = Nothing
+        ' The conversion to half-width must come before IsNumeric and Decimal.Parse, so full-width
+        ' digits and commas typed with an IME are read as numbers. For example, "１２３４５" becomes
+        ' "12345" and is then shown as "12,345".
+        J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow) ' 半角変換
+        ' IsNumeric and Decimal.Parse both accept group separators, so text this method has
+        ' already formatted, such as "12,345", passes again unchanged. That keeps repeated checks
+        ' stable.
+        If Not IsNumeric(J0011.Text) Then
+            ' IsNumeric("") is False, so a blank field is also treated as bad: it is set to "0"
+            ' and counts as the first failure if it comes first. The "0" written here is itself
+            ' numeric, so if the user saves again without editing, the field passes and is
+            ' formatted as "0".
+            J0011.Text = 0
+            ' The flag is set only on the first failure, so FocusK keeps the first bad field in
+            ' the order of these blocks. Moving a block changes which field gets focus.
+            If Focus = False Then
+                Focus = True
+                FocusK = J0011
+            End If
+        Else
+            ' The format has no decimal places, so any fraction is rounded off on display: 1234.56
+            ' shows as "1,235". The trailing 0 placeholder makes zero show as "0", not as an empty
+            ' string. The pattern does not cap the width: 1234567890123 shows as
+            ' "1,234,567,890,123". A negative value keeps its sign, as in "-1,234".
+            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+        End If
+        ' Every field repeats the same three steps: convert, test, then zero or format. Keep the
+        ' blocks identical so all fields follow the same rules.
+        J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0012.Text) Then
+            J0012.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0012
+            End If
+        Else
+            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+        End If
+        J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0015.Text) Then
+            J0015.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0015
+            End If
+        Else
+            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+        End If
+        J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0016.Text) Then
+            J0016.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0016
+            End If
+        Else
+            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+        End If
+        J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0017.Text) Then
+            J0017.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0017
+            End If
+        Else
+            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+        End If
+        J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0031.Text) Then
+            J0031.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0031
+            End If
+        Else
+            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+        End If
+        J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0032.Text) Then
+            J0032.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0032
+            End If
+        Else
+            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+        End If
+        J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0035.Text) Then
+            J0035.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0035
+            End If
+        Else
+            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+        End If
+        J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0036.Text) Then
+            J0036.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0036
+            End If
+        Else
+            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+        End If
+        J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0037.Text) Then
+            J0037.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0037
+            End If
+        Else
+            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+        End If
+        J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0051.Text) Then
+            J0051.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0051
+            End If
+        Else
+            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+        End If
+        J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0052.Text) Then
+            J0052.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0052
+            End If
+        Else
+            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+        End If
+        J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0055.Text) Then
+            J0055.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0055
+            End If
+        Else
+            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+        End If
+        J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0056.Text) Then
+            J0056.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0056
+            End If
+        Else
+            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+        End If
+        J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0057.Text) Then
+            J0057.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0057
+            End If
+        Else
+            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+        End If
+        J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0071.Text) Then
+            J0071.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0071
+            End If
+        Else
+            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+        End If
+        J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0072.Text) Then
+            J0072.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0072
+            End If
+        Else
+            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+        End If
+        J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0075.Text) Then
+            J0075.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0075
+            End If
+        Else
+            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+        End If
+        J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0076.Text) Then
+            J0076.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0076
+            End If
+        Else
+            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+        End If
+        J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0091.Text) Then
+            J0091.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0091
+            End If
+        Else
+            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+        End If
+        J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0092.Text) Then
+            J0092.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0092
+            End If
+        Else
+            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+        End If
+        J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0095.Text) Then
+            J0095.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0095
+            End If
+        Else
+            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+        End If
+        J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0096.Text) Then
+            J0096.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0096
+            End If
+        Else
+            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+        End If
+        J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0111.Text) Then
+            J0111.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0111
+            End If
+        Else
+            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+        End If
+        J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0112.Text) Then
+            J0112.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0112
+            End If
+        Else
+            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+        End If
+        J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0115.Text) Then
+            J0115.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0115
+            End If
+        Else
+            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+        End If
+        J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0116.Text) Then
+            J0116.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0116
+            End If
+        Else
+            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+        End If
+        J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0131.Text) Then
+            J0131.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0131
+            End If
+        Else
+            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+        End If
+        J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0132.Text) Then
+            J0132.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0132
+            End If
+        Else
+            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+        End If
+        J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0135.Text) Then
+            J0135.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0135
+            End If
+        Else
+            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+        End If
+        J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0136.Text) Then
+            J0136.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0136
+            End If
+        Else
+            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+        End If
+        J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0137.Text) Then
+            J0137.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0137
+            End If
+        Else
+            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+        End If
+        J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0141.Text) Then
+            J0141.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0141
+            End If
+        Else
+            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+        End If
+        J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0142.Text) Then
+            J0142.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0142
+            End If
+        Else
+            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+        End If
+        J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0145.Text) Then
+            J0145.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0145
+            End If
+        Else
+            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+        End If
+        J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0146.Text) Then
+            J0146.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0146
+            End If
+        Else
+            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+        End If
+        J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0147.Text) Then
+            J0147.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0147
+            End If
+        Else
+            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+        End If
+        J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0161.Text) Then
+            J0161.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0161
+            End If
+        Else
+            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+        End If
+        J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0162.Text) Then
+            J0162.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0162
+            End If
+        Else
+            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+        End If
+        J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0165.Text) Then
+            J0165.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0165
+            End If
+        Else
+            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+        End If
+        J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0166.Text) Then
+            J0166.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0166
+            End If
+        Else
+            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+        End If
+        J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0167.Text) Then
+            J0167.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0167
+            End If
+        Else
+            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+        End If
+        J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0171.Text) Then
+            J0171.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0171
+            End If
+        Else
+            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+        End If
+        J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0172.Text) Then
+            J0172.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0172
+            End If
+        Else
+            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+        End If
+        J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0175.Text) Then
+            J0175.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0175
+            End If
+        Else
+            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+        End If
+        J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0176.Text) Then
+            J0176.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0176
+            End If
+        Else
+            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+        End If
+        J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow) ' 半角変換
+        If Not IsNumeric(J0177.Text) Then
+            J0177.Text = 0
+            If Focus = False Then
+                Focus = True
+                FocusK = J0177
+            End If
+        Else
+            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+        End If
+        ' One warning is shown however many fields failed; the user is pointed only at the first.
+        If Focus = True Then
+            JMsgBox("データチェック", "入力内容を確認して下さい。")
+            ' Focus goes to the first failing field even though later fields may also have been
+            ' reset to "0".
+            FocusK.Focus()
+        Else
+            ' Reached only when no field failed, and every field now holds separator-formatted
+            ' text.
+            Gamen_Check = True
+        End If
+
+    End Function
+
+#End Region
+End Class

@@ -1,0 +1,93 @@
+Partial Public Class J07023F画
+    Inherits Global.System.Web.UI.Page
+
+    '''<summary>
+    '''登録ボタン コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents 登録ボタン As Global.System.Web.UI.WebControls.Button
+
+    '''<summary>
+    '''ﾁｪｯｸボタン コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents ﾁｪｯｸボタン As Global.System.Web.UI.WebControls.Button
+
+    '''<summary>
+    '''仕様ボタン コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents 仕様ボタン As Global.System.Web.UI.WebControls.Button
+
+    '''<summary>
+    '''戻るボタン コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents 戻るボタン As Global.System.Web.UI.WebControls.Button
+
+    '''<summary>
+    '''TCD コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents TCD As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''TNM コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents TNM As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''HCD コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents HCD As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''HNM コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents HNM As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label393 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label393 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label394 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから code-behind ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label394 As Global.System.Web.UI.WebControls.Label
+End Class

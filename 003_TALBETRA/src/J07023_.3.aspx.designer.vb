@@ -1,0 +1,8 @@
+Option Strict On
+Option Explicit On
+
+
+Partial Public Class J07023画
+    Inherits Global.System.Web.UI.Page
+
+End Class

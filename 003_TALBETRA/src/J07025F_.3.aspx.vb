@@ -1,0 +1,642 @@
+Imports System.Data.Odbc
+Partial Public Class J07025F画
+    Inherits System.Web.UI.Page
+
+    ''' <summary>
+    ''' 画面情報セット処理
+    ''' </summary>
+    ''' <param name="Rd">対象データリーダ</param>
+    ''' <returns>処理結果(True : 成功、False : 失敗)</returns>
+    Private Function Gamen_Set(ByVal Rd As OdbcDataReader) As Boolean
+
+        ' Called once per reader row. The row's tb1_DIV picks which of the 36 sections on the
+        ' screen is filled, and each section's controls end in that number as two digits (section
+        ' 7 fills DIV07, J000107, and so on). The If blocks are separate, not ElseIf, so all 36
+        ' comparisons run on every call. Only one can match, because each compares the same value.
+        ' A tb1_DIV outside 1 to 36 fills no control, but the method still writes the session
+        ' entry and returns True.
+        If Rd.Item("tb1_DIV") = 1 Then
+            ' IIf is a function, so both of its arguments are evaluated before the choice is made.
+            ' String.Format therefore also runs when the column is DBNull, and its result is then
+            ' thrown away. Every line below works the same way.
+            DIV01.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            ' Text columns are assigned as read and converted to String implicitly. A DBNull shows
+            ' as an empty string instead of "0".
+            J000101.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001001.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            ' The commas in "###,###,###,##0" stand for the current culture's group separator, and
+            ' no decimals are kept. For example, 1234567 shows as "1,234,567", 1234.4 as "1,234",
+            ' and -1500 as "-1,500". The trailing "0" makes a zero value show as "0" rather than
+            ' an empty string.
+            J001101.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001201.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001301.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001401.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001501.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001601.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            ' This rate field uses exactly four decimals and no grouping. For example, 12.3 shows
+            ' as "12.3000", 0.05 as "0.0500", and 12345.6 as "12345.6000", since the leading "#"
+            ' does not cap the integer digits. A DBNull shows as plain "0", which is different
+            ' from a stored zero shown as "0.0000".
+            J001701.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001801.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001901.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+            ' Only section 1 reads tb2_ columns, so a row carrying tb1_DIV = 1 must include them.
+            ' The reader throws IndexOutOfRangeException for a column name it does not have. This
+            ' value keeps eight decimals, so 0.125 shows as "0.12500000", and a DBNull shows as
+            ' "0".
+            J0151.Text = IIf(Not IsDBNull(Rd.Item("tb2_J0151")), String.Format("{0:0.00000000}", Rd.Item("tb2_J0151")), "0")
+            ' The tb2_ amount fields below use the same grouped, no-decimal format as the tb1_
+            ' amounts. A DBNull shows as "0".
+            J1501.Text = IIf(Not IsDBNull(Rd.Item("tb2_J1501")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J1501")), "0")
+            J1502.Text = IIf(Not IsDBNull(Rd.Item("tb2_J1502")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J1502")), "0")
+            J1503.Text = IIf(Not IsDBNull(Rd.Item("tb2_J1503")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J1503")), "0")
+            J1504.Text = IIf(Not IsDBNull(Rd.Item("tb2_J1504")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J1504")), "0")
+            J1505.Text = IIf(Not IsDBNull(Rd.Item("tb2_J1505")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J1505")), "0")
+            J1506.Text = IIf(Not IsDBNull(Rd.Item("tb2_J1506")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J1506")), "0")
+            J1508.Text = IIf(Not IsDBNull(Rd.Item("tb2_J1508")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J1508")), "0")
+            J1509.Text = IIf(Not IsDBNull(Rd.Item("tb2_J1509")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J1509")), "0")
+            J2501.Text = IIf(Not IsDBNull(Rd.Item("tb2_J2501")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J2501")), "0")
+            J2502.Text = IIf(Not IsDBNull(Rd.Item("tb2_J2502")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J2502")), "0")
+            J2503.Text = IIf(Not IsDBNull(Rd.Item("tb2_J2503")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J2503")), "0")
+            J2504.Text = IIf(Not IsDBNull(Rd.Item("tb2_J2504")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J2504")), "0")
+            J2505.Text = IIf(Not IsDBNull(Rd.Item("tb2_J2505")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J2505")), "0")
+            J2506.Text = IIf(Not IsDBNull(Rd.Item("tb2_J2506")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J2506")), "0")
+            J2508.Text = IIf(Not IsDBNull(Rd.Item("tb2_J2508")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J2508")), "0")
+            J2509.Text = IIf(Not IsDBNull(Rd.Item("tb2_J2509")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J2509")), "0")
+            J3501.Text = IIf(Not IsDBNull(Rd.Item("tb2_J3501")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J3501")), "0")
+            J3502.Text = IIf(Not IsDBNull(Rd.Item("tb2_J3502")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J3502")), "0")
+            J3503.Text = IIf(Not IsDBNull(Rd.Item("tb2_J3503")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J3503")), "0")
+            J3504.Text = IIf(Not IsDBNull(Rd.Item("tb2_J3504")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J3504")), "0")
+            J3505.Text = IIf(Not IsDBNull(Rd.Item("tb2_J3505")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J3505")), "0")
+            J3508.Text = IIf(Not IsDBNull(Rd.Item("tb2_J3508")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J3508")), "0")
+            J3509.Text = IIf(Not IsDBNull(Rd.Item("tb2_J3509")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J3509")), "0")
+            J4501.Text = IIf(Not IsDBNull(Rd.Item("tb2_J4501")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J4501")), "0")
+            J4502.Text = IIf(Not IsDBNull(Rd.Item("tb2_J4502")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J4502")), "0")
+            J4503.Text = IIf(Not IsDBNull(Rd.Item("tb2_J4503")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J4503")), "0")
+            J4504.Text = IIf(Not IsDBNull(Rd.Item("tb2_J4504")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J4504")), "0")
+            J4505.Text = IIf(Not IsDBNull(Rd.Item("tb2_J4505")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J4505")), "0")
+            J4508.Text = IIf(Not IsDBNull(Rd.Item("tb2_J4508")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J4508")), "0")
+            J4509.Text = IIf(Not IsDBNull(Rd.Item("tb2_J4509")), String.Format("{0:###,###,###,##0}", Rd.Item("tb2_J4509")), "0")
+
+            ' The change-check values are kept only when the section-1 row is read. Slot 0 is set
+            ' to an empty string, and slots 1 and 2 hold the tb1 and tb2 values in that order.
+            ' Whatever reads "UpdChk" later depends on this index pairing, so the slots must not
+            ' be reordered.
+            gupdchk(0) = ""
+            ' Assigned as read, with no DBNull substitution, unlike the display fields above.
+            gupdchk(1) = Rd.Item("tb1_UPDCHK")
+            ' Read from the same row as the tb2_ display fields. The tb2 change-check value and
+            ' the amounts shown therefore come from one read.
+            gupdchk(2) = Rd.Item("tb2_UPDCHK")
+        End If
+
+        ' Sections 2 to 36 fill only the tb1_ fields: name, text, amounts and the four-decimal
+        ' rate. They read no tb2_ column, so their rows need not carry tb2 data. They also never
+        ' touch gupdchk, which keeps whatever section 1 or earlier code left in it.
+        If Rd.Item("tb1_DIV") = 2 Then
+            ' Inside this block tb1_DIV already equals 2, so the result is "02". Every later block
+            ' follows the same pattern with its own number.
+            DIV02.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000102.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001002.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001102.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001202.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001302.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001402.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001502.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001602.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            ' Same four-decimal rule as section 1. A DBNull shows as "0", while a stored zero
+            ' shows as "0.0000".
+            J001702.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001802.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001902.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 3 Then
+            DIV03.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000103.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001003.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001103.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001203.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001303.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001403.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001503.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001603.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001703.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001803.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001903.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 4 Then
+            DIV04.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000104.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001004.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001104.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001204.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001304.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001404.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001504.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001604.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001704.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001804.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001904.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 5 Then
+            DIV05.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000105.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001005.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001105.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001205.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001305.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001405.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001505.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001605.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001705.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001805.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001905.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 6 Then
+            DIV06.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000106.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001006.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001106.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001206.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001306.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001406.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001506.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001606.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001706.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001806.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001906.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 7 Then
+            DIV07.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000107.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001007.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001107.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001207.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001307.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001407.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001507.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001607.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001707.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001807.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001907.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 8 Then
+            DIV08.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000108.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001008.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001108.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001208.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001308.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001408.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001508.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001608.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001708.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001808.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001908.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 9 Then
+            DIV09.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000109.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001009.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001109.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001209.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001309.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001409.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001509.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001609.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001709.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001809.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001909.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        ' From section 10 onward the "00" format adds no padding, so 10 shows as "10". The control
+        ' suffixes switch to the plain number at the same point.
+        If Rd.Item("tb1_DIV") = 10 Then
+            DIV10.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000110.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001010.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001110.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001210.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001310.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001410.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001510.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001610.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            ' Same four-decimal rule as the other sections. For example, 3.14159 shows as
+            ' "3.1416".
+            J001710.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001810.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001910.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 11 Then
+            DIV11.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000111.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001011.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001111.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001211.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001311.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001411.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001511.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001611.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001711.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001811.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001911.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 12 Then
+            DIV12.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000112.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001012.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001112.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001212.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001312.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001412.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001512.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001612.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001712.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001812.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001912.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 13 Then
+            DIV13.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000113.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001013.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001113.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001213.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001313.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001413.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001513.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001613.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001713.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001813.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001913.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 14 Then
+            DIV14.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000114.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001014.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001114.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001214.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001314.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001414.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001514.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001614.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001714.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001814.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001914.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 15 Then
+            DIV15.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000115.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001015.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001115.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001215.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001315.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001415.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001515.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001615.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001715.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001815.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001915.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 16 Then
+            DIV16.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000116.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001016.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001116.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001216.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001316.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001416.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001516.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001616.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001716.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001816.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001916.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 17 Then
+            DIV17.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000117.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001017.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001117.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001217.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001317.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001417.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001517.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001617.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001717.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001817.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001917.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 18 Then
+            DIV18.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000118.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001018.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001118.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001218.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001318.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001418.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001518.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001618.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001718.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001818.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001918.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 19 Then
+            DIV19.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000119.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001019.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001119.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001219.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001319.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001419.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001519.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001619.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001719.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001819.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001919.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 20 Then
+            DIV20.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000120.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001020.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001120.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001220.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001320.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001420.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001520.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001620.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001720.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001820.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001920.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 21 Then
+            DIV21.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000121.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001021.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001121.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001221.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001321.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001421.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001521.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001621.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001721.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001821.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001921.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 22 Then
+            DIV22.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000122.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001022.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001122.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001222.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001322.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001422.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001522.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001622.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001722.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001822.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001922.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 23 Then
+            DIV23.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000123.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001023.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001123.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001223.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001323.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001423.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001523.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001623.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001723.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001823.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001923.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 24 Then
+            DIV24.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000124.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001024.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001124.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001224.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001324.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001424.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001524.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001624.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001724.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001824.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001924.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 25 Then
+            DIV25.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000125.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001025.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001125.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001225.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001325.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001425.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001525.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001625.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001725.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001825.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001925.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 26 Then
+            DIV26.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000126.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001026.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001126.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001226.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001326.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001426.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001526.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001626.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001726.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001826.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001926.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 27 Then
+            DIV27.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000127.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001027.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001127.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001227.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001327.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001427.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001527.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001627.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001727.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001827.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001927.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 28 Then
+            DIV28.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000128.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001028.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001128.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001228.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001328.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001428.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001528.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001628.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001728.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001828.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001928.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 29 Then
+            DIV29.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000129.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001029.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001129.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001229.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001329.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001429.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001529.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001629.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001729.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001829.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001929.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 30 Then
+            DIV30.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000130.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001030.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001130.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001230.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001330.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001430.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001530.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001630.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001730.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001830.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001930.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 31 Then
+            DIV31.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000131.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001031.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001131.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001231.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001331.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001431.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001531.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001631.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001731.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001831.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001931.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 32 Then
+            DIV32.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000132.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001032.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001132.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001232.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001332.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001432.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001532.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001632.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001732.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001832.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001932.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 33 Then
+            DIV33.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000133.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001033.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001133.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001233.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001333.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001433.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001533.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001633.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001733.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001833.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001933.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 34 Then
+            DIV34.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000134.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001034.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001134.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001234.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001334.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001434.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001534.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001634.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001734.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001834.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001934.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        If Rd.Item("tb1_DIV") = 35 Then
+            DIV35.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000135.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001035.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001135.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001235.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001335.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001435.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001535.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001635.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001735.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001835.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001935.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+
+        ' Last section handled. A tb1_DIV above 36 matches no block, so its row leaves the screen
+        ' unchanged.
+        If Rd.Item("tb1_DIV") = 36 Then
+            DIV36.Text = IIf(Not IsDBNull(Rd.Item("tb1_DIV")), String.Format("{0:00}", Rd.Item("tb1_DIV")), "0")
+            J000136.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0001")), Rd.Item("tb1_J0001"), "")
+            J001036.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0010")), Rd.Item("tb1_J0010"), "")
+            J001136.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0011")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0011")), "0")
+            J001236.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0012")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0012")), "0")
+            J001336.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0013")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0013")), "0")
+            J001436.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0014")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0014")), "0")
+            J001536.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0015")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0015")), "0")
+            J001636.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0016")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0016")), "0")
+            J001736.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0017")), String.Format("{0:##0.0000}", Rd.Item("tb1_J0017")), "0")
+            J001836.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0018")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0018")), "0")
+            J001936.Text = IIf(Not IsDBNull(Rd.Item("tb1_J0019")), String.Format("{0:###,###,###,##0}", Rd.Item("tb1_J0019")), "0")
+        End If
+        ' This runs on every call, whatever the section, so it must stay after the section-1 block
+        ' for that block's change-check values to be included. For rows of sections 2 to 36 the
+        ' entry is written again with gupdchk as it already stands.
+        Session.Item("UpdChk") = gupdchk '更新チェックリストをセッションへ設定
+        ' True is returned on every path that reaches here. An exception from the reader, such as
+        ' a missing column name, leaves the method before this point and before the session entry
+        ' is written.
+        Return True
+
+    End Function
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class J07025画
+    Inherits System.Web.UI.Page
+
+End Class

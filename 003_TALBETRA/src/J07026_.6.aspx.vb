@@ -1,0 +1,531 @@
+Imports System.Web.UI.WebControls
+
+Partial Public Class J07026画
+    Inherits System.Web.UI.Page
+
+    '*******************************************************************
+    ' 機能：画面内容をチェックする
+    '
+    ' 返り：正常=True、異常=False
+    '*******************************************************************
+    Private Function Gamen_Check() As Boolean
+        ' Check_f records whether any box failed. It starts False and is only ever set to True, so
+        ' later valid boxes cannot clear an earlier failure.
+        Dim Check_f As Boolean = False
+        ' This holds the first failing box. It stays Nothing when every entry is valid, and it is
+        ' read only when Check_f is True.
+        Dim Check_Focus As TextBox = Nothing
+        Dim Gamen_Check_out_f As Boolean
+
+        ' The half-width conversion must come before IsNumeric. A value typed in full-width
+        ' digits, such as "１２３", becomes "123" so it is judged and parsed as a number. Without
+        ' this step such entries would be treated as not numeric and reset to 0.
+        J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow)
+        If IsNumeric(J0011.Text) = False Then
+            ' An entry that is not numeric is overwritten with "0", and so is an empty box,
+            ' because IsNumeric rejects an empty string. The Integer is converted to text
+            ' implicitly. The user's original entry is not kept anywhere, so it cannot be shown
+            ' again for correction.
+            J0011.Text = 0
+            ' Only the first invalid box in block order takes the focus. Later invalid boxes are
+            ' still reset to zero but never replace Check_Focus. Moving these blocks changes which
+            ' box the user lands on.
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0011
+            End If
+        Else
+            ' Valid entries are rewritten for display. The pattern groups digits by three, keeps
+            ' at least one digit and keeps no decimal places, so a fraction is rounded. For
+            ' example, "1234567.6" becomes "1,234,568", "0.4" becomes "0" and "-1234" becomes
+            ' "-1,234". Longer numbers keep all their digits and are grouped the same way.
+            ' IsNumeric and Decimal.Parse both accept group separators, so a box already shown as
+            ' "1,234,568" passes the next check unchanged.
+            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+        End If
+        ' Each block below repeats the same steps for one box: narrow, test, then format or reset.
+        ' A new numeric box needs its own block here, or it is never converted, validated or
+        ' formatted.
+        J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)
+        If IsNumeric(J0012.Text) = False Then
+            J0012.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0012
+            End If
+        Else
+            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+        End If
+        J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
+        If IsNumeric(J0015.Text) = False Then
+            J0015.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0015
+            End If
+        Else
+            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+        End If
+        J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)
+        If IsNumeric(J0016.Text) = False Then
+            J0016.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0016
+            End If
+        Else
+            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+        End If
+        J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)
+        If IsNumeric(J0017.Text) = False Then
+            J0017.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0017
+            End If
+        Else
+            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+        End If
+        J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
+        If IsNumeric(J0031.Text) = False Then
+            J0031.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0031
+            End If
+        Else
+            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+        End If
+        J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
+        If IsNumeric(J0032.Text) = False Then
+            J0032.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0032
+            End If
+        Else
+            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+        End If
+        J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)
+        If IsNumeric(J0035.Text) = False Then
+            J0035.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0035
+            End If
+        Else
+            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+        End If
+        J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)
+        If IsNumeric(J0036.Text) = False Then
+            J0036.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0036
+            End If
+        Else
+            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+        End If
+        J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)
+        If IsNumeric(J0037.Text) = False Then
+            J0037.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0037
+            End If
+        Else
+            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+        End If
+        J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)
+        If IsNumeric(J0051.Text) = False Then
+            J0051.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0051
+            End If
+        Else
+            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+        End If
+        J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)
+        If IsNumeric(J0052.Text) = False Then
+            J0052.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0052
+            End If
+        Else
+            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+        End If
+        J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)
+        If IsNumeric(J0055.Text) = False Then
+            J0055.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0055
+            End If
+        Else
+            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+        End If
+        J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)
+        If IsNumeric(J0056.Text) = False Then
+            J0056.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0056
+            End If
+        Else
+            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+        End If
+        J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)
+        If IsNumeric(J0057.Text) = False Then
+            J0057.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0057
+            End If
+        Else
+            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+        End If
+        J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
+        If IsNumeric(J0071.Text) = False Then
+            J0071.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0071
+            End If
+        Else
+            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+        End If
+        J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
+        If IsNumeric(J0072.Text) = False Then
+            J0072.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0072
+            End If
+        Else
+            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+        End If
+        J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)
+        If IsNumeric(J0075.Text) = False Then
+            J0075.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0075
+            End If
+        Else
+            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+        End If
+        J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
+        If IsNumeric(J0076.Text) = False Then
+            J0076.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0076
+            End If
+        Else
+            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+        End If
+        J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
+        If IsNumeric(J0091.Text) = False Then
+            J0091.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0091
+            End If
+        Else
+            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+        End If
+        J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
+        If IsNumeric(J0092.Text) = False Then
+            J0092.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0092
+            End If
+        Else
+            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+        End If
+        J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)
+        If IsNumeric(J0095.Text) = False Then
+            J0095.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0095
+            End If
+        Else
+            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+        End If
+        J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
+        If IsNumeric(J0096.Text) = False Then
+            J0096.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0096
+            End If
+        Else
+            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+        End If
+        J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
+        If IsNumeric(J0111.Text) = False Then
+            J0111.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0111
+            End If
+        Else
+            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+        End If
+        J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
+        If IsNumeric(J0112.Text) = False Then
+            J0112.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0112
+            End If
+        Else
+            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+        End If
+        J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
+        If IsNumeric(J0115.Text) = False Then
+            J0115.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0115
+            End If
+        Else
+            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+        End If
+        J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)
+        If IsNumeric(J0116.Text) = False Then
+            J0116.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0116
+            End If
+        Else
+            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+        End If
+        J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
+        If IsNumeric(J0131.Text) = False Then
+            J0131.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0131
+            End If
+        Else
+            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+        End If
+        J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
+        If IsNumeric(J0132.Text) = False Then
+            J0132.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0132
+            End If
+        Else
+            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+        End If
+        J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)
+        If IsNumeric(J0135.Text) = False Then
+            J0135.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0135
+            End If
+        Else
+            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+        End If
+        J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)
+        If IsNumeric(J0136.Text) = False Then
+            J0136.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0136
+            End If
+        Else
+            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+        End If
+        J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)
+        If IsNumeric(J0137.Text) = False Then
+            J0137.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0137
+            End If
+        Else
+            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+        End If
+        J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)
+        If IsNumeric(J0141.Text) = False Then
+            J0141.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0141
+            End If
+        Else
+            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+        End If
+        J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
+        If IsNumeric(J0142.Text) = False Then
+            J0142.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0142
+            End If
+        Else
+            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+        End If
+        J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)
+        If IsNumeric(J0145.Text) = False Then
+            J0145.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0145
+            End If
+        Else
+            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+        End If
+        J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)
+        If IsNumeric(J0146.Text) = False Then
+            J0146.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0146
+            End If
+        Else
+            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+        End If
+        J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)
+        If IsNumeric(J0147.Text) = False Then
+            J0147.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0147
+            End If
+        Else
+            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+        End If
+        J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)
+        If IsNumeric(J0161.Text) = False Then
+            J0161.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0161
+            End If
+        Else
+            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+        End If
+        J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)
+        If IsNumeric(J0162.Text) = False Then
+            J0162.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0162
+            End If
+        Else
+            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+        End If
+        J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)
+        If IsNumeric(J0165.Text) = False Then
+            J0165.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0165
+            End If
+        Else
+            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+        End If
+        J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)
+        If IsNumeric(J0166.Text) = False Then
+            J0166.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0166
+            End If
+        Else
+            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+        End If
+        J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)
+        If IsNumeric(J0167.Text) = False Then
+            J0167.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0167
+            End If
+        Else
+            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+        End If
+        J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
+        If IsNumeric(J0171.Text) = False Then
+            J0171.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0171
+            End If
+        Else
+            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+        End If
+        J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
+        If IsNumeric(J0172.Text) = False Then
+            J0172.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0172
+            End If
+        Else
+            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+        End If
+        J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
+        If IsNumeric(J0175.Text) = False Then
+            J0175.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0175
+            End If
+        Else
+            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+        End If
+        J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)
+        If IsNumeric(J0176.Text) = False Then
+            J0176.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0176
+            End If
+        Else
+            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+        End If
+        J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)
+        If IsNumeric(J0177.Text) = False Then
+            J0177.Text = 0
+            If Check_f = False Then
+                Check_f = True
+                Check_Focus = J0177
+            End If
+        Else
+            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+        End If
+
+        ' Every box has been narrowed and then either formatted or reset by this point. No block
+        ' exits early, so one call fixes up all boxes before the single message appears.
+        ' Check_Focus is set at the same moment Check_f first becomes True, so it always holds a
+        ' box here.
+        If Check_f = True Then
+            ' One message covers all failures, however many boxes were reset. It is shown before
+            ' the focus is set and before the method returns False.
+            Call JMsgBox("データチェック", "入力内容を確認して下さい。")
+            ' Focus only marks the box to receive focus when the page is rendered; it does not
+            ' stop the rest of the method.
+            Check_Focus.Focus()
+            Gamen_Check_out_f = False
+        Else
+            Gamen_Check_out_f = True
+        End If
+
+        ' The result is True only when every box held a number and now holds its formatted form.
+        ' It is False when at least one box was reset to 0 and the message was shown.
+        Gamen_Check = Gamen_Check_out_f
+    End Function
+
+End Class

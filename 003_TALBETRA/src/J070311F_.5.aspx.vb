@@ -1,0 +1,1848 @@
+Imports System.Globalization
+
+Partial Public Class J070311F画
+    Inherits System.Web.UI.Page
+
+    ''' <summary>
+    ''' 画面の入力チェック
+    ''' </summary>
+    Private Function Gamen_Check() As Boolean
+
+        ' Every box below goes through the same steps in a fixed order. First the text is
+        ' narrowed, then it is tested, then it is either reset to 0 or rewritten with group
+        ' separators. All boxes are processed even after one fails, so a single call leaves every
+        ' box normalised. The return value only reports whether any box had to be reset. This flag
+        ' turns True at the first failing box and then stays True, so it both blocks later boxes
+        ' from taking the focus and decides the result.
+        Dim blnIsFocused As Boolean = False
+        ' This stays Nothing until a box fails. It is set in the same step that sets blnIsFocused,
+        ' so whenever the flag is True it holds the first failing box, and the Focus call at the
+        ' end never runs on Nothing.
+        Dim tb_focus As TextBox = Nothing
+
+        ' Narrowing runs before IsNumeric and its result is written back to the box. Full-width
+        ' digits, signs and separators are therefore tested and kept in half-width form. Boxes are
+        ' taken in the order 1101, 1201, 1401, 1501, 1601, then the same prefixes with 02, and so
+        ' on. That order decides which box gets the focus when several fail.
+        J001101.Text = StrConv(J001101.Text, VbStrConv.Narrow)       '全角->半角
+        ' IsNumeric is False for an empty or all-blank box. Leaving a box blank therefore counts
+        ' as an error: the box is set to 0 and the warning is shown, just as for text such as
+        ' "abc".
+        If IsNumeric(J001101.Text) = False Then
+            ' The Integer 0 becomes the text "0" by implicit conversion, which compiles only with
+            ' Option Strict Off. The reset value is not formatted, but zero through the pattern
+            ' below would also read "0", so the display is the same either way.
+            J001101.Text = 0
+            ' Only the first failing box is remembered. Later failures are still reset to 0 but do
+            ' not change the focus target.
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001101
+            End If
+        Else
+            ' Decimal.Parse without a provider reads with the current culture, and the output uses
+            ' CurrentCulture too. The group separator written here is therefore the one the parser
+            ' accepts, and running the check again on "1,234" leaves it as "1,234". The final 0 in
+            ' the pattern makes zero show as "0" instead of an empty string. The pattern has no
+            ' decimal places, so a fraction is rounded off: 1234567.4 becomes "1,234,567". The
+            ' number of # signs does not cap the length, so 12345678901234 becomes
+            ' "12,345,678,901,234". A minus sign is kept, so -1234 becomes "-1,234".
+            J001101.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+        End If
+
+        J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001201.Text) = False Then
+            J001201.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001201
+            End If
+        Else
+            J001201.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+        End If
+
+        J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001401.Text) = False Then
+            J001401.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001401
+            End If
+        Else
+            J001401.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+        End If
+
+        J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001501.Text) = False Then
+            J001501.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001501
+            End If
+        Else
+            J001501.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+        End If
+
+        J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001601.Text) = False Then
+            J001601.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001601
+            End If
+        Else
+            J001601.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+        End If
+
+        ' The same five prefixes now repeat with suffix 02. The suffix keeps rising block by
+        ' block, and each block follows the steps described for the first box.
+        J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001102.Text) = False Then
+            J001102.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001102
+            End If
+        Else
+            J001102.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+        End If
+
+        J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001202.Text) = False Then
+            J001202.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001202
+            End If
+        Else
+            J001202.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+        End If
+
+        J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001402.Text) = False Then
+            J001402.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001402
+            End If
+        Else
+            J001402.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+        End If
+
+        J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001502.Text) = False Then
+            J001502.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001502
+            End If
+        Else
+            J001502.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+        End If
+
+        J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001602.Text) = False Then
+            J001602.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001602
+            End If
+        Else
+            J001602.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+        End If
+
+        J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001103.Text) = False Then
+            J001103.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001103
+            End If
+        Else
+            J001103.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+        End If
+
+        J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001203.Text) = False Then
+            J001203.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001203
+            End If
+        Else
+            J001203.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+        End If
+
+        J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001403.Text) = False Then
+            J001403.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001403
+            End If
+        Else
+            J001403.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+        End If
+
+        J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001503.Text) = False Then
+            J001503.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001503
+            End If
+        Else
+            J001503.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+        End If
+
+        J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001603.Text) = False Then
+            J001603.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001603
+            End If
+        Else
+            J001603.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+        End If
+
+        J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001104.Text) = False Then
+            J001104.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001104
+            End If
+        Else
+            J001104.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+        End If
+
+        J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001204.Text) = False Then
+            J001204.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001204
+            End If
+        Else
+            J001204.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+        End If
+
+        J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001404.Text) = False Then
+            J001404.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001404
+            End If
+        Else
+            J001404.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+        End If
+
+        J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001504.Text) = False Then
+            J001504.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001504
+            End If
+        Else
+            J001504.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+        End If
+
+        J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001604.Text) = False Then
+            J001604.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001604
+            End If
+        Else
+            J001604.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+        End If
+
+        J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001105.Text) = False Then
+            J001105.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001105
+            End If
+        Else
+            J001105.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+        End If
+
+        J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001205.Text) = False Then
+            J001205.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001205
+            End If
+        Else
+            J001205.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+        End If
+
+        J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001405.Text) = False Then
+            J001405.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001405
+            End If
+        Else
+            J001405.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+        End If
+
+        J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001505.Text) = False Then
+            J001505.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001505
+            End If
+        Else
+            J001505.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+        End If
+
+        J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001605.Text) = False Then
+            J001605.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001605
+            End If
+        Else
+            J001605.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+        End If
+
+        J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001106.Text) = False Then
+            J001106.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001106
+            End If
+        Else
+            J001106.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+        End If
+
+        J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001206.Text) = False Then
+            J001206.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001206
+            End If
+        Else
+            J001206.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+        End If
+
+        J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001406.Text) = False Then
+            J001406.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001406
+            End If
+        Else
+            J001406.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+        End If
+
+        J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001506.Text) = False Then
+            J001506.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001506
+            End If
+        Else
+            J001506.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+        End If
+
+        J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001606.Text) = False Then
+            J001606.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001606
+            End If
+        Else
+            J001606.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+        End If
+
+        J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001107.Text) = False Then
+            J001107.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001107
+            End If
+        Else
+            J001107.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+        End If
+
+        J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001207.Text) = False Then
+            J001207.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001207
+            End If
+        Else
+            J001207.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+        End If
+
+        J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001407.Text) = False Then
+            J001407.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001407
+            End If
+        Else
+            J001407.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+        End If
+
+        J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001507.Text) = False Then
+            J001507.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001507
+            End If
+        Else
+            J001507.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+        End If
+
+        J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001607.Text) = False Then
+            J001607.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001607
+            End If
+        Else
+            J001607.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+        End If
+
+        J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001108.Text) = False Then
+            J001108.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001108
+            End If
+        Else
+            J001108.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+        End If
+
+        J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001208.Text) = False Then
+            J001208.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001208
+            End If
+        Else
+            J001208.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+        End If
+
+        J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001408.Text) = False Then
+            J001408.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001408
+            End If
+        Else
+            J001408.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+        End If
+
+        J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001508.Text) = False Then
+            J001508.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001508
+            End If
+        Else
+            J001508.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+        End If
+
+        J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001608.Text) = False Then
+            J001608.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001608
+            End If
+        Else
+            J001608.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+        End If
+
+        J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001109.Text) = False Then
+            J001109.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001109
+            End If
+        Else
+            J001109.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+        End If
+
+        J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001209.Text) = False Then
+            J001209.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001209
+            End If
+        Else
+            J001209.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+        End If
+
+        J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001409.Text) = False Then
+            J001409.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001409
+            End If
+        Else
+            J001409.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+        End If
+
+        J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001509.Text) = False Then
+            J001509.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001509
+            End If
+        Else
+            J001509.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+        End If
+
+        J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001609.Text) = False Then
+            J001609.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001609
+            End If
+        Else
+            J001609.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+        End If
+
+        J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001110.Text) = False Then
+            J001110.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001110
+            End If
+        Else
+            J001110.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+        End If
+
+        J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001210.Text) = False Then
+            J001210.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001210
+            End If
+        Else
+            J001210.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+        End If
+
+        J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001410.Text) = False Then
+            J001410.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001410
+            End If
+        Else
+            J001410.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+        End If
+
+        J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001510.Text) = False Then
+            J001510.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001510
+            End If
+        Else
+            J001510.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+        End If
+
+        J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001610.Text) = False Then
+            J001610.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001610
+            End If
+        Else
+            J001610.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+        End If
+
+        J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001111.Text) = False Then
+            J001111.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001111
+            End If
+        Else
+            J001111.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+        End If
+
+        J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001211.Text) = False Then
+            J001211.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001211
+            End If
+        Else
+            J001211.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+        End If
+
+        J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001411.Text) = False Then
+            J001411.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001411
+            End If
+        Else
+            J001411.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+        End If
+
+        J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001511.Text) = False Then
+            J001511.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001511
+            End If
+        Else
+            J001511.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+        End If
+
+        J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001611.Text) = False Then
+            J001611.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001611
+            End If
+        Else
+            J001611.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+        End If
+
+        J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001112.Text) = False Then
+            J001112.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001112
+            End If
+        Else
+            J001112.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+        End If
+
+        J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001212.Text) = False Then
+            J001212.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001212
+            End If
+        Else
+            J001212.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+        End If
+
+        J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001412.Text) = False Then
+            J001412.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001412
+            End If
+        Else
+            J001412.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+        End If
+
+        J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001512.Text) = False Then
+            J001512.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001512
+            End If
+        Else
+            J001512.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+        End If
+
+        J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001612.Text) = False Then
+            J001612.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001612
+            End If
+        Else
+            J001612.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+        End If
+
+        J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001113.Text) = False Then
+            J001113.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001113
+            End If
+        Else
+            J001113.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+        End If
+
+        J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001213.Text) = False Then
+            J001213.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001213
+            End If
+        Else
+            J001213.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+        End If
+
+        J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001413.Text) = False Then
+            J001413.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001413
+            End If
+        Else
+            J001413.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+        End If
+
+        J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001513.Text) = False Then
+            J001513.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001513
+            End If
+        Else
+            J001513.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+        End If
+
+        J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001613.Text) = False Then
+            J001613.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001613
+            End If
+        Else
+            J001613.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+        End If
+
+        J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001114.Text) = False Then
+            J001114.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001114
+            End If
+        Else
+            J001114.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+        End If
+
+        J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001214.Text) = False Then
+            J001214.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001214
+            End If
+        Else
+            J001214.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+        End If
+
+        J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001414.Text) = False Then
+            J001414.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001414
+            End If
+        Else
+            J001414.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+        End If
+
+        J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001514.Text) = False Then
+            J001514.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001514
+            End If
+        Else
+            J001514.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+        End If
+
+        J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001614.Text) = False Then
+            J001614.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001614
+            End If
+        Else
+            J001614.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+        End If
+
+        J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001115.Text) = False Then
+            J001115.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001115
+            End If
+        Else
+            J001115.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+        End If
+
+        J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001215.Text) = False Then
+            J001215.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001215
+            End If
+        Else
+            J001215.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+        End If
+
+        J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001415.Text) = False Then
+            J001415.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001415
+            End If
+        Else
+            J001415.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+        End If
+
+        J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001515.Text) = False Then
+            J001515.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001515
+            End If
+        Else
+            J001515.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+        End If
+
+        J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001615.Text) = False Then
+            J001615.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001615
+            End If
+        Else
+            J001615.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+        End If
+
+        J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001116.Text) = False Then
+            J001116.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001116
+            End If
+        Else
+            J001116.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+        End If
+
+        J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001216.Text) = False Then
+            J001216.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001216
+            End If
+        Else
+            J001216.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+        End If
+
+        J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001416.Text) = False Then
+            J001416.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001416
+            End If
+        Else
+            J001416.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+        End If
+
+        J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001516.Text) = False Then
+            J001516.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001516
+            End If
+        Else
+            J001516.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+        End If
+
+        J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001616.Text) = False Then
+            J001616.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001616
+            End If
+        Else
+            J001616.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+        End If
+
+        J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001117.Text) = False Then
+            J001117.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001117
+            End If
+        Else
+            J001117.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+        End If
+
+        J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001217.Text) = False Then
+            J001217.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001217
+            End If
+        Else
+            J001217.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+        End If
+
+        J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001417.Text) = False Then
+            J001417.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001417
+            End If
+        Else
+            J001417.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+        End If
+
+        J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001517.Text) = False Then
+            J001517.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001517
+            End If
+        Else
+            J001517.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+        End If
+
+        J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001617.Text) = False Then
+            J001617.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001617
+            End If
+        Else
+            J001617.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+        End If
+
+        J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001118.Text) = False Then
+            J001118.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001118
+            End If
+        Else
+            J001118.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+        End If
+
+        J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001218.Text) = False Then
+            J001218.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001218
+            End If
+        Else
+            J001218.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+        End If
+
+        J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001418.Text) = False Then
+            J001418.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001418
+            End If
+        Else
+            J001418.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+        End If
+
+        J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001518.Text) = False Then
+            J001518.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001518
+            End If
+        Else
+            J001518.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+        End If
+
+        J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001618.Text) = False Then
+            J001618.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001618
+            End If
+        Else
+            J001618.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+        End If
+
+        ' The 16 prefix ends at suffix 18. From suffix 19 on, each suffix has four boxes, 11, 12,
+        ' 14 and 15, and the focus order follows only those.
+        J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001119.Text) = False Then
+            J001119.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001119
+            End If
+        Else
+            J001119.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+        End If
+
+        J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001219.Text) = False Then
+            J001219.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001219
+            End If
+        Else
+            J001219.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+        End If
+
+        J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001419.Text) = False Then
+            J001419.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001419
+            End If
+        Else
+            J001419.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+        End If
+
+        J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001519.Text) = False Then
+            J001519.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001519
+            End If
+        Else
+            J001519.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+        End If
+
+        J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001120.Text) = False Then
+            J001120.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001120
+            End If
+        Else
+            J001120.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+        End If
+
+        J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001220.Text) = False Then
+            J001220.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001220
+            End If
+        Else
+            J001220.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+        End If
+
+        J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001420.Text) = False Then
+            J001420.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001420
+            End If
+        Else
+            J001420.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+        End If
+
+        J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001520.Text) = False Then
+            J001520.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001520
+            End If
+        Else
+            J001520.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+        End If
+
+        J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001121.Text) = False Then
+            J001121.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001121
+            End If
+        Else
+            J001121.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+        End If
+
+        J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001221.Text) = False Then
+            J001221.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001221
+            End If
+        Else
+            J001221.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+        End If
+
+        J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001421.Text) = False Then
+            J001421.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001421
+            End If
+        Else
+            J001421.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+        End If
+
+        J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001521.Text) = False Then
+            J001521.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001521
+            End If
+        Else
+            J001521.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+        End If
+
+        J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001122.Text) = False Then
+            J001122.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001122
+            End If
+        Else
+            J001122.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+        End If
+
+        J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001222.Text) = False Then
+            J001222.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001222
+            End If
+        Else
+            J001222.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+        End If
+
+        J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001422.Text) = False Then
+            J001422.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001422
+            End If
+        Else
+            J001422.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+        End If
+
+        J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001522.Text) = False Then
+            J001522.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001522
+            End If
+        Else
+            J001522.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+        End If
+
+        J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001123.Text) = False Then
+            J001123.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001123
+            End If
+        Else
+            J001123.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+        End If
+
+        J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001223.Text) = False Then
+            J001223.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001223
+            End If
+        Else
+            J001223.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+        End If
+
+        J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001423.Text) = False Then
+            J001423.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001423
+            End If
+        Else
+            J001423.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+        End If
+
+        J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001523.Text) = False Then
+            J001523.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001523
+            End If
+        Else
+            J001523.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+        End If
+
+        J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001124.Text) = False Then
+            J001124.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001124
+            End If
+        Else
+            J001124.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+        End If
+
+        J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001224.Text) = False Then
+            J001224.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001224
+            End If
+        Else
+            J001224.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+        End If
+
+        J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001424.Text) = False Then
+            J001424.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001424
+            End If
+        Else
+            J001424.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+        End If
+
+        J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001524.Text) = False Then
+            J001524.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001524
+            End If
+        Else
+            J001524.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+        End If
+
+        J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001125.Text) = False Then
+            J001125.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001125
+            End If
+        Else
+            J001125.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+        End If
+
+        J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001225.Text) = False Then
+            J001225.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001225
+            End If
+        Else
+            J001225.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+        End If
+
+        J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001425.Text) = False Then
+            J001425.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001425
+            End If
+        Else
+            J001425.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+        End If
+
+        J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001525.Text) = False Then
+            J001525.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001525
+            End If
+        Else
+            J001525.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+        End If
+
+        J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001126.Text) = False Then
+            J001126.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001126
+            End If
+        Else
+            J001126.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+        End If
+
+        J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001226.Text) = False Then
+            J001226.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001226
+            End If
+        Else
+            J001226.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+        End If
+
+        J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001426.Text) = False Then
+            J001426.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001426
+            End If
+        Else
+            J001426.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+        End If
+
+        J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001526.Text) = False Then
+            J001526.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001526
+            End If
+        Else
+            J001526.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+        End If
+
+        J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001127.Text) = False Then
+            J001127.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001127
+            End If
+        Else
+            J001127.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+        End If
+
+        J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001227.Text) = False Then
+            J001227.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001227
+            End If
+        Else
+            J001227.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+        End If
+
+        J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001427.Text) = False Then
+            J001427.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001427
+            End If
+        Else
+            J001427.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+        End If
+
+        J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001527.Text) = False Then
+            J001527.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001527
+            End If
+        Else
+            J001527.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+        End If
+
+        J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001128.Text) = False Then
+            J001128.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001128
+            End If
+        Else
+            J001128.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+        End If
+
+        J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001228.Text) = False Then
+            J001228.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001228
+            End If
+        Else
+            J001228.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+        End If
+
+        J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001428.Text) = False Then
+            J001428.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001428
+            End If
+        Else
+            J001428.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+        End If
+
+        J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001528.Text) = False Then
+            J001528.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001528
+            End If
+        Else
+            J001528.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+        End If
+
+        J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001129.Text) = False Then
+            J001129.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001129
+            End If
+        Else
+            J001129.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+        End If
+
+        J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001229.Text) = False Then
+            J001229.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001229
+            End If
+        Else
+            J001229.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+        End If
+
+        J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001429.Text) = False Then
+            J001429.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001429
+            End If
+        Else
+            J001429.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+        End If
+
+        J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001529.Text) = False Then
+            J001529.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001529
+            End If
+        Else
+            J001529.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+        End If
+
+        J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001130.Text) = False Then
+            J001130.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001130
+            End If
+        Else
+            J001130.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+        End If
+
+        J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001230.Text) = False Then
+            J001230.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001230
+            End If
+        Else
+            J001230.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+        End If
+
+        J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001430.Text) = False Then
+            J001430.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001430
+            End If
+        Else
+            J001430.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+        End If
+
+        J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001530.Text) = False Then
+            J001530.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001530
+            End If
+        Else
+            J001530.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+        End If
+
+        J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001131.Text) = False Then
+            J001131.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001131
+            End If
+        Else
+            J001131.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+        End If
+
+        J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001231.Text) = False Then
+            J001231.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001231
+            End If
+        Else
+            J001231.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+        End If
+
+        J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001431.Text) = False Then
+            J001431.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001431
+            End If
+        Else
+            J001431.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+        End If
+
+        J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001531.Text) = False Then
+            J001531.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001531
+            End If
+        Else
+            J001531.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+        End If
+
+        J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001132.Text) = False Then
+            J001132.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001132
+            End If
+        Else
+            J001132.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+        End If
+
+        J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001232.Text) = False Then
+            J001232.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001232
+            End If
+        Else
+            J001232.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+        End If
+
+        J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001432.Text) = False Then
+            J001432.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001432
+            End If
+        Else
+            J001432.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+        End If
+
+        J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001532.Text) = False Then
+            J001532.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001532
+            End If
+        Else
+            J001532.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+        End If
+
+        J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001133.Text) = False Then
+            J001133.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001133
+            End If
+        Else
+            J001133.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+        End If
+
+        J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001233.Text) = False Then
+            J001233.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001233
+            End If
+        Else
+            J001233.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+        End If
+
+        J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001433.Text) = False Then
+            J001433.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001433
+            End If
+        Else
+            J001433.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+        End If
+
+        J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001533.Text) = False Then
+            J001533.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001533
+            End If
+        Else
+            J001533.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+        End If
+
+        J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001134.Text) = False Then
+            J001134.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001134
+            End If
+        Else
+            J001134.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+        End If
+
+        J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001234.Text) = False Then
+            J001234.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001234
+            End If
+        Else
+            J001234.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+        End If
+
+        J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001434.Text) = False Then
+            J001434.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001434
+            End If
+        Else
+            J001434.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+        End If
+
+        J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001534.Text) = False Then
+            J001534.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001534
+            End If
+        Else
+            J001534.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+        End If
+
+        J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001135.Text) = False Then
+            J001135.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001135
+            End If
+        Else
+            J001135.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+        End If
+
+        J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001235.Text) = False Then
+            J001235.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001235
+            End If
+        Else
+            J001235.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+        End If
+
+        J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001435.Text) = False Then
+            J001435.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001435
+            End If
+        Else
+            J001435.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+        End If
+
+        J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001535.Text) = False Then
+            J001535.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001535
+            End If
+        Else
+            J001535.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+        End If
+
+        J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001136.Text) = False Then
+            J001136.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001136
+            End If
+        Else
+            J001136.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+        End If
+
+        J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001236.Text) = False Then
+            J001236.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001236
+            End If
+        Else
+            J001236.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+        End If
+
+        J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001436.Text) = False Then
+            J001436.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001436
+            End If
+        Else
+            J001436.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+        End If
+
+        J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)       '全角->半角
+        If IsNumeric(J001536.Text) = False Then
+            J001536.Text = 0
+            If blnIsFocused = False Then
+                blnIsFocused = True
+                tb_focus = J001536
+            End If
+        Else
+            J001536.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+        End If
+
+        ' The warning is shown once, however many boxes failed. It comes only after every box has
+        ' been rewritten, so the user sees all reset 0 values together with the message.
+        If blnIsFocused Then
+            JMsgBox("データチェック", "入力内容を確認して下さい。")
+            ' Focus goes to the first failing box in check order. In Web Forms, Focus only records
+            ' the request; the browser moves the cursor when the page is rendered back.
+            tb_focus.Focus()
+            ' False means at least one box held text that IsNumeric rejected, blank boxes
+            ' included. The boxes have already been changed by this point, so the caller finds
+            ' them reset or formatted either way.
+            Return False
+        Else
+
+        End If
+
+        ' True means every box passed IsNumeric and now holds its formatted value.
+        Return True
+
+    End Function
+
+End Class

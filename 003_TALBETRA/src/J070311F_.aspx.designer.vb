@@ -1,0 +1,38 @@
+Partial Public Class J070311F印
+    
+    '''<summary>
+    '''form1 控制項。
+    '''</summary>
+    '''<remarks>
+    '''自動產生的欄位。
+    '''修改為將欄位的宣告從設計器檔案移到程式碼後置檔案。
+    '''</remarks>
+    Protected WithEvents form1 As Global.System.Web.UI.HtmlControls.HtmlForm
+    
+    '''<summary>
+    '''ScriptManager1 控制項。
+    '''</summary>
+    '''<remarks>
+    '''自動產生的欄位。
+    '''修改為將欄位的宣告從設計器檔案移到程式碼後置檔案。
+    '''</remarks>
+    Protected WithEvents ScriptManager1 As Global.System.Web.UI.ScriptManager
+    
+    '''<summary>
+    '''ReportViewer1 控制項。
+    '''</summary>
+    '''<remarks>
+    '''自動產生的欄位。
+    '''修改為將欄位的宣告從設計器檔案移到程式碼後置檔案。
+    '''</remarks>
+    Protected WithEvents ReportViewer1 As Global.Microsoft.Reporting.WebForms.ReportViewer
+    
+    '''<summary>
+    '''ObjectDataSource1 控制項。
+    '''</summary>
+    '''<remarks>
+    '''自動產生的欄位。
+    '''修改為將欄位的宣告從設計器檔案移到程式碼後置檔案。
+    '''</remarks>
+    Protected WithEvents ObjectDataSource1 As Global.System.Web.UI.WebControls.ObjectDataSource
+End Class

@@ -1,0 +1,793 @@
+Imports System.Data.SqlClient
+
+Partial Public Class J07032F画
+    Inherits System.Web.UI.Page
+
+#Region "変数定義"
+
+#End Region
+
+	''' <summary>
+	''' 更新Sql作成
+	''' </summary>
+	''' <returns>作成したUpdateのSql文</returns>
+	''' <remarks></remarks>
+	Private Function Sql_Update_Set_01() As String
+
+		'
+		' 1.649 2020/03/27 CrossSite Scripting Vulnerability 対応
+		'
+		Dim Msg As String = ""
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000101.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001601.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001001.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001101.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001201.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001301.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001401.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001501.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001701.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001801.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001901.Text).ToString
+		Msg &= ",UPDCHK = '" & gupdchk(0) & "'"
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND UPDCHK = '" & gupdchk(1) & "'"
+		Msg &= " AND DIV = 1;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000102.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001602.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001002.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001102.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001202.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001302.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001402.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001502.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001702.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001802.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001902.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 2;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000103.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001603.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001003.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001103.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001203.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001303.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001403.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001503.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001703.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001803.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001903.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 3;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000104.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001604.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001004.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001104.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001204.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001304.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001404.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001504.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001704.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001804.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001904.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 4;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000105.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001605.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001005.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001105.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001205.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001305.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001405.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001505.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001705.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001805.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001905.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 5;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000106.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001606.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001006.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001106.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001206.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001306.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001406.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001506.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001706.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001806.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001906.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 6;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000107.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001607.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001007.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001107.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001207.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001307.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001407.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001507.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001707.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001807.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001907.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 7;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000108.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001608.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001008.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001108.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001208.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001308.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001408.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001508.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001708.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001808.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001908.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 8;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000109.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001609.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001009.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001109.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001209.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001309.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001409.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001509.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001709.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001809.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001909.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 9;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000110.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001610.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001010.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001110.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001210.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001310.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001410.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001510.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001710.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001810.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001910.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 10;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000111.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001611.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001011.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001111.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001211.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001311.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001411.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001511.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001711.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001811.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001911.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 11;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000112.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001612.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001012.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001112.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001212.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001312.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001412.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001512.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001712.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001812.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001912.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 12;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000113.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001613.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001013.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001113.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001213.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001313.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001413.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001513.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001713.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001813.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001913.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 13;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000114.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001614.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001014.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001114.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001214.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001314.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001414.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001514.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001714.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001814.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001914.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 14;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000115.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001615.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001015.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001115.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001215.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001315.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001415.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001515.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001715.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001815.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001915.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 15;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000116.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001616.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001016.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001116.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001216.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001316.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001416.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001516.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001716.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001816.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001916.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 16;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000117.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001617.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001017.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001117.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001217.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001317.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001417.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001517.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001717.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001817.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001917.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 17;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000118.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001618.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001018.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001118.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001218.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001318.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001418.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001518.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001718.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001818.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001918.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 18;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000119.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001619.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001019.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001119.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001219.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001319.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001419.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001519.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001719.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001819.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001919.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 19;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000120.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001620.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001020.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001120.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001220.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001320.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001420.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001520.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001720.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001820.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001920.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 20;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000121.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001621.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001021.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001121.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001221.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001321.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001421.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001521.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001721.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001821.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001921.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 21;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000122.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001622.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001022.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001122.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001222.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001322.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001422.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001522.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001722.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001822.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001922.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 22;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000123.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001623.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001023.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001123.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001223.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001323.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001423.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001523.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001723.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001823.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001923.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 23;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000124.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001624.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001024.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001124.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001224.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001324.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001424.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001524.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001724.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001824.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001924.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 24;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000125.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001625.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001025.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001125.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001225.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001325.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001425.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001525.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001725.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001825.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001925.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 25;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000126.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001626.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001026.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001126.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001226.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001326.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001426.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001526.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001726.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001826.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001926.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 26;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000127.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001627.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001027.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001127.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001227.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001327.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001427.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001527.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001727.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001827.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001927.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 27;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000128.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001628.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001028.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001128.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001228.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001328.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001428.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001528.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001728.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001828.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001928.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 28;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000129.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001629.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001029.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001129.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001229.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001329.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001429.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001529.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001729.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001829.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001929.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 29;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000130.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001630.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001030.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001130.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001230.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001330.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001430.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001530.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001730.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001830.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001930.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 30;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000131.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001631.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001031.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001131.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001231.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001331.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001431.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001531.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001731.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001831.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001931.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 31;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000132.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001632.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001032.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001132.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001232.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001332.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001432.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001532.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001732.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001832.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001932.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 32;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000133.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001633.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001033.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001133.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001233.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001333.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001433.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001533.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001733.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001833.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001933.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 33;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000134.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001634.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001034.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001134.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001234.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001334.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001434.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001534.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001734.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001834.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001934.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 34;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000135.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001635.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001035.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001135.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001235.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001335.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001435.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001535.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001735.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001835.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001935.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 35;"
+
+		Msg &= "UPDATE JISY08F111 SET "
+
+		Msg &= " J0001 = '" & cm.SanitizeSQL(J000136.Text) & "'"
+
+		Msg &= ",J0016 =  " & Decimal.Parse(J001636.Text).ToString
+		Msg &= ",J0010 = '" & cm.SanitizeSQL(J001036.Text) & "'"
+
+		Msg &= ",J0011 =  " & Decimal.Parse(J001136.Text).ToString
+		Msg &= ",J0012 =  " & Decimal.Parse(J001236.Text).ToString
+		Msg &= ",J0013 =  " & Decimal.Parse(J001336.Text).ToString
+		Msg &= ",J0014 =  " & Decimal.Parse(J001436.Text).ToString
+		Msg &= ",J0015 =  " & Decimal.Parse(J001536.Text).ToString
+		Msg &= ",J0017 =  " & Decimal.Parse(J001736.Text).ToString
+		Msg &= ",J0018 =  " & Decimal.Parse(J001836.Text).ToString
+		Msg &= ",J0019 =  " & Decimal.Parse(J001936.Text).ToString
+		Msg &= "  where NENDO =  '" & gﾈﾝﾄﾞ & "'" _
+			 & "   and   TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "   and   HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "" _
+			 & "  and   HCD between 001 and 887"
+		Msg &= " AND DIV = 36;"
+
+		Return Msg
+
+	End Function
+
+#Region "検索ボタン押下"
+#End Region
+
+#Region "行追加 ADDボタン押下"
+#End Region
+
+#Region "行削除 DELボタン押下"
+#End Region
+
+End Class

@@ -1,0 +1,706 @@
+Partial Public Class J07034F画
+    Inherits System.Web.UI.Page
+
+    '''<summary>
+    '''J001636 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001636 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001028 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001028 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001128 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001128 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001228 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001228 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001328 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001328 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001428 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001428 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001528 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001528 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001728 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001728 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001828 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001828 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001928 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001928 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4010MK control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J4010MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J4021MK control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J4021MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label879 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label879 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label880 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label880 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label881 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label881 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label882 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label882 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label883 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label883 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label884 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label884 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label885 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label885 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label886 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label886 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label887 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label887 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J001029 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001029 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001129 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001129 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001229 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001229 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001329 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001329 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001429 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001429 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001529 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001529 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001729 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001729 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001829 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001829 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001929 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001929 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4020MK control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J4020MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J4031MK control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J4031MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label899 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label899 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label900 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label900 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label901 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label901 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label902 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label902 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label903 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label903 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label904 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label904 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label905 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label905 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label906 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label906 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label907 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label907 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J001030 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001030 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001130 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001130 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001230 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001230 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001330 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001330 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001430 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001430 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001530 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001530 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001730 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001730 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001830 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001830 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001930 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001930 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4030MK control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J4030MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J4041MK control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J4041MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label919 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label919 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label920 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label920 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label921 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label921 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label922 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label922 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label923 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label923 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label924 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label924 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label925 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label925 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label926 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label926 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label927 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label927 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J001031 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001031 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001131 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001131 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001231 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001231 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001331 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001331 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001431 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001431 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001531 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001531 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001731 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001731 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001831 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001831 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J001931 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J001931 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4040MK control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J4040MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J4051MK control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents J4051MK As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label939 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label939 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label940 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label940 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label941 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label941 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label942 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label942 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label943 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label943 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label944 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents Label944 As Global.System.Web.UI.WebControls.Label
+
+End Class

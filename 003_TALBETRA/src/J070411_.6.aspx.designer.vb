@@ -1,0 +1,8 @@
+Option Strict On
+Option Explicit On
+
+
+Partial Public Class J070411画
+    Inherits System.Web.UI.Page
+
+End Class

@@ -1,0 +1,577 @@
+Option Strict On
+Option Explicit On
+
+Imports System.Data.SqlClient
+Imports System.Math
+Imports System.Web.UI.WebControls
+
+Partial Public Class J070411画
+    Inherits System.Web.UI.Page
+
+#Region "チェック処理"
+    '************************************************************************************************
+    'プロシージャ名     : Gamen_Check
+    'プロシージャ作成日 : 2013/06/22
+    'プロシージャ説明   : 画面項目チェック
+    '*************************************************************************************************
+    Private Function Gamen_Check() As Boolean
+
+        'フォーカス退避
+        Dim errFlg As Boolean = False
+        ' errObj stays Nothing until the first failing field. It is set in the same branch that
+        ' sets errFlg, so it is never Nothing when errFlg is True at the end.
+        Dim errObj As TextBox = Nothing
+
+        ' Every field below goes through the same three steps: narrow the text, test it, then
+        ' either zero it or reformat it. Narrowing comes first so that full-width digits, signs,
+        ' commas and periods reach the numeric test and the parse as half-width characters. The
+        ' converted text is written back, so the user sees the half-width form.
+        J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow)          'J0011.Text半角変換
+        ' IsNumeric returns False for an empty string. A blank field is therefore treated as
+        ' invalid: it is set to 0 and can become the focus target.
+        If IsNumeric(J0011.Text) = False Then
+            ' The user's entry is replaced, not kept. Because "0" is numeric, this field passes
+            ' the next check even if the user changes nothing.
+            J0011.Text = CStr(0)
+            ' Only the first failing field is recorded. Later failures are still zeroed but do not
+            ' move the focus target, so the order of these blocks decides where the cursor lands.
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0011
+            End If
+        Else
+            ' The format groups digits with the current culture's thousands separator and shows no
+            ' decimals. The final 0 keeps a zero value as "0" instead of an empty string. For
+            ' example, 1234567 becomes "1,234,567" and 12.4 becomes "12". Values longer than the
+            ' placeholders still show every digit, grouped the same way. Decimal.Parse accepts the
+            ' group separators written here, so a value already formatted by an earlier check
+            ' parses again.
+            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+        End If
+
+        ' Same steps as J0011. The blocks differ only in the control they use, and that control
+        ' must appear in all four places in its block.
+        J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)          'J0012.Text半角変換
+        If IsNumeric(J0012.Text) = False Then
+            J0012.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0012
+            End If
+        Else
+            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+        End If
+
+        J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)          'J0015.Text半角変換
+        If IsNumeric(J0015.Text) = False Then
+            J0015.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0015
+            End If
+        Else
+            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+        End If
+
+        J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)          'J0016.Text半角変換
+        If IsNumeric(J0016.Text) = False Then
+            J0016.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0016
+            End If
+        Else
+            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+        End If
+
+        J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)          'J0017.Text半角変換
+        If IsNumeric(J0017.Text) = False Then
+            J0017.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0017
+            End If
+        Else
+            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+        End If
+
+        J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)          'J0031.Text半角変換
+        If IsNumeric(J0031.Text) = False Then
+            J0031.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0031
+            End If
+        Else
+            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+        End If
+
+        J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)          'J0032.Text半角変換
+        If IsNumeric(J0032.Text) = False Then
+            J0032.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0032
+            End If
+        Else
+            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+        End If
+
+        J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)          'J0035.Text半角変換
+        If IsNumeric(J0035.Text) = False Then
+            J0035.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0035
+            End If
+        Else
+            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+        End If
+
+        J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)          'J0036.Text半角変換
+        If IsNumeric(J0036.Text) = False Then
+            J0036.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0036
+            End If
+        Else
+            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+        End If
+
+        J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)          'J0037.Text半角変換
+        If IsNumeric(J0037.Text) = False Then
+            J0037.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0037
+            End If
+        Else
+            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+        End If
+
+        J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)          'J0051.Text半角変換
+        If IsNumeric(J0051.Text) = False Then
+            J0051.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0051
+            End If
+        Else
+            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+        End If
+
+        J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)          'J0052.Text半角変換
+        If IsNumeric(J0052.Text) = False Then
+            J0052.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0052
+            End If
+        Else
+            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+        End If
+
+        J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)          'J0055.Text半角変換
+        If IsNumeric(J0055.Text) = False Then
+            J0055.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0055
+            End If
+        Else
+            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+        End If
+
+        J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)          'J0056.Text半角変換
+        If IsNumeric(J0056.Text) = False Then
+            J0056.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0056
+            End If
+        Else
+            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+        End If
+
+        J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)          'J0057.Text半角変換
+        If IsNumeric(J0057.Text) = False Then
+            J0057.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0057
+            End If
+        Else
+            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+        End If
+
+        J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)          'J0071.Text半角変換
+        If IsNumeric(J0071.Text) = False Then
+            J0071.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0071
+            End If
+        Else
+            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+        End If
+
+        J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)          'J0072.Text半角変換
+        If IsNumeric(J0072.Text) = False Then
+            J0072.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0072
+            End If
+        Else
+            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+        End If
+
+        J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)          'J0075.Text半角変換
+        If IsNumeric(J0075.Text) = False Then
+            J0075.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0075
+            End If
+        Else
+            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+        End If
+
+        J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)          'J0076.Text半角変換
+        If IsNumeric(J0076.Text) = False Then
+            J0076.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0076
+            End If
+        Else
+            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+        End If
+
+        J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)          'J0091.Text半角変換
+        If IsNumeric(J0091.Text) = False Then
+            J0091.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0091
+            End If
+        Else
+            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+        End If
+
+        J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)          'J0092.Text半角変換
+        If IsNumeric(J0092.Text) = False Then
+            J0092.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0092
+            End If
+        Else
+            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+        End If
+
+        J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)          'J0095.Text半角変換
+        If IsNumeric(J0095.Text) = False Then
+            J0095.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0095
+            End If
+        Else
+            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+        End If
+
+        J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)          'J0096.Text半角変換
+        If IsNumeric(J0096.Text) = False Then
+            J0096.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0096
+            End If
+        Else
+            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+        End If
+
+        J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)          'J0111.Text半角変換
+        If IsNumeric(J0111.Text) = False Then
+            J0111.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0111
+            End If
+        Else
+            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+        End If
+
+        J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)          'J0112.Text半角変換
+        If IsNumeric(J0112.Text) = False Then
+            J0112.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0112
+            End If
+        Else
+            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+        End If
+
+        J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)          'J0115.Text半角変換
+        If IsNumeric(J0115.Text) = False Then
+            J0115.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0115
+            End If
+        Else
+            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+        End If
+
+        J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)          'J0116.Text半角変換
+        If IsNumeric(J0116.Text) = False Then
+            J0116.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0116
+            End If
+        Else
+            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+        End If
+
+        J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)          'J0131.Text半角変換
+        If IsNumeric(J0131.Text) = False Then
+            J0131.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0131
+            End If
+        Else
+            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+        End If
+
+        J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)          'J0132.Text半角変換
+        If IsNumeric(J0132.Text) = False Then
+            J0132.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0132
+            End If
+        Else
+            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+        End If
+
+        J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)          'J0135.Text半角変換
+        If IsNumeric(J0135.Text) = False Then
+            J0135.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0135
+            End If
+        Else
+            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+        End If
+
+        J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)          'J0136.Text半角変換
+        If IsNumeric(J0136.Text) = False Then
+            J0136.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0136
+            End If
+        Else
+            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+        End If
+
+        J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)          'J0137.Text半角変換
+        If IsNumeric(J0137.Text) = False Then
+            J0137.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0137
+            End If
+        Else
+            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+        End If
+
+        J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)          'J0141.Text半角変換
+        If IsNumeric(J0141.Text) = False Then
+            J0141.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0141
+            End If
+        Else
+            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+        End If
+
+        J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)          'J0142.Text半角変換
+        If IsNumeric(J0142.Text) = False Then
+            J0142.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0142
+            End If
+        Else
+            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+        End If
+
+        J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)          'J0145.Text半角変換
+        If IsNumeric(J0145.Text) = False Then
+            J0145.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0145
+            End If
+        Else
+            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+        End If
+
+        J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)          'J0146.Text半角変換
+        If IsNumeric(J0146.Text) = False Then
+            J0146.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0146
+            End If
+        Else
+            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+        End If
+
+        J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)          'J0147.Text半角変換
+        If IsNumeric(J0147.Text) = False Then
+            J0147.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0147
+            End If
+        Else
+            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+        End If
+
+        J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)          'J0161.Text半角変換
+        If IsNumeric(J0161.Text) = False Then
+            J0161.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0161
+            End If
+        Else
+            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+        End If
+
+        J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)          'J0162.Text半角変換
+        If IsNumeric(J0162.Text) = False Then
+            J0162.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0162
+            End If
+        Else
+            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+        End If
+
+        J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)          'J0165.Text半角変換
+        If IsNumeric(J0165.Text) = False Then
+            J0165.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0165
+            End If
+        Else
+            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+        End If
+
+        J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)          'J0166.Text半角変換
+        If IsNumeric(J0166.Text) = False Then
+            J0166.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0166
+            End If
+        Else
+            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+        End If
+
+        J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)          'J0167.Text半角変換
+        If IsNumeric(J0167.Text) = False Then
+            J0167.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0167
+            End If
+        Else
+            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+        End If
+
+        J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)          'J0171.Text半角変換
+        If IsNumeric(J0171.Text) = False Then
+            J0171.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0171
+            End If
+        Else
+            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+        End If
+
+        J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)          'J0172.Text半角変換
+        If IsNumeric(J0172.Text) = False Then
+            J0172.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0172
+            End If
+        Else
+            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+        End If
+
+        J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)          'J0175.Text半角変換
+        If IsNumeric(J0175.Text) = False Then
+            J0175.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0175
+            End If
+        Else
+            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+        End If
+
+        J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)          'J0176.Text半角変換
+        If IsNumeric(J0176.Text) = False Then
+            J0176.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0176
+            End If
+        Else
+            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+        End If
+
+        J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)          'J0177.Text半角変換
+        If IsNumeric(J0177.Text) = False Then
+            J0177.Text = CStr(0)
+            If errFlg = False Then
+                errFlg = True
+                errObj = J0177
+            End If
+        Else
+            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+        End If
+
+        ' By this point every field has been processed, whether or not any failed. The page
+        ' returns with each field either formatted or set to 0.
+        If errFlg = True Then
+            Call JMsgBox("データチェック", "入力内容を確認して下さい。")
+            ' This sends the cursor to the first failing field when the page is rendered again.
+            errObj.Focus()
+            ' False means at least one field failed and was zeroed.
+            Return False
+        End If
+
+        ' Reached only when every field passed, so each one now holds a formatted number.
+        Return True
+
+    End Function
+
+#End Region
+
+End Class

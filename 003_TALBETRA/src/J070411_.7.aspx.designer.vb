@@ -1,0 +1,4 @@
+Partial Public Class J070411画
+    Inherits System.Web.UI.Page
+
+End Class

@@ -1,0 +1,2868 @@
+Imports System.Web.UI.WebControls
+
+Partial Public Class J070211FZ画
+    Inherits System.Web.UI.Page
+
+#Region "入力チェック"
+    ''' <summary>
+    ''' Checks every amount field in a fixed order and rewrites each box in place. Valid text
+    ''' becomes a grouped whole number, and anything else becomes "0". Fields are still processed
+    ''' after a failure, so one pass rewrites the whole grid. Returns True only when every field was
+    ''' numeric. False means at least one box now holds "0" and the first failing box was given
+    ''' focus.
+    ''' </summary>
+    Private Function Gamen_Check() As Boolean
+        ' Set by the first failure and never cleared. It also guards txtBoxB, so later failures
+        ' cannot move the focus target.
+        Dim blnEerr As Boolean = False
+        ' Stays Nothing unless a field fails, and is read only when blnEerr is True. Both are
+        ' assigned in the same step, so Focus is never called on Nothing.
+        Dim txtBoxB As TextBox = Nothing
+        ' Full-width digits are narrowed before any test because Decimal.Parse reads only ASCII
+        ' digits. For example, "１２３" becomes "123". The narrowed text is written back, so the box
+        ' shows half-width characters from here on.
+        J001101.Text = StrConv(J001101.Text, VbStrConv.Narrow)
+        ' An empty or blank box is not numeric. Leaving a field empty therefore counts as a
+        ' failure, and the box is filled with "0" rather than skipped.
+        If IsNumeric(J001101.Text) = False Then
+            ' Relies on Option Strict Off to turn the integer 0 into the text "0". The value is
+            ' not passed through the format, but "0" is also what the format yields for zero.
+            J001101.Text = 0
+            ' Only the first failing field in check order is recorded. Every later failure is
+            ' still reset to "0" but does not change the focus target.
+            If blnEerr = False Then
+                blnEerr = True
+                ' The check order is therefore the focus order. Fields ending 01 come first, and
+                ' within a group the order is J0011, J0012, J0014, J0015, J0016.
+                txtBoxB = J001101
+            End If
+        Else
+            ' Formats with the current culture's group separator and no decimals, rounding any
+            ' fraction. For example, "1234567" shows "1,234,567", "1234.6" shows "1,235", "-500"
+            ' stays "-500", and "0.4" shows "0" because of the final 0 placeholder. Digits beyond
+            ' the pattern's width are still printed with grouping. Decimal.Parse accepts the
+            ' separators written here, so a box formatted on an earlier pass parses back to the
+            ' same value.
+            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+        End If
+        ' Fields within a group are checked in name order, so J001201 gets focus only when J001101
+        ' passed.
+        J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow)
+        If IsNumeric(J001201.Text) = False Then
+            J001201.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001201
+            End If
+        Else
+            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+        End If
+        J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
+        If IsNumeric(J001401.Text) = False Then
+            J001401.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001401
+            End If
+        Else
+            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+        End If
+        J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
+        If IsNumeric(J001501.Text) = False Then
+            J001501.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001501
+            End If
+        Else
+            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+        End If
+        J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)
+        If IsNumeric(J001601.Text) = False Then
+            J001601.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001601
+            End If
+        Else
+            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+        End If
+        ' Fields ending 02 are checked only after all five fields ending 01. A failure here takes
+        ' focus only when that earlier group was clean.
+        J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow)
+        If IsNumeric(J001102.Text) = False Then
+            J001102.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001102
+            End If
+        Else
+            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+        End If
+        J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
+        If IsNumeric(J001202.Text) = False Then
+            J001202.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001202
+            End If
+        Else
+            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+        End If
+        J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
+        If IsNumeric(J001402.Text) = False Then
+            J001402.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001402
+            End If
+        Else
+            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+        End If
+        J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
+        If IsNumeric(J001502.Text) = False Then
+            J001502.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001502
+            End If
+        Else
+            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+        End If
+        J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
+        If IsNumeric(J001602.Text) = False Then
+            J001602.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001602
+            End If
+        Else
+            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+        End If
+        ' Group 03 follows the same steps. Full-width "１，０００" is narrowed to "1,000" and parses to
+        ' 1000, so it is shown as "1,000" again.
+        J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)
+        If IsNumeric(J001103.Text) = False Then
+            J001103.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001103
+            End If
+        Else
+            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+        End If
+        J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
+        If IsNumeric(J001203.Text) = False Then
+            J001203.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001203
+            End If
+        Else
+            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+        End If
+        J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
+        If IsNumeric(J001403.Text) = False Then
+            J001403.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001403
+            End If
+        Else
+            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+        End If
+        J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
+        If IsNumeric(J001503.Text) = False Then
+            J001503.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001503
+            End If
+        Else
+            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+        End If
+        J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
+        If IsNumeric(J001603.Text) = False Then
+            J001603.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001603
+            End If
+        Else
+            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+        End If
+        ' Group 04 is reached after fifteen earlier checks. A box with letters, such as "1a", is
+        ' reset to "0" here even when an earlier field already failed.
+        J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
+        If IsNumeric(J001104.Text) = False Then
+            J001104.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001104
+            End If
+        Else
+            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+        End If
+        J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
+        If IsNumeric(J001204.Text) = False Then
+            J001204.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001204
+            End If
+        Else
+            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+        End If
+        J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
+        If IsNumeric(J001404.Text) = False Then
+            J001404.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001404
+            End If
+        Else
+            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+        End If
+        J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
+        If IsNumeric(J001504.Text) = False Then
+            J001504.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001504
+            End If
+        Else
+            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+        End If
+        J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
+        If IsNumeric(J001604.Text) = False Then
+            J001604.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001604
+            End If
+        Else
+            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+        End If
+        ' Group 05 is checked in full even after a failure, so a valid "12.34" here is still
+        ' rewritten as "12" before the function returns False.
+        J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
+        If IsNumeric(J001105.Text) = False Then
+            J001105.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001105
+            End If
+        Else
+            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+        End If
+        J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
+        If IsNumeric(J001205.Text) = False Then
+            J001205.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001205
+            End If
+        Else
+            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+        End If
+        J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
+        If IsNumeric(J001405.Text) = False Then
+            J001405.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001405
+            End If
+        Else
+            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+        End If
+        J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
+        If IsNumeric(J001505.Text) = False Then
+            J001505.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001505
+            End If
+        Else
+            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+        End If
+        J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
+        If IsNumeric(J001605.Text) = False Then
+            J001605.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001605
+            End If
+        Else
+            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+        End If
+        ' For group 06, focus moves here only if all thirty fields ending 01 to 05 passed, because
+        ' the first failure keeps the target.
+        J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
+        If IsNumeric(J001106.Text) = False Then
+            J001106.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001106
+            End If
+        Else
+            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+        End If
+        J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
+        If IsNumeric(J001206.Text) = False Then
+            J001206.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001206
+            End If
+        Else
+            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+        End If
+        J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
+        If IsNumeric(J001406.Text) = False Then
+            J001406.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001406
+            End If
+        Else
+            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+        End If
+        J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
+        If IsNumeric(J001506.Text) = False Then
+            J001506.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001506
+            End If
+        Else
+            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+        End If
+        J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
+        If IsNumeric(J001606.Text) = False Then
+            J001606.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001606
+            End If
+        Else
+            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+        End If
+        ' Group 07 uses the same order: J0011, J0012, J0014, J0015, J0016. A grouped entry such as
+        ' "-1,000" stays "-1,000".
+        J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
+        If IsNumeric(J001107.Text) = False Then
+            J001107.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001107
+            End If
+        Else
+            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+        End If
+        J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
+        If IsNumeric(J001207.Text) = False Then
+            J001207.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001207
+            End If
+        Else
+            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+        End If
+        J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
+        If IsNumeric(J001407.Text) = False Then
+            J001407.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001407
+            End If
+        Else
+            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+        End If
+        J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
+        If IsNumeric(J001507.Text) = False Then
+            J001507.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001507
+            End If
+        Else
+            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+        End If
+        J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
+        If IsNumeric(J001607.Text) = False Then
+            J001607.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001607
+            End If
+        Else
+            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+        End If
+        ' In group 08, a blank box fails like any non-numeric text. It ends up showing "0", and
+        ' the function returns False.
+        J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
+        If IsNumeric(J001108.Text) = False Then
+            J001108.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001108
+            End If
+        Else
+            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+        End If
+        J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
+        If IsNumeric(J001208.Text) = False Then
+            J001208.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001208
+            End If
+        Else
+            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+        End If
+        J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
+        If IsNumeric(J001408.Text) = False Then
+            J001408.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001408
+            End If
+        Else
+            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+        End If
+        J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
+        If IsNumeric(J001508.Text) = False Then
+            J001508.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001508
+            End If
+        Else
+            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+        End If
+        J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
+        If IsNumeric(J001608.Text) = False Then
+            J001608.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001608
+            End If
+        Else
+            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+        End If
+        ' Group 09 rounds fractions away: "99999.7" becomes "100,000", and the separator is
+        ' inserted after the value is rounded.
+        J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)
+        If IsNumeric(J001109.Text) = False Then
+            J001109.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001109
+            End If
+        Else
+            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+        End If
+        J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
+        If IsNumeric(J001209.Text) = False Then
+            J001209.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001209
+            End If
+        Else
+            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+        End If
+        J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
+        If IsNumeric(J001409.Text) = False Then
+            J001409.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001409
+            End If
+        Else
+            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+        End If
+        J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
+        If IsNumeric(J001509.Text) = False Then
+            J001509.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001509
+            End If
+        Else
+            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+        End If
+        J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
+        If IsNumeric(J001609.Text) = False Then
+            J001609.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001609
+            End If
+        Else
+            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+        End If
+        ' Group 10 is checked only after the fifty fields before it. Every box, valid or not, is
+        ' rewritten before the warning.
+        J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)
+        If IsNumeric(J001110.Text) = False Then
+            J001110.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001110
+            End If
+        Else
+            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+        End If
+        J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
+        If IsNumeric(J001210.Text) = False Then
+            J001210.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001210
+            End If
+        Else
+            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+        End If
+        J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
+        If IsNumeric(J001410.Text) = False Then
+            J001410.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001410
+            End If
+        Else
+            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+        End If
+        J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
+        If IsNumeric(J001510.Text) = False Then
+            J001510.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001510
+            End If
+        Else
+            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+        End If
+        J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
+        If IsNumeric(J001610.Text) = False Then
+            J001610.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001610
+            End If
+        Else
+            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+        End If
+        ' In group 11, a failure here cannot take focus if any field ending 01 to 10 already
+        ' failed, though the box is still set to "0".
+        J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)
+        If IsNumeric(J001111.Text) = False Then
+            J001111.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001111
+            End If
+        Else
+            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+        End If
+        J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
+        If IsNumeric(J001211.Text) = False Then
+            J001211.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001211
+            End If
+        Else
+            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+        End If
+        J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
+        If IsNumeric(J001411.Text) = False Then
+            J001411.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001411
+            End If
+        Else
+            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+        End If
+        J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
+        If IsNumeric(J001511.Text) = False Then
+            J001511.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001511
+            End If
+        Else
+            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+        End If
+        J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
+        If IsNumeric(J001611.Text) = False Then
+            J001611.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001611
+            End If
+        Else
+            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+        End If
+        ' For group 12, narrowing comes first, so full-width "５００" passes and is shown as "500".
+        J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
+        If IsNumeric(J001112.Text) = False Then
+            J001112.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001112
+            End If
+        Else
+            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+        End If
+        J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
+        If IsNumeric(J001212.Text) = False Then
+            J001212.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001212
+            End If
+        Else
+            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+        End If
+        J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
+        If IsNumeric(J001412.Text) = False Then
+            J001412.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001412
+            End If
+        Else
+            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+        End If
+        J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
+        If IsNumeric(J001512.Text) = False Then
+            J001512.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001512
+            End If
+        Else
+            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+        End If
+        J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
+        If IsNumeric(J001612.Text) = False Then
+            J001612.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001612
+            End If
+        Else
+            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+        End If
+        ' Group 13 follows the same pattern. A value already shown as "2,500" from an earlier pass
+        ' is parsed and written back unchanged.
+        J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)
+        If IsNumeric(J001113.Text) = False Then
+            J001113.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001113
+            End If
+        Else
+            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+        End If
+        J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
+        If IsNumeric(J001213.Text) = False Then
+            J001213.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001213
+            End If
+        Else
+            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+        End If
+        J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
+        If IsNumeric(J001413.Text) = False Then
+            J001413.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001413
+            End If
+        Else
+            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+        End If
+        J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
+        If IsNumeric(J001513.Text) = False Then
+            J001513.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001513
+            End If
+        Else
+            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+        End If
+        J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
+        If IsNumeric(J001613.Text) = False Then
+            J001613.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001613
+            End If
+        Else
+            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+        End If
+        ' In group 14, the text "0" set on an earlier failed pass is numeric now. A second call
+        ' treats it as a valid zero rather than a failure.
+        J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)
+        If IsNumeric(J001114.Text) = False Then
+            J001114.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001114
+            End If
+        Else
+            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+        End If
+        J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
+        If IsNumeric(J001214.Text) = False Then
+            J001214.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001214
+            End If
+        Else
+            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+        End If
+        J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
+        If IsNumeric(J001414.Text) = False Then
+            J001414.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001414
+            End If
+        Else
+            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+        End If
+        J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
+        If IsNumeric(J001514.Text) = False Then
+            J001514.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001514
+            End If
+        Else
+            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+        End If
+        J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
+        If IsNumeric(J001614.Text) = False Then
+            J001614.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001614
+            End If
+        Else
+            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+        End If
+        ' Group 15 is checked after seventy fields. The focus target is fixed by whichever of them
+        ' failed first, if any did.
+        J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)
+        If IsNumeric(J001115.Text) = False Then
+            J001115.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001115
+            End If
+        Else
+            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+        End If
+        J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
+        If IsNumeric(J001215.Text) = False Then
+            J001215.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001215
+            End If
+        Else
+            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+        End If
+        J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
+        If IsNumeric(J001415.Text) = False Then
+            J001415.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001415
+            End If
+        Else
+            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+        End If
+        J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
+        If IsNumeric(J001515.Text) = False Then
+            J001515.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001515
+            End If
+        Else
+            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+        End If
+        J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
+        If IsNumeric(J001615.Text) = False Then
+            J001615.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001615
+            End If
+        Else
+            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+        End If
+        ' In group 16, large amounts keep all their digits. For example, "1234567890123" is shown
+        ' as "1,234,567,890,123".
+        J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)
+        If IsNumeric(J001116.Text) = False Then
+            J001116.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001116
+            End If
+        Else
+            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+        End If
+        J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
+        If IsNumeric(J001216.Text) = False Then
+            J001216.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001216
+            End If
+        Else
+            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+        End If
+        J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
+        If IsNumeric(J001416.Text) = False Then
+            J001416.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001416
+            End If
+        Else
+            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+        End If
+        J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
+        If IsNumeric(J001516.Text) = False Then
+            J001516.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001516
+            End If
+        Else
+            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+        End If
+        J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
+        If IsNumeric(J001616.Text) = False Then
+            J001616.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001616
+            End If
+        Else
+            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+        End If
+        ' Group 17 uses the same per-field steps: narrow, test, then either reset and flag or
+        ' reformat.
+        J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)
+        If IsNumeric(J001117.Text) = False Then
+            J001117.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001117
+            End If
+        Else
+            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+        End If
+        J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
+        If IsNumeric(J001217.Text) = False Then
+            J001217.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001217
+            End If
+        Else
+            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+        End If
+        J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
+        If IsNumeric(J001417.Text) = False Then
+            J001417.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001417
+            End If
+        Else
+            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+        End If
+        J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
+        If IsNumeric(J001517.Text) = False Then
+            J001517.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001517
+            End If
+        Else
+            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+        End If
+        J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
+        If IsNumeric(J001617.Text) = False Then
+            J001617.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001617
+            End If
+        Else
+            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+        End If
+        ' In group 18, a fraction below one half, such as "7.2", is shown as "7". The box no
+        ' longer holds the decimal part after this check.
+        J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)
+        If IsNumeric(J001118.Text) = False Then
+            J001118.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001118
+            End If
+        Else
+            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+        End If
+        J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
+        If IsNumeric(J001218.Text) = False Then
+            J001218.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001218
+            End If
+        Else
+            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+        End If
+        J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
+        If IsNumeric(J001418.Text) = False Then
+            J001418.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001418
+            End If
+        Else
+            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+        End If
+        J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
+        If IsNumeric(J001518.Text) = False Then
+            J001518.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001518
+            End If
+        Else
+            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+        End If
+        J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
+        If IsNumeric(J001618.Text) = False Then
+            J001618.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001618
+            End If
+        Else
+            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+        End If
+        ' Group 19 comes after ninety fields. Its five boxes are rewritten whether or not an
+        ' earlier one failed.
+        J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow)
+        If IsNumeric(J001119.Text) = False Then
+            J001119.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001119
+            End If
+        Else
+            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+        End If
+        J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
+        If IsNumeric(J001219.Text) = False Then
+            J001219.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001219
+            End If
+        Else
+            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+        End If
+        J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
+        If IsNumeric(J001419.Text) = False Then
+            J001419.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001419
+            End If
+        Else
+            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+        End If
+        J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
+        If IsNumeric(J001519.Text) = False Then
+            J001519.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001519
+            End If
+        Else
+            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+        End If
+        J001619.Text = StrConv(J001619.Text, VbStrConv.Narrow)
+        If IsNumeric(J001619.Text) = False Then
+            J001619.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001619
+            End If
+        Else
+            J001619.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001619.Text))
+        End If
+        ' Group 20 keeps the same field order, which sets the focus order when several boxes in
+        ' the group are invalid.
+        J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow)
+        If IsNumeric(J001120.Text) = False Then
+            J001120.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001120
+            End If
+        Else
+            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+        End If
+        J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
+        If IsNumeric(J001220.Text) = False Then
+            J001220.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001220
+            End If
+        Else
+            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+        End If
+        J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
+        If IsNumeric(J001420.Text) = False Then
+            J001420.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001420
+            End If
+        Else
+            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+        End If
+        J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
+        If IsNumeric(J001520.Text) = False Then
+            J001520.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001520
+            End If
+        Else
+            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+        End If
+        J001620.Text = StrConv(J001620.Text, VbStrConv.Narrow)
+        If IsNumeric(J001620.Text) = False Then
+            J001620.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001620
+            End If
+        Else
+            J001620.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001620.Text))
+        End If
+        ' In group 21, a box containing only a separator or symbol is not numeric. It is reset to
+        ' "0" and flagged if it is the first failure.
+        J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)
+        If IsNumeric(J001121.Text) = False Then
+            J001121.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001121
+            End If
+        Else
+            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+        End If
+        J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
+        If IsNumeric(J001221.Text) = False Then
+            J001221.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001221
+            End If
+        Else
+            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+        End If
+        J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
+        If IsNumeric(J001421.Text) = False Then
+            J001421.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001421
+            End If
+        Else
+            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+        End If
+        J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
+        If IsNumeric(J001521.Text) = False Then
+            J001521.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001521
+            End If
+        Else
+            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+        End If
+        J001621.Text = StrConv(J001621.Text, VbStrConv.Narrow)
+        If IsNumeric(J001621.Text) = False Then
+            J001621.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001621
+            End If
+        Else
+            J001621.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001621.Text))
+        End If
+        ' Group 22 formats negatives with a leading minus, so "-12345" is shown as "-12,345".
+        J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)
+        If IsNumeric(J001122.Text) = False Then
+            J001122.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001122
+            End If
+        Else
+            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+        End If
+        J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
+        If IsNumeric(J001222.Text) = False Then
+            J001222.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001222
+            End If
+        Else
+            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+        End If
+        J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
+        If IsNumeric(J001422.Text) = False Then
+            J001422.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001422
+            End If
+        Else
+            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+        End If
+        J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
+        If IsNumeric(J001522.Text) = False Then
+            J001522.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001522
+            End If
+        Else
+            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+        End If
+        J001622.Text = StrConv(J001622.Text, VbStrConv.Narrow)
+        If IsNumeric(J001622.Text) = False Then
+            J001622.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001622
+            End If
+        Else
+            J001622.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001622.Text))
+        End If
+        ' For group 23, focus lands here only if all one hundred ten earlier fields passed and
+        ' this field fails.
+        J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)
+        If IsNumeric(J001123.Text) = False Then
+            J001123.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001123
+            End If
+        Else
+            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+        End If
+        J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
+        If IsNumeric(J001223.Text) = False Then
+            J001223.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001223
+            End If
+        Else
+            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+        End If
+        J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
+        If IsNumeric(J001423.Text) = False Then
+            J001423.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001423
+            End If
+        Else
+            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+        End If
+        J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
+        If IsNumeric(J001523.Text) = False Then
+            J001523.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001523
+            End If
+        Else
+            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+        End If
+        J001623.Text = StrConv(J001623.Text, VbStrConv.Narrow)
+        If IsNumeric(J001623.Text) = False Then
+            J001623.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001623
+            End If
+        Else
+            J001623.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001623.Text))
+        End If
+        ' Group 24 narrows before testing, so full-width input is never rejected just for its
+        ' width.
+        J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)
+        If IsNumeric(J001124.Text) = False Then
+            J001124.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001124
+            End If
+        Else
+            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+        End If
+        J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
+        If IsNumeric(J001224.Text) = False Then
+            J001224.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001224
+            End If
+        Else
+            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+        End If
+        J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
+        If IsNumeric(J001424.Text) = False Then
+            J001424.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001424
+            End If
+        Else
+            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+        End If
+        J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
+        If IsNumeric(J001524.Text) = False Then
+            J001524.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001524
+            End If
+        Else
+            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+        End If
+        J001624.Text = StrConv(J001624.Text, VbStrConv.Narrow)
+        If IsNumeric(J001624.Text) = False Then
+            J001624.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001624
+            End If
+        Else
+            J001624.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001624.Text))
+        End If
+        ' Group 25 follows the same rules. "0" and "0.0" both end up shown as "0".
+        J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)
+        If IsNumeric(J001125.Text) = False Then
+            J001125.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001125
+            End If
+        Else
+            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+        End If
+        J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
+        If IsNumeric(J001225.Text) = False Then
+            J001225.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001225
+            End If
+        Else
+            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+        End If
+        J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
+        If IsNumeric(J001425.Text) = False Then
+            J001425.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001425
+            End If
+        Else
+            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+        End If
+        J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
+        If IsNumeric(J001525.Text) = False Then
+            J001525.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001525
+            End If
+        Else
+            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+        End If
+        J001625.Text = StrConv(J001625.Text, VbStrConv.Narrow)
+        If IsNumeric(J001625.Text) = False Then
+            J001625.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001625
+            End If
+        Else
+            J001625.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001625.Text))
+        End If
+        ' Group 26 is checked after one hundred twenty-five fields, with the same reset-or-format
+        ' outcome for each box.
+        J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)
+        If IsNumeric(J001126.Text) = False Then
+            J001126.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001126
+            End If
+        Else
+            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+        End If
+        J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
+        If IsNumeric(J001226.Text) = False Then
+            J001226.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001226
+            End If
+        Else
+            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+        End If
+        J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
+        If IsNumeric(J001426.Text) = False Then
+            J001426.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001426
+            End If
+        Else
+            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+        End If
+        J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
+        If IsNumeric(J001526.Text) = False Then
+            J001526.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001526
+            End If
+        Else
+            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+        End If
+        J001626.Text = StrConv(J001626.Text, VbStrConv.Narrow)
+        If IsNumeric(J001626.Text) = False Then
+            J001626.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001626
+            End If
+        Else
+            J001626.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001626.Text))
+        End If
+        ' In group 27, each later failure keeps the first focus target. This group can only supply
+        ' the target when every earlier field passed.
+        J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)
+        If IsNumeric(J001127.Text) = False Then
+            J001127.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001127
+            End If
+        Else
+            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+        End If
+        J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
+        If IsNumeric(J001227.Text) = False Then
+            J001227.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001227
+            End If
+        Else
+            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+        End If
+        J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
+        If IsNumeric(J001427.Text) = False Then
+            J001427.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001427
+            End If
+        Else
+            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+        End If
+        J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
+        If IsNumeric(J001527.Text) = False Then
+            J001527.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001527
+            End If
+        Else
+            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+        End If
+        J001627.Text = StrConv(J001627.Text, VbStrConv.Narrow)
+        If IsNumeric(J001627.Text) = False Then
+            J001627.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001627
+            End If
+        Else
+            J001627.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001627.Text))
+        End If
+        ' Group 28 rewrites valid boxes as whole numbers, so "3000.5" is stored back as text with
+        ' no fractional part.
+        J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)
+        If IsNumeric(J001128.Text) = False Then
+            J001128.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001128
+            End If
+        Else
+            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+        End If
+        J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
+        If IsNumeric(J001228.Text) = False Then
+            J001228.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001228
+            End If
+        Else
+            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+        End If
+        J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
+        If IsNumeric(J001428.Text) = False Then
+            J001428.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001428
+            End If
+        Else
+            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+        End If
+        J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
+        If IsNumeric(J001528.Text) = False Then
+            J001528.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001528
+            End If
+        Else
+            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+        End If
+        J001628.Text = StrConv(J001628.Text, VbStrConv.Narrow)
+        If IsNumeric(J001628.Text) = False Then
+            J001628.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001628
+            End If
+        Else
+            J001628.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001628.Text))
+        End If
+        ' Group 29 is the second to last group with a J0016 field. It uses the same order J0011,
+        ' J0012, J0014, J0015, J0016.
+        J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)
+        If IsNumeric(J001129.Text) = False Then
+            J001129.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001129
+            End If
+        Else
+            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+        End If
+        J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
+        If IsNumeric(J001229.Text) = False Then
+            J001229.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001229
+            End If
+        Else
+            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+        End If
+        J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
+        If IsNumeric(J001429.Text) = False Then
+            J001429.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001429
+            End If
+        Else
+            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+        End If
+        J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
+        If IsNumeric(J001529.Text) = False Then
+            J001529.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001529
+            End If
+        Else
+            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+        End If
+        J001629.Text = StrConv(J001629.Text, VbStrConv.Narrow)
+        If IsNumeric(J001629.Text) = False Then
+            J001629.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001629
+            End If
+        Else
+            J001629.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001629.Text))
+        End If
+        ' Group 30 is the last group that includes a J0016 field. From the next group on, each
+        ' group has four fields.
+        J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)
+        If IsNumeric(J001130.Text) = False Then
+            J001130.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001130
+            End If
+        Else
+            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+        End If
+        J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
+        If IsNumeric(J001230.Text) = False Then
+            J001230.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001230
+            End If
+        Else
+            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+        End If
+        J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
+        If IsNumeric(J001430.Text) = False Then
+            J001430.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001430
+            End If
+        Else
+            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+        End If
+        J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
+        If IsNumeric(J001530.Text) = False Then
+            J001530.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001530
+            End If
+        Else
+            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+        End If
+        ' J001630 is the last J0016 field checked. After it, the order continues with J001131.
+        J001630.Text = StrConv(J001630.Text, VbStrConv.Narrow)
+        If IsNumeric(J001630.Text) = False Then
+            J001630.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001630
+            End If
+        Else
+            J001630.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001630.Text))
+        End If
+        ' From group 31 to group 60, each group checks four fields in the order J0011, J0012,
+        ' J0014, J0015.
+        J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)
+        If IsNumeric(J001131.Text) = False Then
+            J001131.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001131
+            End If
+        Else
+            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+        End If
+        J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
+        If IsNumeric(J001231.Text) = False Then
+            J001231.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001231
+            End If
+        Else
+            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+        End If
+        J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
+        If IsNumeric(J001431.Text) = False Then
+            J001431.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001431
+            End If
+        Else
+            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+        End If
+        J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
+        If IsNumeric(J001531.Text) = False Then
+            J001531.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001531
+            End If
+        Else
+            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+        End If
+        ' Group 32 is reached after all one hundred fifty-four earlier fields. A failure here
+        ' takes focus only if none of them failed.
+        J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)
+        If IsNumeric(J001132.Text) = False Then
+            J001132.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001132
+            End If
+        Else
+            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+        End If
+        J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
+        If IsNumeric(J001232.Text) = False Then
+            J001232.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001232
+            End If
+        Else
+            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+        End If
+        J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
+        If IsNumeric(J001432.Text) = False Then
+            J001432.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001432
+            End If
+        Else
+            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+        End If
+        J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
+        If IsNumeric(J001532.Text) = False Then
+            J001532.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001532
+            End If
+        Else
+            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+        End If
+        ' Group 33 follows the same four-field order. Full-width "９９" is narrowed and shown as
+        ' "99".
+        J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)
+        If IsNumeric(J001133.Text) = False Then
+            J001133.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001133
+            End If
+        Else
+            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+        End If
+        J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
+        If IsNumeric(J001233.Text) = False Then
+            J001233.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001233
+            End If
+        Else
+            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+        End If
+        J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
+        If IsNumeric(J001433.Text) = False Then
+            J001433.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001433
+            End If
+        Else
+            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+        End If
+        J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
+        If IsNumeric(J001533.Text) = False Then
+            J001533.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001533
+            End If
+        Else
+            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+        End If
+        ' In group 34, a blank box is reset to "0" and counts toward the single warning shown at
+        ' the end.
+        J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)
+        If IsNumeric(J001134.Text) = False Then
+            J001134.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001134
+            End If
+        Else
+            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+        End If
+        J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
+        If IsNumeric(J001234.Text) = False Then
+            J001234.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001234
+            End If
+        Else
+            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+        End If
+        J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
+        If IsNumeric(J001434.Text) = False Then
+            J001434.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001434
+            End If
+        Else
+            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+        End If
+        J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
+        If IsNumeric(J001534.Text) = False Then
+            J001534.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001534
+            End If
+        Else
+            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+        End If
+        ' Group 35 rounds any fraction when formatting. For example, "45.9" is shown as "46".
+        J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)
+        If IsNumeric(J001135.Text) = False Then
+            J001135.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001135
+            End If
+        Else
+            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+        End If
+        J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
+        If IsNumeric(J001235.Text) = False Then
+            J001235.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001235
+            End If
+        Else
+            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+        End If
+        J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
+        If IsNumeric(J001435.Text) = False Then
+            J001435.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001435
+            End If
+        Else
+            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+        End If
+        J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
+        If IsNumeric(J001535.Text) = False Then
+            J001535.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001535
+            End If
+        Else
+            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+        End If
+        ' Group 36 keeps rewriting every box even after a failure, so the grid is fully normalised
+        ' when False is returned.
+        J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)
+        If IsNumeric(J001136.Text) = False Then
+            J001136.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001136
+            End If
+        Else
+            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+        End If
+        J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
+        If IsNumeric(J001236.Text) = False Then
+            J001236.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001236
+            End If
+        Else
+            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+        End If
+        J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
+        If IsNumeric(J001436.Text) = False Then
+            J001436.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001436
+            End If
+        Else
+            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+        End If
+        J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)
+        If IsNumeric(J001536.Text) = False Then
+            J001536.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001536
+            End If
+        Else
+            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+        End If
+        ' In group 37, text from an earlier pass such as "10,000" parses back to 10000 and is
+        ' rewritten as "10,000".
+        J001137.Text = StrConv(J001137.Text, VbStrConv.Narrow)
+        If IsNumeric(J001137.Text) = False Then
+            J001137.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001137
+            End If
+        Else
+            J001137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001137.Text))
+        End If
+        J001237.Text = StrConv(J001237.Text, VbStrConv.Narrow)
+        If IsNumeric(J001237.Text) = False Then
+            J001237.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001237
+            End If
+        Else
+            J001237.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001237.Text))
+        End If
+        J001437.Text = StrConv(J001437.Text, VbStrConv.Narrow)
+        If IsNumeric(J001437.Text) = False Then
+            J001437.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001437
+            End If
+        Else
+            J001437.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001437.Text))
+        End If
+        J001537.Text = StrConv(J001537.Text, VbStrConv.Narrow)
+        If IsNumeric(J001537.Text) = False Then
+            J001537.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001537
+            End If
+        Else
+            J001537.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001537.Text))
+        End If
+        ' Group 38 follows the same four-field order. Focus can come here only if every field
+        ' checked before it passed.
+        J001138.Text = StrConv(J001138.Text, VbStrConv.Narrow)
+        If IsNumeric(J001138.Text) = False Then
+            J001138.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001138
+            End If
+        Else
+            J001138.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001138.Text))
+        End If
+        J001238.Text = StrConv(J001238.Text, VbStrConv.Narrow)
+        If IsNumeric(J001238.Text) = False Then
+            J001238.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001238
+            End If
+        Else
+            J001238.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001238.Text))
+        End If
+        J001438.Text = StrConv(J001438.Text, VbStrConv.Narrow)
+        If IsNumeric(J001438.Text) = False Then
+            J001438.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001438
+            End If
+        Else
+            J001438.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001438.Text))
+        End If
+        J001538.Text = StrConv(J001538.Text, VbStrConv.Narrow)
+        If IsNumeric(J001538.Text) = False Then
+            J001538.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001538
+            End If
+        Else
+            J001538.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001538.Text))
+        End If
+        ' In group 39, non-numeric text is replaced, not kept. The user's original entry in a
+        ' failing box is lost once it becomes "0".
+        J001139.Text = StrConv(J001139.Text, VbStrConv.Narrow)
+        If IsNumeric(J001139.Text) = False Then
+            J001139.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001139
+            End If
+        Else
+            J001139.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001139.Text))
+        End If
+        J001239.Text = StrConv(J001239.Text, VbStrConv.Narrow)
+        If IsNumeric(J001239.Text) = False Then
+            J001239.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001239
+            End If
+        Else
+            J001239.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001239.Text))
+        End If
+        J001439.Text = StrConv(J001439.Text, VbStrConv.Narrow)
+        If IsNumeric(J001439.Text) = False Then
+            J001439.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001439
+            End If
+        Else
+            J001439.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001439.Text))
+        End If
+        J001539.Text = StrConv(J001539.Text, VbStrConv.Narrow)
+        If IsNumeric(J001539.Text) = False Then
+            J001539.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001539
+            End If
+        Else
+            J001539.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001539.Text))
+        End If
+        ' Group 40 uses the same steps. Negative "-7.8" is shown as "-8".
+        J001140.Text = StrConv(J001140.Text, VbStrConv.Narrow)
+        If IsNumeric(J001140.Text) = False Then
+            J001140.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001140
+            End If
+        Else
+            J001140.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001140.Text))
+        End If
+        J001240.Text = StrConv(J001240.Text, VbStrConv.Narrow)
+        If IsNumeric(J001240.Text) = False Then
+            J001240.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001240
+            End If
+        Else
+            J001240.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001240.Text))
+        End If
+        J001440.Text = StrConv(J001440.Text, VbStrConv.Narrow)
+        If IsNumeric(J001440.Text) = False Then
+            J001440.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001440
+            End If
+        Else
+            J001440.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001440.Text))
+        End If
+        J001540.Text = StrConv(J001540.Text, VbStrConv.Narrow)
+        If IsNumeric(J001540.Text) = False Then
+            J001540.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001540
+            End If
+        Else
+            J001540.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001540.Text))
+        End If
+        ' Group 41 is checked after two hundred fourteen fields. Its four boxes follow the
+        ' reset-or-format rule independently of earlier results.
+        J001141.Text = StrConv(J001141.Text, VbStrConv.Narrow)
+        If IsNumeric(J001141.Text) = False Then
+            J001141.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001141
+            End If
+        Else
+            J001141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001141.Text))
+        End If
+        J001241.Text = StrConv(J001241.Text, VbStrConv.Narrow)
+        If IsNumeric(J001241.Text) = False Then
+            J001241.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001241
+            End If
+        Else
+            J001241.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001241.Text))
+        End If
+        J001441.Text = StrConv(J001441.Text, VbStrConv.Narrow)
+        If IsNumeric(J001441.Text) = False Then
+            J001441.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001441
+            End If
+        Else
+            J001441.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001441.Text))
+        End If
+        J001541.Text = StrConv(J001541.Text, VbStrConv.Narrow)
+        If IsNumeric(J001541.Text) = False Then
+            J001541.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001541
+            End If
+        Else
+            J001541.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001541.Text))
+        End If
+        ' In group 42, narrowing runs even on boxes that later fail, though a failing box ends as
+        ' "0" either way.
+        J001142.Text = StrConv(J001142.Text, VbStrConv.Narrow)
+        If IsNumeric(J001142.Text) = False Then
+            J001142.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001142
+            End If
+        Else
+            J001142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001142.Text))
+        End If
+        J001242.Text = StrConv(J001242.Text, VbStrConv.Narrow)
+        If IsNumeric(J001242.Text) = False Then
+            J001242.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001242
+            End If
+        Else
+            J001242.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001242.Text))
+        End If
+        J001442.Text = StrConv(J001442.Text, VbStrConv.Narrow)
+        If IsNumeric(J001442.Text) = False Then
+            J001442.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001442
+            End If
+        Else
+            J001442.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001442.Text))
+        End If
+        J001542.Text = StrConv(J001542.Text, VbStrConv.Narrow)
+        If IsNumeric(J001542.Text) = False Then
+            J001542.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001542
+            End If
+        Else
+            J001542.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001542.Text))
+        End If
+        ' Group 43 follows the same four-field order, which is also the order in which this group
+        ' can claim focus.
+        J001143.Text = StrConv(J001143.Text, VbStrConv.Narrow)
+        If IsNumeric(J001143.Text) = False Then
+            J001143.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001143
+            End If
+        Else
+            J001143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001143.Text))
+        End If
+        J001243.Text = StrConv(J001243.Text, VbStrConv.Narrow)
+        If IsNumeric(J001243.Text) = False Then
+            J001243.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001243
+            End If
+        Else
+            J001243.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001243.Text))
+        End If
+        J001443.Text = StrConv(J001443.Text, VbStrConv.Narrow)
+        If IsNumeric(J001443.Text) = False Then
+            J001443.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001443
+            End If
+        Else
+            J001443.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001443.Text))
+        End If
+        J001543.Text = StrConv(J001543.Text, VbStrConv.Narrow)
+        If IsNumeric(J001543.Text) = False Then
+            J001543.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001543
+            End If
+        Else
+            J001543.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001543.Text))
+        End If
+        ' In group 44, a zero-valued entry like "000" is shown as "0".
+        J001144.Text = StrConv(J001144.Text, VbStrConv.Narrow)
+        If IsNumeric(J001144.Text) = False Then
+            J001144.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001144
+            End If
+        Else
+            J001144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001144.Text))
+        End If
+        J001244.Text = StrConv(J001244.Text, VbStrConv.Narrow)
+        If IsNumeric(J001244.Text) = False Then
+            J001244.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001244
+            End If
+        Else
+            J001244.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001244.Text))
+        End If
+        J001444.Text = StrConv(J001444.Text, VbStrConv.Narrow)
+        If IsNumeric(J001444.Text) = False Then
+            J001444.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001444
+            End If
+        Else
+            J001444.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001444.Text))
+        End If
+        J001544.Text = StrConv(J001544.Text, VbStrConv.Narrow)
+        If IsNumeric(J001544.Text) = False Then
+            J001544.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001544
+            End If
+        Else
+            J001544.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001544.Text))
+        End If
+        ' Group 45 uses the same rule. Only the first failure across the whole grid sets the focus
+        ' target, and later ones here only reset.
+        J001145.Text = StrConv(J001145.Text, VbStrConv.Narrow)
+        If IsNumeric(J001145.Text) = False Then
+            J001145.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001145
+            End If
+        Else
+            J001145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001145.Text))
+        End If
+        J001245.Text = StrConv(J001245.Text, VbStrConv.Narrow)
+        If IsNumeric(J001245.Text) = False Then
+            J001245.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001245
+            End If
+        Else
+            J001245.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001245.Text))
+        End If
+        J001445.Text = StrConv(J001445.Text, VbStrConv.Narrow)
+        If IsNumeric(J001445.Text) = False Then
+            J001445.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001445
+            End If
+        Else
+            J001445.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001445.Text))
+        End If
+        J001545.Text = StrConv(J001545.Text, VbStrConv.Narrow)
+        If IsNumeric(J001545.Text) = False Then
+            J001545.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001545
+            End If
+        Else
+            J001545.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001545.Text))
+        End If
+        ' In group 46, a long valid value such as "5000000" is shown as "5,000,000".
+        J001146.Text = StrConv(J001146.Text, VbStrConv.Narrow)
+        If IsNumeric(J001146.Text) = False Then
+            J001146.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001146
+            End If
+        Else
+            J001146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001146.Text))
+        End If
+        J001246.Text = StrConv(J001246.Text, VbStrConv.Narrow)
+        If IsNumeric(J001246.Text) = False Then
+            J001246.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001246
+            End If
+        Else
+            J001246.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001246.Text))
+        End If
+        J001446.Text = StrConv(J001446.Text, VbStrConv.Narrow)
+        If IsNumeric(J001446.Text) = False Then
+            J001446.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001446
+            End If
+        Else
+            J001446.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001446.Text))
+        End If
+        J001546.Text = StrConv(J001546.Text, VbStrConv.Narrow)
+        If IsNumeric(J001546.Text) = False Then
+            J001546.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001546
+            End If
+        Else
+            J001546.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001546.Text))
+        End If
+        ' Group 47 is checked in full whatever happened before. All fields are always visited.
+        J001147.Text = StrConv(J001147.Text, VbStrConv.Narrow)
+        If IsNumeric(J001147.Text) = False Then
+            J001147.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001147
+            End If
+        Else
+            J001147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001147.Text))
+        End If
+        J001247.Text = StrConv(J001247.Text, VbStrConv.Narrow)
+        If IsNumeric(J001247.Text) = False Then
+            J001247.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001247
+            End If
+        Else
+            J001247.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001247.Text))
+        End If
+        J001447.Text = StrConv(J001447.Text, VbStrConv.Narrow)
+        If IsNumeric(J001447.Text) = False Then
+            J001447.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001447
+            End If
+        Else
+            J001447.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001447.Text))
+        End If
+        J001547.Text = StrConv(J001547.Text, VbStrConv.Narrow)
+        If IsNumeric(J001547.Text) = False Then
+            J001547.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001547
+            End If
+        Else
+            J001547.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001547.Text))
+        End If
+        ' In group 48, full-width digits mixed with half-width ones, such as "１2３", are narrowed
+        ' to "123" and pass.
+        J001148.Text = StrConv(J001148.Text, VbStrConv.Narrow)
+        If IsNumeric(J001148.Text) = False Then
+            J001148.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001148
+            End If
+        Else
+            J001148.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001148.Text))
+        End If
+        J001248.Text = StrConv(J001248.Text, VbStrConv.Narrow)
+        If IsNumeric(J001248.Text) = False Then
+            J001248.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001248
+            End If
+        Else
+            J001248.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001248.Text))
+        End If
+        J001448.Text = StrConv(J001448.Text, VbStrConv.Narrow)
+        If IsNumeric(J001448.Text) = False Then
+            J001448.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001448
+            End If
+        Else
+            J001448.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001448.Text))
+        End If
+        J001548.Text = StrConv(J001548.Text, VbStrConv.Narrow)
+        If IsNumeric(J001548.Text) = False Then
+            J001548.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001548
+            End If
+        Else
+            J001548.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001548.Text))
+        End If
+        ' Group 49 follows the same four-field order. Focus reaches it only when all earlier
+        ' fields passed and one of these fails.
+        J001149.Text = StrConv(J001149.Text, VbStrConv.Narrow)
+        If IsNumeric(J001149.Text) = False Then
+            J001149.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001149
+            End If
+        Else
+            J001149.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001149.Text))
+        End If
+        J001249.Text = StrConv(J001249.Text, VbStrConv.Narrow)
+        If IsNumeric(J001249.Text) = False Then
+            J001249.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001249
+            End If
+        Else
+            J001249.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001249.Text))
+        End If
+        J001449.Text = StrConv(J001449.Text, VbStrConv.Narrow)
+        If IsNumeric(J001449.Text) = False Then
+            J001449.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001449
+            End If
+        Else
+            J001449.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001449.Text))
+        End If
+        J001549.Text = StrConv(J001549.Text, VbStrConv.Narrow)
+        If IsNumeric(J001549.Text) = False Then
+            J001549.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001549
+            End If
+        Else
+            J001549.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001549.Text))
+        End If
+        ' In group 50, the fraction is dropped from the displayed value. For example, "800.3" is
+        ' shown as "800".
+        J001150.Text = StrConv(J001150.Text, VbStrConv.Narrow)
+        If IsNumeric(J001150.Text) = False Then
+            J001150.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001150
+            End If
+        Else
+            J001150.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001150.Text))
+        End If
+        J001250.Text = StrConv(J001250.Text, VbStrConv.Narrow)
+        If IsNumeric(J001250.Text) = False Then
+            J001250.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001250
+            End If
+        Else
+            J001250.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001250.Text))
+        End If
+        J001450.Text = StrConv(J001450.Text, VbStrConv.Narrow)
+        If IsNumeric(J001450.Text) = False Then
+            J001450.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001450
+            End If
+        Else
+            J001450.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001450.Text))
+        End If
+        J001550.Text = StrConv(J001550.Text, VbStrConv.Narrow)
+        If IsNumeric(J001550.Text) = False Then
+            J001550.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001550
+            End If
+        Else
+            J001550.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001550.Text))
+        End If
+        ' Group 51 is reached after two hundred fifty-four fields. Each of its boxes is rewritten
+        ' before the final result is decided.
+        J001151.Text = StrConv(J001151.Text, VbStrConv.Narrow)
+        If IsNumeric(J001151.Text) = False Then
+            J001151.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001151
+            End If
+        Else
+            J001151.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001151.Text))
+        End If
+        J001251.Text = StrConv(J001251.Text, VbStrConv.Narrow)
+        If IsNumeric(J001251.Text) = False Then
+            J001251.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001251
+            End If
+        Else
+            J001251.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001251.Text))
+        End If
+        J001451.Text = StrConv(J001451.Text, VbStrConv.Narrow)
+        If IsNumeric(J001451.Text) = False Then
+            J001451.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001451
+            End If
+        Else
+            J001451.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001451.Text))
+        End If
+        J001551.Text = StrConv(J001551.Text, VbStrConv.Narrow)
+        If IsNumeric(J001551.Text) = False Then
+            J001551.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001551
+            End If
+        Else
+            J001551.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001551.Text))
+        End If
+        ' In group 52, a failing box shows "0" immediately. The warning and focus come only after
+        ' the last field is checked.
+        J001152.Text = StrConv(J001152.Text, VbStrConv.Narrow)
+        If IsNumeric(J001152.Text) = False Then
+            J001152.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001152
+            End If
+        Else
+            J001152.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001152.Text))
+        End If
+        J001252.Text = StrConv(J001252.Text, VbStrConv.Narrow)
+        If IsNumeric(J001252.Text) = False Then
+            J001252.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001252
+            End If
+        Else
+            J001252.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001252.Text))
+        End If
+        J001452.Text = StrConv(J001452.Text, VbStrConv.Narrow)
+        If IsNumeric(J001452.Text) = False Then
+            J001452.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001452
+            End If
+        Else
+            J001452.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001452.Text))
+        End If
+        J001552.Text = StrConv(J001552.Text, VbStrConv.Narrow)
+        If IsNumeric(J001552.Text) = False Then
+            J001552.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001552
+            End If
+        Else
+            J001552.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001552.Text))
+        End If
+        ' Group 53 uses the same steps. Grouped input "1,234,567" keeps the same value and layout.
+        J001153.Text = StrConv(J001153.Text, VbStrConv.Narrow)
+        If IsNumeric(J001153.Text) = False Then
+            J001153.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001153
+            End If
+        Else
+            J001153.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001153.Text))
+        End If
+        J001253.Text = StrConv(J001253.Text, VbStrConv.Narrow)
+        If IsNumeric(J001253.Text) = False Then
+            J001253.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001253
+            End If
+        Else
+            J001253.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001253.Text))
+        End If
+        J001453.Text = StrConv(J001453.Text, VbStrConv.Narrow)
+        If IsNumeric(J001453.Text) = False Then
+            J001453.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001453
+            End If
+        Else
+            J001453.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001453.Text))
+        End If
+        J001553.Text = StrConv(J001553.Text, VbStrConv.Narrow)
+        If IsNumeric(J001553.Text) = False Then
+            J001553.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001553
+            End If
+        Else
+            J001553.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001553.Text))
+        End If
+        ' In group 54, a blank entry is not treated as zero. It fails, so the function returns
+        ' False even though the box ends as "0".
+        J001154.Text = StrConv(J001154.Text, VbStrConv.Narrow)
+        If IsNumeric(J001154.Text) = False Then
+            J001154.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001154
+            End If
+        Else
+            J001154.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001154.Text))
+        End If
+        J001254.Text = StrConv(J001254.Text, VbStrConv.Narrow)
+        If IsNumeric(J001254.Text) = False Then
+            J001254.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001254
+            End If
+        Else
+            J001254.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001254.Text))
+        End If
+        J001454.Text = StrConv(J001454.Text, VbStrConv.Narrow)
+        If IsNumeric(J001454.Text) = False Then
+            J001454.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001454
+            End If
+        Else
+            J001454.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001454.Text))
+        End If
+        J001554.Text = StrConv(J001554.Text, VbStrConv.Narrow)
+        If IsNumeric(J001554.Text) = False Then
+            J001554.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001554
+            End If
+        Else
+            J001554.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001554.Text))
+        End If
+        ' Group 55 follows the same four-field order, which decides the focus order within the
+        ' group.
+        J001155.Text = StrConv(J001155.Text, VbStrConv.Narrow)
+        If IsNumeric(J001155.Text) = False Then
+            J001155.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001155
+            End If
+        Else
+            J001155.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001155.Text))
+        End If
+        J001255.Text = StrConv(J001255.Text, VbStrConv.Narrow)
+        If IsNumeric(J001255.Text) = False Then
+            J001255.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001255
+            End If
+        Else
+            J001255.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001255.Text))
+        End If
+        J001455.Text = StrConv(J001455.Text, VbStrConv.Narrow)
+        If IsNumeric(J001455.Text) = False Then
+            J001455.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001455
+            End If
+        Else
+            J001455.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001455.Text))
+        End If
+        J001555.Text = StrConv(J001555.Text, VbStrConv.Narrow)
+        If IsNumeric(J001555.Text) = False Then
+            J001555.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001555
+            End If
+        Else
+            J001555.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001555.Text))
+        End If
+        ' In group 56, a later failure cannot replace an earlier focus target. This box is only
+        ' the target when nothing failed before it.
+        J001156.Text = StrConv(J001156.Text, VbStrConv.Narrow)
+        If IsNumeric(J001156.Text) = False Then
+            J001156.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001156
+            End If
+        Else
+            J001156.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001156.Text))
+        End If
+        J001256.Text = StrConv(J001256.Text, VbStrConv.Narrow)
+        If IsNumeric(J001256.Text) = False Then
+            J001256.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001256
+            End If
+        Else
+            J001256.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001256.Text))
+        End If
+        J001456.Text = StrConv(J001456.Text, VbStrConv.Narrow)
+        If IsNumeric(J001456.Text) = False Then
+            J001456.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001456
+            End If
+        Else
+            J001456.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001456.Text))
+        End If
+        J001556.Text = StrConv(J001556.Text, VbStrConv.Narrow)
+        If IsNumeric(J001556.Text) = False Then
+            J001556.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001556
+            End If
+        Else
+            J001556.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001556.Text))
+        End If
+        ' Group 57 formats with the current culture's separator. Under a culture using commas,
+        ' "60000" is shown as "60,000".
+        J001157.Text = StrConv(J001157.Text, VbStrConv.Narrow)
+        If IsNumeric(J001157.Text) = False Then
+            J001157.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001157
+            End If
+        Else
+            J001157.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001157.Text))
+        End If
+        J001257.Text = StrConv(J001257.Text, VbStrConv.Narrow)
+        If IsNumeric(J001257.Text) = False Then
+            J001257.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001257
+            End If
+        Else
+            J001257.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001257.Text))
+        End If
+        J001457.Text = StrConv(J001457.Text, VbStrConv.Narrow)
+        If IsNumeric(J001457.Text) = False Then
+            J001457.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001457
+            End If
+        Else
+            J001457.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001457.Text))
+        End If
+        J001557.Text = StrConv(J001557.Text, VbStrConv.Narrow)
+        If IsNumeric(J001557.Text) = False Then
+            J001557.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001557
+            End If
+        Else
+            J001557.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001557.Text))
+        End If
+        ' In group 58, each box is narrowed, tested and rewritten, just like the first group.
+        J001158.Text = StrConv(J001158.Text, VbStrConv.Narrow)
+        If IsNumeric(J001158.Text) = False Then
+            J001158.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001158
+            End If
+        Else
+            J001158.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001158.Text))
+        End If
+        J001258.Text = StrConv(J001258.Text, VbStrConv.Narrow)
+        If IsNumeric(J001258.Text) = False Then
+            J001258.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001258
+            End If
+        Else
+            J001258.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001258.Text))
+        End If
+        J001458.Text = StrConv(J001458.Text, VbStrConv.Narrow)
+        If IsNumeric(J001458.Text) = False Then
+            J001458.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001458
+            End If
+        Else
+            J001458.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001458.Text))
+        End If
+        J001558.Text = StrConv(J001558.Text, VbStrConv.Narrow)
+        If IsNumeric(J001558.Text) = False Then
+            J001558.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001558
+            End If
+        Else
+            J001558.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001558.Text))
+        End If
+        ' Group 59 is the second to last group. A failure here takes focus only if all previous
+        ' fields were numeric.
+        J001159.Text = StrConv(J001159.Text, VbStrConv.Narrow)
+        If IsNumeric(J001159.Text) = False Then
+            J001159.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001159
+            End If
+        Else
+            J001159.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001159.Text))
+        End If
+        J001259.Text = StrConv(J001259.Text, VbStrConv.Narrow)
+        If IsNumeric(J001259.Text) = False Then
+            J001259.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001259
+            End If
+        Else
+            J001259.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001259.Text))
+        End If
+        J001459.Text = StrConv(J001459.Text, VbStrConv.Narrow)
+        If IsNumeric(J001459.Text) = False Then
+            J001459.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001459
+            End If
+        Else
+            J001459.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001459.Text))
+        End If
+        J001559.Text = StrConv(J001559.Text, VbStrConv.Narrow)
+        If IsNumeric(J001559.Text) = False Then
+            J001559.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001559
+            End If
+        Else
+            J001559.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001559.Text))
+        End If
+        ' Group 60 is the last group checked. J001560 is the final field, so its failure takes
+        ' focus only when every other field passed.
+        J001160.Text = StrConv(J001160.Text, VbStrConv.Narrow)
+        If IsNumeric(J001160.Text) = False Then
+            J001160.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001160
+            End If
+        Else
+            J001160.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001160.Text))
+        End If
+        J001260.Text = StrConv(J001260.Text, VbStrConv.Narrow)
+        If IsNumeric(J001260.Text) = False Then
+            J001260.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001260
+            End If
+        Else
+            J001260.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001260.Text))
+        End If
+        J001460.Text = StrConv(J001460.Text, VbStrConv.Narrow)
+        If IsNumeric(J001460.Text) = False Then
+            J001460.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001460
+            End If
+        Else
+            J001460.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001460.Text))
+        End If
+        J001560.Text = StrConv(J001560.Text, VbStrConv.Narrow)
+        If IsNumeric(J001560.Text) = False Then
+            J001560.Text = 0
+            If blnEerr = False Then
+                blnEerr = True
+                txtBoxB = J001560
+            End If
+        Else
+            J001560.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001560.Text))
+        End If
+        ' Runs after every field has been rewritten, so the user sees all resets and reformatted
+        ' values along with the warning.
+        If blnEerr = True Then
+            ' One warning is raised however many fields failed. The message does not name a field,
+            ' so the focus below is the only pointer to the bad box.
+            JMsgBox("データチェック", "入力内容を確認して下さい。")
+            ' Points at the first failing box in check order, which now holds "0" rather than the
+            ' user's entry.
+            txtBoxB.Focus()
+            ' Returning False leaves the boxes rewritten: bad ones hold "0" and good ones hold
+            ' their grouped form. The next call starts from that text.
+            Return False
+        End If
+        ' Reached only when every field parsed. Each box now holds its grouped whole-number form.
+        Return True
+    End Function
+
+#End Region
+
+End Class

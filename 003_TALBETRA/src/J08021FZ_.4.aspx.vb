@@ -1,0 +1,739 @@
+Imports System.Data.Odbc
+Imports System.Web.UI.WebControls
+
+Partial Public Class J08021FZ画
+    Inherits System.Web.UI.Page
+
+    Private guserid As String
+    Private gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As Integer
+    Private gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As Integer
+
+    Private gﾈﾝｹﾞﾂ As Date
+    ''' <summary>
+    ''' Base date for the check. Cells are matched to TUKI values that lie 1 to 60 days after it,
+    ''' and the select query uses it as its NENDO key.
+    ''' </summary>
+    Private gﾈﾝﾄﾞ As Date
+    Private gdiv As Integer
+    Private gikbn1 As Integer
+
+    ''' <summary>
+    ''' データセット 
+    ''' </summary>
+    ''' <returns></returns>
+    Private Function Data_Set() As Boolean
+
+        ' Opens and closes its own connection. On failure it shows a message and returns False. It
+        ' returns True whenever the query ran, even if no row matched.
+        Dim dr As OdbcDataReader = Nothing
+        Dim strSQL As String = ""
+        Dim db As New OdbcDbIf
+        Dim rtn As Boolean = False
+
+        strSQL = Sql_Select_Set()
+
+        Try
+            db.Connect("kokuho", "kokuho", "<password>", -1)
+            dr = db.ExecuteSql2(strSQL, -1)
+
+            ' Every returned row is handed to Gamen_Set. With no matching row nothing is filled
+            ' in, and the function still returns True.
+            If dr.HasRows = True Then
+                While dr.Read() = True
+                    Gamen_Set(dr)
+                End While
+            End If
+            db.Disconnect()
+            dr.Dispose()
+
+            rtn = True
+
+        Catch ex As Exception
+            JMsgBox("Data_Set", ex.Message)
+
+        End Try
+
+        Return rtn
+
+    End Function
+
+    ''' <summary>
+    ''' Reads the filing over a connection the caller owns and leaves that connection open. Failures
+    ''' are logged and rethrown, so the caller handles them.
+    ''' </summary>
+    Private Function Data_Set(ByVal db As OdbcDbIf) As Boolean
+
+        Dim dr As OdbcDataReader = Nothing
+        Dim strSQL As String = ""
+        Dim rtn As Boolean = False
+        Dim strMethodName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
+
+        strSQL = Sql_Select_Set()
+
+        Try
+            dr = db.ExecuteSql2(strSQL, -1)
+
+            If dr.HasRows = True Then
+                While dr.Read() = True
+                    Gamen_Set(dr)
+                End While
+            End If
+            dr.Dispose()
+
+            rtn = True
+
+        Catch ex As Exception
+            Dim strAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
+            Dim strBrowserInfo As String = Request.Browser.Browser + Request.Browser.Version
+            cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, strAddress, strBrowserInfo, guserid, "J08021FZ画", strMethodName, ex.Source, ex.Message))
+            ' The exception is passed on after logging, so the caller's transaction handling still
+            ' sees the failure.
+            Throw ex
+
+        End Try
+
+        Return rtn
+
+    End Function
+
+
+    ''' <summary>
+    ''' データ更新
+    ''' </summary>
+    ''' <returns></returns>
+    Private Function Data_Update() As Boolean
+
+        Dim strSQL As String = ""
+        Dim db As New OdbcDbIf
+        Dim bln As Boolean = False
+
+        Dim rtn As Boolean = False
+        Dim dtDate As DateTime = DateTime.Now()
+        ' The stamp is a 19-character date-time string followed by the millisecond count without
+        ' zero padding, then cut to 20 characters. Only the first millisecond digit survives: 123
+        ' ms gives "1", while 7 ms and 700 ms both give "7".
+        gupdchk(0) = dtDate.ToString("yyyy/MM/dd HH:mm:ss") & dtDate.Millisecond
+        gupdchk(0) = gupdchk(0).Substring(0, 20)
+
+        Try
+            db.Connect("kokuho", "kokuho", "<password>", -1)
+            bln = True
+            db.BeginTransaction()
+
+            '事業主データ
+            strSQL = Sql_Update_Set_01()
+            ' Zero affected rows is taken to mean another user already changed this filing.
+            ' Throwing sends control to the handler, which rolls back, so nothing from this save
+            ' is kept.
+            If db.ExecuteSql5(strSQL, -1) = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
+
+            '事業主 届書詳細データ
+            strSQL = Sql_Update_Set_02()
+            ' The detail table gets the same test. If the first update hit its row but this one
+            ' hits none, the rollback also undoes the first, so neither table is left changed on
+            ' its own.
+            If db.ExecuteSql5(strSQL, -1) = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
+
+
+            db.CommitTransaction()
+            db.Disconnect()
+
+            ' Slots 1 and 2 take the new stamp only after the commit. A save that throws never
+            ' reaches this point, so the session keeps its earlier values.
+            gupdchk(1) = gupdchk(0)
+            gupdchk(2) = gupdchk(0)
+            Session("UpdChk") = gupdchk
+
+            rtn = True
+
+        Catch ex As Exception
+
+            ' bln becomes True only once Connect has returned, so rollback and disconnect are
+            ' tried only when a connection was opened.
+            If bln = True Then
+                db.RollbackTransaction()
+                db.Disconnect()
+            End If
+            ' The error is shown to the user and the function returns False.
+            JMsgBox("Data_Updatet", ex.Message)
+
+        End Try
+
+        Return rtn
+
+    End Function
+
+
+    ''' <summary>
+    ''' Runs both updates on a connection and transaction the caller owns. It neither commits nor
+    ''' rolls back, so when it throws, the caller has to roll back.
+    ''' </summary>
+    Private Function Data_Update(ByVal db As OdbcDbIf) As Boolean
+
+        Dim strSQL As String = ""
+
+        Dim rtn As Boolean = False
+
+        Dim strMethodName As String = System.Reflection.MethodBase.GetCurrentMethod.Name
+
+        '更新タイムスタンプ
+        Dim dtDate As DateTime = DateTime.Now()
+        gupdchk(0) = dtDate.ToString("yyyy/MM/dd HH:mm:ss") & dtDate.Millisecond
+        gupdchk(0) = gupdchk(0).Substring(0, 20)
+
+        Try
+
+            '事業主データ
+            strSQL = Sql_Update_Set_01()
+            If db.ExecuteSql5(strSQL, -1) = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
+
+            '事業主 届書詳細データ
+            strSQL = Sql_Update_Set_02()
+            If db.ExecuteSql5(strSQL, -1) = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
+
+            gupdchk(1) = gupdchk(0)
+            gupdchk(2) = gupdchk(0)
+            Session("UpdChk") = gupdchk
+
+            rtn = True
+
+        Catch ex As Exception
+            Dim strAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
+            Dim strBrowserInfo As String = Request.Browser.Browser + Request.Browser.Version
+            cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, strAddress, strBrowserInfo, guserid, "J08021FZ画", strMethodName, ex.Source, ex.Message))
+            Throw ex
+
+        End Try
+
+        Return rtn
+
+    End Function
+
+    ''' <summary>
+    ''' 整合性チェック
+    ''' </summary>
+    ''' <returns></returns>
+    Private Function Data_Check() As Boolean
+
+        ' Runs the cross-field check and marks the cells for each period. It returns True when the
+        ' check completed, whether or not errors were found.
+        Dim rtn As Boolean = False
+        Dim cChk As New ClsCheck
+        ' Open is called before the Try, so only failures after it reach the handler. Close in the
+        ' Finally runs on both success and failure.
+        cChk.Open()
+        Dim i As Integer
+        Dim w As Date
+        Dim w_tuki As Date
+        ' The checker gets the same keys and base date as the screen, so it checks the filing that
+        ' is on display.
+        cChk.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+        cChk.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+        cChk.gﾈﾝｹﾞﾂ = gﾈﾝｹﾞﾂ
+        cChk.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
+        cChk.gdiv = gdiv
+
+
+        Try
+            ' All markers are cleared first, so marks from an earlier check do not stay on cells
+            ' that now pass.
+            J1010MK.Text = ""
+            J1020MK.Text = ""
+            J1030MK.Text = ""
+            J1040MK.Text = ""
+            J1050MK.Text = ""
+            J1060MK.Text = ""
+            J1070MK.Text = ""
+            J1080MK.Text = ""
+            J1090MK.Text = ""
+
+            J1011MK.Text = ""
+            J1021MK.Text = ""
+            J1031MK.Text = ""
+            J1041MK.Text = ""
+            J1051MK.Text = ""
+            J1061MK.Text = ""
+            J1071MK.Text = ""
+            J1081MK.Text = ""
+            J1091MK.Text = ""
+
+            J2010MK.Text = ""
+            J2020MK.Text = ""
+            J2030MK.Text = ""
+            J2040MK.Text = ""
+            J2050MK.Text = ""
+            J2060MK.Text = ""
+            J2070MK.Text = ""
+            J2080MK.Text = ""
+            J2090MK.Text = ""
+
+            J2011MK.Text = ""
+            J2021MK.Text = ""
+            J2031MK.Text = ""
+            J2041MK.Text = ""
+            J2051MK.Text = ""
+            J2061MK.Text = ""
+            J2071MK.Text = ""
+            J2081MK.Text = ""
+            J2091MK.Text = ""
+
+            J3010MK.Text = ""
+            J3020MK.Text = ""
+            J3030MK.Text = ""
+            J3040MK.Text = ""
+            J3050MK.Text = ""
+            J3060MK.Text = ""
+            J3070MK.Text = ""
+            J3080MK.Text = ""
+            J3090MK.Text = ""
+
+            J3011MK.Text = ""
+            J3021MK.Text = ""
+            J3031MK.Text = ""
+            J3041MK.Text = ""
+            J3051MK.Text = ""
+            J3061MK.Text = ""
+            J3071MK.Text = ""
+            J3081MK.Text = ""
+            J3091MK.Text = ""
+
+            J4010MK.Text = ""
+            J4020MK.Text = ""
+            J4030MK.Text = ""
+            J4040MK.Text = ""
+            J4050MK.Text = ""
+            J4060MK.Text = ""
+            J4070MK.Text = ""
+            J4080MK.Text = ""
+            J4090MK.Text = ""
+
+            J4011MK.Text = ""
+            J4021MK.Text = ""
+            J4031MK.Text = ""
+            J4041MK.Text = ""
+            J4051MK.Text = ""
+            J4061MK.Text = ""
+            J4071MK.Text = ""
+            J4081MK.Text = ""
+            J4091MK.Text = ""
+
+
+            ' Index of the first marked cell, from 1 to 36. Zero means nothing was marked, and
+            ' then focus is left unchanged.
+            Dim cur As Integer = 0
+
+            ' The checker calls run in this order. The loops below read results back through Exist
+            ' on HJERR, so HJERR作 has to finish before them.
+            cChk.HJERR削()
+
+            cChk.HJERRW削()
+
+            Call cChk.J08021FZCHK(0)
+
+            Call cChk.HJERR作(1)
+            ' Offsets 1–9, 16–24, 31–39 and 46–54 map to four blocks of nine cells. The other
+            ' offsets (10–15, 25–30, 40–45, 55–60) are still queried but mark nothing.
+            w = gﾈﾝﾄﾞ
+            For i = 1 To 60
+                w_tuki = DateAdd("d", i, w)
+                ' w_tuki is turned into text by VB's implicit Date-to-String conversion, which
+                ' follows the current culture. Only HJERR rows whose TUKI equals that text will
+                ' match.
+                If cChk.Exist(1, "EJ82F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & w_tuki & "'") Then
+                    Select Case i
+                        Case 1
+                            J1010MK.Text = "ERR"
+                            J1011MK.Text = "ERR"
+                        Case 2
+                            J1020MK.Text = "ERR"
+                            J1021MK.Text = "ERR"
+                        Case 3
+                            J1030MK.Text = "ERR"
+                            J1031MK.Text = "ERR"
+                        Case 4
+                            J1040MK.Text = "ERR"
+                            J1041MK.Text = "ERR"
+                        Case 5
+                            J1050MK.Text = "ERR"
+                            J1051MK.Text = "ERR"
+                        Case 6
+                            J1060MK.Text = "ERR"
+                            J1061MK.Text = "ERR"
+                        Case 7
+                            J1070MK.Text = "ERR"
+                            J1071MK.Text = "ERR"
+                        Case 8
+                            J1080MK.Text = "ERR"
+                            J1081MK.Text = "ERR"
+                        Case 9
+                            J1090MK.Text = "ERR"
+                            J1091MK.Text = "ERR"
+
+                        Case 16
+                            J2010MK.Text = "ERR"
+                            J2011MK.Text = "ERR"
+                        Case 17
+                            J2020MK.Text = "ERR"
+                            J2021MK.Text = "ERR"
+                        Case 18
+                            J2030MK.Text = "ERR"
+                            J2031MK.Text = "ERR"
+                        Case 19
+                            J2040MK.Text = "ERR"
+                            J2041MK.Text = "ERR"
+                        Case 20
+                            J2050MK.Text = "ERR"
+                            J2051MK.Text = "ERR"
+                        Case 21
+                            J2060MK.Text = "ERR"
+                            J2061MK.Text = "ERR"
+                        Case 22
+                            J2070MK.Text = "ERR"
+                            J2071MK.Text = "ERR"
+                        Case 23
+                            J2080MK.Text = "ERR"
+                            J2081MK.Text = "ERR"
+                        Case 24
+                            J2090MK.Text = "ERR"
+                            J2091MK.Text = "ERR"
+
+                        Case 31
+                            J3010MK.Text = "ERR"
+                            J3011MK.Text = "ERR"
+                        Case 32
+                            J3020MK.Text = "ERR"
+                            J3021MK.Text = "ERR"
+                        Case 33
+                            J3030MK.Text = "ERR"
+                            J3031MK.Text = "ERR"
+                        Case 34
+                            J3040MK.Text = "ERR"
+                            J3041MK.Text = "ERR"
+                        Case 35
+                            J3050MK.Text = "ERR"
+                            J3051MK.Text = "ERR"
+                        Case 36
+                            J3060MK.Text = "ERR"
+                            J3061MK.Text = "ERR"
+                        Case 37
+                            J3070MK.Text = "ERR"
+                            J3071MK.Text = "ERR"
+                        Case 38
+                            J3080MK.Text = "ERR"
+                            J3081MK.Text = "ERR"
+                        Case 39
+                            J3090MK.Text = "ERR"
+                            J3091MK.Text = "ERR"
+
+                        Case 46
+                            J4010MK.Text = "ERR"
+                            J4011MK.Text = "ERR"
+                        Case 47
+                            J4020MK.Text = "ERR"
+                            J4021MK.Text = "ERR"
+                        Case 48
+                            J4030MK.Text = "ERR"
+                            J4031MK.Text = "ERR"
+                        Case 49
+                            J4040MK.Text = "ERR"
+                            J4041MK.Text = "ERR"
+                        Case 50
+                            J4050MK.Text = "ERR"
+                            J4051MK.Text = "ERR"
+                        Case 51
+                            J4060MK.Text = "ERR"
+                            J4061MK.Text = "ERR"
+                        Case 52
+                            J4070MK.Text = "ERR"
+                            J4071MK.Text = "ERR"
+                        Case 53
+                            J4080MK.Text = "ERR"
+                            J4081MK.Text = "ERR"
+                        Case 54
+                            J4090MK.Text = "ERR"
+                            J4091MK.Text = "ERR"
+
+                    End Select
+
+
+                    ' cur is set only once, by the first hit. Each block's offset is folded into a
+                    ' run of 1 to 36: 5 stays 5, 17 minus 6 gives 11, 31 minus 12 gives 19, and 46
+                    ' minus 18 gives 28.
+                    If cur = 0 Then
+                        If i >= 1 And i <= 9 Then
+                            cur = i
+                        End If
+
+                        If i >= 16 And i <= 24 Then
+                            cur = i - 6
+                        End If
+
+                        If i >= 31 And i <= 39 Then
+                            cur = i - 12
+                        End If
+
+                        If i >= 46 And i <= 54 Then
+                            cur = i - 18
+                        End If
+
+
+                    End If
+
+
+                End If
+
+            Next
+
+            w = gﾈﾝﾄﾞ
+            For i = 1 To 60
+                w_tuki = DateAdd("d", i, w)
+                ' The warning pass runs after the error pass. A cell that has both kinds of row
+                ' therefore ends up showing "CHK".
+                If cChk.Exist(1, "EJ82F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & w_tuki & "'") Then
+                    Select Case i
+                        Case 1
+                            J1010MK.Text = "CHK"
+                            J1011MK.Text = "CHK"
+                        Case 2
+                            J1020MK.Text = "CHK"
+                            J1021MK.Text = "CHK"
+                        Case 3
+                            J1030MK.Text = "CHK"
+                            J1031MK.Text = "CHK"
+                        Case 4
+                            J1040MK.Text = "CHK"
+                            J1041MK.Text = "CHK"
+                        Case 5
+                            J1050MK.Text = "CHK"
+                            J1051MK.Text = "CHK"
+                        Case 6
+                            J1060MK.Text = "CHK"
+                            J1061MK.Text = "CHK"
+                        Case 7
+                            J1070MK.Text = "CHK"
+                            J1071MK.Text = "CHK"
+                        Case 8
+                            J1080MK.Text = "CHK"
+                            J1081MK.Text = "CHK"
+                        Case 9
+                            J1090MK.Text = "CHK"
+                            J1091MK.Text = "CHK"
+
+                        Case 16
+                            J2010MK.Text = "CHK"
+                            J2011MK.Text = "CHK"
+                        Case 17
+                            J2020MK.Text = "CHK"
+                            J2021MK.Text = "CHK"
+                        Case 18
+                            J2030MK.Text = "CHK"
+                            J2031MK.Text = "CHK"
+                        Case 19
+                            J2040MK.Text = "CHK"
+                            J2041MK.Text = "CHK"
+                        Case 20
+                            J2050MK.Text = "CHK"
+                            J2051MK.Text = "CHK"
+                        Case 21
+                            J2060MK.Text = "CHK"
+                            J2061MK.Text = "CHK"
+                        Case 22
+                            J2070MK.Text = "CHK"
+                            J2071MK.Text = "CHK"
+                        Case 23
+                            J2080MK.Text = "CHK"
+                            J2081MK.Text = "CHK"
+                        Case 24
+                            J2090MK.Text = "CHK"
+                            J2091MK.Text = "CHK"
+
+                        Case 31
+                            J3010MK.Text = "CHK"
+                            J3011MK.Text = "CHK"
+                        Case 32
+                            J3020MK.Text = "CHK"
+                            J3021MK.Text = "CHK"
+                        Case 33
+                            J3030MK.Text = "CHK"
+                            J3031MK.Text = "CHK"
+                        Case 34
+                            J3040MK.Text = "CHK"
+                            J3041MK.Text = "CHK"
+                        Case 35
+                            J3050MK.Text = "CHK"
+                            J3051MK.Text = "CHK"
+                        Case 36
+                            J3060MK.Text = "CHK"
+                            J3061MK.Text = "CHK"
+                        Case 37
+                            J3070MK.Text = "CHK"
+                            J3071MK.Text = "CHK"
+                        Case 38
+                            J3080MK.Text = "CHK"
+                            J3081MK.Text = "CHK"
+                        Case 39
+                            J3090MK.Text = "CHK"
+                            J3091MK.Text = "CHK"
+
+                        Case 46
+                            J4010MK.Text = "CHK"
+                            J4011MK.Text = "CHK"
+                        Case 47
+                            J4020MK.Text = "CHK"
+                            J4021MK.Text = "CHK"
+                        Case 48
+                            J4030MK.Text = "CHK"
+                            J4031MK.Text = "CHK"
+                        Case 49
+                            J4040MK.Text = "CHK"
+                            J4041MK.Text = "CHK"
+                        Case 50
+                            J4050MK.Text = "CHK"
+                            J4051MK.Text = "CHK"
+                        Case 51
+                            J4060MK.Text = "CHK"
+                            J4061MK.Text = "CHK"
+                        Case 52
+                            J4070MK.Text = "CHK"
+                            J4071MK.Text = "CHK"
+                        Case 53
+                            J4080MK.Text = "CHK"
+                            J4081MK.Text = "CHK"
+                        Case 54
+                            J4090MK.Text = "CHK"
+                            J4091MK.Text = "CHK"
+                    End Select
+
+                    ' If any error was found, cur is already set by the first pass. Focus then
+                    ' goes to the first error cell, and warnings only decide focus when there are
+                    ' no errors.
+                    If cur = 0 Then
+                        If i >= 1 And i <= 9 Then
+                            cur = i
+                        End If
+
+                        If i >= 16 And i <= 24 Then
+                            cur = i - 6
+                        End If
+
+                        If i >= 31 And i <= 39 Then
+                            cur = i - 12
+                        End If
+
+                        If i >= 46 And i <= 54 Then
+                            cur = i - 18
+                        End If
+
+                    End If
+
+                End If
+
+            Next
+
+            ' The control name is built with two digits: cur 5 gives "J001105" and cur 28 gives
+            ' "J001128".
+            If cur <> 0 Then
+                CType(Page.FindControl("J0011" & cur.ToString("00")), TextBox).Focus()
+            End If
+
+            ' The parameter is written to the session before the print window opens, because that
+            ' window is a later, separate request.
+            pm.gikbn1 = 2
+            Session("Param") = pm
+            ' The error list opens after every completed check, including one that marked no cell.
+            Call Window_Open("JPRINT.aspx?P=ERR1", "エラー印刷")
+            rtn = True
+
+
+        Catch ex As Exception
+            JMsgBox("Data_Check", ex.Message)
+        Finally
+            cChk.Close()
+        End Try
+
+        Return rtn
+    End Function
+
+    ''' <summary>
+    ''' 検索 SQL
+    ''' </summary>
+    ''' <returns></returns>
+    Private Function Sql_Select_Set() As String
+
+        Dim strSQL As String = ""
+
+        ' Values from both tables are read in one query, and each column is aliased with its table
+        ' prefix because both tables share column names.
+        strSQL = "select "
+        strSQL += " tb1.DIV as tb1_DIV"
+        strSQL += ",tb1.NENDO as tb1_NENDO"
+        strSQL += ",tb1.TCD as tb1_TCD"
+        strSQL += ",tb1.HCD as tb1_HCD"
+        strSQL += ",tb1.DIVY7 as tb1_DIVY7"
+        strSQL += ",tb1.J0011 as tb1_J0011"
+        strSQL += ",tb1.J0012 as tb1_J0012"
+        strSQL += ",tb1.J0014 as tb1_J0014"
+        strSQL += ",tb1.J0015 as tb1_J0015"
+        strSQL += ",tb1.J0016 as tb1_J0016"
+        strSQL += ",tb1.J0001 as tb1_J0001"
+        strSQL += ",tb1.J0010 as tb1_J0010"
+        strSQL += ",tb1.J0013 as tb1_J0013"
+        strSQL += ",tb1.J0017 as tb1_J0017"
+        strSQL += ",tb1.J0018 as tb1_J0018"
+        strSQL += ",tb1.J0019 as tb1_J0019"
+        strSQL += ",tb2.J0151 as tb2_J0151"
+        strSQL += ",tb2.J1501 as tb2_J1501"
+        strSQL += ",tb2.J1502 as tb2_J1502"
+        strSQL += ",tb2.J1503 as tb2_J1503"
+        strSQL += ",tb2.J1504 as tb2_J1504"
+        strSQL += ",tb2.J1505 as tb2_J1505"
+        strSQL += ",tb2.J1506 as tb2_J1506"
+        strSQL += ",tb2.J1508 as tb2_J1508"
+        strSQL += ",tb2.J1509 as tb2_J1509"
+        strSQL += ",tb2.J2501 as tb2_J2501"
+        strSQL += ",tb2.J2502 as tb2_J2502"
+        strSQL += ",tb2.J2503 as tb2_J2503"
+        strSQL += ",tb2.J2504 as tb2_J2504"
+        strSQL += ",tb2.J2505 as tb2_J2505"
+        strSQL += ",tb2.J2506 as tb2_J2506"
+        strSQL += ",tb2.J2508 as tb2_J2508"
+        strSQL += ",tb2.J2509 as tb2_J2509"
+        strSQL += ",tb2.J3501 as tb2_J3501"
+        strSQL += ",tb2.J3502 as tb2_J3502"
+        strSQL += ",tb2.J3503 as tb2_J3503"
+        strSQL += ",tb2.J3504 as tb2_J3504"
+        strSQL += ",tb2.J3505 as tb2_J3505"
+        strSQL += ",tb2.J3508 as tb2_J3508"
+        strSQL += ",tb2.J3509 as tb2_J3509"
+        strSQL += ",tb2.J4501 as tb2_J4501"
+        strSQL += ",tb2.J4502 as tb2_J4502"
+        strSQL += ",tb2.J4503 as tb2_J4503"
+        strSQL += ",tb2.J4504 as tb2_J4504"
+        strSQL += ",tb2.J4505 as tb2_J4505"
+        strSQL += ",tb2.J4508 as tb2_J4508"
+        strSQL += ",tb2.J4509 as tb2_J4509"
+        ' Both tables' UPDCHK stamps are read along with the data, for the other-user check on
+        ' save.
+        strSQL += ",tb1.UPDCHK as tb1_UPDCHK"
+        strSQL += ",tb2.UPDCHK as tb2_UPDCHK"
+        strSQL += " from JISY09F21B as tb1"
+        ' The left join still returns the main row when there is no detail row. In that case every
+        ' tb2 column comes back as NULL.
+        strSQL += " left join JISY09F22B as tb2 on tb1.NENDO =  tb2.NENDO and tb1.TCD =  tb2.TCD and tb1.HCD =  tb2.HCD"
+        ' The keys are pasted into the SQL text. gﾈﾝﾄﾞ goes in as culture-formatted date text, and
+        ' an insurer number outside 300 to 887 returns no row.
+        strSQL = strSQL & " " & " where tb1.NENDO =  '" & gﾈﾝﾄﾞ & "'  " & " and  " & " tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & "   and   tb1.HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString() & " " & " and   tb1.HCD between 300 and 887"
+        strSQL += ";"
+        Return strSQL
+    End Function
+
+
+End Class

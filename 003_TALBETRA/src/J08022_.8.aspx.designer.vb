@@ -1,0 +1,4 @@
+Partial Public Class J08022画
+    Inherits System.Web.UI.Page
+    
+End Class

@@ -1,0 +1,710 @@
+Option Strict On
+Option Explicit On
+
+
+Partial Public Class J08031画
+    Inherits System.Web.UI.Page
+
+    '''<summary>
+    '''Label154 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label154 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label155 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label155 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label156 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label156 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label157 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label157 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label158 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label158 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label159 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label159 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label160 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label160 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label161 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label161 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label162 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label162 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label163 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label163 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label164 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label164 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label165 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label165 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label166 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label166 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label167 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label167 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0051 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0051 As System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0052 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0052 As System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0053 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0053 As System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0055 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0055 As System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0056 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0056 As System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0057 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0057 As System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0058 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0058 As System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0059 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0059 As System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''Label176 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label176 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label177 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label177 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label178 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label178 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label179 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label179 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label180 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label180 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label181 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label181 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0061 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0061 As System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0062 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0062 As System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''Label184 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label184 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label185 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label185 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label186 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label186 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label187 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label187 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label188 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label188 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label189 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label189 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label190 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label190 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label191 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label191 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label192 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label192 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label193 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label193 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label194 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label194 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label195 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label195 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label196 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label196 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0071MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0071MK As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0072MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0072MK As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0073MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0073MK As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label199 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label199 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label200 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label200 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label201 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label201 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label202 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label202 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label203 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label203 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label204 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label204 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label205 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label205 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label206 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label206 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label207 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label207 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label208 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label208 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label209 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label209 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label210 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label210 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label211 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label211 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label212 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label212 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label213 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label213 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0071 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0071 As System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0072 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0072 As System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0073 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0073 As System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0075 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0075 As System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0076 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0076 As System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0078 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0078 As System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0079 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0079 As System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J0081MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0081MK As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0082MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0082MK As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0083MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0083MK As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0085MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0085MK As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0086MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0086MK As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0088MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0088MK As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''J0089MK コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents J0089MK As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label228 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label228 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label229 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label229 As System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label230 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をコード ファイルからデザイナー ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents Label230 As System.Web.UI.WebControls.Label
+
+End Class

@@ -1,0 +1,178 @@
+Option Strict On
+Option Explicit On
+
+
+Partial Public Class J0804F画
+    Inherits Global.System.Web.UI.Page
+
+    '''<summary>
+    '''J4504 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成。
+    '''変更するには、宣言をコード ファイルから
+    ''' Designer ファイルの TextBox コントロール宣言に移動します。
+    '''</remarks>
+    Protected WithEvents J4504 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4505 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成。
+    '''変更するには、宣言をコード ファイルから
+    ''' Designer ファイルの TextBox コントロール宣言に移動します。
+    '''</remarks>
+    Protected WithEvents J4505 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4508 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成。
+    '''変更するには、宣言をコード ファイルから
+    ''' Designer ファイルの TextBox コントロール宣言に移動します。
+    '''</remarks>
+    Protected WithEvents J4508 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''J4509 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成。
+    '''変更するには、宣言をコード ファイルから
+    ''' Designer ファイルの TextBox コントロール宣言に移動します。
+    '''</remarks>
+    Protected WithEvents J4509 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''Label871 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成。
+    '''変更するには、宣言をコード ファイルから
+    ''' Designer ファイルの Label コントロール宣言に移動します。
+    '''</remarks>
+    Protected WithEvents Label871 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label872 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成。
+    '''変更するには、宣言をコード ファイルから
+    ''' Designer ファイルの Label コントロール宣言に移動します。
+    '''</remarks>
+    Protected WithEvents Label872 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Text037 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成。
+    '''変更するには、宣言をコード ファイルから
+    ''' Designer ファイルの TextBox コントロール宣言に移動します。
+    '''</remarks>
+    Protected WithEvents Text037 As Global.System.Web.UI.WebControls.TextBox
+
+    '''<summary>
+    '''登録ボタン コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成。
+    '''変更するには、宣言をコード ファイルから
+    ''' Designer ファイルの Button コントロール宣言に移動します。
+    '''</remarks>
+    Protected WithEvents 登録ボタン As Global.System.Web.UI.WebControls.Button
+
+    '''<summary>
+    '''ﾁｪｯｸボタン コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成。
+    '''変更するには、宣言をコード ファイルから
+    ''' Designer ファイルの Button コントロール宣言に移動します。
+    '''</remarks>
+    Protected WithEvents ﾁｪｯｸボタン As Global.System.Web.UI.WebControls.Button
+
+    '''<summary>
+    '''仕様ボタン コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成。
+    '''変更するには、宣言をコード ファイルから
+    ''' Designer ファイルの Button コントロール宣言に移動します。
+    '''</remarks>
+    Protected WithEvents 仕様ボタン As Global.System.Web.UI.WebControls.Button
+
+    '''<summary>
+    '''戻るボタン コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成。
+    '''変更するには、宣言をコード ファイルから
+    ''' Designer ファイルの Button コントロール宣言に移動します。
+    '''</remarks>
+    Protected WithEvents 戻るボタン As Global.System.Web.UI.WebControls.Button
+
+    '''<summary>
+    '''TCD コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成。
+    '''変更するには、宣言をコード ファイルから
+    ''' Designer ファイルの Label コントロール宣言に移動します。
+    '''</remarks>
+    Protected WithEvents TCD As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''TNM コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成。
+    '''変更するには、宣言をコード ファイルから
+    ''' Designer ファイルの Label コントロール宣言に移動します。
+    '''</remarks>
+    Protected WithEvents TNM As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''HCD コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成。
+    '''変更するには、宣言をコード ファイルから
+    ''' Designer ファイルの Label コントロール宣言に移動します。
+    '''</remarks>
+    Protected WithEvents HCD As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''HNM コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成。
+    '''変更するには、宣言をコード ファイルから
+    ''' Designer ファイルの Label コントロール宣言に移動します。
+    '''</remarks>
+    Protected WithEvents HNM As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label373 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成。
+    '''変更するには、宣言をコード ファイルから
+    ''' Designer ファイルの Label コントロール宣言に移動します。
+    '''</remarks>
+    Protected WithEvents Label373 As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''Label374 コントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成。
+    '''変更するには、宣言をコード ファイルから
+    ''' Designer ファイルの Label コントロール宣言に移動します。
+    '''</remarks>
+    Protected WithEvents Label374 As Global.System.Web.UI.WebControls.Label
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class JB522画
+    Inherits System.Web.UI.Page
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class JB522画
+    Inherits Global.System.Web.UI.Page
+
+End Class

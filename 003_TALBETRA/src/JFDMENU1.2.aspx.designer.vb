@@ -1,0 +1,4 @@
+Partial Public Class JFDMENU1
+    Inherits System.Web.UI.Page
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class JMENU2_K731
+    Inherits System.Web.UI.Page
+
+End Class
