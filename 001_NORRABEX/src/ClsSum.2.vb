@@ -1,5 +1,6 @@
 Option Explicit On
 Imports System
+Imports System.Math
 Imports System.Data.Odbc
 Imports System.Web
 Imports System.Web.UI.HtmlControls

@@ -331,7 +331,7 @@ Partial Public Class JT022画63
             ' Taken only when OnClientClick is empty, which is also the state after a save.
             Dim clsBan As New ClsBan
             'JT2画切り替え（各入力セット初期起動７）
-            Call clsBan.JT2画(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, JT2_MODE.第3種, 0, 必要種類.全て, 887)
+            Call clsBan.JT2画(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, 0, 300, 887)
             'ログ機能追加
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "組合特定", "入力処理　別添２－２（３）（実績報告）", "")
         Else

@@ -5,6 +5,7 @@ Imports System.Data.Odbc
 ''' that transaction when one exists.
 ''' </summary>
 Public Class OdbcDbIf2
+    Implements IDisposable
 #Region " メンバ変数定義 "
 
     Private _con As OdbcConnection
@@ -232,6 +233,54 @@ Public Class OdbcDbIf2
         Return ret
 
     End Function
+
+    ''' <summary>
+    ''' 値を ? のパラメタで渡して SQL を実行し、結果の表を返す（更新系は空の表）
+    ''' </summary>
+    Public Function ExecuteParam(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
+        Dim dt As New DataTable
+
+        Try
+            Dim cmd As New OdbcCommand(sql, _con, _trn)         'SQL生成
+            For Each v As Object In values
+                cmd.Parameters.AddWithValue("?", If(v, DBNull.Value))
+            Next
+            Dim da As New OdbcDataAdapter(cmd)                  'DBアダプタ生成
+            da.Fill(dt)                                         'データテーブル取得
+            da.Dispose()
+            cmd.Dispose()
+
+        Catch oex As OdbcException
+            Dim str As String = ""
+            For i As Integer = 0 To oex.Errors.Count - 1
+                str &= oex.Errors.Item(i).Message & " "
+                Throw New Exception(str)
+            Next
+
+        Catch mex As Exception
+            Throw New Exception("ExecuteParam Error " & mex.Message, mex)
+        End Try
+
+        Return dt
+
+    End Function
+
+#End Region
+
+#Region " 解放 "
+
+    ''' <summary>
+    ''' 接続を閉じて解放する。このあとの Disconnect は何もしない
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Not _trn Is Nothing Then
+            _trn.Dispose()
+            _trn = Nothing
+        End If
+        If Not _con Is Nothing Then
+            _con.Dispose()
+        End If
+    End Sub
 
 #End Region
 
