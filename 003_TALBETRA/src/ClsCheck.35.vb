@@ -232,21 +232,21 @@ Partial Public Class ClsCheck
                     ' test, and a zero denominator gives 0 instead of dividing. Example: 1431 /
                     ' 1800 = 0.795 rounds to 0.80 (toward the even digit) and fails the range,
                     ' while 1413 / 1800 = 0.785 rounds to 0.78 and passes.
-                    Dim J0011Ritsu As Decimal = If(R_Rs.Item("tb1_J0011") <> 0, Round(CType(R_Rs.Item("tb1_J0012") / R_Rs.Item("tb1_J0011"), Decimal), 2, MidpointRounding.ToEven), 0)
+                    Dim J0011Ritsu As Decimal = If(R_Rs.Item("tb1_J0011") <> 0, Math.Round(CType(R_Rs.Item("tb1_J0012") / R_Rs.Item("tb1_J0011"), Decimal), 2, MidpointRounding.ToEven), 0)
                     ' The same rounding and zero-denominator rule applies to every ratio. J0131 to
                     ' J0171 feed items EJ71677 to EJ71680.
-                    Dim J0021Ritsu As Decimal = If(R_Rs.Item("tb1_J0021") <> 0, Round(CType(R_Rs.Item("tb1_J0022") / R_Rs.Item("tb1_J0021"), Decimal), 2, MidpointRounding.ToEven), 0)
-                    Dim J0031Ritsu As Decimal = If(R_Rs.Item("tb1_J0031") <> 0, Round(CType(R_Rs.Item("tb1_J0032") / R_Rs.Item("tb1_J0031"), Decimal), 2, MidpointRounding.ToEven), 0)
-                    Dim J0041Ritsu As Decimal = If(R_Rs.Item("tb1_J0041") <> 0, Round(CType(R_Rs.Item("tb1_J0042") / R_Rs.Item("tb1_J0041"), Decimal), 2, MidpointRounding.ToEven), 0)
-                    Dim J0051Ritsu As Decimal = If(R_Rs.Item("tb1_J0051") <> 0, Round(CType(R_Rs.Item("tb1_J0052") / R_Rs.Item("tb1_J0051"), Decimal), 2, MidpointRounding.ToEven), 0)
+                    Dim J0021Ritsu As Decimal = If(R_Rs.Item("tb1_J0021") <> 0, Math.Round(CType(R_Rs.Item("tb1_J0022") / R_Rs.Item("tb1_J0021"), Decimal), 2, MidpointRounding.ToEven), 0)
+                    Dim J0031Ritsu As Decimal = If(R_Rs.Item("tb1_J0031") <> 0, Math.Round(CType(R_Rs.Item("tb1_J0032") / R_Rs.Item("tb1_J0031"), Decimal), 2, MidpointRounding.ToEven), 0)
+                    Dim J0041Ritsu As Decimal = If(R_Rs.Item("tb1_J0041") <> 0, Math.Round(CType(R_Rs.Item("tb1_J0042") / R_Rs.Item("tb1_J0041"), Decimal), 2, MidpointRounding.ToEven), 0)
+                    Dim J0051Ritsu As Decimal = If(R_Rs.Item("tb1_J0051") <> 0, Math.Round(CType(R_Rs.Item("tb1_J0052") / R_Rs.Item("tb1_J0051"), Decimal), 2, MidpointRounding.ToEven), 0)
 
-                    Dim J0131Ritsu As Decimal = If(R_Rs.Item("tb1_J0131") <> 0, Round(CType(R_Rs.Item("tb1_J0132") / R_Rs.Item("tb1_J0131"), Decimal), 2, MidpointRounding.ToEven), 0)
+                    Dim J0131Ritsu As Decimal = If(R_Rs.Item("tb1_J0131") <> 0, Math.Round(CType(R_Rs.Item("tb1_J0132") / R_Rs.Item("tb1_J0131"), Decimal), 2, MidpointRounding.ToEven), 0)
 
-                    Dim J0141Ritsu As Decimal = If(R_Rs.Item("tb1_J0141") <> 0, Round(CType(R_Rs.Item("tb1_J0142") / R_Rs.Item("tb1_J0141"), Decimal), 2, MidpointRounding.ToEven), 0)
+                    Dim J0141Ritsu As Decimal = If(R_Rs.Item("tb1_J0141") <> 0, Math.Round(CType(R_Rs.Item("tb1_J0142") / R_Rs.Item("tb1_J0141"), Decimal), 2, MidpointRounding.ToEven), 0)
 
-                    Dim J0161Ritsu As Decimal = If(R_Rs.Item("tb1_J0161") <> 0, Round(CType(R_Rs.Item("tb1_J0162") / R_Rs.Item("tb1_J0161"), Decimal), 2, MidpointRounding.ToEven), 0)
+                    Dim J0161Ritsu As Decimal = If(R_Rs.Item("tb1_J0161") <> 0, Math.Round(CType(R_Rs.Item("tb1_J0162") / R_Rs.Item("tb1_J0161"), Decimal), 2, MidpointRounding.ToEven), 0)
 
-                    Dim J0171Ritsu As Decimal = If(R_Rs.Item("tb1_J0171") <> 0, Round(CType(R_Rs.Item("tb1_J0172") / R_Rs.Item("tb1_J0171"), Decimal), 2, MidpointRounding.ToEven), 0)
+                    Dim J0171Ritsu As Decimal = If(R_Rs.Item("tb1_J0171") <> 0, Math.Round(CType(R_Rs.Item("tb1_J0172") / R_Rs.Item("tb1_J0171"), Decimal), 2, MidpointRounding.ToEven), 0)
 
                     ' Val reads the leading number of each string, so the "0" default yields 0.
                     Dim tb2J0151 As Decimal = Val(CHKETB(0))

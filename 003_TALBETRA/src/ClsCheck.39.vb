@@ -313,15 +313,15 @@ Partial Public Class ClsCheck
                     ' places before the range test further down, so a raw 0.8955 becomes 0.90 and
                     ' is marked △. A zero denominator gives 0, and the matching check then carries
                     ' no code. Example: J0012 = 1,700 and J0011 = 2,000 give 0.85.
-                    Dim wkJ0013 As Decimal : If adoR!tb1_J0011 <> 0 Then : wkJ0013 = Round(adoR!tb1_J0012 / adoR!tb1_J0011, 2, MidpointRounding.ToEven) : Else : wkJ0013 = 0 : End If
-                    Dim wkJ0023 As Decimal : If adoR!tb1_J0021 <> 0 Then : wkJ0023 = Round(adoR!tb1_J0022 / adoR!tb1_J0021, 2, MidpointRounding.ToEven) : Else : wkJ0023 = 0 : End If
-                    Dim wkJ0033 As Decimal : If adoR!tb1_J0031 <> 0 Then : wkJ0033 = Round(adoR!tb1_J0032 / adoR!tb1_J0031, 2, MidpointRounding.ToEven) : Else : wkJ0033 = 0 : End If
-                    Dim wkJ0043 As Decimal : If adoR!tb1_J0041 <> 0 Then : wkJ0043 = Round(adoR!tb1_J0042 / adoR!tb1_J0041, 2, MidpointRounding.ToEven) : Else : wkJ0043 = 0 : End If
-                    Dim wkJ0053 As Decimal : If adoR!tb1_J0051 <> 0 Then : wkJ0053 = Round(adoR!tb1_J0052 / adoR!tb1_J0051, 2, MidpointRounding.ToEven) : Else : wkJ0053 = 0 : End If
-                    Dim wkJ0133 As Decimal : If adoR!tb1_J0131 <> 0 Then : wkJ0133 = Round(adoR!tb1_J0132 / adoR!tb1_J0131, 2, MidpointRounding.ToEven) : Else : wkJ0133 = 0 : End If
-                    Dim wkJ0143 As Decimal : If adoR!tb1_J0141 <> 0 Then : wkJ0143 = Round(adoR!tb1_J0142 / adoR!tb1_J0141, 2, MidpointRounding.ToEven) : Else : wkJ0143 = 0 : End If
-                    Dim wkJ0163 As Decimal : If adoR!tb1_J0161 <> 0 Then : wkJ0163 = Round(adoR!tb1_J0162 / adoR!tb1_J0161, 2, MidpointRounding.ToEven) : Else : wkJ0163 = 0 : End If
-                    Dim wkJ0173 As Decimal : If adoR!tb1_J0171 <> 0 Then : wkJ0173 = Round(adoR!tb1_J0172 / adoR!tb1_J0171, 2, MidpointRounding.ToEven) : Else : wkJ0173 = 0 : End If
+                    Dim wkJ0013 As Decimal : If adoR!tb1_J0011 <> 0 Then : wkJ0013 = Math.Round(adoR!tb1_J0012 / adoR!tb1_J0011, 2, MidpointRounding.ToEven) : Else : wkJ0013 = 0 : End If
+                    Dim wkJ0023 As Decimal : If adoR!tb1_J0021 <> 0 Then : wkJ0023 = Math.Round(adoR!tb1_J0022 / adoR!tb1_J0021, 2, MidpointRounding.ToEven) : Else : wkJ0023 = 0 : End If
+                    Dim wkJ0033 As Decimal : If adoR!tb1_J0031 <> 0 Then : wkJ0033 = Math.Round(adoR!tb1_J0032 / adoR!tb1_J0031, 2, MidpointRounding.ToEven) : Else : wkJ0033 = 0 : End If
+                    Dim wkJ0043 As Decimal : If adoR!tb1_J0041 <> 0 Then : wkJ0043 = Math.Round(adoR!tb1_J0042 / adoR!tb1_J0041, 2, MidpointRounding.ToEven) : Else : wkJ0043 = 0 : End If
+                    Dim wkJ0053 As Decimal : If adoR!tb1_J0051 <> 0 Then : wkJ0053 = Math.Round(adoR!tb1_J0052 / adoR!tb1_J0051, 2, MidpointRounding.ToEven) : Else : wkJ0053 = 0 : End If
+                    Dim wkJ0133 As Decimal : If adoR!tb1_J0131 <> 0 Then : wkJ0133 = Math.Round(adoR!tb1_J0132 / adoR!tb1_J0131, 2, MidpointRounding.ToEven) : Else : wkJ0133 = 0 : End If
+                    Dim wkJ0143 As Decimal : If adoR!tb1_J0141 <> 0 Then : wkJ0143 = Math.Round(adoR!tb1_J0142 / adoR!tb1_J0141, 2, MidpointRounding.ToEven) : Else : wkJ0143 = 0 : End If
+                    Dim wkJ0163 As Decimal : If adoR!tb1_J0161 <> 0 Then : wkJ0163 = Math.Round(adoR!tb1_J0162 / adoR!tb1_J0161, 2, MidpointRounding.ToEven) : Else : wkJ0163 = 0 : End If
+                    Dim wkJ0173 As Decimal : If adoR!tb1_J0171 <> 0 Then : wkJ0173 = Math.Round(adoR!tb1_J0172 / adoR!tb1_J0171, 2, MidpointRounding.ToEven) : Else : wkJ0173 = 0 : End If
 
                     ' Val parses each string back to a number, and slots still at "0" give 0. Each
                     ' sum adds the tb2 and tb3 figures for the same column. For example, wkD1501 =

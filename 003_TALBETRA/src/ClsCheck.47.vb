@@ -293,15 +293,15 @@ Partial Public Class ClsCheck
                     ' when the divisor is nonzero; otherwise the ratio is 0. Example: 85 / 100
                     ' gives 0.85. 1995 / 2000 gives 0.9975, which rounds to 1.00 and then fails
                     ' the below-1 test.
-                    Dim OJ0011 As Decimal = If(dbRD("tb1_J0011") <> 0, Round(CDec(dbRD("tb1_J0012") / dbRD("tb1_J0011")), 2, MidpointRounding.ToEven), 0)
-                    Dim OJ0021 As Decimal = If(dbRD("tb1_J0021") <> 0, Round(CDec(dbRD("tb1_J0022") / dbRD("tb1_J0021")), 2, MidpointRounding.ToEven), 0)
-                    Dim OJ0031 As Decimal = If(dbRD("tb1_J0031") <> 0, Round(CDec(dbRD("tb1_J0032") / dbRD("tb1_J0031")), 2, MidpointRounding.ToEven), 0)
-                    Dim OJ0041 As Decimal = If(dbRD("tb1_J0041") <> 0, Round(CDec(dbRD("tb1_J0042") / dbRD("tb1_J0041")), 2, MidpointRounding.ToEven), 0)
-                    Dim OJ0051 As Decimal = If(dbRD("tb1_J0051") <> 0, Round(CDec(dbRD("tb1_J0052") / dbRD("tb1_J0051")), 2, MidpointRounding.ToEven), 0)
-                    Dim OJ0131 As Decimal = If(dbRD("tb1_J0131") <> 0, Round(CDec(dbRD("tb1_J0132") / dbRD("tb1_J0131")), 2, MidpointRounding.ToEven), 0)
-                    Dim OJ0141 As Decimal = If(dbRD("tb1_J0141") <> 0, Round(CDec(dbRD("tb1_J0142") / dbRD("tb1_J0141")), 2, MidpointRounding.ToEven), 0)
-                    Dim OJ0161 As Decimal = If(dbRD("tb1_J0161") <> 0, Round(CDec(dbRD("tb1_J0162") / dbRD("tb1_J0161")), 2, MidpointRounding.ToEven), 0)
-                    Dim OJ0171 As Decimal = If(dbRD("tb1_J0171") <> 0, Round(CDec(dbRD("tb1_J0172") / dbRD("tb1_J0171")), 2, MidpointRounding.ToEven), 0)
+                    Dim OJ0011 As Decimal = If(dbRD("tb1_J0011") <> 0, Math.Round(CDec(dbRD("tb1_J0012") / dbRD("tb1_J0011")), 2, MidpointRounding.ToEven), 0)
+                    Dim OJ0021 As Decimal = If(dbRD("tb1_J0021") <> 0, Math.Round(CDec(dbRD("tb1_J0022") / dbRD("tb1_J0021")), 2, MidpointRounding.ToEven), 0)
+                    Dim OJ0031 As Decimal = If(dbRD("tb1_J0031") <> 0, Math.Round(CDec(dbRD("tb1_J0032") / dbRD("tb1_J0031")), 2, MidpointRounding.ToEven), 0)
+                    Dim OJ0041 As Decimal = If(dbRD("tb1_J0041") <> 0, Math.Round(CDec(dbRD("tb1_J0042") / dbRD("tb1_J0041")), 2, MidpointRounding.ToEven), 0)
+                    Dim OJ0051 As Decimal = If(dbRD("tb1_J0051") <> 0, Math.Round(CDec(dbRD("tb1_J0052") / dbRD("tb1_J0051")), 2, MidpointRounding.ToEven), 0)
+                    Dim OJ0131 As Decimal = If(dbRD("tb1_J0131") <> 0, Math.Round(CDec(dbRD("tb1_J0132") / dbRD("tb1_J0131")), 2, MidpointRounding.ToEven), 0)
+                    Dim OJ0141 As Decimal = If(dbRD("tb1_J0141") <> 0, Math.Round(CDec(dbRD("tb1_J0142") / dbRD("tb1_J0141")), 2, MidpointRounding.ToEven), 0)
+                    Dim OJ0161 As Decimal = If(dbRD("tb1_J0161") <> 0, Math.Round(CDec(dbRD("tb1_J0162") / dbRD("tb1_J0161")), 2, MidpointRounding.ToEven), 0)
+                    Dim OJ0171 As Decimal = If(dbRD("tb1_J0171") <> 0, Math.Round(CDec(dbRD("tb1_J0172") / dbRD("tb1_J0171")), 2, MidpointRounding.ToEven), 0)
 
                     ' Val reads the leading number of each string and returns a Double, which is
                     ' then stored as Decimal.

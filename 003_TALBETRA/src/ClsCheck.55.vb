@@ -351,17 +351,17 @@ Partial Public Class ClsCheck
                     ' the denominator is 0. For example, J0012 = 1,850 and J0011 = 2,500 give
                     ' 0.74, and 2 over 3 gives 0.67. The range checks further down test this
                     ' rounded value, not the raw quotient.
-                    wk_rate(0) = If(MyDR("tb1_J0011") <> 0, Round(MyDR("tb1_J0012") / MyDR("tb1_J0011"), 2, MidpointRounding.ToEven), 0)
-                    wk_rate(1) = If(MyDR("tb1_J0021") <> 0, Round(MyDR("tb1_J0022") / MyDR("tb1_J0021"), 2, MidpointRounding.ToEven), 0)
-                    wk_rate(2) = If(MyDR("tb1_J0031") <> 0, Round(MyDR("tb1_J0032") / MyDR("tb1_J0031"), 2, MidpointRounding.ToEven), 0)
-                    wk_rate(3) = If(MyDR("tb1_J0041") <> 0, Round(MyDR("tb1_J0042") / MyDR("tb1_J0041"), 2, MidpointRounding.ToEven), 0)
-                    wk_rate(4) = If(MyDR("tb1_J0051") <> 0, Round(MyDR("tb1_J0052") / MyDR("tb1_J0051"), 2, MidpointRounding.ToEven), 0)
+                    wk_rate(0) = If(MyDR("tb1_J0011") <> 0, Math.Round(MyDR("tb1_J0012") / MyDR("tb1_J0011"), 2, MidpointRounding.ToEven), 0)
+                    wk_rate(1) = If(MyDR("tb1_J0021") <> 0, Math.Round(MyDR("tb1_J0022") / MyDR("tb1_J0021"), 2, MidpointRounding.ToEven), 0)
+                    wk_rate(2) = If(MyDR("tb1_J0031") <> 0, Math.Round(MyDR("tb1_J0032") / MyDR("tb1_J0031"), 2, MidpointRounding.ToEven), 0)
+                    wk_rate(3) = If(MyDR("tb1_J0041") <> 0, Math.Round(MyDR("tb1_J0042") / MyDR("tb1_J0041"), 2, MidpointRounding.ToEven), 0)
+                    wk_rate(4) = If(MyDR("tb1_J0051") <> 0, Math.Round(MyDR("tb1_J0052") / MyDR("tb1_J0051"), 2, MidpointRounding.ToEven), 0)
 
-                    wk_rate(5) = If(MyDR("tb1_J0131") <> 0, Round(MyDR("tb1_J0132") / MyDR("tb1_J0131"), 2, MidpointRounding.ToEven), 0)
-                    wk_rate(6) = If(MyDR("tb1_J0141") <> 0, Round(MyDR("tb1_J0142") / MyDR("tb1_J0141"), 2, MidpointRounding.ToEven), 0)
+                    wk_rate(5) = If(MyDR("tb1_J0131") <> 0, Math.Round(MyDR("tb1_J0132") / MyDR("tb1_J0131"), 2, MidpointRounding.ToEven), 0)
+                    wk_rate(6) = If(MyDR("tb1_J0141") <> 0, Math.Round(MyDR("tb1_J0142") / MyDR("tb1_J0141"), 2, MidpointRounding.ToEven), 0)
 
-                    wk_rate(7) = If(MyDR("tb1_J0161") <> 0, Round(MyDR("tb1_J0162") / MyDR("tb1_J0161"), 2, MidpointRounding.ToEven), 0)
-                    wk_rate(8) = If(MyDR("tb1_J0171") <> 0, Round(MyDR("tb1_J0172") / MyDR("tb1_J0171"), 2, MidpointRounding.ToEven), 0)
+                    wk_rate(7) = If(MyDR("tb1_J0161") <> 0, Math.Round(MyDR("tb1_J0162") / MyDR("tb1_J0161"), 2, MidpointRounding.ToEven), 0)
+                    wk_rate(8) = If(MyDR("tb1_J0171") <> 0, Math.Round(MyDR("tb1_J0172") / MyDR("tb1_J0171"), 2, MidpointRounding.ToEven), 0)
 
                     ' wk_rate(9) to wk_rate(39) are sFORMAT(0) to sFORMAT(30) shifted by 9, which
                     ' keeps the tb2 columns in their SELECT order. EJ73101 to EJ73143 rely on this

@@ -258,16 +258,16 @@ Partial Public Class ClsCheck
                     ' with ties going to the even digit. For example, 1,745 / 2,000 = 0.8725 gives
                     ' 0.87, and an exact 0.885 gives 0.88. A zero denominator yields 0 instead of
                     ' a division error.
-                    Dim h_3_7_1_a As Decimal = If(RS4("tb1_J0011") <> 0, Round(RS4("tb1_J0012") / RS4("tb1_J0011"), 2, MidpointRounding.ToEven), 0)
-                    Dim h_3_7_2_a As Decimal = If(RS4("tb1_J0021") <> 0, Round(RS4("tb1_J0022") / RS4("tb1_J0021"), 2, MidpointRounding.ToEven), 0)
-                    Dim h_3_7_3_a As Decimal = If(RS4("tb1_J0031") <> 0, Round(RS4("tb1_J0032") / RS4("tb1_J0031"), 2, MidpointRounding.ToEven), 0)
-                    Dim h_3_7_4_a As Decimal = If(RS4("tb1_J0041") <> 0, Round(RS4("tb1_J0042") / RS4("tb1_J0041"), 2, MidpointRounding.ToEven), 0)
-                    Dim h_3_7_5_a As Decimal = If(RS4("tb1_J0051") <> 0, Round(RS4("tb1_J0052") / RS4("tb1_J0051"), 2, MidpointRounding.ToEven), 0)
+                    Dim h_3_7_1_a As Decimal = If(RS4("tb1_J0011") <> 0, Math.Round(RS4("tb1_J0012") / RS4("tb1_J0011"), 2, MidpointRounding.ToEven), 0)
+                    Dim h_3_7_2_a As Decimal = If(RS4("tb1_J0021") <> 0, Math.Round(RS4("tb1_J0022") / RS4("tb1_J0021"), 2, MidpointRounding.ToEven), 0)
+                    Dim h_3_7_3_a As Decimal = If(RS4("tb1_J0031") <> 0, Math.Round(RS4("tb1_J0032") / RS4("tb1_J0031"), 2, MidpointRounding.ToEven), 0)
+                    Dim h_3_7_4_a As Decimal = If(RS4("tb1_J0041") <> 0, Math.Round(RS4("tb1_J0042") / RS4("tb1_J0041"), 2, MidpointRounding.ToEven), 0)
+                    Dim h_3_7_5_a As Decimal = If(RS4("tb1_J0051") <> 0, Math.Round(RS4("tb1_J0052") / RS4("tb1_J0051"), 2, MidpointRounding.ToEven), 0)
 
-                    Dim h_3_8_1_a As Decimal = If(RS4("tb1_J0131") <> 0, Round(RS4("tb1_J0132") / RS4("tb1_J0131"), 2, MidpointRounding.ToEven), 0)
-                    Dim h_3_8_2_a As Decimal = If(RS4("tb1_J0141") <> 0, Round(RS4("tb1_J0142") / RS4("tb1_J0141"), 2, MidpointRounding.ToEven), 0)
-                    Dim h_3_8_4_a As Decimal = If(RS4("tb1_J0161") <> 0, Round(RS4("tb1_J0162") / RS4("tb1_J0161"), 2, MidpointRounding.ToEven), 0)
-                    Dim h_3_8_5_a As Decimal = If(RS4("tb1_J0171") <> 0, Round(RS4("tb1_J0172") / RS4("tb1_J0171"), 2, MidpointRounding.ToEven), 0)
+                    Dim h_3_8_1_a As Decimal = If(RS4("tb1_J0131") <> 0, Math.Round(RS4("tb1_J0132") / RS4("tb1_J0131"), 2, MidpointRounding.ToEven), 0)
+                    Dim h_3_8_2_a As Decimal = If(RS4("tb1_J0141") <> 0, Math.Round(RS4("tb1_J0142") / RS4("tb1_J0141"), 2, MidpointRounding.ToEven), 0)
+                    Dim h_3_8_4_a As Decimal = If(RS4("tb1_J0161") <> 0, Math.Round(RS4("tb1_J0162") / RS4("tb1_J0161"), 2, MidpointRounding.ToEven), 0)
+                    Dim h_3_8_5_a As Decimal = If(RS4("tb1_J0171") <> 0, Math.Round(RS4("tb1_J0172") / RS4("tb1_J0171"), 2, MidpointRounding.ToEven), 0)
 
                     ' h_3_9_n_1 holds slot n-1 of h_3_1_1, so h_3_9_1_1 is tb2.J0151 and h_3_9_2_1
                     ' is tb2.J1501. Val reads only a leading number, with a period as the decimal

@@ -347,17 +347,17 @@ Partial Public Class ClsCheck
                     ' values are Object, so the comparison and division are late-bound. A DBNull
                     ' in any tb1 column used here or below raises an exception, and the Catch then
                     ' ends the whole run.
-                    j024 = If(DS_J07046("tb1_J0011") <> 0, Round(CDec(DS_J07046("tb1_J0012") / DS_J07046("tb1_J0011")), 2, MidpointRounding.ToEven), 0)       '②模範率  １小数点2位
-                    j031 = If(DS_J07046("tb1_J0021") <> 0, Round(CDec(DS_J07046("tb1_J0022") / DS_J07046("tb1_J0021")), 2, MidpointRounding.ToEven), 0)       '②模範率  ２小数点2位
-                    j051 = If(DS_J07046("tb1_J0031") <> 0, Round(CDec(DS_J07046("tb1_J0032") / DS_J07046("tb1_J0031")), 2, MidpointRounding.ToEven), 0)       '②模範率  ３小数点2位
-                    j054 = If(DS_J07046("tb1_J0041") <> 0, Round(CDec(DS_J07046("tb1_J0042") / DS_J07046("tb1_J0041")), 2, MidpointRounding.ToEven), 0)       '②模範率  ４小数点2位
-                    j061 = If(DS_J07046("tb1_J0051") <> 0, Round(CDec(DS_J07046("tb1_J0052") / DS_J07046("tb1_J0051")), 2, MidpointRounding.ToEven), 0)       '②模範率  ５小数点2位
+                    j024 = If(DS_J07046("tb1_J0011") <> 0, Math.Round(CDec(DS_J07046("tb1_J0012") / DS_J07046("tb1_J0011")), 2, MidpointRounding.ToEven), 0)       '②模範率  １小数点2位
+                    j031 = If(DS_J07046("tb1_J0021") <> 0, Math.Round(CDec(DS_J07046("tb1_J0022") / DS_J07046("tb1_J0021")), 2, MidpointRounding.ToEven), 0)       '②模範率  ２小数点2位
+                    j051 = If(DS_J07046("tb1_J0031") <> 0, Math.Round(CDec(DS_J07046("tb1_J0032") / DS_J07046("tb1_J0031")), 2, MidpointRounding.ToEven), 0)       '②模範率  ３小数点2位
+                    j054 = If(DS_J07046("tb1_J0041") <> 0, Math.Round(CDec(DS_J07046("tb1_J0042") / DS_J07046("tb1_J0041")), 2, MidpointRounding.ToEven), 0)       '②模範率  ４小数点2位
+                    j061 = If(DS_J07046("tb1_J0051") <> 0, Math.Round(CDec(DS_J07046("tb1_J0052") / DS_J07046("tb1_J0051")), 2, MidpointRounding.ToEven), 0)       '②模範率  ５小数点2位
                     ' Rates six to nine divide by the subtotal columns J0131, J0141, J0161 and
                     ' J0171. Their checks fill slots 82 to 85, codes EJ74677 to EJ74680.
-                    j062 = If(DS_J07046("tb1_J0131") <> 0, Round(CDec(DS_J07046("tb1_J0132") / DS_J07046("tb1_J0131")), 2, MidpointRounding.ToEven), 0)       '②模範率  ６小数点2位
-                    j063 = If(DS_J07046("tb1_J0141") <> 0, Round(CDec(DS_J07046("tb1_J0142") / DS_J07046("tb1_J0141")), 2, MidpointRounding.ToEven), 0)       '②模範率  ７小数点2位
-                    k082 = If(DS_J07046("tb1_J0161") <> 0, Round(CDec(DS_J07046("tb1_J0162") / DS_J07046("tb1_J0161")), 2, MidpointRounding.ToEven), 0)       '②模範率  ８小数点2位
-                    j053 = If(DS_J07046("tb1_J0171") <> 0, Round(CDec(DS_J07046("tb1_J0172") / DS_J07046("tb1_J0171")), 2, MidpointRounding.ToEven), 0)       '②模範率  ９小数点2位
+                    j062 = If(DS_J07046("tb1_J0131") <> 0, Math.Round(CDec(DS_J07046("tb1_J0132") / DS_J07046("tb1_J0131")), 2, MidpointRounding.ToEven), 0)       '②模範率  ６小数点2位
+                    j063 = If(DS_J07046("tb1_J0141") <> 0, Math.Round(CDec(DS_J07046("tb1_J0142") / DS_J07046("tb1_J0141")), 2, MidpointRounding.ToEven), 0)       '②模範率  ７小数点2位
+                    k082 = If(DS_J07046("tb1_J0161") <> 0, Math.Round(CDec(DS_J07046("tb1_J0162") / DS_J07046("tb1_J0161")), 2, MidpointRounding.ToEven), 0)       '②模範率  ８小数点2位
+                    j053 = If(DS_J07046("tb1_J0171") <> 0, Math.Round(CDec(DS_J07046("tb1_J0172") / DS_J07046("tb1_J0171")), 2, MidpointRounding.ToEven), 0)       '②模範率  ９小数点2位
 
                     ' Val returns a Double, so each source figure passes through Double before it
                     ' is stored in a Decimal. Figures stay exact only up to about 15 significant

@@ -386,24 +386,24 @@ Partial Public Class ClsCheck
 
                     End If
                     'ERR0001
-                    wERR0001 = If(rs("tb1_J0011") <> 0, Round(CDec(rs("tb1_J0012") / rs("tb1_J0011")), 2, MidpointRounding.ToEven), 0)
+                    wERR0001 = If(rs("tb1_J0011") <> 0, Math.Round(CDec(rs("tb1_J0012") / rs("tb1_J0011")), 2, MidpointRounding.ToEven), 0)
                     'ERR0002
-                    wERR0002 = If(rs("tb1_J0021") <> 0, Round(CDec(rs("tb1_J0022") / rs("tb1_J0021")), 2, MidpointRounding.ToEven), 0)
+                    wERR0002 = If(rs("tb1_J0021") <> 0, Math.Round(CDec(rs("tb1_J0022") / rs("tb1_J0021")), 2, MidpointRounding.ToEven), 0)
                     'ERR0003
-                    wERR0003 = If(rs("tb1_J0031") <> 0, Round(CDec(rs("tb1_J0032") / rs("tb1_J0031")), 2, MidpointRounding.ToEven), 0)
+                    wERR0003 = If(rs("tb1_J0031") <> 0, Math.Round(CDec(rs("tb1_J0032") / rs("tb1_J0031")), 2, MidpointRounding.ToEven), 0)
                     'ERR0004
-                    wERR0004 = If(rs("tb1_J0041") <> 0, Round(CDec(rs("tb1_J0042") / rs("tb1_J0041")), 2, MidpointRounding.ToEven), 0)
+                    wERR0004 = If(rs("tb1_J0041") <> 0, Math.Round(CDec(rs("tb1_J0042") / rs("tb1_J0041")), 2, MidpointRounding.ToEven), 0)
                     'ERR0005
-                    wERR0005 = If(rs("tb1_J0051") <> 0, Round(CDec(rs("tb1_J0052") / rs("tb1_J0051")), 2, MidpointRounding.ToEven), 0)
+                    wERR0005 = If(rs("tb1_J0051") <> 0, Math.Round(CDec(rs("tb1_J0052") / rs("tb1_J0051")), 2, MidpointRounding.ToEven), 0)
 
                     'ERR0007
-                    wERR0007 = If(rs("tb1_J0131") <> 0, Round(CDec(rs("tb1_J0132") / rs("tb1_J0131")), 2, MidpointRounding.ToEven), 0)
+                    wERR0007 = If(rs("tb1_J0131") <> 0, Math.Round(CDec(rs("tb1_J0132") / rs("tb1_J0131")), 2, MidpointRounding.ToEven), 0)
                     'ERR0008
-                    wERR0008 = If(rs("tb1_J0141") <> 0, Round(CDec(rs("tb1_J0142") / rs("tb1_J0141")), 2, MidpointRounding.ToEven), 0)
+                    wERR0008 = If(rs("tb1_J0141") <> 0, Math.Round(CDec(rs("tb1_J0142") / rs("tb1_J0141")), 2, MidpointRounding.ToEven), 0)
                     'ERR0009
-                    wERR0009 = If(rs("tb1_J0161") <> 0, Round(CDec(rs("tb1_J0162") / rs("tb1_J0161")), 2, MidpointRounding.ToEven), 0)
+                    wERR0009 = If(rs("tb1_J0161") <> 0, Math.Round(CDec(rs("tb1_J0162") / rs("tb1_J0161")), 2, MidpointRounding.ToEven), 0)
                     'ERR0010
-                    wERR0010 = If(rs("tb1_J0171") <> 0, Round(CDec(rs("tb1_J0172") / rs("tb1_J0171")), 2, MidpointRounding.ToEven), 0)
+                    wERR0010 = If(rs("tb1_J0171") <> 0, Math.Round(CDec(rs("tb1_J0172") / rs("tb1_J0171")), 2, MidpointRounding.ToEven), 0)
 
                     ' Val reads the leading number of the string and gives 0 when there is none;
                     ' the result is kept as Decimal. wERR0011 to wERR2511 are the tb2 figures that

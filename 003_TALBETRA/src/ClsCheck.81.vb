@@ -466,55 +466,55 @@ Partial Public Class ClsCheck
                         ' CDec. Example: 179/200 = 0.895 rounds to 0.90 and fails the 0.70–0.89
                         ' range of check 24-1, while 177/200 = 0.885 rounds to 0.88 and passes. A
                         ' zero count gives 0 instead of a division error.
-                        J08021CHK9A = Round(CDec(SqlServerReader.Item("tb1_J0012") / SqlServerReader.Item("tb1_J0011")), 2, MidpointRounding.ToEven)
+                        J08021CHK9A = Math.Round(CDec(SqlServerReader.Item("tb1_J0012") / SqlServerReader.Item("tb1_J0011")), 2, MidpointRounding.ToEven)
                     Else
                         J08021CHK9A = 0
                     End If
                     '2.国保診療報酬明細一覧表_療養費 (J0022)／(J0021)
                     If SqlServerReader.Item("tb1_J0021") <> 0 Then
-                        J08021CHK9B = Round(CDec(SqlServerReader.Item("tb1_J0022") / SqlServerReader.Item("tb1_J0021")), 2, MidpointRounding.ToEven)
+                        J08021CHK9B = Math.Round(CDec(SqlServerReader.Item("tb1_J0022") / SqlServerReader.Item("tb1_J0021")), 2, MidpointRounding.ToEven)
                     Else
                         J08021CHK9B = 0
                     End If
                     '3.(J0032)／(J0031)
                     If SqlServerReader.Item("tb1_J0031") <> 0 Then
-                        J08021CHK9C = Round(CDec(SqlServerReader.Item("tb1_J0032") / SqlServerReader.Item("tb1_J0031")), 2, MidpointRounding.ToEven)
+                        J08021CHK9C = Math.Round(CDec(SqlServerReader.Item("tb1_J0032") / SqlServerReader.Item("tb1_J0031")), 2, MidpointRounding.ToEven)
                     Else
                         J08021CHK9C = 0
                     End If
                     '4.(J0042)／(J0041)
                     If SqlServerReader.Item("tb1_J0041") <> 0 Then
-                        J08021CHK9D = Round(CDec(SqlServerReader.Item("tb1_J0042") / SqlServerReader.Item("tb1_J0041")), 2, MidpointRounding.ToEven)
+                        J08021CHK9D = Math.Round(CDec(SqlServerReader.Item("tb1_J0042") / SqlServerReader.Item("tb1_J0041")), 2, MidpointRounding.ToEven)
                     Else
                         J08021CHK9D = 0
                     End If
                     '5.(J0052)／(J0051)
                     If SqlServerReader.Item("tb1_J0051") <> 0 Then
-                        J08021CHK9E = Round(CDec(SqlServerReader.Item("tb1_J0052") / SqlServerReader.Item("tb1_J0051")), 2, MidpointRounding.ToEven)
+                        J08021CHK9E = Math.Round(CDec(SqlServerReader.Item("tb1_J0052") / SqlServerReader.Item("tb1_J0051")), 2, MidpointRounding.ToEven)
                     Else
                         J08021CHK9E = 0
                     End If
                     '6.(J0132)／(J0131)
                     If SqlServerReader.Item("tb1_J0131") <> 0 Then
-                        J08021CHK9F = Round(CDec(SqlServerReader.Item("tb1_J0132") / SqlServerReader.Item("tb1_J0131")), 2, MidpointRounding.ToEven)
+                        J08021CHK9F = Math.Round(CDec(SqlServerReader.Item("tb1_J0132") / SqlServerReader.Item("tb1_J0131")), 2, MidpointRounding.ToEven)
                     Else
                         J08021CHK9F = 0
                     End If
                     '7.(J0142)／(J0141)
                     If SqlServerReader.Item("tb1_J0141") <> 0 Then
-                        J08021CHK9G = Round(CDec(SqlServerReader.Item("tb1_J0142") / SqlServerReader.Item("tb1_J0141")), 2, MidpointRounding.ToEven)
+                        J08021CHK9G = Math.Round(CDec(SqlServerReader.Item("tb1_J0142") / SqlServerReader.Item("tb1_J0141")), 2, MidpointRounding.ToEven)
                     Else
                         J08021CHK9G = 0
                     End If
                     '8.(J0162)／(J0161)
                     If SqlServerReader.Item("tb1_J0161") <> 0 Then
-                        J08021CHK9Ha = Round(CDec(SqlServerReader.Item("tb1_J0162") / SqlServerReader.Item("tb1_J0161")), 2, MidpointRounding.ToEven)
+                        J08021CHK9Ha = Math.Round(CDec(SqlServerReader.Item("tb1_J0162") / SqlServerReader.Item("tb1_J0161")), 2, MidpointRounding.ToEven)
                     Else
                         J08021CHK9Ha = 0
                     End If
                     '9.(J0172)／(J0171)
                     If SqlServerReader.Item("tb1_J0171") <> 0 Then
-                        J08021CHK9Hb = Round(CDec(SqlServerReader.Item("tb1_J0172") / SqlServerReader.Item("tb1_J0171")), 2, MidpointRounding.ToEven)
+                        J08021CHK9Hb = Math.Round(CDec(SqlServerReader.Item("tb1_J0172") / SqlServerReader.Item("tb1_J0171")), 2, MidpointRounding.ToEven)
                     Else
                         J08021CHK9Hb = 0
                     End If

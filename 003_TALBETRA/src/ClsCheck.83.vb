@@ -213,15 +213,15 @@ Partial Public Class ClsCheck
                     ' 0.87, 199 / 200 gives 0.995 and rounds to 1.00, and 159 / 200 gives 0.795
                     ' and rounds to 0.80. A zero denominator yields Nothing, which for Decimal is
                     ' 0.
-                    Dim W10 As Decimal = If(dr("tb1_J0011") <> 0, Round(CDec(dr("tb1_J0012") / dr("tb1_J0011")), 2, MidpointRounding.ToEven), Nothing)
-                    Dim W20 As Decimal = If(dr("tb1_J0021") <> 0, Round(CDec(dr("tb1_J0022") / dr("tb1_J0021")), 2, MidpointRounding.ToEven), Nothing)
-                    Dim W30 As Decimal = If(dr("tb1_J0031") <> 0, Round(CDec(dr("tb1_J0032") / dr("tb1_J0031")), 2, MidpointRounding.ToEven), Nothing)
-                    Dim W40 As Decimal = If(dr("tb1_J0041") <> 0, Round(CDec(dr("tb1_J0042") / dr("tb1_J0041")), 2, MidpointRounding.ToEven), Nothing)
-                    Dim W50 As Decimal = If(dr("tb1_J0051") <> 0, Round(CDec(dr("tb1_J0052") / dr("tb1_J0051")), 2, MidpointRounding.ToEven), Nothing)
-                    Dim W90 As Decimal = If(dr("tb1_J0131") <> 0, Round(CDec(dr("tb1_J0132") / dr("tb1_J0131")), 2, MidpointRounding.ToEven), Nothing)
-                    Dim W100 As Decimal = If(dr("tb1_J0141") <> 0, Round(CDec(dr("tb1_J0142") / dr("tb1_J0141")), 2, MidpointRounding.ToEven), Nothing)
-                    Dim W120 As Decimal = If(dr("tb1_J0161") <> 0, Round(CDec(dr("tb1_J0162") / dr("tb1_J0161")), 2, MidpointRounding.ToEven), Nothing)
-                    Dim W130 As Decimal = If(dr("tb1_J0171") <> 0, Round(CDec(dr("tb1_J0172") / dr("tb1_J0171")), 2, MidpointRounding.ToEven), Nothing)
+                    Dim W10 As Decimal = If(dr("tb1_J0011") <> 0, Math.Round(CDec(dr("tb1_J0012") / dr("tb1_J0011")), 2, MidpointRounding.ToEven), Nothing)
+                    Dim W20 As Decimal = If(dr("tb1_J0021") <> 0, Math.Round(CDec(dr("tb1_J0022") / dr("tb1_J0021")), 2, MidpointRounding.ToEven), Nothing)
+                    Dim W30 As Decimal = If(dr("tb1_J0031") <> 0, Math.Round(CDec(dr("tb1_J0032") / dr("tb1_J0031")), 2, MidpointRounding.ToEven), Nothing)
+                    Dim W40 As Decimal = If(dr("tb1_J0041") <> 0, Math.Round(CDec(dr("tb1_J0042") / dr("tb1_J0041")), 2, MidpointRounding.ToEven), Nothing)
+                    Dim W50 As Decimal = If(dr("tb1_J0051") <> 0, Math.Round(CDec(dr("tb1_J0052") / dr("tb1_J0051")), 2, MidpointRounding.ToEven), Nothing)
+                    Dim W90 As Decimal = If(dr("tb1_J0131") <> 0, Math.Round(CDec(dr("tb1_J0132") / dr("tb1_J0131")), 2, MidpointRounding.ToEven), Nothing)
+                    Dim W100 As Decimal = If(dr("tb1_J0141") <> 0, Math.Round(CDec(dr("tb1_J0142") / dr("tb1_J0141")), 2, MidpointRounding.ToEven), Nothing)
+                    Dim W120 As Decimal = If(dr("tb1_J0161") <> 0, Math.Round(CDec(dr("tb1_J0162") / dr("tb1_J0161")), 2, MidpointRounding.ToEven), Nothing)
+                    Dim W130 As Decimal = If(dr("tb1_J0171") <> 0, Math.Round(CDec(dr("tb1_J0172") / dr("tb1_J0171")), 2, MidpointRounding.ToEven), Nothing)
                     ' Val turns each text slot back into a number, so a default "0" becomes 0.
                     Dim WV2 As Decimal = Val(TEMP(0))
                     Dim WV4 As Decimal = Val(TEMP(1))

@@ -4,8 +4,6 @@ Imports Microsoft.Reporting.WebForms
 Partial Public Class ClsPrintJ
     Inherits System.Web.UI.Page
 
-    Public gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As Integer: '都道府県コード
-    Public gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As Integer: '保険者コード
 
     ''' <summary>
     ''' Returns True only when PrintExec reports success for report J07045印.

@@ -532,13 +532,4 @@ Partial Public Class ClsPrtput
 
     End Function
 
-    ''' <summary>
-    ''' Makes a single-quoted SQL text literal and doubles every embedded quote. For example, ab'c
-    ''' becomes 'ab''c'. Nothing and DBNull both become '' because Convert.ToString returns an empty
-    ''' string for them.
-    ''' </summary>
-    Private Function QuoteSqlText(ByVal value As Object) As String
-        Return "'" & Convert.ToString(value).Replace("'", "''") & "'"
-    End Function
-
 End Class

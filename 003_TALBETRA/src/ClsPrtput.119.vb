@@ -181,7 +181,7 @@ Partial Public Class ClsPrtput
         ' The year goes in as a quoted literal and the region number goes in unquoted through
         ' ToString. If two joined rows share keys and DIV, the one read last overwrites the same
         ' slot, because order by DIV does not separate them.
-        sSQL += " and tb1.NENDO = " & QuoteText(gﾈﾝﾄﾞ) & " and tb1.TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " order by tb2.DIV;"
+        sSQL += " and tb1.NENDO = " & QuoteText2(gﾈﾝﾄﾞ) & " and tb1.TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " order by tb2.DIV;"
         Try
             ' The reader stays open while every UPDATE below runs.
             dr = db.ExecuteSql2(sSQL, -1)
@@ -192,36 +192,36 @@ Partial Public Class ClsPrtput
                     wSQL = "UPDATE JISYFINP4 SET "
                     ' Assigning NENDO to itself gives the SET list a first item. Every column
                     ' clause after it can then start with a comma, whichever DIV branch matches.
-                    wSQL += " NENDO =  " & QuoteText(dr("tb1_NENDO"))
+                    wSQL += " NENDO =  " & QuoteText2(dr("tb1_NENDO"))
                     ' In this group, DIV picks the slot. 28 goes to J401001 and 36 goes to
                     ' J401009. J0010 is the only source written as a quoted text literal.
                     If dr("tb2_DIV") = 28 Then
-                        wSQL += ",J401001 =  " & QuoteText(dr("tb2_J0010"))
+                        wSQL += ",J401001 =  " & QuoteText2(dr("tb2_J0010"))
                     End If
                     If dr("tb2_DIV") = 29 Then
-                        wSQL += ",J401002 =  " & QuoteText(dr("tb2_J0010"))
+                        wSQL += ",J401002 =  " & QuoteText2(dr("tb2_J0010"))
                     End If
                     If dr("tb2_DIV") = 30 Then
-                        wSQL += ",J401003 =  " & QuoteText(dr("tb2_J0010"))
+                        wSQL += ",J401003 =  " & QuoteText2(dr("tb2_J0010"))
                     End If
                     If dr("tb2_DIV") = 31 Then
-                        wSQL += ",J401004 =  " & QuoteText(dr("tb2_J0010"))
+                        wSQL += ",J401004 =  " & QuoteText2(dr("tb2_J0010"))
                     End If
                     If dr("tb2_DIV") = 32 Then
-                        wSQL += ",J401005 =  " & QuoteText(dr("tb2_J0010"))
+                        wSQL += ",J401005 =  " & QuoteText2(dr("tb2_J0010"))
                     End If
                     If dr("tb2_DIV") = 33 Then
-                        wSQL += ",J401006 =  " & QuoteText(dr("tb2_J0010"))
+                        wSQL += ",J401006 =  " & QuoteText2(dr("tb2_J0010"))
                     End If
                     If dr("tb2_DIV") = 34 Then
-                        wSQL += ",J401007 =  " & QuoteText(dr("tb2_J0010"))
+                        wSQL += ",J401007 =  " & QuoteText2(dr("tb2_J0010"))
                     End If
                     If dr("tb2_DIV") = 35 Then
-                        wSQL += ",J401008 =  " & QuoteText(dr("tb2_J0010"))
+                        wSQL += ",J401008 =  " & QuoteText2(dr("tb2_J0010"))
 
                     End If
                     If dr("tb2_DIV") = 36 Then
-                        wSQL += ",J401009 =  " & QuoteText(dr("tb2_J0010"))
+                        wSQL += ",J401009 =  " & QuoteText2(dr("tb2_J0010"))
                     End If
                     ' J0011 to J0015 and J0017 to J0019 are written unquoted through ToString, so
                     ' the target columns take them as numeric literals. Each group maps DIV to its
@@ -462,7 +462,7 @@ Partial Public Class ClsPrtput
                     ' The update is keyed on the tb1 values read from this reader row, not on the
                     ' globals. That limits it to the single row the join produced. TCD and HCD go
                     ' in unquoted.
-                    wSQL += " where NENDO = " & QuoteText(dr("tb1_NENDO")) _
+                    wSQL += " where NENDO = " & QuoteText2(dr("tb1_NENDO")) _
                         & " and TCD = " & dr("tb1_TCD") _
                         & " and HCD = " & dr("tb1_HCD") & ";"
 
@@ -500,7 +500,7 @@ Partial Public Class ClsPrtput
     ''' Wraps a value as an SQL text literal by doubling embedded single quotes, so O'Neil becomes
     ''' 'O''Neil'. Convert.ToString turns Nothing and DBNull into an empty string, and both give ''.
     ''' </summary>
-    Private Shared Function QuoteText(ByVal value As Object) As String
+    Private Shared Function QuoteText2(ByVal value As Object) As String
         Return "'" & Convert.ToString(value).Replace("'", "''") & "'"
     End Function
 

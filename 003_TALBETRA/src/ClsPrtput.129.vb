@@ -545,15 +545,6 @@ Partial Public Class ClsPrtput
 
     End Function
 
-    ''' <summary>
-    ''' Builds a single-quoted SQL text literal and doubles each embedded quote. For example, O'Hara
-    ''' becomes 'O''Hara'. Convert.ToString turns Nothing into an empty string, so Nothing gives ''
-    ''' rather than SQL NULL.
-    ''' </summary>
-    Private Function QuoteSqlText(ByVal value As Object) As String
-        Return "'" & Convert.ToString(value).Replace("'", "''") & "'"
-    End Function
-
 #End Region
 
 End Class

@@ -216,7 +216,7 @@ Partial Public Class ClsPrtput
 
         ' NENDO is compared as a quoted literal. TCD is written as bare text, so gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
         ' must render as a numeric literal.
-        strSQL += " and tb1.NENDO = " & SqlText(gﾈﾝﾄﾞ) & " and tb1.TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " order by tb2.DIV;"
+        strSQL += " and tb1.NENDO = " & SqlText2(gﾈﾝﾄﾞ) & " and tb1.TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & " order by tb2.DIV;"
 
         Try
             ' Each row produces its own UPDATE. An institution with several DIV codes therefore
@@ -232,40 +232,40 @@ Partial Public Class ClsPrtput
 
                     ' This assigns NENDO its own value. It keeps the SET list non-empty, so each
                     ' DIV-dependent assignment below can always start with a comma.
-                    sqlUpdate += " NENDO =  " & SqlText(dr("tb1_NENDO"))
+                    sqlUpdate += " NENDO =  " & SqlText2(dr("tb1_NENDO"))
 
                     ' Target suffix = DIV − 15, zero-padded to two digits. DIV 16 writes column 01
                     ' and DIV 24 writes column 09. The where clause limits DIV to 16–24, so
                     ' exactly one branch fires in each of the ten groups. Every UPDATE therefore
                     ' sets NENDO plus ten columns.
                     If dr("tb2_DIV") = 16 Then
-                        ' J0010 is the only value passed through SqlText, so it is written as a
+                        ' J0010 is the only value passed through SqlText2, so it is written as a
                         ' quoted literal. A null value becomes ''.
-                        sqlUpdate += ",J201001 =  " & SqlText(dr("tb2_J0010"))
+                        sqlUpdate += ",J201001 =  " & SqlText2(dr("tb2_J0010"))
                     End If
                     If dr("tb2_DIV") = 17 Then
-                        sqlUpdate += ",J201002 =  " & SqlText(dr("tb2_J0010"))
+                        sqlUpdate += ",J201002 =  " & SqlText2(dr("tb2_J0010"))
                     End If
                     If dr("tb2_DIV") = 18 Then
-                        sqlUpdate += ",J201003 =  " & SqlText(dr("tb2_J0010"))
+                        sqlUpdate += ",J201003 =  " & SqlText2(dr("tb2_J0010"))
                     End If
                     If dr("tb2_DIV") = 19 Then
-                        sqlUpdate += ",J201004 =  " & SqlText(dr("tb2_J0010"))
+                        sqlUpdate += ",J201004 =  " & SqlText2(dr("tb2_J0010"))
                     End If
                     If dr("tb2_DIV") = 20 Then
-                        sqlUpdate += ",J201005 =  " & SqlText(dr("tb2_J0010"))
+                        sqlUpdate += ",J201005 =  " & SqlText2(dr("tb2_J0010"))
                     End If
                     If dr("tb2_DIV") = 21 Then
-                        sqlUpdate += ",J201006 =  " & SqlText(dr("tb2_J0010"))
+                        sqlUpdate += ",J201006 =  " & SqlText2(dr("tb2_J0010"))
                     End If
                     If dr("tb2_DIV") = 22 Then
-                        sqlUpdate += ",J201007 =  " & SqlText(dr("tb2_J0010"))
+                        sqlUpdate += ",J201007 =  " & SqlText2(dr("tb2_J0010"))
                     End If
                     If dr("tb2_DIV") = 23 Then
-                        sqlUpdate += ",J201008 =  " & SqlText(dr("tb2_J0010"))
+                        sqlUpdate += ",J201008 =  " & SqlText2(dr("tb2_J0010"))
                     End If
                     If dr("tb2_DIV") = 24 Then
-                        sqlUpdate += ",J201009 =  " & SqlText(dr("tb2_J0010"))
+                        sqlUpdate += ",J201009 =  " & SqlText2(dr("tb2_J0010"))
                     End If
 
                     ' J0011 feeds group J2011, J0012 feeds J2012, and so on up to J0019 and J2019.
@@ -529,7 +529,7 @@ Partial Public Class ClsPrtput
                     ' quoted, while TCD and HCD are inserted as bare text. If two tb2 rows share a
                     ' DIV for the same institution, the later one overwrites the same columns.
                     ' ORDER BY DIV does not fix which of them comes later.
-                    sqlUpdate += " where NENDO = " & SqlText(dr("tb1_NENDO")) & " and TCD = " & dr("tb1_TCD") & " and HCD = " & dr("tb1_HCD") & ";"
+                    sqlUpdate += " where NENDO = " & SqlText2(dr("tb1_NENDO")) & " and TCD = " & dr("tb1_TCD") & " and HCD = " & dr("tb1_HCD") & ";"
 
                     ' Each statement is sent on its own as the reader advances. This method opens
                     ' no transaction, so rows updated before a failure are not undone here.
@@ -560,7 +560,7 @@ Partial Public Class ClsPrtput
     ''' a'b becomes 'a''b'. Convert.ToString returns an empty string for Nothing and for DBNull, so
     ''' both become ''.
     ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
+    Private Shared Function SqlText2(ByVal value As Object) As String
         Return "'" & Convert.ToString(value).Replace("'", "''") & "'"
     End Function
 

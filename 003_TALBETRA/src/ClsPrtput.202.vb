@@ -234,39 +234,39 @@ Partial Public Class ClsPrtput
                     ' NENDO is set to its own value so that the statement always has a first
                     ' assignment. Every column added below can then start with a comma whatever
                     ' the DIV.
-                    sqlStr += " NENDO =  " & ToSqlLiteral(dw("tb1_NENDO"))
+                    sqlStr += " NENDO =  " & ToSqlLiteral2(dw("tb1_NENDO"))
 
                     ' dw("tb2_DIV") is an Object compared with an Integer, so these tests rely on
                     ' late-bound comparison. In each group of nine tests exactly one matches a DIV
                     ' in 28–36, so each UPDATE sets NENDO plus nine columns, one per group.
                     If dw("tb2_DIV") = 28 Then
-                        ' Only J0010 goes through ToSqlLiteral. Group 0 is the only target written
+                        ' Only J0010 goes through ToSqlLiteral2. Group 0 is the only target written
                         ' as a quoted text literal.
-                        sqlStr += ",J401001 =  " & ToSqlLiteral(dw("tb2_J0010"))
+                        sqlStr += ",J401001 =  " & ToSqlLiteral2(dw("tb2_J0010"))
                     End If
                     If dw("tb2_DIV") = 29 Then
-                        sqlStr += ",J401002 =  " & ToSqlLiteral(dw("tb2_J0010"))
+                        sqlStr += ",J401002 =  " & ToSqlLiteral2(dw("tb2_J0010"))
                     End If
                     If dw("tb2_DIV") = 30 Then
-                        sqlStr += ",J401003 =  " & ToSqlLiteral(dw("tb2_J0010"))
+                        sqlStr += ",J401003 =  " & ToSqlLiteral2(dw("tb2_J0010"))
                     End If
                     If dw("tb2_DIV") = 31 Then
-                        sqlStr += ",J401004 =  " & ToSqlLiteral(dw("tb2_J0010"))
+                        sqlStr += ",J401004 =  " & ToSqlLiteral2(dw("tb2_J0010"))
                     End If
                     If dw("tb2_DIV") = 32 Then
-                        sqlStr += ",J401005 =  " & ToSqlLiteral(dw("tb2_J0010"))
+                        sqlStr += ",J401005 =  " & ToSqlLiteral2(dw("tb2_J0010"))
                     End If
                     If dw("tb2_DIV") = 33 Then
-                        sqlStr += ",J401006 =  " & ToSqlLiteral(dw("tb2_J0010"))
+                        sqlStr += ",J401006 =  " & ToSqlLiteral2(dw("tb2_J0010"))
                     End If
                     If dw("tb2_DIV") = 34 Then
-                        sqlStr += ",J401007 =  " & ToSqlLiteral(dw("tb2_J0010"))
+                        sqlStr += ",J401007 =  " & ToSqlLiteral2(dw("tb2_J0010"))
                     End If
                     If dw("tb2_DIV") = 35 Then
-                        sqlStr += ",J401008 =  " & ToSqlLiteral(dw("tb2_J0010"))
+                        sqlStr += ",J401008 =  " & ToSqlLiteral2(dw("tb2_J0010"))
                     End If
                     If dw("tb2_DIV") = 36 Then
-                        sqlStr += ",J401009 =  " & ToSqlLiteral(dw("tb2_J0010"))
+                        sqlStr += ",J401009 =  " & ToSqlLiteral2(dw("tb2_J0010"))
                     End If
                     ' From here on the source values are appended with ToString and no quotes, so
                     ' J0011 to J0019 are written as numeric literals and need to hold numbers.
@@ -491,7 +491,7 @@ Partial Public Class ClsPrtput
                     ' The WHERE uses the same three keys as the join, so the UPDATE hits exactly
                     ' the tb1 record this row came from. Rows for different DIVs on one record set
                     ' different slot columns and do not overwrite each other.
-                    sqlStr += " where NENDO = " & ToSqlLiteral(dw("tb1_NENDO")) & " and TCD = " & dw("tb1_TCD") & " and HCD = " & dw("tb1_HCD") & ";"
+                    sqlStr += " where NENDO = " & ToSqlLiteral2(dw("tb1_NENDO")) & " and TCD = " & dw("tb1_TCD") & " and HCD = " & dw("tb1_HCD") & ";"
 
                     ' Statements run one at a time, in the order the reader returns rows. If one
                     ' fails, the loop stops there and the exception below is raised.
@@ -519,7 +519,7 @@ Partial Public Class ClsPrtput
     ''' Wraps a value in single quotes and doubles any quote inside it, so ab'c becomes 'ab''c'.
     ''' Convert.ToString turns DBNull or Nothing into an empty string, which gives ''.
     ''' </summary>
-    Private Shared Function ToSqlLiteral(ByVal value As Object) As String
+    Private Shared Function ToSqlLiteral2(ByVal value As Object) As String
         Return "'" & Replace(Convert.ToString(value), "'", "''") & "'"
     End Function
 

@@ -7,7 +7,6 @@ Imports Microsoft.VisualBasic.FileIO
 Imports LibFJCommon
 Imports LIBCSVParam
 Imports TALBETRA.Util
-Imports Excel = Microsoft.Office.Interop.Excel
 Imports System.Runtime.InteropServices
 Imports LibFjnso
 Partial Public Class ClsPrtput

@@ -619,14 +619,5 @@ Partial Public Class ClsPrtput
         Return iﾅﾝｶｲｶ
     End Function
 
-    ''' <summary>
-    ''' Wraps a value in single quotes and doubles any embedded quote, so O'Hara becomes 'O''Hara'
-    ''' and stays one literal. Convert.ToString turns Nothing and DBNull into an empty string, so
-    ''' these produce '' rather than SQL NULL.
-    ''' </summary>
-    Private Shared Function QuoteSqlText(ByVal value As Object) As String
-        Return "'" & Convert.ToString(value).Replace("'", "''") & "'"
-    End Function
-
 
 End Class

@@ -14,7 +14,7 @@ Partial Public Class ClsPrtput
     ''' 5年度データを修正する</remarks>
     Public Function J07033FS6() As Boolean
         ' Copies divisions 10 to 18 of JISY08F31C into JISYFINP2 for the fiscal year in
-        ' Globals.gﾈﾝﾄﾞ and the prefecture in Globals.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ. It returns True whenever it
+        ' gﾈﾝﾄﾞ and the prefecture in gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ. It returns True whenever it
         ' returns at all, because every failure is rethrown. When no rows match, nothing is
         ' updated and the result is still True.
         Dim READER As OdbcDataReader = Nothing
@@ -205,7 +205,7 @@ Partial Public Class ClsPrtput
         ' so the prefecture number must render as a plain numeric literal. ORDER BY DIV only fixes
         ' the order between different divisions. If one key had two rows with the same DIV, the
         ' later UPDATE would overwrite the earlier one in an order the query does not fix.
-        W_Sql += " and tb1.NENDO = '" & Replace(CStr(Globals.gﾈﾝﾄﾞ), "'", "''") & "' and tb1.TCD = " & Globals.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " order by tb2.DIV;"
+        W_Sql += " and tb1.NENDO = '" & Replace(CStr(gﾈﾝﾄﾞ), "'", "''") & "' and tb1.TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " order by tb2.DIV;"
 
         Try
             READER = db.ExecuteSql2(W_Sql, -1)

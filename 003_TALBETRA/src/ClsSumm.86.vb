@@ -6,7 +6,7 @@ Partial Public Class ClsSumm
     ''' Doubling single quotes lets the value sit inside a quoted SQL literal. Nothing and DBNull
     ''' become an empty string.
     ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
+    Private Shared Function SqlText2(ByVal value As Object) As String
         Return Convert.ToString(value).Replace("'", "''")
     End Function
 
@@ -48,25 +48,25 @@ Partial Public Class ClsSumm
                     ' its J3041 amount is non-zero; its name comes from the J3002 column and its
                     ' J0045 value from the J3045 column with the same suffix.
                     If (ODR("J304101")) <> 0 Then
-                        SQLU = SQLU & SQLI & "'" & SqlText(ODR("J300201")) & "','',"& ODR("J304101") & "," & ODR("J304501") & ");"
+                        SQLU = SQLU & SQLI & "'" & SqlText2(ODR("J300201")) & "','',"& ODR("J304101") & "," & ODR("J304501") & ");"
                     End If
                     If (ODR("J304102")) <> 0 Then
-                        SQLU = SQLU & SQLI & "'" & SqlText(ODR("J300202")) & "','',"& ODR("J304102") & "," & ODR("J304502") & ");"
+                        SQLU = SQLU & SQLI & "'" & SqlText2(ODR("J300202")) & "','',"& ODR("J304102") & "," & ODR("J304502") & ");"
                     End If
                     If (ODR("J304103")) <> 0 Then
-                        SQLU = SQLU & SQLI & "'" & SqlText(ODR("J300203")) & "','',"& ODR("J304103") & "," & ODR("J304503") & ");"
+                        SQLU = SQLU & SQLI & "'" & SqlText2(ODR("J300203")) & "','',"& ODR("J304103") & "," & ODR("J304503") & ");"
                     End If
                     If (ODR("J304104")) <> 0 Then
-                        SQLU = SQLU & SQLI & "'" & SqlText(ODR("J300204")) & "','',"& ODR("J304104") & "," & ODR("J304504") & ");"
+                        SQLU = SQLU & SQLI & "'" & SqlText2(ODR("J300204")) & "','',"& ODR("J304104") & "," & ODR("J304504") & ");"
                     End If
                     If (ODR("J304105")) <> 0 Then
-                        SQLU = SQLU & SQLI & "'" & SqlText(ODR("J300205")) & "','',"& ODR("J304105") & "," & ODR("J304505") & ");"
+                        SQLU = SQLU & SQLI & "'" & SqlText2(ODR("J300205")) & "','',"& ODR("J304105") & "," & ODR("J304505") & ");"
                     End If
                     If (ODR("J304106")) <> 0 Then
-                        SQLU = SQLU & SQLI & "'" & SqlText(ODR("J300206")) & "','',"& ODR("J304106") & "," & ODR("J304506") & ");"
+                        SQLU = SQLU & SQLI & "'" & SqlText2(ODR("J300206")) & "','',"& ODR("J304106") & "," & ODR("J304506") & ");"
                     End If
                     If (ODR("J304107")) <> 0 Then
-                        SQLU = SQLU & SQLI & "'" & SqlText(ODR("J300207")) & "','',"& ODR("J304107") & "," & ODR("J304507") & ");"
+                        SQLU = SQLU & SQLI & "'" & SqlText2(ODR("J300207")) & "','',"& ODR("J304107") & "," & ODR("J304507") & ");"
                     End If
 
                     ' All of one record's inserts go out as a single batch. A record with every
@@ -133,9 +133,9 @@ Partial Public Class ClsSumm
                     SQL = SQL & "," & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                     SQL = SQL & "," & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                     SQL = SQL & "," & gdiv
-                    SQL = SQL & ",'" & SqlText(gchkkey) & "'"
-                    SQL = SQL & ",'" & SqlText(ODR("J0002")) & "'"
-                    SQL = SQL & ",'" & SqlText(Refer("附表大区分", "大名称", "NENDO ='" & gﾈﾝﾄﾞ & "' And 区分 = 2 And 大CD ='" & SqlText(ODR("J0002")) & "'", "")) & "'"
+                    SQL = SQL & ",'" & SqlText2(gchkkey) & "'"
+                    SQL = SQL & ",'" & SqlText2(ODR("J0002")) & "'"
+                    SQL = SQL & ",'" & SqlText2(Refer("附表大区分", "大名称", "NENDO ='" & gﾈﾝﾄﾞ & "' And 区分 = 2 And 大CD ='" & SqlText2(ODR("J0002")) & "'", "")) & "'"
                     SQL = SQL & "," & ODR("CNT")
                     SQL = SQL & "," & ODR("J0041")
                     SQL = SQL & "," & ODR("J0045")

@@ -302,7 +302,7 @@ Partial Public Class FPDCLASSjcsv
             ' n_Renban stays 0 and Finally removes the file.
             ioFile.WriteLine(strOUT1)
 
-            RS找 = ExecuteSql2(SQL, -1)
+            RS找 = DBJ.ExecuteSql2(SQL, -1)
             ' With no rows only the header has been written, and the file is deleted later.
             If RS找.HasRows Then
                 While RS找.Read()

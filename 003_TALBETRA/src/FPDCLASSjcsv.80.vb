@@ -819,7 +819,7 @@ Partial Public Class FPDCLASSjcsv
 
             ' The reader opens only after the header. If ExecuteSql2 throws, RS1 stays Nothing and
             ' the Finally block skips Dispose.
-            RS1 = ExecuteSql2(SQL, -1)
+            RS1 = DBJ.ExecuteSql2(SQL, -1)
             ' With no rows, NIJSCNT stays 0, the file is deleted in the Finally block, and the
             ' function still returns True.
             If RS1.HasRows Then

@@ -12,7 +12,7 @@ Imports System.Web.UI
 ''' Builds the PDF reports. Callers set the public selection fields, call Open, call one or more
 ''' print methods, then call Close.
 ''' </summary>
-Public Class ClsPrintJ
+Partial Public Class ClsPrintJ
     Inherits System.Web.UI.Page
 
     Public gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As Integer ' 都道府県番号
