@@ -10,7 +10,7 @@ Partial Public Class FPDCLASSjH30
     ''' canonical digits, so "007" becomes "7". Empty or non-numeric text throws ArgumentException
     ''' instead of reaching the SQL.
     ''' </summary>
-    Private Shared Function ToSqlInteger(value As String) As String
+    Private Shared Function ToSqlInteger2(value As String) As String
         Dim n As Long
         If Not Long.TryParse(value, NumberStyles.Integer, CultureInfo.InvariantCulture, n) Then
             Throw New ArgumentException("Invalid numeric code: " & value)
@@ -113,7 +113,7 @@ Partial Public Class FPDCLASSjH30
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             strSQL += " where " _
                  & " tb1.NENDO between '" + If(g開始年度, "").Replace("'", "''") + "' and '" + If(g終了年度, "").Replace("'", "''") + "' " _
-                 & "  and   tb1.TCD=" + ToSqlInteger(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+                 & "  and   tb1.TCD=" + ToSqlInteger2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
                  & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " _
                  & " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" _
                  & " and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905'" _
@@ -124,8 +124,8 @@ Partial Public Class FPDCLASSjH30
             ' Same filter as the branch above, with the insurer code added.
             strSQL += " where " _
                  & " tb1.NENDO between '" + If(g開始年度, "").Replace("'", "''") + "' and '" + If(g終了年度, "").Replace("'", "''") + "' " _
-                 & "  and   tb1.TCD=" + ToSqlInteger(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
-                 & "   and   tb1.HCD=" + ToSqlInteger(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
+                 & "  and   tb1.TCD=" + ToSqlInteger2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+                 & "   and   tb1.HCD=" + ToSqlInteger2(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
                  & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " _
                  & " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" _
                  & " and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905'" _

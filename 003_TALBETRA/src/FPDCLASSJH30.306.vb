@@ -50,13 +50,13 @@ Partial Public Class FPDCLASSjH30
         If (gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "") Then
             ' SqlNumber runs before the Try, so a non-numeric prefecture or insurer code throws
             ' before any file is created.
-            wKeySQL = wKeySQL & " where " & " tb1.NENDO between " & SqlText(g開始年度) & " and " & SqlText(g終了年度) & " " & "  and " & "  tb1.TCD=" & SqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "" & " and " & "  EXISTS(" &
+            wKeySQL = wKeySQL & " where " & " tb1.NENDO between " & SqlText2(g開始年度) & " and " & SqlText2(g終了年度) & " " & "  and " & "  tb1.TCD=" & SqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "" & " and " & "  EXISTS(" &
         "SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD" & ")" & " " & " and " & "  (select J_FPD from 報告マスタ where TCD=tb1.TCD   " &
         "and   HCD=tb1.HCD)=1" & "" & " and " & " (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1" &
         ".HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>" &
         "'913' and tb1.HCD<>'914')" & ""
         Else
-            wKeySQL = wKeySQL & " where " & " tb1.NENDO between " & SqlText(g開始年度) & " and " & SqlText(g終了年度) & " " & "  and " & "  tb1.TCD=" & SqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & "  and " & "  tb1.HCD=" & SqlNumber(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & "" & " and " & "  EXISTS(" &
+            wKeySQL = wKeySQL & " where " & " tb1.NENDO between " & SqlText2(g開始年度) & " and " & SqlText2(g終了年度) & " " & "  and " & "  tb1.TCD=" & SqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & "  and " & "  tb1.HCD=" & SqlNumber(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & "" & " and " & "  EXISTS(" &
         "SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD" & ")" & " " & " and " & "  (select J_FPD from 報告マスタ where TCD=tb1.TCD   " &
         "and   HCD=tb1.HCD)=1" & "" & " and " & " (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1" &
         ".HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>" &
@@ -169,7 +169,7 @@ Partial Public Class FPDCLASSjH30
     ''' Embedded single quotes are doubled so the value stays one SQL string literal. Nothing
     ''' becomes ''.
     ''' </summary>
-    Private Shared Function SqlText(ByVal v As String) As String
+    Private Shared Function SqlText2(ByVal v As String) As String
         Return "'" & If(v, "").Replace("'", "''") & "'"
     End Function
 

@@ -39,7 +39,7 @@ Partial Public Class FPDCLASSjH30
             ' Only insurers listed in 保険者マスタ and marked J_FPD=1 in 報告マスタ are kept. If no 報告マスタ row
             ' exists, the subquery gives NULL and the row is dropped. Codes 901 to 914 are always
             ' left out.
-            SQLSTR = SQLSTR & " where  tb1.NENDO between '" & SqlTextLiteral(g開始年度) & "' and '" & SqlTextLiteral(g終了年度) & "' " &
+            SQLSTR = SQLSTR & " where  tb1.NENDO between '" & SqlTextLiteral2(g開始年度) & "' and '" & SqlTextLiteral2(g終了年度) & "' " &
                               "  and   tb1.TCD=" & SqlNumericCode(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
                               " and   tb1.DIV=26 " &
                               "and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD)  " &
@@ -50,7 +50,7 @@ Partial Public Class FPDCLASSjH30
                               "tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')"
 
         Else
-            SQLSTR = SQLSTR & " where  tb1.NENDO between '" & SqlTextLiteral(g開始年度) & "' and '" & SqlTextLiteral(g終了年度) & "' " &
+            SQLSTR = SQLSTR & " where  tb1.NENDO between '" & SqlTextLiteral2(g開始年度) & "' and '" & SqlTextLiteral2(g終了年度) & "' " &
                               "  and   tb1.TCD=" & SqlNumericCode(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "  " &
                               " and   tb1.HCD=" & SqlNumericCode(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & "  " &
                               " and   tb1.DIV=26 " &
@@ -258,7 +258,7 @@ Partial Public Class FPDCLASSjH30
     ''' Doubling quotes and backslashes keeps the value inside its quoted literal. Nothing becomes
     ''' an empty literal.
     ''' </summary>
-    Private Shared Function SqlTextLiteral(ByVal value As String) As String
+    Private Shared Function SqlTextLiteral2(ByVal value As String) As String
         If value Is Nothing Then Return ""
         Return value.Replace("\", "\\").Replace("'", "''")
     End Function

@@ -10,7 +10,7 @@ Imports iTextSharp.text
 Partial Public Class FPDCLASSjH30
 
 
-    Private Shared Function QuoteSqlText(ByVal value As String) As String
+    Private Shared Function QuoteSqlText4(ByVal value As String) As String
         If value Is Nothing Then Return value
         Return value.Replace("'", "''")
     End Function
@@ -94,15 +94,15 @@ Partial Public Class FPDCLASSjH30
                             wSQL = wSQL & ",TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                             wSQL = wSQL & ",HCD = " & Val(JISYFDW2(2, i)).ToString("000")
                             wSQL = wSQL & ",DIV = " & iDIV
-                            wSQL = wSQL & ",CHKKEY = '" & QuoteSqlText(wCHKKEY) & "'"
-                            wSQL = wSQL & ",J0001 = '" & QuoteSqlText(If(wDIV = 46, A46_60(0), If(wDIV = 47, A46_60(9), If(wDIV = 48, A46_60(18), If(wDIV = 49, A46_60(27), If(wDIV = 50, A46_60(36), If(wDIV = 51, A46_60(45), If(wDIV = 52, A46_60(54),
+                            wSQL = wSQL & ",CHKKEY = '" & QuoteSqlText4(wCHKKEY) & "'"
+                            wSQL = wSQL & ",J0001 = '" & QuoteSqlText4(If(wDIV = 46, A46_60(0), If(wDIV = 47, A46_60(9), If(wDIV = 48, A46_60(18), If(wDIV = 49, A46_60(27), If(wDIV = 50, A46_60(36), If(wDIV = 51, A46_60(45), If(wDIV = 52, A46_60(54),
                                           If(wDIV = 53, JW0012_46(0), If(wDIV = 54, JW0012_46(9), If(wDIV = 55, JW0012_46(18), If(wDIV = 56, JW0012_46(27), If(wDIV = 57, JW0012_46(36), If(wDIV = 58, JW0012_46(45), If(wDIV = 59, JW0012_46(54),
                                           If(wDIV = 60, JW0012_47(0), " "))))))))))))))).Trim) & "'"
-                            wSQL = wSQL & ",J0002 = '" & QuoteSqlText(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(0, 2).Trim, "")) & "'"
-                            wSQL = wSQL & ",J0003 = '" & QuoteSqlText(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(2, 2).Trim, "")) & "'"
-                            wSQL = wSQL & ",J0004 = '" & QuoteSqlText(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(4, 2).Trim, "")) & "'"
+                            wSQL = wSQL & ",J0002 = '" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(0, 2).Trim, "")) & "'"
+                            wSQL = wSQL & ",J0003 = '" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(2, 2).Trim, "")) & "'"
+                            wSQL = wSQL & ",J0004 = '" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(4, 2).Trim, "")) & "'"
                             If tFROM.Trim <> "" And wJ0001_0047.Trim <> "" Then
-                                wSQL = wSQL & ",J0010 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & QuoteSqlText(wJ0001_0047) & "'")) & "'"
+                                wSQL = wSQL & ",J0010 = '" & QuoteSqlText4(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & QuoteSqlText4(wJ0001_0047) & "'")) & "'"
                             Else
                                 wSQL = wSQL & ",J0010 = ''"
                             End If
@@ -141,7 +141,7 @@ Partial Public Class FPDCLASSjH30
                             wSQL = wSQL & ",SEL = 0"
                             wSQL = wSQL & ",CDATE = '" & DateTime.Today & "'"
                             wSQL = wSQL & " WHERE "
-                            wSQL = wSQL & "CHKKEY = '" & QuoteSqlText(wCHKKEY) & "'"
+                            wSQL = wSQL & "CHKKEY = '" & QuoteSqlText4(wCHKKEY) & "'"
                             If dbj.ExecuteSql5(wSQL) <= 0 Then
                                 wSQL = ""
                                 wSQL = wSQL & "Insert Into JISY08F11C"
@@ -175,15 +175,15 @@ Partial Public Class FPDCLASSjH30
                                 wSQL = wSQL & "," & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                                 wSQL = wSQL & "," & Val(JISYFDW2(2, i)).ToString("000")
                                 wSQL = wSQL & "," & iDIV
-                                wSQL = wSQL & ",'" & QuoteSqlText(wCHKKEY) & "'"
-                                wSQL = wSQL & ", '" & QuoteSqlText(If(wDIV = 46, A46_60(0), If(wDIV = 47, A46_60(9), If(wDIV = 48, A46_60(18), If(wDIV = 49, A46_60(27), If(wDIV = 50, A46_60(36), If(wDIV = 51, A46_60(45), If(wDIV = 52, A46_60(54),
+                                wSQL = wSQL & ",'" & QuoteSqlText4(wCHKKEY) & "'"
+                                wSQL = wSQL & ", '" & QuoteSqlText4(If(wDIV = 46, A46_60(0), If(wDIV = 47, A46_60(9), If(wDIV = 48, A46_60(18), If(wDIV = 49, A46_60(27), If(wDIV = 50, A46_60(36), If(wDIV = 51, A46_60(45), If(wDIV = 52, A46_60(54),
                                               If(wDIV = 53, JW0012_46(0), If(wDIV = 54, JW0012_46(9), If(wDIV = 55, JW0012_46(18), If(wDIV = 56, JW0012_46(27), If(wDIV = 57, JW0012_46(36), If(wDIV = 58, JW0012_46(45), If(wDIV = 59, JW0012_46(54),
                                               If(wDIV = 60, JW0012_47(0), " "))))))))))))))).Trim) & "'"
-                                wSQL = wSQL & ",'" & QuoteSqlText(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(0, 2).Trim, "")) & "'"
-                                wSQL = wSQL & ",'" & QuoteSqlText(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(2, 2).Trim, "")) & "'"
-                                wSQL = wSQL & ",'" & QuoteSqlText(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(4, 2).Trim, "")) & "'"
+                                wSQL = wSQL & ",'" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(0, 2).Trim, "")) & "'"
+                                wSQL = wSQL & ",'" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(2, 2).Trim, "")) & "'"
+                                wSQL = wSQL & ",'" & QuoteSqlText4(If(wJ0001_0047.Trim <> "", wJ0001_0047.Substring(4, 2).Trim, "")) & "'"
                                 If tFROM.Trim <> "" And wJ0001_0047.Trim <> "" Then
-                                    wSQL = wSQL & ", '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & QuoteSqlText(wJ0001_0047.Trim) & "'")) & "'"
+                                    wSQL = wSQL & ", '" & QuoteSqlText4(Refer("附表事業名", "中名称", "NENDO='" & wNENDO & "' AND 区分=2 AND CD='" & QuoteSqlText4(wJ0001_0047.Trim) & "'")) & "'"
                                 Else
                                     wSQL = wSQL & ",''"
                                 End If

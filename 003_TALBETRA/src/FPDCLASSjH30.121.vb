@@ -425,12 +425,4 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    ''' <summary>
-    ''' A Nothing value becomes an empty string, and each single quote is doubled so the text can
-    ''' sit inside a quoted SQL literal.
-    ''' </summary>
-    Private Shared Function SqlLiteralText(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
 End Class

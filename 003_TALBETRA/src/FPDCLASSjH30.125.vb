@@ -218,12 +218,4 @@ Partial Public Class FPDCLASSjH30
         DJIY070211F15 = True
     End Function
 
-    ''' <summary>
-    ''' This doubles single quotes so the value can sit inside a quoted SQL literal, so "a'b"
-    ''' becomes "a''b". Nothing becomes an empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
 End Class

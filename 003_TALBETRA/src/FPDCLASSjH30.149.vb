@@ -3,8 +3,6 @@ Option Explicit On
 Imports System.Data.SqlClient
 Partial Public Class FPDCLASSjH30
 
-    Public dbj As Object
-    Public JISYFDW2(,) As String
     Public 保険者マスタ(,) As String
 
     Public Function DJIY07024F13(

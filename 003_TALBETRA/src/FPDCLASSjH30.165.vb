@@ -5,14 +5,6 @@ Partial Public Class FPDCLASSjH30
     '　引数：g開始年度　：
     '　　　：g終了年度　：
     '------------------------------------------------------------------------------------------------
-    Private Shared Function SqlText(ByVal value As String) As String
-        ' Nothing becomes an empty string, so callers always get a value to embed.
-        If value Is Nothing Then Return ""
-        ' Doubling single quotes lets the value sit inside a quoted SQL literal. For example, a'b
-        ' becomes a''b.
-        Return value.Replace("'", "''")
-    End Function
-
     ''' <summary>
     ''' Builds one JISY08KF731 row per matching 05 record and DIV from 19 to 36. It returns False
     ''' only when JISYFDW2 is Nothing. Otherwise it returns True, or rethrows on any error.

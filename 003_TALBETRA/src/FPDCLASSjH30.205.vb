@@ -92,8 +92,8 @@ Partial Public Class FPDCLASSjH30
                             SQL += ",TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                             SQL += ",HCD = " & Val(JISYFDW2(2, i)).ToString("000")
                             SQL += ",DIV = " & cnt
-                            SQL += ",CHKKEY = '" & EscapeSqlLiteral(autoCHKKEY) & "'"
-                            SQL += ",J0001 = '" & EscapeSqlLiteral(If(insCnt = 19, data0(0),
+                            SQL += ",CHKKEY = '" & EscapeSqlLiteral2(autoCHKKEY) & "'"
+                            SQL += ",J0001 = '" & EscapeSqlLiteral2(If(insCnt = 19, data0(0),
                                             If(insCnt = 20, data0(9),
                                             If(insCnt = 21, data0(18),
                                             If(insCnt = 22, data0(27),
@@ -113,12 +113,12 @@ Partial Public Class FPDCLASSjH30
                                             If(insCnt = 36, data3(9),
                                             " ")))))))))))))))))).Trim()) & "'"
                             '大項目と中項目の設定
-                            SQL += ",J0002 = '" & EscapeSqlLiteral(If(中項目.Trim() <> "", 中項目.Substring(0, 2).Trim(), "")) & "'"
-                            SQL += ",J0003 = '" & EscapeSqlLiteral(If(中項目.Trim() <> "", 中項目.Substring(2, 2).Trim(), "")) & "'"
-                            SQL += ",J0004 = '" & EscapeSqlLiteral(If(中項目.Trim() <> "", 中項目.Substring(4, 2).Trim(), "")) & "'"
+                            SQL += ",J0002 = '" & EscapeSqlLiteral2(If(中項目.Trim() <> "", 中項目.Substring(0, 2).Trim(), "")) & "'"
+                            SQL += ",J0003 = '" & EscapeSqlLiteral2(If(中項目.Trim() <> "", 中項目.Substring(2, 2).Trim(), "")) & "'"
+                            SQL += ",J0004 = '" & EscapeSqlLiteral2(If(中項目.Trim() <> "", 中項目.Substring(4, 2).Trim(), "")) & "'"
 
                             If nendo.Trim() <> "" And 中項目.Trim() <> "" Then
-                                SQL += ",J0010 = '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & tuki & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(中項目) & "'")) & "'"
+                                SQL += ",J0010 = '" & EscapeSqlLiteral2(Refer("附表事業名", "中名称", "NENDO='" & tuki & "' AND 区分=2 AND CD='" & EscapeSqlLiteral2(中項目) & "'")) & "'"
                             Else
                                 SQL += ",J0010 = ''"
                             End If
@@ -280,7 +280,7 @@ Partial Public Class FPDCLASSjH30
                             SQL += ",SEL = 0"
                             SQL += ",CDATE = '" & Date.Today & "'"
                             SQL += " WHERE "
-                            SQL += "CHKKEY = '" & EscapeSqlLiteral(autoCHKKEY) & "'"
+                            SQL += "CHKKEY = '" & EscapeSqlLiteral2(autoCHKKEY) & "'"
                             If dbj.ExecuteSql5(SQL) <= 0 Then
 
                                 SQL = ""
@@ -314,8 +314,8 @@ Partial Public Class FPDCLASSjH30
                                 SQL += "," & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                                 SQL += "," & Val(JISYFDW2(2, i)).ToString("000")
                                 SQL += "," & cnt
-                                SQL += ",'" & EscapeSqlLiteral(autoCHKKEY) & "'"
-                                SQL += ", '" & EscapeSqlLiteral(If(insCnt = 19, data0(0),
+                                SQL += ",'" & EscapeSqlLiteral2(autoCHKKEY) & "'"
+                                SQL += ", '" & EscapeSqlLiteral2(If(insCnt = 19, data0(0),
                                             If(insCnt = 20, data0(9),
                                             If(insCnt = 21, data0(18),
                                             If(insCnt = 22, data0(27),
@@ -335,11 +335,11 @@ Partial Public Class FPDCLASSjH30
                                             If(insCnt = 36, data3(9),
                                             " ")))))))))))))))))).Trim()) & "'"
                                 '大項目と中項目の設定
-                                SQL += ",'" & EscapeSqlLiteral(If(中項目.Trim() <> "", 中項目.Substring(0, 2).Trim(), "")) & "'"
-                                SQL += ",'" & EscapeSqlLiteral(If(中項目.Trim() <> "", 中項目.Substring(2, 2).Trim(), "")) & "'"
-                                SQL += ",'" & EscapeSqlLiteral(If(中項目.Trim() <> "", 中項目.Substring(4, 2).Trim(), "")) & "'"
+                                SQL += ",'" & EscapeSqlLiteral2(If(中項目.Trim() <> "", 中項目.Substring(0, 2).Trim(), "")) & "'"
+                                SQL += ",'" & EscapeSqlLiteral2(If(中項目.Trim() <> "", 中項目.Substring(2, 2).Trim(), "")) & "'"
+                                SQL += ",'" & EscapeSqlLiteral2(If(中項目.Trim() <> "", 中項目.Substring(4, 2).Trim(), "")) & "'"
                                 If nendo.Trim() <> "" And 中項目.Trim() <> "" Then
-                                    SQL += ", '" & EscapeSqlLiteral(Refer("附表事業名", "中名称", "NENDO='" & tuki & "' AND 区分=2 AND CD='" & EscapeSqlLiteral(中項目.Trim()) & "'")) & "'"
+                                    SQL += ", '" & EscapeSqlLiteral2(Refer("附表事業名", "中名称", "NENDO='" & tuki & "' AND 区分=2 AND CD='" & EscapeSqlLiteral2(中項目.Trim()) & "'")) & "'"
                                 Else
                                     SQL += ",''"
                                 End If
@@ -518,7 +518,7 @@ Partial Public Class FPDCLASSjH30
         Return rtn
     End Function
 
-    Private Shared Function EscapeSqlLiteral(ByVal value As String) As String
+    Private Shared Function EscapeSqlLiteral2(ByVal value As String) As String
         If value Is Nothing Then
             Return value
         End If

@@ -345,14 +345,5 @@ Ret:
 
     End Function
 
-    ''' <summary>
-    ''' Single quotes are doubled for use inside a quoted SQL literal, so "a'b" becomes "a''b".
-    ''' Nothing becomes an empty string. The caller supplies the surrounding quotes.
-    ''' </summary>
-    Private Shared Function SqlTextLiteral(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
-
 
 End Class

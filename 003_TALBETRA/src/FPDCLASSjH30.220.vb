@@ -139,9 +139,4 @@ Partial Public Class FPDCLASSjH30
         DJIY08021F13 = True
     End Function
 
-    Private Shared Function SqlQuoteText(value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
-
 End Class

@@ -100,19 +100,19 @@ Partial Public Class FPDCLASSjH30
                             ' in the insert and both copies must stay equal.
                             wheresql += ",DIVY7 = " & If(wiDiv >= 1 And wiDiv <= 6 Or wiDiv >= 16 And wiDiv <= 21 Or wiDiv >= 31 And wiDiv <= 36 Or wiDiv >= 46 _
                                                             And wiDiv <= 51, wiDiv + 9, wiDiv - 6)                                                        '2次元目
-                            wheresql += ",CHKKEY = '" & QuoteSqlText(wChkKey) & "'"                                                                                         'CHKKEY
-                            wheresql += ",J0001 = '" & QuoteSqlText(WK給付ｻｰﾋﾞｽの種類及び内容.Trim) & "'"                                                                    '0001
+                            wheresql += ",CHKKEY = '" & QuoteSqlText3(wChkKey) & "'"                                                                                         'CHKKEY
+                            wheresql += ",J0001 = '" & QuoteSqlText3(WK給付ｻｰﾋﾞｽの種類及び内容.Trim) & "'"                                                                    '0001
                             ' The service code is cut into 2-character pieces at offsets 0, 2 and
                             ' 4. A non-blank code shorter than 6 characters makes Substring throw,
                             ' and the whole run stops at the Catch.
-                            wheresql += ",J0002 = '" & QuoteSqlText(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(0, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(事業区分)部、0002
-                            wheresql += ",J0003 = '" & QuoteSqlText(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(2, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(所管局)部、0003
-                            wheresql += ",J0004 = '" & QuoteSqlText(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(4, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(大分類)部、0004
+                            wheresql += ",J0002 = '" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(0, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(事業区分)部、0002
+                            wheresql += ",J0003 = '" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(2, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(所管局)部、0003
+                            wheresql += ",J0004 = '" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(4, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(大分類)部、0004
                             ' The name lookup runs only when a service code exists. Otherwise
                             ' J0010 is stored as an empty string.
                             If WORK年度.Trim <> "" And WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "" Then
-                                wheresql += ",J0010 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" _
-                                 & QuoteSqlText(WK給付ｻｰﾋﾞｽの種類及び内容) & "'")) & "'"                                                                         '0010
+                                wheresql += ",J0010 = '" & QuoteSqlText3(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" _
+                                 & QuoteSqlText3(WK給付ｻｰﾋﾞｽの種類及び内容) & "'")) & "'"                                                                         '0010
                             Else
                                 wheresql += ",J0010 = ''"                                                                                                 '0010
                             End If
@@ -150,7 +150,7 @@ Partial Public Class FPDCLASSjH30
                             ' Date.Today is written as text in the current culture's date format.
                             wheresql += ",CDATE = '" & Date.Today & "'"
                             wheresql += " WHERE "
-                            wheresql += "CHKKEY = '" & QuoteSqlText(wChkKey) & "'"
+                            wheresql += "CHKKEY = '" & QuoteSqlText3(wChkKey) & "'"
                             ' A result of zero or less is taken to mean that no row has this
                             ' CHKKEY, so the insert below creates it. An existing row is
                             ' overwritten in full, and its SEL is set back to 0.
@@ -191,14 +191,14 @@ Partial Public Class FPDCLASSjH30
                                 wheresql += "," & wiDiv                             '種類
                                 wheresql += "," & If(wiDiv >= 1 And wiDiv <= 6 Or wiDiv >= 16 And wiDiv <= 21 Or wiDiv >= 31 And wiDiv <= 36 Or wiDiv >= 46 _
                                                             And wiDiv <= 51, wiDiv + 9, wiDiv - 6)                  '2次元目
-                                wheresql += ",'" & QuoteSqlText(wChkKey) & "'"                    'CHKKEY
-                                wheresql += ", '" & QuoteSqlText(WK給付ｻｰﾋﾞｽの種類及び内容.Trim) & "'"                                                                    '0001
-                                wheresql += ",'" & QuoteSqlText(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(0, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(事業区分)部、0002
-                                wheresql += ",'" & QuoteSqlText(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(2, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(所管局)部、0003
-                                wheresql += ",'" & QuoteSqlText(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(4, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(大分類)部、0004
+                                wheresql += ",'" & QuoteSqlText3(wChkKey) & "'"                    'CHKKEY
+                                wheresql += ", '" & QuoteSqlText3(WK給付ｻｰﾋﾞｽの種類及び内容.Trim) & "'"                                                                    '0001
+                                wheresql += ",'" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(0, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(事業区分)部、0002
+                                wheresql += ",'" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(2, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(所管局)部、0003
+                                wheresql += ",'" & QuoteSqlText3(If(WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "", WK給付ｻｰﾋﾞｽの種類及び内容.Substring(4, 2).Trim, "")) & "'"         'エリア毎に明細の内訳(大分類)部、0004
                                 If WORK年度.Trim <> "" And WK給付ｻｰﾋﾞｽの種類及び内容.Trim <> "" Then
-                                    wheresql += ", '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" _
-                                     & QuoteSqlText(WK給付ｻｰﾋﾞｽの種類及び内容.Trim) & "'")) & "'"                                                                      '0010
+                                    wheresql += ", '" & QuoteSqlText3(Refer("附表事業名", "中名称", "NENDO='" & 年度 & "' AND 区分=2 AND CD='" _
+                                     & QuoteSqlText3(WK給付ｻｰﾋﾞｽの種類及び内容.Trim) & "'")) & "'"                                                                      '0010
                                 Else
                                     wheresql += ",''"                                                                                                 '0010
                                 End If
@@ -254,7 +254,7 @@ Partial Public Class FPDCLASSjH30
     ''' Doubles single quotes so the text can sit inside a quoted SQL literal, for example O'Neil
     ''' becomes O''Neil. Nothing gives an empty string.
     ''' </summary>
-    Private Shared Function QuoteSqlText(value As Object) As String
+    Private Shared Function QuoteSqlText3(value As Object) As String
         If value Is Nothing Then
             Return ""
         End If

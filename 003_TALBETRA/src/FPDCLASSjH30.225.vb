@@ -275,9 +275,4 @@ Partial Public Class FPDCLASSjH30
         DJIY08021FZ13 = True
     End Function
 
-    Private Shared Function SqlStr(ByVal s As String) As String
-        If s Is Nothing Then Return ""
-        Return s.Replace("'", "''")
-    End Function
-
 End Class

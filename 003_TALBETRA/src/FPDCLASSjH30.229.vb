@@ -363,11 +363,4 @@ Partial Public Class FPDCLASSjH30
         DJIY08022F11 = True
     End Function
 
-    Private Shared Function QuoteSqlText(value As String) As String
-        If value Is Nothing Then
-            Return ""
-        End If
-        Return value.Replace("'", "''")
-    End Function
-
 End Class

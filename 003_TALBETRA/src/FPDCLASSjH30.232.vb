@@ -93,14 +93,14 @@ Partial Public Class FPDCLASSjH30
                             SqlStr += ",TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ         'Insert無いためセット
                             SqlStr += ",HCD = " & Val(JISYFDW2(2, ct)).ToString("000")     'Insert無いためセット
                             SqlStr += ",DIV = " & ct2  '見出区分
-                            SqlStr += ",CHKKEY = '" & QuoteSqlText(wCHKKEY) & "'"
-                            SqlStr += ",J0001 = '" & QuoteSqlText(If(w対象年月 = 28, JISYFDWArray(0), If(w対象年月 = 29, JISYFDWArray(9), If(w対象年月 = 30, JISYFDWArray(18), If(w対象年月 = 31, JISYFDWArray(27), If(w対象年月 = 32, JISYFDWArray(36), If(w対象年月 = 33, JISYFDWArray(45), If(w対象年月 = 34, JISYFDWArray(54), " "))))))).Trim) & "'"
-                            SqlStr += ",J0002 = '" & QuoteSqlText(If(w事業.Trim <> "", w事業.Substring(0, 2).Trim, "")) & "'"
-                            SqlStr += ",J0003 = '" & QuoteSqlText(If(w事業.Trim <> "", w事業.Substring(2, 2).Trim, "")) & "'"
-                            SqlStr += ",J0004 = '" & QuoteSqlText(If(w事業.Trim <> "", w事業.Substring(4, 2).Trim, "")) & "'"
+                            SqlStr += ",CHKKEY = '" & QuoteSqlText4(wCHKKEY) & "'"
+                            SqlStr += ",J0001 = '" & QuoteSqlText4(If(w対象年月 = 28, JISYFDWArray(0), If(w対象年月 = 29, JISYFDWArray(9), If(w対象年月 = 30, JISYFDWArray(18), If(w対象年月 = 31, JISYFDWArray(27), If(w対象年月 = 32, JISYFDWArray(36), If(w対象年月 = 33, JISYFDWArray(45), If(w対象年月 = 34, JISYFDWArray(54), " "))))))).Trim) & "'"
+                            SqlStr += ",J0002 = '" & QuoteSqlText4(If(w事業.Trim <> "", w事業.Substring(0, 2).Trim, "")) & "'"
+                            SqlStr += ",J0003 = '" & QuoteSqlText4(If(w事業.Trim <> "", w事業.Substring(2, 2).Trim, "")) & "'"
+                            SqlStr += ",J0004 = '" & QuoteSqlText4(If(w事業.Trim <> "", w事業.Substring(4, 2).Trim, "")) & "'"
                             'dbJICSの附表事業名マスタの名称をセット                     'add 2018/02/02
                             If wNeng2.Trim <> "" And w事業.Trim <> "" Then
-                                SqlStr += ",J0010 = '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & wNeng & "' AND 区分=2 AND CD='" & QuoteSqlText(w事業) & "'")) & "'"
+                                SqlStr += ",J0010 = '" & QuoteSqlText4(Refer("附表事業名", "中名称", "NENDO='" & wNeng & "' AND 区分=2 AND CD='" & QuoteSqlText4(w事業) & "'")) & "'"
                             Else
                                 SqlStr += ",J0010 = ''"
                             End If
@@ -116,7 +116,7 @@ Partial Public Class FPDCLASSjH30
                             SqlStr += ",SEL = 0"
                             SqlStr += ",CDATE = '" & Date.Today & "'"  'ブランクのままInsertが起動する不明の為セット 2018/02/02
                             SqlStr += " WHERE "
-                            SqlStr += "CHKKEY = '" & QuoteSqlText(wCHKKEY) & "'"
+                            SqlStr += "CHKKEY = '" & QuoteSqlText4(wCHKKEY) & "'"
 
                             If CInt(dbj.ExecuteSql5(SqlStr)) <= 0 Then '更新なければ挿入とする
                                 SqlStr = ""
@@ -150,14 +150,14 @@ Partial Public Class FPDCLASSjH30
                                 SqlStr += "," & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ                                '都道府県番号
                                 SqlStr += "," & Val(JISYFDW2(2, ct)).ToString("000")                '保険者
                                 SqlStr += "," & ct2                                                  '見出区分
-                                SqlStr += ",'" & QuoteSqlText(wCHKKEY) & "'"
-                                SqlStr += ", '" & QuoteSqlText(If(w対象年月 = 28, JISYFDWArray(0), If(w対象年月 = 29, JISYFDWArray(9), If(w対象年月 = 30, JISYFDWArray(18), If(w対象年月 = 31, JISYFDWArray(27), If(w対象年月 = 32, JISYFDWArray(36), If(w対象年月 = 33, JISYFDWArray(45), If(w対象年月 = 34, JISYFDWArray(54), " "))))))).Trim) & "'"
-                                SqlStr += ",'" & QuoteSqlText(If(w事業.Trim <> "", w事業.Substring(0, 2).Trim, "")) & "'"  '事業1. 15-16
-                                SqlStr += ",'" & QuoteSqlText(If(w事業.Trim <> "", w事業.Substring(2, 2).Trim, "")) & "'"  '事業2. 17-18
-                                SqlStr += ",'" & QuoteSqlText(If(w事業.Trim <> "", w事業.Substring(4, 2).Trim, "")) & "'"  '事業3. 19-20
+                                SqlStr += ",'" & QuoteSqlText4(wCHKKEY) & "'"
+                                SqlStr += ", '" & QuoteSqlText4(If(w対象年月 = 28, JISYFDWArray(0), If(w対象年月 = 29, JISYFDWArray(9), If(w対象年月 = 30, JISYFDWArray(18), If(w対象年月 = 31, JISYFDWArray(27), If(w対象年月 = 32, JISYFDWArray(36), If(w対象年月 = 33, JISYFDWArray(45), If(w対象年月 = 34, JISYFDWArray(54), " "))))))).Trim) & "'"
+                                SqlStr += ",'" & QuoteSqlText4(If(w事業.Trim <> "", w事業.Substring(0, 2).Trim, "")) & "'"  '事業1. 15-16
+                                SqlStr += ",'" & QuoteSqlText4(If(w事業.Trim <> "", w事業.Substring(2, 2).Trim, "")) & "'"  '事業2. 17-18
+                                SqlStr += ",'" & QuoteSqlText4(If(w事業.Trim <> "", w事業.Substring(4, 2).Trim, "")) & "'"  '事業3. 19-20
                                 'dbJICSの附表事業名マスタの名称をセット                     'add 2018/02/02
                                 If wNeng2.Trim <> "" And w事業.Trim <> "" Then
-                                    SqlStr += ", '" & QuoteSqlText(Refer("附表事業名", "中名称", "NENDO='" & wNeng & "' AND 区分=2 AND CD='" & QuoteSqlText(w事業.Trim) & "'")) & "'"
+                                    SqlStr += ", '" & QuoteSqlText4(Refer("附表事業名", "中名称", "NENDO='" & wNeng & "' AND 区分=2 AND CD='" & QuoteSqlText4(w事業.Trim) & "'")) & "'"
                                 Else
                                     SqlStr += ",''"
                                 End If
@@ -188,11 +188,6 @@ Partial Public Class FPDCLASSjH30
 
         DJIY08022F14 = True
 
-    End Function
-
-    Private Shared Function QuoteSqlText(ByVal value As String) As String
-        If value Is Nothing Then Return value
-        Return value.Replace("'", "''")
     End Function
 
 End Class

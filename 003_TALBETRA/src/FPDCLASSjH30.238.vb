@@ -229,10 +229,5 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    Private Shared Function EscapeSqlText(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
-
 
 End Class

@@ -186,16 +186,5 @@ Partial Public Class FPDCLASSjH30
         DJIY08032F13 = True
     End Function
 
-    ''' <summary>
-    ''' Doubles each single quote so the text can sit inside a '...' SQL literal. For example,
-    ''' "O'Neil" becomes "O''Neil". Nothing becomes an empty string.
-    ''' </summary>
-    Private Shared Function QuoteSqlText(ByVal value As String) As String
-        If value Is Nothing Then
-            Return ""
-        End If
-        Return value.Replace("'", "''")
-    End Function
-
 
 End Class

@@ -203,14 +203,5 @@ Partial Public Class FPDCLASSjH30
         DJIY08032F15 = True
     End Function
 
-    ''' <summary>
-    ''' Only the key text goes through here; the other values are numbers produced by Val or a
-    ''' format.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
-
 
 End Class

@@ -511,15 +511,4 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    ''' <summary>
-    ''' Each single quote is doubled so the value stays inside one quoted SQL literal; for example,
-    ''' O'A becomes O''A. Nothing is returned as an empty string rather than raising.
-    ''' </summary>
-    Private Shared Function EscapeSqlLiteral(ByVal value As String) As String
-        If value Is Nothing Then
-            Return ""
-        End If
-        Return value.Replace("'", "''")
-    End Function
-
 End Class

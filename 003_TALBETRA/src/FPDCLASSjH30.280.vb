@@ -115,7 +115,7 @@ Partial Public Class FPDCLASSjH30
             SQL &= " where " _
                 & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                  & "  and " _
-                 & "  tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+                 & "  tb1.TCD=" & ToNumericLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
                  & " and " _
                 & "  EXISTS(SELECT HCD FROM  保険者マスタ WHERE HCD =  tb1.HCD) " _
                 & " and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914') " _
@@ -130,9 +130,9 @@ Partial Public Class FPDCLASSjH30
             SQL &= " where " _
                  & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                  & "  and " _
-                 & "  tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+                 & "  tb1.TCD=" & ToNumericLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
                  & "   and " _
-                 & "  tb1.HCD=" & ToNumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
+                 & "  tb1.HCD=" & ToNumericLiteral2(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
                  & " and " _
                 & "  EXISTS(SELECT HCD FROM  保険者マスタ WHERE HCD =  tb1.HCD) " _
                 & " and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914') " _
@@ -356,7 +356,7 @@ Partial Public Class FPDCLASSjH30
     ''' "7". Empty, Nothing or non-numeric text, or a value outside the Long range, throws
     ''' ArgumentException.
     ''' </summary>
-    Private Shared Function ToNumericLiteral(value As String) As String
+    Private Shared Function ToNumericLiteral2(value As String) As String
         Dim n As Long
         ' This runs while the SQL is built, before the Try, so the exception reaches the caller
         ' without the wrapping below. Its own message already carries the method name.

@@ -47,14 +47,14 @@ Partial Public Class FPDCLASSjH30
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             SqlW += " where " _
             & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'  " _
-            & " and   tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+            & " and   tb1.TCD=" & ToNumericLiteral3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
             & " and   EXISTS(SELECT HCD FROM  保険者マスタ WHERE HCD =  tb1.HCD) " _
             & " and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')"
         Else
             SqlW += " where " _
             & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'  " _
-            & " and   tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "  " _
-            & " and   tb1.HCD=" & ToNumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
+            & " and   tb1.TCD=" & ToNumericLiteral3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "  " _
+            & " and   tb1.HCD=" & ToNumericLiteral3(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
             & " and   EXISTS(SELECT HCD FROM  保険者マスタ WHERE HCD =  tb1.HCD) " _
             & " and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914') "
         End If
@@ -148,7 +148,7 @@ Partial Public Class FPDCLASSjH30
     ''' Only ASCII digits pass, which lets the value be placed in the SQL without quotes; an empty
     ''' or non-digit code throws ArgumentException.
     ''' </summary>
-    Private Shared Function ToNumericLiteral(ByVal value As String) As String
+    Private Shared Function ToNumericLiteral3(ByVal value As String) As String
         If String.IsNullOrEmpty(value) Then
             Throw New ArgumentException("数値コードが指定されていません。")
         End If

@@ -1106,18 +1106,4 @@ Partial Public Class FPDCLASSjH30
         DJIY0600112 = True
     End Function
 
-    '---------------------------------------------------------------------
-    '　機能：SQL文字列リテラル用に単一引用符を二重化する
-    '---------------------------------------------------------------------
-    Private Shared Function SqlLiteral(ByVal value As String) As String
-        ' Nothing becomes an empty string, so a missing value is written as '' inside the quotes
-        ' rather than breaking the statement.
-        If value Is Nothing Then
-            Return ""
-        End If
-        ' Each single quote is doubled so the value stays inside its quoted SQL literal; a'b
-        ' becomes a''b. Callers must still add the surrounding quotes themselves.
-        Return value.Replace("'", "''")
-    End Function
-
 End Class

@@ -116,7 +116,7 @@ Partial Public Class FPDCLASSjH30
             SQL += " where "
             ' BETWEEN includes both ends, and a start year after the end year matches nothing.
             ' SqlText quotes both years.
-            SQL += " tb1.NENDO between " & SqlText(g開始年度) & " and " & SqlText(g終了年度) & " "
+            SQL += " tb1.NENDO between " & SqlText2(g開始年度) & " and " & SqlText2(g終了年度) & " "
             SQL += "  and "
             ' Long.Parse runs before the Try, so an empty or non-numeric prefecture number throws
             ' FormatException without the function name prefix and before any file is opened.
@@ -129,7 +129,7 @@ Partial Public Class FPDCLASSjH30
                    " and   tb1.DIV=01"
         Else
             SQL += " where "
-            SQL += " tb1.NENDO between " & SqlText(g開始年度) & " and " & SqlText(g終了年度) & " "
+            SQL += " tb1.NENDO between " & SqlText2(g開始年度) & " and " & SqlText2(g終了年度) & " "
             SQL += "  and "
             ' Same filters as above plus the single insurer. The 901 to 914 exclusion still
             ' applies here, so asking for one of those codes yields no rows and no file.
@@ -420,14 +420,6 @@ Partial Public Class FPDCLASSjH30
 pass1:
 
         DJOY0501H = True
-    End Function
-
-    ''' <summary>
-    ''' Builds a quoted SQL string literal. Embedded quotes are doubled and Nothing becomes an empty
-    ''' literal, so a'b gives 'a''b'.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As String) As String
-        Return "'" & If(value, "").Replace("'", "''") & "'"
     End Function
 
 End Class

@@ -232,15 +232,6 @@ Partial Public Class FPDCLASSjH30
     End Function
 
     ''' <summary>
-    ''' Nothing becomes an empty string. Single quotes are doubled so the value stays inside its
-    ''' quoted literal.
-    ''' </summary>
-    Private Shared Function SqlTextLiteral(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
-
-    ''' <summary>
     ''' The value is trimmed, parsed and written back with the invariant culture, so only digits and
     ''' an optional sign reach the SQL. Blank or non-numeric text throws FormatException, values
     ''' beyond Long throw OverflowException, and Nothing fails at Trim.

@@ -7,7 +7,7 @@ Partial Public Class FPDCLASSjH30
     ''' For example " 13 " returns "13". An empty or null value throws instead of producing an empty
     ''' condition.
     ''' </summary>
-    Private Shared Function 数字コード(ByVal value As String) As String
+    Private Shared Function 数字コード2(ByVal value As String) As String
         Dim code As String = If(value, "").Trim()
         If code.Length = 0 Then
             Throw New ArgumentException("数字コードが不正です。")
@@ -82,7 +82,7 @@ Partial Public Class FPDCLASSjH30
             StrSql &= " where " _
              & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" _
             & "   and " _
-             & "  tb1.TCD=" & 数字コード(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+             & "  tb1.TCD=" & 数字コード2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
             & " and " _
                 & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " _
             & " and " _
@@ -96,9 +96,9 @@ Partial Public Class FPDCLASSjH30
             StrSql &= " where " _
              & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" _
             & "   and " _
-             & "  tb1.TCD=" & 数字コード(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+             & "  tb1.TCD=" & 数字コード2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
             & "   and " _
-             & "  tb1.HCD=" & 数字コード(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
+             & "  tb1.HCD=" & 数字コード2(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
             & " and " _
                 & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " _
             & " and " _

@@ -689,13 +689,4 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    ''' <summary>
-    ''' This escapes text for a single-quoted SQL literal by doubling each quote, so "a'b" becomes
-    ''' "a''b". Nothing becomes an empty string, so the caller writes '' instead of NULL.
-    ''' </summary>
-    Private Shared Function SqlLiteral(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
-
 End Class

@@ -41,7 +41,7 @@ Partial Public Class FPDCLASSjH30
             ' literal. The prefecture code is checked as digits first, and gDIV is an Integer.
             sCOM1 = sCOM1 & " where " &
                 " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
-                "  and " & "  tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) &
+                "  and " & "  tb1.TCD=" & ToNumericLiteral4(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) &
                 " and " & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD = " & " tb1.HCD and TCD=tb1.TCD) " &
                 " and " & "  (select J_FPD from 報告マスタ where TCD=tb1.TCD " & "  and " & "  HCD=tb1.HCD)=1" &
                 " and " & " (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')" &
@@ -49,8 +49,8 @@ Partial Public Class FPDCLASSjH30
         Else
             sCOM1 = sCOM1 & " where " &
                 " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
-                "  and " & "  tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) &
-                "  and " & "  tb1.HCD=" & ToNumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) &
+                "  and " & "  tb1.TCD=" & ToNumericLiteral4(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) &
+                "  and " & "  tb1.HCD=" & ToNumericLiteral4(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) &
                 " and " & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD = " & " tb1.HCD and TCD=tb1.TCD) " &
                 " and " & "  (select J_FPD from 報告マスタ where TCD=tb1.TCD " & "  and " & "  HCD=tb1.HCD)=1" &
             " and " & " (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')" &
@@ -184,7 +184,7 @@ Partial Public Class FPDCLASSjH30
     ''' string fails too. The text is returned unchanged, so "07" goes into the SQL as the bare
     ''' literal 07.
     ''' </summary>
-    Private Shared Function ToNumericLiteral(ByVal value As String) As String
+    Private Shared Function ToNumericLiteral4(ByVal value As String) As String
         Dim n As Long
         If Not Long.TryParse(value, Globalization.NumberStyles.None, Globalization.CultureInfo.InvariantCulture, n) Then
             Throw New ArgumentException("Invalid numeric code: " & value)

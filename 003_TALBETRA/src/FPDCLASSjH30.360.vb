@@ -15,14 +15,6 @@ Partial Public Class FPDCLASSjH30
     End Function
 
     ''' <summary>
-    ''' Parses as an integer so that only digits reach the SQL text; empty or non-numeric input
-    ''' throws. Leading zeros are dropped, for example "013" becomes 13.
-    ''' </summary>
-    Private Shared Function SqlIntegerLiteral(ByVal value As String) As String
-        Return Long.Parse(value, NumberStyles.Integer, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)
-    End Function
-
-    ''' <summary>
     ''' 次世代　情報を作成する
     ''' </summary>
     ''' <param name="g開始年度"></param>

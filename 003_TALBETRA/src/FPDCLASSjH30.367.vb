@@ -69,7 +69,7 @@ Partial Public Class FPDCLASSjH30
             sBUF &= " where " _
                  & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                  & "  and " _
-                 & "  tb1.TCD=" & SqlNumberLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()) & " and " _
+                 & "  tb1.TCD=" & SqlNumberLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()) & " and " _
                  & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " _
                  & " and " _
                  & "  (select J_FPD from 報告マスタ where TCD=tb1.TCD  " _
@@ -81,9 +81,9 @@ Partial Public Class FPDCLASSjH30
             sBUF &= " where " _
                  & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                  & "  and " _
-                 & "  tb1.TCD=" & SqlNumberLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()) & " " _
+                 & "  tb1.TCD=" & SqlNumberLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()) & " " _
                  & "  and " _
-                 & "  tb1.HCD=" & SqlNumberLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()) & "" _
+                 & "  tb1.HCD=" & SqlNumberLiteral2(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()) & "" _
                  & " and " _
                  & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " _
                  & " and " _
@@ -215,7 +215,7 @@ DJOY06011Z_EXIT:
     ''' else becomes NULL, and "col=NULL" matches no row, so a bad prefecture or insurer number
     ''' yields an empty result and the file is deleted.
     ''' </summary>
-    Private Function SqlNumberLiteral(ByVal value As String) As String
+    Private Function SqlNumberLiteral2(ByVal value As String) As String
         If System.Text.RegularExpressions.Regex.IsMatch(value, "^\s*[0-9]+\s*$") Then
             Return value
         End If

@@ -68,7 +68,7 @@ Partial Public Class FPDCLASSjH30
             ' throws.
             wsSQL += " where " & _
                          " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'  " & _
-                         " and   tb1.TCD=" & SqlIntegerLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & _
+                         " and   tb1.TCD=" & SqlIntegerLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & _
                          " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " & _
                          " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" & _
                          " and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')" +
@@ -76,8 +76,8 @@ Partial Public Class FPDCLASSjH30
         Else
             wsSQL += " where " & _
                          " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'  " & _
-                         " and   tb1.TCD=" & SqlIntegerLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & _
-                         "   and   tb1.HCD=" & SqlIntegerLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & _
+                         " and   tb1.TCD=" & SqlIntegerLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & _
+                         "   and   tb1.HCD=" & SqlIntegerLiteral2(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & _
                          " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " & _
                          " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" & _
                          " and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')" +
@@ -229,7 +229,7 @@ PASS:
     ''' or empty input, inner spaces, decimal points and group separators all throw
     ''' ArgumentException before any SQL is sent.
     ''' </summary>
-    Private Shared Function SqlIntegerLiteral(ByVal value As String) As String
+    Private Shared Function SqlIntegerLiteral2(ByVal value As String) As String
         Dim n As Long
         Dim s As String = If(value, "").Trim()
         If Not Long.TryParse(s, System.Globalization.NumberStyles.AllowLeadingSign, System.Globalization.CultureInfo.InvariantCulture, n) Then

@@ -52,16 +52,16 @@ Partial Public Class FPDCLASSjH30
             ' row is kept only if its insurer is in 保険者マスタ and 報告マスタ has J_FPD = 1 for it. Insurer
             ' codes 901 to 914 are always left out. When 報告マスタ has no row for the insurer, the
             ' comparison is not true and the row is dropped.
-            strSQLx = strSQLx & " where  tb1.NENDO between " & SqlText(g開始年度) & " and " & SqlText(g終了年度) & " " & _
-                      "  and   tb1.TCD=" & SqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & _
+            strSQLx = strSQLx & " where  tb1.NENDO between " & SqlText2(g開始年度) & " and " & SqlText2(g終了年度) & " " & _
+                      "  and   tb1.TCD=" & SqlNumber2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & _
                       "and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " & _
                       " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" & _
                       " and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')" & _
                       "   and   tb1.DIV=" & gDIV
         Else
-            strSQLx = strSQLx & " where  tb1.NENDO between " & SqlText(g開始年度) & " and " & SqlText(g終了年度) & " " & _
-                      "  and   tb1.TCD=" & SqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "  " & _
-                      " and   tb1.HCD=" & SqlNumber(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " & _
+            strSQLx = strSQLx & " where  tb1.NENDO between " & SqlText2(g開始年度) & " and " & SqlText2(g終了年度) & " " & _
+                      "  and   tb1.TCD=" & SqlNumber2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "  " & _
+                      " and   tb1.HCD=" & SqlNumber2(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " & _
                       "and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " & _
                       " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" & _
                       " and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')" & _
@@ -84,8 +84,8 @@ Partial Public Class FPDCLASSjH30
                     ' The year is compared as a yyyy/MM/dd literal, so it must equal the JISY07011
                     ' year exactly.
                     strSQLx2 = strSQLx2 & " WHERE  t1.NENDO='" & vNENDO.ToString("yyyy/MM/dd") & "'" & _
-                                          " AND t1.TCD=" & SqlNumber(Jdr.Item("tb1_TCD").ToString()) & _
-                                          " AND t1.HCD=" & SqlNumber(Jdr.Item("tb1_HCD").ToString())
+                                          " AND t1.TCD=" & SqlNumber2(Jdr.Item("tb1_TCD").ToString()) & _
+                                          " AND t1.HCD=" & SqlNumber2(Jdr.Item("tb1_HCD").ToString())
                     strSQLx2 = strSQLx2 & " AND t1.DIV=" & gDIV
 
                     Jdr2 = dbj.ExecuteSql2(strSQLx2)
@@ -116,7 +116,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                             '調査年月  F 6 --------
                     ' The data identification digit is the insurer's DIV in 保険者マスタ, looked up by
                     ' HCD alone without TCD.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SqlNumber(Jdr.Item("tb1_HCD").ToString()))).ToString("0")     'データ識別番号  F 1 
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SqlNumber2(Jdr.Item("tb1_HCD").ToString()))).ToString("0")     'データ識別番号  F 1 
                     ' Slots 7 to 76 are not written here, so they stay Nothing for the new row.
                     JISYFDW(6, OUTCNT) = Space(84)
 
@@ -168,14 +168,7 @@ Partial Public Class FPDCLASSjH30
         Exit Function
     End Function
 
-    Private Shared Function SqlText(value As String) As String
-        ' Nothing becomes an empty string literal. Single quotes are doubled so the value stays
-        ' inside the quoted literal.
-        If value Is Nothing Then value = ""
-        Return "'" & value.Replace("'", "''") & "'"
-    End Function
-
-    Private Shared Function SqlNumber(value As String) As String
+    Private Shared Function SqlNumber2(value As String) As String
         ' Long.Parse is used only to check the value. A non-integer, an out-of-range value or
         ' Nothing throws before any SQL is built. The original string is returned unchanged, not
         ' the parsed number.

@@ -244,14 +244,4 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    ''' <summary>
-    ''' Parses with the invariant culture, allowing surrounding spaces and a leading sign. Empty,
-    ''' non-numeric or out-of-range text throws before any query is sent. Leading zeros are dropped
-    ''' ("01" gives "1"), so the codes are compared as numbers. The call is outside the Try, so the
-    ''' message gets no method-name prefix.
-    ''' </summary>
-    Private Shared Function ToSqlIntegerLiteral(value As String) As String
-        Return Long.Parse(value, Globalization.NumberStyles.Integer, Globalization.CultureInfo.InvariantCulture).ToString(Globalization.CultureInfo.InvariantCulture)
-    End Function
-
 End Class

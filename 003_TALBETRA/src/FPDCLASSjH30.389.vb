@@ -109,7 +109,7 @@ Partial Public Class FPDCLASSjH30
             ' Val keeps only the leading number, so text that is not numeric becomes 0. The
             ' invariant culture keeps the decimal point as ".".
             sqlSTRING &= "  and " _
-             & "  tb1.TCD=" & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ).ToString(Globalization.CultureInfo.InvariantCulture) & " "
+             & "  tb1.TCD=" & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ).ToString(System.Globalization.CultureInfo.InvariantCulture) & " "
 
             ' Only providers listed in 保険者マスタ under the same prefecture are kept.
             sqlSTRING &= "and  " _
@@ -143,12 +143,12 @@ Partial Public Class FPDCLASSjH30
             sqlSTRING &= " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' "
 
             sqlSTRING &= "  and " _
-                & "  tb1.TCD=" & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ).ToString(Globalization.CultureInfo.InvariantCulture) & " "
+                & "  tb1.TCD=" & Val(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ).ToString(System.Globalization.CultureInfo.InvariantCulture) & " "
 
             ' HCD is compared here as a number, while the exclusion list compares it as quoted
             ' text.
             sqlSTRING &= "  and " _
-                & "  tb1.HCD=" & Val(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ).ToString(Globalization.CultureInfo.InvariantCulture) & ""
+                & "  tb1.HCD=" & Val(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ).ToString(System.Globalization.CultureInfo.InvariantCulture) & ""
 
             sqlSTRING &= " and  " _
                 & " EXISTS(SELECT HCD" & " FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD)"

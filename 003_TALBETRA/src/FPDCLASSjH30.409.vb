@@ -60,7 +60,7 @@ Partial Public Class FPDCLASSjH30
             strSQL = strSQL & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' "
             ' ToSqlNumberLiteral throws on an empty or non-numeric prefecture number. This runs
             ' before the Try, so that exception reaches the caller without the method-name prefix.
-            strSQL = strSQL & "  and   tb1.TCD=" & ToSqlNumberLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)   '★★★20110111
+            strSQL = strSQL & "  and   tb1.TCD=" & ToSqlNumberLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)   '★★★20110111
             ' DIV 53 selects the base row. The breakdown query finds its six companion rows at
             ' fixed offsets from this number.
             strSQL = strSQL & "  and   tb1.DIV=53"
@@ -92,10 +92,10 @@ Partial Public Class FPDCLASSjH30
         Else
             strSQL = strSQL & " where "
             strSQL = strSQL & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' "
-            strSQL = strSQL & "  and   tb1.TCD=" & ToSqlNumberLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)   '★★★20110111
+            strSQL = strSQL & "  and   tb1.TCD=" & ToSqlNumberLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)   '★★★20110111
             ' HCD goes through the same numeric parse as TCD, so an insurer number such as "007"
             ' is sent as 7.
-            strSQL = strSQL & "   and   tb1.HCD=" & ToSqlNumberLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)   '★★★20110111
+            strSQL = strSQL & "   and   tb1.HCD=" & ToSqlNumberLiteral2(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)   '★★★20110111
             strSQL = strSQL & "   and   tb1.DIV=53"
             strSQL = strSQL & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD = "
             strSQL = strSQL & " tb1.HCD and TCD=tb1.TCD) "
@@ -661,7 +661,7 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    Private Shared Function ToSqlNumberLiteral(ByVal value As String) As String
+    Private Shared Function ToSqlNumberLiteral2(ByVal value As String) As String
         ' NumberStyles.Number with the invariant culture accepts surrounding spaces, a leading
         ' sign, comma group separators and a dot decimal. " 1,234 " gives "1234" and "007" gives
         ' "7". An empty or non-numeric value throws. The result holds only digits, a sign and a

@@ -403,11 +403,4 @@ Partial Public Class FPDCLASSjH30
 		Return r
 	End Function
 
-	Private Shared Function EscapeSqlText(ByVal s As String) As String
-		If s Is Nothing Then
-			Return ""
-		End If
-		Return s.Replace("'", "''")
-	End Function
-
 End Class

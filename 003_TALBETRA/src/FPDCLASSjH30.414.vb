@@ -682,15 +682,5 @@ Partial Public Class FPDCLASSjH30
         Return If(value, "").Replace("'", "''")
     End Function
 
-    ''' <summary>
-    ''' Produces canonical integer text by parsing as a Long with invariant culture.
-    ''' NumberStyles.Integer allows surrounding whitespace and a leading sign, so " 007" yields "7"
-    ''' and "-3" stays "-3". Nothing throws ArgumentNullException, empty or non-numeric text throws
-    ''' FormatException, and values outside the Long range throw OverflowException.
-    ''' </summary>
-    Private Shared Function ToSqlInteger(ByVal value As String) As String
-        Return Long.Parse(value, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
-    End Function
-
 
 End Class

@@ -42,7 +42,7 @@ Partial Public Class FPDCLASSjH30
             strSQL = strSQL & " where " &
                     " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
                     "  and " &
-                    "  tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString) & " " &
+                    "  tb1.TCD=" & ToNumericLiteral5(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString) & " " &
                     " and " &
                     "  tb1.DIV=38 " &
                     "and " &
@@ -60,9 +60,9 @@ Partial Public Class FPDCLASSjH30
             strSQL = strSQL & " where " &
                     " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
                     "  and " &
-                    "  tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString) & " " &
+                    "  tb1.TCD=" & ToNumericLiteral5(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString) & " " &
                     "  and " &
-                    "  tb1.HCD=" & ToNumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString) & " " &
+                    "  tb1.HCD=" & ToNumericLiteral5(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString) & " " &
                     "  and " &
                     "  tb1.DIV=38 " &
                     "and " &
@@ -544,7 +544,7 @@ Partial Public Class FPDCLASSjH30
     ''' placed into SQL without quotes. For example " 13 " gives "13". Input of "", "-1" or "1.5",
     ''' or full-width digits, throws ArgumentException.
     ''' </summary>
-    Private Shared Function ToNumericLiteral(value As String) As String
+    Private Shared Function ToNumericLiteral5(value As String) As String
         ' A Nothing argument is treated as empty and so also throws.
         Dim s As String = If(value, "").Trim()
         If s.Length = 0 Then

@@ -50,7 +50,7 @@ Partial Public Class FPDCLASSjH30
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             SQLstr += " where " _
                 + " tb1.NENDO between '" + Replace(g開始年度, "'", "''") + "' and '" + Replace(g終了年度, "'", "''") + "' " _
-                + "  and   tb1.TCD=" + NumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+                + "  and   tb1.TCD=" + NumericLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
                 + "  and   tb1.DIV=60" _
                 + " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " _
                 + " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" _
@@ -62,8 +62,8 @@ Partial Public Class FPDCLASSjH30
         Else
             SQLstr += " where " _
                 + " tb1.NENDO between '" + Replace(g開始年度, "'", "''") + "' and '" + Replace(g終了年度, "'", "''") + "' " _
-                + "  and   tb1.TCD=" + NumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) + " " _
-                + "  and   tb1.HCD=" + NumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
+                + "  and   tb1.TCD=" + NumericLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) + " " _
+                + "  and   tb1.HCD=" + NumericLiteral2(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
                 + "   and   tb1.DIV=60" _
                 + " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " _
                 + " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" _
@@ -180,7 +180,7 @@ Partial Public Class FPDCLASSjH30
         DJOY070112F12 = True
     End Function
 
-    Private Shared Function NumericLiteral(ByVal value As String) As String
+    Private Shared Function NumericLiteral2(ByVal value As String) As String
         Dim parsed As Decimal
         If value Is Nothing OrElse Not Decimal.TryParse(value, NumberStyles.Integer, CultureInfo.InvariantCulture, parsed) Then
             Throw New ArgumentException("数値ではありません: " & value)

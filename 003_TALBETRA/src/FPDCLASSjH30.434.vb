@@ -47,7 +47,7 @@ Partial Public Class FPDCLASSjH30
             ' stay inside the literal.
             StrSql &= " where " &
                 " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
-                "  and   tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
+                "  and   tb1.TCD=" & ToNumericLiteral6(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
                 " and   tb1.DIV=46" &
                 " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " &
                 " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" &
@@ -59,8 +59,8 @@ Partial Public Class FPDCLASSjH30
             ' bare number, so "013" and "13" both produce 13.
             StrSql &= " where " &
                 " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
-                "  and   tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
-                "  and   tb1.HCD=" & ToNumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " &
+                "  and   tb1.TCD=" & ToNumericLiteral6(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
+                "  and   tb1.HCD=" & ToNumericLiteral6(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " &
                 " and   tb1.DIV=46" &
                 " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " &
                 " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" &
@@ -625,7 +625,7 @@ Partial Public Class FPDCLASSjH30
     ''' sign are accepted. An empty string, a fraction, group separators or a value outside Long
     ''' range throws ArgumentException. Leading zeros are dropped, so " 007" gives "7".
     ''' </summary>
-    Private Shared Function ToNumericLiteral(value As String) As String
+    Private Shared Function ToNumericLiteral6(value As String) As String
         Dim number As Long
         If Not Long.TryParse(value, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture, number) Then
             Throw New ArgumentException("数値ではありません: " & value)

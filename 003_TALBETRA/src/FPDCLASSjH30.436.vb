@@ -180,12 +180,4 @@ Partial Public Class FPDCLASSjH30
     DJOY07011F12 = True
   End Function
 
-  ''' <summary>
-  ''' Throws on empty, non-numeric or out-of-range text, so only a plain integer is ever placed in
-  ''' the SQL. Invariant culture keeps the digits free of group separators.
-  ''' </summary>
-  Private Shared Function ToSqlInteger(value As String) As String
-    Return Long.Parse(value, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
-  End Function
-
 End Class

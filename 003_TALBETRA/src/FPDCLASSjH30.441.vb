@@ -285,13 +285,4 @@ Partial Public Class FPDCLASSjH30
         DJOY07011FZ03 = True
     End Function
 
-    ''' <summary>
-    ''' Parses the text as a whole number and writes it back with invariant culture, so only digits
-    ''' and an optional leading minus reach the SQL text. For example, " 013" becomes "13". Empty or
-    ''' non-numeric text throws FormatException, and anything beyond the Long range throws
-    ''' OverflowException.
-    ''' </summary>
-    Private Shared Function ToSqlInteger(ByVal value As String) As String
-        Return Long.Parse(value, Globalization.NumberStyles.Integer, Globalization.CultureInfo.InvariantCulture).ToString(Globalization.CultureInfo.InvariantCulture)
-    End Function
 End Class

@@ -175,13 +175,4 @@ Partial Public Class FPDCLASSjH30
         DJOY07011FZ09 = True
     End Function
 
-    ''' <summary>
-    ''' Parses as a whole Int64 in the invariant culture. Surrounding spaces and a leading sign are
-    ''' accepted; anything else throws before the query text is used. Leading zeros are dropped, so
-    ''' " 07" gives "7".
-    ''' </summary>
-    Private Shared Function ToSqlNumber(value As String) As String
-        Return Long.Parse(value, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
-    End Function
-
 End Class

@@ -46,7 +46,7 @@ Partial Public Class FPDCLASSjH30
             SQL = SQL & " where " &
                 " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
                 "  and  " &
-                " tb1.TCD=" & ToNumericCodeLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
+                " tb1.TCD=" & ToNumericCodeLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
                 " and  " &
                 " tb1.DIV=46" & " " &
                 "and  " &
@@ -67,9 +67,9 @@ Partial Public Class FPDCLASSjH30
             SQL = SQL & " where " &
                 " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
                 "  and  " &
-                " tb1.TCD=" & ToNumericCodeLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
+                " tb1.TCD=" & ToNumericCodeLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
                 "  and  " &
-                " tb1.HCD=" & ToNumericCodeLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " &
+                " tb1.HCD=" & ToNumericCodeLiteral2(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " &
                 "  and  " &
                 " tb1.DIV=46" & " " &
                 "and  " &
@@ -492,7 +492,7 @@ Partial Public Class FPDCLASSjH30
     End Function
 
     '数値コードをSQLの数値リテラルとして返す
-    Private Shared Function ToNumericCodeLiteral(ByVal value As String) As String
+    Private Shared Function ToNumericCodeLiteral2(ByVal value As String) As String
         ' Nothing is treated as empty, and surrounding spaces are trimmed before the check.
         Dim v As String = If(value, "").Trim()
         If v = "" Then

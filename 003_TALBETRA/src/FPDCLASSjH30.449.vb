@@ -672,13 +672,4 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    ''' <summary>
-    ''' Turns caller text into a canonical integer literal before it is put into SQL; for example "
-    ''' 013" becomes "13". Long.Parse throws FormatException on empty or non-numeric text and
-    ''' OverflowException outside the Long range.
-    ''' </summary>
-    Private Shared Function ToSqlIntegerLiteral(ByVal value As String) As String
-        Return Long.Parse(value, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
-    End Function
-
 End Class

@@ -44,7 +44,7 @@ Partial Public Class FPDCLASSjH30
             strSQL = strSQL & " where " & _
                      " tb1.NENDO between '" + Replace(g開始年度, "'", "''") + "' and '" + Replace(g終了年度, "'", "''") + "' " & _
                      "  and " & _
-                     "  tb1.TCD=" & SqlIntegerLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & _
+                     "  tb1.TCD=" & SqlIntegerLiteral3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & _
                      "  and " & _
                      "  tb1.DIV=30" & _
                      " and " & _
@@ -64,9 +64,9 @@ Partial Public Class FPDCLASSjH30
             strSQL = strSQL & " where " & _
                      " tb1.NENDO between '" + Replace(g開始年度, "'", "''") + "' and '" + Replace(g終了年度, "'", "''") + "' " & _
                      "  and " & _
-                     "  tb1.TCD=" & SqlIntegerLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & _
+                     "  tb1.TCD=" & SqlIntegerLiteral3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & _
                      "   and " & _
-                     "  tb1.HCD=" & SqlIntegerLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & _
+                     "  tb1.HCD=" & SqlIntegerLiteral3(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & _
                      "   and " & _
                      "  tb1.DIV=30" & _
                      " and " & _
@@ -237,7 +237,7 @@ Partial Public Class FPDCLASSjH30
     ''' digits reach the SQL text, unquoted. Surrounding spaces are allowed and leading zeros drop,
     ''' e.g. " 013" becomes "13". Anything non-numeric throws ArgumentException.
     ''' </summary>
-    Private Shared Function SqlIntegerLiteral(ByVal value As String) As String
+    Private Shared Function SqlIntegerLiteral3(ByVal value As String) As String
         Dim n As Long
         If Not Long.TryParse(value, NumberStyles.Integer, CultureInfo.InvariantCulture, n) Then
             Throw New ArgumentException("数値ではありません。", "value")

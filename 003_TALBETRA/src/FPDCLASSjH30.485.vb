@@ -49,7 +49,7 @@ Partial Public Class FPDCLASSjH30
             buf &= " where " _
                 & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                 & "  and " _
-                & "  tb1.TCD=" & DigitCodeLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
+                & "  tb1.TCD=" & DigitCodeLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
                 & " and " _
                 & "  tb1.DIV=30" _
                 & " and " _
@@ -64,9 +64,9 @@ Partial Public Class FPDCLASSjH30
             buf &= " where " _
                 & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                 & "  and " _
-                & "  tb1.TCD=" & DigitCodeLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
+                & "  tb1.TCD=" & DigitCodeLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
                 & "  and " _
-                & "  tb1.HCD=" & DigitCodeLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " _
+                & "  tb1.HCD=" & DigitCodeLiteral2(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " _
                 & "  and " _
                 & "  tb1.DIV=30" _
                 & " and " _
@@ -272,7 +272,7 @@ Partial Public Class FPDCLASSjH30
     ''' so it can be placed into SQL without quotes. A Nothing, blank or non-digit value throws
     ''' ArgumentException.
     ''' </summary>
-    Private Function DigitCodeLiteral(ByVal value As String) As String
+    Private Function DigitCodeLiteral2(ByVal value As String) As String
         Dim s As String = If(value, "").Trim()
         If s.Length = 0 Then Throw New ArgumentException("Code must be numeric.")
         For Each c As Char In s

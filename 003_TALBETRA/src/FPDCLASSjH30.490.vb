@@ -48,7 +48,7 @@ Partial Public Class FPDCLASSjH30
             ' quoted text.
             strSQL = strSQL &
                     " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
-                    "  and   tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
+                    "  and   tb1.TCD=" & ToNumericLiteral7(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
                     " and   tb1.DIV=53 and " &
                     "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " &
                     " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1 " &
@@ -60,7 +60,7 @@ Partial Public Class FPDCLASSjH30
             ' number.
             strSQL = strSQL &
                     " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
-                    "  and   tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "   and   tb1.HCD=" & ToNumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) &
+                    "  and   tb1.TCD=" & ToNumericLiteral7(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "   and   tb1.HCD=" & ToNumericLiteral7(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) &
                     "   and   tb1.DIV=53 and " &
                     "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " &
                     " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1 " &
@@ -545,7 +545,7 @@ Partial Public Class FPDCLASSjH30
     ''' non-numeric text throws FormatException, a value beyond Long throws OverflowException, and
     ''' Nothing fails at Trim.
     ''' </summary>
-    Private Shared Function ToNumericLiteral(value As String) As String
+    Private Shared Function ToNumericLiteral7(value As String) As String
         Return Long.Parse(value.Trim(), NumberStyles.Integer, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)
     End Function
 

@@ -513,16 +513,5 @@ Partial Public Class FPDCLASSjH30
         DJOY070211F10 = True
     End Function
 
-    ''' <summary>
-    ''' The value is parsed as a whole Long with the invariant culture and written back, so only an
-    ''' integer reaches the SQL text. For example, " 013" becomes "13", which drops the leading
-    ''' zero. Empty, non-numeric or out-of-range input throws FormatException or OverflowException.
-    ''' Because the WHERE clause is built before the Try, that exception reaches the caller without
-    ''' the method-name prefix.
-    ''' </summary>
-    Private Shared Function ToSqlIntegerLiteral(ByVal value As String) As String
-        Return Long.Parse(value, NumberStyles.Integer, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)
-    End Function
-
 
 End Class

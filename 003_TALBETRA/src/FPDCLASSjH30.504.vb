@@ -44,7 +44,7 @@ Partial Public Class FPDCLASSjH30
             sqlstr = sqlstr & " where " & _
                 " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " & _
                 "  and " & _
-                "  tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & _
+                "  tb1.TCD=" & ToNumericLiteral8(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & _
                 "  and " & _
                 "  tb1.DIV=53 and " & _
                 "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " & _
@@ -62,9 +62,9 @@ Partial Public Class FPDCLASSjH30
             sqlstr = sqlstr & " where " & _
                 " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " & _
                 "  and " & _
-                "  tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & _
+                "  tb1.TCD=" & ToNumericLiteral8(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & _
                 "  and " & _
-                "  tb1.HCD=" & ToNumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " & _
+                "  tb1.HCD=" & ToNumericLiteral8(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " & _
                 "  and " & _
                 "  tb1.DIV=53 and " & _
                 "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " & _
@@ -483,7 +483,7 @@ METAEND:
     ''' Returns the trimmed text so it can be spliced unquoted into SQL. Leading zeros are kept, so
     ''' " 07 " becomes "07".
     ''' </summary>
-    Private Shared Function ToNumericLiteral(ByVal value As String) As String
+    Private Shared Function ToNumericLiteral8(ByVal value As String) As String
         ' Nothing is treated as empty, so it is rejected below rather than causing a
         ' null-reference error.
         Dim s As String = If(value, "").Trim()

@@ -1106,9 +1106,4 @@ Partial Public Class FPDCLASSjH30
         Exit Function
     End Function
 
-    Private Shared Function SqlLiteralText(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
-
 End Class

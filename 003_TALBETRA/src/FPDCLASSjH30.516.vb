@@ -551,7 +551,7 @@ Partial Public Class FPDCLASSjH30
     ''' these exceptions reach the caller without the method-name prefix.
     ''' </summary>
     Private Shared Function 数値コード文字列(ByVal s As String) As String
-        Return Long.Parse(s, Globalization.NumberStyles.Integer, Globalization.CultureInfo.InvariantCulture).ToString(Globalization.CultureInfo.InvariantCulture)
+        Return Long.Parse(s, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
     End Function
 
 #End Region

@@ -914,8 +914,4 @@ Exit_P:
         Return rtn
     End Function
 
-    Private Shared Function EscapeSqlLiteral(value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
 End Class

@@ -39,7 +39,7 @@ Partial Public Class FPDCLASSjH30
             ' bounds are quoted with single quotes doubled.
             mySelection = mySelection + " where " _
                                  + " tb1.NENDO between '" + Replace(g開始年度, "'", "''") + "' and '" + Replace(g終了年度, "'", "''") + "'" _
-                                 + "   and   tb1.TCD=" + NumericCode(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+                                 + "   and   tb1.TCD=" + NumericCode2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
                                  + "  and   tb1.DIV=15" _
                                  + " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " _
                                  + " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" _
@@ -48,8 +48,8 @@ Partial Public Class FPDCLASSjH30
             ' Same filter as above, narrowed to the single insurer code given.
             mySelection = mySelection + " where " _
                                  + " tb1.NENDO between '" + Replace(g開始年度, "'", "''") + "' and '" + Replace(g終了年度, "'", "''") + "'" _
-                                 + "   and   tb1.TCD=" + NumericCode(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
-                                 + "   and   tb1.HCD=" + NumericCode(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
+                                 + "   and   tb1.TCD=" + NumericCode2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+                                 + "   and   tb1.HCD=" + NumericCode2(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
                                  + "   and   tb1.DIV=15" _
                                  + " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " _
                                  + " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" _
@@ -166,7 +166,7 @@ Partial Public Class FPDCLASSjH30
     ''' Returns the trimmed code only if it is non-empty and made only of the digits 0 to 9; null,
     ''' blank or any other character throws. The result is placed in SQL without quotes.
     ''' </summary>
-    Private Shared Function NumericCode(ByVal value As String) As String
+    Private Shared Function NumericCode2(ByVal value As String) As String
         Dim s As String = If(value, "").Trim()
         If s.Length = 0 Then Throw New ArgumentException("数値コードが不正です。")
         For Each c As Char In s

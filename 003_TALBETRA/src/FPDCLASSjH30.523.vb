@@ -197,10 +197,4 @@ Partial Public Class FPDCLASSjH30
         DJOY07021FZ06 = True
     End Function
 
-    Private Shared Function ToSqlInteger(ByVal value As String) As String
-        ' Parses with invariant culture and writes back a plain integer, so "07" becomes "7". A
-        ' null, empty or non-integer code throws before any SQL runs.
-        Return Long.Parse(value, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
-    End Function
-
 End Class

@@ -544,12 +544,4 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    ''' <summary>
-    ''' Doubles single quotes so the value can sit inside a quoted SQL literal: a'b becomes a''b.
-    ''' Nothing becomes an empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As String) As String
-        Return If(value, "").Replace("'", "''")
-    End Function
-
 End Class

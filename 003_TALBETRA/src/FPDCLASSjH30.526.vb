@@ -291,15 +291,6 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    ''' <summary>
-    ''' Only text that parses as a 64-bit integer reaches the SQL. Empty, non-numeric or overflowing
-    ''' input throws here, before the Try block, so it is not wrapped with the method name. Leading
-    ''' zeros are dropped, so "05" becomes "5".
-    ''' </summary>
-    Private Shared Function ToSqlInteger(ByVal value As String) As String
-        Return Long.Parse(value, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
-    End Function
-
 #End Region
 
 

@@ -40,7 +40,7 @@ Partial Public Class FPDCLASSjH30
             ' out.
             strSQL &= " where " & _
                 " tb1.NENDO between '" & SqlText(g開始年度) & "' and '" & SqlText(g終了年度) & "' " & _
-                "  and " & "  tb1.TCD=" & SqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & _
+                "  and " & "  tb1.TCD=" & SqlNumber9(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & _
                 " and " & _
                 "  tb1.DIV=46 and " & _
                 "  EXISTS(SELECT HCD FROM 保険者マスタ " & _
@@ -54,8 +54,8 @@ Partial Public Class FPDCLASSjH30
             ' Same filter as the branch above, narrowed to the one insurer number given.
             strSQL &= " where " & _
                 " tb1.NENDO between '" & SqlText(g開始年度) & "' and '" & SqlText(g終了年度) & "' " & _
-                "  and " & "  tb1.TCD=" & SqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & _
-                "  and " & "  tb1.HCD=" & SqlNumber(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " & _
+                "  and " & "  tb1.TCD=" & SqlNumber9(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & _
+                "  and " & "  tb1.HCD=" & SqlNumber9(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " & _
                 "  and " & _
                 "  tb1.DIV=46 and " & _
                 "  EXISTS(SELECT HCD FROM 保険者マスタ " & _
@@ -98,7 +98,7 @@ Partial Public Class FPDCLASSjH30
                         "t1.NENDO = t4.NENDO AND t1.TCD   = t4.TCD AND t1.HCD   = t4.HCD AND " & _
                         "t1.NENDO = t5.NENDO AND t1.TCD   = t5.TCD AND t1.HCD   = t5.HCD AND " & _
                         "t1.NENDO = t6.NENDO AND t1.TCD   = t6.TCD AND t1.HCD   = t6.HCD AND " & _
-                        " t1.NENDO='" & wNENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & SqlNumber(objReader("tb1_TCD")) & " AND t1.HCD=" & SqlNumber(objReader("tb1_HCD"))
+                        " t1.NENDO='" & wNENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & SqlNumber9(objReader("tb1_TCD")) & " AND t1.HCD=" & SqlNumber9(objReader("tb1_HCD"))
 
                     ' The six related rows are DIV 47 to 52. They are written as 01+46 through
                     ' 06+46 so the row number sits next to the main row's DIV 46.
@@ -260,7 +260,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")                                                      '-- 作成日
                     ' The group code is looked up by HCD alone, without TCD. Val turns a
                     ' non-numeric result into 0, which is written as "0".
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SqlNumber(objReader("tb1_HCD")))).ToString("0")  '--グループコード
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & SqlNumber9(objReader("tb1_HCD")))).ToString("0")  '--グループコード
                     ' 84 blanks fill columns of the record that this function does not set.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)                                                  '-- 空白
 
@@ -366,17 +366,8 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    '-- 文字列リテラル用（引用符を二重化）
-    Private Shared Function SqlText(ByVal value As String) As String
-        ' Nothing becomes an empty string, so the caller's quotes produce ''.
-        If value Is Nothing Then Return ""
-        ' Doubling single quotes keeps the value inside the surrounding quoted literal. For
-        ' example O'Neil becomes O''Neil.
-        Return value.Replace("'", "''")
-    End Function
-
     '-- 数値リテラル用（数値以外は受け付けない）
-    Private Shared Function SqlNumber(ByVal value As Object) As String
+    Private Shared Function SqlNumber9(ByVal value As Object) As String
         ' DBNull and Nothing convert to an empty string here, which fails the parse and throws.
         Dim text As String = Convert.ToString(value, CultureInfo.InvariantCulture)
         Dim d As Decimal

@@ -607,9 +607,4 @@ NextData:
         Return rtn
     End Function
 
-    Private Shared Function SqlStr(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
-
 End Class

@@ -39,7 +39,7 @@ Partial Public Class FPDCLASSjH30
 
         ' The prefecture code is checked to be digits only because it goes into the SQL without
         ' quotes. The text values are quoted with their single quotes doubled.
-        Dim wTCD As String = ToNumericCode(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ")
+        Dim wTCD As String = ToNumericCode2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ")
 
         ' An empty or Nothing insurer number selects every insurer of the prefecture. Otherwise
         ' only that one insurer is selected.
@@ -58,7 +58,7 @@ Partial Public Class FPDCLASSjH30
             wSql = wSql & " where " &
                           " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
                           "  and   tb1.TCD=" & wTCD & " " &
-                          "  and   tb1.HCD=" & ToNumericCode(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ") &
+                          "  and   tb1.HCD=" & ToNumericCode2(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ") &
                           "   and   tb1.DIV=26 and  " &
                           " EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " &
                           " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1 and " &
@@ -263,7 +263,7 @@ Partial Public Class FPDCLASSjH30
     ''' are kept, so " 013 " gives "013". Nothing, an empty string or a value such as "1a" raises an
     ''' ArgumentException carrying the parameter name.
     ''' </summary>
-    Private Shared Function ToNumericCode(ByVal value As String, ByVal name As String) As String
+    Private Shared Function ToNumericCode2(ByVal value As String, ByVal name As String) As String
         Dim wValue As String = If(value, "").Trim()
         If wValue.Length = 0 Then Throw New ArgumentException("Numeric code required.", name)
         For Each c As Char In wValue

@@ -50,7 +50,7 @@ Partial Public Class FPDCLASSjH30
             ' dropped. Insurer codes 901 to 914 are always left out.
             SqlState += " where " _
                         & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
-                        & "  and   tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+                        & "  and   tb1.TCD=" & ToNumericLiteral9(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
                         & "  and   tb1.DIV=8" _
                         & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD = " _
                         & " tb1.HCD and TCD=tb1.TCD) " _
@@ -61,8 +61,8 @@ Partial Public Class FPDCLASSjH30
             ' Same filter as the blank-insurer branch, narrowed to one insurer.
             SqlState += " where " _
                         & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
-                        & "  and   tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
-                        & "   and   tb1.HCD=" & ToNumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
+                        & "  and   tb1.TCD=" & ToNumericLiteral9(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+                        & "   and   tb1.HCD=" & ToNumericLiteral9(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
                         & "   and   tb1.DIV=8" _
                         & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD = " _
                         & " tb1.HCD and TCD=tb1.TCD) " _
@@ -290,9 +290,9 @@ Partial Public Class FPDCLASSjH30
     ''' 013 " becomes "13". An empty, non-numeric or out-of-Long-range value throws before any query
     ''' runs.
     ''' </summary>
-    Private Shared Function ToNumericLiteral(ByVal value As String) As String
-        Return Long.Parse(value, Globalization.NumberStyles.Integer, Globalization.CultureInfo.InvariantCulture) _
-            .ToString(Globalization.CultureInfo.InvariantCulture)
+    Private Shared Function ToNumericLiteral9(ByVal value As String) As String
+        Return Long.Parse(value, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture) _
+            .ToString(System.Globalization.CultureInfo.InvariantCulture)
     End Function
 
 End Class

@@ -50,7 +50,7 @@ Partial Public Class FPDCLASSjH30
             ' BETWEEN includes both year bounds. Quotes in the year text are doubled so they stay
             ' inside the SQL string literal.
             sqlstr = sqlstr & " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
-                              "  and   tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
+                              "  and   tb1.TCD=" & ToNumericLiteral10(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
                               " and   tb1.DIV=17" &
                               " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD = " &
                               " tb1.HCD and TCD=tb1.TCD) " &
@@ -66,8 +66,8 @@ Partial Public Class FPDCLASSjH30
                               "tb1.HCD<>'913' and tb1.HCD<>'914')"
         Else
             sqlstr = sqlstr & " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
-                              "  and   tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
-                              "  and   tb1.HCD=" & ToNumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " &
+                              "  and   tb1.TCD=" & ToNumericLiteral10(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
+                              "  and   tb1.HCD=" & ToNumericLiteral10(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " &
                               "  and   tb1.DIV=17" &
                               " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD = " &
                               " tb1.HCD and TCD=tb1.TCD) " &
@@ -271,7 +271,7 @@ Partial Public Class FPDCLASSjH30
     ''' " 013 " gives "13" and "1,234" gives "1234". Non-numeric text throws FormatException, and
     ''' Nothing fails at Trim.
     ''' </summary>
-    Private Shared Function ToNumericLiteral(value As String) As String
+    Private Shared Function ToNumericLiteral10(value As String) As String
         Return Decimal.Parse(value.Trim(), NumberStyles.Number, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)
     End Function
 

@@ -582,16 +582,4 @@ Partial Public Class FPDCLASSjH30
         DJIY060111Z11 = True
     End Function
 
-    ''' <summary>
-    ''' Doubles every single quote so the text can sit inside a quoted SQL literal. Nothing becomes
-    ''' an empty string, so callers never have to check for it. Only the quoted values pass through
-    ''' this.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal s As String) As String
-        If s Is Nothing Then
-            Return ""
-        End If
-        Return s.Replace("'", "''")
-    End Function
-
 End Class

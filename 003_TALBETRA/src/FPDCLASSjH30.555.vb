@@ -33,7 +33,7 @@ Partial Public Class FPDCLASSjH30
             ' An empty insurer number selects every insurer in the prefecture. Insurer codes 901
             ' to 914 are always excluded, and an insurer is kept only if it is in 保険者マスタ and its
             ' 報告マスタ.J_FPD is 1.
-            SqlSTRw = SqlSTRw & " where  tb1.NENDO between '" & SqlText(g開始年度) & "' and '" & SqlText(g終了年度) & "'   and   tb1.TCD=" & SqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+            SqlSTRw = SqlSTRw & " where  tb1.NENDO between '" & SqlText(g開始年度) & "' and '" & SqlText(g終了年度) & "'   and   tb1.TCD=" & SqlNumber3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
        & "  and   tb1.DIV=26 and " _
        & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD)" _
        & "  and " _
@@ -41,8 +41,8 @@ Partial Public Class FPDCLASSjH30
        & "  and   HCD=tb1.HCD)=1 and" _
        & "  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')"
         Else
-            SqlSTRw = SqlSTRw & " where  tb1.NENDO between '" & SqlText(g開始年度) & "' and '" & SqlText(g終了年度) & "'   and   tb1.TCD=" & SqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
-       & "   and   tb1.HCD=" & SqlNumber(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
+            SqlSTRw = SqlSTRw & " where  tb1.NENDO between '" & SqlText(g開始年度) & "' and '" & SqlText(g終了年度) & "'   and   tb1.TCD=" & SqlNumber3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+       & "   and   tb1.HCD=" & SqlNumber3(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
        & "   and   tb1.DIV=26 and " _
        & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD)" _
        & "  and " _
@@ -252,21 +252,10 @@ Partial Public Class FPDCLASSjH30
     End Function
 
     ''' <summary>
-    ''' Doubles single quotes so the value can sit inside a quoted SQL literal; for example, O'Neil
-    ''' becomes O''Neil. Nothing becomes an empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As String) As String
-        If value Is Nothing Then
-            Return ""
-        End If
-        Return value.Replace("'", "''")
-    End Function
-
-    ''' <summary>
     ''' Rejects anything that does not parse as a 64-bit integer, then returns the original text
     ''' unchanged. For example, "012" passes and is sent as "012".
     ''' </summary>
-    Private Shared Function SqlNumber(ByVal value As String) As String
+    Private Shared Function SqlNumber3(ByVal value As String) As String
         Dim n As Long
         If Not Long.TryParse(value, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture, n) Then
             Throw New ArgumentException("Invalid numeric value: " & value)

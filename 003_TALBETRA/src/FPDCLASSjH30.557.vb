@@ -12,7 +12,7 @@ Partial Public Class FPDCLASSjH30
 	''' are dropped ("013" gives "13"), and empty or non-numeric input throws here, before the Try
 	''' below, so it is not wrapped.
 	''' </summary>
-	Private Shared Function NumericLiteral(ByVal value As String) As String
+	Private Shared Function NumericLiteral3(ByVal value As String) As String
 		Return Long.Parse(value, NumberStyles.Integer, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)
 	End Function
 	
@@ -52,7 +52,7 @@ Partial Public Class FPDCLASSjH30
 			' Years are quoted with single quotes doubled so they stay inside the string literal.
 			sql = sql & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'  " 
 			sql = sql & " and  " 
-			sql = sql & " tb1.TCD=" & NumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " 
+			sql = sql & " tb1.TCD=" & NumericLiteral3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " 
 			
 			sql = sql & " and  " 
 			sql = sql & " tb1.DIV=35" 
@@ -70,9 +70,9 @@ Partial Public Class FPDCLASSjH30
 			sql = sql & " where " 
 			sql = sql & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'  " 
 			sql = sql & " and  " 
-			sql = sql & " tb1.TCD=" & NumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "  " 
+			sql = sql & " tb1.TCD=" & NumericLiteral3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "  " 
 			sql = sql & " and  " 
-			sql = sql & " tb1.HCD=" & NumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & "  " 
+			sql = sql & " tb1.HCD=" & NumericLiteral3(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & "  " 
 			sql = sql & " and  " 
 			sql = sql & " tb1.DIV=35" 
 			sql = sql & " and  " 

@@ -47,7 +47,7 @@ Partial Public Class FPDCLASSjH30
             ' single year needs the same start and end value. The prefecture code is inlined
             ' unquoted, which is why it goes through NumericCode.
             SQLSTRING &= " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
-              "  and   tb1.TCD=" & NumericCode(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
+              "  and   tb1.TCD=" & NumericCode3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
               " and   tb1.DIV=1 " &
               "and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " &
               " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" &
@@ -57,8 +57,8 @@ Partial Public Class FPDCLASSjH30
             ' Only one insurer is selected, but it must still pass the same master, report-flag
             ' and 901 to 914 filters. Otherwise no record is produced.
             SQLSTRING &= " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
-                    "  and   tb1.TCD=" & NumericCode(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
-                    "  and   tb1.HCD=" & NumericCode(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " &
+                    "  and   tb1.TCD=" & NumericCode3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
+                    "  and   tb1.HCD=" & NumericCode3(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " &
                     "  and   tb1.DIV=1 " &
                     "and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " &
                     " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" &
@@ -412,7 +412,7 @@ Partial Public Class FPDCLASSjH30
     ''' signs and decimal points throw ArgumentException. The result is meant to be inlined as an
     ''' unquoted SQL number.
     ''' </summary>
-    Private Shared Function NumericCode(ByVal value As String) As String
+    Private Shared Function NumericCode3(ByVal value As String) As String
         Dim code As String = If(value, "").Trim()
         If code.Length = 0 Then Throw New ArgumentException("数値コードが指定されていません。")
         For Each c As Char In code

@@ -54,7 +54,7 @@ Partial Public Class FPDCLASSjH30
         ' branches keep the exclusion of HCD 901 to 914, so asking for one of those returns no
         ' rows and appends nothing.
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
-            OUTSTR &= " where " & " tb1.NENDO between " & SqlTextLiteral(g開始年度) & " and " & SqlTextLiteral(g終了年度) & " " & "  and " & " tb1.TCD=" & SqlNumberLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
+            OUTSTR &= " where " & " tb1.NENDO between " & SqlTextLiteral3(g開始年度) & " and " & SqlTextLiteral3(g終了年度) & " " & "  and " & " tb1.TCD=" & SqlNumberLiteral3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
                & " and " & "  tb1.DIV=28 " _
                & "and " & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD = " & " tb1.HCD and TCD=tb1.TCD) " _
                & " and " & "  (select J_FPD from 報告マスタ where TCD=tb1.TCD  " _
@@ -63,8 +63,8 @@ Partial Public Class FPDCLASSjH30
         Else
             ' The insurer number passes through SqlNumberLiteral, so leading zeros are dropped and
             ' "042" is sent as 42.
-            OUTSTR &= " where " & " tb1.NENDO between " & SqlTextLiteral(g開始年度) & " and " & SqlTextLiteral(g終了年度) & " " & "  and " & " tb1.TCD=" & SqlNumberLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
-             & "  and " & "  tb1.HCD=" & SqlNumberLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " & " " _
+            OUTSTR &= " where " & " tb1.NENDO between " & SqlTextLiteral3(g開始年度) & " and " & SqlTextLiteral3(g終了年度) & " " & "  and " & " tb1.TCD=" & SqlNumberLiteral3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
+             & "  and " & "  tb1.HCD=" & SqlNumberLiteral3(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " & " " _
              & " and " & "  tb1.DIV=28 " _
                & "and " & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD = " & " tb1.HCD and TCD=tb1.TCD) " _
                & " and " & "  (select J_FPD from 報告マスタ where TCD=tb1.TCD  " _
@@ -529,7 +529,7 @@ Partial Public Class FPDCLASSjH30
     ''' Wraps the value in single quotes and doubles every embedded quote, so a'b becomes 'a''b'.
     ''' Nothing is treated as an empty string.
     ''' </summary>
-    Private Shared Function SqlTextLiteral(ByVal value As String) As String
+    Private Shared Function SqlTextLiteral3(ByVal value As String) As String
         Return "'" & If(value, "").Replace("'", "''") & "'"
     End Function
 
@@ -539,7 +539,7 @@ Partial Public Class FPDCLASSjH30
     ''' empty text, decimal points or group separators throw FormatException, and values outside the
     ''' Long range throw OverflowException. Only a sign and digits ever reach the SQL text.
     ''' </summary>
-    Private Shared Function SqlNumberLiteral(ByVal value As String) As String
+    Private Shared Function SqlNumberLiteral3(ByVal value As String) As String
         Return Long.Parse(If(value, "").Trim(), NumberStyles.AllowLeadingSign, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)
     End Function
 

@@ -40,12 +40,12 @@ Partial Public Class FPDCLASSjH30
         ' The year bounds are quoted with single quotes doubled. The prefecture and insurer codes
         ' go in unquoted, so they must pass 数字コード first.
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then '都道府県
-            SQLSTR1 &= " where " & " tb1.NENDO between " & "'" & Replace(g開始年度, "'", "''") & "'" & " and " & "'" & Replace(g終了年度, "'", "''") & "'" & "   and   tb1.TCD=" & 数字コード(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "  and   tb1.DIV=35" & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD)  and" & "   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1 and " & " (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')"
+            SQLSTR1 &= " where " & " tb1.NENDO between " & "'" & Replace(g開始年度, "'", "''") & "'" & " and " & "'" & Replace(g終了年度, "'", "''") & "'" & "   and   tb1.TCD=" & 数字コード3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "  and   tb1.DIV=35" & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD)  and" & "   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1 and " & " (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')"
 
         Else
 
             ' Same filter as the prefecture case, narrowed to one insurer.
-            SQLSTR1 &= " where " & " tb1.NENDO between " & "'" & Replace(g開始年度, "'", "''") & "'" & " and " & "'" & Replace(g終了年度, "'", "''") & "'" & "   and   tb1.TCD=" & 数字コード(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "   and   tb1.HCD=" & 数字コード(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & "   and   tb1.DIV=35" & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD)  and" & "   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1 and " & " (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914') "
+            SQLSTR1 &= " where " & " tb1.NENDO between " & "'" & Replace(g開始年度, "'", "''") & "'" & " and " & "'" & Replace(g終了年度, "'", "''") & "'" & "   and   tb1.TCD=" & 数字コード3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "   and   tb1.HCD=" & 数字コード3(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & "   and   tb1.DIV=35" & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD)  and" & "   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1 and " & " (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914') "
 
         End If
         DJOY07024F08 = False
@@ -199,7 +199,7 @@ L30001:
     ''' into SQL without quotes. Anything else throws ArgumentException before any query runs. For
     ''' example, " 13 " gives "13" and "1a" throws.
     ''' </summary>
-    Private Shared Function 数字コード(ByVal value As String) As String
+    Private Shared Function 数字コード3(ByVal value As String) As String
         Dim code As String = value.Trim()
         If code.Length = 0 Then Throw New ArgumentException("DJOY07024F08 " & value)
         For Each c As Char In code

@@ -51,7 +51,7 @@ Partial Public Class FPDCLASSjH30
 
             ' NumericCode allows only digits, so the prefecture code can be written unquoted. It
             ' throws ArgumentException on empty or non-digit input before any query runs.
-            strSQL = strSQL & " and  " & " tb1.TCD=" & NumericCode(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString) & " "
+            strSQL = strSQL & " and  " & " tb1.TCD=" & NumericCode4(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString) & " "
             strSQL = strSQL & " and " & "  tb1.DIV=1"
             strSQL = strSQL & " and "
             strSQL = strSQL & "  EXISTS"
@@ -69,10 +69,10 @@ Partial Public Class FPDCLASSjH30
 
             strSQL = strSQL & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'  "
 
-            strSQL = strSQL & " and   tb1.TCD=" & NumericCode(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString) & "  "
+            strSQL = strSQL & " and   tb1.TCD=" & NumericCode4(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString) & "  "
             ' This branch uses the same filter as the all-insurer branch plus a single insurer
             ' code. A change to either branch must be copied to the other.
-            strSQL = strSQL & " and   tb1.HCD=" & NumericCode(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString) & "  "
+            strSQL = strSQL & " and   tb1.HCD=" & NumericCode4(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString) & "  "
             strSQL = strSQL & " and " & "  tb1.DIV=1"
             strSQL = strSQL & " and "
             strSQL = strSQL & "  EXISTS"
@@ -664,7 +664,7 @@ Partial Public Class FPDCLASSjH30
     ''' inner spaces, decimal points or full-width digits, throws ArgumentException carrying the
     ''' original value.
     ''' </summary>
-    Private Shared Function NumericCode(ByVal value As String) As String
+    Private Shared Function NumericCode4(ByVal value As String) As String
         Dim code As String = value.Trim()
         If code.Length = 0 Then
             Throw New ArgumentException("DJOY07025F01 " & value)

@@ -48,7 +48,7 @@ Partial Public Class FPDCLASSjH30
             ' runs before the Try, so a bad code throws unwrapped. Rows must exist in 保険者マスタ, have
             ' J_FPD = 1 in 報告マスタ, and not use HCD 901 to 914.
             stSQL = stSQL & " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" _
-                    & "   and   tb1.TCD=" & ToSqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+                    & "   and   tb1.TCD=" & ToSqlNumber2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
                     & "  and   tb1.DIV=26" _
                     & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD" _
                     & " and TCD=tb1.TCD) " _
@@ -59,8 +59,8 @@ Partial Public Class FPDCLASSjH30
         Else
 
             stSQL = stSQL & " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" _
-                    & "   and   tb1.TCD=" & ToSqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
-                    & "   and   tb1.HCD=" & ToSqlNumber(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
+                    & "   and   tb1.TCD=" & ToSqlNumber2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+                    & "   and   tb1.HCD=" & ToSqlNumber2(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
                     & "   and   tb1.DIV=26" _
                     & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD" _
                     & " and TCD=tb1.TCD) " _
@@ -306,7 +306,7 @@ Partial Public Class FPDCLASSjH30
     ''' placed unquoted in SQL. Empty or non-numeric input throws FormatException, and values beyond
     ''' the Decimal range throw OverflowException.
     ''' </summary>
-    Private Shared Function ToSqlNumber(ByVal value As String) As String
+    Private Shared Function ToSqlNumber2(ByVal value As String) As String
         Return Decimal.Parse(value, Globalization.NumberStyles.Integer, Globalization.CultureInfo.InvariantCulture).ToString(Globalization.CultureInfo.InvariantCulture)
     End Function
 

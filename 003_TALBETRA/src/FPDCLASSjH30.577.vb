@@ -38,9 +38,9 @@ Partial Public Class FPDCLASSjH30
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             SQL1 = SQL1 _
                 + " where " _
-                + " tb1.NENDO between '" + SqlTextLiteral(g開始年度) + "' and '" + SqlTextLiteral(g終了年度) + "' " _
+                + " tb1.NENDO between '" + SqlTextLiteral4(g開始年度) + "' and '" + SqlTextLiteral4(g終了年度) + "' " _
                 + "  and " _
-                + "  tb1.TCD=" + SqlNumericCode(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) + " " _
+                + "  tb1.TCD=" + SqlNumericCode2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) + " " _
                 + " and " _
                 + "  tb1.DIV=" & 35 _
                 & " and " _
@@ -56,11 +56,11 @@ Partial Public Class FPDCLASSjH30
         Else
             SQL1 = SQL1 _
                  + " where " _
-                 + " tb1.NENDO between '" & SqlTextLiteral(g開始年度) & "' and '" & SqlTextLiteral(g終了年度) & "' " _
+                 + " tb1.NENDO between '" & SqlTextLiteral4(g開始年度) & "' and '" & SqlTextLiteral4(g終了年度) & "' " _
                  + "  and " _
-                 + "  tb1.TCD=" + SqlNumericCode(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
+                 + "  tb1.TCD=" + SqlNumericCode2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
                  + "  and " _
-                 + "  tb1.HCD=" + SqlNumericCode(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " _
+                 + "  tb1.HCD=" + SqlNumericCode2(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " _
                  + "  and " _
                  + "  tb1.DIV=" & 35 _
                  & " and " _
@@ -298,7 +298,7 @@ Partial Public Class FPDCLASSjH30
     ''' This doubles single quotes so the value can sit inside a quoted SQL literal, and it rejects
     ''' any backslash. Nothing becomes an empty literal.
     ''' </summary>
-    Private Shared Function SqlTextLiteral(value As String) As String
+    Private Shared Function SqlTextLiteral4(value As String) As String
         If value Is Nothing Then Return ""
         If value.Contains("\") Then Throw New ArgumentException("Invalid value: " & value)
         Return value.Replace("'", "''")
@@ -308,7 +308,7 @@ Partial Public Class FPDCLASSjH30
     ''' This accepts only ASCII digits after trimming and rejects an empty or Nothing value. The
     ''' result is spliced into SQL unquoted.
     ''' </summary>
-    Private Shared Function SqlNumericCode(value As String) As String
+    Private Shared Function SqlNumericCode2(value As String) As String
         Dim v As String = If(value, "").Trim()
         If v.Length = 0 Then Throw New ArgumentException("Invalid code: " & value)
         For Each c As Char In v

@@ -49,7 +49,7 @@ Partial Public Class FPDCLASSjH30
                 + "'" + Replace(g終了年度, "'", "''") + "'" _
                 + "  " _
                 + " and  " _
-                + " tb1.TCD=" + NumericCode(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "" _
+                + " tb1.TCD=" + NumericCode5(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "" _
                 + " " _
                 + " and  " _
                 + " tb1.DIV=26 " _
@@ -82,10 +82,10 @@ Partial Public Class FPDCLASSjH30
                 + "'" + Replace(g終了年度, "'", "''") + "'" _
                 + "  " _
                 + " and  " _
-                + " tb1.TCD=" + NumericCode(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+                + " tb1.TCD=" + NumericCode5(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
                 + "  " _
                 + " and  " _
-                + " tb1.HCD=" + NumericCode(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
+                + " tb1.HCD=" + NumericCode5(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
                 + "  " _
                 + " and  " _
                 + " tb1.DIV=26 " _
@@ -307,7 +307,7 @@ Partial Public Class FPDCLASSjH30
     ''' culture, so empty text also fails. It returns the original text, not the parsed number, so
     ''' surrounding spaces or a sign pass into the SQL.
     ''' </summary>
-    Private Shared Function NumericCode(value As String) As String
+    Private Shared Function NumericCode5(value As String) As String
         Dim n As Long
         If Not Long.TryParse(value, Globalization.NumberStyles.Integer, Globalization.CultureInfo.InvariantCulture, n) Then
             Throw New ArgumentException("コードが数値ではありません。")

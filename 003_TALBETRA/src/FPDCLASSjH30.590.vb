@@ -2,7 +2,7 @@ Option Strict Off
 Imports System.Data.Odbc
 
 Partial Public Class FPDCLASSjH30
-    Inherits FPDCLASSYobi
+    Inherits FPDCLASS
 
     ''' <summary>
     ''' Writes one fixed-width record group per row of JISY08K7 to gPATH and returns True when no

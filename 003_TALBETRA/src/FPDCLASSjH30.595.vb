@@ -58,7 +58,7 @@ Partial Public Class FPDCLASSjH30
             ' here. That happens before the Try, so the exception arrives without the method-name
             ' prefix.
             strSQL &= " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" & _
-                        "   and   tb1.TCD=" & ToSqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "" & _
+                        "   and   tb1.TCD=" & ToSqlNumber3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "" & _
                         "  and   tb1.DIV=19" & _
                         " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " & _
                         " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" & _
@@ -67,8 +67,8 @@ Partial Public Class FPDCLASSjH30
         Else
             ' HCD is also passed through ToSqlNumber, so "012" matches insurer 12.
             strSQL &= " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" & _
-                        "   and   tb1.TCD=" & ToSqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "" & _
-                       "   and   tb1.HCD=" & ToSqlNumber(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & "" & _
+                        "   and   tb1.TCD=" & ToSqlNumber3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "" & _
+                       "   and   tb1.HCD=" & ToSqlNumber3(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & "" & _
                        "   and   tb1.DIV=19" & _
                                " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " & _
                                " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" & _
@@ -589,7 +589,7 @@ Partial Public Class FPDCLASSjH30
     ''' becomes "100". Decimal places are kept: "1.50" stays "1.50". A thousands separator, an empty
     ''' string or Nothing throws.
     ''' </summary>
-    Private Shared Function ToSqlNumber(ByVal value As String) As String
+    Private Shared Function ToSqlNumber3(ByVal value As String) As String
         Return Decimal.Parse(value, NumberStyles.Float, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)
     End Function
 

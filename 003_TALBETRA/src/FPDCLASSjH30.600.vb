@@ -521,14 +521,4 @@ Partial Public Class FPDCLASSjH30
         DJOY07031F01 = True
     End Function
 
-    ''' <summary>
-    ''' This parses as a Long with the invariant culture and writes it back. Only an optional sign
-    ''' and digits, with surrounding white space allowed, can reach the SQL text. Empty or
-    ''' non-numeric input throws FormatException, a value outside the Long range throws
-    ''' OverflowException, and Nothing throws ArgumentNullException.
-    ''' </summary>
-    Private Shared Function ToSqlIntegerLiteral(ByVal value As String) As String
-        Return Long.Parse(value, Globalization.NumberStyles.Integer, Globalization.CultureInfo.InvariantCulture).ToString(Globalization.CultureInfo.InvariantCulture)
-    End Function
-
 End Class

@@ -8,7 +8,7 @@ Partial Public Class FPDCLASSjH30
     ''' Parsing first means only a plain numeral reaches the SQL text, and empty or non-numeric
     ''' input throws instead. Group separators are accepted, so "1,234" becomes "1234".
     ''' </summary>
-    Private Shared Function NumericLiteral(ByVal value As String) As String
+    Private Shared Function NumericLiteral4(ByVal value As String) As String
         Return Decimal.Parse(value, NumberStyles.Number, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)
     End Function
 
@@ -51,7 +51,7 @@ Partial Public Class FPDCLASSjH30
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             strSQL = strSQL & " where " _
                    & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'  " _
-                   & " and   tb1.TCD=" & NumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
+                   & " and   tb1.TCD=" & NumericLiteral4(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
                    & " and   tb1.DIV=26" _
                    & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " _
                    & " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" _
@@ -59,8 +59,8 @@ Partial Public Class FPDCLASSjH30
         Else
             strSQL = strSQL & " where " _
                    & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'  " _
-                   & " and   tb1.TCD=" & NumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "  " _
-                   & " and   tb1.HCD=" & NumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
+                   & " and   tb1.TCD=" & NumericLiteral4(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "  " _
+                   & " and   tb1.HCD=" & NumericLiteral4(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
                    & "   and   tb1.DIV=26" _
                    & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " _
                    & " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" _
@@ -92,8 +92,8 @@ Partial Public Class FPDCLASSjH30
                     ' The "/" in this format is the current culture's date separator, not a fixed
                     ' slash.
                     strSQL1 = strSQL1 & " t1.NENDO='" & ListNENDO.ToString("yyyy/MM/dd") & "'"
-                    strSQL1 = strSQL1 & " AND t1.TCD=" & NumericLiteral(objCmd.Item("tb1_TCD"))
-                    strSQL1 = strSQL1 & " AND t1.HCD=" & NumericLiteral(objCmd.Item("tb1_HCD"))
+                    strSQL1 = strSQL1 & " AND t1.TCD=" & NumericLiteral4(objCmd.Item("tb1_TCD"))
+                    strSQL1 = strSQL1 & " AND t1.HCD=" & NumericLiteral4(objCmd.Item("tb1_HCD"))
                     ' DIV 27 is the companion of the DIV 26 row read above. Its J columns fill
                     ' fields 48 and 85 to 92, while the DIV 26 columns fill 47 and 77 to 84.
                     strSQL1 = strSQL1 & " AND t1.DIV=1+26"
@@ -128,8 +128,8 @@ Partial Public Class FPDCLASSjH30
                     strSQL1 = strSQL1 & " FROM JISY08F32 As t1"
                     strSQL1 = strSQL1 & " WHERE "
                     strSQL1 = strSQL1 & " t1.NENDO='" & ListNENDO.ToString("yyyy/MM/dd") & "'"
-                    strSQL1 = strSQL1 & " AND t1.TCD=" & NumericLiteral(objCmd.Item("tb1_TCD"))
-                    strSQL1 = strSQL1 & " AND t1.HCD=" & NumericLiteral(objCmd.Item("tb1_HCD"))
+                    strSQL1 = strSQL1 & " AND t1.TCD=" & NumericLiteral4(objCmd.Item("tb1_TCD"))
+                    strSQL1 = strSQL1 & " AND t1.HCD=" & NumericLiteral4(objCmd.Item("tb1_HCD"))
                     ' JISY08F32 is matched without a DIV filter, so when several rows exist only
                     ' the first one read is used.
                     objCmd1 = dbj.ExecuteSql2(strSQL1)
@@ -181,7 +181,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' The lookup is by HCD alone. Val turns a non-numeric result into 0, and a
                     ' value above 9 prints more than one digit.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & NumericLiteral(objCmd.Item("tb1_HCD")))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & NumericLiteral4(objCmd.Item("tb1_HCD")))).ToString("0")
                     JISYFDW(6, OUTCNT) = New String(" "c, 84)
 
                     ' Values shorter than 10 by LenB get trailing spaces to reach 10. Longer

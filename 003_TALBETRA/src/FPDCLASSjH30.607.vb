@@ -48,7 +48,7 @@ Partial Public Class FPDCLASSjH30
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             SQLtxt &= " where " _
                      & " tb1.NENDO between " & "'" & Replace(g開始年度, "'", "''") & "'" & " and " & "'" & Replace(g終了年度, "'", "''") & "'" _
-                     & "   and   tb1.TCD=" & ToSqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+                     & "   and   tb1.TCD=" & ToSqlNumber3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
                      & "  and   tb1.DIV=35" _
                      & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " _
                      & " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD  " _
@@ -70,8 +70,8 @@ Partial Public Class FPDCLASSjH30
         Else
             SQLtxt &= " where " _
                      & " tb1.NENDO between " & "'" & Replace(g開始年度, "'", "''") & "'" & " and " & "'" & Replace(g終了年度, "'", "''") & "'" _
-                     & "   and   tb1.TCD=" & ToSqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
-                     & "   and   tb1.HCD=" & ToSqlNumber(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
+                     & "   and   tb1.TCD=" & ToSqlNumber3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+                     & "   and   tb1.HCD=" & ToSqlNumber3(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
                      & "   and   tb1.DIV=35" _
                      & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " _
                      & " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD  " _
@@ -263,15 +263,6 @@ Partial Public Class FPDCLASSjH30
         exitFlag = True
         Return exitFlag
 
-    End Function
-
-    ''' <summary>
-    ''' Parses with the invariant culture, so only a plain number reaches the SQL text, e.g. " 013 "
-    ''' becomes "13" and "1e2" becomes "100". An empty or non-numeric value throws and ends the
-    ''' call.
-    ''' </summary>
-    Private Function ToSqlNumber(ByVal value As String) As String
-        Return Decimal.Parse(value, NumberStyles.Float, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)
     End Function
 
 End Class

@@ -43,7 +43,7 @@ Partial Public Class FPDCLASSjH30
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
 
             ' If the start year is later than the end year, BETWEEN matches no rows.
-            SqlTxt = SqlTxt & " where " & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " & "  and   tb1.TCD=" & NumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & " and   tb1.DIV=26" 'CSVの銘柄に合わせて
+            SqlTxt = SqlTxt & " where " & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " & "  and   tb1.TCD=" & NumericLiteral5(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & " and   tb1.DIV=26" 'CSVの銘柄に合わせて
             ' Only insurers that also exist in 保険者マスタ for the same prefecture are kept.
             SqlTxt = SqlTxt & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) "
             ' The scalar subquery must equal 1. If there is no 報告マスタ row, it yields NULL and the
@@ -55,7 +55,7 @@ Partial Public Class FPDCLASSjH30
             SqlTxt = SqlTxt & "  and   tb1.KBN='" & Replace(gKBN, "'", "''") & "'"
         Else
             ' This differs from the other branch only by the added HCD condition.
-            SqlTxt = SqlTxt & " where " & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " & "  and   tb1.TCD=" & NumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & "  and   tb1.HCD=" & NumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " & "  and   tb1.DIV=26" 'CSVの銘柄に合わせて
+            SqlTxt = SqlTxt & " where " & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " & "  and   tb1.TCD=" & NumericLiteral5(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & "  and   tb1.HCD=" & NumericLiteral5(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " & "  and   tb1.DIV=26" 'CSVの銘柄に合わせて
             SqlTxt = SqlTxt & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) "
             SqlTxt = SqlTxt & " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1"
             SqlTxt = SqlTxt & " and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914') "
@@ -256,7 +256,7 @@ Partial Public Class FPDCLASSjH30
     ''' Only a trimmed run of ASCII digits is accepted, so it can be placed unquoted in SQL. For
     ''' example, " 13 " returns "13", and "013" keeps its leading zero.
     ''' </summary>
-    Private Shared Function NumericLiteral(ByVal value As String) As String
+    Private Shared Function NumericLiteral5(ByVal value As String) As String
         Dim s As String = If(value Is Nothing, "", value.Trim())
         ' Null, empty and all-blank input are rejected.
         If s.Length = 0 Then Throw New ArgumentException("数値ではありません。", "value")

@@ -15,9 +15,9 @@ Partial Public Class FPDCLASSjH30
 
         ' The prefecture and insurer numbers are joined into the SQL unquoted, so they must be
         ' digits only. ToNumericLiteral throws ArgumentException for an empty or non-digit value.
-        gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
+        gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = ToNumericLiteral11(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
         ' An empty insurer number is left as is, and it selects the branch without an HCD filter.
-        If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <> "" Then gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = ToNumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
+        If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <> "" Then gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = ToNumericLiteral11(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
 
         SQLs = "Select "
         SQLs &= " tb1.NENDO As tb1_NENDO"
@@ -243,7 +243,7 @@ Partial Public Class FPDCLASSjH30
     ''' Trims the value and accepts only the ASCII digits 0 to 9. Leading zeros are kept. An empty
     ''' value throws ArgumentException, so the result can be placed directly into SQL as a number.
     ''' </summary>
-    Private Shared Function ToNumericLiteral(ByVal value As String) As String
+    Private Shared Function ToNumericLiteral11(ByVal value As String) As String
         Dim s As String = value.Trim()
         If s.Length = 0 Then Throw New ArgumentException("数値ではありません: " & value)
         For Each c As Char In s

@@ -570,9 +570,4 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    '文字列リテラル内の引用符を二重化する
-    Private Function SqlText(ByVal v As Object) As String
-        Return ("" & v).Replace("'", "''")
-    End Function
-
 End Class

@@ -61,87 +61,87 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR += ",TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                         SQLSTR += ",HCD = " & Val(JISYFDW2(2, I)).ToString("000")
                         SQLSTR += ",DIV = " & 1 'g区分
-                        SQLSTR += ",CHKKEY = " & "'" & EscapeSqlText(gCHKKEY) & "'"
+                        SQLSTR += ",CHKKEY = " & "'" & EscapeSqlText2(gCHKKEY) & "'"
                         SQLSTR += ",J3021 = " & Val(JISYFDW2(8, I))
                         SQLSTR += ",J3031 = " & Val(JISYFDW2(9, I))
-                        SQLSTR += ",J300101 = " & "'" & EscapeSqlText(JISYFDW2(10, I)) & "'"
-                        SQLSTR += ",J300201 = " & "'" & EscapeSqlText(If(wJ30021.Trim = "", "", wJ30021.Substring(0, 2))) & "'"
-                        SQLSTR += ",J300301 = " & "'" & EscapeSqlText(If(wJ30021.Trim = "", "", wJ30021.Substring(2, 2))) & "'"
-                        SQLSTR += ",J300401 = " & "'" & EscapeSqlText(If(wJ30021.Trim = "", "", wJ30021.Substring(4, 2))) & "'"
+                        SQLSTR += ",J300101 = " & "'" & EscapeSqlText2(JISYFDW2(10, I)) & "'"
+                        SQLSTR += ",J300201 = " & "'" & EscapeSqlText2(If(wJ30021.Trim = "", "", wJ30021.Substring(0, 2))) & "'"
+                        SQLSTR += ",J300301 = " & "'" & EscapeSqlText2(If(wJ30021.Trim = "", "", wJ30021.Substring(2, 2))) & "'"
+                        SQLSTR += ",J300401 = " & "'" & EscapeSqlText2(If(wJ30021.Trim = "", "", wJ30021.Substring(4, 2))) & "'"
                         If wymd.Trim <> "" And wJ30021.Trim <> "" Then
-                            SQLSTR += ",J304001 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30021.Trim) & "'")) & "'"
+                            SQLSTR += ",J304001 = " & "'" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30021.Trim) & "'")) & "'"
                         Else
                             SQLSTR += ",J304001 = ''"
                         End If
                         SQLSTR += ",J304101 = " & Val(JISYFDW2(11, I))
                         SQLSTR += ",J304401 = " & Val(JISYFDW2(12, I)) / 100000
                         SQLSTR += ",J304501 = " & Val(JISYFDW2(13, I))
-                        SQLSTR += ",J300102 = " & "'" & EscapeSqlText(JISYFDW2(14, I)) & "'"
-                        SQLSTR += ",J300202 = " & "'" & EscapeSqlText(If(wJ30022.Trim = "", "", wJ30022.Substring(0, 2))) & "'"
-                        SQLSTR += ",J300302 = " & "'" & EscapeSqlText(If(wJ30022.Trim = "", "", wJ30022.Substring(2, 2))) & "'"
-                        SQLSTR += ",J300402 = " & "'" & EscapeSqlText(If(wJ30022.Trim = "", "", wJ30022.Substring(4, 2))) & "'"
+                        SQLSTR += ",J300102 = " & "'" & EscapeSqlText2(JISYFDW2(14, I)) & "'"
+                        SQLSTR += ",J300202 = " & "'" & EscapeSqlText2(If(wJ30022.Trim = "", "", wJ30022.Substring(0, 2))) & "'"
+                        SQLSTR += ",J300302 = " & "'" & EscapeSqlText2(If(wJ30022.Trim = "", "", wJ30022.Substring(2, 2))) & "'"
+                        SQLSTR += ",J300402 = " & "'" & EscapeSqlText2(If(wJ30022.Trim = "", "", wJ30022.Substring(4, 2))) & "'"
                         If wymd.Trim <> "" And wJ30022.Trim <> "" Then
-                            SQLSTR += ",J304002 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30022.Trim) & "'")) & "'"
+                            SQLSTR += ",J304002 = " & "'" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30022.Trim) & "'")) & "'"
                         Else
                             SQLSTR += ",J304002 = ''"
                         End If
                         SQLSTR += ",J304102 = " & Val(JISYFDW2(15, I))
                         SQLSTR += ",J304402 = " & Val(JISYFDW2(16, I)) / 100000
                         SQLSTR += ",J304502 = " & Val(JISYFDW2(17, I))
-                        SQLSTR += ",J300103 = " & "'" & EscapeSqlText(JISYFDW2(18, I)) & "'"
-                        SQLSTR += ",J300203 = " & "'" & EscapeSqlText(If(wJ30023.Trim = "", "", wJ30023.Substring(0, 2))) & "'"
-                        SQLSTR += ",J300303 = " & "'" & EscapeSqlText(If(wJ30023.Trim = "", "", wJ30023.Substring(2, 2))) & "'"
-                        SQLSTR += ",J300403 = " & "'" & EscapeSqlText(If(wJ30023.Trim = "", "", wJ30023.Substring(4, 2))) & "'"
+                        SQLSTR += ",J300103 = " & "'" & EscapeSqlText2(JISYFDW2(18, I)) & "'"
+                        SQLSTR += ",J300203 = " & "'" & EscapeSqlText2(If(wJ30023.Trim = "", "", wJ30023.Substring(0, 2))) & "'"
+                        SQLSTR += ",J300303 = " & "'" & EscapeSqlText2(If(wJ30023.Trim = "", "", wJ30023.Substring(2, 2))) & "'"
+                        SQLSTR += ",J300403 = " & "'" & EscapeSqlText2(If(wJ30023.Trim = "", "", wJ30023.Substring(4, 2))) & "'"
                         If wymd.Trim <> "" And wJ30023.Trim <> "" Then
-                            SQLSTR += ",J304003 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30023.Trim) & "'")) & "'"
+                            SQLSTR += ",J304003 = " & "'" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30023.Trim) & "'")) & "'"
                         Else
                             SQLSTR += ",J304003 = ''"
                         End If
                         SQLSTR += ",J304103 = " & Val(JISYFDW2(19, I))
                         SQLSTR += ",J304403 = " & Val(JISYFDW2(20, I)) / 100000
                         SQLSTR += ",J304503 = " & Val(JISYFDW2(21, I))
-                        SQLSTR += ",J300104 = " & "'" & EscapeSqlText(JISYFDW2(22, I)) & "'"
-                        SQLSTR += ",J300204 = " & "'" & EscapeSqlText(If(wJ30024.Trim = "", "", wJ30024.Substring(0, 2))) & "'"
-                        SQLSTR += ",J300304 = " & "'" & EscapeSqlText(If(wJ30024.Trim = "", "", wJ30024.Substring(2, 2))) & "'"
-                        SQLSTR += ",J300404 = " & "'" & EscapeSqlText(If(wJ30024.Trim = "", "", wJ30024.Substring(4, 2))) & "'"
+                        SQLSTR += ",J300104 = " & "'" & EscapeSqlText2(JISYFDW2(22, I)) & "'"
+                        SQLSTR += ",J300204 = " & "'" & EscapeSqlText2(If(wJ30024.Trim = "", "", wJ30024.Substring(0, 2))) & "'"
+                        SQLSTR += ",J300304 = " & "'" & EscapeSqlText2(If(wJ30024.Trim = "", "", wJ30024.Substring(2, 2))) & "'"
+                        SQLSTR += ",J300404 = " & "'" & EscapeSqlText2(If(wJ30024.Trim = "", "", wJ30024.Substring(4, 2))) & "'"
                         If wymd.Trim <> "" And wJ30024.Trim <> "" Then
-                            SQLSTR += ",J304004 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30024.Trim) & "'")) & "'"
+                            SQLSTR += ",J304004 = " & "'" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30024.Trim) & "'")) & "'"
                         Else
                             SQLSTR += ",J304004 = ''"
                         End If
                         SQLSTR += ",J304104 = " & Val(JISYFDW2(23, I))
                         SQLSTR += ",J304404 = " & Val(JISYFDW2(24, I)) / 100000
                         SQLSTR += ",J304504 = " & Val(JISYFDW2(25, I))
-                        SQLSTR += ",J300105 = " & "'" & EscapeSqlText(JISYFDW2(26, I)) & "'"
-                        SQLSTR += ",J300205 = " & "'" & EscapeSqlText(If(wJ30025.Trim = "", "", wJ30025.Substring(0, 2))) & "'"
-                        SQLSTR += ",J300305 = " & "'" & EscapeSqlText(If(wJ30025.Trim = "", "", wJ30025.Substring(2, 2))) & "'"
-                        SQLSTR += ",J300405 = " & "'" & EscapeSqlText(If(wJ30025.Trim = "", "", wJ30025.Substring(4, 2))) & "'"
+                        SQLSTR += ",J300105 = " & "'" & EscapeSqlText2(JISYFDW2(26, I)) & "'"
+                        SQLSTR += ",J300205 = " & "'" & EscapeSqlText2(If(wJ30025.Trim = "", "", wJ30025.Substring(0, 2))) & "'"
+                        SQLSTR += ",J300305 = " & "'" & EscapeSqlText2(If(wJ30025.Trim = "", "", wJ30025.Substring(2, 2))) & "'"
+                        SQLSTR += ",J300405 = " & "'" & EscapeSqlText2(If(wJ30025.Trim = "", "", wJ30025.Substring(4, 2))) & "'"
                         If wymd.Trim <> "" And wJ30025.Trim <> "" Then
-                            SQLSTR += ",J304005 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30025.Trim) & "'")) & "'"
+                            SQLSTR += ",J304005 = " & "'" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30025.Trim) & "'")) & "'"
                         Else
                             SQLSTR += ",J304005 = ''"
                         End If
                         SQLSTR += ",J304105 = " & Val(JISYFDW2(27, I))
                         SQLSTR += ",J304405 = " & Val(JISYFDW2(28, I)) / 100000
                         SQLSTR += ",J304505 = " & Val(JISYFDW2(29, I))
-                        SQLSTR += ",J300106 = " & "'" & EscapeSqlText(JISYFDW2(30, I)) & "'"
-                        SQLSTR += ",J300206 = " & "'" & EscapeSqlText(If(wJ30026.Trim = "", "", wJ30026.Substring(0, 2))) & "'"
-                        SQLSTR += ",J300306 = " & "'" & EscapeSqlText(If(wJ30026.Trim = "", "", wJ30026.Substring(2, 2))) & "'"
-                        SQLSTR += ",J300406 = " & "'" & EscapeSqlText(If(wJ30026.Trim = "", "", wJ30026.Substring(4, 2))) & "'"
+                        SQLSTR += ",J300106 = " & "'" & EscapeSqlText2(JISYFDW2(30, I)) & "'"
+                        SQLSTR += ",J300206 = " & "'" & EscapeSqlText2(If(wJ30026.Trim = "", "", wJ30026.Substring(0, 2))) & "'"
+                        SQLSTR += ",J300306 = " & "'" & EscapeSqlText2(If(wJ30026.Trim = "", "", wJ30026.Substring(2, 2))) & "'"
+                        SQLSTR += ",J300406 = " & "'" & EscapeSqlText2(If(wJ30026.Trim = "", "", wJ30026.Substring(4, 2))) & "'"
                         If wymd.Trim <> "" And wJ30026.Trim <> "" Then
-                            SQLSTR += ",J304006 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30026.Trim) & "'")) & "'"
+                            SQLSTR += ",J304006 = " & "'" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30026.Trim) & "'")) & "'"
                         Else
                             SQLSTR += ",J304006 = ''"
                         End If
                         SQLSTR += ",J304106 = " & Val(JISYFDW2(31, I))
                         SQLSTR += ",J304406 = " & Val(JISYFDW2(32, I)) / 100000
                         SQLSTR += ",J304506 = " & Val(JISYFDW2(33, I))
-                        SQLSTR += ",J300107 = " & "'" & EscapeSqlText(JISYFDW2(34, I)) & "'"
-                        SQLSTR += ",J300207 = " & "'" & EscapeSqlText(If(wJ30027.Trim = "", "", wJ30027.Substring(0, 2))) & "'"
-                        SQLSTR += ",J300307 = " & "'" & EscapeSqlText(If(wJ30027.Trim = "", "", wJ30027.Substring(2, 2))) & "'"
-                        SQLSTR += ",J300407 = " & "'" & EscapeSqlText(If(wJ30027.Trim = "", "", wJ30027.Substring(4, 2))) & "'"
+                        SQLSTR += ",J300107 = " & "'" & EscapeSqlText2(JISYFDW2(34, I)) & "'"
+                        SQLSTR += ",J300207 = " & "'" & EscapeSqlText2(If(wJ30027.Trim = "", "", wJ30027.Substring(0, 2))) & "'"
+                        SQLSTR += ",J300307 = " & "'" & EscapeSqlText2(If(wJ30027.Trim = "", "", wJ30027.Substring(2, 2))) & "'"
+                        SQLSTR += ",J300407 = " & "'" & EscapeSqlText2(If(wJ30027.Trim = "", "", wJ30027.Substring(4, 2))) & "'"
                         If wymd.Trim <> "" And wJ30027.Trim <> "" Then
-                            SQLSTR += ",J304007 = " & "'" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30027.Trim) & "'")) & "'"
+                            SQLSTR += ",J304007 = " & "'" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30027.Trim) & "'")) & "'"
                         Else
                             SQLSTR += ",J304007 = ''"
                         End If
@@ -160,7 +160,7 @@ Partial Public Class FPDCLASSjH30
                         SQLSTR += ",SEL = " & 0
                         SQLSTR += ",CDATE = " & "'" & Date.Today & "'"
                         SQLSTR += " WHERE "
-                        SQLSTR += "CHKKEY = " & "'" & EscapeSqlText(gCHKKEY) & "'"
+                        SQLSTR += "CHKKEY = " & "'" & EscapeSqlText2(gCHKKEY) & "'"
                         If dbj.ExecuteSql5(SQLSTR) <= 0 Then
                             SQLSTR = ""
                             SQLSTR += "Insert Into JISY07012"
@@ -246,87 +246,87 @@ Partial Public Class FPDCLASSjH30
                             SQLSTR += "," & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                             SQLSTR += "," & Val(JISYFDW2(2, I)).ToString("000")
                             SQLSTR += "," & 1 'g区分
-                            SQLSTR += ",'" & EscapeSqlText(gCHKKEY) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(gCHKKEY) & "'"
                             SQLSTR += "," & Val(JISYFDW2(8, I))
                             SQLSTR += "," & Val(JISYFDW2(9, I))
-                            SQLSTR += ", '" & EscapeSqlText(JISYFDW2(10, I)) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30021.Trim = "", "", wJ30021.Substring(0, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30021.Trim = "", "", wJ30021.Substring(2, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30021.Trim = "", "", wJ30021.Substring(4, 2))) & "'"
+                            SQLSTR += ", '" & EscapeSqlText2(JISYFDW2(10, I)) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30021.Trim = "", "", wJ30021.Substring(0, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30021.Trim = "", "", wJ30021.Substring(2, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30021.Trim = "", "", wJ30021.Substring(4, 2))) & "'"
                             If wymd.Trim <> "" And wJ30021.Trim <> "" Then
-                                SQLSTR += ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30021.Trim) & "'")) & "'"
+                                SQLSTR += ", '" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30021.Trim) & "'")) & "'"
                             Else
                                 SQLSTR += ",''"
                             End If
                             SQLSTR += "," & Val(JISYFDW2(11, I))
                             SQLSTR += "," & Val(JISYFDW2(12, I)) / 100000
                             SQLSTR += "," & Val(JISYFDW2(13, I))
-                            SQLSTR += ", '" & EscapeSqlText(JISYFDW2(14, I)) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30022.Trim = "", "", wJ30022.Substring(0, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30022.Trim = "", "", wJ30022.Substring(2, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30022.Trim = "", "", wJ30022.Substring(4, 2))) & "'"
+                            SQLSTR += ", '" & EscapeSqlText2(JISYFDW2(14, I)) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30022.Trim = "", "", wJ30022.Substring(0, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30022.Trim = "", "", wJ30022.Substring(2, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30022.Trim = "", "", wJ30022.Substring(4, 2))) & "'"
                             If wymd.Trim <> "" And wJ30022.Trim <> "" Then
-                                SQLSTR += ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30022.Trim) & "'")) & "'"
+                                SQLSTR += ", '" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30022.Trim) & "'")) & "'"
                             Else
                                 SQLSTR += ",''"
                             End If
                             SQLSTR += "," & Val(JISYFDW2(15, I))
                             SQLSTR += "," & Val(JISYFDW2(16, I)) / 100000
                             SQLSTR += "," & Val(JISYFDW2(17, I))
-                            SQLSTR += ", '" & EscapeSqlText(JISYFDW2(18, I)) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30023.Trim = "", "", wJ30023.Substring(0, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30023.Trim = "", "", wJ30023.Substring(2, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30023.Trim = "", "", wJ30023.Substring(4, 2))) & "'"
+                            SQLSTR += ", '" & EscapeSqlText2(JISYFDW2(18, I)) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30023.Trim = "", "", wJ30023.Substring(0, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30023.Trim = "", "", wJ30023.Substring(2, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30023.Trim = "", "", wJ30023.Substring(4, 2))) & "'"
                             If wymd.Trim <> "" And wJ30023.Trim <> "" Then
-                                SQLSTR += ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30023.Trim) & "'")) & "'"
+                                SQLSTR += ", '" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30023.Trim) & "'")) & "'"
                             Else
                                 SQLSTR += ",''"
                             End If
                             SQLSTR += "," & Val(JISYFDW2(19, I))
                             SQLSTR += "," & Val(JISYFDW2(20, I)) / 100000
                             SQLSTR += "," & Val(JISYFDW2(21, I))
-                            SQLSTR += ", '" & EscapeSqlText(JISYFDW2(22, I)) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30024.Trim = "", "", wJ30024.Substring(0, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30024.Trim = "", "", wJ30024.Substring(2, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30024.Trim = "", "", wJ30024.Substring(4, 2))) & "'"
+                            SQLSTR += ", '" & EscapeSqlText2(JISYFDW2(22, I)) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30024.Trim = "", "", wJ30024.Substring(0, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30024.Trim = "", "", wJ30024.Substring(2, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30024.Trim = "", "", wJ30024.Substring(4, 2))) & "'"
                             If wymd.Trim <> "" And wJ30024.Trim <> "" Then
-                                SQLSTR += ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30024.Trim) & "'")) & "'"
+                                SQLSTR += ", '" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30024.Trim) & "'")) & "'"
                             Else
                                 SQLSTR += ",''"
                             End If
                             SQLSTR += "," & Val(JISYFDW2(23, I))
                             SQLSTR += "," & Val(JISYFDW2(24, I)) / 100000
                             SQLSTR += "," & Val(JISYFDW2(25, I))
-                            SQLSTR += ", '" & EscapeSqlText(JISYFDW2(26, I)) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30025.Trim = "", "", wJ30025.Substring(0, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30025.Trim = "", "", wJ30025.Substring(2, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30025.Trim = "", "", wJ30025.Substring(4, 2))) & "'"
+                            SQLSTR += ", '" & EscapeSqlText2(JISYFDW2(26, I)) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30025.Trim = "", "", wJ30025.Substring(0, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30025.Trim = "", "", wJ30025.Substring(2, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30025.Trim = "", "", wJ30025.Substring(4, 2))) & "'"
                             If wymd.Trim <> "" And wJ30025.Trim <> "" Then
-                                SQLSTR += ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30025.Trim) & "'")) & "'"
+                                SQLSTR += ", '" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30025.Trim) & "'")) & "'"
                             Else
                                 SQLSTR += ",''"
                             End If
                             SQLSTR += "," & Val(JISYFDW2(27, I))
                             SQLSTR += "," & Val(JISYFDW2(28, I)) / 100000
                             SQLSTR += "," & Val(JISYFDW2(29, I))
-                            SQLSTR += ", '" & EscapeSqlText(JISYFDW2(30, I)) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30026.Trim = "", "", wJ30026.Substring(0, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30026.Trim = "", "", wJ30026.Substring(2, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30026.Trim = "", "", wJ30026.Substring(4, 2))) & "'"
+                            SQLSTR += ", '" & EscapeSqlText2(JISYFDW2(30, I)) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30026.Trim = "", "", wJ30026.Substring(0, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30026.Trim = "", "", wJ30026.Substring(2, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30026.Trim = "", "", wJ30026.Substring(4, 2))) & "'"
                             If wymd.Trim <> "" And wJ30026.Trim <> "" Then
-                                SQLSTR += ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30026.Trim) & "'")) & "'"
+                                SQLSTR += ", '" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30026.Trim) & "'")) & "'"
                             Else
                                 SQLSTR += ",''"
                             End If
                             SQLSTR += "," & Val(JISYFDW2(31, I))
                             SQLSTR += "," & Val(JISYFDW2(32, I)) / 100000
                             SQLSTR += "," & Val(JISYFDW2(33, I))
-                            SQLSTR += ", '" & EscapeSqlText(JISYFDW2(34, I)) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30027.Trim = "", "", wJ30027.Substring(0, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30027.Trim = "", "", wJ30027.Substring(2, 2))) & "'"
-                            SQLSTR += ",'" & EscapeSqlText(If(wJ30027.Trim = "", "", wJ30027.Substring(4, 2))) & "'"
+                            SQLSTR += ", '" & EscapeSqlText2(JISYFDW2(34, I)) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30027.Trim = "", "", wJ30027.Substring(0, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30027.Trim = "", "", wJ30027.Substring(2, 2))) & "'"
+                            SQLSTR += ",'" & EscapeSqlText2(If(wJ30027.Trim = "", "", wJ30027.Substring(4, 2))) & "'"
                             If wymd.Trim <> "" And wJ30027.Trim <> "" Then
-                                SQLSTR += ", '" & EscapeSqlText(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText(wJ30027.Trim) & "'")) & "'"
+                                SQLSTR += ", '" & EscapeSqlText2(Refer("附表事業名", "中名称", "NENDO='" & g年度 & "' AND 区分=2 AND CD='" & EscapeSqlText2(wJ30027.Trim) & "'")) & "'"
                             Else
                                 SQLSTR += ",''"
                             End If
@@ -360,7 +360,7 @@ Partial Public Class FPDCLASSjH30
         Exit Function
     End Function
 
-    Private Shared Function EscapeSqlText(ByVal value As Object) As String
+    Private Shared Function EscapeSqlText2(ByVal value As Object) As String
         Return (value & "").Replace("'", "''")
     End Function
 End Class

@@ -45,7 +45,7 @@ Partial Public Class FPDCLASSjH30
             ' Year bounds go in as quoted text with quotes doubled; the prefecture must parse as a
             ' whole number or SqlNumber throws before any query runs.
             sql = sql & " where " & " tb1.NENDO between '" & SqlText(g開始年度) & "' and '" & SqlText(g終了年度) & "' " _
-            & "  and " & "  tb1.TCD=" & SqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString) _
+            & "  and " & "  tb1.TCD=" & SqlNumber4(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString) _
             & "  and " & "  tb1.DIV=8" _
             & " and " _
             & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD = " & " tb1.HCD and TCD=tb1.TCD) " _
@@ -58,8 +58,8 @@ Partial Public Class FPDCLASSjH30
 
         Else
             sql = sql & " where " & " tb1.NENDO between '" & SqlText(g開始年度) & "' and '" & SqlText(g終了年度) & "' " _
-            & "  and " & "  tb1.TCD=" & SqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString) & " " _
-            & "  and " & "  tb1.HCD=" & SqlNumber(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString) & " " _
+            & "  and " & "  tb1.TCD=" & SqlNumber4(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString) & " " _
+            & "  and " & "  tb1.HCD=" & SqlNumber4(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString) & " " _
             & "  and " & "  tb1.DIV=8" _
             & " and " _
             & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD = " & " tb1.HCD and TCD=tb1.TCD) " _
@@ -319,13 +319,7 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    Private Shared Function SqlText(ByVal value As String) As String
-        ' Nothing becomes an empty string, and each ' becomes '' so the value cannot end the SQL
-        ' string literal.
-        Return If(value, "").Replace("'", "''")
-    End Function
-
-    Private Shared Function SqlNumber(ByVal value As String) As String
+    Private Shared Function SqlNumber4(ByVal value As String) As String
         Dim n As Long
         ' Accepts an optional sign and surrounding whitespace. Empty or non-numeric input throws.
         ' The text passes through unchanged, so "07" stays "07".

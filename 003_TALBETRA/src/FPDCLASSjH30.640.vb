@@ -273,13 +273,4 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    ''' <summary>
-    ''' Only a whole number within Long range passes; Nothing, empty, non-numeric or overflowing
-    ''' input throws. Surrounding spaces and a leading sign are accepted, and the result is plain
-    ''' invariant digits ( " 07" gives "7"), so only a number is spliced into the SQL text.
-    ''' </summary>
-    Private Shared Function ToSqlNumber(ByVal value As String) As String
-        Return Long.Parse(value, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
-    End Function
-
 End Class

@@ -49,7 +49,7 @@ Partial Public Class FPDCLASSjH30
             strWHERE = " where " _
                 & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                 & "  and " _
-                & "  tb1.TCD=" & NumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
+                & "  tb1.TCD=" & NumericLiteral6(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
                 & " and " _
                 & "  tb1.DIV=8 and " _
                 & "  EXISTS" _
@@ -68,9 +68,9 @@ Partial Public Class FPDCLASSjH30
             strWHERE = " where " _
                 & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                 & "  and " _
-                & "  tb1.TCD=" & NumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
+                & "  tb1.TCD=" & NumericLiteral6(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
                 & "  and " _
-                & "  tb1.HCD=" & NumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " _
+                & "  tb1.HCD=" & NumericLiteral6(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " _
                 & "  and " _
                 & "  tb1.DIV=8 and " _
                 & "  EXISTS" _
@@ -301,7 +301,7 @@ Partial Public Class FPDCLASSjH30
     ''' FormatException or OverflowException otherwise. The parsed number is discarded and the
     ''' trimmed original text goes into the SQL, so " 13 " becomes "13" and "+13" stays "+13".
     ''' </summary>
-    Private Shared Function NumericLiteral(ByVal value As String) As String
+    Private Shared Function NumericLiteral6(ByVal value As String) As String
         Long.Parse(value, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture)
         Return value.Trim()
     End Function

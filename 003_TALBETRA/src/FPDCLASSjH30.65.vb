@@ -738,9 +738,4 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    Private Shared Function SQL文字列値(ByVal s As String) As String
-        If s Is Nothing Then Return ""
-        Return s.Replace("'", "''")
-    End Function
-
 End Class

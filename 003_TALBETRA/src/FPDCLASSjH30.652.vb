@@ -53,7 +53,7 @@ Partial Public Class FPDCLASSjH30
             Strsql += " where " &
                 " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
                 "  and  " &
-                " tb1.TCD=" & ToSqlIntegerLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) &
+                " tb1.TCD=" & ToSqlIntegerLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) &
                 "  and  " &
                 " tb1.DIV=19 " &
                 "and  " &
@@ -70,9 +70,9 @@ Partial Public Class FPDCLASSjH30
             Strsql += " where " &
                 " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " &
                 "  and  " &
-                " tb1.TCD=" & ToSqlIntegerLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
+                " tb1.TCD=" & ToSqlIntegerLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
                 "  and  " &
-                " tb1.HCD=" & ToSqlIntegerLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " &
+                " tb1.HCD=" & ToSqlIntegerLiteral2(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " &
                 "  and  " &
                 " tb1.DIV=19 " &
                 "and  " &
@@ -710,7 +710,7 @@ Partial Public Class FPDCLASSjH30
     ''' whitespace and a sign are accepted and leading zeros are dropped, so " 05 " becomes "5".
     ''' Empty or non-integer text, including anything beyond Long's range, raises ArgumentException.
     ''' </summary>
-    Private Shared Function ToSqlIntegerLiteral(ByVal value As String) As String
+    Private Shared Function ToSqlIntegerLiteral2(ByVal value As String) As String
         Dim n As Long
         If Not Long.TryParse(value, Globalization.NumberStyles.Integer, Globalization.CultureInfo.InvariantCulture, n) Then
             Throw New ArgumentException("Invalid numeric code: " & value)

@@ -482,11 +482,4 @@ SKIP01:
 
     End Function
 
-    Private Shared Function SqlText(ByVal value As String) As String
-        If value Is Nothing Then
-            Return ""
-        End If
-        Return value.Replace("'", "''")
-    End Function
-
 End Class

@@ -256,10 +256,4 @@ Partial Public Class FPDCLASSjH30
     End Function
     '-----------------------------------------------------------------------------
 
-    Private Shared Function ToSqlNumber(value As String) As String
-        ' Parsing and then re-formatting lets only an optionally signed integer reach the SQL.
-        ' Example: " 0012 " gives "12". Empty or non-numeric text throws FormatException, and text
-        ' beyond Long's range throws OverflowException.
-        Return Long.Parse(value, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
-    End Function
 End Class

@@ -59,7 +59,7 @@ Partial Public Class FPDCLASSjH30
             mySql = mySql & " where " _
                  & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                  & "  and " _
-                 & "  tb1.TCD=" & DigitCodeLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+                 & "  tb1.TCD=" & DigitCodeLiteral3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
                  & "  and " _
                  & "  tb1.DIV=26" _
                  & " and " _
@@ -88,9 +88,9 @@ Partial Public Class FPDCLASSjH30
             mySql = mySql & " where " _
                   & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                   & "  and " _
-                  & "  tb1.TCD=" & DigitCodeLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
+                  & "  tb1.TCD=" & DigitCodeLiteral3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) _
                   & "   and " _
-                  & "  tb1.HCD=" & DigitCodeLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
+                  & "  tb1.HCD=" & DigitCodeLiteral3(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) _
                   & "   and " _
                   & "  tb1.DIV=26" _
                   & " and " _
@@ -333,7 +333,7 @@ Partial Public Class FPDCLASSjH30
     End Function
 
     ' 数値コード（都道府県番号・保険者番号）をSQL用の数字列として返す
-    Private Shared Function DigitCodeLiteral(ByVal value As String) As String
+    Private Shared Function DigitCodeLiteral3(ByVal value As String) As String
         Dim s As String = If(value, "").Trim()
         If s.Length = 0 Then
             Throw New ArgumentException("数値コードが指定されていません。")

@@ -281,13 +281,5 @@ Partial Public Class FPDCLASSjH30
         DJOY07036F08 = True
     End Function
 
-    ''' <summary>
-    ''' Parsing as a Long in the invariant culture throws on anything that is not a whole number, so
-    ''' only an optional sign and digits reach the SQL text. For example, " 013" becomes "13".
-    ''' </summary>
-    Private Shared Function ToNumericLiteral(ByVal value As String) As String
-        Return Long.Parse(value, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
-    End Function
-
 
 End Class

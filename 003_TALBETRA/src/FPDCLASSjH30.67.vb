@@ -365,9 +365,4 @@ Partial Public Class FPDCLASSjH30
         DJIY0602212 = True
     End Function
 
-    Private Shared Function QuoteSqlText(value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
-
 End Class

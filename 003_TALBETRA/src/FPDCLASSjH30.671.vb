@@ -50,7 +50,7 @@ Partial Public Class FPDCLASSjH30
             ' Doubling single quotes keeps each year bound a single SQL string literal. BETWEEN
             ' includes both ends.
             WW_SQL1 = WW_SQL1 & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " & "  and "
-            WW_SQL1 = WW_SQL1 & "  tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "  and "
+            WW_SQL1 = WW_SQL1 & "  tb1.TCD=" & ToNumericLiteral12(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & "  and "
             WW_SQL1 = WW_SQL1 & " " & " tb1.DIV=17" & " and "
             WW_SQL1 = WW_SQL1 & " " & " EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD = " & " tb1.HCD and TCD=tb1.TCD) " & " and "
             ' The subquery must return at most one row per TCD and HCD. A missing row yields NULL,
@@ -59,8 +59,8 @@ Partial Public Class FPDCLASSjH30
         Else
             WW_SQL1 = WW_SQL1 & " where "
             WW_SQL1 = WW_SQL1 & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " & "  and "
-            WW_SQL1 = WW_SQL1 & "  tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & "  and "
-            WW_SQL1 = WW_SQL1 & "  tb1.HCD=" & ToNumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " & "  and "
+            WW_SQL1 = WW_SQL1 & "  tb1.TCD=" & ToNumericLiteral12(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & "  and "
+            WW_SQL1 = WW_SQL1 & "  tb1.HCD=" & ToNumericLiteral12(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " & "  and "
             WW_SQL1 = WW_SQL1 & " " & " tb1.DIV=17" & " and "
             WW_SQL1 = WW_SQL1 & " " & " EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD = " & " tb1.HCD and TCD=tb1.TCD) " & " and "
             WW_SQL1 = WW_SQL1 & " " & " (select J_FPD from 報告マスタ where TCD=tb1.TCD " & "  and " & "  HCD=tb1.HCD)=1 and " & " (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914') " & "  and " & "  tb1.KBN='" & Replace(gKBN, "'", "''") & "'"
@@ -240,7 +240,7 @@ Partial Public Class FPDCLASSjH30
     ''' Trims the value and accepts only ASCII digits, so the result can be spliced unquoted into
     ''' SQL. " 12 " becomes "12", while "", Nothing, "-1" or "1.5" throw ArgumentException.
     ''' </summary>
-    Private Shared Function ToNumericLiteral(ByVal value As String) As String
+    Private Shared Function ToNumericLiteral12(ByVal value As String) As String
         Dim s As String = If(value, "").Trim()
         If s.Length = 0 Then Throw New ArgumentException("Numeric value expected.")
         For Each c As Char In s

@@ -23,11 +23,11 @@ Partial Public Class FPDCLASSjH30
 
         ' Prefecture and insurer codes are spliced into the SQL without quotes, so they pass
         ' through NumericCode first.
-        gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = NumericCode(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ")
+        gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = NumericCode7(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, "gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ")
         ' An empty insurer code selects every insurer in the prefecture. It is checked first
         ' because NumericCode rejects empty input.
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <> "" Then
-            gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = NumericCode(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ")
+            gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = NumericCode7(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ")
         End If
 
         SQLtxt = "Select "
@@ -86,7 +86,7 @@ Partial Public Class FPDCLASSjH30
                     SQLtxt1 += " FROM JISY08F41 As t1"
                     ' TCD and HCD from the outer row are checked again with NumericCode before
                     ' being placed unquoted in this query.
-                    SQLtxt1 += " WHERE  t1.NENDO='" & WK_NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & NumericCode(CStr(OdbcDataReader1("tb1_TCD")), "TCD") & " AND t1.HCD=" & NumericCode(CStr(OdbcDataReader1("tb1_HCD")), "HCD")
+                    SQLtxt1 += " WHERE  t1.NENDO='" & WK_NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & NumericCode7(CStr(OdbcDataReader1("tb1_TCD")), "TCD") & " AND t1.HCD=" & NumericCode7(CStr(OdbcDataReader1("tb1_HCD")), "HCD")
                     ' 1+26 is 27. This reads the DIV 27 row for the same year, prefecture and
                     ' insurer, and its figures go to fields 48 and 85 to 92.
                     SQLtxt1 += " AND t1.DIV=1+26"
@@ -112,7 +112,7 @@ Partial Public Class FPDCLASSjH30
                     SQLtxt1 = ""
                     SQLtxt1 += "SELECT t1.J3501 As t1_J3501,t1.J3502 As t1_J3502,t1.J3503 As t1_J3503,t1.J3504 As t1_J3504,t1.J3505 As t1_J3505,t1.J3508 As t1_J3508,t1.J3509 As t1_J3509"
                     SQLtxt1 += " FROM JISY08F42 As t1"
-                    SQLtxt1 += " WHERE  t1.NENDO='" & WK_NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & NumericCode(CStr(OdbcDataReader1("tb1_TCD")), "TCD") & " AND t1.HCD=" & NumericCode(CStr(OdbcDataReader1("tb1_HCD")), "HCD")
+                    SQLtxt1 += " WHERE  t1.NENDO='" & WK_NENDO.ToString("yyyy/MM/dd") & "' AND t1.TCD=" & NumericCode7(CStr(OdbcDataReader1("tb1_TCD")), "TCD") & " AND t1.HCD=" & NumericCode7(CStr(OdbcDataReader1("tb1_HCD")), "HCD")
 
                     OdbcDataReader2 = dbj.ExecuteSql2(SQLtxt1)
 
@@ -164,7 +164,7 @@ Partial Public Class FPDCLASSjH30
                     JISYFDW(4, OUTCNT) = Date.Today.ToString("yyMMdd")
                     ' This is one digit from the insurer's 保険者マスタ DIV. Val turns non-numeric text
                     ' into 0.
-                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & NumericCode(CStr(OdbcDataReader1("tb1_HCD")), "HCD"))).ToString("0")
+                    JISYFDW(5, OUTCNT) = Val(Refer2("保険者マスタ", "DIV", "HCD=" & NumericCode7(CStr(OdbcDataReader1("tb1_HCD")), "HCD"))).ToString("0")
                     ' Field 6 is a block of 84 spaces.
                     JISYFDW(6, OUTCNT) = New String(" ", 84)
 
@@ -281,7 +281,7 @@ OKEXIT:
     ''' Returns the trimmed value, for example " 13 " becomes "13". It throws ArgumentException for
     ''' null, blank, or any non-digit character, such as "1a" or "-1".
     ''' </summary>
-    Private Shared Function NumericCode(ByVal value As String, ByVal name As String) As String
+    Private Shared Function NumericCode7(ByVal value As String, ByVal name As String) As String
         Dim s As String = If(value, "").Trim()
         If s.Length = 0 Then
             Throw New ArgumentException("Numeric code expected.", name)

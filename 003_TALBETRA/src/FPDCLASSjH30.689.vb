@@ -39,7 +39,7 @@ Partial Public Class FPDCLASSjH30
             csql = csql & " where  tb1.NENDO between '" & SqlText(g開始年度) & "' and '" & SqlText(g終了年度) & "' "
             ' SqlNumber runs before the Try. A non-numeric prefecture or insurer number therefore
             ' throws FormatException here, without the method-name prefix the Catch adds.
-            csql = csql & "  and   tb1.TCD=" & SqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString)
+            csql = csql & "  and   tb1.TCD=" & SqlNumber5(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString)
             ' DIV 10 marks the header row; the category rows read below are DIV 11 to 16.
             csql = csql & "  and   tb1.DIV=10 and "
             csql = csql & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD)  and "
@@ -49,8 +49,8 @@ Partial Public Class FPDCLASSjH30
             csql = csql & " (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')"
         Else
             csql = csql & " where  tb1.NENDO between '" & SqlText(g開始年度) & "' and '" & SqlText(g終了年度) & "' "
-            csql = csql & "  and   tb1.TCD=" & SqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString) & " "
-            csql = csql & "  and   tb1.HCD=" & SqlNumber(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString) & " "
+            csql = csql & "  and   tb1.TCD=" & SqlNumber5(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString) & " "
+            csql = csql & "  and   tb1.HCD=" & SqlNumber5(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString) & " "
             csql = csql & "  and   tb1.DIV=10 and "
             csql = csql & "  EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD)  and "
             csql = csql & "  (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1 and "
@@ -553,23 +553,12 @@ Partial Public Class FPDCLASSjH30
     End Function
 
     ''' <summary>
-    ''' Doubles each single quote so the value can sit inside a quoted SQL literal: a'b becomes
-    ''' a''b. Nothing becomes an empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As String) As String
-        If value Is Nothing Then
-            Return ""
-        End If
-        Return value.Replace("'", "''")
-    End Function
-
-    ''' <summary>
     ''' Parses with the invariant culture and re-emits the number, so only numeric text is placed in
     ''' the unquoted SQL. Float allows surrounding spaces, a sign, a decimal point and an exponent,
     ''' but no thousands separator: " 013 " gives "13" and "1e2" gives "100". Non-numeric text
     ''' throws FormatException, and Nothing throws ArgumentNullException.
     ''' </summary>
-    Private Shared Function SqlNumber(ByVal value As String) As String
+    Private Shared Function SqlNumber5(ByVal value As String) As String
         Return Decimal.Parse(value, NumberStyles.Float, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)
     End Function
 

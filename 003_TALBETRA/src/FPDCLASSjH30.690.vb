@@ -273,23 +273,4 @@ JUMP:
         DJOY07043F04 = True
     End Function
 
-    ''' <summary>
-    ''' Doubles single quotes for use inside a quoted SQL literal. Nothing becomes an empty string,
-    ''' which gives an empty bound in the year range.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As String) As String
-        If value Is Nothing Then
-            Return String.Empty
-        End If
-        Return value.Replace("'", "''")
-    End Function
-
-    ''' <summary>
-    ''' Accepts only an integer within Long range and throws otherwise, including on an empty
-    ''' string. Leading zeros are dropped, e.g. "007" gives "7".
-    ''' </summary>
-    Private Shared Function SqlNumber(ByVal value As String) As String
-        Return Long.Parse(value, NumberStyles.Integer, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)
-    End Function
-
 End Class

@@ -48,7 +48,7 @@ Partial Public Class FPDCLASSjH30
             ' ArgumentException before any query runs.
             strSQL += " where " & _
                         " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " & _
-                        "  and   tb1.TCD=" & NumericCode(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & _
+                        "  and   tb1.TCD=" & NumericCode6(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & _
                         "  and   tb1.DIV=19" & _
                         " and   EXISTS(SELECT HCD FROM 保険者マスタ" & _
                         " WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " & _
@@ -60,8 +60,8 @@ Partial Public Class FPDCLASSjH30
             ' non-digits throws here.
             strSQL += " where " & _
                         " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " & _
-                        "  and   tb1.TCD=" & NumericCode(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & _
-                        "   and   tb1.HCD=" & NumericCode(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & _
+                        "  and   tb1.TCD=" & NumericCode6(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & _
+                        "   and   tb1.HCD=" & NumericCode6(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & _
                         "   and   tb1.DIV=19" & _
                         " and   EXISTS(SELECT HCD FROM 保険者マスタ" & _
                         " WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " & _
@@ -477,7 +477,7 @@ Partial Public Class FPDCLASSjH30
     ''' placed unquoted into SQL, so it has to stay digits only. Leading zeros are kept: " 07 "
     ''' gives "07". A Nothing value fails on Trim before the check.
     ''' </summary>
-    Private Shared Function NumericCode(ByVal value As String) As String
+    Private Shared Function NumericCode6(ByVal value As String) As String
         Dim s As String = value.Trim()
         If s.Length = 0 OrElse Not s.All(Function(c) c >= "0"c AndAlso c <= "9"c) Then
             Throw New ArgumentException("DJOY07043F05 invalid code: " & value)

@@ -226,21 +226,5 @@ Partial Public Class FPDCLASSjH30
         DJOY07043F06 = True
     End Function
 
-    ''' <summary>
-    ''' Doubling single quotes lets the value sit inside a '...' SQL literal. Nothing becomes an
-    ''' empty string.
-    ''' </summary>
-    Private Shared Function SqlTextLiteral(ByVal value As String) As String
-        Return If(value, "").Replace("'", "''")
-    End Function
-
-    ''' <summary>
-    ''' Empty or non-integer text throws here, before any query runs. Leading zeros are dropped,
-    ''' e.g. "01" becomes "1".
-    ''' </summary>
-    Private Shared Function SqlIntegerLiteral(ByVal value As String) As String
-        Return Long.Parse(value, Globalization.NumberStyles.Integer, Globalization.CultureInfo.InvariantCulture).ToString(Globalization.CultureInfo.InvariantCulture)
-    End Function
-
 
 End Class

@@ -4,19 +4,6 @@ Imports System.Globalization
 Partial Public Class FPDCLASSjH30
 
     ''' <summary>
-    ''' Accepts only text that parses as a Long (invariant culture, optional sign and surrounding
-    ''' spaces) and returns it as plain digits, e.g. " 007" becomes "7", so it can be placed bare in
-    ''' SQL. Nothing or non-numeric text throws ArgumentException.
-    ''' </summary>
-    Private Shared Function ToSqlInteger(value As String) As String
-        Dim n As Long
-        If value Is Nothing OrElse Not Long.TryParse(value, NumberStyles.Integer, CultureInfo.InvariantCulture, n) Then
-            Throw New ArgumentException("Invalid numeric code: " & value)
-        End If
-        Return n.ToString(CultureInfo.InvariantCulture)
-    End Function
-
-    ''' <summary>
     ''' Appends one output row to JISYFDW per matching insurer-year row, continuing from the current
     ''' OUTCNT, and returns True when it finishes. An empty insurer code selects every insurer in
     ''' the prefecture.
@@ -57,7 +44,7 @@ Partial Public Class FPDCLASSjH30
             SQLtxt += " where "
             ' Single quotes are doubled so the year text stays inside the SQL literal.
             SQLtxt += " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'"
-            SQLtxt += "   and   tb1.TCD=" & ToSqlInteger(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
+            SQLtxt += "   and   tb1.TCD=" & ToSqlInteger2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
             ' Keeps only DIV 35 rows whose insurer exists in 保険者マスタ for the same prefecture and
             ' has J_FPD = 1 in 報告マスタ, and leaves out HCD 901 to 914. The other branch repeats this
             ' filter, so both must be kept in step.
@@ -70,8 +57,8 @@ Partial Public Class FPDCLASSjH30
         Else
             SQLtxt += " where "
             SQLtxt += " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'"
-            SQLtxt += "   and   tb1.TCD=" & ToSqlInteger(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
-            SQLtxt += "   and   tb1.HCD=" & ToSqlInteger(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
+            SQLtxt += "   and   tb1.TCD=" & ToSqlInteger2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
+            SQLtxt += "   and   tb1.HCD=" & ToSqlInteger2(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
             SQLtxt += "   and   tb1.DIV=35" &
                 " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " &
                 " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" &

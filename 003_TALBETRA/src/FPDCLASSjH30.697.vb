@@ -68,7 +68,7 @@ Partial Public Class FPDCLASSjH30
             sql = sql & " where " _
                     & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                     & "  and " _
-                    & "  tb1.TCD=" & NumericCodeLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
+                    & "  tb1.TCD=" & NumericCodeLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
                     & " and " _
                     & "  tb1.DIV=1" _
                     & " and " _
@@ -84,9 +84,9 @@ Partial Public Class FPDCLASSjH30
             sql = sql & " where " _
                     & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                     & "  and " _
-                    & "  tb1.TCD=" & NumericCodeLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
+                    & "  tb1.TCD=" & NumericCodeLiteral2(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
                     & "  and " _
-                    & "  tb1.HCD=" & NumericCodeLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " _
+                    & "  tb1.HCD=" & NumericCodeLiteral2(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " _
                     & "  and " _
                     & "  tb1.DIV=1" _
                     & " and " _
@@ -739,7 +739,7 @@ Partial Public Class FPDCLASSjH30
     ''' whitespace, within Int64 range. Nothing, an empty string and an all-digit value too large
     ''' for Int64 all throw ArgumentException.
     ''' </summary>
-    Private Shared Function NumericCodeLiteral(ByVal value As String) As String
+    Private Shared Function NumericCodeLiteral2(ByVal value As String) As String
         Dim n As Long
         If value Is Nothing OrElse Not Long.TryParse(value, n) Then
             Throw New ArgumentException("Code must be numeric: " & value)

@@ -1134,13 +1134,4 @@ Partial Public Class FPDCLASSjH30
         Return True
     End Function
 
-    ''' <summary>
-    ''' Doubles every single quote so the value can sit inside a quoted SQL literal: "a'b" becomes
-    ''' "a''b". Nothing becomes "", so an absent value is stored as an empty string, not NULL.
-    ''' </summary>
-    Private Shared Function SqlText(value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
-
 End Class

@@ -199,13 +199,4 @@ Partial Public Class FPDCLASSjH30
         DJOY07045F06 = True
     End Function
 
-    ''' <summary>
-    ''' This parses with invariant culture and allows surrounding whitespace and a leading sign, so
-    ''' " 027" becomes "27". Non-numeric input throws FormatException and values beyond Long throw
-    ''' OverflowException, so only digits reach the SQL text.
-    ''' </summary>
-    Private Shared Function ToSqlNumber(ByVal value As String) As String
-        Return Long.Parse(value, Globalization.NumberStyles.Integer, Globalization.CultureInfo.InvariantCulture).ToString(Globalization.CultureInfo.InvariantCulture)
-    End Function
-
 End Class

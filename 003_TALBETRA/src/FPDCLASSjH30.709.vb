@@ -45,7 +45,7 @@ Partial Public Class FPDCLASSjH30
             ' one row per TCD and HCD: no row gives NULL and drops the insurer, and most databases
             ' reject more than one.
             jisySQL = jisySQL & " where " _
-                    & " tb1.NENDO between '" & ToSqlText(g開始年度) & "' and '" & ToSqlText(g終了年度) & "' " _
+                    & " tb1.NENDO between '" & ToSqlText2(g開始年度) & "' and '" & ToSqlText2(g終了年度) & "' " _
                     & "  and  " _
                     & " tb1.TCD=" & ToSqlDigits(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString) & " " _
                     & " and  " _
@@ -61,7 +61,7 @@ Partial Public Class FPDCLASSjH30
                     & " (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')"
         Else
             jisySQL = jisySQL & " where " _
-                    & " tb1.NENDO between '" & ToSqlText(g開始年度) & "' and '" & ToSqlText(g終了年度) & "' " _
+                    & " tb1.NENDO between '" & ToSqlText2(g開始年度) & "' and '" & ToSqlText2(g終了年度) & "' " _
                     & "  and  " _
                     & " tb1.TCD=" & ToSqlDigits(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString) & " " _
                     & "  and  " _
@@ -337,7 +337,7 @@ Partial Public Class FPDCLASSjH30
     ''' and any backslash is refused with ArgumentException. Nothing becomes "", which gives the
     ''' literal ''.
     ''' </summary>
-    Private Shared Function ToSqlText(ByVal value As String) As String
+    Private Shared Function ToSqlText2(ByVal value As String) As String
         If value Is Nothing Then Return ""
         If value.IndexOf("\"c) >= 0 Then
             Throw New ArgumentException("Invalid character in value.")

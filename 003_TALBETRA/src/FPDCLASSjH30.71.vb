@@ -839,10 +839,4 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    Private Shared Function SqlLiteralText(value As String) As String
-        If value Is Nothing Then
-            Return ""
-        End If
-        Return value.Replace("'", "''")
-    End Function
 End Class

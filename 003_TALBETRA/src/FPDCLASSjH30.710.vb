@@ -293,13 +293,4 @@ Partial Public Class FPDCLASSjH30
         DJOY07046F04 = True
     End Function
 
-    ''' <summary>
-    ''' Turns a code into a bare integer literal so only digits and an optional sign reach the SQL
-    ''' text. For example, "013" becomes "13". An empty or non-numeric code throws here, before any
-    ''' query runs.
-    ''' </summary>
-    Private Shared Function ToNumericCodeLiteral(ByVal code As String) As String
-        Return Long.Parse(code, Globalization.NumberStyles.Integer, Globalization.CultureInfo.InvariantCulture).ToString(Globalization.CultureInfo.InvariantCulture)
-    End Function
-
 End Class

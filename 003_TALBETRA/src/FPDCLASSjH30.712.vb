@@ -194,12 +194,4 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    ''' <summary>
-    ''' Parses the code as a whole number in invariant culture and writes it back, so only digits
-    ''' with an optional sign reach the SQL text. Empty, non-numeric or out-of-range input throws
-    ''' instead of producing a query.
-    ''' </summary>
-    Private Shared Function ToNumericLiteral(ByVal value As String) As String
-        Return Long.Parse(value, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
-    End Function
 End Class

@@ -218,17 +218,6 @@ Partial Public Class FPDCLASSjH30
         DJOY08021F06 = True
     End Function
 
-    Private Shared Function SqlText(ByVal value As String) As String
-        ' Doubles single quotes so the value stays inside its SQL literal ("O'X" becomes "O''X").
-        ' Nothing becomes an empty string.
-        Return If(value, "").Replace("'", "''")
-    End Function
-
-    Private Shared Function SqlNumber(ByVal value As String) As String
-        ' Long.Parse throws on an empty, non-numeric or out-of-range code, so only an integer
-        ' reaches the SQL. Leading zeros are dropped, so "01" becomes "1".
-        Return Long.Parse(value, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
-    End Function
 #End Region
 
 

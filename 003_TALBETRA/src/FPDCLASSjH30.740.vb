@@ -50,7 +50,7 @@ Partial Public Class FPDCLASSjH30
             WW_SQL = WW_SQL & " tb1.NENDO between '" & SqlText(g開始年度) & "' and '" & SqlText(g終了年度)
             ' SqlNumber runs here, outside the Try. A non-numeric, empty or Nothing prefecture
             ' code raises its exception without the "DJOY08021FZ05" prefix that the Catch adds.
-            WW_SQL = WW_SQL & "'   and   tb1.TCD=" & SqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
+            WW_SQL = WW_SQL & "'   and   tb1.TCD=" & SqlNumber6(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
             WW_SQL = WW_SQL & "  and   tb1.DIV=31"
             WW_SQL = WW_SQL & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) "
 
@@ -68,10 +68,10 @@ Partial Public Class FPDCLASSjH30
         Else
             WW_SQL = WW_SQL & " where "
             WW_SQL = WW_SQL & " tb1.NENDO between '" & SqlText(g開始年度) & "' and '" & SqlText(g終了年度)
-            WW_SQL = WW_SQL & "'   and   tb1.TCD=" & SqlNumber(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
+            WW_SQL = WW_SQL & "'   and   tb1.TCD=" & SqlNumber6(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
             ' The insurer number is emitted unquoted as a number. SqlNumber drops leading zeros,
             ' so "001" is sent as 1.
-            WW_SQL = WW_SQL & "   and   tb1.HCD=" & SqlNumber(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
+            WW_SQL = WW_SQL & "   and   tb1.HCD=" & SqlNumber6(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
             WW_SQL = WW_SQL & "   and   tb1.DIV=31"
             WW_SQL = WW_SQL & " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) "
 
@@ -555,23 +555,12 @@ DJOY08021FZ05_EXIT:
     End Function
 
     ''' <summary>
-    ''' This escapes a value for a quoted SQL literal by doubling single quotes, so a'b becomes
-    ''' a''b. Nothing becomes an empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As String) As String
-        If value Is Nothing Then
-            Return ""
-        End If
-        Return value.Replace("'", "''")
-    End Function
-
-    ''' <summary>
     ''' This trims the value, then accepts digits with an optional leading sign only. For example, "
     ''' 07 " gives "7". Decimals, separators and empty input raise FormatException. Values outside
     ''' the Long range raise OverflowException. Nothing raises an exception at Trim. The output uses
     ''' invariant-culture digits.
     ''' </summary>
-    Private Shared Function SqlNumber(ByVal value As String) As String
+    Private Shared Function SqlNumber6(ByVal value As String) As String
         Return Long.Parse(value.Trim(), System.Globalization.NumberStyles.AllowLeadingSign, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
     End Function
 

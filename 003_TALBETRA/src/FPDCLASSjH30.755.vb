@@ -118,11 +118,4 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    ''' <summary>
-    ''' Parses with the invariant culture and throws on empty, non-numeric or overflowing input. The
-    ''' result holds only an optional minus sign and digits.
-    ''' </summary>
-    Private Shared Function ToSqlInteger(value As String) As String
-        Return Long.Parse(value, Globalization.NumberStyles.Integer, Globalization.CultureInfo.InvariantCulture).ToString(Globalization.CultureInfo.InvariantCulture)
-    End Function
 End Class

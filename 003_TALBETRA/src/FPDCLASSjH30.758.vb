@@ -124,13 +124,4 @@ Partial Public Class FPDCLASSjH30
         DJOY08031F06 = True
     End Function
 
-    Private Shared Function SqlText(value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
-
-    Private Shared Function SqlNumber(value As String) As String
-        Return Long.Parse(value, NumberStyles.Integer, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)
-    End Function
-
 End Class

@@ -7,23 +7,12 @@ Imports System.Globalization
 Partial Public Class FPDCLASSjH30
 
     ''' <summary>
-    ''' Doubles single quotes so the value stays inside one quoted SQL literal. Nothing becomes an
-    ''' empty string, which is then compared against ''.
-    ''' </summary>
-    Private Shared Function SqlTextLiteral(ByVal value As String) As String
-        If value Is Nothing Then
-            Return ""
-        End If
-        Return value.Replace("'", "''")
-    End Function
-
-    ''' <summary>
     ''' Only a whole number in Long range is accepted, with surrounding spaces and a sign allowed.
     ''' It is re-rendered, so "05" is written as 5. Empty or non-numeric text throws, and because
     ''' these calls sit outside Try, that exception reaches the caller without the method-name
     ''' prefix.
     ''' </summary>
-    Private Shared Function SqlNumberLiteral(ByVal value As String) As String
+    Private Shared Function SqlNumberLiteral4(ByVal value As String) As String
         Dim n As Long
         If Not Long.TryParse(value, NumberStyles.Integer, CultureInfo.InvariantCulture, n) Then
             Throw New ArgumentException("数値ではありません: " & value)
@@ -60,7 +49,7 @@ Partial Public Class FPDCLASSjH30
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             ' **全て
             mySQL = mySQL & " where  tb1.NENDO between '" & SqlTextLiteral(g開始年度) & "' and '" & SqlTextLiteral(g終了年度) & "' " &
-             "  and   tb1.TCD=" & SqlNumberLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) &
+             "  and   tb1.TCD=" & SqlNumberLiteral4(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) &
              " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " &
              " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD  " &
              " and   HCD=tb1.HCD)=1" &
@@ -71,8 +60,8 @@ Partial Public Class FPDCLASSjH30
             ' A requested insurer number in 901–914 still returns no rows, because the exclusion
             ' applies here too.
             mySQL = mySQL & " where  tb1.NENDO between '" & SqlTextLiteral(g開始年度) & "' and '" & SqlTextLiteral(g終了年度) & "' " &
-                "  and   tb1.TCD=" & SqlNumberLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) &
-                "   and   tb1.HCD=" & SqlNumberLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) &
+                "  and   tb1.TCD=" & SqlNumberLiteral4(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) &
+                "   and   tb1.HCD=" & SqlNumberLiteral4(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) &
                 " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " &
                 " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD  " &
                 " and   HCD=tb1.HCD)=1" &

@@ -59,15 +59,15 @@ Partial Public Class FPDCLASSjH30
         ' master-existence check, the J_FPD=1 check, the exclusion of 901 to 914, and DIV=00.
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             SQL = SQL & " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" &
-                                "   and   tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) &
+                                "   and   tb1.TCD=" & ToNumericLiteral13(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) &
                                 " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " &
                                 " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" &
                                 " and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')" &
                                 "   and   tb1.DIV=00"
         Else
             SQL = SQL & " where  tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "'" &
-                                "   and   tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) &
-                                "   and   tb1.HCD=" & ToNumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) &
+                                "   and   tb1.TCD=" & ToNumericLiteral13(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) &
+                                "   and   tb1.HCD=" & ToNumericLiteral13(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) &
                                 " and   EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " &
                                 " and   (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" &
                                 " and  (tb1.HCD<>'901' and tb1.HCD<>'902' and tb1.HCD<>'903' and tb1.HCD<>'904' and tb1.HCD<>'905' and tb1.HCD<>'906' and tb1.HCD<>'907' and tb1.HCD<>'908' and tb1.HCD<>'909' and tb1.HCD<>'910' and tb1.HCD<>'911' and tb1.HCD<>'912' and tb1.HCD<>'913' and tb1.HCD<>'914')" &
@@ -205,7 +205,7 @@ Partial Public Class FPDCLASSjH30
     ''' Accepts only plain digits (no sign, spaces or separators, and not empty) that fit a Long. It
     ''' returns the input unchanged, leading zeros included, so it can go into the SQL unquoted.
     ''' </summary>
-    Private Shared Function ToNumericLiteral(ByVal value As String) As String
+    Private Shared Function ToNumericLiteral13(ByVal value As String) As String
         Dim n As Long
         If Not Long.TryParse(value, System.Globalization.NumberStyles.None, System.Globalization.CultureInfo.InvariantCulture, n) Then
             Throw New ArgumentException("数値ではありません: " & value)

@@ -43,7 +43,7 @@ Partial Public Class FPDCLASSjH30
             SQL = SQL & " where " & _
                 " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " & _
                 "  and  " & _
-                " tb1.TCD=" & SqlIntegerLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " and  " & _
+                " tb1.TCD=" & SqlIntegerLiteral4(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " and  " & _
                 " EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " & _
                 " and  " & _
                 " (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" & _
@@ -55,9 +55,9 @@ Partial Public Class FPDCLASSjH30
             SQL = SQL & " where " & _
                 " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " & _
                 "  and  " & _
-                " tb1.TCD=" & SqlIntegerLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
+                " tb1.TCD=" & SqlIntegerLiteral4(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " &
                 "  and  " &
-                " tb1.HCD=" & SqlIntegerLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " and  " & _
+                " tb1.HCD=" & SqlIntegerLiteral4(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " and  " & _
                 " EXISTS(SELECT HCD FROM 保険者マスタ WHERE HCD =  tb1.HCD and TCD=tb1.TCD) " & _
                 " and  " & _
                 " (select J_FPD from 報告マスタ where TCD=tb1.TCD   and   HCD=tb1.HCD)=1" &
@@ -277,7 +277,7 @@ Partial Public Class FPDCLASSjH30
     ''' and since the calls come before the Try, no file is created and the error is not prefixed.
     ''' Leading zeros drop: "013" becomes "13".
     ''' </summary>
-    Private Shared Function SqlIntegerLiteral(ByVal value As String) As String
+    Private Shared Function SqlIntegerLiteral4(ByVal value As String) As String
         Return Long.Parse(value, Globalization.NumberStyles.Integer, Globalization.CultureInfo.InvariantCulture) _
             .ToString(Globalization.CultureInfo.InvariantCulture)
     End Function

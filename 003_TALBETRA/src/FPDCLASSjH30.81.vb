@@ -501,9 +501,4 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    Private Shared Function SqlText(ByVal value As Object) As String
-        Dim text As String = CStr(value & "")
-        Return text.Replace("'", "''")
-    End Function
-
 End Class

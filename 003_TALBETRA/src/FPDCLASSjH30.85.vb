@@ -625,13 +625,4 @@ Partial Public Class FPDCLASSjH30
         DJIY070112 = True
     End Function
 
-    ''' <summary>
-    ''' Doubles single quotes so the value can sit inside a quoted SQL literal; Nothing becomes an
-    ''' empty string. Only the quoted text values pass through here; numeric values come from Val.
-    ''' </summary>
-    Private Shared Function EscapeSqlText(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
-
 End Class

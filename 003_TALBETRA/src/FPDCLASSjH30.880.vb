@@ -564,22 +564,4 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    ''' <summary>
-    ''' Doubles each single quote and wraps the value in quotes, so O'K becomes 'O''K'. Nothing is
-    ''' sent as ''.
-    ''' </summary>
-    Private Shared Function ToSqlTextLiteral(ByVal value As String) As String
-        If value Is Nothing Then value = ""
-        Return "'" & value.Replace("'", "''") & "'"
-    End Function
-
-    ''' <summary>
-    ''' Parses with the invariant culture, allowing surrounding spaces and a leading sign, then
-    ''' re-formats the result. Only digits and an optional minus sign reach the SQL, so " 13 "
-    ''' becomes "13". Nothing, empty or non-integer text throws.
-    ''' </summary>
-    Private Shared Function ToSqlNumberLiteral(ByVal value As String) As String
-        Return Long.Parse(value, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture)
-    End Function
-
 End Class

@@ -230,12 +230,4 @@ Partial Public Class FPDCLASSjH30
         DJIY070112F15 = True
     End Function
 
-    ''' <summary>
-    ''' Doubles single quotes so the value can sit inside a quoted SQL literal. Nothing becomes an
-    ''' empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
 End Class

@@ -207,8 +207,4 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    Private Shared Function SqlLiteralText(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
 End Class

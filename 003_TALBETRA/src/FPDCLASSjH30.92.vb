@@ -724,13 +724,4 @@ Partial Public Class FPDCLASSjH30
         Return True
     End Function
 
-    ''' <summary>
-    ''' Doubles each single quote so the text can sit inside a quoted SQL literal, so "a'b" becomes
-    ''' "a''b". Nothing becomes an empty string.
-    ''' </summary>
-    Private Shared Function QuoteSqlText(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
-
 End Class

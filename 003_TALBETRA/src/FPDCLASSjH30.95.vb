@@ -449,12 +449,5 @@ EXIT_PROC:
 
     End Function
 
-    Private Shared Function SqlStr(ByVal value As String) As String
-        If value Is Nothing Then
-            Return ""
-        End If
-        Return value.Replace("'", "''")
-    End Function
-
 
 End Class

@@ -1,7 +1,6 @@
 Partial Public Class FPDCLASSjH30
 
     Public JISYFDW(,) As String
-    Public 保険者マスタ(,) As String
 
     'データ出力処理
     Function DJOK2236(g開始年度 As String, g終了年度 As String, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As String) As Boolean

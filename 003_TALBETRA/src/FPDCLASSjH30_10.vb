@@ -44,7 +44,7 @@ Partial Public Class FPDCLASSjH30
             SQL = SQL & " where " _
                  & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                  & "  and " _
-                 & "  tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
+                 & "  tb1.TCD=" & ToNumericLiteral14(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
                  & "  and " _
                  & "  tb1.DIV=60 " _
                  & "and " _
@@ -59,9 +59,9 @@ Partial Public Class FPDCLASSjH30
             SQL = SQL & " where " _
                  & " tb1.NENDO between '" & Replace(g開始年度, "'", "''") & "' and '" & Replace(g終了年度, "'", "''") & "' " _
                  & "  and " _
-                 & "  tb1.TCD=" & ToNumericLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
+                 & "  tb1.TCD=" & ToNumericLiteral14(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " _
                  & "  and " _
-                 & "  tb1.HCD=" & ToNumericLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " _
+                 & "  tb1.HCD=" & ToNumericLiteral14(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " _
                  & "  and " _
                  & "  tb1.DIV=60 " _
                  & "and " _
@@ -233,7 +233,7 @@ Partial Public Class FPDCLASSjH30
     ''' Nothing value, or any character other than 0-9 (including a sign or a decimal point), throws
     ''' ArgumentException.
     ''' </summary>
-    Private Shared Function ToNumericLiteral(ByVal value As String) As String
+    Private Shared Function ToNumericLiteral14(ByVal value As String) As String
         Dim s As String = If(value, "").Trim()
         If s.Length = 0 Then
             Throw New ArgumentException("数値ではありません: " & s)

@@ -466,17 +466,6 @@ Partial Public Class FPDCLASSjH30
     End Function
 
     ''' <summary>
-    ''' Doubles single quotes so the value can sit inside a '...' literal. Nothing comes back as
-    ''' Nothing, and &amp; then treats it as an empty string, giving ''.
-    ''' </summary>
-    Private Shared Function SQL文字列(ByVal value As String) As String
-        If value Is Nothing Then
-            Return value
-        End If
-        Return value.Replace("'", "''")
-    End Function
-
-    ''' <summary>
     ''' Accepts what Decimal parses under the invariant culture with Float style: sign, decimal
     ''' point, exponent and surrounding whitespace. "-12.5" and "1E3" pass; "1,000" fails. The
     ''' caller embeds the original text, not the parsed value.

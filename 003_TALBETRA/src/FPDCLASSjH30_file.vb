@@ -303,15 +303,4 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    ''' <summary>
-    ''' SQL文字列リテラル内に埋め込む値の引用符を二重化する
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As String) As String
-        ' Nothing becomes an empty string, so the quoted literal becomes ''. Otherwise each quote
-        ' is doubled, for example a'b becomes a''b. Only values placed inside single-quoted SQL
-        ' literals go through this; numbers are concatenated directly.
-        If value Is Nothing Then Return ""
-        Return value.Replace("'", "''")
-    End Function
-
 End Class

@@ -116,7 +116,7 @@ Partial Public Class FPDCLASSjH30
                         sql &= ",TCD = " & w助成認定番号
                         sql &= ",HCD = " & Val(JISYFDW2(2, i)).ToString("000")
                         sql &= ",DIV = " & wDiv
-                        sql &= ",CHKKEY = '" & SqlLiteralText(chkKey) & "'"
+                        sql &= ",CHKKEY = '" & SqlLiteralText2(chkKey) & "'"
                         sql &= ",J0011 = " & Val(JISYFDW2(8, i))
                         sql &= ",J0012 = " & If(w助成決定日付Ｐ.Trim = "" Or w助成決定日付Ｐ = "000000", "NULL", "'" & w対象交付決定年月日Ｐ & "'")
                         sql &= ",J0015 = " & Val(JISYFDW2(12, i))
@@ -130,12 +130,12 @@ Partial Public Class FPDCLASSjH30
                         sql &= ",J2021 = " & Val(JISYFDW2(28, i))
                         sql &= ",J2031 = " & Val(JISYFDW2(29, i))
 
-                        sql &= ",J200101 = '" & SqlLiteralText(JISYFDW2(30, i)) & "'"
-                        sql &= ",J200201 = '" & SqlLiteralText(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(0, 2), "")) & "'"
-                        sql &= ",J200301 = '" & SqlLiteralText(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(2, 2), "")) & "'"
-                        sql &= ",J200401 = '" & SqlLiteralText(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(4, 2), "")) & "'"
+                        sql &= ",J200101 = '" & SqlLiteralText2(JISYFDW2(30, i)) & "'"
+                        sql &= ",J200201 = '" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(0, 2), "")) & "'"
+                        sql &= ",J200301 = '" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(2, 2), "")) & "'"
+                        sql &= ",J200401 = '" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(4, 2), "")) & "'"
                         If w年月日.Trim <> "" And w対象交付金額_付_Ｐ.Trim <> "" Then
-                            sql &= ",J204001 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText(w対象交付金額_付_Ｐ.Trim) & "'")) & "'"
+                            sql &= ",J204001 = '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w対象交付金額_付_Ｐ.Trim) & "'")) & "'"
                         Else
                             sql &= ",J204001 = ''"
                         End If
@@ -146,12 +146,12 @@ Partial Public Class FPDCLASSjH30
                         sql &= ",J204701 = " & Val(JISYFDW2(35, i))
                         sql &= ",J204801 = " & Val(JISYFDW2(36, i))
 
-                        sql &= ",J200102 = '" & SqlLiteralText(JISYFDW2(37, i)) & "'"
-                        sql &= ",J200202 = '" & SqlLiteralText(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(0, 2), "")) & "'"
-                        sql &= ",J200302 = '" & SqlLiteralText(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(2, 2), "")) & "'"
-                        sql &= ",J200402 = '" & SqlLiteralText(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(4, 2), "")) & "'"
+                        sql &= ",J200102 = '" & SqlLiteralText2(JISYFDW2(37, i)) & "'"
+                        sql &= ",J200202 = '" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(0, 2), "")) & "'"
+                        sql &= ",J200302 = '" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(2, 2), "")) & "'"
+                        sql &= ",J200402 = '" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(4, 2), "")) & "'"
                         If w年月日.Trim <> "" And w対象交付決定番号_付_Ｐ.Trim <> "" Then
-                            sql &= ",J204002 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText(w対象交付決定番号_付_Ｐ.Trim) & "'")) & "'"
+                            sql &= ",J204002 = '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w対象交付決定番号_付_Ｐ.Trim) & "'")) & "'"
                         Else
                             sql &= ",J204002 = ''"
                         End If
@@ -162,12 +162,12 @@ Partial Public Class FPDCLASSjH30
                         sql &= ",J204702 = " & Val(JISYFDW2(42, i))
                         sql &= ",J204802 = " & Val(JISYFDW2(43, i))
 
-                        sql &= ",J200103 = '" & SqlLiteralText(JISYFDW2(44, i)) & "'"
-                        sql &= ",J200203 = '" & SqlLiteralText(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(0, 2), "")) & "'"
-                        sql &= ",J200303 = '" & SqlLiteralText(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(2, 2), "")) & "'"
-                        sql &= ",J200403 = '" & SqlLiteralText(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(4, 2), "")) & "'"
+                        sql &= ",J200103 = '" & SqlLiteralText2(JISYFDW2(44, i)) & "'"
+                        sql &= ",J200203 = '" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(0, 2), "")) & "'"
+                        sql &= ",J200303 = '" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(2, 2), "")) & "'"
+                        sql &= ",J200403 = '" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(4, 2), "")) & "'"
                         If w年月日.Trim <> "" And w対象返還年月日_付_Ｐ.Trim <> "" Then
-                            sql &= ",J204003 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText(w対象返還年月日_付_Ｐ.Trim) & "'")) & "'"
+                            sql &= ",J204003 = '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w対象返還年月日_付_Ｐ.Trim) & "'")) & "'"
                         Else
                             sql &= ",J204003 = ''"
                         End If
@@ -178,12 +178,12 @@ Partial Public Class FPDCLASSjH30
                         sql &= ",J204703 = " & Val(JISYFDW2(49, i))
                         sql &= ",J204803 = " & Val(JISYFDW2(50, i))
 
-                        sql &= ",J200104 = '" & SqlLiteralText(JISYFDW2(51, i)) & "'"
-                        sql &= ",J200204 = '" & SqlLiteralText(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(0, 2), "")) & "'"
-                        sql &= ",J200304 = '" & SqlLiteralText(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(2, 2), "")) & "'"
-                        sql &= ",J200404 = '" & SqlLiteralText(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(4, 2), "")) & "'"
+                        sql &= ",J200104 = '" & SqlLiteralText2(JISYFDW2(51, i)) & "'"
+                        sql &= ",J200204 = '" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(0, 2), "")) & "'"
+                        sql &= ",J200304 = '" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(2, 2), "")) & "'"
+                        sql &= ",J200404 = '" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(4, 2), "")) & "'"
                         If w年月日.Trim <> "" And w対象返還額_付_Ｐ.Trim <> "" Then
-                            sql &= ",J204004 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText(w対象返還額_付_Ｐ.Trim) & "'")) & "'"
+                            sql &= ",J204004 = '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w対象返還額_付_Ｐ.Trim) & "'")) & "'"
                         Else
                             sql &= ",J204004 = ''"
                         End If
@@ -194,12 +194,12 @@ Partial Public Class FPDCLASSjH30
                         sql &= ",J204704 = " & Val(JISYFDW2(56, i))
                         sql &= ",J204804 = " & Val(JISYFDW2(57, i))
 
-                        sql &= ",J200105 = '" & SqlLiteralText(strArray02031(0)) & "'"
-                        sql &= ",J200205 = '" & SqlLiteralText(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(0, 2), "")) & "'"
-                        sql &= ",J200305 = '" & SqlLiteralText(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(2, 2), "")) & "'"
-                        sql &= ",J200405 = '" & SqlLiteralText(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(4, 2), "")) & "'"
+                        sql &= ",J200105 = '" & SqlLiteralText2(strArray02031(0)) & "'"
+                        sql &= ",J200205 = '" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(0, 2), "")) & "'"
+                        sql &= ",J200305 = '" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(2, 2), "")) & "'"
+                        sql &= ",J200405 = '" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(4, 2), "")) & "'"
                         If w年月日.Trim <> "" And w返還年月日_付１_Ｐ.Trim <> "" Then
-                            sql &= ",J204005 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText(w返還年月日_付１_Ｐ.Trim) & "'")) & "'"
+                            sql &= ",J204005 = '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w返還年月日_付１_Ｐ.Trim) & "'")) & "'"
                         Else
                             sql &= ",J204005 = ''"
                         End If
@@ -210,12 +210,12 @@ Partial Public Class FPDCLASSjH30
                         sql &= ",J204705 = " & Val(strArray02031(5))
                         sql &= ",J204805 = " & Val(strArray02031(6))
 
-                        sql &= ",J200106 = '" & SqlLiteralText(strArray02031(7)) & "'"
-                        sql &= ",J200206 = '" & SqlLiteralText(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(0, 2), "")) & "'"
-                        sql &= ",J200306 = '" & SqlLiteralText(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(2, 2), "")) & "'"
-                        sql &= ",J200406 = '" & SqlLiteralText(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(4, 2), "")) & "'"
+                        sql &= ",J200106 = '" & SqlLiteralText2(strArray02031(7)) & "'"
+                        sql &= ",J200206 = '" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(0, 2), "")) & "'"
+                        sql &= ",J200306 = '" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(2, 2), "")) & "'"
+                        sql &= ",J200406 = '" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(4, 2), "")) & "'"
                         If w年月日.Trim <> "" And w返還年月日_付２_Ｐ.Trim <> "" Then
-                            sql &= ",J204006 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText(w返還年月日_付２_Ｐ.Trim) & "'")) & "'"
+                            sql &= ",J204006 = '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w返還年月日_付２_Ｐ.Trim) & "'")) & "'"
                         Else
                             sql &= ",J204006 = ''"
                         End If
@@ -226,12 +226,12 @@ Partial Public Class FPDCLASSjH30
                         sql &= ",J204706 = " & Val(strArray02031(12))
                         sql &= ",J204806 = " & Val(strArray02031(13))
 
-                        sql &= ",J200107 = '" & SqlLiteralText(strArray02031(14)) & "'"
-                        sql &= ",J200207 = '" & SqlLiteralText(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(0, 2), "")) & "'"
-                        sql &= ",J200307 = '" & SqlLiteralText(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(2, 2), "")) & "'"
-                        sql &= ",J200407 = '" & SqlLiteralText(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(4, 2), "")) & "'"
+                        sql &= ",J200107 = '" & SqlLiteralText2(strArray02031(14)) & "'"
+                        sql &= ",J200207 = '" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(0, 2), "")) & "'"
+                        sql &= ",J200307 = '" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(2, 2), "")) & "'"
+                        sql &= ",J200407 = '" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(4, 2), "")) & "'"
                         If w年月日.Trim <> "" And w返還年月日_付３_Ｐ.Trim <> "" Then
-                            sql &= ",J204007 = '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText(w返還年月日_付３_Ｐ.Trim) & "'")) & "'"
+                            sql &= ",J204007 = '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w返還年月日_付３_Ｐ.Trim) & "'")) & "'"
                         Else
                             sql &= ",J204007 = ''"
                         End If
@@ -258,7 +258,7 @@ Partial Public Class FPDCLASSjH30
                         sql &= ",CDATE = '" & Date.Today & "'"
 
                         sql &= " WHERE "
-                        sql &= "CHKKEY = '" & SqlLiteralText(chkKey) & "'"
+                        sql &= "CHKKEY = '" & SqlLiteralText2(chkKey) & "'"
 
                         cnt = dbj.ExecuteSql5(sql)
 
@@ -380,7 +380,7 @@ Partial Public Class FPDCLASSjH30
                             sql &= "," & w助成認定番号
                             sql &= "," & Val(JISYFDW2(2, i)).ToString("000")
                             sql &= "," & wDiv
-                            sql &= ",'" & SqlLiteralText(chkKey) & "'"
+                            sql &= ",'" & SqlLiteralText2(chkKey) & "'"
                             sql &= "," & Val(JISYFDW2(8, i))
                             sql &= "," & If(w助成決定日付Ｐ.Trim = "" Or w助成決定日付Ｐ = "000000", "NULL", "'" & w対象交付決定年月日Ｐ & "'")
                             sql &= "," & Val(JISYFDW2(12, i))
@@ -394,12 +394,12 @@ Partial Public Class FPDCLASSjH30
                             sql &= "," & Val(JISYFDW2(28, i))
                             sql &= "," & Val(JISYFDW2(29, i))
 
-                            sql &= ", '" & SqlLiteralText(JISYFDW2(30, i)) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(0, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(2, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(4, 2), "")) & "'"
+                            sql &= ", '" & SqlLiteralText2(JISYFDW2(30, i)) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(0, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(2, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象交付金額_付_Ｐ.Trim <> "", w対象交付金額_付_Ｐ.Substring(4, 2), "")) & "'"
                             If w年月日.Trim <> "" And w対象交付金額_付_Ｐ.Trim <> "" Then
-                                sql &= ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText(w対象交付金額_付_Ｐ.Trim) & "'")) & "'"
+                                sql &= ", '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w対象交付金額_付_Ｐ.Trim) & "'")) & "'"
                             Else
                                 sql &= ",''"
                             End If
@@ -410,12 +410,12 @@ Partial Public Class FPDCLASSjH30
                             sql &= "," & Val(JISYFDW2(35, i))
                             sql &= "," & Val(JISYFDW2(36, i))
 
-                            sql &= ", '" & SqlLiteralText(JISYFDW2(37, i)) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(0, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(2, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(4, 2), "")) & "'"
+                            sql &= ", '" & SqlLiteralText2(JISYFDW2(37, i)) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(0, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(2, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象交付決定番号_付_Ｐ.Trim <> "", w対象交付決定番号_付_Ｐ.Substring(4, 2), "")) & "'"
                             If w年月日.Trim <> "" And w対象交付決定番号_付_Ｐ.Trim <> "" Then
-                                sql &= ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText(w対象交付決定番号_付_Ｐ.Trim) & "'")) & "'"
+                                sql &= ", '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w対象交付決定番号_付_Ｐ.Trim) & "'")) & "'"
                             Else
                                 sql &= ",''"
                             End If
@@ -426,12 +426,12 @@ Partial Public Class FPDCLASSjH30
                             sql &= "," & Val(JISYFDW2(42, i))
                             sql &= "," & Val(JISYFDW2(43, i))
 
-                            sql &= ", '" & SqlLiteralText(JISYFDW2(44, i)) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(0, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(2, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(4, 2), "")) & "'"
+                            sql &= ", '" & SqlLiteralText2(JISYFDW2(44, i)) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(0, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(2, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象返還年月日_付_Ｐ.Trim <> "", w対象返還年月日_付_Ｐ.Substring(4, 2), "")) & "'"
                             If w年月日.Trim <> "" And w対象返還年月日_付_Ｐ.Trim <> "" Then
-                                sql &= ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText(w対象返還年月日_付_Ｐ.Trim) & "'")) & "'"
+                                sql &= ", '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w対象返還年月日_付_Ｐ.Trim) & "'")) & "'"
                             Else
                                 sql &= ",''"
                             End If
@@ -442,12 +442,12 @@ Partial Public Class FPDCLASSjH30
                             sql &= "," & Val(JISYFDW2(49, i))
                             sql &= "," & Val(JISYFDW2(50, i))
 
-                            sql &= ", '" & SqlLiteralText(JISYFDW2(51, i)) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(0, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(2, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(4, 2), "")) & "'"
+                            sql &= ", '" & SqlLiteralText2(JISYFDW2(51, i)) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(0, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(2, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w対象返還額_付_Ｐ.Trim <> "", w対象返還額_付_Ｐ.Substring(4, 2), "")) & "'"
                             If w年月日.Trim <> "" And w対象返還額_付_Ｐ.Trim <> "" Then
-                                sql &= ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText(w対象返還額_付_Ｐ.Trim) & "'")) & "'"
+                                sql &= ", '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w対象返還額_付_Ｐ.Trim) & "'")) & "'"
                             Else
                                 sql &= ",''"
                             End If
@@ -458,12 +458,12 @@ Partial Public Class FPDCLASSjH30
                             sql &= "," & Val(JISYFDW2(56, i))
                             sql &= "," & Val(JISYFDW2(57, i))
 
-                            sql &= ", '" & SqlLiteralText(strArray02031(0)) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(0, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(2, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(4, 2), "")) & "'"
+                            sql &= ", '" & SqlLiteralText2(strArray02031(0)) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(0, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(2, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付１_Ｐ.Trim <> "", w返還年月日_付１_Ｐ.Substring(4, 2), "")) & "'"
                             If w年月日.Trim <> "" And w返還年月日_付１_Ｐ.Trim <> "" Then
-                                sql &= ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText(w返還年月日_付１_Ｐ.Trim) & "'")) & "'"
+                                sql &= ", '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w返還年月日_付１_Ｐ.Trim) & "'")) & "'"
                             Else
                                 sql &= ",''"
                             End If
@@ -474,12 +474,12 @@ Partial Public Class FPDCLASSjH30
                             sql &= "," & Val(strArray02031(5))
                             sql &= "," & Val(strArray02031(6))
 
-                            sql &= ", '" & SqlLiteralText(strArray02031(7)) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(0, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(2, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(4, 2), "")) & "'"
+                            sql &= ", '" & SqlLiteralText2(strArray02031(7)) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(0, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(2, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付２_Ｐ.Trim <> "", w返還年月日_付２_Ｐ.Substring(4, 2), "")) & "'"
                             If w年月日.Trim <> "" And w返還年月日_付２_Ｐ.Trim <> "" Then
-                                sql &= ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText(w返還年月日_付２_Ｐ.Trim) & "'")) & "'"
+                                sql &= ", '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w返還年月日_付２_Ｐ.Trim) & "'")) & "'"
                             Else
                                 sql &= ",''"
                             End If
@@ -490,12 +490,12 @@ Partial Public Class FPDCLASSjH30
                             sql &= "," & Val(strArray02031(12))
                             sql &= "," & Val(strArray02031(13))
 
-                            sql &= ", '" & SqlLiteralText(strArray02031(14)) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(0, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(2, 2), "")) & "'"
-                            sql &= ",'" & SqlLiteralText(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(4, 2), "")) & "'"
+                            sql &= ", '" & SqlLiteralText2(strArray02031(14)) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(0, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(2, 2), "")) & "'"
+                            sql &= ",'" & SqlLiteralText2(If(w返還年月日_付３_Ｐ.Trim <> "", w返還年月日_付３_Ｐ.Substring(4, 2), "")) & "'"
                             If w年月日.Trim <> "" And w返還年月日_付３_Ｐ.Trim <> "" Then
-                                sql &= ", '" & SqlLiteralText(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText(w返還年月日_付３_Ｐ.Trim) & "'")) & "'"
+                                sql &= ", '" & SqlLiteralText2(Refer("附表事業名", "中名称", "NENDO='" & w年度 & "' AND 区分=2 AND CD='" & SqlLiteralText2(w返還年月日_付３_Ｐ.Trim) & "'")) & "'"
                             Else
                                 sql &= ",''"
                             End If
@@ -536,7 +536,7 @@ Partial Public Class FPDCLASSjH30
 
     End Function
 
-    Private Shared Function SqlLiteralText(value As String) As String
+    Private Shared Function SqlLiteralText2(value As String) As String
         If value Is Nothing Then Return value
         Return value.Replace("'", "''")
     End Function

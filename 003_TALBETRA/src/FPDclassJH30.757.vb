@@ -391,13 +391,4 @@ Partial Public Class FPDCLASSjH30
         Return value.Replace("'", "''")
     End Function
 
-    ''' <summary>
-    ''' Parses the value as a Long in the invariant culture and writes it back, so only an integer
-    ''' reaches the SQL text. Leading and trailing white space and a leading sign are accepted, so "
-    ''' 013" gives 13. Input such as "12a", "" or Nothing throws.
-    ''' </summary>
-    Private Shared Function ToSqlIntegerLiteral(ByVal value As String) As String
-        Return Long.Parse(value, Globalization.NumberStyles.Integer, Globalization.CultureInfo.InvariantCulture).ToString(Globalization.CultureInfo.InvariantCulture)
-    End Function
-
 End Class

@@ -1,10 +1,6 @@
 Imports System.Data.SqlClient
 
-Partial Public Class JALMEVANjH30
-
-    Public dbj As Object
-    Public JISYFDW2(,) As String
-    Public 保険者マスタ(,) As String
+Partial Public Class FPDCLASSjH30
 
     ''' <summary>
     ''' Writes one JISY08F42A row per year and insurer for form Y07045F, using every record 01 in

@@ -39,9 +39,9 @@ Partial Public Class FPDCLASSjH30
         ' insurers found in 保険者マスタ whose 報告マスタ J_FPD is 1, and they skip codes 901 to 914.
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = "" Then
             SQLtxt = SQLtxt & " where " & _
-                      " tb1.NENDO between '" & ToSqlTextLiteral(g開始年度) & "' and '" & ToSqlTextLiteral(g終了年度) & "' " & _
+                      " tb1.NENDO between '" & ToSqlTextLiteral2(g開始年度) & "' and '" & ToSqlTextLiteral2(g終了年度) & "' " & _
                       "  and " & _
-                    "  tb1.TCD=" & ToSqlNumberLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & _
+                    "  tb1.TCD=" & ToSqlNumberLiteral3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & _
                     "  and " & _
                     "  tb1.DIV=15" & _
                     " and " & _
@@ -57,11 +57,11 @@ Partial Public Class FPDCLASSjH30
             ' The insurer number must be an integer string, or ToSqlNumberLiteral throws before
             ' any query runs.
             SQLtxt = SQLtxt & " where " & _
-                      " tb1.NENDO between '" & ToSqlTextLiteral(g開始年度) & "' and '" & ToSqlTextLiteral(g終了年度) & "' " & _
+                      " tb1.NENDO between '" & ToSqlTextLiteral2(g開始年度) & "' and '" & ToSqlTextLiteral2(g終了年度) & "' " & _
                       "  and " & _
-                      "  tb1.TCD=" & ToSqlNumberLiteral(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & _
+                      "  tb1.TCD=" & ToSqlNumberLiteral3(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ) & " " & _
                       "  and " & _
-                      "  tb1.HCD=" & ToSqlNumberLiteral(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " & _
+                      "  tb1.HCD=" & ToSqlNumberLiteral3(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ) & " " & _
                     "  and " & _
                     "  tb1.DIV=15" & _
                     " and " & _
@@ -276,7 +276,7 @@ Partial Public Class FPDCLASSjH30
     ''' Doubles backslashes and single quotes, so the value stays inside one quoted SQL literal.
     ''' Nothing is returned as is.
     ''' </summary>
-    Private Shared Function ToSqlTextLiteral(ByVal value As String) As String
+    Private Shared Function ToSqlTextLiteral2(ByVal value As String) As String
         If value Is Nothing Then Return value
         Return value.Replace("\", "\\").Replace("'", "''")
     End Function
@@ -285,7 +285,7 @@ Partial Public Class FPDCLASSjH30
     ''' Accepts only integer-style text (optional sign and surrounding whitespace). It returns the
     ''' input unchanged, so "13" passes and "1.5", "13;" or Nothing throw.
     ''' </summary>
-    Private Shared Function ToSqlNumberLiteral(ByVal value As String) As String
+    Private Shared Function ToSqlNumberLiteral3(ByVal value As String) As String
         Dim n As Decimal
         If Not Decimal.TryParse(value, Globalization.NumberStyles.Integer, Globalization.CultureInfo.InvariantCulture, n) Then
             Throw New ArgumentException("DJOY07011F03 数値ではありません: " & value)
