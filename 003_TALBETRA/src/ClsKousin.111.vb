@@ -436,13 +436,4 @@ Partial Public Class ClsKousin
         Return returnVal
     End Function
 
-    ''' <summary>
-    ''' Prepares a value to sit between single quotes in SQL text. Nothing and DBNull give "", and
-    ''' each quote is doubled, so it's becomes it''s.
-    ''' </summary>
-    Private Shared Function SqlText(value As Object) As String
-        If value Is Nothing OrElse IsDBNull(value) Then Return ""
-        Return CStr(value).Replace("'", "''")
-    End Function
-
 End Class

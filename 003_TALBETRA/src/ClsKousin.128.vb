@@ -82,26 +82,26 @@ Partial Public Class ClsKousin
                     strINSSQL &= " ,J0045"
                     strINSSQL &= ")"
                     strINSSQL &= " values("
-                    strINSSQL += " '" + SqlText(dataReader.Item("tb1_NENDO")) + "'"
+                    strINSSQL += " '" + SqlTextStrict(dataReader.Item("tb1_NENDO")) + "'"
                     ' Only TUKI maps DBNull to SQL null. The other text columns pass through
-                    ' SqlText, where CStr of DBNull throws, and that ends the loop through the
+                    ' SqlTextStrict, where CStr of DBNull throws, and that ends the loop through the
                     ' Catch.
-                    strINSSQL += "," + If(IsDBNull(dataReader.Item("tb1_TUKI")), "null", "'" & SqlText(dataReader.Item("tb1_TUKI")) & "'")
+                    strINSSQL += "," + If(IsDBNull(dataReader.Item("tb1_TUKI")), "null", "'" & SqlTextStrict(dataReader.Item("tb1_TUKI")) & "'")
                     strINSSQL &= "," & dataReader.Item("tb1_TCD").ToString
                     strINSSQL &= "," & dataReader.Item("tb1_HCD").ToString
                     strINSSQL &= "," & dataReader.Item("tb1_DIV").ToString
-                    strINSSQL += ",'" + SqlText(dataReader.Item("tb1_CHKKEY")) + "'"
-                    strINSSQL += ",'" + SqlText(dataReader.Item("tb1_J0001")) + "'"
-                    strINSSQL += ",'" + SqlText(dataReader.Item("tb1_J0002")) + "'"
-                    strINSSQL += ",'" + SqlText(dataReader.Item("tb1_J0003")) + "'"
-                    strINSSQL += ",'" + SqlText(dataReader.Item("tb1_J0004")) + "'"
+                    strINSSQL += ",'" + SqlTextStrict(dataReader.Item("tb1_CHKKEY")) + "'"
+                    strINSSQL += ",'" + SqlTextStrict(dataReader.Item("tb1_J0001")) + "'"
+                    strINSSQL += ",'" + SqlTextStrict(dataReader.Item("tb1_J0002")) + "'"
+                    strINSSQL += ",'" + SqlTextStrict(dataReader.Item("tb1_J0003")) + "'"
+                    strINSSQL += ",'" + SqlTextStrict(dataReader.Item("tb1_J0004")) + "'"
                     ' J0010 is stored in J0042, and the query already guarantees it is not empty.
-                    strINSSQL += ",'" + SqlText(dataReader.Item("tb1_J0010")) + "'"
+                    strINSSQL += ",'" + SqlTextStrict(dataReader.Item("tb1_J0010")) + "'"
                     ' J0040 is this row's J0011 minus J0014, plus J0011-J0014 of the row with the
                     ' same year, prefecture and insurer at DIV+30. For example, 500 - 120 plus a
                     ' partner of 80 - 30 gives 430. The + 30 binds before the & concatenation, so
                     ' DIV 5 yields "DIV = 35"; written with & it would yield "DIV = 530".
-                    strINSSQL &= "," & (dataReader.Item("tb1_J0011") - dataReader.Item("tb1_J0014") + Refer2("JISY08F11A", "J0011-J0014", "NENDO = '" & SqlText(dataReader.Item("tb1_NENDO")) & "' And TCD = " & dataReader.Item("tb1_TCD") & " And HCD = " & dataReader.Item("tb1_HCD") & " And DIV = " & dataReader.Item("tb1_DIV") + 30, "")).ToString
+                    strINSSQL &= "," & (dataReader.Item("tb1_J0011") - dataReader.Item("tb1_J0014") + Refer2("JISY08F11A", "J0011-J0014", "NENDO = '" & SqlTextStrict(dataReader.Item("tb1_NENDO")) & "' And TCD = " & dataReader.Item("tb1_TCD") & " And HCD = " & dataReader.Item("tb1_HCD") & " And DIV = " & dataReader.Item("tb1_DIV") + 30, "")).ToString
                     ' J0041 and J0044 are always written as 0; only J0040 is computed.
                     strINSSQL &= ",0"
                     strINSSQL &= "," & dataReader.Item("tb1_J0017").ToString
@@ -134,7 +134,7 @@ Partial Public Class ClsKousin
     ''' Doubles each single quote so the value stays inside one quoted SQL literal, for example
     ''' O'Neil becomes O''Neil. A DBNull value throws instead of returning text.
     ''' </summary>
-    Private Function SqlText(ByVal value As Object) As String
+    Private Function SqlTextStrict(ByVal value As Object) As String
         Return CStr(value).Replace("'", "''")
     End Function
 

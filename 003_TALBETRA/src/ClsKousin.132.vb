@@ -125,11 +125,11 @@ Partial Public Class ClsKousin
                     ' DIV picks the column set to write. DIV 3 writes J300103, J300203 and so on
                     ' up to J304503. Only suffixes 01 to 09 are selected above, which is why the
                     ' query keeps DIV <= 9.
-                    SQL += " J3001" & div.ToString("d2") & "=" & SqlText(dr.Item("tb2_J0001"))
-                    SQL += ",J3002" & div.ToString("d2") & "=" & SqlText(dr.Item("tb2_J0002"))
-                    SQL += ",J3003" & div.ToString("d2") & "=" & SqlText(dr.Item("tb2_J0003"))
-                    SQL += ",J3004" & div.ToString("d2") & "=" & SqlText(dr.Item("tb2_J0004"))
-                    SQL += ",J3040" & div.ToString("d2") & "=" & SqlText(dr.Item("tb2_J0040"))
+                    SQL += " J3001" & div.ToString("d2") & "=" & SqlTextQuotedStr(dr.Item("tb2_J0001"))
+                    SQL += ",J3002" & div.ToString("d2") & "=" & SqlTextQuotedStr(dr.Item("tb2_J0002"))
+                    SQL += ",J3003" & div.ToString("d2") & "=" & SqlTextQuotedStr(dr.Item("tb2_J0003"))
+                    SQL += ",J3004" & div.ToString("d2") & "=" & SqlTextQuotedStr(dr.Item("tb2_J0004"))
+                    SQL += ",J3040" & div.ToString("d2") & "=" & SqlTextQuotedStr(dr.Item("tb2_J0040"))
                     SQL += ",J3041" & div.ToString("d2") & "=" & dr.Item("tb2_J0041")
                     SQL += ",J3044" & div.ToString("d2") & "=" & dr.Item("tb2_J0044")
                     ' J3045 is J0041 times J0044 passed through cm.Round and written with no
@@ -212,24 +212,24 @@ Partial Public Class ClsKousin
                     SQL += " ,J0045"
                     SQL += ")"
                     SQL += " values("
-                    SQL += " " & SqlText(dr.Item("tb1_NENDO"))
-                    ' TUKI is the only column written as null when empty. The other SqlText values
+                    SQL += " " & SqlTextQuotedStr(dr.Item("tb1_NENDO"))
+                    ' TUKI is the only column written as null when empty. The other SqlTextQuotedStr values
                     ' fail on null, since DBNull does not convert to String.
-                    SQL += "," + IIf(IsDBNull(dr.Item("tb1_TUKI")) = True, "null", SqlText(dr.Item("tb1_TUKI").ToString))
+                    SQL += "," + IIf(IsDBNull(dr.Item("tb1_TUKI")) = True, "null", SqlTextQuotedStr(dr.Item("tb1_TUKI").ToString))
                     SQL += "," & dr.Item("tb1_TCD").ToString
                     SQL += "," & dr.Item("tb1_HCD").ToString
                     SQL += "," & dr.Item("tb1_DIV").ToString
-                    SQL += "," & SqlText(dr.Item("tb1_CHKKEY"))
-                    SQL += "," & SqlText(dr.Item("tb1_J0001"))
-                    SQL += "," & SqlText(dr.Item("tb1_J0002"))
-                    SQL += "," & SqlText(dr.Item("tb1_J0003"))
-                    SQL += "," & SqlText(dr.Item("tb1_J0004"))
-                    SQL += "," & SqlText(dr.Item("tb1_J0010"))
+                    SQL += "," & SqlTextQuotedStr(dr.Item("tb1_CHKKEY"))
+                    SQL += "," & SqlTextQuotedStr(dr.Item("tb1_J0001"))
+                    SQL += "," & SqlTextQuotedStr(dr.Item("tb1_J0002"))
+                    SQL += "," & SqlTextQuotedStr(dr.Item("tb1_J0003"))
+                    SQL += "," & SqlTextQuotedStr(dr.Item("tb1_J0004"))
+                    SQL += "," & SqlTextQuotedStr(dr.Item("tb1_J0010"))
                     ' J0041 adds J0011-J0014 of this row to the same difference from its DIV+18
                     ' partner. For example, DIV 3 with 100-20 and DIV 21 with 50-10 gives 120.
                     ' Because + binds tighter than &, the 18 is added to DIV before the condition
                     ' text is built.
-                    SQL += "," & (dr("tb1_J0011") - dr("tb1_J0014") + Refer2("JISY08F41A", "J0011-J0014", "NENDO = " & SqlText(dr("tb1_NENDO").ToString) & " And TCD = " & dr("tb1_TCD") & " And HCD = " & dr("tb1_HCD") & " And DIV = " & dr("tb1_DIV") + 18, "")).ToString
+                    SQL += "," & (dr("tb1_J0011") - dr("tb1_J0014") + Refer2("JISY08F41A", "J0011-J0014", "NENDO = " & SqlTextQuotedStr(dr("tb1_NENDO").ToString) & " And TCD = " & dr("tb1_TCD") & " And HCD = " & dr("tb1_HCD") & " And DIV = " & dr("tb1_DIV") + 18, "")).ToString
                     SQL += ",0"
                     SQL += "," & dr.Item("tb1_J0017").ToString
                     SQL += ",0"
@@ -254,7 +254,7 @@ Partial Public Class ClsKousin
     ''' Doubles each single quote so the value stays one SQL literal. For example, a'b becomes
     ''' 'a''b'.
     ''' </summary>
-    Private Shared Function SqlText(value As String) As String
+    Private Shared Function SqlTextQuotedStr(value As String) As String
         Return "'" & value.Replace("'", "''") & "'"
     End Function
 

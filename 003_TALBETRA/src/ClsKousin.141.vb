@@ -3,15 +3,6 @@ Imports Microsoft.VisualBasic
 
 Partial Public Class ClsKousin
 
-    ''' <summary>
-    ''' Doubles single quotes so the value can sit inside a quoted SQL literal, e.g. ab'c becomes
-    ''' ab''c. Convert.ToString turns Nothing and DBNull into an empty string, so a NULL source
-    ''' column is written as ''.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
-    End Function
-
     'JISY08F31B
     Public Function J06006更31(ByVal gikbn1 As Integer) As Boolean
 
@@ -85,25 +76,25 @@ Partial Public Class ClsKousin
 
                     Kousin_sql += " values("
 
-                    Kousin_sql += " '" + SqlText(dr.Item("tb1_NENDO")) + "'"
+                    Kousin_sql += " '" + SqlTextConv(dr.Item("tb1_NENDO")) + "'"
                     ' TUKI keeps NULL as NULL, unlike the other text columns, which become ''.
-                    Kousin_sql += "," + IIf(IsDBNull(dr.Item("tb1_TUKI")), "null", "'" & SqlText(dr.Item("tb1_TUKI")) & "'")
+                    Kousin_sql += "," + IIf(IsDBNull(dr.Item("tb1_TUKI")), "null", "'" & SqlTextConv(dr.Item("tb1_TUKI")) & "'")
                     ' TCD, HCD and DIV are written unquoted, so they must be numeric.
                     Kousin_sql += "," & dr.Item("tb1_TCD").ToString()
                     Kousin_sql += "," & dr.Item("tb1_HCD").ToString()
                     Kousin_sql += "," & dr.Item("tb1_DIV").ToString()
-                    Kousin_sql += ",'" + SqlText(dr.Item("tb1_CHKKEY")) + "'"
-                    Kousin_sql += ",'" + SqlText(dr.Item("tb1_J0001")) + "'"
-                    Kousin_sql += ",'" + SqlText(dr.Item("tb1_J0002")) + "'"
-                    Kousin_sql += ",'" + SqlText(dr.Item("tb1_J0003")) + "'"
-                    Kousin_sql += ",'" + SqlText(dr.Item("tb1_J0004")) + "'"
+                    Kousin_sql += ",'" + SqlTextConv(dr.Item("tb1_CHKKEY")) + "'"
+                    Kousin_sql += ",'" + SqlTextConv(dr.Item("tb1_J0001")) + "'"
+                    Kousin_sql += ",'" + SqlTextConv(dr.Item("tb1_J0002")) + "'"
+                    Kousin_sql += ",'" + SqlTextConv(dr.Item("tb1_J0003")) + "'"
+                    Kousin_sql += ",'" + SqlTextConv(dr.Item("tb1_J0004")) + "'"
 
                     'J0040	療養の給付件数【患者負担ナシ】
-                    Kousin_sql += ",'" + SqlText(dr.Item("tb1_J0010")) + "'"
+                    Kousin_sql += ",'" + SqlTextConv(dr.Item("tb1_J0010")) + "'"
 
                     '療養の給付件数
                     Kousin_sql += "," & ((dr.Item("tb1_J0011") - dr.Item("tb1_J0014")) +
-                        (Refer2("JISY08F31B", "J0011-J0014", "NENDO = '" & SqlText(dr.Item("tb1_NENDO")) & "' And TCD = " & dr.Item("tb1_TCD") & " And HCD = " & dr.Item("tb1_HCD") & " And DIV = " & (dr.Item("tb1_DIV") + 18), ""))).ToString()
+                        (Refer2("JISY08F31B", "J0011-J0014", "NENDO = '" & SqlTextConv(dr.Item("tb1_NENDO")) & "' And TCD = " & dr.Item("tb1_TCD") & " And HCD = " & dr.Item("tb1_HCD") & " And DIV = " & (dr.Item("tb1_DIV") + 18), ""))).ToString()
                     ' J0041 just above is (J0011 - J0014) of this row plus Refer2's J0011-J0014
                     ' for the DIV + 18 row, e.g. 10 - 3 plus 5 - 1 gives 11. J0042 is always
                     ' written as 0.

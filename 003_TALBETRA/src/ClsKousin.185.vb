@@ -86,7 +86,7 @@ Partial Public Class ClsKousin
                     End If
 
                     Dim D_調整率 As Decimal
-                    D_調整率 = Refer2("附表事業名", "調整率", "NENDO = '" & T161_nendo & "' And 区分 = 2 And CD = '" & SqlText(T161_j0001) & "'", "")
+                    D_調整率 = Refer2("附表事業名", "調整率", "NENDO = '" & T161_nendo & "' And 区分 = 2 And CD = '" & SqlTextConv(T161_j0001) & "'", "")
                     Dim D_計算対象額 As Decimal
                     ' Net cost is 事業費 minus 寄附. For example, (1,000,000 − 200,000) × 0.5 gives
                     ' 400,000, and 基本額 below is then 80% of that, 320,000.
@@ -120,7 +120,7 @@ Partial Public Class ClsKousin
                     D_S毎月統計可否 = If(dr1.Item("tb1_DIV") >= 1 And dr1.Item("tb1_DIV") <= 9, D_共済額, If(dr1.Item("tb1_DIV") >= 10 And dr1.Item("tb1_DIV") <= 18, D_国負担額, D_道負担額))
 
                     Sql1 = "UPDATE JISY08F41 SET "
-                    Sql1 &= " J0001 =  " & "'" & SqlText(T161_j0001) & "'"
+                    Sql1 &= " J0001 =  " & "'" & SqlTextConv(T161_j0001) & "'"
                     If T161_j0001 = "" Then
                         Sql1 &= ",J0002 =  " & "''"
                         Sql1 &= ",J0003 =  " & "''"
@@ -128,11 +128,11 @@ Partial Public Class ClsKousin
                     Else
                         ' A non-empty J0001 must be at least six characters. It is split into
                         ' three two-character codes, and a shorter value throws inside the Try.
-                        Sql1 &= ",J0002 =  " & "'" & SqlText(T161_j0001.Substring(0, 2)) & "'"
-                        Sql1 &= ",J0003 =  " & "'" & SqlText(T161_j0001.Substring(2, 2)) & "'"
-                        Sql1 &= ",J0004 =  " & "'" & SqlText(T161_j0001.Substring(4, 2)) & "'"
+                        Sql1 &= ",J0002 =  " & "'" & SqlTextConv(T161_j0001.Substring(0, 2)) & "'"
+                        Sql1 &= ",J0003 =  " & "'" & SqlTextConv(T161_j0001.Substring(2, 2)) & "'"
+                        Sql1 &= ",J0004 =  " & "'" & SqlTextConv(T161_j0001.Substring(4, 2)) & "'"
                     End If
-                    Sql1 &= ",J0010 =  " & "'" & SqlText(Refer("附表事業名", "中名称", "NENDO = '" & T161_nendo & "' And 区分 = 2 And CD = '" & SqlText(T161_j0001) & "'", "")) & "'"
+                    Sql1 &= ",J0010 =  " & "'" & SqlTextConv(Refer("附表事業名", "中名称", "NENDO = '" & T161_nendo & "' And 区分 = 2 And CD = '" & SqlTextConv(T161_j0001) & "'", "")) & "'"
                     ' This is 事業費 minus 繰入, 寄附 and 共済.
                     Sql1 &= ",J0013 =  " & CDec(T161_j0011 - T161_j0012 - T161_j0014 - T161_j0015)
                     Sql1 &= ",J0017 =  " & D_調整率
@@ -155,13 +155,5 @@ Partial Public Class ClsKousin
         End Try
         Exit Function
 
-    End Function
-
-    ''' <summary>
-    ''' Quotes are doubled so that the value can sit inside a SQL string literal. Nothing becomes an
-    ''' empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
     End Function
 End Class

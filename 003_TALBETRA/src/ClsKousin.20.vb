@@ -133,10 +133,4 @@ Partial Public Class ClsKousin
         Return r
     End Function
 
-    Private Shared Function SqlText(value As Object) As String
-        ' Single quotes are doubled so the value cannot end the literal it is placed in. For
-        ' example, a'b becomes a''b.
-        Return ("" & value).Replace("'", "''")
-    End Function
-
 End Class

@@ -154,13 +154,4 @@ Partial Public Class ClsKousin
         J060112更31 = ret
 
     End Function
-
-    ''' <summary>
-    ''' Concatenating with "" turns a DBNull or Nothing value into an empty string. Doubling each
-    ''' quote keeps the literal intact, so a'b becomes a''b.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
-        Dim text As String = "" & value
-        Return text.Replace("'", "''")
-    End Function
 End Class

@@ -1,6 +1,7 @@
 Option Explicit On
 
 Imports TALBETRA.cm
+Imports System.Math
 Partial Public Class ClsKousin
 
     ''' <summary>

@@ -4,14 +4,6 @@ Imports System.Data.Odbc
 Partial Public Class ClsKousin
 
     ''' <summary>
-    ''' Doubles single quotes so a value fits inside a quoted SQL literal. Nothing and DBNull become
-    ''' an empty string, so they are written as '' rather than null.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
-    End Function
-
-    ''' <summary>
     ''' For each selected DIV 02 record, J2201 becomes the sum of J204101 to J204109 and J2205 the
     ''' sum of J204501 to J204509. Like the other methods, it returns True or throws with its name
     ''' prefixed and the cause kept as the inner exception; it never returns False.
@@ -172,7 +164,7 @@ Partial Public Class ClsKousin
                     sql4 &= ",TCD =  " & rs3("tb1_TCD")
                     sql4 &= ",HCD =  " & rs3("tb1_HCD")
                     sql4 &= ",DIV =  " & rs3("tb1_DIV")
-                    sql4 &= ",CHKKEY =  '" & SqlText(rs3("tb1_CHKKEY")) & "'"
+                    sql4 &= ",CHKKEY =  '" & SqlTextConv(rs3("tb1_CHKKEY")) & "'"
                     ' + binds tighter than &, so the nine Decimals are summed before being
                     ' appended. Values 1, 2 and seven zeros give J2201 = 3.
                     sql4 &= ",J2201 =  " & tmp_tbl1_J204101 + tmp_tbl1_J204102 + tmp_tbl1_J204103 + tmp_tbl1_J204104 + tmp_tbl1_J204105 + tmp_tbl1_J204106 + tmp_tbl1_J204107 + tmp_tbl1_J204108 + tmp_tbl1_J204109
@@ -378,18 +370,18 @@ Partial Public Class ClsKousin
                     sqlWK1 &= " values("
                     sqlWK1 &= " '" & rs10("tb1_NENDO") & "'"
                     ' TUKI keeps a database null as SQL null. The other text columns go through
-                    ' SqlText and turn null into ''.
-                    sqlWK1 &= "," & IIf(IsDBNull(rs10("tb1_TUKI")), "null", "'" & SqlText(rs10("tb1_TUKI")) & "'")
+                    ' SqlTextConv and turn null into ''.
+                    sqlWK1 &= "," & IIf(IsDBNull(rs10("tb1_TUKI")), "null", "'" & SqlTextConv(rs10("tb1_TUKI")) & "'")
                     sqlWK1 &= "," & rs10("tb1_TCD").ToString
                     sqlWK1 &= "," & rs10("tb1_HCD").ToString
-                    sqlWK1 &= ",'" & SqlText(rs10("tb1_DIV")) & "'"
-                    sqlWK1 &= ",'" & SqlText(rs10("tb1_CHKKEY")) & "'"
-                    sqlWK1 &= ",'" & SqlText(rs10("tb1_J0001")) & "'"
-                    sqlWK1 &= ",'" & SqlText(rs10("tb1_J0002")) & "'"
-                    sqlWK1 &= ",'" & SqlText(rs10("tb1_J0003")) & "'"
-                    sqlWK1 &= ",'" & SqlText(rs10("tb1_J0004")) & "'"
+                    sqlWK1 &= ",'" & SqlTextConv(rs10("tb1_DIV")) & "'"
+                    sqlWK1 &= ",'" & SqlTextConv(rs10("tb1_CHKKEY")) & "'"
+                    sqlWK1 &= ",'" & SqlTextConv(rs10("tb1_J0001")) & "'"
+                    sqlWK1 &= ",'" & SqlTextConv(rs10("tb1_J0002")) & "'"
+                    sqlWK1 &= ",'" & SqlTextConv(rs10("tb1_J0003")) & "'"
+                    sqlWK1 &= ",'" & SqlTextConv(rs10("tb1_J0004")) & "'"
                     ' By position this J0010 text fills J0040.
-                    sqlWK1 &= ",'" & SqlText(rs10("tb1_J0010")) & "'"
+                    sqlWK1 &= ",'" & SqlTextConv(rs10("tb1_J0010")) & "'"
                     ' The difference lands in J0041, not J0040, because insert values match
                     ' columns by position. + binds tighter than &, so this row's J0011 minus J0014
                     ' is added to the same difference from the row whose DIV is 18 higher before

@@ -191,12 +191,6 @@ Partial Public Class ClsKousin
         Return bln
     End Function
 
-    Private Shared Function SqlText(value As Object) As String
-        ' Nothing and DBNull both map to an empty string, not NULL.
-        If value Is Nothing OrElse IsDBNull(value) Then Return ""
-        ' Doubling single quotes keeps the value inside its SQL string literal.
-        Return CStr(value).Replace("'", "''")
-    End Function
 #End Region
 
 End Class

@@ -82,35 +82,35 @@ Partial Public Class ClsKousin
                     log += " ,J0041SORT"
                     log += ")"
                     log += " values("
-                    log += " " & "'" & SqlLiteral(rs("tb1_NENDO")) & "'"
+                    log += " " & "'" & SqlLiteralSafe(rs("tb1_NENDO")) & "'"
                     ' A missing TUKI is stored as SQL null rather than as an empty string.
-                    log += "," & IIf(IsDBNull(rs("tb1_TUKI")), "null", "'" & SqlLiteral(rs("tb1_TUKI")) & "'")
+                    log += "," & IIf(IsDBNull(rs("tb1_TUKI")), "null", "'" & SqlLiteralSafe(rs("tb1_TUKI")) & "'")
                     log += "," & rs("tb1_TCD").ToString
                     log += "," & rs("tb1_HCD").ToString
-                    log += "," & "'" & SqlLiteral(rs("tb1_DIV")) & "'"
-                    log += "," & "'" & SqlLiteral(rs("tb1_CHKKEY")) & "'"
-                    log += "," & "'" & SqlLiteral(rs("tb1_J0001")) & "'"
-                    log += "," & "'" & SqlLiteral(rs("tb1_J0002")) & "'"
-                    log += "," & "'" & SqlLiteral(rs("tb1_J0003")) & "'"
-                    log += "," & "'" & SqlLiteral(rs("tb1_J0004")) & "'"
-                    log += "," & "'" & SqlLiteral(rs("tb1_J0010")) & "'"
+                    log += "," & "'" & SqlLiteralSafe(rs("tb1_DIV")) & "'"
+                    log += "," & "'" & SqlLiteralSafe(rs("tb1_CHKKEY")) & "'"
+                    log += "," & "'" & SqlLiteralSafe(rs("tb1_J0001")) & "'"
+                    log += "," & "'" & SqlLiteralSafe(rs("tb1_J0002")) & "'"
+                    log += "," & "'" & SqlLiteralSafe(rs("tb1_J0003")) & "'"
+                    log += "," & "'" & SqlLiteralSafe(rs("tb1_J0004")) & "'"
+                    log += "," & "'" & SqlLiteralSafe(rs("tb1_J0010")) & "'"
                     ' The KBN 7211 J0011-J0014 amount of the main entry plus that of its paired
                     ' entry, e.g. 1000 + 200 gives 1200.
-                    log += "," & (Refer2("JISY08KF721", "J0011-J0014", "NENDO = '" & SqlLiteral(rs!tb1_NENDO) & "' And TCD = " & rs!tb1_TCD & " And HCD = " & rs!tb1_HCD & " And DIV = " & rs!tb1_DIV & " And KBN = '7211'", "")) _
-                        + Refer2("JISY08KF721", "J0011-J0014", "NENDO = '" & SqlLiteral(rs!tb1_NENDO) & "' And TCD = " & rs!tb1_TCD & " And HCD = " & rs!tb1_HCD & " And DIV = " & rs!tb1_DIV + 30 & " And KBN = '7211'", "") + 0
+                    log += "," & (Refer2("JISY08KF721", "J0011-J0014", "NENDO = '" & SqlLiteralSafe(rs!tb1_NENDO) & "' And TCD = " & rs!tb1_TCD & " And HCD = " & rs!tb1_HCD & " And DIV = " & rs!tb1_DIV & " And KBN = '7211'", "")) _
+                        + Refer2("JISY08KF721", "J0011-J0014", "NENDO = '" & SqlLiteralSafe(rs!tb1_NENDO) & "' And TCD = " & rs!tb1_TCD & " And HCD = " & rs!tb1_HCD & " And DIV = " & rs!tb1_DIV + 30 & " And KBN = '7211'", "") + 0
                     log += "," & 0 '請求拒否項目
                     log += "," & ("'" & rs!tb1_J0017 + 0 & "'") '診察費
                     log += "," & 0
-                    log += "," & Refer2("JISY08KF721", "J0011-J0014", "NENDO = '" & SqlLiteral(rs!tb1_NENDO) & "' And TCD = " & rs!tb1_TCD & " And HCD = " & rs!tb1_HCD & " And DIV = " & rs!tb1_DIV & " And KBN = '7212'", "") _
-                     + Refer2("JISY08KF721", "J0011-J0014", "NENDO = '" & SqlLiteral(rs!tb1_NENDO) & "' And TCD = " & rs!tb1_TCD & " And HCD = " & rs!tb1_HCD & " And DIV = " & rs!tb1_DIV + 30 & " And KBN = '7212'", "") + 0
+                    log += "," & Refer2("JISY08KF721", "J0011-J0014", "NENDO = '" & SqlLiteralSafe(rs!tb1_NENDO) & "' And TCD = " & rs!tb1_TCD & " And HCD = " & rs!tb1_HCD & " And DIV = " & rs!tb1_DIV & " And KBN = '7212'", "") _
+                     + Refer2("JISY08KF721", "J0011-J0014", "NENDO = '" & SqlLiteralSafe(rs!tb1_NENDO) & "' And TCD = " & rs!tb1_TCD & " And HCD = " & rs!tb1_HCD & " And DIV = " & rs!tb1_DIV + 30 & " And KBN = '7212'", "") + 0
                     log += "," & 0 '請求拒否項目
-                    log += "," & Refer2("JISY08KF721", "J0011-J0014", "NENDO = '" & SqlLiteral(rs!tb1_NENDO) & "' And TCD = " & rs!tb1_TCD & " And HCD = " & rs!tb1_HCD & " And DIV = " & rs!tb1_DIV & " And KBN = '7213'", "") _
-                        + Refer2("JISY08KF721", "J0011-J0014", "NENDO = '" & SqlLiteral(rs!tb1_NENDO) & "' And TCD = " & rs!tb1_TCD & " And HCD = " & rs!tb1_HCD & " And DIV = " & rs!tb1_DIV + 30 & " And KBN = '7213'", "") + 0
+                    log += "," & Refer2("JISY08KF721", "J0011-J0014", "NENDO = '" & SqlLiteralSafe(rs!tb1_NENDO) & "' And TCD = " & rs!tb1_TCD & " And HCD = " & rs!tb1_HCD & " And DIV = " & rs!tb1_DIV & " And KBN = '7213'", "") _
+                        + Refer2("JISY08KF721", "J0011-J0014", "NENDO = '" & SqlLiteralSafe(rs!tb1_NENDO) & "' And TCD = " & rs!tb1_TCD & " And HCD = " & rs!tb1_HCD & " And DIV = " & rs!tb1_DIV + 30 & " And KBN = '7213'", "") + 0
                     log += "," & 0 '請求拒否項目
                     ' The sort amount is this row's J0011 - J0014 plus the same difference from
                     ' the paired entry. For example, (5000 - 1000) + 300 gives 4300. Arithmetic
                     ' binds before &, so the sum is appended as a single number.
-                    log += "," & rs!tb1_J0011 - rs!tb1_J0014 + Refer2("JISY08F221", "J0011-J0014", "NENDO = '" & SqlLiteral(rs!tb1_NENDO) & "' And TCD = " & rs!tb1_TCD & " And HCD = " & rs!tb1_HCD & " And DIV = " & rs!tb1_DIV + 30, "") + 0
+                    log += "," & rs!tb1_J0011 - rs!tb1_J0014 + Refer2("JISY08F221", "J0011-J0014", "NENDO = '" & SqlLiteralSafe(rs!tb1_NENDO) & "' And TCD = " & rs!tb1_TCD & " And HCD = " & rs!tb1_HCD & " And DIV = " & rs!tb1_DIV + 30, "") + 0
                     log += ");"
                     db.ExecuteSql(log)
                 Loop
@@ -132,7 +132,7 @@ Partial Public Class ClsKousin
     ''' Doubles single quotes so the value can sit inside a quoted SQL literal; Nothing becomes an
     ''' empty string.
     ''' </summary>
-    Private Function SqlLiteral(ByVal value As Object) As String
+    Private Function SqlLiteralSafe(ByVal value As Object) As String
         Dim text As String = "" & value
         Return text.Replace("'", "''")
     End Function

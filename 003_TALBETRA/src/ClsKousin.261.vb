@@ -130,14 +130,14 @@ Partial Public Class ClsKousin
                 ' in one.
                 While itemReader.Read = True
                     ' NENDO, TCD, HCD, DIV and CHKKEY are written back with the values just read,
-                    ' so the row keeps its key. CHKKEY goes through SqlText so a quote in it
+                    ' so the row keeps its key. CHKKEY goes through SqlTextConv so a quote in it
                     ' cannot end the literal.
                     strupd = "UPDATE JISY07012 SET "
                     strupd += " NENDO = " & " '" & itemReader("tb1_NENDO") & "'"
                     strupd += ",TCD = " & " " & itemReader("tb1_TCD")
                     strupd += ",HCD = " & " " & itemReader("tb1_HCD")
                     strupd += ",DIV = " & " " & itemReader("tb1_DIV")
-                    strupd += ",CHKKEY = " & " '" & SqlText(itemReader("tb1_CHKKEY")) & "'"
+                    strupd += ",CHKKEY = " & " '" & SqlTextConv(itemReader("tb1_CHKKEY")) & "'"
                     ' The J3001, J3002, J3003, J3004 and J3040 columns, slots 01 to 07, take the
                     ' empty string.
                     strupd += ",J300101 = " & " ''"
@@ -399,18 +399,18 @@ Partial Public Class ClsKousin
                     strupd += ",TCD = " & " " & itemReader("tb1_TCD")
                     strupd += ",HCD = " & " " & itemReader("tb1_HCD")
                     strupd += ",DIV = " & " " & itemReader("tb1_DIV")
-                    strupd += ",CHKKEY = " & " '" & SqlText(itemReader("tb1_CHKKEY")) & "'"
+                    strupd += ",CHKKEY = " & " '" & SqlTextConv(itemReader("tb1_CHKKEY")) & "'"
 
                     ' The work row's DIV picks the slot. ToString("d2") pads it to two digits, so
                     ' DIV 3 gives "03" and the first column below becomes J300103.
                     Dim J300x As Integer = itemReader("tb2_DIV")
-                    ' SqlText doubles quotes and turns a NULL into "", so a missing work text is
+                    ' SqlTextConv doubles quotes and turns a NULL into "", so a missing work text is
                     ' stored as ''.
-                    strupd += ",J3001" & J300x.ToString("d2") & "=" & "'" & SqlText(itemReader("tb2_J0001")) & "'"
-                    strupd += ",J3002" & J300x.ToString("d2") & "=" & "'" & SqlText(itemReader("tb2_J0002")) & "'"
-                    strupd += ",J3003" & J300x.ToString("d2") & "=" & "'" & SqlText(itemReader("tb2_J0003")) & "'"
-                    strupd += ",J3004" & J300x.ToString("d2") & "=" & "'" & SqlText(itemReader("tb2_J0004")) & "'"
-                    strupd += ",J3040" & J300x.ToString("d2") & "=" & "'" & SqlText(itemReader("tb2_J0040")) & "'"
+                    strupd += ",J3001" & J300x.ToString("d2") & "=" & "'" & SqlTextConv(itemReader("tb2_J0001")) & "'"
+                    strupd += ",J3002" & J300x.ToString("d2") & "=" & "'" & SqlTextConv(itemReader("tb2_J0002")) & "'"
+                    strupd += ",J3003" & J300x.ToString("d2") & "=" & "'" & SqlTextConv(itemReader("tb2_J0003")) & "'"
+                    strupd += ",J3004" & J300x.ToString("d2") & "=" & "'" & SqlTextConv(itemReader("tb2_J0004")) & "'"
+                    strupd += ",J3040" & J300x.ToString("d2") & "=" & "'" & SqlTextConv(itemReader("tb2_J0040")) & "'"
                     ' Decimal values are written as unquoted literals through Visual Basic's
                     ' conversion under the current culture. That culture must write '.' as the
                     ' decimal point for the statement to parse.
@@ -437,14 +437,6 @@ Partial Public Class ClsKousin
             itemReader.Dispose()
         End Try
 
-    End Function
-
-    ''' <summary>
-    ''' Makes a value usable inside a single-quoted SQL literal by doubling each quote, so a'b
-    ''' becomes a''b. Nothing and DBNull both give "".
-    ''' </summary>
-    Private Function SqlText(value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
     End Function
 
 

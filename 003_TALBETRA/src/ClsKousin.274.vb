@@ -238,10 +238,6 @@ Partial Public Class ClsKousin
 
     End Function
 
-    Private Shared Function SqlText(value As Object) As String
-        ' Single quotes are doubled so the value stays inside a quoted SQL literal.
-        Return CStr(value & "").Replace("'", "''")
-    End Function
 #End Region
 #End Region
 #End Region

@@ -6,17 +6,6 @@ Imports System.Data.Odbc
 Partial Public Class ClsKousin
 
     ''' <summary>
-    ''' Returns a value ready to place between single quotes in SQL. Nothing and DBNull become an
-    ''' empty string, and each ' becomes ''.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
-        If value Is Nothing OrElse value Is DBNull.Value Then
-            Return ""
-        End If
-        Return CStr(value).Replace("'", "''")
-    End Function
-
-    ''' <summary>
     ''' Clears every division column of the selected division-00 rows: text columns J2001xx to
     ''' J2004xx and J2040xx become '', and numeric columns J2041xx, J2044xx and J2045xx become 0.
     ''' Run it before J06021更23 so that divisions missing from the work table do not keep stale

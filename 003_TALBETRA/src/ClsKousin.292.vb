@@ -427,16 +427,4 @@ Partial Public Class ClsKousin
          End Try
      End Function
 
-     ''' <summary>
-     ''' Turns Nothing or DBNull into an empty string and doubles each single quote, so the
-     ''' result can sit between quotes in a literal. For example, O'Neil becomes O''Neil. Callers
-     ''' add the surrounding quotes themselves.
-     ''' </summary>
-     Private Shared Function SqlText(ByVal value As Object) As String
-         If value Is Nothing OrElse IsDBNull(value) Then
-             Return ""
-         End If
-         Return CStr(value).Replace("'", "''")
-     End Function
-
  End Class

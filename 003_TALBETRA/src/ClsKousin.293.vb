@@ -4,15 +4,6 @@ Imports System.Data.Odbc
 Partial Public Class ClsKousin
 
 	''' <summary>
-	''' Doubling each single quote keeps the value inside one SQL string literal, e.g. a'b becomes
-	''' a''b.
-	''' </summary>
-	Private Function SqlText(ByVal value As Object) As String
-		Dim text As String = "" & value
-		Return text.Replace("'", "''")
-	End Function
-
-	''' <summary>
 	''' J06022更ST
 	''' </summary><remarks></remarks>
 	Public Function J06022更ST() As Boolean

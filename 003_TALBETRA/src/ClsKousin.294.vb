@@ -4,7 +4,7 @@ Partial Public Class ClsKousin
     ''' Makes a value usable inside a quoted SQL literal. DBNull becomes an empty string, and each
     ''' single quote is doubled, so O'Brien becomes O''Brien.
     ''' </summary>
-    Private Shared Function SqlText(value As Object) As String
+    Private Shared Function SqlTextDbNull(value As Object) As String
         Dim text As String = If(IsDBNull(value), "", CStr(value))
         Return text.Replace("'", "''")
     End Function
@@ -77,19 +77,19 @@ Partial Public Class ClsKousin
                     sql = sql & " ,J0045"
                     sql = sql & ")"
                     sql = sql & " values("
-                    sql = sql & " '" & SqlText(DR("tb1_NENDO")) & "'"    '処理年月
-                    sql = sql & "," & IIf(IsDBNull(DR("tb1_TUKI")), "null", "'" & SqlText(DR("tb1_TUKI")) & "'") '履歴年月
+                    sql = sql & " '" & SqlTextDbNull(DR("tb1_NENDO")) & "'"    '処理年月
+                    sql = sql & "," & IIf(IsDBNull(DR("tb1_TUKI")), "null", "'" & SqlTextDbNull(DR("tb1_TUKI")) & "'") '履歴年月
                     sql = sql & "," & DR("tb1_TCD").ToString '都道府県
                     sql = sql & "," & DR("tb1_HCD").ToString '保険者
-                    sql = sql & "," & "'" & SqlText(DR("tb1_DIV")) & "'"     '事業No.
-                    sql = sql & "," & "'" & SqlText(DR("tb1_CHKKEY")) & "'"  'チェック項目データキー
-                    sql = sql & "," & "'" & SqlText(DR("tb1_J0001")) & "'"   '１号　老齢相当
-                    sql = sql & "," & "'" & SqlText(DR("tb1_J0002")) & "'"     '２初期・未全連合分
-                    sql = sql & "," & "'" & SqlText(DR("tb1_J0003")) & "'"   '２経過措置
-                    sql = sql & "," & "'" & SqlText(DR("tb1_J0004")) & "'"   '３その他
-                    sql = sql & "," & "'" & SqlText(DR("tb1_J0010")) & "'"   '摘要名称
+                    sql = sql & "," & "'" & SqlTextDbNull(DR("tb1_DIV")) & "'"     '事業No.
+                    sql = sql & "," & "'" & SqlTextDbNull(DR("tb1_CHKKEY")) & "'"  'チェック項目データキー
+                    sql = sql & "," & "'" & SqlTextDbNull(DR("tb1_J0001")) & "'"   '１号　老齢相当
+                    sql = sql & "," & "'" & SqlTextDbNull(DR("tb1_J0002")) & "'"     '２初期・未全連合分
+                    sql = sql & "," & "'" & SqlTextDbNull(DR("tb1_J0003")) & "'"   '２経過措置
+                    sql = sql & "," & "'" & SqlTextDbNull(DR("tb1_J0004")) & "'"   '３その他
+                    sql = sql & "," & "'" & SqlTextDbNull(DR("tb1_J0010")) & "'"   '摘要名称
                     '差額+履歴レコードの差額
-                    sql = sql & "," & DR("tb1_J0011") - DR("tb1_J0014") + Refer2("JISY08F211", "J0011-J0014", "NENDO = '" & SqlText(DR("tb1_NENDO")) & "' And TCD = " & DR("tb1_TCD") & " And HCD = " & DR("tb1_HCD") & " And DIV = " & (DR("tb1_DIV") + 18), "") + 0
+                    sql = sql & "," & DR("tb1_J0011") - DR("tb1_J0014") + Refer2("JISY08F211", "J0011-J0014", "NENDO = '" & SqlTextDbNull(DR("tb1_NENDO")) & "' And TCD = " & DR("tb1_TCD") & " And HCD = " & DR("tb1_HCD") & " And DIV = " & (DR("tb1_DIV") + 18), "") + 0
                     ' J0041 and J0045 always start at 0 in the work table.
                     sql = sql & ",0"
                     ' Adding 0 makes the group number numeric before it is written as a quoted
@@ -204,11 +204,11 @@ Partial Public Class ClsKousin
                     sql = "UPDATE JISY07022 SET "
                     ' The key columns are written back with the values just read, so they are
                     ' unchanged. Only the columns after CHKKEY are reset.
-                    sql = sql & " NENDO =  " & "'" & SqlText(DR("tb1_NENDO")) & "'"  '処理年月(履歴)
+                    sql = sql & " NENDO =  " & "'" & SqlTextDbNull(DR("tb1_NENDO")) & "'"  '処理年月(履歴)
                     sql = sql & ",TCD =  " & DR("tb1_TCD") '都道府県
                     sql = sql & ",HCD =  " & DR("tb1_HCD") '保険者
                     sql = sql & ",DIV =  " & DR("tb1_DIV") '事業No.
-                    sql = sql & ",CHKKEY =  " & "'" & SqlText(DR("tb1_CHKKEY")) & "'"  'チェック項目データキー
+                    sql = sql & ",CHKKEY =  " & "'" & SqlTextDbNull(DR("tb1_CHKKEY")) & "'"  'チェック項目データキー
                     ' The remark columns J3001xx to J3040xx are set to empty text.
                     sql = sql & ",J300101 =  " & "''"  'ここから備考列項目ク
                     sql = sql & ",J300102 =  " & "''"

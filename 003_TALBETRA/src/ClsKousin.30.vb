@@ -66,7 +66,7 @@ Partial Public Class ClsKousin
                     SQLstr2 += " DIV =  " & T060112更ST_DIV
                     ' Each update is matched by CHKKEY, so rows sharing a key all end up with the
                     ' last number given.
-                    SQLstr2 += " where CHKKEY ='" & SqlText(rd("tb1_CHKKEY")) & "';"
+                    SQLstr2 += " where CHKKEY ='" & SqlTextConv(rd("tb1_CHKKEY")) & "';"
                     db.ExecuteSql(SQLstr2)
                 Loop
             End If
@@ -153,31 +153,31 @@ Partial Public Class ClsKousin
                     SQLstr2 += " ,J0041SORT"
                     SQLstr2 += ")"
                     SQLstr2 += " values("
-                    SQLstr2 += " '" & SqlText(rd("tb1_NENDO")) & "'"
+                    SQLstr2 += " '" & SqlTextConv(rd("tb1_NENDO")) & "'"
                     ' A null TUKI stays null rather than becoming an empty string.
-                    SQLstr2 += "," & IIf(IsDBNull(rd("tb1_TUKI")), "null", "'" & SqlText(rd("tb1_TUKI")) & "'")
+                    SQLstr2 += "," & IIf(IsDBNull(rd("tb1_TUKI")), "null", "'" & SqlTextConv(rd("tb1_TUKI")) & "'")
                     SQLstr2 += "," & rd("tb1_TCD").ToString
                     SQLstr2 += "," & rd("tb1_HCD").ToString
-                    SQLstr2 += ",'" & SqlText(rd("tb1_DIV")) & "'"
-                    SQLstr2 += ",'" & SqlText(rd("tb1_CHKKEY")) & "'"
-                    SQLstr2 += ",'" & SqlText(rd("tb1_J0001")) & "'"
-                    SQLstr2 += ",'" & SqlText(rd("tb1_J0002")) & "'"
-                    SQLstr2 += ",'" & SqlText(rd("tb1_J0003")) & "'"
-                    SQLstr2 += ",'" & SqlText(rd("tb1_J0004")) & "'"
-                    SQLstr2 += ",'" & SqlText(rd("tb1_J0010")) & "'"
+                    SQLstr2 += ",'" & SqlTextConv(rd("tb1_DIV")) & "'"
+                    SQLstr2 += ",'" & SqlTextConv(rd("tb1_CHKKEY")) & "'"
+                    SQLstr2 += ",'" & SqlTextConv(rd("tb1_J0001")) & "'"
+                    SQLstr2 += ",'" & SqlTextConv(rd("tb1_J0002")) & "'"
+                    SQLstr2 += ",'" & SqlTextConv(rd("tb1_J0003")) & "'"
+                    SQLstr2 += ",'" & SqlTextConv(rd("tb1_J0004")) & "'"
+                    SQLstr2 += ",'" & SqlTextConv(rd("tb1_J0010")) & "'"
                     ' Each category amount sums J0011-J0014 from JISY08KF711 for this DIV and for
                     ' DIV + 30 under one KBN; 7117 goes to J0041, 7118 to J0341 and 7119 to J0641.
-                    SQLstr2 += "," & (Refer2("JISY08KF711", "J0011-J0014", "NENDO = '" & SqlText(rd("tb1_NENDO")) & "' And TCD = " & rd("tb1_TCD") & " And HCD = " & rd("tb1_HCD") & " And DIV = " & rd("tb1_DIV") & " And KBN = '7117'", "") + Refer2("JISY08KF711", "J0011-J0014", "NENDO = '" & SqlText(rd("tb1_NENDO")) & "' And TCD = " & rd("tb1_TCD") & " And HCD = " & rd("tb1_HCD") & " And DIV = " & rd("tb1_DIV") + 30 & " And KBN = '7117'", "") + 0)
+                    SQLstr2 += "," & (Refer2("JISY08KF711", "J0011-J0014", "NENDO = '" & SqlTextConv(rd("tb1_NENDO")) & "' And TCD = " & rd("tb1_TCD") & " And HCD = " & rd("tb1_HCD") & " And DIV = " & rd("tb1_DIV") & " And KBN = '7117'", "") + Refer2("JISY08KF711", "J0011-J0014", "NENDO = '" & SqlTextConv(rd("tb1_NENDO")) & "' And TCD = " & rd("tb1_TCD") & " And HCD = " & rd("tb1_HCD") & " And DIV = " & rd("tb1_DIV") + 30 & " And KBN = '7117'", "") + 0)
                     SQLstr2 += ",0"
                     SQLstr2 += ",'" & rd("tb1_J0017") + 0 & "'"
                     SQLstr2 += ",0"
-                    SQLstr2 += "," & (Refer2("JISY08KF711", "J0011-J0014", "NENDO = '" & SqlText(rd("tb1_NENDO")) & "' And TCD = " & rd("tb1_TCD") & " And HCD = " & rd("tb1_HCD") & " And DIV = " & rd("tb1_DIV") & " And KBN = '7118'", "") + Refer2("JISY08KF711", "J0011-J0014", "NENDO = '" & SqlText(rd("tb1_NENDO")) & "' And TCD = " & rd("tb1_TCD") & " And HCD = " & rd("tb1_HCD") & " And DIV = " & rd("tb1_DIV") + 30 & " And KBN = '7118'", "") + 0)
+                    SQLstr2 += "," & (Refer2("JISY08KF711", "J0011-J0014", "NENDO = '" & SqlTextConv(rd("tb1_NENDO")) & "' And TCD = " & rd("tb1_TCD") & " And HCD = " & rd("tb1_HCD") & " And DIV = " & rd("tb1_DIV") & " And KBN = '7118'", "") + Refer2("JISY08KF711", "J0011-J0014", "NENDO = '" & SqlTextConv(rd("tb1_NENDO")) & "' And TCD = " & rd("tb1_TCD") & " And HCD = " & rd("tb1_HCD") & " And DIV = " & rd("tb1_DIV") + 30 & " And KBN = '7118'", "") + 0)
                     SQLstr2 += ",0"
-                    SQLstr2 += "," & (Refer2("JISY08KF711", "J0011-J0014", "NENDO = '" & SqlText(rd("tb1_NENDO")) & "' And TCD = " & rd("tb1_TCD") & " And HCD = " & rd("tb1_HCD") & " And DIV = " & rd("tb1_DIV") & " And KBN = '7119'", "") + Refer2("JISY08KF711", "J0011-J0014", "NENDO = '" & SqlText(rd("tb1_NENDO")) & "' And TCD = " & rd("tb1_TCD") & " And HCD = " & rd("tb1_HCD") & " And DIV = " & rd("tb1_DIV") + 30 & " And KBN = '7119'", "") + 0)
+                    SQLstr2 += "," & (Refer2("JISY08KF711", "J0011-J0014", "NENDO = '" & SqlTextConv(rd("tb1_NENDO")) & "' And TCD = " & rd("tb1_TCD") & " And HCD = " & rd("tb1_HCD") & " And DIV = " & rd("tb1_DIV") & " And KBN = '7119'", "") + Refer2("JISY08KF711", "J0011-J0014", "NENDO = '" & SqlTextConv(rd("tb1_NENDO")) & "' And TCD = " & rd("tb1_TCD") & " And HCD = " & rd("tb1_HCD") & " And DIV = " & rd("tb1_DIV") + 30 & " And KBN = '7119'", "") + 0)
                     SQLstr2 += ",0"
                     ' The sort key is J0011 - J0014 of this row plus the same difference from its
                     ' DIV + 30 row, e.g. 1000 - 200 plus 500 - 100 gives 1200.
-                    SQLstr2 += "," & rd("tb1_J0011") - rd("tb1_J0014") + Refer2("JISY08F121", "J0011-J0014", "NENDO = '" & SqlText(rd("tb1_NENDO")) & "' And TCD = " & rd("tb1_TCD") & " And HCD = " & rd("tb1_HCD") & " And DIV = " & rd("tb1_DIV") + 30, "") + 0
+                    SQLstr2 += "," & rd("tb1_J0011") - rd("tb1_J0014") + Refer2("JISY08F121", "J0011-J0014", "NENDO = '" & SqlTextConv(rd("tb1_NENDO")) & "' And TCD = " & rd("tb1_TCD") & " And HCD = " & rd("tb1_HCD") & " And DIV = " & rd("tb1_DIV") + 30, "") + 0
                     SQLstr2 += ");"
                     db.ExecuteSql(SQLstr2)
                 Loop
@@ -190,7 +190,7 @@ Partial Public Class ClsKousin
         End Try
     End Function
 
-    Private Shared Function SqlText(value As Object) As String
+    Private Shared Function SqlTextConv(value As Object) As String
         ' Doubling each quote keeps a value inside its SQL string literal; DBNull and Nothing
         ' become an empty string.
         Return Convert.ToString(value).Replace("'", "''")

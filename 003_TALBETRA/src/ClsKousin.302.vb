@@ -249,12 +249,5 @@ Partial Public Class ClsKousin
         Return blnOut
     End Function
 
-    'SQL文字列リテラル用に引用符を二重化する
-    Private Shared Function SqlText(value As Object) As String
-        ' Doubling quotes keeps a name containing an apostrophe inside its SQL literal.
-        Dim text As String = value & ""
-        Return text.Replace("'", "''")
-    End Function
-
 
 End Class

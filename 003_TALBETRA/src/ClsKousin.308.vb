@@ -161,11 +161,11 @@ Partial Public Class ClsKousin
                     ' The key columns and the J2042, J2047 and J2048 columns are written back with
                     ' the values read in the select, so this method leaves them unchanged.
                     newsql = "UPDATE JISY07031 SET "
-                    newsql += " NENDO =  " & "'" & SqlLiteral(ds.Item("tb1_NENDO")) & "'"
+                    newsql += " NENDO =  " & "'" & SqlLiteralSafe(ds.Item("tb1_NENDO")) & "'"
                     newsql += "," & "TCD =  " & ds.Item("tb1_TCD")
                     newsql += "," & "HCD =  " & ds.Item("tb1_HCD")
                     newsql += "," & "DIV =  " & ds.Item("tb1_DIV")
-                    newsql += "," & "CHKKEY =  " & "'" & SqlLiteral(ds.Item("tb1_CHKKEY")) & "'"
+                    newsql += "," & "CHKKEY =  " & "'" & SqlLiteralSafe(ds.Item("tb1_CHKKEY")) & "'"
                     newsql += "," & "J204201 =  " & ds.Item("tb1_J204201")
                     newsql += "," & "J204202 =  " & ds.Item("tb1_J204202")
                     newsql += "," & "J204203 =  " & ds.Item("tb1_J204203")
@@ -205,11 +205,11 @@ Partial Public Class ClsKousin
                     ' columns are set. A statistics row that joins several work rows (one per DIV)
                     ' gets one UPDATE per month, and each update leaves the other months' columns
                     ' as they are.
-                    newsql += "," & "J2001" & Wk_DIV.ToString("d2") & "='" & SqlLiteral(ds.Item("tb2_J0001")) & "'"
-                    newsql += "," & "J2002" & Wk_DIV.ToString("d2") & "='" & SqlLiteral(ds.Item("tb2_J0002")) & "'"
-                    newsql += "," & "J2003" & Wk_DIV.ToString("d2") & "='" & SqlLiteral(ds.Item("tb2_J0003")) & "'"
-                    newsql += "," & "J2004" & Wk_DIV.ToString("d2") & "='" & SqlLiteral(ds.Item("tb2_J0004")) & "'"
-                    newsql += "," & "J2040" & Wk_DIV.ToString("d2") & "='" & SqlLiteral(ds.Item("tb2_J0040")) & "'"
+                    newsql += "," & "J2001" & Wk_DIV.ToString("d2") & "='" & SqlLiteralSafe(ds.Item("tb2_J0001")) & "'"
+                    newsql += "," & "J2002" & Wk_DIV.ToString("d2") & "='" & SqlLiteralSafe(ds.Item("tb2_J0002")) & "'"
+                    newsql += "," & "J2003" & Wk_DIV.ToString("d2") & "='" & SqlLiteralSafe(ds.Item("tb2_J0003")) & "'"
+                    newsql += "," & "J2004" & Wk_DIV.ToString("d2") & "='" & SqlLiteralSafe(ds.Item("tb2_J0004")) & "'"
+                    newsql += "," & "J2040" & Wk_DIV.ToString("d2") & "='" & SqlLiteralSafe(ds.Item("tb2_J0040")) & "'"
                     newsql += "," & "J2041" & Wk_DIV.ToString("d2") & "=" & vJ0041
                     newsql += "," & "J2044" & Wk_DIV.ToString("d2") & "=" & vJ0044
                     newsql += "," & "J2045" & Wk_DIV.ToString("d2") & "=" & vJ0045
@@ -235,15 +235,6 @@ Partial Public Class ClsKousin
             If ds IsNot Nothing Then ds.Dispose()
         End Try
 
-    End Function
-
-    ''' <summary>
-    ''' Nothing and DBNull both become an empty string. Single quotes are doubled so the value stays
-    ''' inside a quoted SQL literal: a'b becomes a''b.
-    ''' </summary>
-    Private Function SqlLiteral(v As Object) As String
-        If v Is Nothing OrElse IsDBNull(v) Then Return ""
-        Return CStr(v).Replace("'", "''")
     End Function
 
 

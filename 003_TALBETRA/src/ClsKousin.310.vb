@@ -140,15 +140,4 @@ Partial Public Class ClsKousin
 
         Return rtn
     End Function
-
-    ''' <summary>
-    ''' Nothing and DBNull become an empty string, and single quotes are doubled for use inside SQL
-    ''' literals.
-    ''' </summary>
-    Private Function SqlText(value As Object) As String
-        If value Is Nothing OrElse IsDBNull(value) Then
-            Return ""
-        End If
-        Return CStr(value).Replace("'", "''")
-    End Function
 End Class

@@ -132,12 +132,4 @@ Partial Public Class ClsKousin
         Return flg
     End Function
 
-    ''' <summary>
-    ''' Quotes are doubled so the value can sit inside a quoted SQL literal.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
-        Dim text As String = "" & value
-        Return text.Replace("'", "''")
-    End Function
-
 End Class

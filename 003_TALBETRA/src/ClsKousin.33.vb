@@ -62,33 +62,33 @@ Partial Public Class ClsKousin
                     SQL2 = SQL2 & " ,J0041SORT"
                     SQL2 = SQL2 & ")"
                     SQL2 = SQL2 & " values("
-                    SQL2 += " " & SqlText(reader2("tb1_NENDO"))
+                    SQL2 += " " & SqlTextQuoted(reader2("tb1_NENDO"))
                     ' A missing month is stored as SQL null rather than an empty string.
-                    SQL2 += "," & IIf(IsDBNull(reader2("tb1_TUKI")), "null", SqlText(reader2("tb1_TUKI")))
+                    SQL2 += "," & IIf(IsDBNull(reader2("tb1_TUKI")), "null", SqlTextQuoted(reader2("tb1_TUKI")))
                     SQL2 = SQL2 & "," & reader2("tb1_TCD").ToString
                     SQL2 = SQL2 & "," & reader2("tb1_HCD").ToString
-                    SQL2 += "," & SqlText(reader2("tb1_DIV"))
-                    SQL2 += "," & SqlText(reader2("tb1_CHKKEY"))
-                    SQL2 += "," & SqlText(reader2("tb1_J0001"))
-                    SQL2 += "," & SqlText(reader2("tb1_J0002"))
-                    SQL2 += "," & SqlText(reader2("tb1_J0003"))
-                    SQL2 += "," & SqlText(reader2("tb1_J0004"))
-                    SQL2 += "," & SqlText(reader2("tb1_J0010"))
+                    SQL2 += "," & SqlTextQuoted(reader2("tb1_DIV"))
+                    SQL2 += "," & SqlTextQuoted(reader2("tb1_CHKKEY"))
+                    SQL2 += "," & SqlTextQuoted(reader2("tb1_J0001"))
+                    SQL2 += "," & SqlTextQuoted(reader2("tb1_J0002"))
+                    SQL2 += "," & SqlTextQuoted(reader2("tb1_J0003"))
+                    SQL2 += "," & SqlTextQuoted(reader2("tb1_J0004"))
+                    SQL2 += "," & SqlTextQuoted(reader2("tb1_J0010"))
                     ' J0041 sums J0011-J0014 for KBN 7217 over DIV and DIV+30. + binds tighter
                     ' than &, so DIV+30 is added as a number first, e.g. DIV 5 reads DIV 35.
-                    SQL2 = SQL2 & "," & Refer2("JISY08KF721", "J0011-J0014", "NENDO = " & SqlText(reader2("tb1_NENDO")) & " And TCD = " & reader2("tb1_TCD") & " And HCD = " & reader2("tb1_HCD") & " And DIV = " & reader2("tb1_DIV") & " And KBN = '7217'", "") + Refer2("JISY08KF721", "J0011-J0014", "NENDO = " & SqlText(reader2("tb1_NENDO")) & " And TCD = " & reader2("tb1_TCD") & " And HCD = " & reader2("tb1_HCD") & " And DIV = " & reader2("tb1_DIV") + 30 & " And KBN = '7217'", "") + 0
+                    SQL2 = SQL2 & "," & Refer2("JISY08KF721", "J0011-J0014", "NENDO = " & SqlTextQuoted(reader2("tb1_NENDO")) & " And TCD = " & reader2("tb1_TCD") & " And HCD = " & reader2("tb1_HCD") & " And DIV = " & reader2("tb1_DIV") & " And KBN = '7217'", "") + Refer2("JISY08KF721", "J0011-J0014", "NENDO = " & SqlTextQuoted(reader2("tb1_NENDO")) & " And TCD = " & reader2("tb1_TCD") & " And HCD = " & reader2("tb1_HCD") & " And DIV = " & reader2("tb1_DIV") + 30 & " And KBN = '7217'", "") + 0
                     SQL2 = SQL2 & "," & 0
                     ' J0044 takes J0017 with 0 added, then written inside quotes.
                     SQL2 += "," & "'" & reader2("tb1_J0017") + 0 & "'"
                     SQL2 = SQL2 & "," & 0
-                    SQL2 = SQL2 & "," & Refer2("JISY08KF721", "J0011-J0014", "NENDO = " & SqlText(reader2("tb1_NENDO")) & " And TCD = " & reader2("tb1_TCD") & " And HCD = " & reader2("tb1_HCD") & " And DIV = " & reader2("tb1_DIV") & " And KBN = '7218'", "") + Refer2("JISY08KF721", "J0011-J0014", "NENDO = " & SqlText(reader2("tb1_NENDO")) & " And TCD = " & reader2("tb1_TCD") & " And HCD = " & reader2("tb1_HCD") & " And DIV = " & reader2("tb1_DIV") + 30 & " And KBN = '7218'", "") + 0
+                    SQL2 = SQL2 & "," & Refer2("JISY08KF721", "J0011-J0014", "NENDO = " & SqlTextQuoted(reader2("tb1_NENDO")) & " And TCD = " & reader2("tb1_TCD") & " And HCD = " & reader2("tb1_HCD") & " And DIV = " & reader2("tb1_DIV") & " And KBN = '7218'", "") + Refer2("JISY08KF721", "J0011-J0014", "NENDO = " & SqlTextQuoted(reader2("tb1_NENDO")) & " And TCD = " & reader2("tb1_TCD") & " And HCD = " & reader2("tb1_HCD") & " And DIV = " & reader2("tb1_DIV") + 30 & " And KBN = '7218'", "") + 0
                     SQL2 = SQL2 & "," & 0
-                    SQL2 = SQL2 & "," & Refer2("JISY08KF721", "J0011-J0014", "NENDO = " & SqlText(reader2("tb1_NENDO")) & " And TCD = " & reader2("tb1_TCD") & " And HCD = " & reader2("tb1_HCD") & " And DIV = " & reader2("tb1_DIV") & " And KBN = '7219'", "") + Refer2("JISY08KF721", "J0011-J0014", "NENDO = " & SqlText(reader2("tb1_NENDO")) & " And TCD = " & reader2("tb1_TCD") & " And HCD = " & reader2("tb1_HCD") & " And DIV = " & reader2("tb1_DIV") + 30 & " And KBN = '7219'", "") + 0
+                    SQL2 = SQL2 & "," & Refer2("JISY08KF721", "J0011-J0014", "NENDO = " & SqlTextQuoted(reader2("tb1_NENDO")) & " And TCD = " & reader2("tb1_TCD") & " And HCD = " & reader2("tb1_HCD") & " And DIV = " & reader2("tb1_DIV") & " And KBN = '7219'", "") + Refer2("JISY08KF721", "J0011-J0014", "NENDO = " & SqlTextQuoted(reader2("tb1_NENDO")) & " And TCD = " & reader2("tb1_TCD") & " And HCD = " & reader2("tb1_HCD") & " And DIV = " & reader2("tb1_DIV") + 30 & " And KBN = '7219'", "") + 0
                     SQL2 = SQL2 & "," & 0
                     ' J0041SORT is this row's J0011-J0014 plus the same difference from the DIV+30
                     ' row. - binds tighter than &, so it is computed before concatenation, e.g.
                     ' 500-100+(200-50) gives 550.
-                    SQL2 += "," & reader2("tb1_J0011") - reader2("tb1_J0014") + Refer2("JISY08F221", "J0011-J0014", "NENDO = " & SqlText(reader2("tb1_NENDO")) & " And TCD = " & reader2("tb1_TCD") & " And HCD = " & reader2("tb1_HCD") & " And DIV = " & reader2("tb1_DIV") + 30, "") + 0
+                    SQL2 += "," & reader2("tb1_J0011") - reader2("tb1_J0014") + Refer2("JISY08F221", "J0011-J0014", "NENDO = " & SqlTextQuoted(reader2("tb1_NENDO")) & " And TCD = " & reader2("tb1_TCD") & " And HCD = " & reader2("tb1_HCD") & " And DIV = " & reader2("tb1_DIV") + 30, "") + 0
                     SQL2 = SQL2 & ");"
                     db.ExecuteSql(SQL2)
                 End While
@@ -109,7 +109,7 @@ Partial Public Class ClsKousin
         End Try
     End Function
 
-    Private Shared Function SqlText(value As Object) As String
+    Private Shared Function SqlTextQuoted(value As Object) As String
         ' Single quotes are doubled inside the literal; Nothing becomes ''.
         Return "'" & Replace(CStr(value & ""), "'", "''") & "'"
     End Function

@@ -250,12 +250,6 @@ Partial Public Class ClsKousin
         End Try
     End Function
 
-    Private Shared Function SqlText(value As Object) As String
-        ' Nothing and DBNull become an empty string. Doubling single quotes lets the value sit
-        ' inside a quoted SQL literal.
-        If value Is Nothing OrElse IsDBNull(value) Then Return ""
-        Return CStr(value).Replace("'", "''")
-    End Function
 #End Region
 
 End Class

@@ -436,12 +436,4 @@ Exitpath:
 Exitpath:
         Return J060122更33
     End Function
-    ''' <summary>
-    ''' Doubles single quotes so a value can sit inside a quoted SQL literal. A Nothing value
-    ''' becomes an empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As Object) As String
-        Dim text As String = "" & value
-        Return text.Replace("'", "''")
-    End Function
 End Class

@@ -1,19 +1,6 @@
 Partial Public Class ClsKousin
 
     ''' <summary>
-    ''' SQL文字列リテラル用に値を変換する
-    ''' </summary>
-    Private Function SqlText(value As Object) As String
-        ' Nothing and DBNull both become an empty string, so a NULL source column is written as ''
-        ' rather than SQL NULL.
-        If value Is Nothing OrElse IsDBNull(value) Then
-            Return ""
-        End If
-        ' Doubling single quotes lets the value sit inside a quoted SQL literal. Callers must
-        ' still supply the surrounding quotes.
-        Return CStr(value).Replace("'", "''")
-    End Function
-    ''' <summary>
     ''' J060123更22
     ''' </summary>
     Public Function J060123更22(gikbn1 As Integer) As Boolean

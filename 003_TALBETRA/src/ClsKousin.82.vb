@@ -1,16 +1,6 @@
 Partial Public Class ClsKousin
 
     ''' <summary>
-    ''' Doubles single quotes so the value fits inside a quoted SQL literal. Nothing and DBNull
-    ''' become an empty string, not SQL null.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal v As Object) As String
-        If v Is Nothing OrElse IsDBNull(v) Then
-            Return ""
-        End If
-        Return CStr(v).Replace("'", "''")
-    End Function
-    ''' <summary>
     ''' Rebuilds JISY07WK from the JISY08F111 rows of the chosen year, prefecture and insurer
     ''' selection, with one insert per source row.
     ''' </summary>

@@ -440,14 +440,5 @@ Partial Public Class ClsKousin
 
     End Function
 
-    ''' <summary>
-    ''' Nothing or DBNull gives an empty string. Single quotes are doubled so the value stays inside
-    ''' a quoted SQL literal.
-    ''' </summary>
-    Private Function SqlText(ByVal value As Object) As String
-        If value Is Nothing OrElse Convert.IsDBNull(value) Then Return ""
-        Return CStr(value).Replace("'", "''")
-    End Function
-
 
 End Class

@@ -230,11 +230,11 @@ Partial Public Class ClsKousin
                     Dim kbn As Integer = CInt(dr("tb2_DIV") - 15)
 
                     cmd = "UPDATE JISY07001 SET "
-                    cmd += " J2001" & kbn.ToString("d2") & "='" + QuoteText(dr("tb2_J0001")) + "'"
-                    cmd += ",J2002" & kbn.ToString("d2") & "='" + QuoteText(dr("tb2_J0002")) + "'"
-                    cmd += ",J2003" & kbn.ToString("d2") & "='" + QuoteText(dr("tb2_J0003")) + "'"
-                    cmd += ",J2004" & kbn.ToString("d2") & "='" + QuoteText(dr("tb2_J0004")) + "'"
-                    cmd += ",J2040" & kbn.ToString("d2") & "='" + QuoteText(dr("tb2_J0040")) + "'"
+                    cmd += " J2001" & kbn.ToString("d2") & "='" + QuoteTextConv(dr("tb2_J0001")) + "'"
+                    cmd += ",J2002" & kbn.ToString("d2") & "='" + QuoteTextConv(dr("tb2_J0002")) + "'"
+                    cmd += ",J2003" & kbn.ToString("d2") & "='" + QuoteTextConv(dr("tb2_J0003")) + "'"
+                    cmd += ",J2004" & kbn.ToString("d2") & "='" + QuoteTextConv(dr("tb2_J0004")) + "'"
+                    cmd += ",J2040" & kbn.ToString("d2") & "='" + QuoteTextConv(dr("tb2_J0040")) + "'"
                     cmd += ",J2041" & kbn.ToString("d2") & "=" & dr("tb2_J0041")
                     cmd += ",J2044" & kbn.ToString("d2") & "=" & dr("tb2_J0044")
                     ' J2045 gets the product of J0041 and J0044, rounded by cm.Round with 0 and 1.
@@ -283,7 +283,7 @@ Partial Public Class ClsKousin
     End Function
 
     '  文字列リテラル内に埋め込む値の単一引用符を二重化する
-    Private Function QuoteText(value As Object) As String
+    Private Function QuoteTextConv(value As Object) As String
         ' Convert.ToString gives an empty string for Nothing or DBNull, so a null value is written
         ' as ''. For example, a'b becomes a''b.
         Return Convert.ToString(value).Replace("'", "''")

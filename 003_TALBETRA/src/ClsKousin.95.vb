@@ -219,11 +219,11 @@ Partial Public Class ClsKousin
                     ' query keeps tb2.DIV within 16–30.
                     Dim DIVV As Integer = (cn("tb2_DIV") - 15)
                     sql = "UPDATE JISY07001 SET "
-                    sql += " J1001" & DIVV.ToString("d2") & "='" + EscapeSqlText(cn("tb2_J0001")) + "'"
-                    sql += ",J1002" & DIVV.ToString("d2") & "='" + EscapeSqlText(cn("tb2_J0002")) + "'"
-                    sql += ",J1003" & DIVV.ToString("d2") & "='" + EscapeSqlText(cn("tb2_J0003")) + "'"
-                    sql += ",J1004" & DIVV.ToString("d2") & "='" + EscapeSqlText(cn("tb2_J0004")) + "'"
-                    sql += ",J1040" & DIVV.ToString("d2") & "='" + EscapeSqlText(cn("tb2_J0040")) + "'"
+                    sql += " J1001" & DIVV.ToString("d2") & "='" + EscapeSqlTextSafe(cn("tb2_J0001")) + "'"
+                    sql += ",J1002" & DIVV.ToString("d2") & "='" + EscapeSqlTextSafe(cn("tb2_J0002")) + "'"
+                    sql += ",J1003" & DIVV.ToString("d2") & "='" + EscapeSqlTextSafe(cn("tb2_J0003")) + "'"
+                    sql += ",J1004" & DIVV.ToString("d2") & "='" + EscapeSqlTextSafe(cn("tb2_J0004")) + "'"
+                    sql += ",J1040" & DIVV.ToString("d2") & "='" + EscapeSqlTextSafe(cn("tb2_J0040")) + "'"
                     ' J0041 and J0044 are written unquoted, unlike the text columns above.
                     sql += ",J1041" & DIVV.ToString("d2") & "=" & cn("tb2_J0041")
                     sql += ",J1044" & DIVV.ToString("d2") & "=" & cn("tb2_J0044")
@@ -331,25 +331,25 @@ Partial Public Class ClsKousin
                     sql += " ,J0045"
                     sql += ")"
                     sql += " values("
-                    sql += " '" + EscapeSqlText(cn("tb1_NENDO")) + "'"
+                    sql += " '" + EscapeSqlTextSafe(cn("tb1_NENDO")) + "'"
                     ' A null TUKI is stored as SQL null rather than an empty string.
-                    sql += "," + IIf(IsDBNull(cn("tb1_TUKI")), "null", "'" & EscapeSqlText(cn("tb1_TUKI")) & "'")
+                    sql += "," + IIf(IsDBNull(cn("tb1_TUKI")), "null", "'" & EscapeSqlTextSafe(cn("tb1_TUKI")) & "'")
                     sql += "," & cn("tb1_TCD").ToString
                     sql += "," & cn("tb1_HCD").ToString
                     sql += "," & cn("tb1_DIV").ToString
-                    sql += ",'" + EscapeSqlText(cn("tb1_CHKKEY")) + "'"
+                    sql += ",'" + EscapeSqlTextSafe(cn("tb1_CHKKEY")) + "'"
 
-                    sql += ",'" + EscapeSqlText(cn("tb1_J0001")) + "'"
-                    sql += ",'" + EscapeSqlText(cn("tb1_J0002")) + "'"
-                    sql += ",'" + EscapeSqlText(cn("tb1_J0003")) + "'"
-                    sql += ",'" + EscapeSqlText(cn("tb1_J0004")) + "'"
+                    sql += ",'" + EscapeSqlTextSafe(cn("tb1_J0001")) + "'"
+                    sql += ",'" + EscapeSqlTextSafe(cn("tb1_J0002")) + "'"
+                    sql += ",'" + EscapeSqlTextSafe(cn("tb1_J0003")) + "'"
+                    sql += ",'" + EscapeSqlTextSafe(cn("tb1_J0004")) + "'"
 
-                    sql += ",'" + EscapeSqlText(cn("tb1_J0010")) + "'"
+                    sql += ",'" + EscapeSqlTextSafe(cn("tb1_J0010")) + "'"
                     ' J0041 is the net J0011 minus J0014 of this row plus the same net from the
                     ' companion row at DIV+30. For example, 500−100 here and 300−50 at DIV+30 give
                     ' 650. Because + binds tighter than &, the DIV term is added numerically, so
                     ' DIV 05 looks up DIV 35.
-                    sql += "," & ((cn("tb1_J0011") - cn("tb1_J0014")) + Refer2("JISY08F221", "J0011-J0014", "NENDO = '" & EscapeSqlText(cn("tb1_NENDO")) & "' And TCD = " & cn("tb1_TCD") & " And HCD = " & cn("tb1_HCD") & " And DIV = " & cn("tb1_DIV") + 30, "")).ToString
+                    sql += "," & ((cn("tb1_J0011") - cn("tb1_J0014")) + Refer2("JISY08F221", "J0011-J0014", "NENDO = '" & EscapeSqlTextSafe(cn("tb1_NENDO")) & "' And TCD = " & cn("tb1_TCD") & " And HCD = " & cn("tb1_HCD") & " And DIV = " & cn("tb1_DIV") + 30, "")).ToString
 
                     ' J0042 always starts at 0 in the work table.
                     sql += ",0"
@@ -379,7 +379,7 @@ Partial Public Class ClsKousin
     ''' Nothing and DBNull both become an empty string. Single quotes are doubled so the value stays
     ''' inside its quoted SQL literal.
     ''' </summary>
-    Private Function EscapeSqlText(ByVal value As Object) As String
+    Private Function EscapeSqlTextSafe(ByVal value As Object) As String
         If value Is Nothing OrElse IsDBNull(value) Then
             Return ""
         End If

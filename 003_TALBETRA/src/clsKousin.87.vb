@@ -59,7 +59,7 @@ Partial Public Class ClsKousin
                     strUPD &= " DIV =  " & intDIV
                     ' Each row is updated by its CHKKEY, so the new numbering lands on the row
                     ' just read.
-                    strUPD += " where CHKKEY ='" & QuoteText(rs("tb1_CHKKEY")) & "';"
+                    strUPD += " where CHKKEY ='" & QuoteTextDbNull(rs("tb1_CHKKEY")) & "';"
                     db.ExecuteSql(strUPD)
                 Loop
             End If
@@ -133,23 +133,23 @@ Partial Public Class ClsKousin
                     strINS &= " ,J0045"
                     strINS &= ")"
                     strINS &= " values("
-                    strINS += " '" + QuoteText(rs("tb1_NENDO")) + "'"
-                    strINS += "," + IIf(IsDBNull(rs("tb1_TUKI")), "null", "'" & QuoteText(rs("tb1_TUKI")) & "'")
+                    strINS += " '" + QuoteTextDbNull(rs("tb1_NENDO")) + "'"
+                    strINS += "," + IIf(IsDBNull(rs("tb1_TUKI")), "null", "'" & QuoteTextDbNull(rs("tb1_TUKI")) & "'")
                     strINS &= "," & rs("tb1_TCD").ToString
                     strINS &= "," & rs("tb1_HCD").ToString
                     ' Copied rows move from DIV 1..30 to 31..60, so DIV 5 becomes 35.
                     strINS &= "," & (rs("tb1_DIV") + 30).ToString
                     ' The key is the first 15 characters of the source CHKKEY plus the new DIV.
                     ' Substring throws when the key is shorter than 15 characters.
-                    strINS &= ",'" & QuoteText(rs("tb1_CHKKEY").ToString.Substring(0, 15)) & (rs("tb1_DIV") + 30).ToString & "'"
-                    strINS += ",'" + QuoteText(rs("tb1_J0001")) + "'"
-                    strINS += ",'" + QuoteText(rs("tb1_J0002")) + "'"
-                    strINS += ",'" + QuoteText(rs("tb1_J0003")) + "'"
-                    strINS += ",'" + QuoteText(rs("tb1_J0004")) + "'"
-                    strINS += ",'" + QuoteText(rs("tb1_J0010")) + "'"
+                    strINS &= ",'" & QuoteTextDbNull(rs("tb1_CHKKEY").ToString.Substring(0, 15)) & (rs("tb1_DIV") + 30).ToString & "'"
+                    strINS += ",'" + QuoteTextDbNull(rs("tb1_J0001")) + "'"
+                    strINS += ",'" + QuoteTextDbNull(rs("tb1_J0002")) + "'"
+                    strINS += ",'" + QuoteTextDbNull(rs("tb1_J0003")) + "'"
+                    strINS += ",'" + QuoteTextDbNull(rs("tb1_J0004")) + "'"
+                    strINS += ",'" + QuoteTextDbNull(rs("tb1_J0010")) + "'"
                     ' Adds this row's J0011 − J0014 to the same difference from the DIV+30 row.
                     ' For example, (100 − 20) + (50 − 10) = 120.
-                    strINS &= "," & ((rs("tb1_J0011") - rs("tb1_J0014")) + Refer2("JISY08F21F", "J0011-J0014", "NENDO = '" & QuoteText(rs("tb1_NENDO")) & "' And TCD = " & rs("tb1_TCD") & " And HCD = " & rs("tb1_HCD") & " And DIV = " & (rs("tb1_DIV") + 30), "")).ToString
+                    strINS &= "," & ((rs("tb1_J0011") - rs("tb1_J0014")) + Refer2("JISY08F21F", "J0011-J0014", "NENDO = '" & QuoteTextDbNull(rs("tb1_NENDO")) & "' And TCD = " & rs("tb1_TCD") & " And HCD = " & rs("tb1_HCD") & " And DIV = " & (rs("tb1_DIV") + 30), "")).ToString
                     strINS &= ",0"
                     strINS &= "," & rs("tb1_J0017").ToString
                     strINS &= ",0"
@@ -169,7 +169,7 @@ Partial Public Class ClsKousin
     ''' DBNull becomes an empty string. Single quotes are doubled so the value fits inside a SQL
     ''' string literal.
     ''' </summary>
-    Private Shared Function QuoteText(value As Object) As String
+    Private Shared Function QuoteTextDbNull(value As Object) As String
         Dim s As String = If(IsDBNull(value), "", CStr(value))
         Return s.Replace("'", "''")
     End Function

@@ -382,11 +382,11 @@ Partial Public Class ClsKousin
                     strSQLUpd = "UPDATE JISY07002 SET "
                     ' The staging DIV picks the target column through its two-digit suffix. DIV 3
                     ' gives "03", so J0001 goes to J300103.
-                    strSQLUpd = strSQLUpd & " J3001" & div.ToString("d2") & "='" + QuoteText(dr("tb2_J0001")) + "'"
-                    strSQLUpd = strSQLUpd & ",J3002" & div.ToString("d2") & "='" + QuoteText(dr("tb2_J0002")) + "'"
-                    strSQLUpd = strSQLUpd & ",J3003" & div.ToString("d2") & "='" + QuoteText(dr("tb2_J0003")) + "'"
-                    strSQLUpd = strSQLUpd & ",J3004" & div.ToString("d2") & "='" + QuoteText(dr("tb2_J0004")) + "'"
-                    strSQLUpd = strSQLUpd & ",J3040" & div.ToString("d2") & "='" + QuoteText(dr("tb2_J0040")) + "'"
+                    strSQLUpd = strSQLUpd & " J3001" & div.ToString("d2") & "='" + QuoteTextConv(dr("tb2_J0001")) + "'"
+                    strSQLUpd = strSQLUpd & ",J3002" & div.ToString("d2") & "='" + QuoteTextConv(dr("tb2_J0002")) + "'"
+                    strSQLUpd = strSQLUpd & ",J3003" & div.ToString("d2") & "='" + QuoteTextConv(dr("tb2_J0003")) + "'"
+                    strSQLUpd = strSQLUpd & ",J3004" & div.ToString("d2") & "='" + QuoteTextConv(dr("tb2_J0004")) + "'"
+                    strSQLUpd = strSQLUpd & ",J3040" & div.ToString("d2") & "='" + QuoteTextConv(dr("tb2_J0040")) + "'"
                     ' J0041 and J0044 go in unquoted, as numbers, while the J3001 to J3040 columns
                     ' get quoted text.
                     strSQLUpd = strSQLUpd & ",J3041" & div.ToString("d2") & "=" & dr("tb2_J0041")
@@ -414,14 +414,6 @@ Partial Public Class ClsKousin
         End Try
 
         Return ret
-    End Function
-
-    ''' <summary>
-    ''' Doubles each apostrophe so the text stays inside its quoted literal. Nothing and DBNull
-    ''' become an empty string, which matches the cleared value.
-    ''' </summary>
-    Private Shared Function QuoteText(value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
     End Function
 
 End Class
