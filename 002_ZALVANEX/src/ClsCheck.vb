@@ -623,4 +623,18 @@ Partial Public Class ClsCheck
         End Try
     End Function
 
+    '****************************************
+    '　ｴﾗｰ作成（GETUERRW → GNERR）
+    '****************************************
+    ''' <summary>
+    ''' GETUERRW のチェック結果を GNERR に書く。ｴﾗｰ内容は GNERRMST2 から取り、書式は特殊チェックの
+    ''' ClsTokuCheck.CHKGN作 と同じ（同じ接続 dbj を使う）。CNT は呼び出し元の件数区分。
+    ''' </summary>
+    Public Function GNERR作(ByVal CNT As Integer) As Boolean
+        Dim tc As New ClsTokuCheck
+        tc.dbj = dbj
+        tc.GETUERRW = GETUERRW
+        Return tc.CHKGN作(CNT)
+    End Function
+
 End Class

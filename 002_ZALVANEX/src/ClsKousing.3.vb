@@ -707,9 +707,9 @@ Partial Public Class ClsKousing
 
                         ' A NULL message becomes an empty string here and is written back as ''.
                         ' After one run the column no longer holds NULL.
-                        tb1_MSG101 = If(IsDBNull(.Item("tb1_MSG101")) = True, "", .Item("tb1_MSG101"))
-                        tb1_MSG102 = If(IsDBNull(.Item("tb1_MSG102")) = True, "", .Item("tb1_MSG102"))
-                        tb1_MSG103 = If(IsDBNull(.Item("tb1_MSG103")) = True, "", .Item("tb1_MSG103"))
+                        tb1_MSG101 = If(Convert.IsDBNull(.Item("tb1_MSG101")) = True, "", .Item("tb1_MSG101"))
+                        tb1_MSG102 = If(Convert.IsDBNull(.Item("tb1_MSG102")) = True, "", .Item("tb1_MSG102"))
+                        tb1_MSG103 = If(Convert.IsDBNull(.Item("tb1_MSG103")) = True, "", .Item("tb1_MSG103"))
 
                         ' Every column set to 0 in this statement is cleared on each run, whatever
                         ' it held, and none of the totals computed above reads them. The numbers

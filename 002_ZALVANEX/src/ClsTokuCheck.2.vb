@@ -237,4 +237,12 @@ Partial Public Class ClsTokuCheck
         Return result
     End Function
 
+    ''' <summary>
+    ''' ２０２６年３月以前のＡ表の特殊チェック。使う項目（G0A008, 016, 020, 036, 042, 048, 058, 113,
+    ''' 121～128, 151, 152, 170）は２０２６年４月以降の様式にもあるので、CHKGA11_4 と同じチェックを行う。
+    ''' </summary>
+    Public Function CHKGA11_3(ByVal g選択 As Integer) As Boolean
+        Return CHKGA11_4(g選択)
+    End Function
+
 End Class

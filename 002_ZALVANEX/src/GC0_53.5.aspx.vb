@@ -170,4 +170,431 @@ Partial Public Class GC0画53
 
         Return strSQL
     End Function
+    ''' <summary>
+    ''' 初期表示：セッションの条件（年月・都道府県・保険者）の行を読み（なければ追加して）画面に出す
+    ''' </summary>
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        If Session("Param") Is Nothing Then
+            Response.Redirect("../KLKYO/login.aspx?mode=timeout")
+        Else
+            pm = Session("Param")
+        End If
+        guserid = pm.guserid
+        gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = pm.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+        gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = pm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+        gﾈﾝｹﾞﾂ = pm.gﾈﾝｹﾞﾂ
+        gﾈﾝﾄﾞ = pm.gﾈﾝﾄﾞ
+        gdiv = pm.gdiv
+        gmenu = pm.gmenu
+        gikbn1 = pm.gikbn1
+        gikbn3 = pm.gikbn3
+        gskbn1 = pm.gskbn1
+        gskbn3 = pm.gskbn3
+        gchkkey = gﾈﾝﾄﾞ.ToString("yyyy") & gﾈﾝｹﾞﾂ.ToString("yyyyMM") & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("d2") & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & gdiv.ToString("d2")
+        If Session("UpdChk") IsNot Nothing Then
+            gupdchk = Session("UpdChk")
+        End If
+
+        If Not IsPostBack Then
+            戻るボタン.OnClientClick = "return confirm('データの登録がされていません。よろしいですか？');"
+            If pm.gLock = 1 Then
+                登録ボタン.Visible = False
+                ﾁｪｯｸボタン.Visible = False
+                戻るボタン.OnClientClick = ""
+            End If
+            NENDO.Visible = False
+            TUKI.Visible = False
+            エラー数.Visible = False
+            様式名.Text = IIf(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887, "様式３", "様式９")
+            集計表.Text = "集計表"
+            If (gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 299) Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 999 Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 0 Then
+                診療月.Text = gﾈﾝｹﾞﾂ.AddMonths(-3).ToString("M月") & "診療分"
+            Else
+                診療月.Text = gﾈﾝｹﾞﾂ.AddMonths(-2).ToString("M月") & "診療分"
+            End If
+            診療月.Visible = False
+            年月.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度　：　" & cm.GetWareki(gﾈﾝｹﾞﾂ.ToString("yyyyMMdd")) & "年" & gﾈﾝｹﾞﾂ.ToString("M月") & "（" & 診療月.Text & "）"
+            TCD.Text = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00")
+            HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
+            TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            NENDO.Text = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+            TUKI.Text = gﾈﾝｹﾞﾂ.ToString("yyyy/MM/dd")
+
+            Call Data_Set()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 行を読んで画面に出す。なければ空の行を追加して読み直す
+    ''' </summary>
+    Private Function Data_Set() As Boolean
+        Dim dbReader As System.Data.Odbc.OdbcDataReader = Nothing
+        Dim odbcDB As New OdbcDbIf
+        Dim Success As Boolean = False
+        Try
+            odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+            dbReader = odbcDB.ExecuteSql2(Sql_Select_Set(), -1)
+            If dbReader.HasRows Then
+                dbReader.Read()
+                Call Gamen_Set(dbReader)
+            Else
+                dbReader.Dispose()
+                Call Data_Insert()
+                dbReader = odbcDB.ExecuteSql2(Sql_Select_Set(), -1)
+                If dbReader.HasRows Then
+                    dbReader.Read()
+                    Call Gamen_Set(dbReader)
+                End If
+            End If
+            dbReader.Dispose()
+            odbcDB.Disconnect()
+            Success = True
+        Catch ex As Exception
+            JMsgBox("Data_Set", ex.Message)
+        Finally
+            odbcDB.Dispose()
+        End Try
+        Return Success
+    End Function
+
+    ''' <summary>
+    ''' 空の行をすべての表に追加する（１つのトランザクション）
+    ''' </summary>
+    Private Function Data_Insert() As Boolean
+        Dim odbcDB As New OdbcDbIf
+        Dim Trans As Boolean = False
+        Dim Success As Boolean = False
+        Try
+            odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+            Trans = True
+            odbcDB.BeginTransaction()
+            odbcDB.ExecuteSql(Sql_Insert_Set_01() & Sql_Insert_Set_02() & Sql_Insert_Set_03() & Sql_Insert_Set_04() & Sql_Insert_Set_05(), -1)
+            odbcDB.CommitTransaction()
+            odbcDB.Disconnect()
+            Success = True
+        Catch ex As Exception
+            If Trans Then
+                odbcDB.RollbackTransaction()
+                odbcDB.Disconnect()
+            End If
+            JMsgBox("Data_Insert", "他のユーザが処理しました。メニューに戻ってください。")
+        Finally
+            odbcDB.Dispose()
+        End Try
+        Return Success
+    End Function
+
+    ''' <summary>
+    ''' 画面の値で更新する（１つのトランザクション）。読んだときから UPDCHK が変わっていれば更新しない
+    ''' </summary>
+    Private Function Data_Update() As Boolean
+        Dim odbcDB As New OdbcDbIf
+        Dim Trans As Boolean = False
+        Dim Success As Boolean = False
+        Dim transdt As Date = Date.Now
+        gupdchk(0) = transdt.ToString("yyyy/MM/dd HH:mm:ss") & transdt.Millisecond
+        gupdchk(0) = gupdchk(0).Substring(0, 20)
+        Try
+            odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+            Trans = True
+            odbcDB.BeginTransaction()
+            If odbcDB.ExecuteSql5(Sql_Update_Set_01(), -1) = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
+            If odbcDB.ExecuteSql5(Sql_Update_Set_02(), -1) = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
+            If odbcDB.ExecuteSql5(Sql_Update_Set_03(), -1) = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
+            If odbcDB.ExecuteSql5(Sql_Update_Set_04(), -1) = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
+            If odbcDB.ExecuteSql5(Sql_Update_Set_05(), -1) = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
+            odbcDB.CommitTransaction()
+            odbcDB.Disconnect()
+            gupdchk(1) = gupdchk(0)
+            gupdchk(2) = gupdchk(0)
+            gupdchk(3) = gupdchk(0)
+            gupdchk(4) = gupdchk(0)
+            gupdchk(5) = gupdchk(0)
+            Session("UpdChk") = gupdchk
+            Success = True
+        Catch ex As Exception
+            If Trans Then
+                odbcDB.RollbackTransaction()
+                odbcDB.Disconnect()
+            End If
+            JMsgBox("Data_Update", ex.Message)
+        Finally
+            odbcDB.Dispose()
+        End Try
+        Return Success
+    End Function
+
+    ''' <summary>
+    ''' GETUC0 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_01() As String
+        Dim Sql As String
+        Sql = "INSERT INTO GETUC0 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC02 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_02() As String
+        Dim Sql As String
+        Sql = "INSERT INTO GETUC02 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC03 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_03() As String
+        Dim Sql As String
+        Sql = "INSERT INTO GETUC03 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC04 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_04() As String
+        Dim Sql As String
+        Sql = "INSERT INTO GETUC04 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC05 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_05() As String
+        Dim Sql As String
+        Sql = "INSERT INTO GETUC05 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC0 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' </summary>
+    Private Function Sql_Update_Set_01() As String
+        Dim Sql As String
+        Sql = "UPDATE GETUC0 SET "
+        Sql = Sql & " G0C075 =  " & Decimal.Parse(C075.Text).ToString
+        Sql = Sql & ",G0C076 =  " & Decimal.Parse(C076.Text).ToString
+        Sql = Sql & ",G0C077 =  " & Decimal.Parse(C077.Text).ToString
+        Sql = Sql & ",G0C078 =  " & Decimal.Parse(C078.Text).ToString
+        Sql = Sql & ",G0C079 =  " & Decimal.Parse(C079.Text).ToString
+        Sql = Sql & ",G0C080 =  " & Decimal.Parse(C080.Text).ToString
+        Sql = Sql & ",G0C081 =  " & Decimal.Parse(C081.Text).ToString
+        Sql = Sql & ",G0C082 =  " & Decimal.Parse(C082.Text).ToString
+        Sql = Sql & ",G0C083 =  " & Decimal.Parse(C083.Text).ToString
+        Sql = Sql & ",G0C084 =  " & Decimal.Parse(C084.Text).ToString
+        Sql = Sql & ",G0C085 =  " & Decimal.Parse(C085.Text).ToString
+        Sql = Sql & ",G0C086 =  " & Decimal.Parse(C086.Text).ToString
+        Sql = Sql & ",G0C087 =  " & Decimal.Parse(C087.Text).ToString
+        Sql = Sql & ",G0C088 =  " & Decimal.Parse(C088.Text).ToString
+        Sql = Sql & ",G0C089 =  " & Decimal.Parse(C089.Text).ToString
+        Sql = Sql & ",G0C107 =  " & Decimal.Parse(C107.Text).ToString
+        Sql = Sql & ",G0C108 =  " & Decimal.Parse(C108.Text).ToString
+        Sql = Sql & ",G0C109 =  " & Decimal.Parse(C109.Text).ToString
+        Sql = Sql & ",G0C110 =  " & Decimal.Parse(C110.Text).ToString
+        Sql = Sql & ",G0C111 =  " & Decimal.Parse(C111.Text).ToString
+        Sql = Sql & ",G0C112 =  " & Decimal.Parse(C112.Text).ToString
+        Sql = Sql & ",G0C090 =  " & Decimal.Parse(C090.Text).ToString
+        Sql = Sql & ",G0C091 =  " & Decimal.Parse(C091.Text).ToString
+        Sql = Sql & ",G0C092 =  " & Decimal.Parse(C092.Text).ToString
+        Sql = Sql & ",MSG301 = '" & Replace(MSG301.Text, "'", "''") & "'"
+        Sql = Sql & ",MSG302 = '" & Replace(MSG302.Text, "'", "''") & "'"
+        Sql = Sql & ",MSG303 = '" & Replace(MSG303.Text, "'", "''") & "'"
+        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
+        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
+        Sql = Sql & " AND UPDCHK = '" & gupdchk(1) & "';"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC02 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' </summary>
+    Private Function Sql_Update_Set_02() As String
+        Dim Sql As String
+        Sql = "UPDATE GETUC02 SET "
+        Sql = Sql & " G0C438 =  " & Decimal.Parse(C438.Text).ToString
+        Sql = Sql & ",G0C439 =  " & Decimal.Parse(C439.Text).ToString
+        Sql = Sql & ",G0C440 =  " & Decimal.Parse(C440.Text).ToString
+        Sql = Sql & ",G0C441 =  " & Decimal.Parse(C441.Text).ToString
+        Sql = Sql & ",G0C442 =  " & Decimal.Parse(C442.Text).ToString
+        Sql = Sql & ",G0C443 =  " & Decimal.Parse(C443.Text).ToString
+        Sql = Sql & ",G0C444 =  " & Decimal.Parse(C444.Text).ToString
+        Sql = Sql & ",G0C445 =  " & Decimal.Parse(C445.Text).ToString
+        Sql = Sql & ",G0C446 =  " & Decimal.Parse(C446.Text).ToString
+        Sql = Sql & ",G0C447 =  " & Decimal.Parse(C447.Text).ToString
+        Sql = Sql & ",G0C448 =  " & Decimal.Parse(C448.Text).ToString
+        Sql = Sql & ",G0C449 =  " & Decimal.Parse(C449.Text).ToString
+        Sql = Sql & ",G0C450 =  " & Decimal.Parse(C450.Text).ToString
+        Sql = Sql & ",G0C451 =  " & Decimal.Parse(C451.Text).ToString
+        Sql = Sql & ",G0C452 =  " & Decimal.Parse(C452.Text).ToString
+        Sql = Sql & ",G0C453 =  " & Decimal.Parse(C453.Text).ToString
+        Sql = Sql & ",G0C454 =  " & Decimal.Parse(C454.Text).ToString
+        Sql = Sql & ",G0C455 =  " & Decimal.Parse(C455.Text).ToString
+        Sql = Sql & ",G0C456 =  " & Decimal.Parse(C456.Text).ToString
+        Sql = Sql & ",G0C457 =  " & Decimal.Parse(C457.Text).ToString
+        Sql = Sql & ",G0C458 =  " & Decimal.Parse(C458.Text).ToString
+        Sql = Sql & ",G0C459 =  " & Decimal.Parse(C459.Text).ToString
+        Sql = Sql & ",G0C460 =  " & Decimal.Parse(C460.Text).ToString
+        Sql = Sql & ",G0C461 =  " & Decimal.Parse(C461.Text).ToString
+        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
+        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
+        Sql = Sql & " AND UPDCHK = '" & gupdchk(2) & "';"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC03 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' </summary>
+    Private Function Sql_Update_Set_03() As String
+        Dim Sql As String
+        Sql = "UPDATE GETUC03 SET "
+        Sql = Sql & " G0C462 =  " & Decimal.Parse(C462.Text).ToString
+        Sql = Sql & ",G0C463 =  " & Decimal.Parse(C463.Text).ToString
+        Sql = Sql & ",G0C464 =  " & Decimal.Parse(C464.Text).ToString
+        Sql = Sql & ",G0C465 =  " & Decimal.Parse(C465.Text).ToString
+        Sql = Sql & ",G0C466 =  " & Decimal.Parse(C466.Text).ToString
+        Sql = Sql & ",G0C467 =  " & Decimal.Parse(C467.Text).ToString
+        Sql = Sql & ",G0C468 =  " & Decimal.Parse(C468.Text).ToString
+        Sql = Sql & ",G0C469 =  " & Decimal.Parse(C469.Text).ToString
+        Sql = Sql & ",G0C470 =  " & Decimal.Parse(C470.Text).ToString
+        Sql = Sql & ",G0C471 =  " & Decimal.Parse(C471.Text).ToString
+        Sql = Sql & ",G0C472 =  " & Decimal.Parse(C472.Text).ToString
+        Sql = Sql & ",G0C473 =  " & Decimal.Parse(C473.Text).ToString
+        Sql = Sql & ",G0C474 =  " & Decimal.Parse(C474.Text).ToString
+        Sql = Sql & ",G0C475 =  " & Decimal.Parse(C475.Text).ToString
+        Sql = Sql & ",G0C476 =  " & Decimal.Parse(C476.Text).ToString
+        Sql = Sql & ",G0C477 =  " & Decimal.Parse(C477.Text).ToString
+        Sql = Sql & ",G0C478 =  " & Decimal.Parse(C478.Text).ToString
+        Sql = Sql & ",G0C479 =  " & Decimal.Parse(C479.Text).ToString
+        Sql = Sql & ",G0C480 =  " & Decimal.Parse(C480.Text).ToString
+        Sql = Sql & ",G0C481 =  " & Decimal.Parse(C481.Text).ToString
+        Sql = Sql & ",G0C482 =  " & Decimal.Parse(C482.Text).ToString
+        Sql = Sql & ",G0C483 =  " & Decimal.Parse(C483.Text).ToString
+        Sql = Sql & ",G0C484 =  " & Decimal.Parse(C484.Text).ToString
+        Sql = Sql & ",G0C485 =  " & Decimal.Parse(C485.Text).ToString
+        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
+        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
+        Sql = Sql & " AND UPDCHK = '" & gupdchk(3) & "';"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC04 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' </summary>
+    Private Function Sql_Update_Set_04() As String
+        Dim Sql As String
+        Sql = "UPDATE GETUC04 SET "
+        Sql = Sql & " G0C486 =  " & Decimal.Parse(C486.Text).ToString
+        Sql = Sql & ",G0C487 =  " & Decimal.Parse(C487.Text).ToString
+        Sql = Sql & ",G0C488 =  " & Decimal.Parse(C488.Text).ToString
+        Sql = Sql & ",G0C489 =  " & Decimal.Parse(C489.Text).ToString
+        Sql = Sql & ",G0C490 =  " & Decimal.Parse(C490.Text).ToString
+        Sql = Sql & ",G0C491 =  " & Decimal.Parse(C491.Text).ToString
+        Sql = Sql & ",G0C492 =  " & Decimal.Parse(C492.Text).ToString
+        Sql = Sql & ",G0C493 =  " & Decimal.Parse(C493.Text).ToString
+        Sql = Sql & ",G0C494 =  " & Decimal.Parse(C494.Text).ToString
+        Sql = Sql & ",G0C495 =  " & Decimal.Parse(C495.Text).ToString
+        Sql = Sql & ",G0C496 =  " & Decimal.Parse(C496.Text).ToString
+        Sql = Sql & ",G0C497 =  " & Decimal.Parse(C497.Text).ToString
+        Sql = Sql & ",G0C498 =  " & Decimal.Parse(C498.Text).ToString
+        Sql = Sql & ",G0C499 =  " & Decimal.Parse(C499.Text).ToString
+        Sql = Sql & ",G0C500 =  " & Decimal.Parse(C500.Text).ToString
+        Sql = Sql & ",G0C501 =  " & Decimal.Parse(C501.Text).ToString
+        Sql = Sql & ",G0C502 =  " & Decimal.Parse(C502.Text).ToString
+        Sql = Sql & ",G0C503 =  " & Decimal.Parse(C503.Text).ToString
+        Sql = Sql & ",G0C504 =  " & Decimal.Parse(C504.Text).ToString
+        Sql = Sql & ",G0C505 =  " & Decimal.Parse(C505.Text).ToString
+        Sql = Sql & ",G0C506 =  " & Decimal.Parse(C506.Text).ToString
+        Sql = Sql & ",G0C507 =  " & Decimal.Parse(C507.Text).ToString
+        Sql = Sql & ",G0C508 =  " & Decimal.Parse(C508.Text).ToString
+        Sql = Sql & ",G0C509 =  " & Decimal.Parse(C509.Text).ToString
+        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
+        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
+        Sql = Sql & " AND UPDCHK = '" & gupdchk(4) & "';"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC05 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' </summary>
+    Private Function Sql_Update_Set_05() As String
+        Dim Sql As String
+        Sql = "UPDATE GETUC05 SET "
+        Sql = Sql & " G0C603 =  " & Decimal.Parse(C603.Text).ToString
+        Sql = Sql & ",G0C604 =  " & Decimal.Parse(C604.Text).ToString
+        Sql = Sql & ",G0C605 =  " & Decimal.Parse(C605.Text).ToString
+        Sql = Sql & ",G0C606 =  " & Decimal.Parse(C606.Text).ToString
+        Sql = Sql & ",G0C607 =  " & Decimal.Parse(C607.Text).ToString
+        Sql = Sql & ",G0C608 =  " & Decimal.Parse(C608.Text).ToString
+        Sql = Sql & ",G0C609 =  " & Decimal.Parse(C609.Text).ToString
+        Sql = Sql & ",G0C610 =  " & Decimal.Parse(C610.Text).ToString
+        Sql = Sql & ",G0C611 =  " & Decimal.Parse(C611.Text).ToString
+        Sql = Sql & ",G0C612 =  " & Decimal.Parse(C612.Text).ToString
+        Sql = Sql & ",G0C613 =  " & Decimal.Parse(C613.Text).ToString
+        Sql = Sql & ",G0C614 =  " & Decimal.Parse(C614.Text).ToString
+        Sql = Sql & ",G0C615 =  " & Decimal.Parse(C615.Text).ToString
+        Sql = Sql & ",G0C616 =  " & Decimal.Parse(C616.Text).ToString
+        Sql = Sql & ",G0C617 =  " & Decimal.Parse(C617.Text).ToString
+        Sql = Sql & ",G0C618 =  " & Decimal.Parse(C618.Text).ToString
+        Sql = Sql & ",G0C619 =  " & Decimal.Parse(C619.Text).ToString
+        Sql = Sql & ",G0C620 =  " & Decimal.Parse(C620.Text).ToString
+        Sql = Sql & ",G0C621 =  " & Decimal.Parse(C621.Text).ToString
+        Sql = Sql & ",G0C622 =  " & Decimal.Parse(C622.Text).ToString
+        Sql = Sql & ",G0C623 =  " & Decimal.Parse(C623.Text).ToString
+        Sql = Sql & ",G0C624 =  " & Decimal.Parse(C624.Text).ToString
+        Sql = Sql & ",G0C625 =  " & Decimal.Parse(C625.Text).ToString
+        Sql = Sql & ",G0C626 =  " & Decimal.Parse(C626.Text).ToString
+        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
+        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
+        Sql = Sql & " AND UPDCHK = '" & gupdchk(5) & "';"
+        Return Sql
+    End Function
+
+    Protected Sub ﾁｪｯｸボタン_Click(sender As Object, e As EventArgs) Handles ﾁｪｯｸボタン.Click
+        Call Data_Check()
+    End Sub
+
+    Protected Sub 登録ボタン_Click(sender As Object, e As EventArgs) Handles 登録ボタン.Click
+        If Gamen_Check() = False Then
+            Exit Sub
+        End If
+        If Data_Update() = False Then
+            Exit Sub
+        End If
+        戻るボタン.OnClientClick = ""
+        Call JMsgBox("データ登録", "入力したデータを登録しました。")
+        戻るボタン.Focus()
+    End Sub
+
+    Protected Sub 仕様ボタン_Click(sender As Object, e As EventArgs) Handles 仕様ボタン.Click
+        If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
+            Call Window_Open("PDF/GC0画53.pdf", "計算式表示")
+        Else
+            Call Window_Open("PDF/GC0画53S.pdf", "計算式表示")
+        End If
+    End Sub
+
 End Class

@@ -215,4 +215,504 @@ Partial Public Class GC0画61
     End Sub
 #End Region
 
+    ''' <summary>
+    ''' 画面に出す GETUC0～GETUC05 の行を、都道府県・保険者・年月で読む SELECT
+    ''' </summary>
+    Private Function Sql_Select_Set() As String
+        Dim Sql As String = ""
+
+        Sql = "select "
+        Sql = Sql & " tb1.TUKI as tb1_TUKI"
+        Sql = Sql & ",tb1.NENDO as tb1_NENDO"
+        Sql = Sql & ",tb1.HCD as tb1_HCD"
+        Sql = Sql & ",tb1.TCD as tb1_TCD"
+        Sql = Sql & ",tb1.G0C001 as tb1_G0C001"
+        Sql = Sql & ",tb1.G0C002 as tb1_G0C002"
+        Sql = Sql & ",tb1.G0C003 as tb1_G0C003"
+        Sql = Sql & ",tb1.G0C004 as tb1_G0C004"
+        Sql = Sql & ",tb1.G0C006 as tb1_G0C006"
+        Sql = Sql & ",tb1.G0C181 as tb1_G0C181"
+        Sql = Sql & ",tb1.G0C182 as tb1_G0C182"
+        Sql = Sql & ",tb1.G0C183 as tb1_G0C183"
+        Sql = Sql & ",tb1.G0C184 as tb1_G0C184"
+        Sql = Sql & ",tb1.G0C186 as tb1_G0C186"
+        Sql = Sql & ",tb1.G0C094 as tb1_G0C094"
+        Sql = Sql & ",tb1.G0C095 as tb1_G0C095"
+        Sql = Sql & ",tb1.G0C096 as tb1_G0C096"
+        Sql = Sql & ",tb1.G0C098 as tb1_G0C098"
+        Sql = Sql & ",tb1.G0C007 as tb1_G0C007"
+        Sql = Sql & ",tb1.G0C008 as tb1_G0C008"
+        Sql = Sql & ",tb1.G0C009 as tb1_G0C009"
+        Sql = Sql & ",tb1.G0C010 as tb1_G0C010"
+        Sql = Sql & ",tb1.G0C012 as tb1_G0C012"
+        Sql = Sql & ",tb1.G0C013 as tb1_G0C013"
+        Sql = Sql & ",tb1.G0C014 as tb1_G0C014"
+        Sql = Sql & ",tb1.G0C015 as tb1_G0C015"
+        Sql = Sql & ",tb1.G0C016 as tb1_G0C016"
+        Sql = Sql & ",tb1.G0C018 as tb1_G0C018"
+        Sql = Sql & ",tb1.G0C019 as tb1_G0C019"
+        Sql = Sql & ",tb1.G0C020 as tb1_G0C020"
+        Sql = Sql & ",tb1.G0C021 as tb1_G0C021"
+        Sql = Sql & ",tb1.G0C022 as tb1_G0C022"
+        Sql = Sql & ",tb1.G0C024 as tb1_G0C024"
+        Sql = Sql & ",tb1.G0C144 as tb1_G0C144"
+        Sql = Sql & ",tb1.G0C145 as tb1_G0C145"
+        Sql = Sql & ",tb1.G0C146 as tb1_G0C146"
+        Sql = Sql & ",tb1.G0C147 as tb1_G0C147"
+        Sql = Sql & ",tb1.G0C150 as tb1_G0C150"
+        Sql = Sql & ",tb1.G0C099 as tb1_G0C099"
+        Sql = Sql & ",tb1.G0C100 as tb1_G0C100"
+        Sql = Sql & ",tb1.G0C101 as tb1_G0C101"
+        Sql = Sql & ",tb1.G0C102 as tb1_G0C102"
+        Sql = Sql & ",tb1.G0C104 as tb1_G0C104"
+        Sql = Sql & ",tb1.G0C025 as tb1_G0C025"
+        Sql = Sql & ",tb1.G0C026 as tb1_G0C026"
+        Sql = Sql & ",tb1.G0C027 as tb1_G0C027"
+        Sql = Sql & ",tb1.G0C028 as tb1_G0C028"
+        Sql = Sql & ",tb1.G0C030 as tb1_G0C030"
+        Sql = Sql & ",tb1.MSG101 as tb1_MSG101"
+        Sql = Sql & ",tb1.MSG102 as tb1_MSG102"
+        Sql = Sql & ",tb1.MSG103 as tb1_MSG103"
+        Sql = Sql & ",tb2.G0C187 as tb2_G0C187"
+        Sql = Sql & ",tb2.G0C188 as tb2_G0C188"
+        Sql = Sql & ",tb2.G0C189 as tb2_G0C189"
+        Sql = Sql & ",tb2.G0C190 as tb2_G0C190"
+        Sql = Sql & ",tb2.G0C192 as tb2_G0C192"
+        Sql = Sql & ",tb2.G0C193 as tb2_G0C193"
+        Sql = Sql & ",tb2.G0C194 as tb2_G0C194"
+        Sql = Sql & ",tb2.G0C195 as tb2_G0C195"
+        Sql = Sql & ",tb2.G0C196 as tb2_G0C196"
+        Sql = Sql & ",tb2.G0C198 as tb2_G0C198"
+        Sql = Sql & ",tb2.G0C199 as tb2_G0C199"
+        Sql = Sql & ",tb2.G0C200 as tb2_G0C200"
+        Sql = Sql & ",tb2.G0C201 as tb2_G0C201"
+        Sql = Sql & ",tb2.G0C203 as tb2_G0C203"
+        Sql = Sql & ",tb2.G0C216 as tb2_G0C216"
+        Sql = Sql & ",tb2.G0C217 as tb2_G0C217"
+        Sql = Sql & ",tb2.G0C218 as tb2_G0C218"
+        Sql = Sql & ",tb2.G0C219 as tb2_G0C219"
+        Sql = Sql & ",tb2.G0C221 as tb2_G0C221"
+        Sql = Sql & ",tb2.G0C222 as tb2_G0C222"
+        Sql = Sql & ",tb2.G0C223 as tb2_G0C223"
+        Sql = Sql & ",tb2.G0C224 as tb2_G0C224"
+        Sql = Sql & ",tb2.G0C225 as tb2_G0C225"
+        Sql = Sql & ",tb2.G0C227 as tb2_G0C227"
+        Sql = Sql & ",tb2.G0C228 as tb2_G0C228"
+        Sql = Sql & ",tb2.G0C229 as tb2_G0C229"
+        Sql = Sql & ",tb2.G0C230 as tb2_G0C230"
+        Sql = Sql & ",tb2.G0C231 as tb2_G0C231"
+        Sql = Sql & ",tb2.G0C233 as tb2_G0C233"
+        Sql = Sql & ",tb2.G0C234 as tb2_G0C234"
+        Sql = Sql & ",tb2.G0C235 as tb2_G0C235"
+        Sql = Sql & ",tb2.G0C236 as tb2_G0C236"
+        Sql = Sql & ",tb2.G0C237 as tb2_G0C237"
+        Sql = Sql & ",tb2.G0C239 as tb2_G0C239"
+        Sql = Sql & ",tb3.G0C241 as tb3_G0C241"
+        Sql = Sql & ",tb3.G0C242 as tb3_G0C242"
+        Sql = Sql & ",tb3.G0C243 as tb3_G0C243"
+        Sql = Sql & ",tb3.G0C244 as tb3_G0C244"
+        Sql = Sql & ",tb3.G0C246 as tb3_G0C246"
+        Sql = Sql & ",tb3.G0C247 as tb3_G0C247"
+        Sql = Sql & ",tb3.G0C248 as tb3_G0C248"
+        Sql = Sql & ",tb3.G0C249 as tb3_G0C249"
+        Sql = Sql & ",tb3.G0C250 as tb3_G0C250"
+        Sql = Sql & ",tb3.G0C252 as tb3_G0C252"
+        Sql = Sql & ",tb3.G0C253 as tb3_G0C253"
+        Sql = Sql & ",tb3.G0C254 as tb3_G0C254"
+        Sql = Sql & ",tb3.G0C255 as tb3_G0C255"
+        Sql = Sql & ",tb3.G0C257 as tb3_G0C257"
+        Sql = Sql & ",tb3.G0C270 as tb3_G0C270"
+        Sql = Sql & ",tb3.G0C271 as tb3_G0C271"
+        Sql = Sql & ",tb3.G0C272 as tb3_G0C272"
+        Sql = Sql & ",tb3.G0C273 as tb3_G0C273"
+        Sql = Sql & ",tb3.G0C275 as tb3_G0C275"
+        Sql = Sql & ",tb3.G0C276 as tb3_G0C276"
+        Sql = Sql & ",tb3.G0C277 as tb3_G0C277"
+        Sql = Sql & ",tb3.G0C278 as tb3_G0C278"
+        Sql = Sql & ",tb3.G0C279 as tb3_G0C279"
+        Sql = Sql & ",tb3.G0C281 as tb3_G0C281"
+        Sql = Sql & ",tb3.G0C282 as tb3_G0C282"
+        Sql = Sql & ",tb3.G0C283 as tb3_G0C283"
+        Sql = Sql & ",tb3.G0C284 as tb3_G0C284"
+        Sql = Sql & ",tb3.G0C285 as tb3_G0C285"
+        Sql = Sql & ",tb3.G0C287 as tb3_G0C287"
+        Sql = Sql & ",tb3.G0C288 as tb3_G0C288"
+        Sql = Sql & ",tb3.G0C289 as tb3_G0C289"
+        Sql = Sql & ",tb3.G0C290 as tb3_G0C290"
+        Sql = Sql & ",tb3.G0C291 as tb3_G0C291"
+        Sql = Sql & ",tb3.G0C293 as tb3_G0C293"
+        Sql = Sql & ",tb4.G0C295 as tb4_G0C295"
+        Sql = Sql & ",tb4.G0C296 as tb4_G0C296"
+        Sql = Sql & ",tb4.G0C297 as tb4_G0C297"
+        Sql = Sql & ",tb4.G0C298 as tb4_G0C298"
+        Sql = Sql & ",tb4.G0C300 as tb4_G0C300"
+        Sql = Sql & ",tb4.G0C301 as tb4_G0C301"
+        Sql = Sql & ",tb4.G0C302 as tb4_G0C302"
+        Sql = Sql & ",tb4.G0C303 as tb4_G0C303"
+        Sql = Sql & ",tb4.G0C304 as tb4_G0C304"
+        Sql = Sql & ",tb4.G0C306 as tb4_G0C306"
+        Sql = Sql & ",tb4.G0C307 as tb4_G0C307"
+        Sql = Sql & ",tb4.G0C308 as tb4_G0C308"
+        Sql = Sql & ",tb4.G0C309 as tb4_G0C309"
+        Sql = Sql & ",tb4.G0C311 as tb4_G0C311"
+        Sql = Sql & ",tb4.G0C324 as tb4_G0C324"
+        Sql = Sql & ",tb4.G0C325 as tb4_G0C325"
+        Sql = Sql & ",tb4.G0C326 as tb4_G0C326"
+        Sql = Sql & ",tb4.G0C327 as tb4_G0C327"
+        Sql = Sql & ",tb4.G0C329 as tb4_G0C329"
+        Sql = Sql & ",tb4.G0C330 as tb4_G0C330"
+        Sql = Sql & ",tb4.G0C331 as tb4_G0C331"
+        Sql = Sql & ",tb4.G0C332 as tb4_G0C332"
+        Sql = Sql & ",tb4.G0C333 as tb4_G0C333"
+        Sql = Sql & ",tb4.G0C335 as tb4_G0C335"
+        Sql = Sql & ",tb4.G0C336 as tb4_G0C336"
+        Sql = Sql & ",tb4.G0C337 as tb4_G0C337"
+        Sql = Sql & ",tb4.G0C338 as tb4_G0C338"
+        Sql = Sql & ",tb4.G0C339 as tb4_G0C339"
+        Sql = Sql & ",tb4.G0C341 as tb4_G0C341"
+        Sql = Sql & ",tb4.G0C342 as tb4_G0C342"
+        Sql = Sql & ",tb4.G0C343 as tb4_G0C343"
+        Sql = Sql & ",tb4.G0C344 as tb4_G0C344"
+        Sql = Sql & ",tb4.G0C345 as tb4_G0C345"
+        Sql = Sql & ",tb4.G0C347 as tb4_G0C347"
+        Sql = Sql & ",tb5.G0C510 as tb5_G0C510"
+        Sql = Sql & ",tb5.G0C511 as tb5_G0C511"
+        Sql = Sql & ",tb5.G0C512 as tb5_G0C512"
+        Sql = Sql & ",tb5.G0C513 as tb5_G0C513"
+        Sql = Sql & ",tb5.G0C514 as tb5_G0C514"
+        Sql = Sql & ",tb5.G0C515 as tb5_G0C515"
+        Sql = Sql & ",tb5.G0C516 as tb5_G0C516"
+        Sql = Sql & ",tb5.G0C517 as tb5_G0C517"
+        Sql = Sql & ",tb5.G0C518 as tb5_G0C518"
+        Sql = Sql & ",tb5.G0C519 as tb5_G0C519"
+        Sql = Sql & ",tb5.G0C520 as tb5_G0C520"
+        Sql = Sql & ",tb5.G0C521 as tb5_G0C521"
+        Sql = Sql & ",tb5.G0C522 as tb5_G0C522"
+        Sql = Sql & ",tb5.G0C523 as tb5_G0C523"
+        Sql = Sql & ",tb5.G0C524 as tb5_G0C524"
+        Sql = Sql & ",tb5.G0C525 as tb5_G0C525"
+        Sql = Sql & ",tb5.G0C526 as tb5_G0C526"
+        Sql = Sql & ",tb5.G0C527 as tb5_G0C527"
+        Sql = Sql & ",tb5.G0C528 as tb5_G0C528"
+        Sql = Sql & ",tb5.G0C529 as tb5_G0C529"
+        Sql = Sql & ",tb5.G0C530 as tb5_G0C530"
+        Sql = Sql & ",tb5.G0C531 as tb5_G0C531"
+        Sql = Sql & ",tb5.G0C532 as tb5_G0C532"
+        Sql = Sql & ",tb5.G0C533 as tb5_G0C533"
+        Sql = Sql & ",tb5.G0C534 as tb5_G0C534"
+        Sql = Sql & ",tb5.G0C535 as tb5_G0C535"
+        Sql = Sql & ",tb5.G0C536 as tb5_G0C536"
+        Sql = Sql & ",tb5.G0C537 as tb5_G0C537"
+        Sql = Sql & ",tb5.G0C538 as tb5_G0C538"
+        Sql = Sql & ",tb5.G0C539 as tb5_G0C539"
+        Sql = Sql & ",tb5.G0C540 as tb5_G0C540"
+        Sql = Sql & ",tb5.G0C541 as tb5_G0C541"
+        Sql = Sql & ",tb5.G0C542 as tb5_G0C542"
+        Sql = Sql & ",tb5.G0C543 as tb5_G0C543"
+        Sql = Sql & ",tb5.G0C544 as tb5_G0C544"
+        Sql = Sql & ",tb5.G0C545 as tb5_G0C545"
+        Sql = Sql & ",tb5.G0C546 as tb5_G0C546"
+        Sql = Sql & ",tb5.G0C547 as tb5_G0C547"
+        Sql = Sql & ",tb5.G0C548 as tb5_G0C548"
+        Sql = Sql & ",tb5.G0C627 as tb5_G0C627"
+        Sql = Sql & ",tb5.G0C628 as tb5_G0C628"
+        Sql = Sql & ",tb5.G0C629 as tb5_G0C629"
+        Sql = Sql & ",tb5.G0C630 as tb5_G0C630"
+        Sql = Sql & ",tb5.G0C631 as tb5_G0C631"
+        Sql = Sql & ",tb5.G0C549 as tb5_G0C549"
+        Sql = Sql & ",tb5.G0C550 as tb5_G0C550"
+        Sql = Sql & ",tb5.G0C551 as tb5_G0C551"
+        Sql = Sql & ",tb5.G0C552 as tb5_G0C552"
+        Sql = Sql & ",tb5.G0C553 as tb5_G0C553"
+        Sql = Sql & ",tb5.G0C554 as tb5_G0C554"
+        Sql = Sql & ",tb5.G0C555 as tb5_G0C555"
+        Sql = Sql & ",tb5.G0C556 as tb5_G0C556"
+        Sql = Sql & ",tb5.G0C557 as tb5_G0C557"
+        Sql = Sql & ",tb5.G0C558 as tb5_G0C558"
+        Sql = Sql & ",tb1.UPDCHK as tb1_UPDCHK"
+        Sql = Sql & ",tb2.UPDCHK as tb2_UPDCHK"
+        Sql = Sql & ",tb3.UPDCHK as tb3_UPDCHK"
+        Sql = Sql & ",tb4.UPDCHK as tb4_UPDCHK"
+        Sql = Sql & ",tb5.UPDCHK as tb5_UPDCHK"
+        Sql = Sql & " from GETUC0 as tb1"
+        Sql = Sql & " inner join GETUC02 as tb2 on tb1.TCD =  tb2.TCD and tb1.HCD =  tb2.HCD and tb1.TUKI =  tb2.TUKI"
+        Sql = Sql & " inner join GETUC03 as tb3 on tb1.TCD =  tb3.TCD and tb1.HCD =  tb3.HCD and tb1.TUKI =  tb3.TUKI"
+        Sql = Sql & " inner join GETUC04 as tb4 on tb1.TCD =  tb4.TCD and tb1.HCD =  tb4.HCD and tb1.TUKI =  tb4.TUKI"
+        Sql = Sql & " inner join GETUC05 as tb5 on tb1.TCD =  tb5.TCD and tb1.HCD =  tb5.HCD and tb1.TUKI =  tb5.TUKI"
+        Sql = Sql & "  where tb1.TCD = " & Me.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and tb1.HCD = " & Me.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & " and tb1.TUKI = '" & CStr(Me.gﾈﾝｹﾞﾂ) & "'"
+        Sql = Sql & ";"
+
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC0 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_01() As String
+        Dim Sql As String
+
+        Sql = "INSERT INTO GETUC0 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC02 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_02() As String
+        Dim Sql As String
+
+        Sql = "INSERT INTO GETUC02 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC03 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_03() As String
+        Dim Sql As String
+
+        Sql = "INSERT INTO GETUC03 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC04 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_04() As String
+        Dim Sql As String
+
+        Sql = "INSERT INTO GETUC04 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC05 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_05() As String
+        Dim Sql As String
+
+        Sql = "INSERT INTO GETUC05 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC0 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' </summary>
+    Private Function Sql_Update_Set_01() As String
+        Dim Sql As String
+
+        Sql = "UPDATE GETUC0 SET "
+        Sql = Sql & " G0C001 =  " & Decimal.Parse(C001.Text).ToString
+        Sql = Sql & ",G0C002 =  " & Decimal.Parse(C002.Text).ToString
+        Sql = Sql & ",G0C003 =  " & Decimal.Parse(C003.Text).ToString
+        Sql = Sql & ",G0C004 =  " & Decimal.Parse(C004.Text).ToString
+        Sql = Sql & ",G0C006 =  " & Decimal.Parse(C006.Text).ToString
+        Sql = Sql & ",G0C181 =  " & Decimal.Parse(C181.Text).ToString
+        Sql = Sql & ",G0C182 =  " & Decimal.Parse(C182.Text).ToString
+        Sql = Sql & ",G0C183 =  " & Decimal.Parse(C183.Text).ToString
+        Sql = Sql & ",G0C184 =  " & Decimal.Parse(C184.Text).ToString
+        Sql = Sql & ",G0C186 =  " & Decimal.Parse(C186.Text).ToString
+        Sql = Sql & ",G0C094 =  " & Decimal.Parse(C094.Text).ToString
+        Sql = Sql & ",G0C095 =  " & Decimal.Parse(C095.Text).ToString
+        Sql = Sql & ",G0C096 =  " & Decimal.Parse(C096.Text).ToString
+        Sql = Sql & ",G0C098 =  " & Decimal.Parse(C098.Text).ToString
+        Sql = Sql & ",G0C007 =  " & Decimal.Parse(C007.Text).ToString
+        Sql = Sql & ",G0C008 =  " & Decimal.Parse(C008.Text).ToString
+        Sql = Sql & ",G0C009 =  " & Decimal.Parse(C009.Text).ToString
+        Sql = Sql & ",G0C010 =  " & Decimal.Parse(C010.Text).ToString
+        Sql = Sql & ",G0C012 =  " & Decimal.Parse(C012.Text).ToString
+        Sql = Sql & ",G0C013 =  " & Decimal.Parse(C013.Text).ToString
+        Sql = Sql & ",G0C014 =  " & Decimal.Parse(C014.Text).ToString
+        Sql = Sql & ",G0C015 =  " & Decimal.Parse(C015.Text).ToString
+        Sql = Sql & ",G0C016 =  " & Decimal.Parse(C016.Text).ToString
+        Sql = Sql & ",G0C018 =  " & Decimal.Parse(C018.Text).ToString
+        Sql = Sql & ",G0C019 =  " & Decimal.Parse(C019.Text).ToString
+        Sql = Sql & ",G0C020 =  " & Decimal.Parse(C020.Text).ToString
+        Sql = Sql & ",G0C021 =  " & Decimal.Parse(C021.Text).ToString
+        Sql = Sql & ",G0C022 =  " & Decimal.Parse(C022.Text).ToString
+        Sql = Sql & ",G0C024 =  " & Decimal.Parse(C024.Text).ToString
+        Sql = Sql & ",G0C144 =  " & Decimal.Parse(C144.Text).ToString
+        Sql = Sql & ",G0C145 =  " & Decimal.Parse(C145.Text).ToString
+        Sql = Sql & ",G0C146 =  " & Decimal.Parse(C146.Text).ToString
+        Sql = Sql & ",G0C147 =  " & Decimal.Parse(C147.Text).ToString
+        Sql = Sql & ",G0C150 =  " & Decimal.Parse(C150.Text).ToString
+        Sql = Sql & ",G0C099 =  " & Decimal.Parse(C099.Text).ToString
+        Sql = Sql & ",G0C100 =  " & Decimal.Parse(C100.Text).ToString
+        Sql = Sql & ",G0C101 =  " & Decimal.Parse(C101.Text).ToString
+        Sql = Sql & ",G0C102 =  " & Decimal.Parse(C102.Text).ToString
+        Sql = Sql & ",G0C104 =  " & Decimal.Parse(C104.Text).ToString
+        Sql = Sql & ",G0C025 =  " & Decimal.Parse(C025.Text).ToString
+        Sql = Sql & ",G0C026 =  " & Decimal.Parse(C026.Text).ToString
+        Sql = Sql & ",G0C027 =  " & Decimal.Parse(C027.Text).ToString
+        Sql = Sql & ",G0C028 =  " & Decimal.Parse(C028.Text).ToString
+        Sql = Sql & ",G0C030 =  " & Decimal.Parse(C030.Text).ToString
+        Sql = Sql & ",MSG101 = '" & Replace(MSG101.Text, "'", "''") & "'"
+        Sql = Sql & ",MSG102 = '" & Replace(MSG102.Text, "'", "''") & "'"
+        Sql = Sql & ",MSG103 = '" & Replace(MSG103.Text, "'", "''") & "'"
+        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
+        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
+        Sql = Sql & " AND UPDCHK = '" & gupdchk(1) & "';"
+
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC02 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' </summary>
+    Private Function Sql_Update_Set_02() As String
+        Dim Sql As String
+
+        Sql = "UPDATE GETUC02 SET "
+        Sql = Sql & " G0C187 =  " & Decimal.Parse(C187.Text).ToString
+        Sql = Sql & ",G0C188 =  " & Decimal.Parse(C188.Text).ToString
+        Sql = Sql & ",G0C189 =  " & Decimal.Parse(C189.Text).ToString
+        Sql = Sql & ",G0C190 =  " & Decimal.Parse(C190.Text).ToString
+        Sql = Sql & ",G0C192 =  " & Decimal.Parse(C192.Text).ToString
+        Sql = Sql & ",G0C193 =  " & Decimal.Parse(C193.Text).ToString
+        Sql = Sql & ",G0C194 =  " & Decimal.Parse(C194.Text).ToString
+        Sql = Sql & ",G0C195 =  " & Decimal.Parse(C195.Text).ToString
+        Sql = Sql & ",G0C196 =  " & Decimal.Parse(C196.Text).ToString
+        Sql = Sql & ",G0C198 =  " & Decimal.Parse(C198.Text).ToString
+        Sql = Sql & ",G0C199 =  " & Decimal.Parse(C199.Text).ToString
+        Sql = Sql & ",G0C200 =  " & Decimal.Parse(C200.Text).ToString
+        Sql = Sql & ",G0C201 =  " & Decimal.Parse(C201.Text).ToString
+        Sql = Sql & ",G0C203 =  " & Decimal.Parse(C203.Text).ToString
+        Sql = Sql & ",G0C216 =  " & Decimal.Parse(C216.Text).ToString
+        Sql = Sql & ",G0C217 =  " & Decimal.Parse(C217.Text).ToString
+        Sql = Sql & ",G0C218 =  " & Decimal.Parse(C218.Text).ToString
+        Sql = Sql & ",G0C219 =  " & Decimal.Parse(C219.Text).ToString
+        Sql = Sql & ",G0C221 =  " & Decimal.Parse(C221.Text).ToString
+        Sql = Sql & ",G0C222 =  " & Decimal.Parse(C222.Text).ToString
+        Sql = Sql & ",G0C223 =  " & Decimal.Parse(C223.Text).ToString
+        Sql = Sql & ",G0C224 =  " & Decimal.Parse(C224.Text).ToString
+        Sql = Sql & ",G0C225 =  " & Decimal.Parse(C225.Text).ToString
+        Sql = Sql & ",G0C227 =  " & Decimal.Parse(C227.Text).ToString
+        Sql = Sql & ",G0C228 =  " & Decimal.Parse(C228.Text).ToString
+        Sql = Sql & ",G0C229 =  " & Decimal.Parse(C229.Text).ToString
+        Sql = Sql & ",G0C230 =  " & Decimal.Parse(C230.Text).ToString
+        Sql = Sql & ",G0C231 =  " & Decimal.Parse(C231.Text).ToString
+        Sql = Sql & ",G0C233 =  " & Decimal.Parse(C233.Text).ToString
+        Sql = Sql & ",G0C234 =  " & Decimal.Parse(C234.Text).ToString
+        Sql = Sql & ",G0C235 =  " & Decimal.Parse(C235.Text).ToString
+        Sql = Sql & ",G0C236 =  " & Decimal.Parse(C236.Text).ToString
+        Sql = Sql & ",G0C237 =  " & Decimal.Parse(C237.Text).ToString
+        Sql = Sql & ",G0C239 =  " & Decimal.Parse(C239.Text).ToString
+        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
+        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
+        Sql = Sql & " AND UPDCHK = '" & gupdchk(2) & "';"
+
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC03 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' </summary>
+    Private Function Sql_Update_Set_03() As String
+        Dim Sql As String
+
+        Sql = "UPDATE GETUC03 SET "
+        Sql = Sql & " G0C241 =  " & Decimal.Parse(C241.Text).ToString
+        Sql = Sql & ",G0C242 =  " & Decimal.Parse(C242.Text).ToString
+        Sql = Sql & ",G0C243 =  " & Decimal.Parse(C243.Text).ToString
+        Sql = Sql & ",G0C244 =  " & Decimal.Parse(C244.Text).ToString
+        Sql = Sql & ",G0C246 =  " & Decimal.Parse(C246.Text).ToString
+        Sql = Sql & ",G0C247 =  " & Decimal.Parse(C247.Text).ToString
+        Sql = Sql & ",G0C248 =  " & Decimal.Parse(C248.Text).ToString
+        Sql = Sql & ",G0C249 =  " & Decimal.Parse(C249.Text).ToString
+        Sql = Sql & ",G0C250 =  " & Decimal.Parse(C250.Text).ToString
+        Sql = Sql & ",G0C252 =  " & Decimal.Parse(C252.Text).ToString
+        Sql = Sql & ",G0C253 =  " & Decimal.Parse(C253.Text).ToString
+        Sql = Sql & ",G0C254 =  " & Decimal.Parse(C254.Text).ToString
+        Sql = Sql & ",G0C255 =  " & Decimal.Parse(C255.Text).ToString
+        Sql = Sql & ",G0C257 =  " & Decimal.Parse(C257.Text).ToString
+        Sql = Sql & ",G0C270 =  " & Decimal.Parse(C270.Text).ToString
+        Sql = Sql & ",G0C271 =  " & Decimal.Parse(C271.Text).ToString
+        Sql = Sql & ",G0C272 =  " & Decimal.Parse(C272.Text).ToString
+        Sql = Sql & ",G0C273 =  " & Decimal.Parse(C273.Text).ToString
+        Sql = Sql & ",G0C275 =  " & Decimal.Parse(C275.Text).ToString
+        Sql = Sql & ",G0C276 =  " & Decimal.Parse(C276.Text).ToString
+        Sql = Sql & ",G0C277 =  " & Decimal.Parse(C277.Text).ToString
+        Sql = Sql & ",G0C278 =  " & Decimal.Parse(C278.Text).ToString
+        Sql = Sql & ",G0C279 =  " & Decimal.Parse(C279.Text).ToString
+        Sql = Sql & ",G0C281 =  " & Decimal.Parse(C281.Text).ToString
+        Sql = Sql & ",G0C282 =  " & Decimal.Parse(C282.Text).ToString
+        Sql = Sql & ",G0C283 =  " & Decimal.Parse(C283.Text).ToString
+        Sql = Sql & ",G0C284 =  " & Decimal.Parse(C284.Text).ToString
+        Sql = Sql & ",G0C285 =  " & Decimal.Parse(C285.Text).ToString
+        Sql = Sql & ",G0C287 =  " & Decimal.Parse(C287.Text).ToString
+        Sql = Sql & ",G0C288 =  " & Decimal.Parse(C288.Text).ToString
+        Sql = Sql & ",G0C289 =  " & Decimal.Parse(C289.Text).ToString
+        Sql = Sql & ",G0C290 =  " & Decimal.Parse(C290.Text).ToString
+        Sql = Sql & ",G0C291 =  " & Decimal.Parse(C291.Text).ToString
+        Sql = Sql & ",G0C293 =  " & Decimal.Parse(C293.Text).ToString
+        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
+        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
+        Sql = Sql & " AND UPDCHK = '" & gupdchk(3) & "';"
+
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUC04 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' </summary>
+    Private Function Sql_Update_Set_04() As String
+        Dim Sql As String
+
+        Sql = "UPDATE GETUC04 SET "
+        Sql = Sql & " G0C295 =  " & Decimal.Parse(C295.Text).ToString
+        Sql = Sql & ",G0C296 =  " & Decimal.Parse(C296.Text).ToString
+        Sql = Sql & ",G0C297 =  " & Decimal.Parse(C297.Text).ToString
+        Sql = Sql & ",G0C298 =  " & Decimal.Parse(C298.Text).ToString
+        Sql = Sql & ",G0C300 =  " & Decimal.Parse(C300.Text).ToString
+        Sql = Sql & ",G0C301 =  " & Decimal.Parse(C301.Text).ToString
+        Sql = Sql & ",G0C302 =  " & Decimal.Parse(C302.Text).ToString
+        Sql = Sql & ",G0C303 =  " & Decimal.Parse(C303.Text).ToString
+        Sql = Sql & ",G0C304 =  " & Decimal.Parse(C304.Text).ToString
+        Sql = Sql & ",G0C306 =  " & Decimal.Parse(C306.Text).ToString
+        Sql = Sql & ",G0C307 =  " & Decimal.Parse(C307.Text).ToString
+        Sql = Sql & ",G0C308 =  " & Decimal.Parse(C308.Text).ToString
+        Sql = Sql & ",G0C309 =  " & Decimal.Parse(C309.Text).ToString
+        Sql = Sql & ",G0C311 =  " & Decimal.Parse(C311.Text).ToString
+        Sql = Sql & ",G0C324 =  " & Decimal.Parse(C324.Text).ToString
+        Sql = Sql & ",G0C325 =  " & Decimal.Parse(C325.Text).ToString
+        Sql = Sql & ",G0C326 =  " & Decimal.Parse(C326.Text).ToString
+        Sql = Sql & ",G0C327 =  " & Decimal.Parse(C327.Text).ToString
+        Sql = Sql & ",G0C329 =  " & Decimal.Parse(C329.Text).ToString
+        Sql = Sql & ",G0C330 =  " & Decimal.Parse(C330.Text).ToString
+        Sql = Sql & ",G0C331 =  " & Decimal.Parse(C331.Text).ToString
+        Sql = Sql & ",G0C332 =  " & Decimal.Parse(C332.Text).ToString
+        Sql = Sql & ",G0C333 =  " & Decimal.Parse(C333.Text).ToString
+        Sql = Sql & ",G0C335 =  " & Decimal.Parse(C335.Text).ToString
+        Sql = Sql & ",G0C336 =  " & Decimal.Parse(C336.Text).ToString
+        Sql = Sql & ",G0C337 =  " & Decimal.Parse(C337.Text).ToString
+        Sql = Sql & ",G0C338 =  " & Decimal.Parse(C338.Text).ToString
+        Sql = Sql & ",G0C339 =  " & Decimal.Parse(C339.Text).ToString
+        Sql = Sql & ",G0C341 =  " & Decimal.Parse(C341.Text).ToString
+        Sql = Sql & ",G0C342 =  " & Decimal.Parse(C342.Text).ToString
+        Sql = Sql & ",G0C343 =  " & Decimal.Parse(C343.Text).ToString
+        Sql = Sql & ",G0C344 =  " & Decimal.Parse(C344.Text).ToString
+        Sql = Sql & ",G0C345 =  " & Decimal.Parse(C345.Text).ToString
+        Sql = Sql & ",G0C347 =  " & Decimal.Parse(C347.Text).ToString
+        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
+        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
+        Sql = Sql & " AND UPDCHK = '" & gupdchk(4) & "';"
+
+        Return Sql
+    End Function
+
 End Class

@@ -746,7 +746,7 @@ Partial Public Class GE0画5
             Session("Param") = pm
 
             ' Opened after the counts are final and the session is updated.
-            Call Window_Open("GNERR印.aspx", "印刷画面")
+            Call Window_Open("GPRINT.aspx?P=ERR1", "印刷画面")
             エラー表示.Text = "エラー　" & nerr.ToString("#0") & " 件"
             rtn = True
 
@@ -764,5 +764,21 @@ Partial Public Class GE0画5
         Return rtn
 
     End Function
+
+    ''' <summary>
+    ''' pName を別ウィンドウ（名前 pTitle）で開く
+    ''' </summary>
+    Private Sub Window_Open(ByVal pName As String, Optional ByVal pTitle As String = "印刷画面")
+        Dim Id As New Random
+        ClientScript.RegisterStartupScript(Me.GetType, "Key" & Id.Next(99999).ToString("00000"), "<script type='text/javascript'>window.open('" & pName & "','" & pTitle & "','scrollbars=yes,left=0,top=0,resizable=yes,width=900,height=750')</script>")
+    End Sub
+
+    ''' <summary>
+    ''' メッセージボックス表示（pMsg1 と pMsg2 を２行で）
+    ''' </summary>
+    Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
+        pMsg2 = pMsg2.Replace(vbCr, "").Replace(vbLf, "").Replace("'", "").Replace("""", "")
+        ClientScript.RegisterClientScriptBlock(Me.GetType, "Mess1", "<script type='text/javascript'>alert('" & pMsg1 & "\n" & pMsg2 & "'); </script>")
+    End Sub
 
 End Class

@@ -133,4 +133,116 @@ Partial Public Class GE0画5
 
 #End Region
 
+    ''' <summary>
+    ''' GETUE0 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_01() As String
+        Dim Sql As String
+
+        Sql = "INSERT INTO GETUE0 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUE0 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' </summary>
+    Private Function Sql_Update_Set_01() As String
+        Dim Sql As String
+
+        Sql = "UPDATE GETUE0 SET "
+        Sql = Sql & " G0E004 =  " & Decimal.Parse(E04.Text).ToString
+        Sql = Sql & ",G0E008 =  " & Decimal.Parse(E08.Text).ToString
+        Sql = Sql & ",G0E012 =  " & Decimal.Parse(E12.Text).ToString
+        Sql = Sql & ",G0E016 =  " & Decimal.Parse(E16.Text).ToString
+        Sql = Sql & ",G0E162 =  " & Decimal.Parse(E162.Text).ToString
+        Sql = Sql & ",G0E020 =  " & Decimal.Parse(E20.Text).ToString
+        Sql = Sql & ",G0E165 =  " & Decimal.Parse(E165.Text).ToString
+        Sql = Sql & ",G0E156 =  " & Decimal.Parse(E156.Text).ToString
+        Sql = Sql & ",G0E040 =  " & Decimal.Parse(E40.Text).ToString
+        Sql = Sql & ",G0E027 =  " & Decimal.Parse(E27.Text).ToString
+        Sql = Sql & ",G0E041 =  " & Decimal.Parse(E41.Text).ToString
+        Sql = Sql & ",G0E028 =  " & Decimal.Parse(E28.Text).ToString
+        Sql = Sql & ",G0E042 =  " & Decimal.Parse(E42.Text).ToString
+        Sql = Sql & ",G0E029 =  " & Decimal.Parse(E29.Text).ToString
+        Sql = Sql & ",G0E043 =  " & Decimal.Parse(E43.Text).ToString
+        Sql = Sql & ",G0E030 =  " & Decimal.Parse(E30.Text).ToString
+        Sql = Sql & ",G0E177 =  " & Decimal.Parse(E177.Text).ToString
+        Sql = Sql & ",G0E136 =  " & Decimal.Parse(E136.Text).ToString
+        Sql = Sql & ",G0E044 =  " & Decimal.Parse(E44.Text).ToString
+        Sql = Sql & ",G0E045 =  " & Decimal.Parse(E45.Text).ToString
+        Sql = Sql & ",G0E046 =  " & Decimal.Parse(E46.Text).ToString
+        Sql = Sql & ",G0E047 =  " & Decimal.Parse(E47.Text).ToString
+        Sql = Sql & ",G0E048 =  " & Decimal.Parse(E48.Text).ToString
+        Sql = Sql & ",G0E049 =  " & Decimal.Parse(E49.Text).ToString
+        Sql = Sql & ",G0E050 =  " & Decimal.Parse(E50.Text).ToString
+        Sql = Sql & ",G0E051 =  " & Decimal.Parse(E51.Text).ToString
+        Sql = Sql & ",G0E052 =  " & Decimal.Parse(E52.Text).ToString
+        Sql = Sql & ",G0E137 =  " & Decimal.Parse(E137.Text).ToString
+        Sql = Sql & ",G0E054 =  " & Decimal.Parse(E54.Text).ToString
+        Sql = Sql & ",G0E055 =  " & Decimal.Parse(E55.Text).ToString
+        Sql = Sql & ",G0E056 =  " & Decimal.Parse(E56.Text).ToString
+        Sql = Sql & ",G0E057 =  " & Decimal.Parse(E57.Text).ToString
+        Sql = Sql & ",G0E058 =  " & Decimal.Parse(E58.Text).ToString
+        Sql = Sql & ",G0E138 =  " & Decimal.Parse(E138.Text).ToString
+        Sql = Sql & ",G0E060 =  " & Decimal.Parse(E60.Text).ToString
+        Sql = Sql & ",G0E061 =  " & Decimal.Parse(E61.Text).ToString
+        Sql = Sql & ",G0E062 =  " & Decimal.Parse(E62.Text).ToString
+        Sql = Sql & ",G0E063 =  " & Decimal.Parse(E63.Text).ToString
+        Sql = Sql & ",G0E064 =  " & Decimal.Parse(E64.Text).ToString
+        Sql = Sql & ",G0E139 =  " & Decimal.Parse(E139.Text).ToString
+        Sql = Sql & ",G0E066 =  " & Decimal.Parse(E66.Text).ToString
+        Sql = Sql & ",G0E067 =  " & Decimal.Parse(E67.Text).ToString
+        Sql = Sql & ",G0E068 =  " & Decimal.Parse(E68.Text).ToString
+        Sql = Sql & ",G0E069 =  " & Decimal.Parse(E69.Text).ToString
+        Sql = Sql & ",G0E070 =  " & Decimal.Parse(E70.Text).ToString
+        Sql = Sql & ",G0E071 =  " & Decimal.Parse(E71.Text).ToString
+        Sql = Sql & ",G0E072 =  " & Decimal.Parse(E72.Text).ToString
+        Sql = Sql & ",G0E073 =  " & Decimal.Parse(E73.Text).ToString
+        Sql = Sql & ",G0E074 =  " & Decimal.Parse(E74.Text).ToString
+        Sql = Sql & ",G0E075 =  " & Decimal.Parse(E75.Text).ToString
+        Sql = Sql & ",G0E076 =  " & Decimal.Parse(E76.Text).ToString
+        Sql = Sql & ",G0E077 =  " & Decimal.Parse(E77.Text).ToString
+        Sql = Sql & ",G0E078 =  " & Decimal.Parse(E78.Text).ToString
+        Sql = Sql & ",G0E079 =  " & Decimal.Parse(E79.Text).ToString
+        Sql = Sql & ",G0E080 =  " & Decimal.Parse(E80.Text).ToString
+        Sql = Sql & ",G0E081 =  " & Decimal.Parse(E81.Text).ToString
+        Sql = Sql & ",G0E082 =  " & Decimal.Parse(E82.Text).ToString
+        Sql = Sql & ",G0E083 =  " & Decimal.Parse(E83.Text).ToString
+        Sql = Sql & ",G0E084 =  " & Decimal.Parse(E84.Text).ToString
+        Sql = Sql & ",G0E085 =  " & Decimal.Parse(E85.Text).ToString
+        Sql = Sql & ",G0E086 =  " & Decimal.Parse(E86.Text).ToString
+        Sql = Sql & ",G0E087 =  " & Decimal.Parse(E87.Text).ToString
+        Sql = Sql & ",G0E088 =  " & Decimal.Parse(E88.Text).ToString
+        Sql = Sql & ",G0E089 =  " & Decimal.Parse(E89.Text).ToString
+        Sql = Sql & ",G0E090 =  " & Decimal.Parse(E90.Text).ToString
+        Sql = Sql & ",G0E178 =  " & Decimal.Parse(E178.Text).ToString
+        Sql = Sql & ",G0E179 =  " & Decimal.Parse(E179.Text).ToString
+        Sql = Sql & ",G0E180 =  " & Decimal.Parse(E180.Text).ToString
+        Sql = Sql & ",G0E181 =  " & Decimal.Parse(E181.Text).ToString
+        Sql = Sql & ",G0E182 =  " & Decimal.Parse(E182.Text).ToString
+        Sql = Sql & ",G0E140 =  " & Decimal.Parse(E140.Text).ToString
+        Sql = Sql & ",G0E141 =  " & Decimal.Parse(E141.Text).ToString
+        Sql = Sql & ",G0E142 =  " & Decimal.Parse(E142.Text).ToString
+        Sql = Sql & ",G0E143 =  " & Decimal.Parse(E143.Text).ToString
+        Sql = Sql & ",G0E144 =  " & Decimal.Parse(E144.Text).ToString
+        Sql = Sql & ",RITU01 =  " & Decimal.Parse(E率1.Text).ToString
+        Sql = Sql & ",RITU02 =  " & Decimal.Parse(E率2.Text).ToString
+        Sql = Sql & ",RITU03 =  " & Decimal.Parse(E率3.Text).ToString
+        Sql = Sql & ",G0E148 =  " & Decimal.Parse(YB9_1.Text).ToString
+        Sql = Sql & ",G0E149 =  " & Decimal.Parse(YB9_2.Text).ToString
+        Sql = Sql & ",G0E150 =  " & Decimal.Parse(YB10_1.Text).ToString
+        Sql = Sql & ",G0E147 =  " & Decimal.Parse(YB10_2.Text).ToString
+        Sql = Sql & ",MSG101 = '" & Replace(備考１01.Text, "'", "''") & "'"
+        Sql = Sql & ",MSG102 = '" & Replace(備考１02.Text, "'", "''") & "'"
+        Sql = Sql & ",MSG103 = '" & Replace(備考１03.Text, "'", "''") & "'"
+        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
+        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  NENDO = '" & gﾈﾝﾄﾞ & "'" & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
+        Sql = Sql & " AND UPDCHK = '" & gupdchk(1) & "';"
+
+        Return Sql
+    End Function
+
 End Class

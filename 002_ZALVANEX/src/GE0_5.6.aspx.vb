@@ -747,4 +747,72 @@ Partial Public Class GE0画5
     End Function
 #End Region
 
+    Protected Sub ﾁｪｯｸボタン_Click(sender As Object, e As EventArgs) Handles ﾁｪｯｸボタン.Click
+        Call Data_Check()
+    End Sub
+
+    Protected Sub 登録ボタン_Click(sender As Object, e As EventArgs) Handles 登録ボタン.Click
+        If Gamen_Check() = False Then
+            Exit Sub
+        End If
+        If Data_Update() = False Then
+            Exit Sub
+        End If
+        戻るボタン.OnClientClick = ""
+        Call JMsgBox("データ登録", "入力したデータを登録しました。")
+        戻るボタン.Focus()
+    End Sub
+
+    Protected Sub 仕様ボタン_Click(sender As Object, e As EventArgs) Handles 仕様ボタン.Click
+        If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
+            Call Window_Open("PDF/GE0画5.pdf", "計算式表示")
+        Else
+            Call Window_Open("PDF/GE0画5S.pdf", "計算式表示")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 戻る：登録済なら状況を進めてログ、登録していなければ（月年有無表の様式のフラグが 0 のとき）追加した行を消す
+    ''' </summary>
+    Protected Sub 戻るボタン_Click(sender As Object, e As EventArgs) Handles 戻るボタン.Click
+        If pm.gLock = 1 Then
+            If gmenu = "" Then
+                Response.Redirect("GMENU11.aspx")
+            Else
+                Response.Redirect(gmenu)
+            End If
+        End If
+        If 戻るボタン.OnClientClick = "" Then
+            Dim gs As New GanClass
+            If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
+                Call gs.GS画(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gﾈﾝｹﾞﾂ, 0)
+            Else
+                Call gs.GSK戻(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾈﾝｹﾞﾂ)
+            End If
+            Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "事業月報", "入力処理　Ｅ表", "")
+        Else
+            If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
+                Dim sql As String = ""
+                sql &= "Delete From GETUE0 Where NENDO ='" & gﾈﾝﾄﾞ & "' And TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+                Dim flg As String = "FLG05"
+                If (gﾈﾝｹﾞﾂ.ToString("MM") = "04" Or gﾈﾝｹﾞﾂ.ToString("MM") = "05") And modString.Left(gﾈﾝﾄﾞ, 4) <> modString.Left(gﾈﾝｹﾞﾂ, 4) Then
+                    flg = "FLG08"
+                End If
+                If cm.Refer2("月年有無表", flg, "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1", "") = 0 Then
+                    Dim odbcDB As New OdbcDbIf
+                    odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+                    odbcDB.ExecuteSql5(sql, -1)
+                    odbcDB.Disconnect()
+                    odbcDB.Dispose()
+                End If
+            End If
+            Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "事業月報", "入力処理　Ｅ表（キャンセル）", "")
+        End If
+        If gmenu = "" Then
+            Response.Redirect("GMENU11.aspx")
+        Else
+            Response.Redirect(gmenu)
+        End If
+    End Sub
+
 End Class

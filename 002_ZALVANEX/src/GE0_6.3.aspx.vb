@@ -123,4 +123,555 @@ Partial Public Class GE0画6
         Return pSql_Select_Str
     End Function
 
+    ''' <summary>
+    ''' 初期表示：セッションの条件（年月・都道府県・保険者）の行を読み（なければ追加して）画面に出す
+    ''' </summary>
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        If Session("Param") Is Nothing Then
+            Response.Redirect("../KLKYO/login.aspx?mode=timeout")
+        Else
+            pm = Session("Param")
+        End If
+        guserid = pm.guserid
+        gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = pm.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+        gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = pm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+        gﾈﾝｹﾞﾂ = pm.gﾈﾝｹﾞﾂ
+        gﾈﾝﾄﾞ = pm.gﾈﾝﾄﾞ
+        gdiv = pm.gdiv
+        gmenu = pm.gmenu
+        gikbn1 = pm.gikbn1
+        gikbn2 = pm.gikbn2
+        gikbn3 = pm.gikbn3
+        gskbn1 = pm.gskbn1
+        gskbn2 = pm.gskbn2
+        gskbn3 = pm.gskbn3
+        gchkkey = gﾈﾝﾄﾞ.ToString("yyyy") & gﾈﾝｹﾞﾂ.ToString("yyyyMM") & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("d2") & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & gdiv.ToString("d2")
+        If Session("UpdChk") IsNot Nothing Then
+            gupdchk = Session("UpdChk")
+        End If
+
+        If Not IsPostBack Then
+            戻るボタン.OnClientClick = "return confirm('データの登録がされていません。よろしいですか？');"
+            If pm.gLock = 1 Then
+                登録ボタン.Visible = False
+                ﾁｪｯｸボタン.Visible = False
+                戻るボタン.OnClientClick = ""
+            End If
+            NENDO.Visible = False
+            TUKI.Visible = False
+            エラー数.Visible = False
+            様式名.Text = IIf(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887, "様式５", "様式１１")
+            集計表.Text = "集計表"
+            年月.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度　：　" & cm.GetWareki(gﾈﾝｹﾞﾂ.ToString("yyyyMMdd")) & "年" & gﾈﾝｹﾞﾂ.ToString("M月")
+            TCD.Text = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00")
+            HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
+            TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            NENDO.Text = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+            TUKI.Text = gﾈﾝｹﾞﾂ.ToString("yyyy/MM/dd")
+
+            Call Data_Set()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 行を読んで画面に出す。なければ空の行を追加して読み直す
+    ''' </summary>
+    Private Function Data_Set() As Boolean
+        Dim dbReader As System.Data.Odbc.OdbcDataReader = Nothing
+        Dim odbcDB As New OdbcDbIf
+        Dim Success As Boolean = False
+        Try
+            odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+            dbReader = odbcDB.ExecuteSql2(Sql_Select_Set(), -1)
+            If dbReader.HasRows Then
+                dbReader.Read()
+                Call Gamen_Set(dbReader)
+            Else
+                dbReader.Dispose()
+                Call Data_Insert()
+                dbReader = odbcDB.ExecuteSql2(Sql_Select_Set(), -1)
+                If dbReader.HasRows Then
+                    dbReader.Read()
+                    Call Gamen_Set(dbReader)
+                End If
+            End If
+            dbReader.Dispose()
+            odbcDB.Disconnect()
+            Success = True
+        Catch ex As Exception
+            JMsgBox("Data_Set", ex.Message)
+        Finally
+            odbcDB.Dispose()
+        End Try
+        Return Success
+    End Function
+
+    ''' <summary>
+    ''' 空の行を追加する（１つのトランザクション）
+    ''' </summary>
+    Private Function Data_Insert() As Boolean
+        Dim odbcDB As New OdbcDbIf
+        Dim Trans As Boolean = False
+        Dim Success As Boolean = False
+        Try
+            odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+            Trans = True
+            odbcDB.BeginTransaction()
+            odbcDB.ExecuteSql(Sql_Insert_Set_01(), -1)
+            odbcDB.CommitTransaction()
+            odbcDB.Disconnect()
+            Success = True
+        Catch ex As Exception
+            If Trans Then
+                odbcDB.RollbackTransaction()
+                odbcDB.Disconnect()
+            End If
+            JMsgBox("Data_Insert", "他のユーザが処理しました。メニューに戻ってください。")
+        Finally
+            odbcDB.Dispose()
+        End Try
+        Return Success
+    End Function
+
+    ''' <summary>
+    ''' 画面の値で更新する（１つのトランザクション）。読んだときから UPDCHK が変わっていれば更新しない
+    ''' </summary>
+    Private Function Data_Update() As Boolean
+        Dim odbcDB As New OdbcDbIf
+        Dim Trans As Boolean = False
+        Dim Success As Boolean = False
+        Dim transdt As Date = Date.Now
+        gupdchk(0) = transdt.ToString("yyyy/MM/dd HH:mm:ss") & transdt.Millisecond
+        gupdchk(0) = gupdchk(0).Substring(0, 20)
+        Try
+            odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+            Trans = True
+            odbcDB.BeginTransaction()
+            If odbcDB.ExecuteSql5(Sql_Update_Set_01(), -1) = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
+            odbcDB.CommitTransaction()
+            odbcDB.Disconnect()
+            gupdchk(1) = gupdchk(0)
+            Session("UpdChk") = gupdchk
+            Success = True
+        Catch ex As Exception
+            If Trans Then
+                odbcDB.RollbackTransaction()
+                odbcDB.Disconnect()
+            End If
+            JMsgBox("Data_Update", ex.Message)
+        Finally
+            odbcDB.Dispose()
+        End Try
+        Return Success
+    End Function
+
+    ''' <summary>
+    ''' GETUE0 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_01() As String
+        Dim Sql As String
+        Sql = "INSERT INTO GETUE0 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUE0 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' </summary>
+    Private Function Sql_Update_Set_01() As String
+        Dim Sql As String
+        Sql = "UPDATE GETUE0 SET "
+        Sql = Sql & " G0E004 =  " & Decimal.Parse(E04.Text).ToString
+        Sql = Sql & ",G0E008 =  " & Decimal.Parse(E08.Text).ToString
+        Sql = Sql & ",G0E012 =  " & Decimal.Parse(E12.Text).ToString
+        Sql = Sql & ",G0E016 =  " & Decimal.Parse(E16.Text).ToString
+        Sql = Sql & ",G0E162 =  " & Decimal.Parse(E162.Text).ToString
+        Sql = Sql & ",G0E020 =  " & Decimal.Parse(E20.Text).ToString
+        Sql = Sql & ",G0E165 =  " & Decimal.Parse(E165.Text).ToString
+        Sql = Sql & ",G0E156 =  " & Decimal.Parse(E156.Text).ToString
+        Sql = Sql & ",G0E040 =  " & Decimal.Parse(E40.Text).ToString
+        Sql = Sql & ",G0E183 =  " & Decimal.Parse(E183.Text).ToString
+        Sql = Sql & ",G0E041 =  " & Decimal.Parse(E41.Text).ToString
+        Sql = Sql & ",G0E029 =  " & Decimal.Parse(E29.Text).ToString
+        Sql = Sql & ",G0E042 =  " & Decimal.Parse(E42.Text).ToString
+        Sql = Sql & ",G0E030 =  " & Decimal.Parse(E30.Text).ToString
+        Sql = Sql & ",G0E043 =  " & Decimal.Parse(E43.Text).ToString
+        Sql = Sql & ",G0E177 =  " & Decimal.Parse(E177.Text).ToString
+        Sql = Sql & ",G0E136 =  " & Decimal.Parse(E136.Text).ToString
+        Sql = Sql & ",G0E044 =  " & Decimal.Parse(E44.Text).ToString
+        Sql = Sql & ",G0E184 =  " & Decimal.Parse(E184.Text).ToString
+        Sql = Sql & ",G0E045 =  " & Decimal.Parse(E45.Text).ToString
+        Sql = Sql & ",G0E046 =  " & Decimal.Parse(E46.Text).ToString
+        Sql = Sql & ",G0E047 =  " & Decimal.Parse(E47.Text).ToString
+        Sql = Sql & ",G0E048 =  " & Decimal.Parse(E48.Text).ToString
+        Sql = Sql & ",G0E049 =  " & Decimal.Parse(E49.Text).ToString
+        Sql = Sql & ",G0E050 =  " & Decimal.Parse(E50.Text).ToString
+        Sql = Sql & ",G0E051 =  " & Decimal.Parse(E51.Text).ToString
+        Sql = Sql & ",G0E052 =  " & Decimal.Parse(E52.Text).ToString
+        Sql = Sql & ",G0E137 =  " & Decimal.Parse(E137.Text).ToString
+        Sql = Sql & ",G0E054 =  " & Decimal.Parse(E54.Text).ToString
+        Sql = Sql & ",G0E055 =  " & Decimal.Parse(E55.Text).ToString
+        Sql = Sql & ",G0E056 =  " & Decimal.Parse(E56.Text).ToString
+        Sql = Sql & ",G0E057 =  " & Decimal.Parse(E57.Text).ToString
+        Sql = Sql & ",G0E058 =  " & Decimal.Parse(E58.Text).ToString
+        Sql = Sql & ",G0E138 =  " & Decimal.Parse(E138.Text).ToString
+        Sql = Sql & ",G0E060 =  " & Decimal.Parse(E60.Text).ToString
+        Sql = Sql & ",G0E061 =  " & Decimal.Parse(E61.Text).ToString
+        Sql = Sql & ",G0E062 =  " & Decimal.Parse(E62.Text).ToString
+        Sql = Sql & ",G0E063 =  " & Decimal.Parse(E63.Text).ToString
+        Sql = Sql & ",G0E064 =  " & Decimal.Parse(E64.Text).ToString
+        Sql = Sql & ",G0E139 =  " & Decimal.Parse(E139.Text).ToString
+        Sql = Sql & ",G0E066 =  " & Decimal.Parse(E66.Text).ToString
+        Sql = Sql & ",G0E067 =  " & Decimal.Parse(E67.Text).ToString
+        Sql = Sql & ",G0E068 =  " & Decimal.Parse(E68.Text).ToString
+        Sql = Sql & ",G0E069 =  " & Decimal.Parse(E69.Text).ToString
+        Sql = Sql & ",G0E070 =  " & Decimal.Parse(E70.Text).ToString
+        Sql = Sql & ",G0E071 =  " & Decimal.Parse(E71.Text).ToString
+        Sql = Sql & ",G0E072 =  " & Decimal.Parse(E72.Text).ToString
+        Sql = Sql & ",G0E073 =  " & Decimal.Parse(E73.Text).ToString
+        Sql = Sql & ",G0E074 =  " & Decimal.Parse(E74.Text).ToString
+        Sql = Sql & ",G0E075 =  " & Decimal.Parse(E75.Text).ToString
+        Sql = Sql & ",G0E076 =  " & Decimal.Parse(E76.Text).ToString
+        Sql = Sql & ",G0E077 =  " & Decimal.Parse(E77.Text).ToString
+        Sql = Sql & ",G0E078 =  " & Decimal.Parse(E78.Text).ToString
+        Sql = Sql & ",G0E079 =  " & Decimal.Parse(E79.Text).ToString
+        Sql = Sql & ",G0E080 =  " & Decimal.Parse(E80.Text).ToString
+        Sql = Sql & ",G0E081 =  " & Decimal.Parse(E81.Text).ToString
+        Sql = Sql & ",G0E082 =  " & Decimal.Parse(E82.Text).ToString
+        Sql = Sql & ",G0E083 =  " & Decimal.Parse(E83.Text).ToString
+        Sql = Sql & ",G0E084 =  " & Decimal.Parse(E84.Text).ToString
+        Sql = Sql & ",G0E085 =  " & Decimal.Parse(E85.Text).ToString
+        Sql = Sql & ",G0E086 =  " & Decimal.Parse(E86.Text).ToString
+        Sql = Sql & ",G0E087 =  " & Decimal.Parse(E87.Text).ToString
+        Sql = Sql & ",G0E088 =  " & Decimal.Parse(E88.Text).ToString
+        Sql = Sql & ",G0E089 =  " & Decimal.Parse(E89.Text).ToString
+        Sql = Sql & ",G0E090 =  " & Decimal.Parse(E90.Text).ToString
+        Sql = Sql & ",G0E178 =  " & Decimal.Parse(E178.Text).ToString
+        Sql = Sql & ",G0E179 =  " & Decimal.Parse(E179.Text).ToString
+        Sql = Sql & ",G0E180 =  " & Decimal.Parse(E180.Text).ToString
+        Sql = Sql & ",G0E181 =  " & Decimal.Parse(E181.Text).ToString
+        Sql = Sql & ",G0E182 =  " & Decimal.Parse(E182.Text).ToString
+        Sql = Sql & ",G0E140 =  " & Decimal.Parse(E140.Text).ToString
+        Sql = Sql & ",G0E141 =  " & Decimal.Parse(E141.Text).ToString
+        Sql = Sql & ",G0E142 =  " & Decimal.Parse(E142.Text).ToString
+        Sql = Sql & ",G0E143 =  " & Decimal.Parse(E143.Text).ToString
+        Sql = Sql & ",G0E144 =  " & Decimal.Parse(E144.Text).ToString
+        Sql = Sql & ",RITU01 =  " & Decimal.Parse(E率1.Text).ToString
+        Sql = Sql & ",RITU02 =  " & Decimal.Parse(E率2.Text).ToString
+        Sql = Sql & ",RITU03 =  " & Decimal.Parse(E率3.Text).ToString
+        Sql = Sql & ",G0E148 =  " & Decimal.Parse(YB9_1.Text).ToString
+        Sql = Sql & ",G0E149 =  " & Decimal.Parse(YB9_2.Text).ToString
+        Sql = Sql & ",G0E150 =  " & Decimal.Parse(YB10_1.Text).ToString
+        Sql = Sql & ",G0E147 =  " & Decimal.Parse(YB10_2.Text).ToString
+        Sql = Sql & ",MSG101 = '" & Replace(備考１01.Text, "'", "''") & "'"
+        Sql = Sql & ",MSG102 = '" & Replace(備考１02.Text, "'", "''") & "'"
+        Sql = Sql & ",MSG103 = '" & Replace(備考１03.Text, "'", "''") & "'"
+        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
+        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  NENDO = '" & gﾈﾝﾄﾞ & "'" & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
+        Sql = Sql & " AND UPDCHK = '" & gupdchk(1) & "';"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' チェック：GE0CHK6 の結果を GNERR に書き、誤り（×）の項目に印を付けてエラーの一覧を開く
+    ''' </summary>
+    Private Function Data_Check() As Boolean
+        Call BkColorReset()
+        Dim rtn As Boolean = False
+        Dim chk As New ClsCheck
+        Dim nerr As Integer = 0
+        Dim cusr As TextBox = Nothing
+        chk.Open()
+        chk.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+        chk.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+        chk.gﾈﾝｹﾞﾂ = gﾈﾝｹﾞﾂ
+        chk.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
+        chk.gdiv = gdiv
+        Try
+            E136MK.Text = ""
+            E140MK.Text = ""
+            E156MK.Text = ""
+            E165MK.Text = ""
+            E178MK.Text = ""
+            E20MK.Text = ""
+            E40MK.Text = ""
+            E41MK.Text = ""
+            E42MK.Text = ""
+            E43MK.Text = ""
+            E44MK.Text = ""
+            E60MK.Text = ""
+            E66MK.Text = ""
+            E71MK.Text = ""
+            E76MK.Text = ""
+            E81MK.Text = ""
+            E86MK.Text = ""
+            chk.GERRW削()
+            chk.GE0CHK6(0)
+            chk.GNERR作(65)
+            If cm.Exist(1, "EGEC021", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E60.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E60MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E60
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC039", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E20.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E20MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E20
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC045", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E42.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E42MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E42
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC047", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E43.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E43MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E43
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC049", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E44.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E44MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E44
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC050", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E136.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E136MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E136
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC056", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E156.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E156MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E156
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC141", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E40.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E40MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E40
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC142", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E41.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E41MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E41
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC143", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E43.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E43MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E43
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC144", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E42.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E42MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E42
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC134", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E165.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E165MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E165
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC023", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E66.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E66MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E66
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC024", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E71.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E71MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E71
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC025", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E76.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E76MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E76
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC026", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E81.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E81MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E81
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC027", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E86.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E86MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E86
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC051", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E140.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E140MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E140
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC140", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E178.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E178MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E178
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC145", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E136.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E136MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E136
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC146", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E40.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E40MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E40
+                nerr = nerr + 1
+            End If
+            If cm.Exist(1, "EGEC147", "GNERR", "ERRCD", "正誤 = '×'") = True Then
+                E41.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                E41MK.Text = "ERR"
+                If cusr Is Nothing Then cusr = E41
+                nerr = nerr + 1
+            End If
+            エラー表示.Visible = True
+            エラー数.Text = CStr(nerr)
+            エラー表示.Text = "エラー　" & nerr.ToString("#0") & " 件"
+            If cusr IsNot Nothing Then cusr.Focus()
+            pm.gikbn1 = 1
+            Session("Param") = pm
+            Call Window_Open("GPRINT.aspx?P=ERR1", "印刷画面")
+            rtn = True
+        Catch ex As Exception
+            JMsgBox("Data_Check", ex.Message)
+            Call BkColorReset()
+        Finally
+            chk.Close()
+        End Try
+        Return rtn
+    End Function
+
+    ''' <summary>
+    ''' 入力の確認：数値の項目は半角にして数値でなければ 0 にし、桁区切りで表示し直す。備考は桁数で切る
+    ''' </summary>
+    Private Function Gamen_Check() As Boolean
+        Dim FocusItem As Control = Nothing
+        Dim boxes() As TextBox = {E04, E08, E12, E16, E162, E20, E165, E156, E40, E183, E41, E29, E42, E30, E43, E177, E136, E44, E184, E45, E46, E47, E48, E49, E50, E51, E52, E137, E54, E55, E56, E57, E58, E138, E60, E61, E62, E63, E64, E139, E66, E67, E68, E69, E70, E71, E72, E73, E74, E75, E76, E77, E78, E79, E80, E81, E82, E83, E84, E85, E86, E87, E88, E89, E90, E178, E179, E180, E181, E182, E140, E141, E142, E143, E144, YB9_1, YB9_2, YB10_1, YB10_2}
+        For Each tb As TextBox In boxes
+            tb.Text = StrConv(tb.Text, VbStrConv.Narrow)
+            If IsNumeric(tb.Text) = False Then
+                tb.Text = "0"
+                If FocusItem Is Nothing Then FocusItem = tb
+            Else
+                tb.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(tb.Text))
+            End If
+        Next
+        If IsNumeric(E率1.Text) = False Then E率1.Text = "0"
+        If IsNumeric(E率2.Text) = False Then E率2.Text = "0"
+        If IsNumeric(E率3.Text) = False Then E率3.Text = "0"
+        備考１01.Text = cm.StrCut(備考１01.Text, 備考１01.MaxLength)
+        備考１02.Text = cm.StrCut(備考１02.Text, 備考１02.MaxLength)
+        備考１03.Text = cm.StrCut(備考１03.Text, 備考１03.MaxLength)
+        If FocusItem IsNot Nothing Then
+            JMsgBox("データチェック", "入力内容を確認して下さい。")
+            FocusItem.Focus()
+            Return False
+        End If
+        Return True
+    End Function
+
+    Protected Sub ﾁｪｯｸボタン_Click(sender As Object, e As EventArgs) Handles ﾁｪｯｸボタン.Click
+        Call Data_Check()
+    End Sub
+
+    Protected Sub 登録ボタン_Click(sender As Object, e As EventArgs) Handles 登録ボタン.Click
+        If Gamen_Check() = False Then
+            Exit Sub
+        End If
+        If Data_Update() = False Then
+            Exit Sub
+        End If
+        戻るボタン.OnClientClick = ""
+        Call JMsgBox("データ登録", "入力したデータを登録しました。")
+        戻るボタン.Focus()
+    End Sub
+
+    Protected Sub 仕様ボタン_Click(sender As Object, e As EventArgs) Handles 仕様ボタン.Click
+        If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
+            Call Window_Open("PDF/GE0画6.pdf", "計算式表示")
+        Else
+            Call Window_Open("PDF/GE0画6S.pdf", "計算式表示")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 戻る：登録済なら状況を進めてログ、登録していなければ（月年有無表の様式のフラグが 0 のとき）追加した行を消す
+    ''' </summary>
+    Protected Sub 戻るボタン_Click(sender As Object, e As EventArgs) Handles 戻るボタン.Click
+        If pm.gLock = 1 Then
+            If gmenu = "" Then
+                Response.Redirect("GMENU11.aspx")
+            Else
+                Response.Redirect(gmenu)
+            End If
+        End If
+        If 戻るボタン.OnClientClick = "" Then
+            Dim gs As New GanClass
+            If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
+                Call gs.GS画(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gﾈﾝｹﾞﾂ, 0)
+            Else
+                Call gs.GSK戻(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾈﾝｹﾞﾂ)
+            End If
+            Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "事業月報", "入力処理　Ｅ表", "")
+        Else
+            If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
+                Dim sql As String = ""
+                sql &= "Delete From GETUE0 Where NENDO ='" & gﾈﾝﾄﾞ & "' And TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+                Dim flg As String = "FLG05"
+                If (gﾈﾝｹﾞﾂ.ToString("MM") = "04" Or gﾈﾝｹﾞﾂ.ToString("MM") = "05") And modString.Left(gﾈﾝﾄﾞ, 4) <> modString.Left(gﾈﾝｹﾞﾂ, 4) Then
+                    flg = "FLG08"
+                End If
+                If cm.Refer2("月年有無表", flg, "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1", "") = 0 Then
+                    Dim odbcDB As New OdbcDbIf
+                    odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+                    odbcDB.ExecuteSql5(sql, -1)
+                    odbcDB.Disconnect()
+                    odbcDB.Dispose()
+                End If
+            End If
+            Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "事業月報", "入力処理　Ｅ表（キャンセル）", "")
+        End If
+        If gmenu = "" Then
+            Response.Redirect("GMENU11.aspx")
+        Else
+            Response.Redirect(gmenu)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' pName を別ウィンドウ（名前 pTitle）で開く
+    ''' </summary>
+    Private Sub Window_Open(ByVal pName As String, Optional ByVal pTitle As String = "印刷画面")
+        Dim Id As New Random
+        ClientScript.RegisterStartupScript(Me.GetType, "Key" & Id.Next(99999).ToString("00000"), "<script type='text/javascript'>window.open('" & pName & "','" & pTitle & "','scrollbars=yes,left=0,top=0,resizable=yes,width=900,height=750')</script>")
+    End Sub
+
+    ''' <summary>
+    ''' メッセージボックス表示（pMsg1 と pMsg2 を２行で）
+    ''' </summary>
+    Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
+        pMsg2 = pMsg2.Replace(vbCr, "").Replace(vbLf, "").Replace("'", "").Replace("""", "")
+        ClientScript.RegisterClientScriptBlock(Me.GetType, "Mess1", "<script type='text/javascript'>alert('" & pMsg1 & "\n" & pMsg2 & "'); </script>")
+    End Sub
+
 End Class

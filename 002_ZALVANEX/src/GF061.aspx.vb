@@ -16,7 +16,7 @@ Partial Public Class GF0画61
     '* 機能説明  : 前の画面へ戻る
     '* 注意事項  : なし
     '************************************************************************************************
-    Protected Sub 戻るボタン_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Protected Sub 戻るボタン_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 戻るボタン.Click
         'メニューからパラメタークラスを引っ張ってきている場合
         If pm.gLock = 1 Then
             'メニューへ移動

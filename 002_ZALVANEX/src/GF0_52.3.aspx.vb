@@ -497,4 +497,398 @@ Partial Public Class GF0画52
         strReturn &= ";"
         Return strReturn
     End Function
+    ''' <summary>
+    ''' pName を別ウィンドウ（名前 pTitle）で開く
+    ''' </summary>
+    Private Sub Window_Open(ByVal pName As String, Optional ByVal pTitle As String = "印刷画面")
+        Dim Id As New Random
+        ClientScript.RegisterStartupScript(Me.GetType, "Key" & Id.Next(99999).ToString("00000"), "<script type='text/javascript'>window.open('" & pName & "','" & pTitle & "','scrollbars=yes,left=0,top=0,resizable=yes,width=900,height=750')</script>")
+    End Sub
+
+    ''' <summary>
+    ''' メッセージボックス表示（pMsg1 と pMsg2 を２行で）
+    ''' </summary>
+    Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
+        pMsg2 = pMsg2.Replace(vbCr, "").Replace(vbLf, "").Replace("'", "").Replace("""", "")
+        ClientScript.RegisterClientScriptBlock(Me.GetType, "Mess1", "<script type='text/javascript'>alert('" & pMsg1 & "\n" & pMsg2 & "'); </script>")
+    End Sub
+
+    ''' <summary>
+    ''' 初期表示：セッションの条件（年月・都道府県・保険者）の行を読み（なければ追加して）画面に出す
+    ''' </summary>
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        If Session("Param") Is Nothing Then
+            Response.Redirect("../KLKYO/login.aspx?mode=timeout")
+        Else
+            pm = Session("Param")
+        End If
+        guserid = pm.guserid
+        gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = pm.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+        gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = pm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+        gﾈﾝｹﾞﾂ = pm.gﾈﾝｹﾞﾂ
+        gﾈﾝﾄﾞ = pm.gﾈﾝﾄﾞ
+        gdiv = pm.gdiv
+        gmenu = pm.gmenu
+        gikbn1 = pm.gikbn1
+        gikbn2 = pm.gikbn2
+        gikbn3 = pm.gikbn3
+        gskbn1 = pm.gskbn1
+        gskbn2 = pm.gskbn2
+        gskbn3 = pm.gskbn3
+        gchkkey = gﾈﾝﾄﾞ.ToString("yyyy") & gﾈﾝｹﾞﾂ.ToString("yyyyMM") & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("d2") & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & gdiv.ToString("d2")
+        If Session("UpdChk") IsNot Nothing Then
+            gupdchk = Session("UpdChk")
+        End If
+
+        If Not IsPostBack Then
+            戻るボタン.OnClientClick = "return confirm('データの登録がされていません。よろしいですか？');"
+            If pm.gLock = 1 Then
+                登録ボタン.Visible = False
+                ﾁｪｯｸボタン.Visible = False
+                戻るボタン.OnClientClick = ""
+            End If
+            NENDO.Visible = False
+            TUKI.Visible = False
+            エラー数.Visible = False
+            様式名.Text = IIf(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887, "様式６", "様式１２")
+            集計表.Text = "集計表"
+            If (gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 299) Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 999 Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 0 Then
+                診療月.Text = gﾈﾝｹﾞﾂ.AddMonths(-3).ToString("M月") & "診療分"
+            Else
+                診療月.Text = gﾈﾝｹﾞﾂ.AddMonths(-2).ToString("M月") & "診療分"
+            End If
+            診療月.Visible = False
+            年月.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度　：　" & cm.GetWareki(gﾈﾝｹﾞﾂ.ToString("yyyyMMdd")) & "年" & gﾈﾝｹﾞﾂ.ToString("M月") & "（" & 診療月.Text & "）"
+            TCD.Text = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00")
+            HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
+            TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            NENDO.Text = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+            TUKI.Text = gﾈﾝｹﾞﾂ.ToString("yyyy/MM/dd")
+
+            Call Data_Set()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 行を読んで画面に出す。なければ空の行を追加して読み直す
+    ''' </summary>
+    Private Function Data_Set() As Boolean
+        Dim dbReader As System.Data.Odbc.OdbcDataReader = Nothing
+        Dim odbcDB As New OdbcDbIf
+        Dim Success As Boolean = False
+        Try
+            odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+            dbReader = odbcDB.ExecuteSql2(Sql_Select_Set(), -1)
+            If dbReader.HasRows Then
+                dbReader.Read()
+                Call Gamen_Set(dbReader)
+            Else
+                dbReader.Dispose()
+                Call Data_Insert()
+                dbReader = odbcDB.ExecuteSql2(Sql_Select_Set(), -1)
+                If dbReader.HasRows Then
+                    dbReader.Read()
+                    Call Gamen_Set(dbReader)
+                End If
+            End If
+            dbReader.Dispose()
+            odbcDB.Disconnect()
+            Success = True
+        Catch ex As Exception
+            JMsgBox("Data_Set", ex.Message)
+        Finally
+            odbcDB.Dispose()
+        End Try
+        Return Success
+    End Function
+
+    ''' <summary>
+    ''' 空の行をすべての表に追加する（１つのトランザクション）
+    ''' </summary>
+    Private Function Data_Insert() As Boolean
+        Dim odbcDB As New OdbcDbIf
+        Dim Trans As Boolean = False
+        Dim Success As Boolean = False
+        Try
+            odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+            Trans = True
+            odbcDB.BeginTransaction()
+            odbcDB.ExecuteSql(Sql_Insert_Set_01() & Sql_Insert_Set_02() & Sql_Insert_Set_03() & Sql_Insert_Set_04() & Sql_Insert_Set_05(), -1)
+            odbcDB.CommitTransaction()
+            odbcDB.Disconnect()
+            Success = True
+        Catch ex As Exception
+            If Trans Then
+                odbcDB.RollbackTransaction()
+                odbcDB.Disconnect()
+            End If
+            JMsgBox("Data_Insert", "他のユーザが処理しました。メニューに戻ってください。")
+        Finally
+            odbcDB.Dispose()
+        End Try
+        Return Success
+    End Function
+
+    ''' <summary>
+    ''' 画面の値で更新する（１つのトランザクション）。読んだときから UPDCHK が変わっていれば更新しない
+    ''' </summary>
+    Private Function Data_Update() As Boolean
+        Dim odbcDB As New OdbcDbIf
+        Dim Trans As Boolean = False
+        Dim Success As Boolean = False
+        Dim transdt As Date = Date.Now
+        gupdchk(0) = transdt.ToString("yyyy/MM/dd HH:mm:ss") & transdt.Millisecond
+        gupdchk(0) = gupdchk(0).Substring(0, 20)
+        Try
+            odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+            Trans = True
+            odbcDB.BeginTransaction()
+            If odbcDB.ExecuteSql5(Sql_Update_Set_01(), -1) = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
+            If odbcDB.ExecuteSql5(Sql_Update_Set_02(), -1) = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
+            odbcDB.CommitTransaction()
+            odbcDB.Disconnect()
+            gupdchk(1) = gupdchk(0)
+            gupdchk(2) = gupdchk(0)
+            Session("UpdChk") = gupdchk
+            Success = True
+        Catch ex As Exception
+            If Trans Then
+                odbcDB.RollbackTransaction()
+                odbcDB.Disconnect()
+            End If
+            JMsgBox("Data_Update", ex.Message)
+        Finally
+            odbcDB.Dispose()
+        End Try
+        Return Success
+    End Function
+
+    ''' <summary>
+    ''' GETUF0 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_01() As String
+        Dim Sql As String
+        Sql = "INSERT INTO GETUF0 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUF04 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_02() As String
+        Dim Sql As String
+        Sql = "INSERT INTO GETUF04 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUF02 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_03() As String
+        Dim Sql As String
+        Sql = "INSERT INTO GETUF02 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUF03 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_04() As String
+        Dim Sql As String
+        Sql = "INSERT INTO GETUF03 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUF05 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_05() As String
+        Dim Sql As String
+        Sql = "INSERT INTO GETUF05 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUF0 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' </summary>
+    Private Function Sql_Update_Set_01() As String
+        Dim Sql As String
+        Sql = "UPDATE GETUF0 SET "
+        Sql = Sql & " G0F065 =  " & Decimal.Parse(F65.Text).ToString
+        Sql = Sql & ",G0F071 =  " & Decimal.Parse(F71.Text).ToString
+        Sql = Sql & ",G0F077 =  " & Decimal.Parse(F77.Text).ToString
+        Sql = Sql & ",G0F083 =  " & Decimal.Parse(F83.Text).ToString
+        Sql = Sql & ",G0F090 =  " & Decimal.Parse(F90.Text).ToString
+        Sql = Sql & ",G0F097 =  " & Decimal.Parse(F97.Text).ToString
+        Sql = Sql & ",G0F066 =  " & Decimal.Parse(F66.Text).ToString
+        Sql = Sql & ",G0F072 =  " & Decimal.Parse(F72.Text).ToString
+        Sql = Sql & ",G0F078 =  " & Decimal.Parse(F78.Text).ToString
+        Sql = Sql & ",G0F084 =  " & Decimal.Parse(F84.Text).ToString
+        Sql = Sql & ",G0F091 =  " & Decimal.Parse(F91.Text).ToString
+        Sql = Sql & ",G0F098 =  " & Decimal.Parse(F98.Text).ToString
+        Sql = Sql & ",G0F067 =  " & Decimal.Parse(F67.Text).ToString
+        Sql = Sql & ",G0F073 =  " & Decimal.Parse(F73.Text).ToString
+        Sql = Sql & ",G0F079 =  " & Decimal.Parse(F79.Text).ToString
+        Sql = Sql & ",G0F085 =  " & Decimal.Parse(F85.Text).ToString
+        Sql = Sql & ",G0F092 =  " & Decimal.Parse(F92.Text).ToString
+        Sql = Sql & ",G0F099 =  " & Decimal.Parse(F99.Text).ToString
+        Sql = Sql & ",G0F068 =  " & Decimal.Parse(F68.Text).ToString
+        Sql = Sql & ",G0F074 =  " & Decimal.Parse(F74.Text).ToString
+        Sql = Sql & ",G0F080 =  " & Decimal.Parse(F80.Text).ToString
+        Sql = Sql & ",G0F086 =  " & Decimal.Parse(F86.Text).ToString
+        Sql = Sql & ",G0F093 =  " & Decimal.Parse(F93.Text).ToString
+        Sql = Sql & ",G0F100 =  " & Decimal.Parse(F100.Text).ToString
+        Sql = Sql & ",G0F069 =  " & Decimal.Parse(F69.Text).ToString
+        Sql = Sql & ",G0F075 =  " & Decimal.Parse(F75.Text).ToString
+        Sql = Sql & ",G0F081 =  " & Decimal.Parse(F81.Text).ToString
+        Sql = Sql & ",G0F087 =  " & Decimal.Parse(F87.Text).ToString
+        Sql = Sql & ",G0F094 =  " & Decimal.Parse(F94.Text).ToString
+        Sql = Sql & ",G0F101 =  " & Decimal.Parse(F101.Text).ToString
+        Sql = Sql & ",G0F120 =  " & Decimal.Parse(F120.Text).ToString
+        Sql = Sql & ",G0F121 =  " & Decimal.Parse(F121.Text).ToString
+        Sql = Sql & ",G0F122 =  " & Decimal.Parse(F122.Text).ToString
+        Sql = Sql & ",G0F123 =  " & Decimal.Parse(F123.Text).ToString
+        Sql = Sql & ",G0F124 =  " & Decimal.Parse(F124.Text).ToString
+        Sql = Sql & ",G0F125 =  " & Decimal.Parse(F125.Text).ToString
+        Sql = Sql & ",G0F126 =  " & Decimal.Parse(F126.Text).ToString
+        Sql = Sql & ",G0F127 =  " & Decimal.Parse(F127.Text).ToString
+        Sql = Sql & ",G0F128 =  " & Decimal.Parse(F128.Text).ToString
+        Sql = Sql & ",G0F129 =  " & Decimal.Parse(F129.Text).ToString
+        Sql = Sql & ",G0F130 =  " & Decimal.Parse(F130.Text).ToString
+        Sql = Sql & ",G0F131 =  " & Decimal.Parse(F131.Text).ToString
+        Sql = Sql & ",G0F070 =  " & Decimal.Parse(F70.Text).ToString
+        Sql = Sql & ",G0F076 =  " & Decimal.Parse(F76.Text).ToString
+        Sql = Sql & ",G0F082 =  " & Decimal.Parse(F82.Text).ToString
+        Sql = Sql & ",G0F088 =  " & Decimal.Parse(F88.Text).ToString
+        Sql = Sql & ",G0F095 =  " & Decimal.Parse(F95.Text).ToString
+        Sql = Sql & ",G0F102 =  " & Decimal.Parse(F102.Text).ToString
+        Sql = Sql & ",MSG301 = '" & Replace(備考１01.Text, "'", "''") & "'"
+        Sql = Sql & ",MSG302 = '" & Replace(備考１02.Text, "'", "''") & "'"
+        Sql = Sql & ",MSG303 = '" & Replace(備考１03.Text, "'", "''") & "'"
+        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
+        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
+        Sql = Sql & " AND UPDCHK = '" & gupdchk(1) & "';"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUF04 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' </summary>
+    Private Function Sql_Update_Set_02() As String
+        Dim Sql As String
+        Sql = "UPDATE GETUF04 SET "
+        Sql = Sql & " G0F516 =  " & Decimal.Parse(F516.Text).ToString
+        Sql = Sql & ",G0F524 =  " & Decimal.Parse(F524.Text).ToString
+        Sql = Sql & ",G0F532 =  " & Decimal.Parse(F532.Text).ToString
+        Sql = Sql & ",G0F517 =  " & Decimal.Parse(F517.Text).ToString
+        Sql = Sql & ",G0F525 =  " & Decimal.Parse(F525.Text).ToString
+        Sql = Sql & ",G0F533 =  " & Decimal.Parse(F533.Text).ToString
+        Sql = Sql & ",G0F518 =  " & Decimal.Parse(F518.Text).ToString
+        Sql = Sql & ",G0F526 =  " & Decimal.Parse(F526.Text).ToString
+        Sql = Sql & ",G0F534 =  " & Decimal.Parse(F534.Text).ToString
+        Sql = Sql & ",G0F519 =  " & Decimal.Parse(F519.Text).ToString
+        Sql = Sql & ",G0F527 =  " & Decimal.Parse(F527.Text).ToString
+        Sql = Sql & ",G0F535 =  " & Decimal.Parse(F535.Text).ToString
+        Sql = Sql & ",G0F520 =  " & Decimal.Parse(F520.Text).ToString
+        Sql = Sql & ",G0F528 =  " & Decimal.Parse(F528.Text).ToString
+        Sql = Sql & ",G0F536 =  " & Decimal.Parse(F536.Text).ToString
+        Sql = Sql & ",G0F521 =  " & Decimal.Parse(F521.Text).ToString
+        Sql = Sql & ",G0F529 =  " & Decimal.Parse(F529.Text).ToString
+        Sql = Sql & ",G0F537 =  " & Decimal.Parse(F537.Text).ToString
+        Sql = Sql & ",G0F522 =  " & Decimal.Parse(F522.Text).ToString
+        Sql = Sql & ",G0F530 =  " & Decimal.Parse(F530.Text).ToString
+        Sql = Sql & ",G0F538 =  " & Decimal.Parse(F538.Text).ToString
+        Sql = Sql & ",G0F523 =  " & Decimal.Parse(F523.Text).ToString
+        Sql = Sql & ",G0F531 =  " & Decimal.Parse(F531.Text).ToString
+        Sql = Sql & ",G0F539 =  " & Decimal.Parse(F539.Text).ToString
+        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
+        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
+        Sql = Sql & " AND UPDCHK = '" & gupdchk(2) & "';"
+        Return Sql
+    End Function
+
+    Protected Sub ﾁｪｯｸボタン_Click(sender As Object, e As EventArgs) Handles ﾁｪｯｸボタン.Click
+        Call Data_Check()
+    End Sub
+
+    Protected Sub 登録ボタン_Click(sender As Object, e As EventArgs) Handles 登録ボタン.Click
+        If Gamen_Check() = False Then
+            Exit Sub
+        End If
+        If Data_Update() = False Then
+            Exit Sub
+        End If
+        戻るボタン.OnClientClick = ""
+        Call JMsgBox("データ登録", "入力したデータを登録しました。")
+        戻るボタン.Focus()
+    End Sub
+
+    Protected Sub 仕様ボタン_Click(sender As Object, e As EventArgs) Handles 仕様ボタン.Click
+        If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
+            Call Window_Open("PDF/GF0画52.pdf", "計算式表示")
+        Else
+            Call Window_Open("PDF/GF0画52S.pdf", "計算式表示")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 戻る：登録済なら状況を進めてログ、登録していなければ（月年有無表の様式のフラグが 0 のとき）追加した行を消す
+    ''' </summary>
+    Protected Sub 戻るボタン_Click(sender As Object, e As EventArgs) Handles 戻るボタン.Click
+        If pm.gLock = 1 Then
+            If gmenu = "" Then
+                Response.Redirect("GMENU11.aspx")
+            Else
+                Response.Redirect(gmenu)
+            End If
+        End If
+        If 戻るボタン.OnClientClick = "" Then
+            Dim gs As New GanClass
+            If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
+                Call gs.GS画(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gﾈﾝｹﾞﾂ, 0)
+            Else
+                Call gs.GSK戻(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾈﾝｹﾞﾂ)
+            End If
+            Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "事業月報", "入力処理　Ｆ表（２）", "")
+        Else
+            If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
+                Dim sql As String = ""
+                sql &= "Delete From GETUF0 Where NENDO ='" & gﾈﾝﾄﾞ & "' And TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+                sql &= "Delete From GETUF04 Where NENDO ='" & gﾈﾝﾄﾞ & "' And TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+                sql &= "Delete From GETUF02 Where NENDO ='" & gﾈﾝﾄﾞ & "' And TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+                sql &= "Delete From GETUF03 Where NENDO ='" & gﾈﾝﾄﾞ & "' And TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+                sql &= "Delete From GETUF05 Where NENDO ='" & gﾈﾝﾄﾞ & "' And TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+                Dim flg As String = "FLG06"
+                If cm.Refer2("月年有無表", flg, "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1", "") = 0 Then
+                    Dim odbcDB As New OdbcDbIf
+                    odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+                    odbcDB.ExecuteSql5(sql, -1)
+                    odbcDB.Disconnect()
+                    odbcDB.Dispose()
+                End If
+            End If
+            Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "事業月報", "入力処理　Ｆ表（２）（キャンセル）", "")
+        End If
+        If gmenu = "" Then
+            Response.Redirect("GMENU11.aspx")
+        Else
+            Response.Redirect(gmenu)
+        End If
+    End Sub
+
 End Class

@@ -700,4 +700,416 @@ Partial Public Class GF0画61
     End Function
 
 
+    ''' <summary>
+    ''' 初期表示：セッションの条件（年月・都道府県・保険者）の行を読み（なければ追加して）画面に出す
+    ''' </summary>
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        If Session("Param") Is Nothing Then
+            Response.Redirect("../KLKYO/login.aspx?mode=timeout")
+        Else
+            pm = Session("Param")
+        End If
+        guserid = pm.guserid
+        gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = pm.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+        gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = pm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+        gﾈﾝｹﾞﾂ = pm.gﾈﾝｹﾞﾂ
+        gﾈﾝﾄﾞ = pm.gﾈﾝﾄﾞ
+        gdiv = pm.gdiv
+        gmenu = pm.gmenu
+        gikbn1 = pm.gikbn1
+        gikbn2 = pm.gikbn2
+        gikbn3 = pm.gikbn3
+        gskbn1 = pm.gskbn1
+        gskbn2 = pm.gskbn2
+        gskbn3 = pm.gskbn3
+        gchkkey = gﾈﾝﾄﾞ.ToString("yyyy") & gﾈﾝｹﾞﾂ.ToString("yyyyMM") & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("d2") & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & gdiv.ToString("d2")
+        If Session("UpdChk") IsNot Nothing Then
+            gupdchk = Session("UpdChk")
+        End If
+
+        If Not IsPostBack Then
+            戻るボタン.OnClientClick = "return confirm('データの登録がされていません。よろしいですか？');"
+            If pm.gLock = 1 Then
+                登録ボタン.Visible = False
+                ﾁｪｯｸボタン.Visible = False
+                戻るボタン.OnClientClick = ""
+            End If
+            NENDO.Visible = False
+            TUKI.Visible = False
+            エラー数.Visible = False
+            様式名.Text = IIf(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887, "様式６", "様式１２")
+            集計表.Text = "集計表"
+            If (gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 299) Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 999 Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 0 Then
+                診療月.Text = gﾈﾝｹﾞﾂ.AddMonths(-3).ToString("M月") & "診療分"
+            Else
+                診療月.Text = gﾈﾝｹﾞﾂ.AddMonths(-2).ToString("M月") & "診療分"
+            End If
+            診療月.Visible = False
+            年月.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度　：　" & cm.GetWareki(gﾈﾝｹﾞﾂ.ToString("yyyyMMdd")) & "年" & gﾈﾝｹﾞﾂ.ToString("M月") & "（" & 診療月.Text & "）"
+            TCD.Text = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00")
+            HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
+            TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            NENDO.Text = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+            TUKI.Text = gﾈﾝｹﾞﾂ.ToString("yyyy/MM/dd")
+
+            Call Data_Set()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 行を読んで画面に出す。なければ空の行を追加して読み直す
+    ''' </summary>
+    Private Function Data_Set() As Boolean
+        Dim dbReader As System.Data.Odbc.OdbcDataReader = Nothing
+        Dim odbcDB As New OdbcDbIf
+        Dim Success As Boolean = False
+        Try
+            odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+            dbReader = odbcDB.ExecuteSql2(Sql_Select_Set(), -1)
+            If dbReader.HasRows Then
+                dbReader.Read()
+                Call Gamen_Set(dbReader)
+            Else
+                dbReader.Dispose()
+                Call Data_Insert()
+                dbReader = odbcDB.ExecuteSql2(Sql_Select_Set(), -1)
+                If dbReader.HasRows Then
+                    dbReader.Read()
+                    Call Gamen_Set(dbReader)
+                End If
+            End If
+            dbReader.Dispose()
+            odbcDB.Disconnect()
+            Success = True
+        Catch ex As Exception
+            JMsgBox("Data_Set", ex.Message)
+        Finally
+            odbcDB.Dispose()
+        End Try
+        Return Success
+    End Function
+
+    ''' <summary>
+    ''' 空の行をすべての表に追加する（１つのトランザクション）
+    ''' </summary>
+    Private Function Data_Insert() As Boolean
+        Dim odbcDB As New OdbcDbIf
+        Dim Trans As Boolean = False
+        Dim Success As Boolean = False
+        Try
+            odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+            Trans = True
+            odbcDB.BeginTransaction()
+            odbcDB.ExecuteSql(Sql_Insert_Set_01() & Sql_Insert_Set_02() & Sql_Insert_Set_03() & Sql_Insert_Set_04() & Sql_Insert_Set_05(), -1)
+            odbcDB.CommitTransaction()
+            odbcDB.Disconnect()
+            Success = True
+        Catch ex As Exception
+            If Trans Then
+                odbcDB.RollbackTransaction()
+                odbcDB.Disconnect()
+            End If
+            JMsgBox("Data_Insert", "他のユーザが処理しました。メニューに戻ってください。")
+        Finally
+            odbcDB.Dispose()
+        End Try
+        Return Success
+    End Function
+
+    ''' <summary>
+    ''' 画面の値で更新する（１つのトランザクション）。読んだときから UPDCHK が変わっていれば更新しない
+    ''' </summary>
+    Private Function Data_Update() As Boolean
+        Dim odbcDB As New OdbcDbIf
+        Dim Trans As Boolean = False
+        Dim Success As Boolean = False
+        Dim transdt As Date = Date.Now
+        gupdchk(0) = transdt.ToString("yyyy/MM/dd HH:mm:ss") & transdt.Millisecond
+        gupdchk(0) = gupdchk(0).Substring(0, 20)
+        Try
+            odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+            Trans = True
+            odbcDB.BeginTransaction()
+            If odbcDB.ExecuteSql5(Sql_Update_Set_01(), -1) = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
+            If odbcDB.ExecuteSql5(Sql_Update_Set_02(), -1) = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
+            If odbcDB.ExecuteSql5(Sql_Update_Set_03(), -1) = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
+            odbcDB.CommitTransaction()
+            odbcDB.Disconnect()
+            gupdchk(1) = gupdchk(0)
+            gupdchk(2) = gupdchk(0)
+            gupdchk(3) = gupdchk(0)
+            Session("UpdChk") = gupdchk
+            Success = True
+        Catch ex As Exception
+            If Trans Then
+                odbcDB.RollbackTransaction()
+                odbcDB.Disconnect()
+            End If
+            JMsgBox("Data_Update", ex.Message)
+        Finally
+            odbcDB.Dispose()
+        End Try
+        Return Success
+    End Function
+
+    ''' <summary>
+    ''' GETUF0 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_01() As String
+        Dim Sql As String
+        Sql = "INSERT INTO GETUF0 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUF04 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_02() As String
+        Dim Sql As String
+        Sql = "INSERT INTO GETUF04 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUF05 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_03() As String
+        Dim Sql As String
+        Sql = "INSERT INTO GETUF05 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUF02 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_04() As String
+        Dim Sql As String
+        Sql = "INSERT INTO GETUF02 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUF03 のキー行を追加する INSERT（項目は表の既定値）
+    ''' </summary>
+    Private Function Sql_Insert_Set_05() As String
+        Dim Sql As String
+        Sql = "INSERT INTO GETUF03 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
+        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
+        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUF0 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' </summary>
+    Private Function Sql_Update_Set_01() As String
+        Dim Sql As String
+        Sql = "UPDATE GETUF0 SET "
+        Sql = Sql & " G0F001 =  " & Decimal.Parse(F01.Text).ToString
+        Sql = Sql & ",G0F002 =  " & Decimal.Parse(F02.Text).ToString
+        Sql = Sql & ",G0F003 =  " & Decimal.Parse(F03.Text).ToString
+        Sql = Sql & ",G0F004 =  " & Decimal.Parse(F04.Text).ToString
+        Sql = Sql & ",G0F006 =  " & Decimal.Parse(F06.Text).ToString
+        Sql = Sql & ",G0F211 =  " & Decimal.Parse(F211.Text).ToString
+        Sql = Sql & ",G0F212 =  " & Decimal.Parse(F212.Text).ToString
+        Sql = Sql & ",G0F213 =  " & Decimal.Parse(F213.Text).ToString
+        Sql = Sql & ",G0F214 =  " & Decimal.Parse(F214.Text).ToString
+        Sql = Sql & ",G0F216 =  " & Decimal.Parse(F216.Text).ToString
+        Sql = Sql & ",G0F109 =  " & Decimal.Parse(F109.Text).ToString
+        Sql = Sql & ",G0F110 =  " & Decimal.Parse(F110.Text).ToString
+        Sql = Sql & ",G0F111 =  " & Decimal.Parse(F111.Text).ToString
+        Sql = Sql & ",G0F113 =  " & Decimal.Parse(F113.Text).ToString
+        Sql = Sql & ",G0F007 =  " & Decimal.Parse(F07.Text).ToString
+        Sql = Sql & ",G0F008 =  " & Decimal.Parse(F08.Text).ToString
+        Sql = Sql & ",G0F009 =  " & Decimal.Parse(F09.Text).ToString
+        Sql = Sql & ",G0F010 =  " & Decimal.Parse(F10.Text).ToString
+        Sql = Sql & ",G0F012 =  " & Decimal.Parse(F12.Text).ToString
+        Sql = Sql & ",G0F013 =  " & Decimal.Parse(F13.Text).ToString
+        Sql = Sql & ",G0F014 =  " & Decimal.Parse(F14.Text).ToString
+        Sql = Sql & ",G0F015 =  " & Decimal.Parse(F15.Text).ToString
+        Sql = Sql & ",G0F016 =  " & Decimal.Parse(F16.Text).ToString
+        Sql = Sql & ",G0F018 =  " & Decimal.Parse(F18.Text).ToString
+        Sql = Sql & ",G0F019 =  " & Decimal.Parse(F19.Text).ToString
+        Sql = Sql & ",G0F020 =  " & Decimal.Parse(F20.Text).ToString
+        Sql = Sql & ",G0F021 =  " & Decimal.Parse(F21.Text).ToString
+        Sql = Sql & ",G0F022 =  " & Decimal.Parse(F22.Text).ToString
+        Sql = Sql & ",G0F024 =  " & Decimal.Parse(F24.Text).ToString
+        Sql = Sql & ",G0F176 =  " & Decimal.Parse(F176.Text).ToString
+        Sql = Sql & ",G0F177 =  " & Decimal.Parse(F177.Text).ToString
+        Sql = Sql & ",G0F178 =  " & Decimal.Parse(F178.Text).ToString
+        Sql = Sql & ",G0F179 =  " & Decimal.Parse(F179.Text).ToString
+        Sql = Sql & ",G0F182 =  " & Decimal.Parse(F182.Text).ToString
+        Sql = Sql & ",G0F114 =  " & Decimal.Parse(F114.Text).ToString
+        Sql = Sql & ",G0F115 =  " & Decimal.Parse(F115.Text).ToString
+        Sql = Sql & ",G0F116 =  " & Decimal.Parse(F116.Text).ToString
+        Sql = Sql & ",G0F117 =  " & Decimal.Parse(F117.Text).ToString
+        Sql = Sql & ",G0F119 =  " & Decimal.Parse(F119.Text).ToString
+        Sql = Sql & ",G0F025 =  " & Decimal.Parse(F25.Text).ToString
+        Sql = Sql & ",G0F026 =  " & Decimal.Parse(F26.Text).ToString
+        Sql = Sql & ",G0F027 =  " & Decimal.Parse(F27.Text).ToString
+        Sql = Sql & ",G0F028 =  " & Decimal.Parse(F28.Text).ToString
+        Sql = Sql & ",G0F030 =  " & Decimal.Parse(F30.Text).ToString
+        Sql = Sql & ",G0F031 =  " & Decimal.Parse(F31.Text).ToString
+        Sql = Sql & ",G0F032 =  " & Decimal.Parse(F32.Text).ToString
+        Sql = Sql & ",G0F033 =  " & Decimal.Parse(F33.Text).ToString
+        Sql = Sql & ",G0F034 =  " & Decimal.Parse(F34.Text).ToString
+        Sql = Sql & ",G0F035 =  " & Decimal.Parse(F35.Text).ToString
+        Sql = Sql & ",G0F036 =  " & Decimal.Parse(F36.Text).ToString
+        Sql = Sql & ",G0F043 =  " & Decimal.Parse(F43.Text).ToString
+        Sql = Sql & ",G0F044 =  " & Decimal.Parse(F44.Text).ToString
+        Sql = Sql & ",G0F045 =  " & Decimal.Parse(F45.Text).ToString
+        Sql = Sql & ",G0F046 =  " & Decimal.Parse(F46.Text).ToString
+        Sql = Sql & ",G0F047 =  " & Decimal.Parse(F47.Text).ToString
+        Sql = Sql & ",G0F048 =  " & Decimal.Parse(F48.Text).ToString
+        Sql = Sql & ",G0F064 =  " & Decimal.Parse(F64.Text).ToString
+        Sql = Sql & ",MSG101 = '" & Replace(備考１01.Text, "'", "''") & "'"
+        Sql = Sql & ",MSG102 = '" & Replace(備考１02.Text, "'", "''") & "'"
+        Sql = Sql & ",MSG103 = '" & Replace(備考１03.Text, "'", "''") & "'"
+        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
+        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
+        Sql = Sql & " AND UPDCHK = '" & gupdchk(1) & "';"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUF04 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' </summary>
+    Private Function Sql_Update_Set_02() As String
+        Dim Sql As String
+        Sql = "UPDATE GETUF04 SET "
+        Sql = Sql & " G0F325 =  " & Decimal.Parse(F325.Text).ToString
+        Sql = Sql & ",G0F326 =  " & Decimal.Parse(F326.Text).ToString
+        Sql = Sql & ",G0F327 =  " & Decimal.Parse(F327.Text).ToString
+        Sql = Sql & ",G0F328 =  " & Decimal.Parse(F328.Text).ToString
+        Sql = Sql & ",G0F330 =  " & Decimal.Parse(F330.Text).ToString
+        Sql = Sql & ",G0F331 =  " & Decimal.Parse(F331.Text).ToString
+        Sql = Sql & ",G0F332 =  " & Decimal.Parse(F332.Text).ToString
+        Sql = Sql & ",G0F333 =  " & Decimal.Parse(F333.Text).ToString
+        Sql = Sql & ",G0F334 =  " & Decimal.Parse(F334.Text).ToString
+        Sql = Sql & ",G0F336 =  " & Decimal.Parse(F336.Text).ToString
+        Sql = Sql & ",G0F337 =  " & Decimal.Parse(F337.Text).ToString
+        Sql = Sql & ",G0F338 =  " & Decimal.Parse(F338.Text).ToString
+        Sql = Sql & ",G0F339 =  " & Decimal.Parse(F339.Text).ToString
+        Sql = Sql & ",G0F341 =  " & Decimal.Parse(F341.Text).ToString
+        Sql = Sql & ",G0F354 =  " & Decimal.Parse(F354.Text).ToString
+        Sql = Sql & ",G0F355 =  " & Decimal.Parse(F355.Text).ToString
+        Sql = Sql & ",G0F356 =  " & Decimal.Parse(F356.Text).ToString
+        Sql = Sql & ",G0F357 =  " & Decimal.Parse(F357.Text).ToString
+        Sql = Sql & ",G0F359 =  " & Decimal.Parse(F359.Text).ToString
+        Sql = Sql & ",G0F360 =  " & Decimal.Parse(F360.Text).ToString
+        Sql = Sql & ",G0F361 =  " & Decimal.Parse(F361.Text).ToString
+        Sql = Sql & ",G0F362 =  " & Decimal.Parse(F362.Text).ToString
+        Sql = Sql & ",G0F363 =  " & Decimal.Parse(F363.Text).ToString
+        Sql = Sql & ",G0F365 =  " & Decimal.Parse(F365.Text).ToString
+        Sql = Sql & ",G0F366 =  " & Decimal.Parse(F366.Text).ToString
+        Sql = Sql & ",G0F367 =  " & Decimal.Parse(F367.Text).ToString
+        Sql = Sql & ",G0F368 =  " & Decimal.Parse(F368.Text).ToString
+        Sql = Sql & ",G0F369 =  " & Decimal.Parse(F369.Text).ToString
+        Sql = Sql & ",G0F371 =  " & Decimal.Parse(F371.Text).ToString
+        Sql = Sql & ",G0F372 =  " & Decimal.Parse(F372.Text).ToString
+        Sql = Sql & ",G0F373 =  " & Decimal.Parse(F373.Text).ToString
+        Sql = Sql & ",G0F374 =  " & Decimal.Parse(F374.Text).ToString
+        Sql = Sql & ",G0F375 =  " & Decimal.Parse(F375.Text).ToString
+        Sql = Sql & ",G0F377 =  " & Decimal.Parse(F377.Text).ToString
+        Sql = Sql & ",G0F450 =  " & Decimal.Parse(F450.Text).ToString
+        Sql = Sql & ",G0F451 =  " & Decimal.Parse(F451.Text).ToString
+        Sql = Sql & ",G0F452 =  " & Decimal.Parse(F452.Text).ToString
+        Sql = Sql & ",G0F453 =  " & Decimal.Parse(F453.Text).ToString
+        Sql = Sql & ",G0F566 =  " & Decimal.Parse(F566.Text).ToString
+        Sql = Sql & ",G0F454 =  " & Decimal.Parse(F454.Text).ToString
+        Sql = Sql & ",G0F567 =  " & Decimal.Parse(F567.Text).ToString
+        Sql = Sql & ",G0F455 =  " & Decimal.Parse(F455.Text).ToString
+        Sql = Sql & ",G0F462 =  " & Decimal.Parse(F462.Text).ToString
+        Sql = Sql & ",G0F463 =  " & Decimal.Parse(F463.Text).ToString
+        Sql = Sql & ",G0F464 =  " & Decimal.Parse(F464.Text).ToString
+        Sql = Sql & ",G0F465 =  " & Decimal.Parse(F465.Text).ToString
+        Sql = Sql & ",G0F568 =  " & Decimal.Parse(F568.Text).ToString
+        Sql = Sql & ",G0F466 =  " & Decimal.Parse(F466.Text).ToString
+        Sql = Sql & ",G0F569 =  " & Decimal.Parse(F569.Text).ToString
+        Sql = Sql & ",G0F467 =  " & Decimal.Parse(F467.Text).ToString
+        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
+        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
+        Sql = Sql & " AND UPDCHK = '" & gupdchk(2) & "';"
+        Return Sql
+    End Function
+
+    ''' <summary>
+    ''' GETUF05 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' </summary>
+    Private Function Sql_Update_Set_03() As String
+        Dim Sql As String
+        Sql = "UPDATE GETUF05 SET "
+        Sql = Sql & " G0F540 =  " & Decimal.Parse(F540.Text).ToString
+        Sql = Sql & ",G0F541 =  " & Decimal.Parse(F541.Text).ToString
+        Sql = Sql & ",G0F542 =  " & Decimal.Parse(F542.Text).ToString
+        Sql = Sql & ",G0F543 =  " & Decimal.Parse(F543.Text).ToString
+        Sql = Sql & ",G0F544 =  " & Decimal.Parse(F544.Text).ToString
+        Sql = Sql & ",G0F545 =  " & Decimal.Parse(F545.Text).ToString
+        Sql = Sql & ",G0F546 =  " & Decimal.Parse(F546.Text).ToString
+        Sql = Sql & ",G0F547 =  " & Decimal.Parse(F547.Text).ToString
+        Sql = Sql & ",G0F548 =  " & Decimal.Parse(F548.Text).ToString
+        Sql = Sql & ",G0F549 =  " & Decimal.Parse(F549.Text).ToString
+        Sql = Sql & ",G0F550 =  " & Decimal.Parse(F550.Text).ToString
+        Sql = Sql & ",G0F551 =  " & Decimal.Parse(F551.Text).ToString
+        Sql = Sql & ",G0F552 =  " & Decimal.Parse(F552.Text).ToString
+        Sql = Sql & ",G0F553 =  " & Decimal.Parse(F553.Text).ToString
+        Sql = Sql & ",G0F554 =  " & Decimal.Parse(F554.Text).ToString
+        Sql = Sql & ",G0F555 =  " & Decimal.Parse(F555.Text).ToString
+        Sql = Sql & ",G0F556 =  " & Decimal.Parse(F556.Text).ToString
+        Sql = Sql & ",G0F557 =  " & Decimal.Parse(F557.Text).ToString
+        Sql = Sql & ",G0F558 =  " & Decimal.Parse(F558.Text).ToString
+        Sql = Sql & ",G0F559 =  " & Decimal.Parse(F559.Text).ToString
+        Sql = Sql & ",G0F560 =  " & Decimal.Parse(F560.Text).ToString
+        Sql = Sql & ",G0F561 =  " & Decimal.Parse(F561.Text).ToString
+        Sql = Sql & ",G0F562 =  " & Decimal.Parse(F562.Text).ToString
+        Sql = Sql & ",G0F563 =  " & Decimal.Parse(F563.Text).ToString
+        Sql = Sql & ",G0F564 =  " & Decimal.Parse(F564.Text).ToString
+        Sql = Sql & ",G0F565 =  " & Decimal.Parse(F565.Text).ToString
+        Sql = Sql & ",G0F570 =  " & Decimal.Parse(F570.Text).ToString
+        Sql = Sql & ",G0F571 =  " & Decimal.Parse(F571.Text).ToString
+        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
+        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
+        Sql = Sql & " AND UPDCHK = '" & gupdchk(3) & "';"
+        Return Sql
+    End Function
+
+    Protected Sub ﾁｪｯｸボタン_Click(sender As Object, e As EventArgs) Handles ﾁｪｯｸボタン.Click
+        Call Data_Check()
+    End Sub
+
+    Protected Sub 登録ボタン_Click(sender As Object, e As EventArgs) Handles 登録ボタン.Click
+        If Gamen_Check() = False Then
+            Exit Sub
+        End If
+        If Data_Update() = False Then
+            Exit Sub
+        End If
+        戻るボタン.OnClientClick = ""
+        Call JMsgBox("データ登録", "入力したデータを登録しました。")
+        戻るボタン.Focus()
+    End Sub
+
+    Protected Sub 仕様ボタン_Click(sender As Object, e As EventArgs) Handles 仕様ボタン.Click
+        If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
+            Call Window_Open("PDF/GF0画61.pdf", "計算式表示")
+        Else
+            Call Window_Open("PDF/GF0画61S.pdf", "計算式表示")
+        End If
+    End Sub
+
 End Class

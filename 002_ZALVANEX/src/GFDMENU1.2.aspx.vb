@@ -5,13 +5,6 @@ Partial Public Class GFDMENU1
     Inherits System.Web.UI.Page
 
     ''' <summary>
-    ''' Base of the upper error range. Every code from the disk-space message upward is written as
-    ''' this value plus an offset, so changing it shifts every case below. The &amp; suffix makes
-    ''' the literal a Long, matching errCode.
-    ''' </summary>
-    Private Const ERROR_DISK_SPACE As Long = 32773&
-
-    ''' <summary>
     ''' Maps a return code to a Japanese message for the user. It is Shared and reads no page state,
     ''' so it can be called without an instance. Every path assigns the result, and Case Else
     ''' catches anything unlisted, so it never returns Nothing or an empty result.

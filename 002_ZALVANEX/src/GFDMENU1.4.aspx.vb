@@ -379,7 +379,7 @@ Partial Public Class GFDMENU1
         End If
     End Sub
 
-    Protected Sub 様式2_CheckedChanged(sender As Object, e As EventArgs)
+    Protected Sub 様式2_CheckedChanged(sender As Object, e As EventArgs) Handles 様式2.CheckedChanged
         If SKIP_FLG = False Then
             SKIP_FLG = True
             月報Ａ表.Checked = False

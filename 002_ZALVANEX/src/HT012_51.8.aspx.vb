@@ -290,7 +290,7 @@ Partial Public Class HT012画51
         Dim gc As GanClass 'UPDCHK取得クラス
 
         '呼び出し区分（0:一覧より、1:メニューより）
-        Select Case gLock
+        Select Case pm.gLock
             ' Response.Redirect(String) ends the request. So when the screen was opened from the
             ' menu, neither the log nor the delete below runs.
             Case 1
@@ -319,7 +319,7 @@ Partial Public Class HT012画51
             sSql = sSql & "Delete From HENKT124 Where TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
             sSql = sSql & "Delete From HENKT125 Where TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
             ' Rows are deleted only when gB22 is 0. The cancel log below is written either way.
-            If gB22 = 0 Then
+            If pm.gB22 = 0 Then
                 idb.Connect("kokuho", "kokuho", "kokuho", -1)
                 idb.ExecuteSql5(sSql, -1)
                 idb.Disconnect()

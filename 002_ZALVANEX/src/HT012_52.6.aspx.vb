@@ -5,6 +5,9 @@ Imports System.Drawing
 Partial Public Class HT012画52
     Inherits System.Web.UI.Page
 
+    ''' <summary>標準の文字色（黒）</summary>
+    Private Const 標準文字色 As String = "0x000000"
+
     ''' <summary>
     ''' コントロールの背景色を標準色に戻す
     ''' </summary>

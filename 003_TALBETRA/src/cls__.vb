@@ -7,6 +7,7 @@ Public Class cls共有
     Public UPFILE() As tag_FILE
     Public NETWK_SV() As tag_ﾈｯﾄﾜｰｸＦ
     Public FMENU1R As tag_FMENU1R
+    Public DWNFILE As tag_DWNFILE
 
     Public Structure tag_NETWK2
         Dim SEL As Integer
@@ -121,6 +122,17 @@ Public Class cls共有
             Me.UPFILE = Nothing
             Me.ERCNT = 0
             Me.ST = 0
+        End Sub
+    End Structure
+
+    ''' <summary>ダウンロードするファイル（Session("DWNLOAD") に入れて画面間で渡す）</summary>
+    <Serializable()>
+    Public Structure tag_DWNFILE
+        Dim DWNNAME As String          'ダウンロード名
+        Dim DWNPATH As String          'ファイルのフルパス
+        Public Sub Initialize()
+            Me.DWNNAME = ""
+            Me.DWNPATH = ""
         End Sub
     End Structure
 

@@ -89,8 +89,8 @@ Namespace Microsoft.Reporting.WebForms
         Public Sub Refresh()
         End Sub
 
-        Public Function Render(format As String) As Byte()
-            Return Render(format, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+        Public Function Render(format As String, Optional deviceInfo As String = Nothing) As Byte()
+            Return Render(format, deviceInfo, Nothing, Nothing, Nothing, Nothing, Nothing)
         End Function
 
         Public Function Render(format As String, deviceInfo As String, ByRef mimeType As String, ByRef encoding As String,
