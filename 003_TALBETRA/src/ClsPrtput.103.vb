@@ -331,6 +331,7 @@ Partial Public Class ClsPrtput
                     sqlstsIns += ",0"
                     sqlstsIns += ",0"
                     sqlstsIns += ",0"
+                    sqlstsIns += ",0"
                     sqlstsIns += ");"
                     ' Each row is committed by its own statement, so a failure partway leaves the
                     ' earlier rows in place.
@@ -553,6 +554,10 @@ Partial Public Class ClsPrtput
                     sqlstsIns += ",null"
                     sqlstsIns += ",null"
                     sqlstsIns += ",null"
+                    sqlstsIns += ",0"
+                    sqlstsIns += ",0"
+                    sqlstsIns += ",0"
+                    sqlstsIns += ",0"
                     sqlstsIns += ",0"
                     sqlstsIns += ",0"
                     sqlstsIns += ",0"

@@ -399,14 +399,6 @@ Partial Public Class ClsPrtput
                     sSql &= ",0"
                     sSql &= ",0"
                     sSql &= ",0"
-                    sSql &= ",0"
-                    sSql &= ",0"
-                    sSql &= ",0"
-                    sSql &= ",0"
-                    sSql &= ",0"
-                    sSql &= ",0"
-                    sSql &= ",0"
-                    sSql &= ",0"
                     sSql &= ");"
 
                     ' Each row is sent as soon as it is built. If one insert fails, the delete and
@@ -812,13 +804,6 @@ Partial Public Class ClsPrtput
                     sSql &= ",0"
                     sSql &= ",0"
                     '1ヵ月目のも入れる 20160930
-                    sSql &= ",0"
-                    sSql &= ",0"
-                    sSql &= ",0"
-                    sSql &= ",0"
-                    sSql &= ",0"
-                    sSql &= ",0"
-                    sSql &= ",0"
                     sSql &= ",0"
                     sSql &= ",0"
                     sSql &= ",0"

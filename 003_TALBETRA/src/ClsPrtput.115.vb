@@ -375,7 +375,6 @@ Partial Public Class ClsPrtput
                     value = value & ",0"
                     value = value & ",0"
                     value = value & ",0"
-                    value = value & ",0"
                     value = value & ");"
 
                     'INSERT文実行
@@ -646,7 +645,6 @@ Partial Public Class ClsPrtput
                     value = value & ",null"
                     value = value & ",null"
                     value = value & ",null"
-                    value = value & ",0"
                     value = value & ",0"
                     value = value & ",0"
                     value = value & ",0"

@@ -323,11 +323,6 @@ Partial Public Class ClsPrtput
                     str += ",0"
                     str += ",0"
                     str += ",0"
-                    str += ",0"
-                    str += ",0"
-                    str += ",0"
-                    str += ",0"
-                    str += ",0"
                     str += ");"
                     db.ExecuteSql(str, -1)
                 End While

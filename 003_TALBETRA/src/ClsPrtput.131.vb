@@ -690,8 +690,6 @@ Partial Public Class ClsPrtput
                     sqlW += ",0"
                     sqlW += ",0"
                     sqlW += ",0"
-                    sqlW += ",0"
-                    sqlW += ",0"
                     sqlW += ");"
                     db.ExecuteSql(sqlW, -1)
 

@@ -430,7 +430,6 @@ Partial Public Class ClsPrtput
                     strSQL += ",0"
                     strSQL += ",0"
                     strSQL += ",0"
-                    strSQL += ",0"
                     strSQL += ");"
                     ' Each row is its own statement, and no transaction is started here. Rows
                     ' already inserted stay in the table if a later insert fails.
@@ -715,10 +714,6 @@ Partial Public Class ClsPrtput
                     strSQL += ",null"
                     strSQL += ",null"
                     strSQL += ",null"
-                    strSQL += ",0"
-                    strSQL += ",0"
-                    strSQL += ",0"
-                    strSQL += ",0"
                     strSQL += ",0"
                     strSQL += ",0"
                     strSQL += ",0"

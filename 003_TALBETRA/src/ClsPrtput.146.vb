@@ -416,6 +416,7 @@ Partial Public Class ClsPrtput
                     intst = intst & ",0"
                     intst = intst & ",0"
                     intst = intst & ",0"
+                    intst = intst & ",0"
                     intst = intst & ");"
                     db.ExecuteSql(intst, -1)
                 End While
@@ -690,10 +691,6 @@ Partial Public Class ClsPrtput
                     intst = intst & ",null"
                     intst = intst & ",null"
                     intst = intst & ",null"
-                    intst = intst & ",0"
-                    intst = intst & ",0"
-                    intst = intst & ",0"
-                    intst = intst & ",0"
                     intst = intst & ",0"
                     intst = intst & ",0"
                     intst = intst & ",0"

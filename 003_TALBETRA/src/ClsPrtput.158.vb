@@ -387,17 +387,6 @@ Partial Public Class ClsPrtput
                     Ins_Sql = Ins_Sql & ",0"
                     Ins_Sql = Ins_Sql & ",0"
                     Ins_Sql = Ins_Sql & ",0"
-                    Ins_Sql = Ins_Sql & ",0"
-                    Ins_Sql = Ins_Sql & ",0"
-                    Ins_Sql = Ins_Sql & ",0"
-                    Ins_Sql = Ins_Sql & ",0"
-                    Ins_Sql = Ins_Sql & ",0"
-                    Ins_Sql = Ins_Sql & ",0"
-                    Ins_Sql = Ins_Sql & ",0"
-                    Ins_Sql = Ins_Sql & ",0"
-                    Ins_Sql = Ins_Sql & ",0"
-                    Ins_Sql = Ins_Sql & ",0"
-                    Ins_Sql = Ins_Sql & ",0"
                     Ins_Sql = Ins_Sql & ");"
                     ' One insert per row read, so a TCD and HCD pair that appears twice in the
                     ' select is inserted twice unless a table constraint refuses it; that error is

@@ -400,6 +400,11 @@ Partial Public Class ClsPrtput
                     InsSQL &= ",0"
                     InsSQL &= ",0"
                     InsSQL &= ",0"
+                    InsSQL &= ",0"
+                    InsSQL &= ",0"
+                    InsSQL &= ",0"
+                    InsSQL &= ",0"
+                    InsSQL &= ",0"
                     InsSQL &= ");"
                     ' Each matching row is written with its own statement while the reader is
                     ' still open. N matching rows means N inserts, and every insert is kept even
@@ -663,6 +668,7 @@ Partial Public Class ClsPrtput
                     InsSQL &= ",null"
                     InsSQL &= ",null"
                     ' The zeros fill the following figure columns in order.
+                    InsSQL &= ",0"
                     InsSQL &= ",0"
                     InsSQL &= ",0"
                     InsSQL &= ",0"

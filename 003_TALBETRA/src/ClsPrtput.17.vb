@@ -404,6 +404,8 @@ Partial Public Class ClsPrtput
                     Sql3 = Sql3 & ",0"
                     Sql3 = Sql3 & ",0"
                     Sql3 = Sql3 & ",0"
+                    Sql3 = Sql3 & ",0"
+                    Sql3 = Sql3 & ",0"
                     Sql3 = Sql3 & ");"
 
                     ' One insert per source row. If JISY08F11A holds several DIV = 1 rows for the

@@ -495,21 +495,9 @@ Partial Public Class ClsPrtput
                     '入院17_02～17_11
                     retsql &= ",0"
                     retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
 
                     '入院17_12～17_15
                     '計
-                    retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
 
                     retsql &= ");"
 
@@ -1014,21 +1002,9 @@ Partial Public Class ClsPrtput
                     '入院17_02～17_11
                     retsql &= ",0"
                     retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
 
                     '入院17_12～17_15
                     '計
-                    retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
-                    retsql &= ",0"
 
                     retsql &= ");"
 

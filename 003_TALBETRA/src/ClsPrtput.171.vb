@@ -350,9 +350,6 @@ Partial Public Class ClsPrtput
                     ins += ",0"
                     ins += ",0"
                     ins += ",0"
-                    ins += ",0"
-                    ins += ",0"
-                    ins += ",0"
                     ins += ");"
 
                     ' One insert runs per selected record while the reader is still open. A
@@ -594,9 +591,6 @@ Partial Public Class ClsPrtput
                     ins += ",null"
                     ins += ",null"
                     ' The count columns start at zero, so the report can add to them directly.
-                    ins += ",0"
-                    ins += ",0"
-                    ins += ",0"
                     ins += ",0"
                     ins += ",0"
                     ins += ",0"

@@ -347,6 +347,7 @@ Partial Public Class ClsPrtput
                     sql_i = sql_i & "," & "0"
                     sql_i = sql_i & "," & "0"
                     sql_i = sql_i & "," & "0"
+                    sql_i = sql_i & "," & "0"
                     sql_i = sql_i & ");"
 
                     ' One insert is made per selected row. Nothing here groups the source rows, so
@@ -589,6 +590,10 @@ Partial Public Class ClsPrtput
                     sql_i = sql_i & "," & "null"
                     sql_i = sql_i & "," & "null"
                     sql_i = sql_i & "," & "null"
+                    sql_i = sql_i & "," & "0"
+                    sql_i = sql_i & "," & "0"
+                    sql_i = sql_i & "," & "0"
+                    sql_i = sql_i & "," & "0"
                     sql_i = sql_i & "," & "0"
                     sql_i = sql_i & "," & "0"
                     sql_i = sql_i & "," & "0"

@@ -329,6 +329,9 @@ Partial Public Class ClsPrtput
                     sqlstr += ",0"
                     sqlstr += ",0"
                     sqlstr += ",0"
+                    sqlstr += ",0"
+                    sqlstr += ",0"
+                    sqlstr += ",0"
                     sqlstr += ");"
 
                     ' One insert is sent per source row while the reader is still open, so an
@@ -549,6 +552,8 @@ Partial Public Class ClsPrtput
                     sqlstr += ",null"
                     sqlstr += ",null"
                     sqlstr += ",null"
+                    sqlstr += ",0"
+                    sqlstr += ",0"
                     sqlstr += ",0"
                     sqlstr += ",0"
                     sqlstr += ",0"

@@ -687,11 +687,6 @@ Partial Public Class ClsPrtput
                     isql += ",0"
                     isql += ",0"
                     isql += ",0"
-                    isql += ",0"
-                    isql += ",0"
-                    isql += ",0"
-                    isql += ",0"
-                    isql += ",0"
                     isql += ");"
 
                     db.ExecuteSql(isql, -1)

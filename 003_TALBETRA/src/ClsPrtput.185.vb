@@ -409,7 +409,6 @@ Partial Public Class ClsPrtput
                     insTxt &= ",0"
                     insTxt &= ",0"
                     insTxt &= ",0"
-                    insTxt &= ",0"
                     insTxt &= ");"
 
                     ' This runs while rdr is still open on the same db, so each insert happens in
@@ -679,11 +678,6 @@ Partial Public Class ClsPrtput
                     insTxt &= ",null"
                     insTxt &= ",null"
                     insTxt &= ",null"
-                    insTxt &= ",0"
-                    insTxt &= ",0"
-                    insTxt &= ",0"
-                    insTxt &= ",0"
-                    insTxt &= ",0"
                     insTxt &= ",0"
                     insTxt &= ",0"
                     insTxt &= ",0"

@@ -368,8 +368,6 @@ Partial Public Class ClsPrtput
                     strINSERTw += ",0"
                     strINSERTw += ",0"
                     strINSERTw += ",0"
-                    strINSERTw += ",0"
-                    strINSERTw += ",0"
                     strINSERTw += ");"
 
                     ' Each row is written as soon as it is read. The reader stays open while the
@@ -614,8 +612,6 @@ Partial Public Class ClsPrtput
                     strINSERTw += ",null"
                     ' Zero-filled columns from J401101 onward can be added to directly. The null
                     ' block above cannot.
-                    strINSERTw += ",0"
-                    strINSERTw += ",0"
                     strINSERTw += ",0"
                     strINSERTw += ",0"
                     strINSERTw += ",0"

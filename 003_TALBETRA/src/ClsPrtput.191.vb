@@ -413,11 +413,6 @@ Partial Public Class ClsPrtput
                     strSQL = strSQL & ",0"
                     strSQL = strSQL & ",0"
                     strSQL = strSQL & ",0"
-                    strSQL = strSQL & ",0"
-                    strSQL = strSQL & ",0"
-                    strSQL = strSQL & ",0"
-                    strSQL = strSQL & ",0"
-                    strSQL = strSQL & ",0"
                     strSQL = strSQL & ");"
 
                     ' Each insurer gets its own insert, run one at a time, so n matching rows mean
@@ -677,11 +672,6 @@ Partial Public Class ClsPrtput
                     strSQL = strSQL & ",null"
                     strSQL = strSQL & ",null"
                     strSQL = strSQL & ",null"
-                    strSQL = strSQL & ",0"
-                    strSQL = strSQL & ",0"
-                    strSQL = strSQL & ",0"
-                    strSQL = strSQL & ",0"
-                    strSQL = strSQL & ",0"
                     strSQL = strSQL & ",0"
                     strSQL = strSQL & ",0"
                     strSQL = strSQL & ",0"

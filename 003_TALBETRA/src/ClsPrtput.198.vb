@@ -353,6 +353,8 @@ Partial Public Class ClsPrtput
                         Comm3 = Comm3 + ",0"
                         Comm3 = Comm3 + ",0"
                         Comm3 = Comm3 + ",0"
+                        Comm3 = Comm3 + ",0"
+                        Comm3 = Comm3 + ",0"
                         Comm3 = Comm3 + ");"
                         ' Each insurer gets its own statement, executed as each row is read. On a
                         ' failure partway through, the earlier delete and the rows already
@@ -602,8 +604,6 @@ Partial Public Class ClsPrtput
                         Comm3 = Comm3 + ",null"
                         Comm3 = Comm3 + ",null"
                         ' Every remaining figure starts at 0.
-                        Comm3 = Comm3 + ",0"
-                        Comm3 = Comm3 + ",0"
                         Comm3 = Comm3 + ",0"
                         Comm3 = Comm3 + ",0"
                         Comm3 = Comm3 + ",0"

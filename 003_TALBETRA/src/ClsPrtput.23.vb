@@ -347,10 +347,6 @@ Partial Public Class ClsPrtput
                     sqli3 += "," & "0"
                     sqli3 += "," & "0"
                     sqli3 += "," & "0"
-                    sqli3 += "," & "0"
-                    sqli3 += "," & "0"
-                    sqli3 += "," & "0"
-                    sqli3 += "," & "0"
                     sqli3 += ");"
                     ' One insert runs per insurer. A failure here ends the loop and goes to the
                     ' Catch, and the rows inserted before it stay in the table.

@@ -824,10 +824,6 @@ Partial Public Class ClsPrtput
                     sSQL = sSQL & ",0"
                     sSQL = sSQL & ",0"
                     sSQL = sSQL & ",0"
-                    sSQL = sSQL & ",0"
-                    sSQL = sSQL & ",0"
-                    sSQL = sSQL & ",0"
-                    sSQL = sSQL & ",0"
                     sSQL = sSQL & ");"
                     db.ExecuteSql(sSQL, -1)
 

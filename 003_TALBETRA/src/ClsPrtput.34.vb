@@ -354,8 +354,6 @@ Partial Public Class ClsPrtput
                     strs2 += ",0"
                     strs2 += ",0"
                     strs2 += ",0"
-                    strs2 += ",0"
-                    strs2 += ",0"
                     strs2 += ");"
 
                     ' Each office row is inserted as a separate statement while the reader is
@@ -601,8 +599,6 @@ Partial Public Class ClsPrtput
                     strs2 += ",null"
                     strs2 += ",null"
                     strs2 += ",null"
-                    strs2 += ",0"
-                    strs2 += ",0"
                     strs2 += ",0"
                     strs2 += ",0"
                     strs2 += ",0"

@@ -425,6 +425,7 @@ Partial Public Class ClsPrtput
                     sql0i += ",0"
                     sql0i += ",0"
                     sql0i += ",0"
+                    sql0i += ",0"
 
 
                     sql0i += ");"
@@ -843,6 +844,9 @@ Partial Public Class ClsPrtput
                     sql0i += ",0"
 
 
+                    sql0i += ",0"
+                    sql0i += ",0"
+                    sql0i += ",0"
                     sql0i += ",0"
                     sql0i += ",0"
                     sql0i += ",0"

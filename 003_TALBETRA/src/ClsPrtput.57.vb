@@ -843,9 +843,6 @@ Partial Public Class ClsPrtput
                     SQLCMD &= ",0"
                     SQLCMD &= ",0"
                     SQLCMD &= ",0"
-                    SQLCMD &= ",0"
-                    SQLCMD &= ",0"
-                    SQLCMD &= ",0"
                     SQLCMD &= ");"
 
 

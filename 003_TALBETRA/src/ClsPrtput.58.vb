@@ -734,6 +734,7 @@ Partial Public Class ClsPrtput
                     sql_ins = sql_ins & ",0"
                     sql_ins = sql_ins & ",0"
                     sql_ins = sql_ins & ",0"
+                    sql_ins = sql_ins & ",0"
                     sql_ins = sql_ins & ");"
 
                     'JISYFINP挿入

@@ -349,9 +349,6 @@ Partial Public Class ClsPrtput
                     sqlINS = sqlINS & ",0"
                     sqlINS = sqlINS & ",0"
                     sqlINS = sqlINS & ",0"
-                    sqlINS = sqlINS & ",0"
-                    sqlINS = sqlINS & ",0"
-                    sqlINS = sqlINS & ",0"
                     sqlINS = sqlINS & ");"
 
                     ' Each insert is a separate statement. A failure ends the loop through the
@@ -581,11 +578,6 @@ Partial Public Class ClsPrtput
                     sqlINS = sqlINS & ",null"
                     sqlINS = sqlINS & ",null"
                     sqlINS = sqlINS & ",null"
-                    sqlINS = sqlINS & ",0"
-                    sqlINS = sqlINS & ",0"
-                    sqlINS = sqlINS & ",0"
-                    sqlINS = sqlINS & ",0"
-                    sqlINS = sqlINS & ",0"
                     sqlINS = sqlINS & ",0"
                     sqlINS = sqlINS & ",0"
                     sqlINS = sqlINS & ",0"

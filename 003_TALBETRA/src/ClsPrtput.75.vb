@@ -420,6 +420,16 @@ Partial Public Class ClsPrtput
                     strSQL_INSERT = strSQL_INSERT & ",0"
                     strSQL_INSERT = strSQL_INSERT & ",0"
                     strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
                     strSQL_INSERT = strSQL_INSERT & ");"
                     ' Runs once per source row. Rows inserted before a failing insert are not
                     ' removed by this method.
@@ -695,6 +705,16 @@ Partial Public Class ClsPrtput
                     strSQL_INSERT = strSQL_INSERT & ",null"
                     ' The remaining values are zero amounts, placed by position. A column change
                     ' above needs a value change at the same position here.
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
+                    strSQL_INSERT = strSQL_INSERT & ",0"
                     strSQL_INSERT = strSQL_INSERT & ",0"
                     strSQL_INSERT = strSQL_INSERT & ",0"
                     strSQL_INSERT = strSQL_INSERT & ",0"

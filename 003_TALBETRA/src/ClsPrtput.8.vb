@@ -331,10 +331,6 @@ Partial Public Class ClsPrtput
                     stri = stri & ",0"
                     stri = stri & ",0"
                     stri = stri & ",0"
-                    stri = stri & ",0"
-                    stri = stri & ",0"
-                    stri = stri & ",0"
-                    stri = stri & ",0"
                     stri = stri & ");"
                     db.ExecuteSql(stri, -1)
                 Loop
@@ -554,8 +550,6 @@ Partial Public Class ClsPrtput
                     stri = stri & ",null"
                     ' Every value from here to the closing parenthesis is 0, so the figure columns
                     ' start at zero rather than null.
-                    stri = stri & ",0"
-                    stri = stri & ",0"
                     stri = stri & ",0"
                     stri = stri & ",0"
                     stri = stri & ",0"

@@ -394,9 +394,6 @@ Partial Public Class ClsPrtput
                     ins += ",0"
                     ins += ",0"
                     ins += ",0"
-                    ins += ",0"
-                    ins += ",0"
-                    ins += ",0"
                     ins += ");"
                     ' One statement runs per source row. If one fails partway, the rows inserted
                     ' before it stay in the table and the exception leaves the loop.
@@ -650,7 +647,6 @@ Partial Public Class ClsPrtput
                     ins += ",null"
                     ins += ",null"
                     ins += ",null"
-                    ins += ",0"
                     ins += ",0"
                     ins += ",0"
                     ins += ",0"

@@ -356,7 +356,6 @@ Partial Public Class ClsPrtput
                     sqlstr = sqlstr + ",0"
                     sqlstr = sqlstr + ",0"
                     sqlstr = sqlstr + ",0"
-                    sqlstr = sqlstr + ",0"
                     sqlstr = sqlstr + ");"
                     ' This insert runs while Rs is still open on the select, so db has to accept a
                     ' new statement during the read.
@@ -594,13 +593,6 @@ Partial Public Class ClsPrtput
                     sqlstr = sqlstr + ",null"
                     sqlstr = sqlstr + ",null"
                     sqlstr = sqlstr + ",null"
-                    sqlstr = sqlstr + ",0"
-                    sqlstr = sqlstr + ",0"
-                    sqlstr = sqlstr + ",0"
-                    sqlstr = sqlstr + ",0"
-                    sqlstr = sqlstr + ",0"
-                    sqlstr = sqlstr + ",0"
-                    sqlstr = sqlstr + ",0"
                     sqlstr = sqlstr + ",0"
                     sqlstr = sqlstr + ",0"
                     sqlstr = sqlstr + ",0"

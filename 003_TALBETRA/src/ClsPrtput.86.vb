@@ -399,12 +399,6 @@ Partial Public Class ClsPrtput
                     sqlIns = sqlIns & "," & "0"
                     sqlIns = sqlIns & "," & "0"
                     sqlIns = sqlIns & "," & "0"
-                    sqlIns = sqlIns & "," & "0"
-                    sqlIns = sqlIns & "," & "0"
-                    sqlIns = sqlIns & "," & "0"
-                    sqlIns = sqlIns & "," & "0"
-                    sqlIns = sqlIns & "," & "0"
-                    sqlIns = sqlIns & "," & "0"
                     sqlIns = sqlIns & ");"
 
                     Call db.ExecuteSql(sqlIns, -1)
@@ -673,9 +667,6 @@ Partial Public Class ClsPrtput
                     sqlIns = sqlIns & "," & "null"
                     sqlIns = sqlIns & "," & "null"
                     sqlIns = sqlIns & "," & "null"
-                    sqlIns = sqlIns & "," & "0"
-                    sqlIns = sqlIns & "," & "0"
-                    sqlIns = sqlIns & "," & "0"
                     sqlIns = sqlIns & "," & "0"
                     sqlIns = sqlIns & "," & "0"
                     sqlIns = sqlIns & "," & "0"

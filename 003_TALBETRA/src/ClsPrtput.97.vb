@@ -424,6 +424,12 @@ Partial Public Class ClsPrtput
                     sql_Insert += ",0"
                     sql_Insert += ",0"
                     sql_Insert += ",0"
+                    sql_Insert += ",0"
+                    sql_Insert += ",0"
+                    sql_Insert += ",0"
+                    sql_Insert += ",0"
+                    sql_Insert += ",0"
+                    sql_Insert += ",0"
                     sql_Insert += ");"
 
                     ' Each row is inserted with its own statement while the reader is still open
@@ -700,6 +706,9 @@ Partial Public Class ClsPrtput
                     sql_Insert += ",null"
                     sql_Insert += ",null"
                     sql_Insert += ",null"
+                    sql_Insert += ",0"
+                    sql_Insert += ",0"
+                    sql_Insert += ",0"
                     sql_Insert += ",0"
                     sql_Insert += ",0"
                     sql_Insert += ",0"

@@ -336,10 +336,6 @@ Partial Public Class ClsPrtput
                     tsSql += ",0"
                     tsSql += ",0"
                     tsSql += ",0"
-                    tsSql += ",0"
-                    tsSql += ",0"
-                    tsSql += ",0"
-                    tsSql += ",0"
                     tsSql += ");"
                     db.ExecuteSql(tsSql, -1)
 
@@ -564,8 +560,6 @@ Partial Public Class ClsPrtput
                     tsSql += ",null"
                     tsSql += ",null"
                     ' From here on the figure columns start at zero instead of null.
-                    tsSql += ",0"
-                    tsSql += ",0"
                     tsSql += ",0"
                     tsSql += ",0"
                     tsSql += ",0"

@@ -479,12 +479,6 @@ Partial Public Class ClsPrtput
                     strSQLw += ",0"
                     strSQLw += ",0"
                     strSQLw += ",0"
-                    strSQLw += ",0"
-                    strSQLw += ",0"
-                    strSQLw += ",0"
-                    strSQLw += ",0"
-                    strSQLw += ",0"
-                    strSQLw += ",0"
 
                     strSQLw += ");"
 
@@ -757,7 +751,6 @@ Partial Public Class ClsPrtput
                     strSQLw += ",null"
                     strSQLw += ",null"
                     strSQLw += ",null"
-                    strSQLw += ",0"
                     strSQLw += ",0"
                     strSQLw += ",0"
                     strSQLw += ",0"

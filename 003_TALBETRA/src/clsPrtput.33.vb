@@ -409,10 +409,6 @@ Partial Public Class ClsPrtput
                     buf += "," & "0"
                     buf += "," & "0"
                     buf += "," & "0"
-                    buf += "," & "0"
-                    buf += "," & "0"
-                    buf += "," & "0"
-                    buf += "," & "0"
                     buf += ");"
                     ' Each insurer is inserted with its own statement. An error on one row stops
                     ' the loop there, and the Catch rethrows it.
@@ -682,7 +678,6 @@ Partial Public Class ClsPrtput
                     buf += "," & "null"
                     buf += "," & "null"
 
-                    buf += "," & "0"
                     buf += "," & "0"
                     buf += "," & "0"
                     buf += "," & "0"
