@@ -105,4 +105,20 @@ Partial Public Class J06001画
     ''' </summary>
     Dim pm As New ClsCommon.Param_Struct
 
+    'ユーザー名やコントロールの値を保持
+    Dim guserid As String
+    Dim gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As Integer
+    Dim gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As Integer
+    Dim gﾈﾝｹﾞﾂ As Date
+    Dim gﾈﾝﾄﾞ As Date
+    Dim gdiv As Integer
+    Dim gmenu As String
+    Dim gikbn1 As Integer
+    Dim gikbn2 As Integer
+    Dim gikbn3 As Integer
+    Dim gskbn1 As String
+    Dim gskbn2 As String
+    Dim gskbn3 As String
+    Dim gchkkey As String
+
 End Class

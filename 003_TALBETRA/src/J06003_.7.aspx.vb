@@ -415,7 +415,7 @@ Partial Public Class J06003画
 
         ' Response.Redirect ends the response, so when gLock is 1 nothing below runs: no delete
         ' and no log entry.
-        If gLock = 1 Then
+        If pm.gLock = 1 Then
             If gmenu = "" Then
                 Response.Redirect("JMENU1.aspx")
             Else

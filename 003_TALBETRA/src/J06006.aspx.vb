@@ -934,4 +934,39 @@ Partial Public Class J06006画
 
     End Function
 
+#Region " ＳＥＬＥＣＴ文編集 [Sql_Select_Set]"
+    ' ************************************************************************************************
+    '                       ＳＥＬＥＣＴ文編集
+    ' 機能             : 様式６（６）（JISY07001B・JISY07002B）の画面表示用ＳＥＬＥＣＴ文を編集する
+    '                    （様式６（５）J06005画の同名関数と同じ列、表のみ異なる）
+    ' 返り値           : ＳＥＬＥＣＴ文
+    '
+    ' ************************************************************************************************
+    Private Function Sql_Select_Set() As String
+        Dim e As String = "select tb1.NENDO as tb1_NENDO,tb1.TCD as tb1_TCD,tb1.HCD as tb1_HCD"
+        Dim i As Integer
+        '明細（J1040～J1045は01～15、J2040～J4045は01～09）
+        For Each wKoumoku As String In New String() {"tb1.J1040", "tb1.J1041", "tb1.J1044", "tb1.J1045", "tb1.J2040", "tb1.J2041", "tb1.J2044", "tb1.J2045",
+                                                     "tb2.J3040", "tb2.J3041", "tb2.J3044", "tb2.J3045", "tb2.J4040", "tb2.J4041", "tb2.J4044", "tb2.J4045"}
+            For i = 1 To If(wKoumoku.StartsWith("tb1.J1"), 15, 9)
+                e &= "," & wKoumoku & i.ToString("00") & " as " & wKoumoku.Replace(".", "_") & i.ToString("00")
+            Next
+        Next
+        '合計
+        For Each wKoumoku As String In New String() {"tb1.J1021", "tb1.J1031", "tb1.J1201", "tb1.J1205", "tb1.J1211", "tb1.J1215",
+                                                     "tb1.J2021", "tb1.J2031", "tb1.J2201", "tb1.J2205", "tb1.J2211", "tb1.J2215",
+                                                     "tb2.J3021", "tb2.J3031", "tb2.J3201", "tb2.J3205", "tb2.J3211", "tb2.J3215",
+                                                     "tb2.J4021", "tb2.J4031", "tb2.J4201", "tb2.J4205", "tb2.J4211", "tb2.J4215",
+                                                     "tb2.J5211", "tb2.J5215", "tb2.J1191", "tb2.J2191", "tb2.J3191", "tb2.J4191", "tb2.J5191",
+                                                     "tb1.UPDCHK", "tb2.UPDCHK"}
+            e &= "," & wKoumoku & " as " & wKoumoku.Replace(".", "_")
+        Next
+        e &= " from JISY07001B as tb1"
+        e &= " inner join JISY07002B as tb2 on tb1.NENDO =  tb2.NENDO and tb1.TCD =  tb2.TCD and tb1.HCD =  tb2.HCD"
+        e &= "  where tb1.NENDO =  '" & CStr(gﾈﾝﾄﾞ) & "'   and   tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & "   and   tb1.HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString() & "  and   tb1.HCD between 001 and 299"
+        e &= ";"
+        Return e
+    End Function
+#End Region
+
 End Class

@@ -304,7 +304,7 @@ Partial Public Class J060111画
 
         ' Response.Redirect ends the response here, so a locked page leaves without updating or
         ' deleting any work rows.
-        If gLock = 1 Then
+        If pm.gLock = 1 Then
             If gmenu = "" Then
                 Response.Redirect("JMENU1.aspx")        ' メニュー画面へ
             Else

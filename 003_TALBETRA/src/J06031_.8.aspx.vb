@@ -10,6 +10,15 @@ Partial Public Class J06031画
     Private gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As Integer
     Private gﾈﾝﾄﾞ As Date
     Private gmenu As String
+    Private gﾈﾝｹﾞﾂ As Date
+    Private gdiv As Integer
+    Private gikbn1 As Integer
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
 
     ''' <summary>
     ''' Back button handler. When gLock is 1 it returns to the menu without saving or deleting.

@@ -1266,7 +1266,7 @@ Public Class JNG0画
         ' code below is not reached.
         If pm.gLock = 1 Then
             If gmenu = "" Then
-                Response.Redirect("JMENU.aspx")
+                Response.Redirect("JMENU1.aspx")
             Else
                 Response.Redirect(gmenu)
             End If

@@ -250,4 +250,44 @@ Partial Public Class TALRORA11画
 
     End Function
 
+    ''' <summary>
+    ''' ＳＥＬＥＣＴ文編集（年報Ｃ（１）：JISNC11・JISNC11A、TALRORA13画と同じ形）
+    ''' </summary>
+    Private Function Sql_Select_Set() As String
+        Dim strSql As String = ""
+
+        strSql = "select "
+        strSql = strSql & " tb1.TCD as tb1_TCD"
+        strSql = strSql & ",tb1.HCD as tb1_HCD"
+        strSql = strSql & ",tb1.NENDO as tb1_NENDO"
+        'JISNC11
+        For Each wKoumoku As String In New String() {"J1011", "J1012", "J1013", "J1016", "J1021", "J1022", "J1023", "J1026", "J1032", "J1033", "J1036", "J1041", "J1042", "J1043", "J1046", "J1051", "J1052", "J1053", "J1056", "J1061", "J1062", "J1063", "J1066", "J1081", "J1082", "J1083", "J1086", "J1091", "J1092", "J1093", "J1096",
+                                                    "J2011", "J2012", "J2013", "J2016", "J2021", "J2022", "J2023", "J2026", "J2032", "J2033", "J2036", "J2061", "J2062", "J2063", "J2066", "J2081", "J2082", "J2083", "J2086", "J2091", "J2092", "J2093", "J2096",
+                                                    "J3011", "J3012", "J3013", "J3016", "J3021", "J3022", "J3023", "J3026", "J3032", "J3033", "J3036", "J3061", "J3062", "J3063", "J3066", "J3081", "J3082", "J3083", "J3086", "J3091", "J3092", "J3093", "J3096",
+                                                    "J4011", "J4012", "J4013", "J4016", "J4021", "J4022", "J4023", "J4026", "J4032", "J4033", "J4036", "J4061", "J4062", "J4063", "J4066", "J4081", "J4082", "J4083", "J4086", "J4091", "J4092", "J4093", "J4096",
+                                                    "J5011", "J5012", "J5013", "J5016", "J5021", "J5022", "J5023", "J5026", "J5032", "J5033", "J5036", "J5061", "J5062", "J5063", "J5066", "J5081", "J5082", "J5083", "J5086", "J5091", "J5092", "J5093", "J5096"}
+            strSql = strSql & ",tb1." & wKoumoku & " as tb1_" & wKoumoku
+        Next
+        'JISNC11A
+        For Each wKoumoku As String In New String() {"J1101", "J1102", "J1103", "J1106", "J1111", "J1112", "J1113", "J1116", "J1121", "J1122", "J1123", "J1126", "J1131", "J1132", "J1133", "J1136",
+                                                    "J6011", "J6012", "J6013", "J6016", "J6021", "J6022", "J6023", "J6026", "J6032", "J6033", "J6036", "J6061", "J6062", "J6063", "J6066", "J6081", "J6082", "J6083", "J6086", "J6091", "J6092", "J6093", "J6096",
+                                                    "J7011", "J7012", "J7013", "J7016", "J7021", "J7022", "J7023", "J7026", "J7032", "J7033", "J7036", "J7061", "J7062", "J7063", "J7066", "J7081", "J7082", "J7083", "J7086", "J7091", "J7092", "J7093", "J7096"}
+            strSql = strSql & ",tb2." & wKoumoku & " as tb2_" & wKoumoku
+        Next
+        strSql = strSql & ",tb1.UPDCHK as tb1_UPDCHK"
+        strSql = strSql & ",tb2.UPDCHK as tb2_UPDCHK"
+        strSql = strSql & " from JISNC11 as tb1"
+        strSql = strSql & " inner join JISNC11A as tb2 on tb1.NENDO =  tb2.NENDO and tb1.TCD =  tb2.TCD and tb1.HCD =  tb2.HCD"
+
+        strSql = strSql & "  where tb1.NENDO = " & " " & "'" & gﾈﾝﾄﾞ & "'"
+
+        strSql = strSql & "  and  tb1.TCD = " & " " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString
+        strSql = strSql & "  and  tb1.HCD = " & " " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString
+        strSql = strSql & " and  tb1.HCD between 001 and 887"
+        strSql = strSql & ";"
+
+        Return strSql
+
+    End Function
+
 End Class

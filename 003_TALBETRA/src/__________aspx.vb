@@ -338,7 +338,7 @@ Partial Public Class J060114画
     Protected Sub 戻るボタン_Click(sender As Object, e As EventArgs) Handles 戻るボタン.Click
         ' When gLock is 1, the user leaves at once. Response.Redirect(url) ends the response, so
         ' neither the log nor the delete below runs.
-        If gLock = 1 Then
+        If pm.gLock = 1 Then
             If gmenu = "" Then
                 Response.Redirect("JMENU1.aspx")
             Else

@@ -1,0 +1,1 @@
+<%@ Page AutoEventWireup="false" Inherits="NORRABEX.B2MENU" %>

@@ -1,0 +1,12 @@
+<%@ Page AutoEventWireup="false" Inherits="TALBETRA.TALRORA13印" %>
+<!DOCTYPE html>
+<html>
+<head runat="server"><meta charset="utf-8"><title>TALRORA13印</title></head>
+<body>
+<form id="form1" runat="server">
+<asp:ScriptManager ID="ScriptManager1" runat="server" />
+<rsweb:ReportViewer ID="ReportViewer1" runat="server" />
+<asp:ObjectDataSource ID="ObjectDataSource1" runat="server" />
+</form>
+</body>
+</html>
