@@ -378,7 +378,12 @@ Public Class OdbcDbIf2
         Try
             ' The restrictions are catalog, schema and table. Nothing means any value, so this
             ' returns one row per column of every table with this name.
-            dt = _con.GetSchema("Columns", New String() {Nothing, Nothing, table})
+            Try
+                dt = _con.GetSchema("Columns", New String() {Nothing, Nothing, table})
+            Catch nex As ArgumentNullException
+                ' Mono の ODBC は GetSchema の定義を持たない（xmlStream）ので、0 行の SELECT の列から作る
+                dt = ColumnsOf(table)
+            End Try
 
         Catch oex As OdbcException
             str = ""
@@ -393,6 +398,21 @@ Public Class OdbcDbIf2
 
         Return dt
 
+    End Function
+
+    ''' <summary>
+    ''' GetSchema("Columns") の COLUMN_NAME と TYPE_NAME だけを、表の 0 行の SELECT から作る
+    ''' </summary>
+    Private Function ColumnsOf(ByVal table As String) As DataTable
+        Dim dt As New DataTable
+        dt.Columns.Add("COLUMN_NAME")
+        dt.Columns.Add("TYPE_NAME")
+        Using cmd As New OdbcCommand("SELECT * FROM " & table & " WHERE 1 = 0", _con, _trn), rd As OdbcDataReader = cmd.ExecuteReader()
+            For i As Integer = 0 To rd.FieldCount - 1
+                dt.Rows.Add(rd.GetName(i).ToLower, rd.GetDataTypeName(i))
+            Next
+        End Using
+        Return dt
     End Function
 
 #End Region

@@ -1,0 +1,135 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Http
+Imports System.Text
+Imports System.Text.RegularExpressions
+
+''' <summary>
+''' 動いているサーバーに HTTP で Web フォームの GET とポストバックをする（テストで共有する唯一のヘルパー）。
+''' クッキーを持ち続け（パスごと）、リダイレクトをたどる。ポストバックは今のページの hidden 項目（__VIEWSTATE,
+''' __EVENTVALIDATION ほか）と入力項目の値に、渡した値とボタン名を重ねて送る。
+''' </summary>
+Public Class WebForm
+
+    ''' <summary>サーバーのアドレス（環境変数 TEST_BASE_URL、既定 http://127.0.0.1:8080）</summary>
+    Public Shared ReadOnly BaseUrl As String =
+        If(Environment.GetEnvironmentVariable("TEST_BASE_URL"), "http://127.0.0.1:8080").TrimEnd("/"c)
+
+    ''' <summary>最後に受け取ったページの HTML</summary>
+    Public Property Html As String = ""
+    ''' <summary>リダイレクトのあとのアドレス</summary>
+    Public Property Url As Uri
+
+    Public Function [Get](ByVal path As String) As String
+        Return Send(New Uri(New Uri(BaseUrl), path), Nothing)
+    End Function
+
+    ''' <summary>今のページのフォームを、values で上書きし button を押したものとして送る</summary>
+    Public Function Post(ByVal button As String, Optional ByVal values As IDictionary(Of String, String) = Nothing) As String
+        Dim fields As New Dictionary(Of String, String)
+        For Each m As Match In Regex.Matches(Html, "<input\b[^>]*>", RegexOptions.IgnoreCase)
+            Dim tag As String = m.Value
+            Dim name As String = Attr(tag, "name")
+            If name Is Nothing Then Continue For
+            Dim type As String = If(Attr(tag, "type"), "text").ToLowerInvariant
+            Select Case type
+                Case "submit", "button", "image", "file"
+                Case "checkbox", "radio"
+                    If Regex.IsMatch(tag, "\schecked\b", RegexOptions.IgnoreCase) Then fields(name) = If(Attr(tag, "value"), "on")
+                Case Else
+                    fields(name) = If(Attr(tag, "value"), "")
+            End Select
+        Next
+        For Each m As Match In Regex.Matches(Html, "<select\b[^>]*>.*?</select>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            Dim name As String = Attr(m.Value, "name")
+            Dim opt As Match = Regex.Match(m.Value, "<option\b[^>]*selected[^>]*>", RegexOptions.IgnoreCase)
+            If name IsNot Nothing AndAlso opt.Success Then fields(name) = Attr(opt.Value, "value")
+        Next
+        If values IsNot Nothing Then
+            For Each kv In values
+                fields(kv.Key) = kv.Value
+            Next
+        End If
+        If button IsNot Nothing Then
+            Dim b As Match = Regex.Match(Html, "<input\b[^>]*name=""" & Regex.Escape(button) & """[^>]*>", RegexOptions.IgnoreCase)
+            fields(button) = If(b.Success, Attr(b.Value, "value"), button)
+        End If
+
+        Dim action As Match = Regex.Match(Html, "<form\b[^>]*action=""([^""]*)""", RegexOptions.IgnoreCase)
+        Dim target As Uri = If(action.Success, New Uri(Url, WebUtility.HtmlDecode(action.Groups(1).Value)), Url)
+        Dim body As String = String.Join("&", fields.Select(Function(kv) Uri.EscapeDataString(kv.Key) & "=" & Uri.EscapeDataString(kv.Value)))
+        Return Send(target, body)
+    End Function
+
+    ''' <summary>id の入力項目（テキストボックス）の値</summary>
+    Public Function Value(ByVal id As String) As String
+        Dim m As Match = Regex.Match(Html, "<input\b[^>]*id=""" & Regex.Escape(id) & """[^>]*>", RegexOptions.IgnoreCase)
+        If Not m.Success Then Return Nothing
+        Return If(Attr(m.Value, "value"), "")
+    End Function
+
+    Private Function Send(ByVal target As Uri, ByVal body As String) As String
+        'リダイレクトは自分でたどる（途中の Set-Cookie も受け取るため）
+        For hop As Integer = 0 To 10
+            Dim req As New HttpRequestMessage(If(body Is Nothing, HttpMethod.Get, HttpMethod.Post), target)
+            Dim ck As String = CookieHeader(target)
+            If ck <> "" Then req.Headers.TryAddWithoutValidation("Cookie", ck)
+            If body IsNot Nothing Then req.Content = New StringContent(body, Encoding.UTF8, "application/x-www-form-urlencoded")
+            Using res As HttpResponseMessage = Client.SendAsync(req).Result
+                Dim sc As IEnumerable(Of String) = Nothing
+                If res.Headers.TryGetValues("Set-Cookie", sc) Then
+                    For Each h As String In sc
+                        StoreCookie(h)
+                    Next
+                End If
+                Dim code As Integer = CInt(res.StatusCode)
+                If code >= 300 AndAlso code < 400 AndAlso res.Headers.Location IsNot Nothing Then
+                    target = New Uri(target, res.Headers.Location)
+                    body = Nothing
+                    Continue For
+                End If
+                Url = target
+                Html = Encoding.UTF8.GetString(res.Content.ReadAsByteArrayAsync().Result)
+                Return Html
+            End Using
+        Next
+        Throw New Exception("リダイレクトが多すぎます: " & target.ToString)
+    End Function
+
+    Private Shared ReadOnly Client As New HttpClient(New HttpClientHandler With {.UseCookies = False, .AllowAutoRedirect = False}) With {.Timeout = TimeSpan.FromMinutes(5)}
+
+    'クッキー（パスごと）。klparam の値にはカンマが入るので、Set-Cookie は 1 行ずつ自分で読む
+    Private ReadOnly jar As New Dictionary(Of String, KeyValuePair(Of String, String))
+
+    Private Sub StoreCookie(ByVal header As String)
+        Dim parts() As String = header.Split(";"c)
+        Dim eq As Integer = parts(0).IndexOf("="c)
+        If eq < 0 Then Exit Sub
+        Dim name As String = parts(0).Substring(0, eq).Trim
+        Dim val As String = parts(0).Substring(eq + 1).Trim
+        Dim path As String = "/"
+        Dim expired As Boolean = False
+        For Each a As String In parts.Skip(1)
+            Dim kv() As String = a.Split(New Char() {"="c}, 2)
+            Dim k As String = kv(0).Trim.ToLowerInvariant
+            If k = "path" AndAlso kv.Length = 2 Then path = kv(1).Trim
+            Dim d As DateTime
+            If k = "expires" AndAlso kv.Length = 2 AndAlso DateTime.TryParse(kv(1).Trim, Globalization.CultureInfo.InvariantCulture,
+                    Globalization.DateTimeStyles.AdjustToUniversal Or Globalization.DateTimeStyles.AssumeUniversal, d) Then expired = d < DateTime.UtcNow
+        Next
+        Dim key As String = path & vbTab & name
+        If expired Then jar.Remove(key) Else jar(key) = New KeyValuePair(Of String, String)(path, name & "=" & val)
+    End Sub
+
+    Private Function CookieHeader(ByVal target As Uri) As String
+        Return String.Join("; ", jar.Values.Where(Function(c) target.AbsolutePath.StartsWith(c.Key, StringComparison.OrdinalIgnoreCase)).
+                                 OrderByDescending(Function(c) c.Key.Length).Select(Function(c) c.Value))
+    End Function
+
+    Private Shared Function Attr(ByVal tag As String, ByVal name As String) As String
+        Dim m As Match = Regex.Match(tag, "\s" & name & "=""([^""]*)""", RegexOptions.IgnoreCase)
+        If Not m.Success Then Return Nothing
+        Return WebUtility.HtmlDecode(m.Groups(1).Value)
+    End Function
+
+End Class
