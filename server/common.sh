@@ -1,11 +1,11 @@
 # 共通設定: server/start, server/stop, server/test から読み込む (bash)。
 # 変更できる値は環境変数で渡す: PORT (nginx, 既定 8080), FCGI_PORT (既定 9000)。
-# PostgreSQL は odbc.ini のとおり 127.0.0.1:5432。
+# PostgreSQL は odbc.ini のとおり 127.0.0.1:5432 (PGPORT で変えるときは odbc.ini の Port も合わせる)。
 ROOT=$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)
 VAR=$ROOT/var
 PORT=${PORT:-8080}
 FCGI_PORT=${FCGI_PORT:-9000}
-PGPORT=5432
+PGPORT=${PGPORT:-5432}
 PGBIN=${PGBIN:-$(ls -d /usr/lib/postgresql/*/bin 2>/dev/null | sort -V | tail -1)}
 PGDATA=$VAR/pgdata
 PGRUN=$VAR/pgrun
