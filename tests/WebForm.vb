@@ -83,8 +83,14 @@ Public Class WebForm
                     Next
                 End If
                 Dim code As Integer = CInt(res.StatusCode)
-                If code >= 300 AndAlso code < 400 AndAlso res.Headers.Location IsNot Nothing Then
-                    target = New Uri(target, res.Headers.Location)
+                Dim loc As IEnumerable(Of String) = Nothing
+                If code >= 300 AndAlso code < 400 AndAlso res.Headers.TryGetValues("Location", loc) Then
+                    ' Mono は Location を UTF-8 のまま送り、HttpClient は Latin-1 として読むので、バイトに戻して読み直す
+                    Dim raw As String = Uri.UnescapeDataString(loc.First())
+                    If raw.Any(Function(c) AscW(c) > 127 AndAlso AscW(c) < 256) Then
+                        raw = Encoding.UTF8.GetString(Encoding.GetEncoding(28591).GetBytes(raw))
+                    End If
+                    target = New Uri(target, raw)
                     body = Nothing
                     Continue For
                 End If

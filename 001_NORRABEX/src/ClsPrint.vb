@@ -282,7 +282,6 @@ Public Class ClsPrint
         Finally
             rd = Nothing
             ds.Dispose()
-            db.Dispose()
         End Try
 
     End Function

@@ -1,6 +1,5 @@
 Option Explicit On
 Imports System
-Imports System.Math
 Imports System.Data.Odbc
 Imports System.Web
 Imports System.Web.UI.HtmlControls
@@ -61,13 +60,13 @@ Partial Public Class ClsSum
                         '対象期間の最終月
                         Dim SUMTUKI As DateTime = DateAdd("M", 9, oraReader1("NENDO"))
                         '平均
-                        Dim RH0005 As Decimal = Round(oraReader2("tb1_H0004") / iTUKISU, 0, 0) '被保険者数 = 会計別被保険者（公表）  
-                        Dim RH0015 As Decimal = Round(oraReader2("tb1_H0014") / iTUKISU, 0, 0)    '被扶養者数 = 会計別被扶養者（公表）
-                        Dim RH0121 As Decimal = Round(oraReader2("tb1_H0101") / iTUKISU, 0, 0)    '65歳未満男性被保険者数
-                        Dim RH0122 As Decimal = Round(oraReader2("tb1_H0105") / iTUKISU, 0, 0)    '65歳未満女性被保険者数
-                        Dim RH0123 As Decimal = Round(oraReader2("tb1_H0102") / iTUKISU, 0, 0)    '65歳以上男性被保険者数　
-                        Dim RH0124 As Decimal = Round(oraReader2("tb1_H0103") / iTUKISU, 0, 0)    '65歳以上女性被保険者数
-                        Dim RH0295 As Decimal = Round(oraReader2("tb1_H0294") / iTUKISU, 0, 0)    '退職被保険者数
+                        Dim RH0005 As Decimal = cm.Round(oraReader2("tb1_H0004") / iTUKISU, 0, 0) '被保険者数 = 会計別被保険者（公表）  
+                        Dim RH0015 As Decimal = cm.Round(oraReader2("tb1_H0014") / iTUKISU, 0, 0)    '被扶養者数 = 会計別被扶養者（公表）
+                        Dim RH0121 As Decimal = cm.Round(oraReader2("tb1_H0101") / iTUKISU, 0, 0)    '65歳未満男性被保険者数
+                        Dim RH0122 As Decimal = cm.Round(oraReader2("tb1_H0105") / iTUKISU, 0, 0)    '65歳未満女性被保険者数
+                        Dim RH0123 As Decimal = cm.Round(oraReader2("tb1_H0102") / iTUKISU, 0, 0)    '65歳以上男性被保険者数　
+                        Dim RH0124 As Decimal = cm.Round(oraReader2("tb1_H0103") / iTUKISU, 0, 0)    '65歳以上女性被保険者数
+                        Dim RH0295 As Decimal = cm.Round(oraReader2("tb1_H0294") / iTUKISU, 0, 0)    '退職被保険者数
                         '期正
                         Dim H0004 As Decimal = Refer2("HENKT01", "H0004", "TUKI ='" & SUMTUKI & "' and TCD = " & oraReader1("TCD") & " and HCD =" & oraReader1("HCD"), "")
                         Dim H0014 As Decimal = Refer2("HENKT01", "H0014", "TUKI ='" & SUMTUKI & "' and TCD = " & oraReader1("TCD") & " and HCD =" & oraReader1("HCD"), "")

@@ -331,7 +331,8 @@ Partial Public Class JT022画63
             ' Taken only when OnClientClick is empty, which is also the state after a save.
             Dim clsBan As New ClsBan
             'JT2画切り替え（各入力セット初期起動７）
-            Call clsBan.JT2画(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, 0, 300, 887)
+            '第3種：別添２－２（３）の入力済みで更新F・ﾁｪｯｸF を 1 に（メニューの一括チェックの条件）
+            Call clsBan.JT2画(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 1, 0, 300, 887)
             'ログ機能追加
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "組合特定", "入力処理　別添２－２（３）（実績報告）", "")
         Else

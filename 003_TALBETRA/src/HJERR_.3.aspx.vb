@@ -189,7 +189,7 @@ Partial Public Class HJERR様
 
         ' This only registers a startup script. The window opens after this response reaches the
         ' browser.
-        Call Window_Open("JPRINT.aspx?P=ERR2", "エラー印刷")
+        Call Window_Open(gPrint & "?P=ERR2", "エラー印刷")
 
         Exit Sub
     End Sub
@@ -203,7 +203,7 @@ Partial Public Class HJERR様
     ''----------------------------------------------------------------------------------
     Protected Sub 終了_Click(sender As Object, e As EventArgs) Handles 終了.Click
         Dim KeyString As String = ""
-        ' When gmenu matches none of these cases, no redirect happens and the page stays as it is.
+        ' A gmenu other than the JMENU pages is another part's menu (Case Else).
         Select Case gmenu
             Case "JMENU1.aspx"
                 ' gﾈﾝﾄﾞ is turned into text through the current culture's date format, so the
@@ -229,6 +229,10 @@ Partial Public Class HJERR様
                 End If
             Case "JMENU3.aspx"
                 Response.Redirect(gmenu1)
+            Case Else
+                ' 他業務のメニュー：JMENU2 と同じ戻り先（gskbn1 が状況F の DIV）
+                If gskbn2 <> "" Then Response.Redirect(gmenu1)
+                Response.Redirect(If(cm.Refer2("状況F", "印刷F", "NENDO = '" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = '" & gskbn1 & "'", "") = 1, gmenu, gmenu3))
 
         End Select
 
@@ -248,7 +252,7 @@ Partial Public Class HJERR様
 
         Session("Param") = pm
 
-        Call Window_Open("JPRINT.aspx?P=ERR2", "エラー印刷")
+        Call Window_Open(gPrint & "?P=ERR2", "エラー印刷")
 
         Exit Sub
     End Sub
@@ -265,7 +269,7 @@ Partial Public Class HJERR様
 
         Session("Param") = pm
 
-        Call Window_Open("JPRINT.aspx?P=ERR2", "エラー印刷")
+        Call Window_Open(gPrint & "?P=ERR2", "エラー印刷")
 
         Exit Sub
     End Sub

@@ -7,6 +7,8 @@ Partial Public Class HJERR様
     Dim gupdchk(8) As String
 
     Dim cm As New ClsCommon
+    'エラー印刷を行う印刷画面（業務ごとに違う）
+    Dim gPrint As String = "JPRINT.aspx"
     Dim pm As New ClsCommon.Param_Struct
 
     Public Sub New()

@@ -3,6 +3,12 @@ Imports System.Web.UI.WebControls
 
 Partial Public Class J070311F画
     Inherits System.Web.UI.Page
+
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
     ''' <summary>
     ''' Every request first requires the session "Param" entry. On the first request the method also
     ''' builds the read-only breakdown sheet: it locks and hides fields, applies the lock flag, sets

@@ -3,6 +3,15 @@ Imports System.Data.SqlClient
 Partial Public Class J070112F画
     Inherits System.Web.UI.Page
 
+    Private gﾈﾝｹﾞﾂ As Date
+    Private gdiv As Integer
+    Private gikbn1 As Integer
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
 
     ''' <summary>
     ''' This runs on every request. The session check and the copying of session fields happen on

@@ -229,7 +229,7 @@ Partial Public Class J070112画
     Protected Sub 戻るボタン_Click(sender As Object, e As EventArgs) Handles 戻るボタン.Click
 
         ''<20210209 add start ----->
-        If gLock = 1 Then
+        If pm.gLock = 1 Then
             ' Response.Redirect ends the response here. While gLock is 1, none of the logging or
             ' deleting below runs.
             If gmenu = "" Then

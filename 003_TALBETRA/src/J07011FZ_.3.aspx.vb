@@ -5,6 +5,16 @@ Imports Microsoft.Reporting.WebForms
 Partial Public Class J07011FZ画
     Inherits System.Web.UI.Page
 
+    Private gﾈﾝｹﾞﾂ As Date
+    Private gdiv As Integer
+    Private gikbn1 As Integer
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     ''' <summary>
     ''' The session check and the copying of pm into the page fields run on every request. Control
     ''' setup, headings, the data load and the initial focus run only on the first request, and

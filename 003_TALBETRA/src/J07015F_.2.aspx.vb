@@ -3,6 +3,16 @@ Imports System.Data.SqlClient
 Partial Public Class J07015F画
     Inherits System.Web.UI.Page
 
+    Private gﾈﾝｹﾞﾂ As Date
+    Private gdiv As Integer
+    Private gikbn1 As Integer
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     ''' <summary>
     ''' Runs on every request for this read-only breakdown screen. Each request checks the session
     ''' and copies its parameters into page fields. Only the first request sets up the boxes, fills

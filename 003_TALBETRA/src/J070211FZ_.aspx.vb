@@ -4,6 +4,15 @@ Imports System.Data.SqlClient
 Partial Public Class J070211FZ画
     Inherits System.Web.UI.Page
 
+    Private gﾈﾝｹﾞﾂ As Date
+    Private gdiv As Integer
+    Private gikbn1 As Integer
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     ''' <summary>
     ''' This runs on every request. It restores the session parameters and builds the update-check
     ''' key each time. Only the first request locks and hides the display fields, sets the titles

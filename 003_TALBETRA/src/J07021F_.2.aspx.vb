@@ -3,6 +3,16 @@ Imports System.Data.SqlClient
 Partial Public Class J07021F画
     Inherits System.Web.UI.Page
 
+    Private gﾈﾝｹﾞﾂ As Date
+    Private gdiv As Integer
+    Private gikbn1 As Integer
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 

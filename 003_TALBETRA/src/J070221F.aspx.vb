@@ -3,6 +3,12 @@ Imports System.Data.SqlClient
 Partial Public Class J070221F画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     ''' <summary>
     ''' First-request setup: the session is checked and its values copied, then unused cells are
     ''' hidden, total cells locked and titles chosen. Names are looked up, saved figures loaded and

@@ -1,6 +1,13 @@
 Partial Public Class J07022F画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     ''' <summary>
     ''' Checks the session, copies the session parameters into fields and builds the key. On the
     ''' first request only, it also locks and hides cells, attaches focus handlers, fills the

@@ -64,7 +64,7 @@ Partial Public Class J07022F画
     End Function
 #End Region
 
-    Protected Sub ﾁｪｯｸボタン_Click(sender As Object, e As EventArgs)
+    Protected Sub ﾁｪｯｸボタン_Click(sender As Object, e As EventArgs) Handles ﾁｪｯｸボタン.Click
 
         Data_Check()
 
@@ -73,7 +73,7 @@ Partial Public Class J07022F画
     ''' 事業名転記 
     ''' </summary>
     ''' <remarks></remarks>
-    Protected Sub 事業名転記_Click(sender As Object, e As EventArgs)
+    Protected Sub 事業名転記_Click(sender As Object, e As EventArgs) Handles 事業名転記.Click
         J07022F事()
     End Sub
     ''' <summary>
@@ -244,7 +244,7 @@ Partial Public Class J07022F画
     End Function
 
 #Region "ボタン処理 登録"
-    Protected Sub 登録ボタン_Click(sender As Object, e As EventArgs)
+    Protected Sub 登録ボタン_Click(sender As Object, e As EventArgs) Handles 登録ボタン.Click
 
         Dim db As New OdbcDbIf
         Dim mUpdChk() As String = {String.Empty, String.Empty, String.Empty}
@@ -311,12 +311,12 @@ Partial Public Class J07022F画
     End Sub
 #End Region
 
-    Protected Sub 仕様ボタン_Click(sender As Object, e As EventArgs)
+    Protected Sub 仕様ボタン_Click(sender As Object, e As EventArgs) Handles 仕様ボタン.Click
         ' One PDF per year must exist, named with the four-digit year of gﾈﾝﾄﾞ.
         Window_Open("PDF/J070202F_" & gﾈﾝﾄﾞ.ToString("yyyy") & ".pdf", "計算式表示")
     End Sub
 
-    Protected Sub 戻るボタン_Click(sender As Object, e As EventArgs)
+    Protected Sub 戻るボタン_Click(sender As Object, e As EventArgs) Handles 戻るボタン.Click
         ' Response.Redirect ends the response, so a locked page leaves without deleting rows or
         ' writing a log.
         If pm.gLock = 1 Then

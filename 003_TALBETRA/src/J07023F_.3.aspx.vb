@@ -1,6 +1,13 @@
 Partial Public Class J07023F画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     '参照読込(DBｱｸｾｽ)
     '************************************************************************************************
     '関　数　名　：Page_Load()

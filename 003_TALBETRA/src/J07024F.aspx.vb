@@ -1,6 +1,13 @@
 Partial Public Class J07024F画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     ''' <summary>
     ''' Runs on every request. The session check and the copying of the Param values happen each
     ''' time. The screen setup runs only on first load, in this order: lock and hide fields, attach

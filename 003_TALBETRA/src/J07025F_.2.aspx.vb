@@ -1,6 +1,13 @@
 Partial Public Class J07025F画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     '===========================================================================
     ' 処 理 名    ： Page_Load
     ' 処理説明    ： ページロード時に初期化処理

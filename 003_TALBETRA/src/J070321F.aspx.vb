@@ -6,6 +6,12 @@ Imports System.Web.UI.WebControls
 Partial Public Class J070321F画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     ''' <summary>
     ''' First-load setup for a read-only breakdown sheet. It checks the login session, copies
     ''' session values into the page, locks or hides the grid cells, sets headings by report code

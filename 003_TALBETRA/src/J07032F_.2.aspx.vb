@@ -1,6 +1,13 @@
 Partial Public Class J07032F画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     ''' <summary>
     ''' On the first request this sets up the whole form: it locks and hides the fixed cells, adds
     ''' select-on-focus to the inputs, fills the year, prefecture and insurer labels, loads the data

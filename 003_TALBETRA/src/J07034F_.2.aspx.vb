@@ -1,6 +1,13 @@
 Partial Public Class J07034F画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     ''' <summary>
     ''' Copies the session parameters into page-level fields on every request. On the first request
     ''' only, it also sets up the read-only breakdown table, the header with prefecture and insurer

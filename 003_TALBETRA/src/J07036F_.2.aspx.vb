@@ -4,6 +4,13 @@ Imports System.Data.SqlClient
 Partial Public Class J07036F画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     ''' <summary>
     ''' Runs on every request. The session check and the copy of the session values happen on
     ''' postbacks too. The control setup, headings and data load inside the IsPostBack check run

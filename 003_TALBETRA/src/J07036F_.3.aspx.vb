@@ -18,11 +18,6 @@ Partial Public Class J07036F画 : Inherits System.Web.UI.Page
     Dim gdiv As Integer
 
     Dim gikbn1 As Integer                       ': 決定区分１
-    ''' <summary>
-    ''' Slots 0 to 2 are used, so the array must hold at least three elements before Data_Update
-    ''' runs.
-    ''' </summary>
-    Dim gupdchk() As String                     : '更新チェック用
 
     ''' <summary>
     ''' Opens and closes its own connection. On failure it shows a message and returns False instead

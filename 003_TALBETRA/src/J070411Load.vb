@@ -5,6 +5,12 @@ Imports TALBETRA.ClsCommon
 Partial Public Class J070411F画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     ''' <summary>
     ''' Runs on every request. The session copy and the gchkkey build happen each time. Locks,
     ''' titles, master lookups, Data_Set and the initial focus happen only on the first request,

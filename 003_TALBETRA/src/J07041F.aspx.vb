@@ -3,6 +3,13 @@ Imports System.Data.SqlClient
 Partial Public Class J07041F画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     ''' <summary>
     ''' On first load this handler sets up the whole entry table. It hides and locks the calculated
     ''' fields, fills the heading and names, loads the saved figures, and focuses the first editable

@@ -9,6 +9,13 @@ Imports iTextSharp.text.pdf
 Partial Public Class J07043F画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     ''' <summary>
     ''' Every request refreshes the page fields and the check key from the session. The first load
     ''' also hides and locks the boxes, fills the headings and names, loads the data and picks a box

@@ -2,6 +2,7 @@ Imports System.Web
 Imports System.Web.UI
 Imports System.Web.UI.WebControls
 Imports KLCommon.ClsCommon
+Imports TALBETRA.ClsCommon
 Imports KLCommon.ClsMessage
 Imports System.Reflection
 

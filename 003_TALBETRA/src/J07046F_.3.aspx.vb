@@ -9,6 +9,13 @@ Partial Public Class J07046F画
 
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     ''' <summary>
     ''' Handles page load. If the session carries no parameters, the user is sent to the login page.
     ''' Otherwise the session values are copied into page fields. On the first request only, it also

@@ -4,6 +4,16 @@ Imports System.Web.UI.WebControls
 Partial Public Class J0801F画
     Inherits System.Web.UI.Page
 
+    Private gﾈﾝｹﾞﾂ As Date
+    Private gdiv As Integer
+    Private gikbn1 As Integer
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
 #Region " データ処理 "
     '************************************************************************************************
     '　処理概要：Fill出力処理                                                                        *

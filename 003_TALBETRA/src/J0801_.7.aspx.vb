@@ -234,7 +234,7 @@ Partial Public Class J0801画
 
         ' With gLock = 1 the page only returns to the menu. Response.Redirect ends the response,
         ' so neither the logging nor the delete below runs.
-        If gLock = 1 Then
+        If pm.gLock = 1 Then
 
             If gmenu = "" Then
                 Response.Redirect("JMENU1.aspx")

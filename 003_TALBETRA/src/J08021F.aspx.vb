@@ -9,6 +9,13 @@ Imports TALBETRA.ClsCommon
 Partial Public Class J08021F画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         If Session("Param") Is Nothing Then
             Response.Redirect("../KLKYO/login.aspx?mode=timeout")

@@ -1,6 +1,13 @@
 Partial Public Class J08021FZ画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     Private Sub Page_Load(sender As Object, e As EventArgs) Handles Me.Load
         If Session("Param") Is Nothing Then
             Response.Redirect("../KLKYO/login.aspx?mode=timeout") '追加040729

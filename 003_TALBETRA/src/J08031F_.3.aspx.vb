@@ -5,6 +5,13 @@ Imports iTextSharp.text
 Partial Public Class J08031F画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     ''' <summary>
     ''' This loads the read-only breakdown table. Every request needs the session parameter. The
     ''' first request also sets each field's read-only and visible state, fills the heading and the

@@ -9,6 +9,13 @@ Imports iTextSharp.text.pdf
 Partial Public Class J08032F画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     ''' <summary>
     ''' Page load. On every request it restores the caller's parameters from the session. On the
     ''' first request only, it also sets which boxes are read-only or visible, adds the focus

@@ -9,6 +9,13 @@ Imports TALBETRA.ClsSQLcommand
 Partial Public Class J0804F画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
     ''' <summary>
     ''' Runs on every request. Without a session it leaves for the login page. Otherwise it copies
     ''' the session parameters into page fields and rebuilds the key. Only on the first request does

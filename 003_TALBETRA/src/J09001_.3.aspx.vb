@@ -9,8 +9,6 @@ Partial Public Class JMENU1
     ''' </summary>
     Dim guserid As String                   : Dim gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As Integer
     Dim gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As Integer             : Dim gﾈﾝﾄﾞ As Date
-    Dim cm As ClsCommon                     : Dim mae As ClsMaej
-    Dim jan As ClsJan                       : Dim kou As ClsKousin
 
     ''' <summary>
     ''' Every sheet handler has the same four-mode layout. In edit mode, Response.Redirect ends the

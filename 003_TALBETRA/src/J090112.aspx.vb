@@ -458,4 +458,426 @@ Partial Public Class J090112画
         Return Sql_Select
     End Function
 
+    ''' <summary>
+    ''' 画面表示処理（遷移元のパラメータを取得し、初回は入力制御・見出し・データ表示）
+    ''' </summary>
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+
+        '遷移元画面のパラメータを変数に返して、取得出来なかった場合ログイン画面に遷移
+        If Session("Param") Is Nothing Then
+            Response.Redirect("../KLKYO/login.aspx?mode=timeout")    'タイムアウト
+        Else
+            pm = CType(Session("Param"), ClsCommon.Param_Struct)
+        End If
+
+        '持ち回るパラメータを変数に設定
+        guserid = pm.guserid
+        gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = pm.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+        gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = pm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
+        gﾈﾝｹﾞﾂ = pm.gﾈﾝｹﾞﾂ
+        gﾈﾝﾄﾞ = pm.gﾈﾝﾄﾞ
+        gdiv = pm.gdiv
+        gmenu = pm.gmenu
+        gikbn1 = pm.gikbn1
+        gikbn2 = pm.gikbn2
+        gikbn3 = pm.gikbn3
+        gskbn1 = pm.gskbn1
+        gskbn2 = pm.gskbn2
+        gskbn3 = pm.gskbn3
+        gchkkey = gﾈﾝﾄﾞ.ToString("yyyy") & gﾈﾝｹﾞﾂ.ToString("yyyyMM") & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("d2") & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") & gdiv.ToString("d2")
+
+        '更新チェック用に追加
+        If Session("UpdChk") IsNot Nothing Then
+            gupdchk = CType(Session("UpdChk"), String())
+        End If
+
+        If Not IsPostBack Then
+
+            'メッセージを設定
+            戻るボタン.OnClientClick = "return confirm('データの登録がされていません。よろしいですか？');"
+
+            '参照モードの場合
+            If pm.gLock = 1 Then
+                '各種ボタンを非表示にする
+                登録ボタン.Visible = False
+                ﾁｪｯｸボタン.Visible = False
+                'メッセージをクリア
+                戻るボタン.OnClientClick = ""
+            End If
+
+            'テキストボックスの入力制御（初期表示：計算項目は入力不可）
+            J0111.ReadOnly = True
+            J0112.ReadOnly = True
+            J0113.ReadOnly = True
+            J0114.ReadOnly = True
+            J0121.ReadOnly = True
+            J0122.ReadOnly = True
+            J0123.ReadOnly = True
+            J0124.ReadOnly = True
+            J0131.ReadOnly = True
+            J0132.ReadOnly = True
+            J0133.ReadOnly = True
+            J0134.ReadOnly = True
+            J0141.ReadOnly = True
+            J0142.ReadOnly = True
+            J0143.ReadOnly = True
+            J0144.ReadOnly = True
+            J0151.ReadOnly = True
+            J0152.ReadOnly = True
+            J0153.ReadOnly = True
+            J0154.ReadOnly = True
+            J0211.ReadOnly = True
+            J0212.ReadOnly = True
+            J0213.ReadOnly = True
+            J0214.ReadOnly = True
+            J0221.ReadOnly = True
+            J0222.ReadOnly = True
+            J0223.ReadOnly = True
+            J0224.ReadOnly = True
+            J0231.ReadOnly = True
+            J0232.ReadOnly = True
+            J0233.ReadOnly = True
+            J0234.ReadOnly = True
+            J0241.ReadOnly = True
+            J0242.ReadOnly = True
+            J0243.ReadOnly = True
+            J0244.ReadOnly = True
+            J0251.ReadOnly = True
+            J0252.ReadOnly = True
+            J0253.ReadOnly = True
+            J0254.ReadOnly = True
+            J0311.ReadOnly = True
+            J0312.ReadOnly = True
+            J0313.ReadOnly = True
+            J0314.ReadOnly = True
+            J0321.ReadOnly = True
+            J0322.ReadOnly = True
+            J0323.ReadOnly = True
+            J0324.ReadOnly = True
+            J0331.ReadOnly = True
+            J0332.ReadOnly = True
+            J0333.ReadOnly = True
+            J0334.ReadOnly = True
+            J0341.ReadOnly = True
+            J0342.ReadOnly = True
+            J0343.ReadOnly = True
+            J0344.ReadOnly = True
+            J0351.ReadOnly = True
+            J0352.ReadOnly = True
+            J0353.ReadOnly = True
+            J0354.ReadOnly = True
+            J0411.ReadOnly = True
+            J0412.ReadOnly = True
+            J0413.ReadOnly = True
+            J0414.ReadOnly = True
+            J0421.ReadOnly = True
+            J0422.ReadOnly = True
+            J0423.ReadOnly = True
+            J0424.ReadOnly = True
+            J0431.ReadOnly = True
+            J0432.ReadOnly = True
+            J0433.ReadOnly = True
+            J0434.ReadOnly = True
+            J0441.ReadOnly = True
+            J0442.ReadOnly = True
+            J0443.ReadOnly = True
+            J0444.ReadOnly = True
+            J0451.ReadOnly = True
+            J0452.ReadOnly = True
+            J0453.ReadOnly = True
+            J0454.ReadOnly = True
+            J0511.ReadOnly = True
+            J0512.ReadOnly = True
+            J0513.ReadOnly = True
+            J0514.ReadOnly = True
+            J0521.ReadOnly = True
+            J0522.ReadOnly = True
+            J0523.ReadOnly = True
+            J0524.ReadOnly = True
+            J0531.ReadOnly = True
+            J0532.ReadOnly = True
+            J0533.ReadOnly = True
+            J0534.ReadOnly = True
+            J0541.ReadOnly = True
+            J0542.ReadOnly = True
+            J0543.ReadOnly = True
+            J0544.ReadOnly = True
+            J0551.ReadOnly = True
+            J0552.ReadOnly = True
+            J0553.ReadOnly = True
+            J0554.ReadOnly = True
+
+            'テキストボックスに入力した際に入力されている値をすべて選択
+            J0111.Attributes.Add("onfocus", "this.select();")
+            J0112.Attributes.Add("onfocus", "this.select();")
+            J0113.Attributes.Add("onfocus", "this.select();")
+            J0114.Attributes.Add("onfocus", "this.select();")
+            J0121.Attributes.Add("onfocus", "this.select();")
+            J0122.Attributes.Add("onfocus", "this.select();")
+            J0123.Attributes.Add("onfocus", "this.select();")
+            J0124.Attributes.Add("onfocus", "this.select();")
+            J0131.Attributes.Add("onfocus", "this.select();")
+            J0132.Attributes.Add("onfocus", "this.select();")
+            J0133.Attributes.Add("onfocus", "this.select();")
+            J0134.Attributes.Add("onfocus", "this.select();")
+            J0141.Attributes.Add("onfocus", "this.select();")
+            J0142.Attributes.Add("onfocus", "this.select();")
+            J0143.Attributes.Add("onfocus", "this.select();")
+            J0144.Attributes.Add("onfocus", "this.select();")
+            J0151.Attributes.Add("onfocus", "this.select();")
+            J0152.Attributes.Add("onfocus", "this.select();")
+            J0153.Attributes.Add("onfocus", "this.select();")
+            J0154.Attributes.Add("onfocus", "this.select();")
+            J0211.Attributes.Add("onfocus", "this.select();")
+            J0212.Attributes.Add("onfocus", "this.select();")
+            J0213.Attributes.Add("onfocus", "this.select();")
+            J0214.Attributes.Add("onfocus", "this.select();")
+            J0221.Attributes.Add("onfocus", "this.select();")
+            J0222.Attributes.Add("onfocus", "this.select();")
+            J0223.Attributes.Add("onfocus", "this.select();")
+            J0224.Attributes.Add("onfocus", "this.select();")
+            J0231.Attributes.Add("onfocus", "this.select();")
+            J0232.Attributes.Add("onfocus", "this.select();")
+            J0233.Attributes.Add("onfocus", "this.select();")
+            J0234.Attributes.Add("onfocus", "this.select();")
+            J0241.Attributes.Add("onfocus", "this.select();")
+            J0242.Attributes.Add("onfocus", "this.select();")
+            J0243.Attributes.Add("onfocus", "this.select();")
+            J0244.Attributes.Add("onfocus", "this.select();")
+            J0251.Attributes.Add("onfocus", "this.select();")
+            J0252.Attributes.Add("onfocus", "this.select();")
+            J0253.Attributes.Add("onfocus", "this.select();")
+            J0254.Attributes.Add("onfocus", "this.select();")
+            J0311.Attributes.Add("onfocus", "this.select();")
+            J0312.Attributes.Add("onfocus", "this.select();")
+            J0313.Attributes.Add("onfocus", "this.select();")
+            J0314.Attributes.Add("onfocus", "this.select();")
+            J0321.Attributes.Add("onfocus", "this.select();")
+            J0322.Attributes.Add("onfocus", "this.select();")
+            J0323.Attributes.Add("onfocus", "this.select();")
+            J0324.Attributes.Add("onfocus", "this.select();")
+            J0331.Attributes.Add("onfocus", "this.select();")
+            J0332.Attributes.Add("onfocus", "this.select();")
+            J0333.Attributes.Add("onfocus", "this.select();")
+            J0334.Attributes.Add("onfocus", "this.select();")
+            J0341.Attributes.Add("onfocus", "this.select();")
+            J0342.Attributes.Add("onfocus", "this.select();")
+            J0343.Attributes.Add("onfocus", "this.select();")
+            J0344.Attributes.Add("onfocus", "this.select();")
+            J0351.Attributes.Add("onfocus", "this.select();")
+            J0352.Attributes.Add("onfocus", "this.select();")
+            J0353.Attributes.Add("onfocus", "this.select();")
+            J0354.Attributes.Add("onfocus", "this.select();")
+            J0411.Attributes.Add("onfocus", "this.select();")
+            J0412.Attributes.Add("onfocus", "this.select();")
+            J0413.Attributes.Add("onfocus", "this.select();")
+            J0414.Attributes.Add("onfocus", "this.select();")
+            J0421.Attributes.Add("onfocus", "this.select();")
+            J0422.Attributes.Add("onfocus", "this.select();")
+            J0423.Attributes.Add("onfocus", "this.select();")
+            J0424.Attributes.Add("onfocus", "this.select();")
+            J0431.Attributes.Add("onfocus", "this.select();")
+            J0432.Attributes.Add("onfocus", "this.select();")
+            J0433.Attributes.Add("onfocus", "this.select();")
+            J0434.Attributes.Add("onfocus", "this.select();")
+            J0441.Attributes.Add("onfocus", "this.select();")
+            J0442.Attributes.Add("onfocus", "this.select();")
+            J0443.Attributes.Add("onfocus", "this.select();")
+            J0444.Attributes.Add("onfocus", "this.select();")
+            J0451.Attributes.Add("onfocus", "this.select();")
+            J0452.Attributes.Add("onfocus", "this.select();")
+            J0453.Attributes.Add("onfocus", "this.select();")
+            J0454.Attributes.Add("onfocus", "this.select();")
+            J0511.Attributes.Add("onfocus", "this.select();")
+            J0512.Attributes.Add("onfocus", "this.select();")
+            J0513.Attributes.Add("onfocus", "this.select();")
+            J0514.Attributes.Add("onfocus", "this.select();")
+            J0521.Attributes.Add("onfocus", "this.select();")
+            J0522.Attributes.Add("onfocus", "this.select();")
+            J0523.Attributes.Add("onfocus", "this.select();")
+            J0524.Attributes.Add("onfocus", "this.select();")
+            J0531.Attributes.Add("onfocus", "this.select();")
+            J0532.Attributes.Add("onfocus", "this.select();")
+            J0533.Attributes.Add("onfocus", "this.select();")
+            J0534.Attributes.Add("onfocus", "this.select();")
+            J0541.Attributes.Add("onfocus", "this.select();")
+            J0542.Attributes.Add("onfocus", "this.select();")
+            J0543.Attributes.Add("onfocus", "this.select();")
+            J0544.Attributes.Add("onfocus", "this.select();")
+            J0551.Attributes.Add("onfocus", "this.select();")
+            J0552.Attributes.Add("onfocus", "this.select();")
+            J0553.Attributes.Add("onfocus", "this.select();")
+            J0554.Attributes.Add("onfocus", "this.select();")
+
+            '都道府県コード＆名称をセット
+            TCD.Text = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00")             '都道府県番号
+            HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")             '保険者番号
+            TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
+            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+
+            '年度
+            NENDO.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度"
+            NENDO.Visible = False
+            見出し.Text = cm.GetWarekiR(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度　国民健康保険組合療養給付費補助金対象費用額算出表（従来分）"
+
+            'データ表示
+            Call Data_Set()
+
+            'タブキーで遷移して来た時に入力可能な最後のデータ項目にカーソルを置く
+            For Each con1 As Object In Me.Page.Controls
+                For Each con2 As Object In con1.Controls
+                    If con2.GetType.ToString = "System.Web.UI.WebControls.TextBox" Then
+                        If con2.Visible = True And con2.ReadOnly = False Then
+                            con2.Focus()
+                            Exit For
+                        End If
+                    End If
+                Next
+            Next
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' データセット（自分で接続し、1行目を画面に表示する。失敗時はメッセージを出して False）
+    ''' </summary>
+    Private Function Data_Set() As Boolean
+
+        Dim dr As Odbc.OdbcDataReader = Nothing
+        Dim sql As String = ""
+        Dim cn As New OdbcDbIf
+        Data_Set = False
+
+        sql = Sql_Select_Set()
+
+        Try
+            cn.Connect("kokuho", "kokuho", "kokuho", -1)
+            dr = cn.ExecuteSql2(sql, -1)
+            If dr.HasRows Then
+                dr.Read()
+                Gamen_Set(dr)
+            End If
+            cn.Disconnect()
+            dr.Dispose()
+
+            Data_Set = True
+
+        Catch ex As Exception
+            Call JMsgBox("Data_Set", ex.Message)
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' データセット（呼び出し元の接続を使う。エラーはログに書いて呼び出し元へ投げる）
+    ''' </summary>
+    Private Function Data_Set(ByVal db As OdbcDbIf) As Boolean
+
+        Dim dr As Odbc.OdbcDataReader = Nothing
+        Dim sql As String = ""
+        Data_Set = False
+
+        '関数名を取得
+        Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
+
+        sql = Sql_Select_Set()
+
+        Try
+            dr = db.ExecuteSql2(sql, -1)
+            If dr.HasRows Then
+                dr.Read()
+                Gamen_Set(dr)
+            End If
+            dr.Dispose()
+
+            Data_Set = True
+
+        Catch ex As Exception
+            'エラー内容をログファイルに出力
+            Dim UserIPAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
+            Dim BrowserVer As String = Request.Browser.Browser & Request.Browser.Version
+            cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, UserIPAddress, BrowserVer, guserid, "J090112画", methodName, ex.Source, ex.Message))
+            Throw
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' データ更新（自分で接続・トランザクション。0件なら他のユーザが更新済み）
+    ''' </summary>
+    Private Function Data_Update() As Boolean
+
+        Dim sql As String = ""
+        Dim cn As New OdbcDbIf
+        Dim tran As Boolean = False
+        Data_Update = False
+
+        '更新チェック用に追加
+        Dim dt As DateTime = DateTime.Now
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = gupdchk(0).Substring(0, 20)
+
+        Try
+            'データベースに接続
+            cn.Connect("kokuho", "kokuho", "kokuho", -1)
+            tran = True
+            cn.BeginTransaction()
+
+            sql = Sql_Update_Set_01()
+            If cn.ExecuteSql5(sql, -1) = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
+
+            cn.CommitTransaction()
+            cn.Disconnect()
+
+            gupdchk(1) = gupdchk(0) 'DB登録時のケース　更新後のtime＝登録時のtime
+            Session("UpdChk") = gupdchk
+            Data_Update = True
+
+        Catch ex As Exception
+            If tran Then
+                cn.RollbackTransaction()
+                cn.Disconnect()
+            End If
+            Call JMsgBox("Data_Update", ex.Message)
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' データ更新（呼び出し元の接続・トランザクションを使う。コミット・ロールバックは呼び出し元）
+    ''' </summary>
+    Private Function Data_Update(ByVal db As OdbcDbIf) As Boolean
+
+        Dim sql As String = ""
+        Data_Update = False
+
+        '関数名を取得
+        Dim methodName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
+
+        '更新チェック用に追加
+        Dim dt As DateTime = DateTime.Now
+        gupdchk(0) = dt.ToString("yyyy/MM/dd HH:mm:ss") & dt.Millisecond
+        gupdchk(0) = gupdchk(0).Substring(0, 20)
+
+        Try
+            sql = Sql_Update_Set_01()
+            If db.ExecuteSql5(sql, -1) = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            End If
+
+            gupdchk(1) = gupdchk(0) 'DB登録時のケース　更新後のtime＝登録時のtime
+            Session("UpdChk") = gupdchk
+            Data_Update = True
+
+        Catch ex As Exception
+            'エラー内容をログファイルに出力
+            Dim UserIPAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
+            Dim BrowserVer As String = Request.Browser.Browser & Request.Browser.Version
+            cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, UserIPAddress, BrowserVer, guserid, "J090112画", methodName, ex.Source, ex.Message))
+            Throw
+        End Try
+
+    End Function
+
 End Class

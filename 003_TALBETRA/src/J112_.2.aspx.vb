@@ -357,7 +357,7 @@ Public Class J112画
             pm.gikbn1 = 1
             Session("Param") = pm
 
-            Call Window_Open("HJERR印.aspx", "印刷画面")
+            Call Window_Open("JPRINT.aspx?P=ERR1", "エラー印刷")
             ret = True
             Exit Try
 

@@ -1,6 +1,12 @@
 Partial Public Class JMENU1
     Inherits System.Web.UI.Page
 
+    '   ボタン・ロック・事前処理の判定値
+    Private Const ボタン有り As Integer = 1
+    Private Const ロック無し As Integer = 0
+    Private Const ロックあり As Integer = 1
+    Private Const jon As Integer = 1
+
     ''' <summary>
     ''' Sets the page up for multi-insurer processing. It clears the single-insurer fields and marks
     ''' every report flag as present. It then enables report buttons and selection boxes according

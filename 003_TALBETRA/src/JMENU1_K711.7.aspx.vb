@@ -4,8 +4,6 @@ Imports System.Web.UI.WebControls
 Partial Public Class JMENU1_K711
     Inherits System.Web.UI.Page
 
-    Const StHcd組 As Int32 = 300
-
     '処理2 = 計算   '前年度データの複写、使われる場合は前更ファイルへ
     '処理4 = 印刷   '帳票印刷
     '処理5 = 作成  'CSVファイル作成

@@ -36,7 +36,7 @@ Partial Public Class JMENU1_K721
         wTCD = Val(TCD_SV.Value)
         wHCD = Val(HCD_SV.Value)
 
-        Dim wDir As String = Configuration.ConfigurationManager.AppSettings("WorkPath")
+        Dim wDir As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath")
         ' The work folder name is unique per call down to the millisecond, in the form
         ' OUT_{TCD}{HCD}_yyyyMMdd_HHmmssfff, so concurrent exports never share a folder.
         Dim wWorkDirName As String = "OUT_" & wTCD & wHCD & "_" & Date.Now.ToString("yyyyMMdd") & "_" & Date.Now.ToString("HHmmss") & Date.Now.Millisecond.ToString("000")

@@ -8,7 +8,7 @@ Partial Public Class JMENU1_K721
     ''' A new Page instance is built for every request, so these fields reset to their initializers
     ''' on each postback. Values needed across postbacks must be kept elsewhere.
     ''' </summary>
-    Dim gklpara As String = "", gken As String = "", ggap As String = "", gopt1 As String = "", gopt2 As String = "", gopt3 As String = ""
+    Dim gklpara As String = ""
 
     Dim gLock As Integer = 0          '画面ロック用（0:false 1:true）
     ''' <summary>

@@ -443,9 +443,9 @@ Partial Public Class JMENU1_K732
             If gLock = 0 Then
                 mae.Open()
                 For ix = 1 To 36
-                    mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, ix, "7321", 複保F, StHcd組, (400 + 487))
+                    mae.JIS前07("JISY08KF731", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, ix, "7321", Mn.複保F, StHcd組, (400 + 487))
                 Next
-                mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7321", 複保F, StHcd組, (400 + 487))
+                mae.JIS前07("JISY08KF732", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7321", Mn.複保F, StHcd組, (400 + 487))
                 mae.Close()
                 kou.Open()
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ : kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ : kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -465,10 +465,10 @@ Partial Public Class JMENU1_K732
             ' The eight pt steps run in order. An exception stops the remaining steps and is shown
             ' in JMsgBox, and the print or CSV step below still runs. pt is closed either way.
             Try
-                pt.J070321FS1(複保F, "7321")
-                pt.J070321FS2(複保F, "7321")
-                pt.J070321FS3(複保F, "7321")
-                pt.J070321FS4(複保F, "7321")
+                pt.J070321FS1(Mn.複保F, "7321")
+                pt.J070321FS2(Mn.複保F, "7321")
+                pt.J070321FS3(Mn.複保F, "7321")
+                pt.J070321FS4(Mn.複保F, "7321")
                 pt.J070321FS5("7321")
                 pt.J070321FS6("7321")
                 pt.J070321FS7("7321")
@@ -483,12 +483,12 @@ Partial Public Class JMENU1_K732
             ' 94 matches SEL_094, the box this button enables in print mode.
             Call PriSelSet(94)
             Call Window_Open("JPRINT.aspx?P=J", "様式７－３（２－１）附表")
-            jan.JS印(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 複保F, StHcd組, (400 + 487))
+            jan.JS印(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, Mn.複保F, StHcd組, (400 + 487))
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "印刷処理　様式７－３（２－１）附表", "")
             Prs_状況Set()
         End If
         If 処理5.Checked Then
-            Call CSVFILE_NAME_SET(複保F, "JY070321F1", "様式７－３（２－１）附表", "実様7-3(2-1)附.csv")
+            Call CSVFILE_NAME_SET(Mn.複保F, "JY070321F1", "様式７－３（２－１）附表", "実様7-3(2-1)附.csv")
         End If
         If 処理6.Checked Then
             ' yyyy gives the four-digit year of gﾈﾝﾄﾞ, so each year opens its own formula PDF.
@@ -501,7 +501,7 @@ Partial Public Class JMENU1_K732
         If 処理2.Checked Then
             If gLock = 0 Then
                 mae.Open()
-                mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7321", 複保F, StHcd組, (400 + 487))
+                mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7321", Mn.複保F, StHcd組, (400 + 487))
                 mae.Close()
                 kou.Open()
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ : kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ : kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
@@ -516,12 +516,12 @@ Partial Public Class JMENU1_K732
             ' or CSV here.
             Call PriSelSet(95)
             Call Window_Open("JPRINT.aspx?P=J", "様式７－３（２－１）")
-            jan.JS印(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 複保F, StHcd組, (400 + 487))
+            jan.JS印(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, Mn.複保F, StHcd組, (400 + 487))
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "印刷処理　様式７－３（２－１）", "")
             Prs_状況Set()
         End If
         If 処理5.Checked Then
-            Call CSVFILE_NAME_SET(複保F, "JY070321", "様式７－３（２－１）", "実様7-3(2-1).csv")
+            Call CSVFILE_NAME_SET(Mn.複保F, "JY070321", "様式７－３（２－１）", "実様7-3(2-1).csv")
         End If
         If 処理6.Checked Then
             Call Window_Open("PDF/J0703021_" & gﾈﾝﾄﾞ.ToString("yyyy") & ".pdf", "計算式表示")

@@ -648,9 +648,9 @@ Partial Public Class JMENU1_K741
                 ' JISY08KF741 is prepared once for each number from 1 to 36, then JISY08KF742 once
                 ' with 0. Every call uses the same insurer range, StHcd組 to 887, and the 複保F flag.
                 For INum = 1 To 36
-                    mae.JIS前07("JISY08KF741", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, INum, "7411", 複保F, StHcd組, 887)
+                    mae.JIS前07("JISY08KF741", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, INum, "7411", Mn.複保F, StHcd組, 887)
                 Next
-                mae.JIS前07("JISY08KF742", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7411", 複保F, StHcd組, 887)
+                mae.JIS前07("JISY08KF742", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7411", Mn.複保F, StHcd組, 887)
                 mae.Close()
                 ' The update steps run after mae is closed, and they take the year, prefecture and
                 ' insurer from this page before running.
@@ -677,10 +677,10 @@ Partial Public Class JMENU1_K741
             pt.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             pt.gdiv = gdiv
             Try
-                pt.J070411FS1(複保F, "7411")
-                pt.J070411FS2(複保F, "7411")
-                pt.J070411FS3(複保F, "7411")
-                pt.J070411FS4(複保F, "7411")
+                pt.J070411FS1(Mn.複保F, "7411")
+                pt.J070411FS2(Mn.複保F, "7411")
+                pt.J070411FS3(Mn.複保F, "7411")
+                pt.J070411FS4(Mn.複保F, "7411")
                 pt.J070411FS5("7411")
                 pt.J070411FS6("7411")
                 pt.J070411FS7("7411")
@@ -696,12 +696,12 @@ Partial Public Class JMENU1_K741
             ' the status refresh follow the print window.
             PriSelSet(116)
             Window_Open("JPRINT.aspx?P=J", "様式７－４（１－１）附表")
-            jan.JS印(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 複保F, StHcd組, 887)
+            jan.JS印(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, Mn.複保F, StHcd組, 887)
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "印刷処理　様式７－４（１－１）附表", "")
             Prs_状況Set()
         End If
         If 処理5.Checked = True Then
-            CSVFILE_NAME_SET(複保F, "JY070411F1", "様式７－４（１－１）附表", "実様7-4(1-1)附.csv")
+            CSVFILE_NAME_SET(Mn.複保F, "JY070411F1", "様式７－４（１－１）附表", "実様7-4(1-1)附.csv")
         End If
         If 処理6.Checked = True Then
             ' The file name carries the four-digit year of gﾈﾝﾄﾞ, so a PDF must exist for each
@@ -720,7 +720,7 @@ Partial Public Class JMENU1_K741
         If 処理2.Checked = True Then
             If gLock = 0 Then
                 mae.Open()
-                mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7411", 複保F, StHcd組, 887)
+                mae.JIS前07("JISY08K7", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, "7411", Mn.複保F, StHcd組, 887)
                 mae.Close()
                 kou.Open()
                 kou.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -735,12 +735,12 @@ Partial Public Class JMENU1_K741
             ' 117 matches SEL_117, the checkbox enabled together with this button.
             PriSelSet(117)
             Window_Open("JPRINT.aspx?P=J", "様式７－４（１－１）")
-            jan.JS印(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 複保F, StHcd組, 887)
+            jan.JS印(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, Mn.複保F, StHcd組, 887)
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "印刷処理　様式７－４（１－１）", "")
             Prs_状況Set()
         End If
         If 処理5.Checked = True Then
-            CSVFILE_NAME_SET(複保F, "JY070411", "様式７－４（１－１）", "実様7-4(1-1).csv")
+            CSVFILE_NAME_SET(Mn.複保F, "JY070411", "様式７－４（１－１）", "実様7-4(1-1).csv")
         End If
         If 処理6.Checked = True Then
             Window_Open("PDF/J0704011_" & gﾈﾝﾄﾞ.ToString("yyyy") & ".pdf", "計算式表示")

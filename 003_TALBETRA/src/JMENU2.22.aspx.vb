@@ -57,7 +57,7 @@ Partial Public Class JMENU2
             ' and need their own test. On .NET Framework, invalid path characters make GetFileName
             ' throw. Either way the Catch logs a failure and shows the message. This check runs
             ' before Connect, so a bad name never opens a connection.
-            If Path.GetFileName(CSV.Value) <> CSV.Value OrElse CSV.Value = "." OrElse CSV.Value = ".." Then
+            If IO.Path.GetFileName(CSV.Value) <> CSV.Value OrElse CSV.Value = "." OrElse CSV.Value = ".." Then
                 Throw New ArgumentException("出力ファイル名が正しくありません。")
             End If
 

@@ -20,7 +20,7 @@ Partial Public Class JMENU2_K741
 
         ' The refresh must succeed before the table is read, so the labels reflect the refreshed
         ' file. A False result shows the message and stops here, and no query is run.
-        If jan.JAN更新(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, Mn.複保F, ファイル区分.実績有無ファイル, 887) = False Then
+        If jan.JAN更新(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, Mn.複保F, 1, 887) = False Then
             JMsgBox("実績有無ファイル", "更新に失敗しました。")
             Exit Sub
         End If

@@ -4,6 +4,13 @@ Imports System.Threading
 Partial Public Class J08022F画
     Inherits System.Web.UI.Page
 
+    Private gikbn2 As Integer
+    Private gikbn3 As Integer
+    Private gskbn1 As String
+    Private gskbn2 As String
+    Private gskbn3 As String
+    Private gchkkey As String
+
 #Region "lps (C)Page_Load プロシージャー page loadイベントハンドラ"
     ''' <summary>
     ''' (C)Page_Load プロシージャー page loadイベントハンドラ

@@ -1,0 +1,15 @@
+Partial Public Class ClsKousin
+
+    ''' <summary>
+    ''' J07015F更2 JISY08F11A の明細を DIV 15 行ずつの組で合計し、JISY08F12A の合計欄（J15xx～J45xx）を更新する（J07015F更1 のあと）
+    ''' </summary>
+    ''' <returns>正常終了の場合True</returns>
+    Public Function J07015F更2(ByVal gikbn1 As Integer) As Boolean
+        Try
+            Return 附表合計更("JISY08F11A", "JISY08F12A", 15, 1, 299, gikbn1)
+        Catch ex As Exception
+            Throw New Exception("J07015F更2 " & ex.Message, ex)
+        End Try
+    End Function
+
+End Class

@@ -1,0 +1,15 @@
+Partial Public Class ClsKousin
+
+    ''' <summary>
+    ''' J070221F更2 JISY08KF721（KBN = g区分 の行） の明細を DIV 9 行ずつの組で合計し、JISY08KF722 の合計欄（J15xx～J45xx）を更新する（J070221F更1 のあと）
+    ''' </summary>
+    ''' <returns>正常終了の場合True</returns>
+    Public Function J070221F更2(ByVal gikbn1 As Integer, ByVal g区分 As String) As Boolean
+        Try
+            Return 附表合計更("JISY08KF721", "JISY08KF722", 9, 300, 887, gikbn1, g区分)
+        Catch ex As Exception
+            Throw New Exception("J070221F更2 " & ex.Message, ex)
+        End Try
+    End Function
+
+End Class

@@ -1,0 +1,10 @@
+Partial Public Class FPDCLASSjcsv
+
+    ''' <summary>
+    ''' 様式７－１（５）附表 csv（印刷準備で作成した JISYFINP1～4 と JISY08F12A から出力）
+    ''' </summary>
+    Public Function JY07015F1CV(ByVal pPATH As String, ByVal pﾈﾝﾄﾞ As String, ByVal pﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String, ByVal pﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As String) As Boolean
+        Return 附表F1CV出力("JY07015F1CV", pPATH, "JISY08F12A", Nothing)
+    End Function
+
+End Class

@@ -1,0 +1,10 @@
+Partial Public Class FPDCLASSjcsv
+
+    ''' <summary>
+    ''' 様式７－２（１）附表 csv（印刷準備で作成した JISYFINP1～4 と JISY08F222 から出力）
+    ''' </summary>
+    Public Function JY07021F1CV(ByVal pPATH As String, ByVal pﾈﾝﾄﾞ As String, ByVal pﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ As String, ByVal pﾎｹﾝｼｬﾊﾞﾝｺﾞｳ As String) As Boolean
+        Return 附表F1CV出力("JY07021F1CV", pPATH, "JISY08F222", Nothing)
+    End Function
+
+End Class
