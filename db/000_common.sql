@@ -1193,6 +1193,7 @@ CREATE TABLE GETUC0 (
     SEL integer,
     UPDCHK varchar(40) DEFAULT '',
     CDATE timestamp,
+    FDATE timestamp,
     G0C001 numeric DEFAULT 0,
     G0C002 numeric DEFAULT 0,
     G0C003 numeric DEFAULT 0,

@@ -627,14 +627,47 @@ Partial Public Class ClsCheck
     '　ｴﾗｰ作成（GETUERRW → GNERR）
     '****************************************
     ''' <summary>
-    ''' GETUERRW のチェック結果を GNERR に書く。ｴﾗｰ内容は GNERRMST2 から取り、書式は特殊チェックの
-    ''' ClsTokuCheck.CHKGN作 と同じ（同じ接続 dbj を使う）。CNT は呼び出し元の件数区分。
+    ''' GETUERRW のチェック結果を GNERR に書く（同じ接続 dbj、１つのトランザクション）。行ごとに 84 の枠があり、
+    ''' 枠 i のｴﾗｰｺｰﾄﾞは 5+i、左辺は 89+i、右辺は 173+i、正誤は 257+i（特殊チェックの ClsTokuCheck.CHKGN作 と同じ並び）。
+    ''' ｴﾗｰｺｰﾄﾞは GETUERRW のものを書き、ﾁｪｯｸ内容は GNERRMST2 にあればその内容（HJERR作 と同じく、なければ空）。
+    ''' 差額は ×・△・▲ の行だけ（左辺 − 右辺）。CNT は呼び出し元の件数区分（使わない）。
     ''' </summary>
     Public Function GNERR作(ByVal CNT As Integer) As Boolean
-        Dim tc As New ClsTokuCheck
-        tc.dbj = dbj
-        tc.GETUERRW = GETUERRW
-        Return tc.CHKGN作(CNT)
+        GNERR作 = False
+        If GETUERRW Is Nothing Then Exit Function
+        Dim 内容 As New Dictionary(Of String, String)
+        For Each r As DataRow In dbj.ExecuteParam("SELECT エラー, 内容 FROM GNERRMST2").Rows
+            内容(r("エラー").ToString) = r("内容").ToString
+        Next
+        Dim BeginFlg As Boolean = False
+        Try
+            dbj.BeginTransaction()
+            BeginFlg = True
+            For ii As Integer = 0 To GETUERRW.GetLength(1) - 1
+                For i As Integer = 1 To 84
+                    Dim cd As String = Trim(GETUERRW(5 + i, ii))
+                    If cd = "" Then Continue For
+                    Dim 左辺 As String = If(GETUERRW(89 + i, ii), "")
+                    Dim 右辺 As String = If(GETUERRW(173 + i, ii), "")
+                    Dim 正誤 As String = If(GETUERRW(257 + i, ii), "")
+                    Dim 差額 As String = ""
+                    If (正誤 = "×" Or 正誤 = "△" Or 正誤 = "▲") And IsNumeric(左辺) Then
+                        差額 = Format(Val(左辺.Replace(",", "")) - Val(右辺.Replace(",", "")), "#,0")
+                    End If
+                    dbj.ExecuteParam("INSERT INTO GNERR (NENDO, TUKI, TCD, HCD, KBN, ERRCD, 様式, 対象項目, ﾁｪｯｸ内容, 左辺, 右辺, 正誤, 差額) VALUES (?, ?, ?, ?, ?, ?, ?, '', ?, ?, ?, ?, ?)",
+                        If(IsDate(GETUERRW(0, ii)), CDate(GETUERRW(0, ii)), Nothing), If(IsDate(GETUERRW(1, ii)), CDate(GETUERRW(1, ii)), Nothing),
+                        CInt(GETUERRW(2, ii)), CInt(GETUERRW(3, ii)), CInt(GETUERRW(4, ii)), cd, If(GETUERRW(5, ii), ""),
+                        If(内容.ContainsKey(cd), 内容(cd), ""), 左辺, 右辺, 正誤, 差額)
+                Next
+            Next
+            dbj.CommitTransaction()
+            BeginFlg = False
+            GNERR作 = True
+        Catch ex As Exception
+            Throw New Exception("GNERR作 " & ex.Message, ex)
+        Finally
+            If BeginFlg Then dbj.RollbackTransaction()
+        End Try
     End Function
 
 End Class

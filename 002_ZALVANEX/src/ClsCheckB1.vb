@@ -627,6 +627,7 @@ Public Class ClsCheckB1
                 If myReader.HasRows = True Then
                     '複数データがある場合
                     Do While myReader.Read
+                        If IsDBNull(myReader("tb1_ERRCD")) Then Continue Do '使わない枠（ｴﾗｰｺｰﾄﾞなし）は書かない
                         strSQLi = "insert into HJERR("
                         strSQLi += "  NENDO"
                         strSQLi += " ,TUKI"

@@ -466,10 +466,10 @@ Partial Public Class GB0画101
 
         Data_Insert = False
 
-        strSQL = Sql_Insert_Set_01()
-        ' Both insert statements are joined into one batch and run once in one transaction, so
-        ' either both rows are created or neither is.
-        strSQL = strSQL & Sql_Insert_Set_02()
+        Dim prm As Object() = Nothing
+        strSQL = Sql_Insert_Set_01(prm)
+        ' Both insert statements run in one transaction, so either both rows are created or
+        ' neither is.
 
         Try
             dbsys.Connect("kokuho", "kokuho", "DB_PASSWORD_PLACEHOLDER", -1)
@@ -477,7 +477,8 @@ Partial Public Class GB0画101
             ' only when one was opened.
             tran_flg = True
             dbsys.BeginTransaction()
-            dbsys.ExecuteSql(strSQL, -1)
+            dbsys.ExecuteParam(strSQL, prm)
+            dbsys.ExecuteParam(Sql_Insert_Set_02(prm), prm)
             dbsys.CommitTransaction()
             dbsys.Disconnect()
             Data_Insert = True
@@ -515,10 +516,11 @@ Partial Public Class GB0画101
             dbsys.BeginTransaction()
 
             '更新処理
-            strSQL = Sql_Update_Set_01()
+            Dim prm As Object() = Nothing
+            strSQL = Sql_Update_Set_01(prm)
             ' A zero result from this statement is treated as a change by another user. The throw
             ' sends control to the rollback, so neither statement is kept.
-            If dbsys.ExecuteSql5(strSQL, -1) = 0 Then
+            If dbsys.ExecuteParam(strSQL, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
 

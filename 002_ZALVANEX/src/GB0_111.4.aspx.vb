@@ -450,10 +450,10 @@ Partial Public Class GB0画111
         Dim rtn As Boolean = False
         Dim tran_flg As Boolean = False
 
-        ' Both insert statements run in one call inside one transaction, so either both rows are
-        ' created or neither is.
-        strSQL = Sql_Insert_Set_01()
-        strSQL += Sql_Insert_Set_02()
+        ' Both insert statements run inside one transaction, so either both rows are created or
+        ' neither is.
+        Dim prm As Object() = Nothing
+        strSQL = Sql_Insert_Set_01(prm)
 
         Try
             OdbcDb.Connect("kokuho", "kokuho", "DB_PASSWORD_PLACEHOLDER", -1)
@@ -461,7 +461,8 @@ Partial Public Class GB0画111
             ' and disconnect in the handler.
             tran_flg = True
             OdbcDb.BeginTransaction()
-            OdbcDb.ExecuteSql(strSQL, -1)
+            OdbcDb.ExecuteParam(strSQL, prm)
+            OdbcDb.ExecuteParam(Sql_Insert_Set_02(prm), prm)
             OdbcDb.CommitTransaction()
             OdbcDb.Disconnect()
             rtn = True
@@ -503,10 +504,11 @@ Partial Public Class GB0画111
             tran_flg = True
             OdbcDb.BeginTransaction()
 
-            strSQL = Sql_Update_Set_01()
+            Dim prm As Object() = Nothing
+            strSQL = Sql_Update_Set_01(prm)
             ' If no row is affected, the record is treated as changed by someone else. Both
             ' statements must each affect a row, otherwise the whole transaction is rolled back.
-            If OdbcDb.ExecuteSql5(strSQL, -1) = 0 Then Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
+            If OdbcDb.ExecuteParam(strSQL, prm).Rows.Count = 0 Then Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
 
             strSQL = Sql_Update_Set_02()
             If OdbcDb.ExecuteSql5(strSQL, -1) = 0 Then Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")

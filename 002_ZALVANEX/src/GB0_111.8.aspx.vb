@@ -239,152 +239,158 @@ Partial Public Class GB0画111
     End Sub
 
     ''' <summary>
-    ''' GETUB0 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUB0 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_01() As String
-        Dim Sql As String
-
-        Sql = "INSERT INTO GETUB0 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-
-        Return Sql
+    Private Function Sql_Insert_Set_01(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUB0", prm)
     End Function
 
     ''' <summary>
-    ''' GETUB02 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUB02 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_02() As String
-        Dim Sql As String
-
-        Sql = "INSERT INTO GETUB02 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-
-        Return Sql
+    Private Function Sql_Insert_Set_02(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUB02", prm)
     End Function
 
     ''' <summary>
-    ''' GETUB0 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUB0 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_01() As String
-        Dim Sql As String
+    Private Function Sql_Update_Set_01(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUB0", New Object(,) {
+            {"G0B023", B23},
+            {"G0B030", B30},
+            {"G0B033", B33},
+            {"G0B035", B35},
+            {"G0B036", B36},
+            {"G0B037", B37},
+            {"G0B038", B38},
+            {"G0B039", B39},
+            {"G0B040", B40},
+            {"G0B041", B41},
+            {"G0B042", B42},
+            {"G0B043", B43},
+            {"G0B044", B44},
+            {"G0B071", B71},
+            {"G0B072", B72},
+            {"G0B073", B73},
+            {"G0B074", B74},
+            {"G0B075", B75},
+            {"G0B077", B77},
+            {"G0B078", B78},
+            {"G0B079", B79},
+            {"G0B080", B80},
+            {"G0B084", B84},
+            {"G0B085", B85},
+            {"G0B090", B90},
+            {"G0B091", B91},
+            {"G0B092", B92},
+            {"G0B093", B93},
+            {"G0B094", B94},
+            {"G0B095", B95},
+            {"G0B096", B96},
+            {"G0B097", B97},
+            {"G0B098", B98},
+            {"G0B099", B99},
+            {"G0B100", B100},
+            {"G0B101", B101},
+            {"G0B102", B102},
+            {"G0B103", B103},
+            {"G0B104", B104},
+            {"G0B105", B105},
+            {"G0B106", B106},
+            {"G0B107", B107},
+            {"G0B108", B108},
+            {"G0B109", B109},
+            {"G0B110", B110},
+            {"G0B111", B111},
+            {"G0B112", B112},
+            {"G0B113", B113},
+            {"G0B114", B114},
+            {"G0B115", B115},
+            {"G0B116", B116},
+            {"G0B117", B117},
+            {"G0B118", B118},
+            {"G0B119", B119},
+            {"G0B120", B120},
+            {"G0B121", B121},
+            {"G0B122", B122},
+            {"G0B123", B123},
+            {"G0B124", B124},
+            {"G0B125", B125},
+            {"G0B126", B126},
+            {"G0B127", B127},
+            {"G0B128", B128},
+            {"G0B129", B129},
+            {"G0B130", B130},
+            {"G0B131", B131},
+            {"G0B132", B132},
+            {"G0B133", B133},
+            {"G0B134", B134},
+            {"G0B135", B135},
+            {"G0B136", B136},
+            {"G0B137", B137},
+            {"G0B138", B138},
+            {"G0B139", B139},
+            {"G0B140", B140},
+            {"G0B141", B141},
+            {"G0B142", B142},
+            {"G0B143", B143},
+            {"G0B152", B152},
+            {"G0B154", B154},
+            {"G0B159", B159},
+            {"G0B160", B160},
+            {"G0B161", B161},
+            {"G0B162", B162},
+            {"G0B163", B163},
+            {"G0B174", B174},
+            {"G0B175", B175},
+            {"G0B185", B185},
+            {"G0B186", B186},
+            {"G0B190", B190},
+            {"G0B201", B201},
+            {"G0B207", B207},
+            {"G0B208", B208},
+            {"G0B209", B209},
+            {"G0B210", B210},
+            {"G0B211", B211},
+            {"GYB4_2", YB4_2},
+            {"GYB5_2", YB5_2},
+            {"GYB6_2", YB6_2},
+            {"GYB7_1", YB7_1},
+            {"GYB7_2", YB7_2},
+            {"GYB8_1", YB8_1},
+            {"GYB8_2", YB8_2},
+            {"GYB9_1", YB9_1},
+            {"RITU01", B率1},
+            {"RITU02", B率2},
+            {"RITU03", B率3},
+            {"MSG101", 備考01.Text},
+            {"MSG102", 備考02.Text},
+            {"MSG103", 備考03.Text}}, gupdchk(1), prm)
+    End Function
 
-        Sql = "UPDATE GETUB0 SET "
-        Sql = Sql & " G0B023 =  " & Decimal.Parse(B23.Text).ToString
-        Sql = Sql & ",G0B030 =  " & Decimal.Parse(B30.Text).ToString
-        Sql = Sql & ",G0B033 =  " & Decimal.Parse(B33.Text).ToString
-        Sql = Sql & ",G0B035 =  " & Decimal.Parse(B35.Text).ToString
-        Sql = Sql & ",G0B036 =  " & Decimal.Parse(B36.Text).ToString
-        Sql = Sql & ",G0B037 =  " & Decimal.Parse(B37.Text).ToString
-        Sql = Sql & ",G0B038 =  " & Decimal.Parse(B38.Text).ToString
-        Sql = Sql & ",G0B039 =  " & Decimal.Parse(B39.Text).ToString
-        Sql = Sql & ",G0B040 =  " & Decimal.Parse(B40.Text).ToString
-        Sql = Sql & ",G0B041 =  " & Decimal.Parse(B41.Text).ToString
-        Sql = Sql & ",G0B042 =  " & Decimal.Parse(B42.Text).ToString
-        Sql = Sql & ",G0B043 =  " & Decimal.Parse(B43.Text).ToString
-        Sql = Sql & ",G0B044 =  " & Decimal.Parse(B44.Text).ToString
-        Sql = Sql & ",G0B071 =  " & Decimal.Parse(B71.Text).ToString
-        Sql = Sql & ",G0B072 =  " & Decimal.Parse(B72.Text).ToString
-        Sql = Sql & ",G0B073 =  " & Decimal.Parse(B73.Text).ToString
-        Sql = Sql & ",G0B074 =  " & Decimal.Parse(B74.Text).ToString
-        Sql = Sql & ",G0B075 =  " & Decimal.Parse(B75.Text).ToString
-        Sql = Sql & ",G0B077 =  " & Decimal.Parse(B77.Text).ToString
-        Sql = Sql & ",G0B078 =  " & Decimal.Parse(B78.Text).ToString
-        Sql = Sql & ",G0B079 =  " & Decimal.Parse(B79.Text).ToString
-        Sql = Sql & ",G0B080 =  " & Decimal.Parse(B80.Text).ToString
-        Sql = Sql & ",G0B084 =  " & Decimal.Parse(B84.Text).ToString
-        Sql = Sql & ",G0B085 =  " & Decimal.Parse(B85.Text).ToString
-        Sql = Sql & ",G0B090 =  " & Decimal.Parse(B90.Text).ToString
-        Sql = Sql & ",G0B091 =  " & Decimal.Parse(B91.Text).ToString
-        Sql = Sql & ",G0B092 =  " & Decimal.Parse(B92.Text).ToString
-        Sql = Sql & ",G0B093 =  " & Decimal.Parse(B93.Text).ToString
-        Sql = Sql & ",G0B094 =  " & Decimal.Parse(B94.Text).ToString
-        Sql = Sql & ",G0B095 =  " & Decimal.Parse(B95.Text).ToString
-        Sql = Sql & ",G0B096 =  " & Decimal.Parse(B96.Text).ToString
-        Sql = Sql & ",G0B097 =  " & Decimal.Parse(B97.Text).ToString
-        Sql = Sql & ",G0B098 =  " & Decimal.Parse(B98.Text).ToString
-        Sql = Sql & ",G0B099 =  " & Decimal.Parse(B99.Text).ToString
-        Sql = Sql & ",G0B100 =  " & Decimal.Parse(B100.Text).ToString
-        Sql = Sql & ",G0B101 =  " & Decimal.Parse(B101.Text).ToString
-        Sql = Sql & ",G0B102 =  " & Decimal.Parse(B102.Text).ToString
-        Sql = Sql & ",G0B103 =  " & Decimal.Parse(B103.Text).ToString
-        Sql = Sql & ",G0B104 =  " & Decimal.Parse(B104.Text).ToString
-        Sql = Sql & ",G0B105 =  " & Decimal.Parse(B105.Text).ToString
-        Sql = Sql & ",G0B106 =  " & Decimal.Parse(B106.Text).ToString
-        Sql = Sql & ",G0B107 =  " & Decimal.Parse(B107.Text).ToString
-        Sql = Sql & ",G0B108 =  " & Decimal.Parse(B108.Text).ToString
-        Sql = Sql & ",G0B109 =  " & Decimal.Parse(B109.Text).ToString
-        Sql = Sql & ",G0B110 =  " & Decimal.Parse(B110.Text).ToString
-        Sql = Sql & ",G0B111 =  " & Decimal.Parse(B111.Text).ToString
-        Sql = Sql & ",G0B112 =  " & Decimal.Parse(B112.Text).ToString
-        Sql = Sql & ",G0B113 =  " & Decimal.Parse(B113.Text).ToString
-        Sql = Sql & ",G0B114 =  " & Decimal.Parse(B114.Text).ToString
-        Sql = Sql & ",G0B115 =  " & Decimal.Parse(B115.Text).ToString
-        Sql = Sql & ",G0B116 =  " & Decimal.Parse(B116.Text).ToString
-        Sql = Sql & ",G0B117 =  " & Decimal.Parse(B117.Text).ToString
-        Sql = Sql & ",G0B118 =  " & Decimal.Parse(B118.Text).ToString
-        Sql = Sql & ",G0B119 =  " & Decimal.Parse(B119.Text).ToString
-        Sql = Sql & ",G0B120 =  " & Decimal.Parse(B120.Text).ToString
-        Sql = Sql & ",G0B121 =  " & Decimal.Parse(B121.Text).ToString
-        Sql = Sql & ",G0B122 =  " & Decimal.Parse(B122.Text).ToString
-        Sql = Sql & ",G0B123 =  " & Decimal.Parse(B123.Text).ToString
-        Sql = Sql & ",G0B124 =  " & Decimal.Parse(B124.Text).ToString
-        Sql = Sql & ",G0B125 =  " & Decimal.Parse(B125.Text).ToString
-        Sql = Sql & ",G0B126 =  " & Decimal.Parse(B126.Text).ToString
-        Sql = Sql & ",G0B127 =  " & Decimal.Parse(B127.Text).ToString
-        Sql = Sql & ",G0B128 =  " & Decimal.Parse(B128.Text).ToString
-        Sql = Sql & ",G0B129 =  " & Decimal.Parse(B129.Text).ToString
-        Sql = Sql & ",G0B130 =  " & Decimal.Parse(B130.Text).ToString
-        Sql = Sql & ",G0B131 =  " & Decimal.Parse(B131.Text).ToString
-        Sql = Sql & ",G0B132 =  " & Decimal.Parse(B132.Text).ToString
-        Sql = Sql & ",G0B133 =  " & Decimal.Parse(B133.Text).ToString
-        Sql = Sql & ",G0B134 =  " & Decimal.Parse(B134.Text).ToString
-        Sql = Sql & ",G0B135 =  " & Decimal.Parse(B135.Text).ToString
-        Sql = Sql & ",G0B136 =  " & Decimal.Parse(B136.Text).ToString
-        Sql = Sql & ",G0B137 =  " & Decimal.Parse(B137.Text).ToString
-        Sql = Sql & ",G0B138 =  " & Decimal.Parse(B138.Text).ToString
-        Sql = Sql & ",G0B139 =  " & Decimal.Parse(B139.Text).ToString
-        Sql = Sql & ",G0B140 =  " & Decimal.Parse(B140.Text).ToString
-        Sql = Sql & ",G0B141 =  " & Decimal.Parse(B141.Text).ToString
-        Sql = Sql & ",G0B142 =  " & Decimal.Parse(B142.Text).ToString
-        Sql = Sql & ",G0B143 =  " & Decimal.Parse(B143.Text).ToString
-        Sql = Sql & ",G0B152 =  " & Decimal.Parse(B152.Text).ToString
-        Sql = Sql & ",G0B154 =  " & Decimal.Parse(B154.Text).ToString
-        Sql = Sql & ",G0B159 =  " & Decimal.Parse(B159.Text).ToString
-        Sql = Sql & ",G0B160 =  " & Decimal.Parse(B160.Text).ToString
-        Sql = Sql & ",G0B161 =  " & Decimal.Parse(B161.Text).ToString
-        Sql = Sql & ",G0B162 =  " & Decimal.Parse(B162.Text).ToString
-        Sql = Sql & ",G0B163 =  " & Decimal.Parse(B163.Text).ToString
-        Sql = Sql & ",G0B174 =  " & Decimal.Parse(B174.Text).ToString
-        Sql = Sql & ",G0B175 =  " & Decimal.Parse(B175.Text).ToString
-        Sql = Sql & ",G0B185 =  " & Decimal.Parse(B185.Text).ToString
-        Sql = Sql & ",G0B186 =  " & Decimal.Parse(B186.Text).ToString
-        Sql = Sql & ",G0B190 =  " & Decimal.Parse(B190.Text).ToString
-        Sql = Sql & ",G0B201 =  " & Decimal.Parse(B201.Text).ToString
-        Sql = Sql & ",G0B207 =  " & Decimal.Parse(B207.Text).ToString
-        Sql = Sql & ",G0B208 =  " & Decimal.Parse(B208.Text).ToString
-        Sql = Sql & ",G0B209 =  " & Decimal.Parse(B209.Text).ToString
-        Sql = Sql & ",G0B210 =  " & Decimal.Parse(B210.Text).ToString
-        Sql = Sql & ",G0B211 =  " & Decimal.Parse(B211.Text).ToString
-        Sql = Sql & ",GYB4_2 =  " & Decimal.Parse(YB4_2.Text).ToString
-        Sql = Sql & ",GYB5_2 =  " & Decimal.Parse(YB5_2.Text).ToString
-        Sql = Sql & ",GYB6_2 =  " & Decimal.Parse(YB6_2.Text).ToString
-        Sql = Sql & ",GYB7_1 =  " & Decimal.Parse(YB7_1.Text).ToString
-        Sql = Sql & ",GYB7_2 =  " & Decimal.Parse(YB7_2.Text).ToString
-        Sql = Sql & ",GYB8_1 =  " & Decimal.Parse(YB8_1.Text).ToString
-        Sql = Sql & ",GYB8_2 =  " & Decimal.Parse(YB8_2.Text).ToString
-        Sql = Sql & ",GYB9_1 =  " & Decimal.Parse(YB9_1.Text).ToString
-        Sql = Sql & ",RITU01 =  " & Decimal.Parse(B率1.Text).ToString
-        Sql = Sql & ",RITU02 =  " & Decimal.Parse(B率2.Text).ToString
-        Sql = Sql & ",RITU03 =  " & Decimal.Parse(B率3.Text).ToString
-        Sql = Sql & ",MSG101 = '" & Replace(備考01.Text, "'", "''") & "'"
-        Sql = Sql & ",MSG102 = '" & Replace(備考02.Text, "'", "''") & "'"
-        Sql = Sql & ",MSG103 = '" & Replace(備考03.Text, "'", "''") & "'"
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  NENDO = '" & gﾈﾝﾄﾞ & "'" & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(1) & "';"
+    ''' <summary>
+    ''' 表 tbl にキー行（年度・年月・都道府県・保険者・区分・チェックキー）を追加する INSERT。値は prm に入る
+    ''' </summary>
+    Private Function Sql_Insert_Prm(ByVal tbl As String, ByRef prm As Object()) As String
+        prm = New Object() {gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gdiv, gchkkey}
+        Return "INSERT INTO " & tbl & " (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, CDATE) VALUES (?, ?, ?, ?, ?, ?, 0, now())"
+    End Function
 
+    ''' <summary>
+    ''' 表 tbl の項目（列名, テキストボックス＝数値 または 文字列）を更新する UPDATE。値は prm に入る。
+    ''' UPDCHK が読んだとき（oldchk）のままの行だけを新しい UPDCHK（gupdchk(0)）にし、その行を返す（0 行は他のユーザが更新済）
+    ''' </summary>
+    Private Function Sql_Update_Prm(ByVal tbl As String, ByVal 項目(,) As Object, ByVal oldchk As String, ByRef prm As Object()) As String
+        Dim Sql As String = "WITH u AS (UPDATE " & tbl & " SET UPDCHK = ?"
+        Dim p As New List(Of Object) From {gupdchk(0)}
+        For i As Integer = 0 To 項目.GetUpperBound(0)
+            Sql &= ", " & 項目(i, 0) & " = ?"
+            p.Add(If(TypeOf 項目(i, 1) Is TextBox, Decimal.Parse(項目(i, 1).Text), 項目(i, 1)))
+        Next
+        Sql &= " WHERE TCD = ? AND HCD = ? AND NENDO = ? AND TUKI = ? AND UPDCHK = ? RETURNING UPDCHK) SELECT UPDCHK FROM u"
+        p.AddRange(New Object() {gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, oldchk})
+        prm = p.ToArray
         Return Sql
     End Function
 

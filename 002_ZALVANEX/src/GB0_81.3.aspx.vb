@@ -455,10 +455,10 @@ Partial Public Class GB0画81
         Dim RV As Boolean = False
 
         '----ＳＱＬ文字列の生成----
-        strSQL = Sql_Insert_Set_01()
-        ' Both insert statements go to the database in one call inside one transaction, so either
-        ' both rows are created or neither is.
-        strSQL += Sql_Insert_Set_02()
+        Dim prm As Object() = Nothing
+        strSQL = Sql_Insert_Set_01(prm)
+        ' Both insert statements run inside one transaction, so either both rows are created or
+        ' neither is.
 
         Try
             '----データベースを開いて更新
@@ -468,7 +468,8 @@ Partial Public Class GB0画81
             NowTrans = True
             Call DB.BeginTransaction()
 
-            Call DB.ExecuteSql(strSQL, -1)
+            Call DB.ExecuteParam(strSQL, prm)
+            Call DB.ExecuteParam(Sql_Insert_Set_02(prm), prm)
 
             Call DB.CommitTransaction()
 
@@ -524,12 +525,13 @@ Partial Public Class GB0画81
             Call DB.BeginTransaction()
 
             '----ＳＱＬ文字列の生成----
-            strSQL = Sql_Update_Set_01()
+            Dim prm As Object() = Nothing
+            strSQL = Sql_Update_Set_01(prm)
 
             ' A result of zero from either statement is treated as another user having changed the
             ' record since it was loaded. The exception rolls back both statements, so the two
             ' tables are never left half-updated.
-            If DB.ExecuteSql5(strSQL, -1) = 0 Then
+            If DB.ExecuteParam(strSQL, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
             strSQL = Sql_Update_Set_02()

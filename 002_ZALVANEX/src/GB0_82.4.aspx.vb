@@ -441,10 +441,10 @@ Partial Public Class GB0画82
         Dim myTrans As Boolean = False
         Data_Insert = False
 
-        ' Both insert statements are joined into one batch and run in one transaction, so they are
-        ' committed or rolled back together.
-        strSQL = Sql_Insert_Set_01()
-        strSQL = strSQL & Sql_Insert_Set_02()
+        ' Both insert statements run in one transaction, so they are committed or rolled back
+        ' together.
+        Dim prm As Object() = Nothing
+        strSQL = Sql_Insert_Set_01(prm)
 
         Try
             cnb.Connect("kokuho", "kokuho", "kokuho", -1)
@@ -452,7 +452,8 @@ Partial Public Class GB0画82
             ' disconnect.
             myTrans = True
             cnb.BeginTransaction()
-            cnb.ExecuteSql(strSQL, -1)
+            cnb.ExecuteParam(strSQL, prm)
+            cnb.ExecuteParam(Sql_Insert_Set_02(prm), prm)
             cnb.CommitTransaction()
             cnb.Disconnect()
 
@@ -493,11 +494,12 @@ Partial Public Class GB0画82
             myTrans = True
             cnb.BeginTransaction()
 
-            strSQL = Sql_Update_Set_01()
+            Dim prm As Object() = Nothing
+            strSQL = Sql_Update_Set_01(prm)
             ' A count of 0 is treated as another user having changed the row since it was read.
             ' The exception rolls back both statements, so neither half of the record is saved
             ' alone.
-            If cnb.ExecuteSql5(strSQL, -1) = 0 Then
+            If cnb.ExecuteParam(strSQL, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
 

@@ -527,10 +527,10 @@ Partial Public Class GB0画91
         Data_Insert = False
 
         'データ項目SQLセット
-        strSQL = Sql_Insert_Set_01()
-        ' Both insert parts are sent in a single ExecuteSql call inside one transaction, so they
-        ' are committed or rolled back together.
-        strSQL = strSQL + Sql_Insert_Set_02()
+        Dim prm As Object() = Nothing
+        strSQL = Sql_Insert_Set_01(prm)
+        ' Both insert parts run inside one transaction, so they are committed or rolled back
+        ' together.
         Try
             '２．データベース接続
             odbc.Connect("kokuho", "kokuho", "kokuho", -1)
@@ -540,7 +540,8 @@ Partial Public Class GB0画91
             'トランザクション開始
             odbc.BeginTransaction()
             '３．ＳＱＬ実行（Insert)
-            odbc.ExecuteSql(strSQL, -1)
+            odbc.ExecuteParam(strSQL, prm)
+            odbc.ExecuteParam(Sql_Insert_Set_02(prm), prm)
             'コミット
             odbc.CommitTransaction()
             '１０．後処理
@@ -589,10 +590,11 @@ Partial Public Class GB0画91
             odbc.BeginTransaction()
             '３．ＳＱＬ実行（UPDATE)
             '更新SQL作成
-            strSQL = Sql_Update_Set_01()
+            Dim prm As Object() = Nothing
+            strSQL = Sql_Update_Set_01(prm)
             ' Zero affected rows is taken as another user's edit. Throwing sends control to the
             ' catch, which rolls back.
-            If odbc.ExecuteSql5(strSQL, -1) = 0 Then
+            If odbc.ExecuteParam(strSQL, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
             '更新SQL作成

@@ -404,14 +404,15 @@ Partial Public Class GB0画92
         Dim blnTra As Boolean = False
 
         Data_Insert = False
-        strSQL = Sql_Insert_Set_01()  ' @Param -> publicに移行
-        strSQL += Sql_Insert_Set_02() ' @Param
+        Dim prm As Object() = Nothing
+        strSQL = Sql_Insert_Set_01(prm)  ' @Param -> publicに移行
 
         Try
             dbcls.Connect("kokuho", "kokuho", "kokuho", -1)
             blnTra = True
             dbcls.BeginTransaction()
-            dbcls.ExecuteSql(strSQL, -1)
+            dbcls.ExecuteParam(strSQL, prm)
+            dbcls.ExecuteParam(Sql_Insert_Set_02(prm), prm)
             dbcls.CommitTransaction()
             dbcls.Disconnect()
 
@@ -443,8 +444,9 @@ Partial Public Class GB0画92
             dbcls.Connect("kokuho", "kokuho", "kokuho", -1)
             blnTra = True
             dbcls.BeginTransaction()
-            strSQL = Sql_Update_Set_01()
-            If dbcls.ExecuteSql5(strSQL, -1) = 0 Then
+            Dim prm As Object() = Nothing
+            strSQL = Sql_Update_Set_01(prm)
+            If dbcls.ExecuteParam(strSQL, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
             strSQL = Sql_Update_Set_02()

@@ -187,6 +187,15 @@ Partial Public Class GC0画52
             NENDO.Visible = False
             TUKI.Visible = False
             エラー数.Visible = False
+            エラー表示.Visible = False
+            '計算で求める項目（背景が薄黄色）は入力させない
+            For Each tb As TextBox In {C036, C048, C572, C580, C379, C395, C403, C419, C425, C437, C069, C074, エラー表示}
+                tb.ReadOnly = True
+            Next
+            '保険者（様式３・５・６）は集計表を使わない
+            If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
+                集計表.Visible = False
+            End If
             様式名.Text = IIf(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887, "様式３", "様式９")
             集計表.Text = "集計表"
             If (gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 299) Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 999 Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 0 Then
@@ -198,8 +207,13 @@ Partial Public Class GC0画52
             年月.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度　：　" & cm.GetWareki(gﾈﾝｹﾞﾂ.ToString("yyyyMMdd")) & "年" & gﾈﾝｹﾞﾂ.ToString("M月") & "（" & 診療月.Text & "）"
             TCD.Text = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00")
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            '都道府県名・保険者名
+            Dim mdb As New OdbcDbIf
+            mdb.Connect("kokuho", "kokuho", "kokuho", -1)
+            Dim mdt As DataTable = mdb.ExecuteParam("SELECT (SELECT TNM FROM 都道府県ﾏｽﾀ WHERE TCD = ?), (SELECT HNM FROM 保険者マスタ WHERE TCD = ? AND HCD = ?)", gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
+            mdb.Dispose()
+            TNM.Text = mdt.Rows(0)(0).ToString
+            HNM.Text = mdt.Rows(0)(1).ToString
             NENDO.Text = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
             TUKI.Text = gﾈﾝｹﾞﾂ.ToString("yyyy/MM/dd")
 
@@ -251,7 +265,12 @@ Partial Public Class GC0画52
             odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
             Trans = True
             odbcDB.BeginTransaction()
-            odbcDB.ExecuteSql(Sql_Insert_Set_01() & Sql_Insert_Set_02() & Sql_Insert_Set_03() & Sql_Insert_Set_04() & Sql_Insert_Set_05(), -1)
+            Dim prm As Object() = Nothing
+            odbcDB.ExecuteParam(Sql_Insert_Set_01(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_02(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_03(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_04(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_05(prm), prm)
             odbcDB.CommitTransaction()
             odbcDB.Disconnect()
             Success = True
@@ -281,19 +300,26 @@ Partial Public Class GC0画52
             odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
             Trans = True
             odbcDB.BeginTransaction()
-            If odbcDB.ExecuteSql5(Sql_Update_Set_01(), -1) = 0 Then
+            Dim prm As Object() = Nothing
+            Dim sql As String
+            sql = Sql_Update_Set_01(prm)
+            If odbcDB.ExecuteParam(sql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
-            If odbcDB.ExecuteSql5(Sql_Update_Set_02(), -1) = 0 Then
+            sql = Sql_Update_Set_02(prm)
+            If odbcDB.ExecuteParam(sql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
-            If odbcDB.ExecuteSql5(Sql_Update_Set_03(), -1) = 0 Then
+            sql = Sql_Update_Set_03(prm)
+            If odbcDB.ExecuteParam(sql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
-            If odbcDB.ExecuteSql5(Sql_Update_Set_04(), -1) = 0 Then
+            sql = Sql_Update_Set_04(prm)
+            If odbcDB.ExecuteParam(sql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
-            If odbcDB.ExecuteSql5(Sql_Update_Set_05(), -1) = 0 Then
+            sql = Sql_Update_Set_05(prm)
+            If odbcDB.ExecuteParam(sql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
             odbcDB.CommitTransaction()
@@ -318,218 +344,173 @@ Partial Public Class GC0画52
     End Function
 
     ''' <summary>
-    ''' GETUC0 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUC0 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_01() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUC0 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_01(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUC0", prm)
     End Function
 
     ''' <summary>
-    ''' GETUC02 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUC02 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_02() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUC02 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_02(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUC02", prm)
     End Function
 
     ''' <summary>
-    ''' GETUC03 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUC03 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_03() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUC03 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_03(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUC03", prm)
     End Function
 
     ''' <summary>
-    ''' GETUC04 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUC04 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_04() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUC04 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_04(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUC04", prm)
     End Function
 
     ''' <summary>
-    ''' GETUC05 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUC05 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_05() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUC05 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_05(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUC05", prm)
     End Function
 
     ''' <summary>
-    ''' GETUC0 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUC0 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_01() As String
-        Dim Sql As String
-        Sql = "UPDATE GETUC0 SET "
-        Sql = Sql & " G0C031 =  " & Decimal.Parse(C031.Text).ToString
-        Sql = Sql & ",G0C032 =  " & Decimal.Parse(C032.Text).ToString
-        Sql = Sql & ",G0C033 =  " & Decimal.Parse(C033.Text).ToString
-        Sql = Sql & ",G0C034 =  " & Decimal.Parse(C034.Text).ToString
-        Sql = Sql & ",G0C035 =  " & Decimal.Parse(C035.Text).ToString
-        Sql = Sql & ",G0C036 =  " & Decimal.Parse(C036.Text).ToString
-        Sql = Sql & ",G0C043 =  " & Decimal.Parse(C043.Text).ToString
-        Sql = Sql & ",G0C044 =  " & Decimal.Parse(C044.Text).ToString
-        Sql = Sql & ",G0C045 =  " & Decimal.Parse(C045.Text).ToString
-        Sql = Sql & ",G0C046 =  " & Decimal.Parse(C046.Text).ToString
-        Sql = Sql & ",G0C047 =  " & Decimal.Parse(C047.Text).ToString
-        Sql = Sql & ",G0C048 =  " & Decimal.Parse(C048.Text).ToString
-        Sql = Sql & ",G0C064 =  " & Decimal.Parse(C064.Text).ToString
-        Sql = Sql & ",G0C105 =  " & Decimal.Parse(C105.Text).ToString
-        Sql = Sql & ",G0C066 =  " & Decimal.Parse(C066.Text).ToString
-        Sql = Sql & ",G0C068 =  " & Decimal.Parse(C068.Text).ToString
-        Sql = Sql & ",G0C069 =  " & Decimal.Parse(C069.Text).ToString
-        Sql = Sql & ",G0C106 =  " & Decimal.Parse(C106.Text).ToString
-        Sql = Sql & ",G0C071 =  " & Decimal.Parse(C071.Text).ToString
-        Sql = Sql & ",G0C073 =  " & Decimal.Parse(C073.Text).ToString
-        Sql = Sql & ",G0C074 =  " & Decimal.Parse(C074.Text).ToString
-        Sql = Sql & ",MSG201 = '" & Replace(MSG201.Text, "'", "''") & "'"
-        Sql = Sql & ",MSG202 = '" & Replace(MSG202.Text, "'", "''") & "'"
-        Sql = Sql & ",MSG203 = '" & Replace(MSG203.Text, "'", "''") & "'"
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(1) & "';"
-        Return Sql
+    Private Function Sql_Update_Set_01(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUC0", New Object(,) {
+            {"G0C031", C031},
+            {"G0C032", C032},
+            {"G0C033", C033},
+            {"G0C034", C034},
+            {"G0C035", C035},
+            {"G0C036", C036},
+            {"G0C043", C043},
+            {"G0C044", C044},
+            {"G0C045", C045},
+            {"G0C046", C046},
+            {"G0C047", C047},
+            {"G0C048", C048},
+            {"G0C064", C064},
+            {"G0C105", C105},
+            {"G0C066", C066},
+            {"G0C068", C068},
+            {"G0C069", C069},
+            {"G0C106", C106},
+            {"G0C071", C071},
+            {"G0C073", C073},
+            {"G0C074", C074},
+            {"MSG201", MSG201.Text},
+            {"MSG202", MSG202.Text},
+            {"MSG203", MSG203.Text}}, gupdchk(1), prm)
     End Function
 
     ''' <summary>
-    ''' GETUC02 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUC02 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_02() As String
-        Dim Sql As String
-        Sql = "UPDATE GETUC02 SET "
-        Sql = Sql & " G0C375 =  " & Decimal.Parse(C375.Text).ToString
-        Sql = Sql & ",G0C376 =  " & Decimal.Parse(C376.Text).ToString
-        Sql = Sql & ",G0C581 =  " & Decimal.Parse(C581.Text).ToString
-        Sql = Sql & ",G0C377 =  " & Decimal.Parse(C377.Text).ToString
-        Sql = Sql & ",G0C582 =  " & Decimal.Parse(C582.Text).ToString
-        Sql = Sql & ",G0C378 =  " & Decimal.Parse(C378.Text).ToString
-        Sql = Sql & ",G0C583 =  " & Decimal.Parse(C583.Text).ToString
-        Sql = Sql & ",G0C379 =  " & Decimal.Parse(C379.Text).ToString
-        Sql = Sql & ",G0C391 =  " & Decimal.Parse(C391.Text).ToString
-        Sql = Sql & ",G0C392 =  " & Decimal.Parse(C392.Text).ToString
-        Sql = Sql & ",G0C584 =  " & Decimal.Parse(C584.Text).ToString
-        Sql = Sql & ",G0C393 =  " & Decimal.Parse(C393.Text).ToString
-        Sql = Sql & ",G0C585 =  " & Decimal.Parse(C585.Text).ToString
-        Sql = Sql & ",G0C394 =  " & Decimal.Parse(C394.Text).ToString
-        Sql = Sql & ",G0C586 =  " & Decimal.Parse(C586.Text).ToString
-        Sql = Sql & ",G0C395 =  " & Decimal.Parse(C395.Text).ToString
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(2) & "';"
-        Return Sql
+    Private Function Sql_Update_Set_02(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUC02", New Object(,) {
+            {"G0C375", C375},
+            {"G0C376", C376},
+            {"G0C581", C581},
+            {"G0C377", C377},
+            {"G0C582", C582},
+            {"G0C378", C378},
+            {"G0C583", C583},
+            {"G0C379", C379},
+            {"G0C391", C391},
+            {"G0C392", C392},
+            {"G0C584", C584},
+            {"G0C393", C393},
+            {"G0C585", C585},
+            {"G0C394", C394},
+            {"G0C586", C586},
+            {"G0C395", C395}}, gupdchk(2), prm)
     End Function
 
     ''' <summary>
-    ''' GETUC03 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUC03 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_03() As String
-        Dim Sql As String
-        Sql = "UPDATE GETUC03 SET "
-        Sql = Sql & " G0C399 =  " & Decimal.Parse(C399.Text).ToString
-        Sql = Sql & ",G0C400 =  " & Decimal.Parse(C400.Text).ToString
-        Sql = Sql & ",G0C587 =  " & Decimal.Parse(C587.Text).ToString
-        Sql = Sql & ",G0C401 =  " & Decimal.Parse(C401.Text).ToString
-        Sql = Sql & ",G0C588 =  " & Decimal.Parse(C588.Text).ToString
-        Sql = Sql & ",G0C402 =  " & Decimal.Parse(C402.Text).ToString
-        Sql = Sql & ",G0C589 =  " & Decimal.Parse(C589.Text).ToString
-        Sql = Sql & ",G0C403 =  " & Decimal.Parse(C403.Text).ToString
-        Sql = Sql & ",G0C415 =  " & Decimal.Parse(C415.Text).ToString
-        Sql = Sql & ",G0C416 =  " & Decimal.Parse(C416.Text).ToString
-        Sql = Sql & ",G0C590 =  " & Decimal.Parse(C590.Text).ToString
-        Sql = Sql & ",G0C417 =  " & Decimal.Parse(C417.Text).ToString
-        Sql = Sql & ",G0C591 =  " & Decimal.Parse(C591.Text).ToString
-        Sql = Sql & ",G0C418 =  " & Decimal.Parse(C418.Text).ToString
-        Sql = Sql & ",G0C592 =  " & Decimal.Parse(C592.Text).ToString
-        Sql = Sql & ",G0C419 =  " & Decimal.Parse(C419.Text).ToString
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(3) & "';"
-        Return Sql
+    Private Function Sql_Update_Set_03(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUC03", New Object(,) {
+            {"G0C399", C399},
+            {"G0C400", C400},
+            {"G0C587", C587},
+            {"G0C401", C401},
+            {"G0C588", C588},
+            {"G0C402", C402},
+            {"G0C589", C589},
+            {"G0C403", C403},
+            {"G0C415", C415},
+            {"G0C416", C416},
+            {"G0C590", C590},
+            {"G0C417", C417},
+            {"G0C591", C591},
+            {"G0C418", C418},
+            {"G0C592", C592},
+            {"G0C419", C419}}, gupdchk(3), prm)
     End Function
 
     ''' <summary>
-    ''' GETUC04 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUC04 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_04() As String
-        Dim Sql As String
-        Sql = "UPDATE GETUC04 SET "
-        Sql = Sql & " G0C420 =  " & Decimal.Parse(C420.Text).ToString
-        Sql = Sql & ",G0C421 =  " & Decimal.Parse(C421.Text).ToString
-        Sql = Sql & ",G0C422 =  " & Decimal.Parse(C422.Text).ToString
-        Sql = Sql & ",G0C423 =  " & Decimal.Parse(C423.Text).ToString
-        Sql = Sql & ",G0C593 =  " & Decimal.Parse(C593.Text).ToString
-        Sql = Sql & ",G0C424 =  " & Decimal.Parse(C424.Text).ToString
-        Sql = Sql & ",G0C594 =  " & Decimal.Parse(C594.Text).ToString
-        Sql = Sql & ",G0C425 =  " & Decimal.Parse(C425.Text).ToString
-        Sql = Sql & ",G0C432 =  " & Decimal.Parse(C432.Text).ToString
-        Sql = Sql & ",G0C433 =  " & Decimal.Parse(C433.Text).ToString
-        Sql = Sql & ",G0C434 =  " & Decimal.Parse(C434.Text).ToString
-        Sql = Sql & ",G0C435 =  " & Decimal.Parse(C435.Text).ToString
-        Sql = Sql & ",G0C595 =  " & Decimal.Parse(C595.Text).ToString
-        Sql = Sql & ",G0C436 =  " & Decimal.Parse(C436.Text).ToString
-        Sql = Sql & ",G0C596 =  " & Decimal.Parse(C596.Text).ToString
-        Sql = Sql & ",G0C437 =  " & Decimal.Parse(C437.Text).ToString
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(4) & "';"
-        Return Sql
+    Private Function Sql_Update_Set_04(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUC04", New Object(,) {
+            {"G0C420", C420},
+            {"G0C421", C421},
+            {"G0C422", C422},
+            {"G0C423", C423},
+            {"G0C593", C593},
+            {"G0C424", C424},
+            {"G0C594", C594},
+            {"G0C425", C425},
+            {"G0C432", C432},
+            {"G0C433", C433},
+            {"G0C434", C434},
+            {"G0C435", C435},
+            {"G0C595", C595},
+            {"G0C436", C436},
+            {"G0C596", C596},
+            {"G0C437", C437}}, gupdchk(4), prm)
     End Function
 
     ''' <summary>
-    ''' GETUC05 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUC05 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_05() As String
-        Dim Sql As String
-        Sql = "UPDATE GETUC05 SET "
-        Sql = Sql & " G0C559 =  " & Decimal.Parse(C559.Text).ToString
-        Sql = Sql & ",G0C560 =  " & Decimal.Parse(C560.Text).ToString
-        Sql = Sql & ",G0C561 =  " & Decimal.Parse(C561.Text).ToString
-        Sql = Sql & ",G0C562 =  " & Decimal.Parse(C562.Text).ToString
-        Sql = Sql & ",G0C563 =  " & Decimal.Parse(C563.Text).ToString
-        Sql = Sql & ",G0C564 =  " & Decimal.Parse(C564.Text).ToString
-        Sql = Sql & ",G0C565 =  " & Decimal.Parse(C565.Text).ToString
-        Sql = Sql & ",G0C566 =  " & Decimal.Parse(C566.Text).ToString
-        Sql = Sql & ",G0C567 =  " & Decimal.Parse(C567.Text).ToString
-        Sql = Sql & ",G0C568 =  " & Decimal.Parse(C568.Text).ToString
-        Sql = Sql & ",G0C569 =  " & Decimal.Parse(C569.Text).ToString
-        Sql = Sql & ",G0C570 =  " & Decimal.Parse(C570.Text).ToString
-        Sql = Sql & ",G0C571 =  " & Decimal.Parse(C571.Text).ToString
-        Sql = Sql & ",G0C572 =  " & Decimal.Parse(C572.Text).ToString
-        Sql = Sql & ",G0C573 =  " & Decimal.Parse(C573.Text).ToString
-        Sql = Sql & ",G0C574 =  " & Decimal.Parse(C574.Text).ToString
-        Sql = Sql & ",G0C575 =  " & Decimal.Parse(C575.Text).ToString
-        Sql = Sql & ",G0C576 =  " & Decimal.Parse(C576.Text).ToString
-        Sql = Sql & ",G0C577 =  " & Decimal.Parse(C577.Text).ToString
-        Sql = Sql & ",G0C578 =  " & Decimal.Parse(C578.Text).ToString
-        Sql = Sql & ",G0C579 =  " & Decimal.Parse(C579.Text).ToString
-        Sql = Sql & ",G0C580 =  " & Decimal.Parse(C580.Text).ToString
-        Sql = Sql & ",G0C597 =  " & Decimal.Parse(C597.Text).ToString
-        Sql = Sql & ",G0C598 =  " & Decimal.Parse(C598.Text).ToString
-        Sql = Sql & ",G0C599 =  " & Decimal.Parse(C599.Text).ToString
-        Sql = Sql & ",G0C600 =  " & Decimal.Parse(C600.Text).ToString
-        Sql = Sql & ",G0C601 =  " & Decimal.Parse(C601.Text).ToString
-        Sql = Sql & ",G0C602 =  " & Decimal.Parse(C602.Text).ToString
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(5) & "';"
-        Return Sql
+    Private Function Sql_Update_Set_05(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUC05", New Object(,) {
+            {"G0C559", C559},
+            {"G0C560", C560},
+            {"G0C561", C561},
+            {"G0C562", C562},
+            {"G0C563", C563},
+            {"G0C564", C564},
+            {"G0C565", C565},
+            {"G0C566", C566},
+            {"G0C567", C567},
+            {"G0C568", C568},
+            {"G0C569", C569},
+            {"G0C570", C570},
+            {"G0C571", C571},
+            {"G0C572", C572},
+            {"G0C573", C573},
+            {"G0C574", C574},
+            {"G0C575", C575},
+            {"G0C576", C576},
+            {"G0C577", C577},
+            {"G0C578", C578},
+            {"G0C579", C579},
+            {"G0C580", C580},
+            {"G0C597", C597},
+            {"G0C598", C598},
+            {"G0C599", C599},
+            {"G0C600", C600},
+            {"G0C601", C601},
+            {"G0C602", C602}}, gupdchk(5), prm)
     End Function
 
     ''' <summary>
@@ -649,6 +630,18 @@ Partial Public Class GC0画52
                 If cusr Is Nothing Then cusr = C564
                 nerr = nerr + 1
             End If
+            '要注意データ（△：前年同月比）は ERR の付いていない項目に CHK を付ける
+            Dim 注意() As String = {"EGCC364", "EGCC365", "EGCC366", "EGCC367", "EGCC368", "EGCC369", "EGCC370", "EGCC371"}
+            Dim 注意項目() As TextBox = {C036, C036, C048, C048, C069, C069, C074, C074}
+            Dim 注意印() As Label = {C36MK, C36MK, C48MK, C48MK, C69MK, C69MK, C74MK, C74MK}
+            For i As Integer = 0 To 注意.Length - 1
+                If cm.Exist(1, 注意(i), "GNERR", "ERRCD", "正誤 = '△'") = True Then
+                    注意項目(i).BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                    If 注意印(i).Text = "" Then 注意印(i).Text = "CHK"
+                    If cusr Is Nothing Then cusr = 注意項目(i)
+                    nerr = nerr + 1
+                End If
+            Next
             エラー表示.Visible = True
             エラー数.Text = CStr(nerr)
             エラー表示.Text = "エラー　" & nerr.ToString("#0") & " 件"
@@ -689,5 +682,30 @@ Partial Public Class GC0画52
             Call Window_Open("PDF/GC0画52S.pdf", "計算式表示")
         End If
     End Sub
+
+    ''' <summary>
+    ''' 表 tbl にキー行（年度・年月・都道府県・保険者・区分・チェックキー）を追加する INSERT。値は prm に入る
+    ''' </summary>
+    Private Function Sql_Insert_Prm(ByVal tbl As String, ByRef prm As Object()) As String
+        prm = New Object() {gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gdiv, gchkkey}
+        Return "INSERT INTO " & tbl & " (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, CDATE) VALUES (?, ?, ?, ?, ?, ?, 0, now())"
+    End Function
+
+    ''' <summary>
+    ''' 表 tbl の項目（列名, テキストボックス＝数値 または 文字列）を更新する UPDATE。値は prm に入る。
+    ''' UPDCHK が読んだとき（oldchk）のままの行だけを新しい UPDCHK（gupdchk(0)）にし、その行を返す（0 行は他のユーザが更新済）
+    ''' </summary>
+    Private Function Sql_Update_Prm(ByVal tbl As String, ByVal 項目(,) As Object, ByVal oldchk As String, ByRef prm As Object()) As String
+        Dim Sql As String = "WITH u AS (UPDATE " & tbl & " SET UPDCHK = ?"
+        Dim p As New List(Of Object) From {gupdchk(0)}
+        For i As Integer = 0 To 項目.GetUpperBound(0)
+            Sql &= ", " & 項目(i, 0) & " = ?"
+            p.Add(If(TypeOf 項目(i, 1) Is TextBox, Decimal.Parse(項目(i, 1).Text), 項目(i, 1)))
+        Next
+        Sql &= " WHERE TCD = ? AND HCD = ? AND TUKI = ? AND UPDCHK = ? RETURNING UPDCHK) SELECT UPDCHK FROM u"
+        p.AddRange(New Object() {gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gﾈﾝｹﾞﾂ, oldchk})
+        prm = p.ToArray
+        Return Sql
+    End Function
 
 End Class

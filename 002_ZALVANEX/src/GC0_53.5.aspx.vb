@@ -205,6 +205,15 @@ Partial Public Class GC0画53
             NENDO.Visible = False
             TUKI.Visible = False
             エラー数.Visible = False
+            エラー表示.Visible = False
+            '計算で求める項目（背景が薄黄色）は入力させない
+            For Each tb As TextBox In {C084, C085, C086, C090, C091, C092, C612, C613, C614, C624, C625, C626, C447, C448, C449, C459, C460, C461, C471, C472, C473, C483, C484, C485, C495, C496, C497, C507, C508, C509, エラー表示}
+                tb.ReadOnly = True
+            Next
+            '保険者（様式３・５・６）は集計表を使わない
+            If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
+                集計表.Visible = False
+            End If
             様式名.Text = IIf(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887, "様式３", "様式９")
             集計表.Text = "集計表"
             If (gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 299) Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 999 Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 0 Then
@@ -216,8 +225,13 @@ Partial Public Class GC0画53
             年月.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度　：　" & cm.GetWareki(gﾈﾝｹﾞﾂ.ToString("yyyyMMdd")) & "年" & gﾈﾝｹﾞﾂ.ToString("M月") & "（" & 診療月.Text & "）"
             TCD.Text = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00")
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            '都道府県名・保険者名
+            Dim mdb As New OdbcDbIf
+            mdb.Connect("kokuho", "kokuho", "kokuho", -1)
+            Dim mdt As DataTable = mdb.ExecuteParam("SELECT (SELECT TNM FROM 都道府県ﾏｽﾀ WHERE TCD = ?), (SELECT HNM FROM 保険者マスタ WHERE TCD = ? AND HCD = ?)", gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
+            mdb.Dispose()
+            TNM.Text = mdt.Rows(0)(0).ToString
+            HNM.Text = mdt.Rows(0)(1).ToString
             NENDO.Text = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
             TUKI.Text = gﾈﾝｹﾞﾂ.ToString("yyyy/MM/dd")
 
@@ -269,7 +283,12 @@ Partial Public Class GC0画53
             odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
             Trans = True
             odbcDB.BeginTransaction()
-            odbcDB.ExecuteSql(Sql_Insert_Set_01() & Sql_Insert_Set_02() & Sql_Insert_Set_03() & Sql_Insert_Set_04() & Sql_Insert_Set_05(), -1)
+            Dim prm As Object() = Nothing
+            odbcDB.ExecuteParam(Sql_Insert_Set_01(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_02(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_03(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_04(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_05(prm), prm)
             odbcDB.CommitTransaction()
             odbcDB.Disconnect()
             Success = True
@@ -299,19 +318,26 @@ Partial Public Class GC0画53
             odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
             Trans = True
             odbcDB.BeginTransaction()
-            If odbcDB.ExecuteSql5(Sql_Update_Set_01(), -1) = 0 Then
+            Dim prm As Object() = Nothing
+            Dim sql As String
+            sql = Sql_Update_Set_01(prm)
+            If odbcDB.ExecuteParam(sql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
-            If odbcDB.ExecuteSql5(Sql_Update_Set_02(), -1) = 0 Then
+            sql = Sql_Update_Set_02(prm)
+            If odbcDB.ExecuteParam(sql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
-            If odbcDB.ExecuteSql5(Sql_Update_Set_03(), -1) = 0 Then
+            sql = Sql_Update_Set_03(prm)
+            If odbcDB.ExecuteParam(sql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
-            If odbcDB.ExecuteSql5(Sql_Update_Set_04(), -1) = 0 Then
+            sql = Sql_Update_Set_04(prm)
+            If odbcDB.ExecuteParam(sql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
-            If odbcDB.ExecuteSql5(Sql_Update_Set_05(), -1) = 0 Then
+            sql = Sql_Update_Set_05(prm)
+            If odbcDB.ExecuteParam(sql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
             odbcDB.CommitTransaction()
@@ -336,241 +362,196 @@ Partial Public Class GC0画53
     End Function
 
     ''' <summary>
-    ''' GETUC0 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUC0 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_01() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUC0 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_01(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUC0", prm)
     End Function
 
     ''' <summary>
-    ''' GETUC02 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUC02 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_02() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUC02 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_02(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUC02", prm)
     End Function
 
     ''' <summary>
-    ''' GETUC03 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUC03 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_03() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUC03 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_03(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUC03", prm)
     End Function
 
     ''' <summary>
-    ''' GETUC04 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUC04 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_04() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUC04 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_04(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUC04", prm)
     End Function
 
     ''' <summary>
-    ''' GETUC05 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUC05 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_05() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUC05 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_05(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUC05", prm)
     End Function
 
     ''' <summary>
-    ''' GETUC0 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUC0 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_01() As String
-        Dim Sql As String
-        Sql = "UPDATE GETUC0 SET "
-        Sql = Sql & " G0C075 =  " & Decimal.Parse(C075.Text).ToString
-        Sql = Sql & ",G0C076 =  " & Decimal.Parse(C076.Text).ToString
-        Sql = Sql & ",G0C077 =  " & Decimal.Parse(C077.Text).ToString
-        Sql = Sql & ",G0C078 =  " & Decimal.Parse(C078.Text).ToString
-        Sql = Sql & ",G0C079 =  " & Decimal.Parse(C079.Text).ToString
-        Sql = Sql & ",G0C080 =  " & Decimal.Parse(C080.Text).ToString
-        Sql = Sql & ",G0C081 =  " & Decimal.Parse(C081.Text).ToString
-        Sql = Sql & ",G0C082 =  " & Decimal.Parse(C082.Text).ToString
-        Sql = Sql & ",G0C083 =  " & Decimal.Parse(C083.Text).ToString
-        Sql = Sql & ",G0C084 =  " & Decimal.Parse(C084.Text).ToString
-        Sql = Sql & ",G0C085 =  " & Decimal.Parse(C085.Text).ToString
-        Sql = Sql & ",G0C086 =  " & Decimal.Parse(C086.Text).ToString
-        Sql = Sql & ",G0C087 =  " & Decimal.Parse(C087.Text).ToString
-        Sql = Sql & ",G0C088 =  " & Decimal.Parse(C088.Text).ToString
-        Sql = Sql & ",G0C089 =  " & Decimal.Parse(C089.Text).ToString
-        Sql = Sql & ",G0C107 =  " & Decimal.Parse(C107.Text).ToString
-        Sql = Sql & ",G0C108 =  " & Decimal.Parse(C108.Text).ToString
-        Sql = Sql & ",G0C109 =  " & Decimal.Parse(C109.Text).ToString
-        Sql = Sql & ",G0C110 =  " & Decimal.Parse(C110.Text).ToString
-        Sql = Sql & ",G0C111 =  " & Decimal.Parse(C111.Text).ToString
-        Sql = Sql & ",G0C112 =  " & Decimal.Parse(C112.Text).ToString
-        Sql = Sql & ",G0C090 =  " & Decimal.Parse(C090.Text).ToString
-        Sql = Sql & ",G0C091 =  " & Decimal.Parse(C091.Text).ToString
-        Sql = Sql & ",G0C092 =  " & Decimal.Parse(C092.Text).ToString
-        Sql = Sql & ",MSG301 = '" & Replace(MSG301.Text, "'", "''") & "'"
-        Sql = Sql & ",MSG302 = '" & Replace(MSG302.Text, "'", "''") & "'"
-        Sql = Sql & ",MSG303 = '" & Replace(MSG303.Text, "'", "''") & "'"
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(1) & "';"
-        Return Sql
+    Private Function Sql_Update_Set_01(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUC0", New Object(,) {
+            {"G0C075", C075},
+            {"G0C076", C076},
+            {"G0C077", C077},
+            {"G0C078", C078},
+            {"G0C079", C079},
+            {"G0C080", C080},
+            {"G0C081", C081},
+            {"G0C082", C082},
+            {"G0C083", C083},
+            {"G0C084", C084},
+            {"G0C085", C085},
+            {"G0C086", C086},
+            {"G0C087", C087},
+            {"G0C088", C088},
+            {"G0C089", C089},
+            {"G0C107", C107},
+            {"G0C108", C108},
+            {"G0C109", C109},
+            {"G0C110", C110},
+            {"G0C111", C111},
+            {"G0C112", C112},
+            {"G0C090", C090},
+            {"G0C091", C091},
+            {"G0C092", C092},
+            {"MSG301", MSG301.Text},
+            {"MSG302", MSG302.Text},
+            {"MSG303", MSG303.Text}}, gupdchk(1), prm)
     End Function
 
     ''' <summary>
-    ''' GETUC02 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUC02 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_02() As String
-        Dim Sql As String
-        Sql = "UPDATE GETUC02 SET "
-        Sql = Sql & " G0C438 =  " & Decimal.Parse(C438.Text).ToString
-        Sql = Sql & ",G0C439 =  " & Decimal.Parse(C439.Text).ToString
-        Sql = Sql & ",G0C440 =  " & Decimal.Parse(C440.Text).ToString
-        Sql = Sql & ",G0C441 =  " & Decimal.Parse(C441.Text).ToString
-        Sql = Sql & ",G0C442 =  " & Decimal.Parse(C442.Text).ToString
-        Sql = Sql & ",G0C443 =  " & Decimal.Parse(C443.Text).ToString
-        Sql = Sql & ",G0C444 =  " & Decimal.Parse(C444.Text).ToString
-        Sql = Sql & ",G0C445 =  " & Decimal.Parse(C445.Text).ToString
-        Sql = Sql & ",G0C446 =  " & Decimal.Parse(C446.Text).ToString
-        Sql = Sql & ",G0C447 =  " & Decimal.Parse(C447.Text).ToString
-        Sql = Sql & ",G0C448 =  " & Decimal.Parse(C448.Text).ToString
-        Sql = Sql & ",G0C449 =  " & Decimal.Parse(C449.Text).ToString
-        Sql = Sql & ",G0C450 =  " & Decimal.Parse(C450.Text).ToString
-        Sql = Sql & ",G0C451 =  " & Decimal.Parse(C451.Text).ToString
-        Sql = Sql & ",G0C452 =  " & Decimal.Parse(C452.Text).ToString
-        Sql = Sql & ",G0C453 =  " & Decimal.Parse(C453.Text).ToString
-        Sql = Sql & ",G0C454 =  " & Decimal.Parse(C454.Text).ToString
-        Sql = Sql & ",G0C455 =  " & Decimal.Parse(C455.Text).ToString
-        Sql = Sql & ",G0C456 =  " & Decimal.Parse(C456.Text).ToString
-        Sql = Sql & ",G0C457 =  " & Decimal.Parse(C457.Text).ToString
-        Sql = Sql & ",G0C458 =  " & Decimal.Parse(C458.Text).ToString
-        Sql = Sql & ",G0C459 =  " & Decimal.Parse(C459.Text).ToString
-        Sql = Sql & ",G0C460 =  " & Decimal.Parse(C460.Text).ToString
-        Sql = Sql & ",G0C461 =  " & Decimal.Parse(C461.Text).ToString
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(2) & "';"
-        Return Sql
+    Private Function Sql_Update_Set_02(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUC02", New Object(,) {
+            {"G0C438", C438},
+            {"G0C439", C439},
+            {"G0C440", C440},
+            {"G0C441", C441},
+            {"G0C442", C442},
+            {"G0C443", C443},
+            {"G0C444", C444},
+            {"G0C445", C445},
+            {"G0C446", C446},
+            {"G0C447", C447},
+            {"G0C448", C448},
+            {"G0C449", C449},
+            {"G0C450", C450},
+            {"G0C451", C451},
+            {"G0C452", C452},
+            {"G0C453", C453},
+            {"G0C454", C454},
+            {"G0C455", C455},
+            {"G0C456", C456},
+            {"G0C457", C457},
+            {"G0C458", C458},
+            {"G0C459", C459},
+            {"G0C460", C460},
+            {"G0C461", C461}}, gupdchk(2), prm)
     End Function
 
     ''' <summary>
-    ''' GETUC03 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUC03 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_03() As String
-        Dim Sql As String
-        Sql = "UPDATE GETUC03 SET "
-        Sql = Sql & " G0C462 =  " & Decimal.Parse(C462.Text).ToString
-        Sql = Sql & ",G0C463 =  " & Decimal.Parse(C463.Text).ToString
-        Sql = Sql & ",G0C464 =  " & Decimal.Parse(C464.Text).ToString
-        Sql = Sql & ",G0C465 =  " & Decimal.Parse(C465.Text).ToString
-        Sql = Sql & ",G0C466 =  " & Decimal.Parse(C466.Text).ToString
-        Sql = Sql & ",G0C467 =  " & Decimal.Parse(C467.Text).ToString
-        Sql = Sql & ",G0C468 =  " & Decimal.Parse(C468.Text).ToString
-        Sql = Sql & ",G0C469 =  " & Decimal.Parse(C469.Text).ToString
-        Sql = Sql & ",G0C470 =  " & Decimal.Parse(C470.Text).ToString
-        Sql = Sql & ",G0C471 =  " & Decimal.Parse(C471.Text).ToString
-        Sql = Sql & ",G0C472 =  " & Decimal.Parse(C472.Text).ToString
-        Sql = Sql & ",G0C473 =  " & Decimal.Parse(C473.Text).ToString
-        Sql = Sql & ",G0C474 =  " & Decimal.Parse(C474.Text).ToString
-        Sql = Sql & ",G0C475 =  " & Decimal.Parse(C475.Text).ToString
-        Sql = Sql & ",G0C476 =  " & Decimal.Parse(C476.Text).ToString
-        Sql = Sql & ",G0C477 =  " & Decimal.Parse(C477.Text).ToString
-        Sql = Sql & ",G0C478 =  " & Decimal.Parse(C478.Text).ToString
-        Sql = Sql & ",G0C479 =  " & Decimal.Parse(C479.Text).ToString
-        Sql = Sql & ",G0C480 =  " & Decimal.Parse(C480.Text).ToString
-        Sql = Sql & ",G0C481 =  " & Decimal.Parse(C481.Text).ToString
-        Sql = Sql & ",G0C482 =  " & Decimal.Parse(C482.Text).ToString
-        Sql = Sql & ",G0C483 =  " & Decimal.Parse(C483.Text).ToString
-        Sql = Sql & ",G0C484 =  " & Decimal.Parse(C484.Text).ToString
-        Sql = Sql & ",G0C485 =  " & Decimal.Parse(C485.Text).ToString
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(3) & "';"
-        Return Sql
+    Private Function Sql_Update_Set_03(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUC03", New Object(,) {
+            {"G0C462", C462},
+            {"G0C463", C463},
+            {"G0C464", C464},
+            {"G0C465", C465},
+            {"G0C466", C466},
+            {"G0C467", C467},
+            {"G0C468", C468},
+            {"G0C469", C469},
+            {"G0C470", C470},
+            {"G0C471", C471},
+            {"G0C472", C472},
+            {"G0C473", C473},
+            {"G0C474", C474},
+            {"G0C475", C475},
+            {"G0C476", C476},
+            {"G0C477", C477},
+            {"G0C478", C478},
+            {"G0C479", C479},
+            {"G0C480", C480},
+            {"G0C481", C481},
+            {"G0C482", C482},
+            {"G0C483", C483},
+            {"G0C484", C484},
+            {"G0C485", C485}}, gupdchk(3), prm)
     End Function
 
     ''' <summary>
-    ''' GETUC04 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUC04 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_04() As String
-        Dim Sql As String
-        Sql = "UPDATE GETUC04 SET "
-        Sql = Sql & " G0C486 =  " & Decimal.Parse(C486.Text).ToString
-        Sql = Sql & ",G0C487 =  " & Decimal.Parse(C487.Text).ToString
-        Sql = Sql & ",G0C488 =  " & Decimal.Parse(C488.Text).ToString
-        Sql = Sql & ",G0C489 =  " & Decimal.Parse(C489.Text).ToString
-        Sql = Sql & ",G0C490 =  " & Decimal.Parse(C490.Text).ToString
-        Sql = Sql & ",G0C491 =  " & Decimal.Parse(C491.Text).ToString
-        Sql = Sql & ",G0C492 =  " & Decimal.Parse(C492.Text).ToString
-        Sql = Sql & ",G0C493 =  " & Decimal.Parse(C493.Text).ToString
-        Sql = Sql & ",G0C494 =  " & Decimal.Parse(C494.Text).ToString
-        Sql = Sql & ",G0C495 =  " & Decimal.Parse(C495.Text).ToString
-        Sql = Sql & ",G0C496 =  " & Decimal.Parse(C496.Text).ToString
-        Sql = Sql & ",G0C497 =  " & Decimal.Parse(C497.Text).ToString
-        Sql = Sql & ",G0C498 =  " & Decimal.Parse(C498.Text).ToString
-        Sql = Sql & ",G0C499 =  " & Decimal.Parse(C499.Text).ToString
-        Sql = Sql & ",G0C500 =  " & Decimal.Parse(C500.Text).ToString
-        Sql = Sql & ",G0C501 =  " & Decimal.Parse(C501.Text).ToString
-        Sql = Sql & ",G0C502 =  " & Decimal.Parse(C502.Text).ToString
-        Sql = Sql & ",G0C503 =  " & Decimal.Parse(C503.Text).ToString
-        Sql = Sql & ",G0C504 =  " & Decimal.Parse(C504.Text).ToString
-        Sql = Sql & ",G0C505 =  " & Decimal.Parse(C505.Text).ToString
-        Sql = Sql & ",G0C506 =  " & Decimal.Parse(C506.Text).ToString
-        Sql = Sql & ",G0C507 =  " & Decimal.Parse(C507.Text).ToString
-        Sql = Sql & ",G0C508 =  " & Decimal.Parse(C508.Text).ToString
-        Sql = Sql & ",G0C509 =  " & Decimal.Parse(C509.Text).ToString
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(4) & "';"
-        Return Sql
+    Private Function Sql_Update_Set_04(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUC04", New Object(,) {
+            {"G0C486", C486},
+            {"G0C487", C487},
+            {"G0C488", C488},
+            {"G0C489", C489},
+            {"G0C490", C490},
+            {"G0C491", C491},
+            {"G0C492", C492},
+            {"G0C493", C493},
+            {"G0C494", C494},
+            {"G0C495", C495},
+            {"G0C496", C496},
+            {"G0C497", C497},
+            {"G0C498", C498},
+            {"G0C499", C499},
+            {"G0C500", C500},
+            {"G0C501", C501},
+            {"G0C502", C502},
+            {"G0C503", C503},
+            {"G0C504", C504},
+            {"G0C505", C505},
+            {"G0C506", C506},
+            {"G0C507", C507},
+            {"G0C508", C508},
+            {"G0C509", C509}}, gupdchk(4), prm)
     End Function
 
     ''' <summary>
-    ''' GETUC05 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUC05 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_05() As String
-        Dim Sql As String
-        Sql = "UPDATE GETUC05 SET "
-        Sql = Sql & " G0C603 =  " & Decimal.Parse(C603.Text).ToString
-        Sql = Sql & ",G0C604 =  " & Decimal.Parse(C604.Text).ToString
-        Sql = Sql & ",G0C605 =  " & Decimal.Parse(C605.Text).ToString
-        Sql = Sql & ",G0C606 =  " & Decimal.Parse(C606.Text).ToString
-        Sql = Sql & ",G0C607 =  " & Decimal.Parse(C607.Text).ToString
-        Sql = Sql & ",G0C608 =  " & Decimal.Parse(C608.Text).ToString
-        Sql = Sql & ",G0C609 =  " & Decimal.Parse(C609.Text).ToString
-        Sql = Sql & ",G0C610 =  " & Decimal.Parse(C610.Text).ToString
-        Sql = Sql & ",G0C611 =  " & Decimal.Parse(C611.Text).ToString
-        Sql = Sql & ",G0C612 =  " & Decimal.Parse(C612.Text).ToString
-        Sql = Sql & ",G0C613 =  " & Decimal.Parse(C613.Text).ToString
-        Sql = Sql & ",G0C614 =  " & Decimal.Parse(C614.Text).ToString
-        Sql = Sql & ",G0C615 =  " & Decimal.Parse(C615.Text).ToString
-        Sql = Sql & ",G0C616 =  " & Decimal.Parse(C616.Text).ToString
-        Sql = Sql & ",G0C617 =  " & Decimal.Parse(C617.Text).ToString
-        Sql = Sql & ",G0C618 =  " & Decimal.Parse(C618.Text).ToString
-        Sql = Sql & ",G0C619 =  " & Decimal.Parse(C619.Text).ToString
-        Sql = Sql & ",G0C620 =  " & Decimal.Parse(C620.Text).ToString
-        Sql = Sql & ",G0C621 =  " & Decimal.Parse(C621.Text).ToString
-        Sql = Sql & ",G0C622 =  " & Decimal.Parse(C622.Text).ToString
-        Sql = Sql & ",G0C623 =  " & Decimal.Parse(C623.Text).ToString
-        Sql = Sql & ",G0C624 =  " & Decimal.Parse(C624.Text).ToString
-        Sql = Sql & ",G0C625 =  " & Decimal.Parse(C625.Text).ToString
-        Sql = Sql & ",G0C626 =  " & Decimal.Parse(C626.Text).ToString
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(5) & "';"
-        Return Sql
+    Private Function Sql_Update_Set_05(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUC05", New Object(,) {
+            {"G0C603", C603},
+            {"G0C604", C604},
+            {"G0C605", C605},
+            {"G0C606", C606},
+            {"G0C607", C607},
+            {"G0C608", C608},
+            {"G0C609", C609},
+            {"G0C610", C610},
+            {"G0C611", C611},
+            {"G0C612", C612},
+            {"G0C613", C613},
+            {"G0C614", C614},
+            {"G0C615", C615},
+            {"G0C616", C616},
+            {"G0C617", C617},
+            {"G0C618", C618},
+            {"G0C619", C619},
+            {"G0C620", C620},
+            {"G0C621", C621},
+            {"G0C622", C622},
+            {"G0C623", C623},
+            {"G0C624", C624},
+            {"G0C625", C625},
+            {"G0C626", C626}}, gupdchk(5), prm)
     End Function
 
     Protected Sub ﾁｪｯｸボタン_Click(sender As Object, e As EventArgs) Handles ﾁｪｯｸボタン.Click
@@ -596,5 +577,30 @@ Partial Public Class GC0画53
             Call Window_Open("PDF/GC0画53S.pdf", "計算式表示")
         End If
     End Sub
+
+    ''' <summary>
+    ''' 表 tbl にキー行（年度・年月・都道府県・保険者・区分・チェックキー）を追加する INSERT。値は prm に入る
+    ''' </summary>
+    Private Function Sql_Insert_Prm(ByVal tbl As String, ByRef prm As Object()) As String
+        prm = New Object() {gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gdiv, gchkkey}
+        Return "INSERT INTO " & tbl & " (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, CDATE) VALUES (?, ?, ?, ?, ?, ?, 0, now())"
+    End Function
+
+    ''' <summary>
+    ''' 表 tbl の項目（列名, テキストボックス＝数値 または 文字列）を更新する UPDATE。値は prm に入る。
+    ''' UPDCHK が読んだとき（oldchk）のままの行だけを新しい UPDCHK（gupdchk(0)）にし、その行を返す（0 行は他のユーザが更新済）
+    ''' </summary>
+    Private Function Sql_Update_Prm(ByVal tbl As String, ByVal 項目(,) As Object, ByVal oldchk As String, ByRef prm As Object()) As String
+        Dim Sql As String = "WITH u AS (UPDATE " & tbl & " SET UPDCHK = ?"
+        Dim p As New List(Of Object) From {gupdchk(0)}
+        For i As Integer = 0 To 項目.GetUpperBound(0)
+            Sql &= ", " & 項目(i, 0) & " = ?"
+            p.Add(If(TypeOf 項目(i, 1) Is TextBox, Decimal.Parse(項目(i, 1).Text), 項目(i, 1)))
+        Next
+        Sql &= " WHERE TCD = ? AND HCD = ? AND TUKI = ? AND UPDCHK = ? RETURNING UPDCHK) SELECT UPDCHK FROM u"
+        p.AddRange(New Object() {gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gﾈﾝｹﾞﾂ, oldchk})
+        prm = p.ToArray
+        Return Sql
+    End Function
 
 End Class

@@ -488,17 +488,18 @@ Partial Public Class GC0画61
     ''' </summary>
     Private Function Data_Set() As Boolean
 
-        Dim dbReader As OdbcDataReader = Nothing
+        Dim dbReader As System.Data.Common.DbDataReader = Nothing
         Dim strsql As String = ""
         Dim odbcDB As OdbcDbIf = New OdbcDbIf
         Dim Success As Boolean = False
+        Dim prm As Object() = Nothing
 
-        strsql = Sql_Select_Set()
+        strsql = Sql_Select_Set(prm)
 
         Try
             odbcDB.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
 
-            dbReader = odbcDB.ExecuteSql2(strsql, -1)
+            dbReader = odbcDB.ExecuteParam(strsql, prm).CreateDataReader()
 
             ' Only the first row is read into the form.
             If dbReader.HasRows Then
@@ -508,8 +509,8 @@ Partial Public Class GC0画61
                 '該当データなしのため登録
                 Call Data_Insert()
 
-                strsql = Sql_Select_Set()
-                dbReader = odbcDB.ExecuteSql2(strsql, -1)
+                strsql = Sql_Select_Set(prm)
+                dbReader = odbcDB.ExecuteParam(strsql, prm).CreateDataReader()
                 ' If the insert failed, Data_Insert has already shown its message, and this read
                 ' finds nothing, leaving the form unfilled.
                 If dbReader.HasRows Then
@@ -536,8 +537,8 @@ Partial Public Class GC0画61
         Return Success
     End Function
     ''' <summary>
-    ''' Creates an empty record from five insert pieces joined into one batch, run in a single call
-    ''' inside one transaction. A failure in any piece rolls back the whole batch.
+    ''' Creates an empty record with five insert statements inside one transaction. A failure in
+    ''' any of them rolls back all five.
     ''' </summary>
     Private Function Data_Insert() As Boolean
         Dim strsql As String = ""
@@ -545,13 +546,8 @@ Partial Public Class GC0画61
         Dim Trans As Boolean = False
         Dim Success As Boolean = False
 
-        ' The pieces are simply concatenated, so each one must end its statement for the batch to
-        ' run.
-        strsql = Sql_Insert_Set_01()
-        strsql = strsql & Sql_Insert_Set_02()
-        strsql = strsql & Sql_Insert_Set_03()
-        strsql = strsql & Sql_Insert_Set_04()
-        strsql = strsql & Sql_Insert_Set_05()
+        Dim prm As Object() = Nothing
+        strsql = Sql_Insert_Set_01(prm)
 
         Try
             odbcDB.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
@@ -559,7 +555,11 @@ Partial Public Class GC0画61
             Trans = True
             odbcDB.BeginTransaction()
 
-            odbcDB.ExecuteSql(strsql, -1)
+            odbcDB.ExecuteParam(strsql, prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_02(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_03(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_04(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_05(prm), prm)
 
             odbcDB.CommitTransaction()
 
@@ -611,25 +611,26 @@ Partial Public Class GC0画61
             Trans = True
             odbcDB.BeginTransaction()
 
-            strsql = Sql_Update_Set_01()
+            Dim prm As Object() = Nothing
+            strsql = Sql_Update_Set_01(prm)
             ' A result of 0 is taken to mean another user changed the record first. Throwing sends
             ' control to the rollback, so updates already run in this transaction are undone as
             ' well.
-            If odbcDB.ExecuteSql5(strsql, -1) = 0 Then
+            If odbcDB.ExecuteParam(strsql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。") '更新なし
             End If
-            strsql = Sql_Update_Set_02()
-            If odbcDB.ExecuteSql5(strsql, -1) = 0 Then
-                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。") '更新なし
-            End If
-
-            strsql = Sql_Update_Set_03()
-            If odbcDB.ExecuteSql5(strsql, -1) = 0 Then
+            strsql = Sql_Update_Set_02(prm)
+            If odbcDB.ExecuteParam(strsql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。") '更新なし
             End If
 
-            strsql = Sql_Update_Set_04()
-            If odbcDB.ExecuteSql5(strsql, -1) = 0 Then
+            strsql = Sql_Update_Set_03(prm)
+            If odbcDB.ExecuteParam(strsql, prm).Rows.Count = 0 Then
+                Throw New Exception("他のユーザが処理しました。メニューに戻ってください。") '更新なし
+            End If
+
+            strsql = Sql_Update_Set_04(prm)
+            If odbcDB.ExecuteParam(strsql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。") '更新なし
             End If
 

@@ -13,7 +13,7 @@ Partial Public Class GC0画61
     ''' return every tb1_ to tb5_ name used below. A missing name throws partway through, leaving
     ''' the labels before it set and the ones after it untouched.
     ''' </summary>
-    Private Function Gamen_Set(ByVal Rd As OdbcDataReader) As Boolean
+    Private Function Gamen_Set(ByVal Rd As System.Data.Common.DbDataReader) As Boolean
 
         ' IIf is an ordinary function, not a short-circuit operator, so both the String.Format
         ' call and the "0" are evaluated before the DBNull test picks one. The format call

@@ -216,9 +216,9 @@ Partial Public Class GC0画61
 #End Region
 
     ''' <summary>
-    ''' 画面に出す GETUC0～GETUC05 の行を、都道府県・保険者・年月で読む SELECT
+    ''' 画面に出す GETUC0～GETUC05 の行を、都道府県・保険者・年月で読む SELECT（値は prm）
     ''' </summary>
-    Private Function Sql_Select_Set() As String
+    Private Function Sql_Select_Set(ByRef prm As Object()) As String
         Dim Sql As String = ""
 
         Sql = "select "
@@ -439,279 +439,246 @@ Partial Public Class GC0画61
         Sql = Sql & " inner join GETUC03 as tb3 on tb1.TCD =  tb3.TCD and tb1.HCD =  tb3.HCD and tb1.TUKI =  tb3.TUKI"
         Sql = Sql & " inner join GETUC04 as tb4 on tb1.TCD =  tb4.TCD and tb1.HCD =  tb4.HCD and tb1.TUKI =  tb4.TUKI"
         Sql = Sql & " inner join GETUC05 as tb5 on tb1.TCD =  tb5.TCD and tb1.HCD =  tb5.HCD and tb1.TUKI =  tb5.TUKI"
-        Sql = Sql & "  where tb1.TCD = " & Me.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and tb1.HCD = " & Me.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & " and tb1.TUKI = '" & CStr(Me.gﾈﾝｹﾞﾂ) & "'"
-        Sql = Sql & ";"
+        Sql = Sql & "  where tb1.TCD = ? and tb1.HCD = ? and tb1.TUKI = ?"
+        prm = New Object() {gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gﾈﾝｹﾞﾂ}
 
         Return Sql
     End Function
 
     ''' <summary>
-    ''' GETUC0 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUC0 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_01() As String
-        Dim Sql As String
-
-        Sql = "INSERT INTO GETUC0 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-
-        Return Sql
+    Private Function Sql_Insert_Set_01(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUC0", prm)
     End Function
 
     ''' <summary>
-    ''' GETUC02 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUC02 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_02() As String
-        Dim Sql As String
-
-        Sql = "INSERT INTO GETUC02 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-
-        Return Sql
+    Private Function Sql_Insert_Set_02(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUC02", prm)
     End Function
 
     ''' <summary>
-    ''' GETUC03 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUC03 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_03() As String
-        Dim Sql As String
-
-        Sql = "INSERT INTO GETUC03 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-
-        Return Sql
+    Private Function Sql_Insert_Set_03(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUC03", prm)
     End Function
 
     ''' <summary>
-    ''' GETUC04 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUC04 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_04() As String
-        Dim Sql As String
-
-        Sql = "INSERT INTO GETUC04 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-
-        Return Sql
+    Private Function Sql_Insert_Set_04(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUC04", prm)
     End Function
 
     ''' <summary>
-    ''' GETUC05 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUC05 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_05() As String
-        Dim Sql As String
-
-        Sql = "INSERT INTO GETUC05 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-
-        Return Sql
+    Private Function Sql_Insert_Set_05(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUC05", prm)
     End Function
 
     ''' <summary>
-    ''' GETUC0 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUC0 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_01() As String
-        Dim Sql As String
-
-        Sql = "UPDATE GETUC0 SET "
-        Sql = Sql & " G0C001 =  " & Decimal.Parse(C001.Text).ToString
-        Sql = Sql & ",G0C002 =  " & Decimal.Parse(C002.Text).ToString
-        Sql = Sql & ",G0C003 =  " & Decimal.Parse(C003.Text).ToString
-        Sql = Sql & ",G0C004 =  " & Decimal.Parse(C004.Text).ToString
-        Sql = Sql & ",G0C006 =  " & Decimal.Parse(C006.Text).ToString
-        Sql = Sql & ",G0C181 =  " & Decimal.Parse(C181.Text).ToString
-        Sql = Sql & ",G0C182 =  " & Decimal.Parse(C182.Text).ToString
-        Sql = Sql & ",G0C183 =  " & Decimal.Parse(C183.Text).ToString
-        Sql = Sql & ",G0C184 =  " & Decimal.Parse(C184.Text).ToString
-        Sql = Sql & ",G0C186 =  " & Decimal.Parse(C186.Text).ToString
-        Sql = Sql & ",G0C094 =  " & Decimal.Parse(C094.Text).ToString
-        Sql = Sql & ",G0C095 =  " & Decimal.Parse(C095.Text).ToString
-        Sql = Sql & ",G0C096 =  " & Decimal.Parse(C096.Text).ToString
-        Sql = Sql & ",G0C098 =  " & Decimal.Parse(C098.Text).ToString
-        Sql = Sql & ",G0C007 =  " & Decimal.Parse(C007.Text).ToString
-        Sql = Sql & ",G0C008 =  " & Decimal.Parse(C008.Text).ToString
-        Sql = Sql & ",G0C009 =  " & Decimal.Parse(C009.Text).ToString
-        Sql = Sql & ",G0C010 =  " & Decimal.Parse(C010.Text).ToString
-        Sql = Sql & ",G0C012 =  " & Decimal.Parse(C012.Text).ToString
-        Sql = Sql & ",G0C013 =  " & Decimal.Parse(C013.Text).ToString
-        Sql = Sql & ",G0C014 =  " & Decimal.Parse(C014.Text).ToString
-        Sql = Sql & ",G0C015 =  " & Decimal.Parse(C015.Text).ToString
-        Sql = Sql & ",G0C016 =  " & Decimal.Parse(C016.Text).ToString
-        Sql = Sql & ",G0C018 =  " & Decimal.Parse(C018.Text).ToString
-        Sql = Sql & ",G0C019 =  " & Decimal.Parse(C019.Text).ToString
-        Sql = Sql & ",G0C020 =  " & Decimal.Parse(C020.Text).ToString
-        Sql = Sql & ",G0C021 =  " & Decimal.Parse(C021.Text).ToString
-        Sql = Sql & ",G0C022 =  " & Decimal.Parse(C022.Text).ToString
-        Sql = Sql & ",G0C024 =  " & Decimal.Parse(C024.Text).ToString
-        Sql = Sql & ",G0C144 =  " & Decimal.Parse(C144.Text).ToString
-        Sql = Sql & ",G0C145 =  " & Decimal.Parse(C145.Text).ToString
-        Sql = Sql & ",G0C146 =  " & Decimal.Parse(C146.Text).ToString
-        Sql = Sql & ",G0C147 =  " & Decimal.Parse(C147.Text).ToString
-        Sql = Sql & ",G0C150 =  " & Decimal.Parse(C150.Text).ToString
-        Sql = Sql & ",G0C099 =  " & Decimal.Parse(C099.Text).ToString
-        Sql = Sql & ",G0C100 =  " & Decimal.Parse(C100.Text).ToString
-        Sql = Sql & ",G0C101 =  " & Decimal.Parse(C101.Text).ToString
-        Sql = Sql & ",G0C102 =  " & Decimal.Parse(C102.Text).ToString
-        Sql = Sql & ",G0C104 =  " & Decimal.Parse(C104.Text).ToString
-        Sql = Sql & ",G0C025 =  " & Decimal.Parse(C025.Text).ToString
-        Sql = Sql & ",G0C026 =  " & Decimal.Parse(C026.Text).ToString
-        Sql = Sql & ",G0C027 =  " & Decimal.Parse(C027.Text).ToString
-        Sql = Sql & ",G0C028 =  " & Decimal.Parse(C028.Text).ToString
-        Sql = Sql & ",G0C030 =  " & Decimal.Parse(C030.Text).ToString
-        Sql = Sql & ",MSG101 = '" & Replace(MSG101.Text, "'", "''") & "'"
-        Sql = Sql & ",MSG102 = '" & Replace(MSG102.Text, "'", "''") & "'"
-        Sql = Sql & ",MSG103 = '" & Replace(MSG103.Text, "'", "''") & "'"
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(1) & "';"
-
-        Return Sql
+    Private Function Sql_Update_Set_01(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUC0", New Object(,) {
+            {"G0C001", C001},
+            {"G0C002", C002},
+            {"G0C003", C003},
+            {"G0C004", C004},
+            {"G0C006", C006},
+            {"G0C181", C181},
+            {"G0C182", C182},
+            {"G0C183", C183},
+            {"G0C184", C184},
+            {"G0C186", C186},
+            {"G0C094", C094},
+            {"G0C095", C095},
+            {"G0C096", C096},
+            {"G0C098", C098},
+            {"G0C007", C007},
+            {"G0C008", C008},
+            {"G0C009", C009},
+            {"G0C010", C010},
+            {"G0C012", C012},
+            {"G0C013", C013},
+            {"G0C014", C014},
+            {"G0C015", C015},
+            {"G0C016", C016},
+            {"G0C018", C018},
+            {"G0C019", C019},
+            {"G0C020", C020},
+            {"G0C021", C021},
+            {"G0C022", C022},
+            {"G0C024", C024},
+            {"G0C144", C144},
+            {"G0C145", C145},
+            {"G0C146", C146},
+            {"G0C147", C147},
+            {"G0C150", C150},
+            {"G0C099", C099},
+            {"G0C100", C100},
+            {"G0C101", C101},
+            {"G0C102", C102},
+            {"G0C104", C104},
+            {"G0C025", C025},
+            {"G0C026", C026},
+            {"G0C027", C027},
+            {"G0C028", C028},
+            {"G0C030", C030},
+            {"MSG101", MSG101.Text},
+            {"MSG102", MSG102.Text},
+            {"MSG103", MSG103.Text}}, gupdchk(1), prm)
     End Function
 
     ''' <summary>
-    ''' GETUC02 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUC02 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_02() As String
-        Dim Sql As String
-
-        Sql = "UPDATE GETUC02 SET "
-        Sql = Sql & " G0C187 =  " & Decimal.Parse(C187.Text).ToString
-        Sql = Sql & ",G0C188 =  " & Decimal.Parse(C188.Text).ToString
-        Sql = Sql & ",G0C189 =  " & Decimal.Parse(C189.Text).ToString
-        Sql = Sql & ",G0C190 =  " & Decimal.Parse(C190.Text).ToString
-        Sql = Sql & ",G0C192 =  " & Decimal.Parse(C192.Text).ToString
-        Sql = Sql & ",G0C193 =  " & Decimal.Parse(C193.Text).ToString
-        Sql = Sql & ",G0C194 =  " & Decimal.Parse(C194.Text).ToString
-        Sql = Sql & ",G0C195 =  " & Decimal.Parse(C195.Text).ToString
-        Sql = Sql & ",G0C196 =  " & Decimal.Parse(C196.Text).ToString
-        Sql = Sql & ",G0C198 =  " & Decimal.Parse(C198.Text).ToString
-        Sql = Sql & ",G0C199 =  " & Decimal.Parse(C199.Text).ToString
-        Sql = Sql & ",G0C200 =  " & Decimal.Parse(C200.Text).ToString
-        Sql = Sql & ",G0C201 =  " & Decimal.Parse(C201.Text).ToString
-        Sql = Sql & ",G0C203 =  " & Decimal.Parse(C203.Text).ToString
-        Sql = Sql & ",G0C216 =  " & Decimal.Parse(C216.Text).ToString
-        Sql = Sql & ",G0C217 =  " & Decimal.Parse(C217.Text).ToString
-        Sql = Sql & ",G0C218 =  " & Decimal.Parse(C218.Text).ToString
-        Sql = Sql & ",G0C219 =  " & Decimal.Parse(C219.Text).ToString
-        Sql = Sql & ",G0C221 =  " & Decimal.Parse(C221.Text).ToString
-        Sql = Sql & ",G0C222 =  " & Decimal.Parse(C222.Text).ToString
-        Sql = Sql & ",G0C223 =  " & Decimal.Parse(C223.Text).ToString
-        Sql = Sql & ",G0C224 =  " & Decimal.Parse(C224.Text).ToString
-        Sql = Sql & ",G0C225 =  " & Decimal.Parse(C225.Text).ToString
-        Sql = Sql & ",G0C227 =  " & Decimal.Parse(C227.Text).ToString
-        Sql = Sql & ",G0C228 =  " & Decimal.Parse(C228.Text).ToString
-        Sql = Sql & ",G0C229 =  " & Decimal.Parse(C229.Text).ToString
-        Sql = Sql & ",G0C230 =  " & Decimal.Parse(C230.Text).ToString
-        Sql = Sql & ",G0C231 =  " & Decimal.Parse(C231.Text).ToString
-        Sql = Sql & ",G0C233 =  " & Decimal.Parse(C233.Text).ToString
-        Sql = Sql & ",G0C234 =  " & Decimal.Parse(C234.Text).ToString
-        Sql = Sql & ",G0C235 =  " & Decimal.Parse(C235.Text).ToString
-        Sql = Sql & ",G0C236 =  " & Decimal.Parse(C236.Text).ToString
-        Sql = Sql & ",G0C237 =  " & Decimal.Parse(C237.Text).ToString
-        Sql = Sql & ",G0C239 =  " & Decimal.Parse(C239.Text).ToString
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(2) & "';"
-
-        Return Sql
+    Private Function Sql_Update_Set_02(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUC02", New Object(,) {
+            {"G0C187", C187},
+            {"G0C188", C188},
+            {"G0C189", C189},
+            {"G0C190", C190},
+            {"G0C192", C192},
+            {"G0C193", C193},
+            {"G0C194", C194},
+            {"G0C195", C195},
+            {"G0C196", C196},
+            {"G0C198", C198},
+            {"G0C199", C199},
+            {"G0C200", C200},
+            {"G0C201", C201},
+            {"G0C203", C203},
+            {"G0C216", C216},
+            {"G0C217", C217},
+            {"G0C218", C218},
+            {"G0C219", C219},
+            {"G0C221", C221},
+            {"G0C222", C222},
+            {"G0C223", C223},
+            {"G0C224", C224},
+            {"G0C225", C225},
+            {"G0C227", C227},
+            {"G0C228", C228},
+            {"G0C229", C229},
+            {"G0C230", C230},
+            {"G0C231", C231},
+            {"G0C233", C233},
+            {"G0C234", C234},
+            {"G0C235", C235},
+            {"G0C236", C236},
+            {"G0C237", C237},
+            {"G0C239", C239}}, gupdchk(2), prm)
     End Function
 
     ''' <summary>
-    ''' GETUC03 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUC03 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_03() As String
-        Dim Sql As String
-
-        Sql = "UPDATE GETUC03 SET "
-        Sql = Sql & " G0C241 =  " & Decimal.Parse(C241.Text).ToString
-        Sql = Sql & ",G0C242 =  " & Decimal.Parse(C242.Text).ToString
-        Sql = Sql & ",G0C243 =  " & Decimal.Parse(C243.Text).ToString
-        Sql = Sql & ",G0C244 =  " & Decimal.Parse(C244.Text).ToString
-        Sql = Sql & ",G0C246 =  " & Decimal.Parse(C246.Text).ToString
-        Sql = Sql & ",G0C247 =  " & Decimal.Parse(C247.Text).ToString
-        Sql = Sql & ",G0C248 =  " & Decimal.Parse(C248.Text).ToString
-        Sql = Sql & ",G0C249 =  " & Decimal.Parse(C249.Text).ToString
-        Sql = Sql & ",G0C250 =  " & Decimal.Parse(C250.Text).ToString
-        Sql = Sql & ",G0C252 =  " & Decimal.Parse(C252.Text).ToString
-        Sql = Sql & ",G0C253 =  " & Decimal.Parse(C253.Text).ToString
-        Sql = Sql & ",G0C254 =  " & Decimal.Parse(C254.Text).ToString
-        Sql = Sql & ",G0C255 =  " & Decimal.Parse(C255.Text).ToString
-        Sql = Sql & ",G0C257 =  " & Decimal.Parse(C257.Text).ToString
-        Sql = Sql & ",G0C270 =  " & Decimal.Parse(C270.Text).ToString
-        Sql = Sql & ",G0C271 =  " & Decimal.Parse(C271.Text).ToString
-        Sql = Sql & ",G0C272 =  " & Decimal.Parse(C272.Text).ToString
-        Sql = Sql & ",G0C273 =  " & Decimal.Parse(C273.Text).ToString
-        Sql = Sql & ",G0C275 =  " & Decimal.Parse(C275.Text).ToString
-        Sql = Sql & ",G0C276 =  " & Decimal.Parse(C276.Text).ToString
-        Sql = Sql & ",G0C277 =  " & Decimal.Parse(C277.Text).ToString
-        Sql = Sql & ",G0C278 =  " & Decimal.Parse(C278.Text).ToString
-        Sql = Sql & ",G0C279 =  " & Decimal.Parse(C279.Text).ToString
-        Sql = Sql & ",G0C281 =  " & Decimal.Parse(C281.Text).ToString
-        Sql = Sql & ",G0C282 =  " & Decimal.Parse(C282.Text).ToString
-        Sql = Sql & ",G0C283 =  " & Decimal.Parse(C283.Text).ToString
-        Sql = Sql & ",G0C284 =  " & Decimal.Parse(C284.Text).ToString
-        Sql = Sql & ",G0C285 =  " & Decimal.Parse(C285.Text).ToString
-        Sql = Sql & ",G0C287 =  " & Decimal.Parse(C287.Text).ToString
-        Sql = Sql & ",G0C288 =  " & Decimal.Parse(C288.Text).ToString
-        Sql = Sql & ",G0C289 =  " & Decimal.Parse(C289.Text).ToString
-        Sql = Sql & ",G0C290 =  " & Decimal.Parse(C290.Text).ToString
-        Sql = Sql & ",G0C291 =  " & Decimal.Parse(C291.Text).ToString
-        Sql = Sql & ",G0C293 =  " & Decimal.Parse(C293.Text).ToString
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(3) & "';"
-
-        Return Sql
+    Private Function Sql_Update_Set_03(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUC03", New Object(,) {
+            {"G0C241", C241},
+            {"G0C242", C242},
+            {"G0C243", C243},
+            {"G0C244", C244},
+            {"G0C246", C246},
+            {"G0C247", C247},
+            {"G0C248", C248},
+            {"G0C249", C249},
+            {"G0C250", C250},
+            {"G0C252", C252},
+            {"G0C253", C253},
+            {"G0C254", C254},
+            {"G0C255", C255},
+            {"G0C257", C257},
+            {"G0C270", C270},
+            {"G0C271", C271},
+            {"G0C272", C272},
+            {"G0C273", C273},
+            {"G0C275", C275},
+            {"G0C276", C276},
+            {"G0C277", C277},
+            {"G0C278", C278},
+            {"G0C279", C279},
+            {"G0C281", C281},
+            {"G0C282", C282},
+            {"G0C283", C283},
+            {"G0C284", C284},
+            {"G0C285", C285},
+            {"G0C287", C287},
+            {"G0C288", C288},
+            {"G0C289", C289},
+            {"G0C290", C290},
+            {"G0C291", C291},
+            {"G0C293", C293}}, gupdchk(3), prm)
     End Function
 
     ''' <summary>
-    ''' GETUC04 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUC04 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_04() As String
-        Dim Sql As String
+    Private Function Sql_Update_Set_04(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUC04", New Object(,) {
+            {"G0C295", C295},
+            {"G0C296", C296},
+            {"G0C297", C297},
+            {"G0C298", C298},
+            {"G0C300", C300},
+            {"G0C301", C301},
+            {"G0C302", C302},
+            {"G0C303", C303},
+            {"G0C304", C304},
+            {"G0C306", C306},
+            {"G0C307", C307},
+            {"G0C308", C308},
+            {"G0C309", C309},
+            {"G0C311", C311},
+            {"G0C324", C324},
+            {"G0C325", C325},
+            {"G0C326", C326},
+            {"G0C327", C327},
+            {"G0C329", C329},
+            {"G0C330", C330},
+            {"G0C331", C331},
+            {"G0C332", C332},
+            {"G0C333", C333},
+            {"G0C335", C335},
+            {"G0C336", C336},
+            {"G0C337", C337},
+            {"G0C338", C338},
+            {"G0C339", C339},
+            {"G0C341", C341},
+            {"G0C342", C342},
+            {"G0C343", C343},
+            {"G0C344", C344},
+            {"G0C345", C345},
+            {"G0C347", C347}}, gupdchk(4), prm)
+    End Function
 
-        Sql = "UPDATE GETUC04 SET "
-        Sql = Sql & " G0C295 =  " & Decimal.Parse(C295.Text).ToString
-        Sql = Sql & ",G0C296 =  " & Decimal.Parse(C296.Text).ToString
-        Sql = Sql & ",G0C297 =  " & Decimal.Parse(C297.Text).ToString
-        Sql = Sql & ",G0C298 =  " & Decimal.Parse(C298.Text).ToString
-        Sql = Sql & ",G0C300 =  " & Decimal.Parse(C300.Text).ToString
-        Sql = Sql & ",G0C301 =  " & Decimal.Parse(C301.Text).ToString
-        Sql = Sql & ",G0C302 =  " & Decimal.Parse(C302.Text).ToString
-        Sql = Sql & ",G0C303 =  " & Decimal.Parse(C303.Text).ToString
-        Sql = Sql & ",G0C304 =  " & Decimal.Parse(C304.Text).ToString
-        Sql = Sql & ",G0C306 =  " & Decimal.Parse(C306.Text).ToString
-        Sql = Sql & ",G0C307 =  " & Decimal.Parse(C307.Text).ToString
-        Sql = Sql & ",G0C308 =  " & Decimal.Parse(C308.Text).ToString
-        Sql = Sql & ",G0C309 =  " & Decimal.Parse(C309.Text).ToString
-        Sql = Sql & ",G0C311 =  " & Decimal.Parse(C311.Text).ToString
-        Sql = Sql & ",G0C324 =  " & Decimal.Parse(C324.Text).ToString
-        Sql = Sql & ",G0C325 =  " & Decimal.Parse(C325.Text).ToString
-        Sql = Sql & ",G0C326 =  " & Decimal.Parse(C326.Text).ToString
-        Sql = Sql & ",G0C327 =  " & Decimal.Parse(C327.Text).ToString
-        Sql = Sql & ",G0C329 =  " & Decimal.Parse(C329.Text).ToString
-        Sql = Sql & ",G0C330 =  " & Decimal.Parse(C330.Text).ToString
-        Sql = Sql & ",G0C331 =  " & Decimal.Parse(C331.Text).ToString
-        Sql = Sql & ",G0C332 =  " & Decimal.Parse(C332.Text).ToString
-        Sql = Sql & ",G0C333 =  " & Decimal.Parse(C333.Text).ToString
-        Sql = Sql & ",G0C335 =  " & Decimal.Parse(C335.Text).ToString
-        Sql = Sql & ",G0C336 =  " & Decimal.Parse(C336.Text).ToString
-        Sql = Sql & ",G0C337 =  " & Decimal.Parse(C337.Text).ToString
-        Sql = Sql & ",G0C338 =  " & Decimal.Parse(C338.Text).ToString
-        Sql = Sql & ",G0C339 =  " & Decimal.Parse(C339.Text).ToString
-        Sql = Sql & ",G0C341 =  " & Decimal.Parse(C341.Text).ToString
-        Sql = Sql & ",G0C342 =  " & Decimal.Parse(C342.Text).ToString
-        Sql = Sql & ",G0C343 =  " & Decimal.Parse(C343.Text).ToString
-        Sql = Sql & ",G0C344 =  " & Decimal.Parse(C344.Text).ToString
-        Sql = Sql & ",G0C345 =  " & Decimal.Parse(C345.Text).ToString
-        Sql = Sql & ",G0C347 =  " & Decimal.Parse(C347.Text).ToString
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(4) & "';"
+    ''' <summary>
+    ''' 表 tbl にキー行（年度・年月・都道府県・保険者・区分・チェックキー）を追加する INSERT。値は prm に入る
+    ''' </summary>
+    Private Function Sql_Insert_Prm(ByVal tbl As String, ByRef prm As Object()) As String
+        prm = New Object() {gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gdiv, gchkkey}
+        Return "INSERT INTO " & tbl & " (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, CDATE) VALUES (?, ?, ?, ?, ?, ?, 0, now())"
+    End Function
 
+    ''' <summary>
+    ''' 表 tbl の項目（列名, テキストボックス＝数値 または 文字列）を更新する UPDATE。値は prm に入る。
+    ''' UPDCHK が読んだとき（oldchk）のままの行だけを新しい UPDCHK（gupdchk(0)）にし、その行を返す（0 行は他のユーザが更新済）
+    ''' </summary>
+    Private Function Sql_Update_Prm(ByVal tbl As String, ByVal 項目(,) As Object, ByVal oldchk As String, ByRef prm As Object()) As String
+        Dim Sql As String = "WITH u AS (UPDATE " & tbl & " SET UPDCHK = ?"
+        Dim p As New List(Of Object) From {gupdchk(0)}
+        For i As Integer = 0 To 項目.GetUpperBound(0)
+            Sql &= ", " & 項目(i, 0) & " = ?"
+            p.Add(If(TypeOf 項目(i, 1) Is TextBox, Decimal.Parse(項目(i, 1).Text), 項目(i, 1)))
+        Next
+        Sql &= " WHERE TCD = ? AND HCD = ? AND TUKI = ? AND UPDCHK = ? RETURNING UPDCHK) SELECT UPDCHK FROM u"
+        p.AddRange(New Object() {gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gﾈﾝｹﾞﾂ, oldchk})
+        prm = p.ToArray
         Return Sql
     End Function
 

@@ -356,7 +356,8 @@ Partial Public Class GE0画5
         Dim TranF As Boolean = False
         Dim rtn As Boolean = False
 
-        sql = Sql_Insert_Set_01()
+        Dim prm As Object() = Nothing
+        sql = Sql_Insert_Set_01(prm)
         Try
 
             ODBC.Connect("kokuho", "kokuho", "kokuho")
@@ -366,7 +367,7 @@ Partial Public Class GE0画5
             TranF = True
             ODBC.BeginTransaction()
 
-            ODBC.ExecuteSql(sql)
+            ODBC.ExecuteParam(sql, prm)
 
             ODBC.CommitTransaction()
             ODBC.Disconnect()
@@ -418,10 +419,11 @@ Partial Public Class GE0画5
 
             TranF = True
             ODBC.BeginTransaction()
-            sql = Sql_Update_Set_01()
+            Dim prm As Object() = Nothing
+            sql = Sql_Update_Set_01(prm)
             ' A result of 0 is treated as the record having been changed by another user. The
             ' throw sends control to the rollback below.
-            If ODBC.ExecuteSql5(sql) = 0 Then
+            If ODBC.ExecuteParam(sql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
 

@@ -134,114 +134,126 @@ Partial Public Class GE0画5
 #End Region
 
     ''' <summary>
-    ''' GETUE0 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUE0 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_01() As String
-        Dim Sql As String
-
-        Sql = "INSERT INTO GETUE0 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-
-        Return Sql
+    Private Function Sql_Insert_Set_01(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUE0", prm)
     End Function
 
     ''' <summary>
-    ''' GETUE0 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUE0 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_01() As String
-        Dim Sql As String
+    Private Function Sql_Update_Set_01(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUE0", New Object(,) {
+            {"G0E004", E04},
+            {"G0E008", E08},
+            {"G0E012", E12},
+            {"G0E016", E16},
+            {"G0E162", E162},
+            {"G0E020", E20},
+            {"G0E165", E165},
+            {"G0E156", E156},
+            {"G0E040", E40},
+            {"G0E027", E27},
+            {"G0E041", E41},
+            {"G0E028", E28},
+            {"G0E042", E42},
+            {"G0E029", E29},
+            {"G0E043", E43},
+            {"G0E030", E30},
+            {"G0E177", E177},
+            {"G0E136", E136},
+            {"G0E044", E44},
+            {"G0E045", E45},
+            {"G0E046", E46},
+            {"G0E047", E47},
+            {"G0E048", E48},
+            {"G0E049", E49},
+            {"G0E050", E50},
+            {"G0E051", E51},
+            {"G0E052", E52},
+            {"G0E137", E137},
+            {"G0E054", E54},
+            {"G0E055", E55},
+            {"G0E056", E56},
+            {"G0E057", E57},
+            {"G0E058", E58},
+            {"G0E138", E138},
+            {"G0E060", E60},
+            {"G0E061", E61},
+            {"G0E062", E62},
+            {"G0E063", E63},
+            {"G0E064", E64},
+            {"G0E139", E139},
+            {"G0E066", E66},
+            {"G0E067", E67},
+            {"G0E068", E68},
+            {"G0E069", E69},
+            {"G0E070", E70},
+            {"G0E071", E71},
+            {"G0E072", E72},
+            {"G0E073", E73},
+            {"G0E074", E74},
+            {"G0E075", E75},
+            {"G0E076", E76},
+            {"G0E077", E77},
+            {"G0E078", E78},
+            {"G0E079", E79},
+            {"G0E080", E80},
+            {"G0E081", E81},
+            {"G0E082", E82},
+            {"G0E083", E83},
+            {"G0E084", E84},
+            {"G0E085", E85},
+            {"G0E086", E86},
+            {"G0E087", E87},
+            {"G0E088", E88},
+            {"G0E089", E89},
+            {"G0E090", E90},
+            {"G0E178", E178},
+            {"G0E179", E179},
+            {"G0E180", E180},
+            {"G0E181", E181},
+            {"G0E182", E182},
+            {"G0E140", E140},
+            {"G0E141", E141},
+            {"G0E142", E142},
+            {"G0E143", E143},
+            {"G0E144", E144},
+            {"RITU01", E率1},
+            {"RITU02", E率2},
+            {"RITU03", E率3},
+            {"G0E148", YB9_1},
+            {"G0E149", YB9_2},
+            {"G0E150", YB10_1},
+            {"G0E147", YB10_2},
+            {"MSG101", 備考１01.Text},
+            {"MSG102", 備考１02.Text},
+            {"MSG103", 備考１03.Text}}, gupdchk(1), prm)
+    End Function
 
-        Sql = "UPDATE GETUE0 SET "
-        Sql = Sql & " G0E004 =  " & Decimal.Parse(E04.Text).ToString
-        Sql = Sql & ",G0E008 =  " & Decimal.Parse(E08.Text).ToString
-        Sql = Sql & ",G0E012 =  " & Decimal.Parse(E12.Text).ToString
-        Sql = Sql & ",G0E016 =  " & Decimal.Parse(E16.Text).ToString
-        Sql = Sql & ",G0E162 =  " & Decimal.Parse(E162.Text).ToString
-        Sql = Sql & ",G0E020 =  " & Decimal.Parse(E20.Text).ToString
-        Sql = Sql & ",G0E165 =  " & Decimal.Parse(E165.Text).ToString
-        Sql = Sql & ",G0E156 =  " & Decimal.Parse(E156.Text).ToString
-        Sql = Sql & ",G0E040 =  " & Decimal.Parse(E40.Text).ToString
-        Sql = Sql & ",G0E027 =  " & Decimal.Parse(E27.Text).ToString
-        Sql = Sql & ",G0E041 =  " & Decimal.Parse(E41.Text).ToString
-        Sql = Sql & ",G0E028 =  " & Decimal.Parse(E28.Text).ToString
-        Sql = Sql & ",G0E042 =  " & Decimal.Parse(E42.Text).ToString
-        Sql = Sql & ",G0E029 =  " & Decimal.Parse(E29.Text).ToString
-        Sql = Sql & ",G0E043 =  " & Decimal.Parse(E43.Text).ToString
-        Sql = Sql & ",G0E030 =  " & Decimal.Parse(E30.Text).ToString
-        Sql = Sql & ",G0E177 =  " & Decimal.Parse(E177.Text).ToString
-        Sql = Sql & ",G0E136 =  " & Decimal.Parse(E136.Text).ToString
-        Sql = Sql & ",G0E044 =  " & Decimal.Parse(E44.Text).ToString
-        Sql = Sql & ",G0E045 =  " & Decimal.Parse(E45.Text).ToString
-        Sql = Sql & ",G0E046 =  " & Decimal.Parse(E46.Text).ToString
-        Sql = Sql & ",G0E047 =  " & Decimal.Parse(E47.Text).ToString
-        Sql = Sql & ",G0E048 =  " & Decimal.Parse(E48.Text).ToString
-        Sql = Sql & ",G0E049 =  " & Decimal.Parse(E49.Text).ToString
-        Sql = Sql & ",G0E050 =  " & Decimal.Parse(E50.Text).ToString
-        Sql = Sql & ",G0E051 =  " & Decimal.Parse(E51.Text).ToString
-        Sql = Sql & ",G0E052 =  " & Decimal.Parse(E52.Text).ToString
-        Sql = Sql & ",G0E137 =  " & Decimal.Parse(E137.Text).ToString
-        Sql = Sql & ",G0E054 =  " & Decimal.Parse(E54.Text).ToString
-        Sql = Sql & ",G0E055 =  " & Decimal.Parse(E55.Text).ToString
-        Sql = Sql & ",G0E056 =  " & Decimal.Parse(E56.Text).ToString
-        Sql = Sql & ",G0E057 =  " & Decimal.Parse(E57.Text).ToString
-        Sql = Sql & ",G0E058 =  " & Decimal.Parse(E58.Text).ToString
-        Sql = Sql & ",G0E138 =  " & Decimal.Parse(E138.Text).ToString
-        Sql = Sql & ",G0E060 =  " & Decimal.Parse(E60.Text).ToString
-        Sql = Sql & ",G0E061 =  " & Decimal.Parse(E61.Text).ToString
-        Sql = Sql & ",G0E062 =  " & Decimal.Parse(E62.Text).ToString
-        Sql = Sql & ",G0E063 =  " & Decimal.Parse(E63.Text).ToString
-        Sql = Sql & ",G0E064 =  " & Decimal.Parse(E64.Text).ToString
-        Sql = Sql & ",G0E139 =  " & Decimal.Parse(E139.Text).ToString
-        Sql = Sql & ",G0E066 =  " & Decimal.Parse(E66.Text).ToString
-        Sql = Sql & ",G0E067 =  " & Decimal.Parse(E67.Text).ToString
-        Sql = Sql & ",G0E068 =  " & Decimal.Parse(E68.Text).ToString
-        Sql = Sql & ",G0E069 =  " & Decimal.Parse(E69.Text).ToString
-        Sql = Sql & ",G0E070 =  " & Decimal.Parse(E70.Text).ToString
-        Sql = Sql & ",G0E071 =  " & Decimal.Parse(E71.Text).ToString
-        Sql = Sql & ",G0E072 =  " & Decimal.Parse(E72.Text).ToString
-        Sql = Sql & ",G0E073 =  " & Decimal.Parse(E73.Text).ToString
-        Sql = Sql & ",G0E074 =  " & Decimal.Parse(E74.Text).ToString
-        Sql = Sql & ",G0E075 =  " & Decimal.Parse(E75.Text).ToString
-        Sql = Sql & ",G0E076 =  " & Decimal.Parse(E76.Text).ToString
-        Sql = Sql & ",G0E077 =  " & Decimal.Parse(E77.Text).ToString
-        Sql = Sql & ",G0E078 =  " & Decimal.Parse(E78.Text).ToString
-        Sql = Sql & ",G0E079 =  " & Decimal.Parse(E79.Text).ToString
-        Sql = Sql & ",G0E080 =  " & Decimal.Parse(E80.Text).ToString
-        Sql = Sql & ",G0E081 =  " & Decimal.Parse(E81.Text).ToString
-        Sql = Sql & ",G0E082 =  " & Decimal.Parse(E82.Text).ToString
-        Sql = Sql & ",G0E083 =  " & Decimal.Parse(E83.Text).ToString
-        Sql = Sql & ",G0E084 =  " & Decimal.Parse(E84.Text).ToString
-        Sql = Sql & ",G0E085 =  " & Decimal.Parse(E85.Text).ToString
-        Sql = Sql & ",G0E086 =  " & Decimal.Parse(E86.Text).ToString
-        Sql = Sql & ",G0E087 =  " & Decimal.Parse(E87.Text).ToString
-        Sql = Sql & ",G0E088 =  " & Decimal.Parse(E88.Text).ToString
-        Sql = Sql & ",G0E089 =  " & Decimal.Parse(E89.Text).ToString
-        Sql = Sql & ",G0E090 =  " & Decimal.Parse(E90.Text).ToString
-        Sql = Sql & ",G0E178 =  " & Decimal.Parse(E178.Text).ToString
-        Sql = Sql & ",G0E179 =  " & Decimal.Parse(E179.Text).ToString
-        Sql = Sql & ",G0E180 =  " & Decimal.Parse(E180.Text).ToString
-        Sql = Sql & ",G0E181 =  " & Decimal.Parse(E181.Text).ToString
-        Sql = Sql & ",G0E182 =  " & Decimal.Parse(E182.Text).ToString
-        Sql = Sql & ",G0E140 =  " & Decimal.Parse(E140.Text).ToString
-        Sql = Sql & ",G0E141 =  " & Decimal.Parse(E141.Text).ToString
-        Sql = Sql & ",G0E142 =  " & Decimal.Parse(E142.Text).ToString
-        Sql = Sql & ",G0E143 =  " & Decimal.Parse(E143.Text).ToString
-        Sql = Sql & ",G0E144 =  " & Decimal.Parse(E144.Text).ToString
-        Sql = Sql & ",RITU01 =  " & Decimal.Parse(E率1.Text).ToString
-        Sql = Sql & ",RITU02 =  " & Decimal.Parse(E率2.Text).ToString
-        Sql = Sql & ",RITU03 =  " & Decimal.Parse(E率3.Text).ToString
-        Sql = Sql & ",G0E148 =  " & Decimal.Parse(YB9_1.Text).ToString
-        Sql = Sql & ",G0E149 =  " & Decimal.Parse(YB9_2.Text).ToString
-        Sql = Sql & ",G0E150 =  " & Decimal.Parse(YB10_1.Text).ToString
-        Sql = Sql & ",G0E147 =  " & Decimal.Parse(YB10_2.Text).ToString
-        Sql = Sql & ",MSG101 = '" & Replace(備考１01.Text, "'", "''") & "'"
-        Sql = Sql & ",MSG102 = '" & Replace(備考１02.Text, "'", "''") & "'"
-        Sql = Sql & ",MSG103 = '" & Replace(備考１03.Text, "'", "''") & "'"
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  NENDO = '" & gﾈﾝﾄﾞ & "'" & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(1) & "';"
+    ''' <summary>
+    ''' 表 tbl にキー行（年度・年月・都道府県・保険者・区分・チェックキー）を追加する INSERT。値は prm に入る
+    ''' </summary>
+    Private Function Sql_Insert_Prm(ByVal tbl As String, ByRef prm As Object()) As String
+        prm = New Object() {gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gdiv, gchkkey}
+        Return "INSERT INTO " & tbl & " (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, CDATE) VALUES (?, ?, ?, ?, ?, ?, 0, now())"
+    End Function
 
+    ''' <summary>
+    ''' 表 tbl の項目（列名, テキストボックス＝数値 または 文字列）を更新する UPDATE。値は prm に入る。
+    ''' UPDCHK が読んだとき（oldchk）のままの行だけを新しい UPDCHK（gupdchk(0)）にし、その行を返す（0 行は他のユーザが更新済）
+    ''' </summary>
+    Private Function Sql_Update_Prm(ByVal tbl As String, ByVal 項目(,) As Object, ByVal oldchk As String, ByRef prm As Object()) As String
+        Dim Sql As String = "WITH u AS (UPDATE " & tbl & " SET UPDCHK = ?"
+        Dim p As New List(Of Object) From {gupdchk(0)}
+        For i As Integer = 0 To 項目.GetUpperBound(0)
+            Sql &= ", " & 項目(i, 0) & " = ?"
+            p.Add(If(TypeOf 項目(i, 1) Is TextBox, Decimal.Parse(項目(i, 1).Text), 項目(i, 1)))
+        Next
+        Sql &= " WHERE TCD = ? AND HCD = ? AND NENDO = ? AND TUKI = ? AND UPDCHK = ? RETURNING UPDCHK) SELECT UPDCHK FROM u"
+        p.AddRange(New Object() {gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, oldchk})
+        prm = p.ToArray
         Return Sql
     End Function
 

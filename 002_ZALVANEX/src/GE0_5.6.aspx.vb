@@ -792,19 +792,20 @@ Partial Public Class GE0画5
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "事業月報", "入力処理　Ｅ表", "")
         Else
             If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
-                Dim sql As String = ""
-                sql &= "Delete From GETUE0 Where NENDO ='" & gﾈﾝﾄﾞ & "' And TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+                '前年度Ｅ表（４・５月で年度と年が違う）は FLG08
                 Dim flg As String = "FLG05"
-                If (gﾈﾝｹﾞﾂ.ToString("MM") = "04" Or gﾈﾝｹﾞﾂ.ToString("MM") = "05") And modString.Left(gﾈﾝﾄﾞ, 4) <> modString.Left(gﾈﾝｹﾞﾂ, 4) Then
+                If (gﾈﾝｹﾞﾂ.Month = 4 Or gﾈﾝｹﾞﾂ.Month = 5) And gﾈﾝﾄﾞ.Year <> gﾈﾝｹﾞﾂ.Year Then
                     flg = "FLG08"
                 End If
-                If cm.Refer2("月年有無表", flg, "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1", "") = 0 Then
-                    Dim odbcDB As New OdbcDbIf
-                    odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
-                    odbcDB.ExecuteSql5(sql, -1)
-                    odbcDB.Disconnect()
-                    odbcDB.Dispose()
+                '月年有無表のフラグが 0 の時のみ、開いたときに追加した行を消す
+                Dim odbcDB As New OdbcDbIf
+                odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+                Dim dt As DataTable = odbcDB.ExecuteParam("SELECT " & flg & " FROM 月年有無表 WHERE TUKI = ? AND TCD = ? AND HCD = ? AND DIV = 1", gﾈﾝｹﾞﾂ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
+                If dt.Rows.Count = 0 OrElse Val(dt.Rows(0)(0).ToString) = 0 Then
+                    odbcDB.ExecuteParam("DELETE FROM GETUE0 WHERE NENDO = ? AND TUKI = ? AND TCD = ? AND HCD = ?", gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
                 End If
+                odbcDB.Disconnect()
+                odbcDB.Dispose()
             End If
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "事業月報", "入力処理　Ｅ表（キャンセル）", "")
         End If

@@ -160,13 +160,46 @@ Partial Public Class GE0画6
             NENDO.Visible = False
             TUKI.Visible = False
             エラー数.Visible = False
+            エラー表示.Visible = False
+            '計算で求める項目（背景が薄黄色）は入力させない
+            For Each tb As TextBox In {E20, E165, E30, E42, E44, E47, E52, E58, E60, E61, E62, E63, E64, E139, E70, E75, E80, E85, E90, E182, E144, E率1, E率2, E率3, エラー表示}
+                tb.ReadOnly = True
+            Next
+            '保険者（様式３・５・６）は集計表を使わない
+            If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
+                集計表.Visible = False
+            Else
+                E率1.Visible = False
+                E率2.Visible = False
+                E率3.Visible = False
+                YB9_1.Visible = False
+                YB9_2.Visible = False
+                YB10_1.Visible = False
+                YB10_2.Visible = False
+            End If
+            '前年度Ｅ表では当月の項目を出さない
+            If gikbn1 = 2 Then
+                For Each tb As TextBox In {E04, E08, E12, E16, E20, E162, E165}
+                    tb.Visible = False
+                Next
+            End If
+            処理年度.Visible = False
+            処理年.Visible = False
+            処理月.Visible = False
+            前月参照年度.Visible = False
+            前月参照年月.Visible = False
             様式名.Text = IIf(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887, "様式５", "様式１１")
             集計表.Text = "集計表"
             年月.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度　：　" & cm.GetWareki(gﾈﾝｹﾞﾂ.ToString("yyyyMMdd")) & "年" & gﾈﾝｹﾞﾂ.ToString("M月")
             TCD.Text = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00")
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            '都道府県名・保険者名
+            Dim mdb As New OdbcDbIf
+            mdb.Connect("kokuho", "kokuho", "kokuho", -1)
+            Dim mdt As DataTable = mdb.ExecuteParam("SELECT (SELECT TNM FROM 都道府県ﾏｽﾀ WHERE TCD = ?), (SELECT HNM FROM 保険者マスタ WHERE TCD = ? AND HCD = ?)", gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
+            mdb.Dispose()
+            TNM.Text = mdt.Rows(0)(0).ToString
+            HNM.Text = mdt.Rows(0)(1).ToString
             NENDO.Text = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
             TUKI.Text = gﾈﾝｹﾞﾂ.ToString("yyyy/MM/dd")
 
@@ -218,7 +251,8 @@ Partial Public Class GE0画6
             odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
             Trans = True
             odbcDB.BeginTransaction()
-            odbcDB.ExecuteSql(Sql_Insert_Set_01(), -1)
+            Dim prm As Object() = Nothing
+            odbcDB.ExecuteParam(Sql_Insert_Set_01(prm), prm)
             odbcDB.CommitTransaction()
             odbcDB.Disconnect()
             Success = True
@@ -248,7 +282,10 @@ Partial Public Class GE0画6
             odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
             Trans = True
             odbcDB.BeginTransaction()
-            If odbcDB.ExecuteSql5(Sql_Update_Set_01(), -1) = 0 Then
+            Dim prm As Object() = Nothing
+            Dim sql As String
+            sql = Sql_Update_Set_01(prm)
+            If odbcDB.ExecuteParam(sql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
             odbcDB.CommitTransaction()
@@ -269,111 +306,102 @@ Partial Public Class GE0画6
     End Function
 
     ''' <summary>
-    ''' GETUE0 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUE0 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_01() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUE0 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_01(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUE0", prm)
     End Function
 
     ''' <summary>
-    ''' GETUE0 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUE0 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_01() As String
-        Dim Sql As String
-        Sql = "UPDATE GETUE0 SET "
-        Sql = Sql & " G0E004 =  " & Decimal.Parse(E04.Text).ToString
-        Sql = Sql & ",G0E008 =  " & Decimal.Parse(E08.Text).ToString
-        Sql = Sql & ",G0E012 =  " & Decimal.Parse(E12.Text).ToString
-        Sql = Sql & ",G0E016 =  " & Decimal.Parse(E16.Text).ToString
-        Sql = Sql & ",G0E162 =  " & Decimal.Parse(E162.Text).ToString
-        Sql = Sql & ",G0E020 =  " & Decimal.Parse(E20.Text).ToString
-        Sql = Sql & ",G0E165 =  " & Decimal.Parse(E165.Text).ToString
-        Sql = Sql & ",G0E156 =  " & Decimal.Parse(E156.Text).ToString
-        Sql = Sql & ",G0E040 =  " & Decimal.Parse(E40.Text).ToString
-        Sql = Sql & ",G0E183 =  " & Decimal.Parse(E183.Text).ToString
-        Sql = Sql & ",G0E041 =  " & Decimal.Parse(E41.Text).ToString
-        Sql = Sql & ",G0E029 =  " & Decimal.Parse(E29.Text).ToString
-        Sql = Sql & ",G0E042 =  " & Decimal.Parse(E42.Text).ToString
-        Sql = Sql & ",G0E030 =  " & Decimal.Parse(E30.Text).ToString
-        Sql = Sql & ",G0E043 =  " & Decimal.Parse(E43.Text).ToString
-        Sql = Sql & ",G0E177 =  " & Decimal.Parse(E177.Text).ToString
-        Sql = Sql & ",G0E136 =  " & Decimal.Parse(E136.Text).ToString
-        Sql = Sql & ",G0E044 =  " & Decimal.Parse(E44.Text).ToString
-        Sql = Sql & ",G0E184 =  " & Decimal.Parse(E184.Text).ToString
-        Sql = Sql & ",G0E045 =  " & Decimal.Parse(E45.Text).ToString
-        Sql = Sql & ",G0E046 =  " & Decimal.Parse(E46.Text).ToString
-        Sql = Sql & ",G0E047 =  " & Decimal.Parse(E47.Text).ToString
-        Sql = Sql & ",G0E048 =  " & Decimal.Parse(E48.Text).ToString
-        Sql = Sql & ",G0E049 =  " & Decimal.Parse(E49.Text).ToString
-        Sql = Sql & ",G0E050 =  " & Decimal.Parse(E50.Text).ToString
-        Sql = Sql & ",G0E051 =  " & Decimal.Parse(E51.Text).ToString
-        Sql = Sql & ",G0E052 =  " & Decimal.Parse(E52.Text).ToString
-        Sql = Sql & ",G0E137 =  " & Decimal.Parse(E137.Text).ToString
-        Sql = Sql & ",G0E054 =  " & Decimal.Parse(E54.Text).ToString
-        Sql = Sql & ",G0E055 =  " & Decimal.Parse(E55.Text).ToString
-        Sql = Sql & ",G0E056 =  " & Decimal.Parse(E56.Text).ToString
-        Sql = Sql & ",G0E057 =  " & Decimal.Parse(E57.Text).ToString
-        Sql = Sql & ",G0E058 =  " & Decimal.Parse(E58.Text).ToString
-        Sql = Sql & ",G0E138 =  " & Decimal.Parse(E138.Text).ToString
-        Sql = Sql & ",G0E060 =  " & Decimal.Parse(E60.Text).ToString
-        Sql = Sql & ",G0E061 =  " & Decimal.Parse(E61.Text).ToString
-        Sql = Sql & ",G0E062 =  " & Decimal.Parse(E62.Text).ToString
-        Sql = Sql & ",G0E063 =  " & Decimal.Parse(E63.Text).ToString
-        Sql = Sql & ",G0E064 =  " & Decimal.Parse(E64.Text).ToString
-        Sql = Sql & ",G0E139 =  " & Decimal.Parse(E139.Text).ToString
-        Sql = Sql & ",G0E066 =  " & Decimal.Parse(E66.Text).ToString
-        Sql = Sql & ",G0E067 =  " & Decimal.Parse(E67.Text).ToString
-        Sql = Sql & ",G0E068 =  " & Decimal.Parse(E68.Text).ToString
-        Sql = Sql & ",G0E069 =  " & Decimal.Parse(E69.Text).ToString
-        Sql = Sql & ",G0E070 =  " & Decimal.Parse(E70.Text).ToString
-        Sql = Sql & ",G0E071 =  " & Decimal.Parse(E71.Text).ToString
-        Sql = Sql & ",G0E072 =  " & Decimal.Parse(E72.Text).ToString
-        Sql = Sql & ",G0E073 =  " & Decimal.Parse(E73.Text).ToString
-        Sql = Sql & ",G0E074 =  " & Decimal.Parse(E74.Text).ToString
-        Sql = Sql & ",G0E075 =  " & Decimal.Parse(E75.Text).ToString
-        Sql = Sql & ",G0E076 =  " & Decimal.Parse(E76.Text).ToString
-        Sql = Sql & ",G0E077 =  " & Decimal.Parse(E77.Text).ToString
-        Sql = Sql & ",G0E078 =  " & Decimal.Parse(E78.Text).ToString
-        Sql = Sql & ",G0E079 =  " & Decimal.Parse(E79.Text).ToString
-        Sql = Sql & ",G0E080 =  " & Decimal.Parse(E80.Text).ToString
-        Sql = Sql & ",G0E081 =  " & Decimal.Parse(E81.Text).ToString
-        Sql = Sql & ",G0E082 =  " & Decimal.Parse(E82.Text).ToString
-        Sql = Sql & ",G0E083 =  " & Decimal.Parse(E83.Text).ToString
-        Sql = Sql & ",G0E084 =  " & Decimal.Parse(E84.Text).ToString
-        Sql = Sql & ",G0E085 =  " & Decimal.Parse(E85.Text).ToString
-        Sql = Sql & ",G0E086 =  " & Decimal.Parse(E86.Text).ToString
-        Sql = Sql & ",G0E087 =  " & Decimal.Parse(E87.Text).ToString
-        Sql = Sql & ",G0E088 =  " & Decimal.Parse(E88.Text).ToString
-        Sql = Sql & ",G0E089 =  " & Decimal.Parse(E89.Text).ToString
-        Sql = Sql & ",G0E090 =  " & Decimal.Parse(E90.Text).ToString
-        Sql = Sql & ",G0E178 =  " & Decimal.Parse(E178.Text).ToString
-        Sql = Sql & ",G0E179 =  " & Decimal.Parse(E179.Text).ToString
-        Sql = Sql & ",G0E180 =  " & Decimal.Parse(E180.Text).ToString
-        Sql = Sql & ",G0E181 =  " & Decimal.Parse(E181.Text).ToString
-        Sql = Sql & ",G0E182 =  " & Decimal.Parse(E182.Text).ToString
-        Sql = Sql & ",G0E140 =  " & Decimal.Parse(E140.Text).ToString
-        Sql = Sql & ",G0E141 =  " & Decimal.Parse(E141.Text).ToString
-        Sql = Sql & ",G0E142 =  " & Decimal.Parse(E142.Text).ToString
-        Sql = Sql & ",G0E143 =  " & Decimal.Parse(E143.Text).ToString
-        Sql = Sql & ",G0E144 =  " & Decimal.Parse(E144.Text).ToString
-        Sql = Sql & ",RITU01 =  " & Decimal.Parse(E率1.Text).ToString
-        Sql = Sql & ",RITU02 =  " & Decimal.Parse(E率2.Text).ToString
-        Sql = Sql & ",RITU03 =  " & Decimal.Parse(E率3.Text).ToString
-        Sql = Sql & ",G0E148 =  " & Decimal.Parse(YB9_1.Text).ToString
-        Sql = Sql & ",G0E149 =  " & Decimal.Parse(YB9_2.Text).ToString
-        Sql = Sql & ",G0E150 =  " & Decimal.Parse(YB10_1.Text).ToString
-        Sql = Sql & ",G0E147 =  " & Decimal.Parse(YB10_2.Text).ToString
-        Sql = Sql & ",MSG101 = '" & Replace(備考１01.Text, "'", "''") & "'"
-        Sql = Sql & ",MSG102 = '" & Replace(備考１02.Text, "'", "''") & "'"
-        Sql = Sql & ",MSG103 = '" & Replace(備考１03.Text, "'", "''") & "'"
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  NENDO = '" & gﾈﾝﾄﾞ & "'" & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(1) & "';"
-        Return Sql
+    Private Function Sql_Update_Set_01(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUE0", New Object(,) {
+            {"G0E004", E04},
+            {"G0E008", E08},
+            {"G0E012", E12},
+            {"G0E016", E16},
+            {"G0E162", E162},
+            {"G0E020", E20},
+            {"G0E165", E165},
+            {"G0E156", E156},
+            {"G0E040", E40},
+            {"G0E183", E183},
+            {"G0E041", E41},
+            {"G0E029", E29},
+            {"G0E042", E42},
+            {"G0E030", E30},
+            {"G0E043", E43},
+            {"G0E177", E177},
+            {"G0E136", E136},
+            {"G0E044", E44},
+            {"G0E184", E184},
+            {"G0E045", E45},
+            {"G0E046", E46},
+            {"G0E047", E47},
+            {"G0E048", E48},
+            {"G0E049", E49},
+            {"G0E050", E50},
+            {"G0E051", E51},
+            {"G0E052", E52},
+            {"G0E137", E137},
+            {"G0E054", E54},
+            {"G0E055", E55},
+            {"G0E056", E56},
+            {"G0E057", E57},
+            {"G0E058", E58},
+            {"G0E138", E138},
+            {"G0E060", E60},
+            {"G0E061", E61},
+            {"G0E062", E62},
+            {"G0E063", E63},
+            {"G0E064", E64},
+            {"G0E139", E139},
+            {"G0E066", E66},
+            {"G0E067", E67},
+            {"G0E068", E68},
+            {"G0E069", E69},
+            {"G0E070", E70},
+            {"G0E071", E71},
+            {"G0E072", E72},
+            {"G0E073", E73},
+            {"G0E074", E74},
+            {"G0E075", E75},
+            {"G0E076", E76},
+            {"G0E077", E77},
+            {"G0E078", E78},
+            {"G0E079", E79},
+            {"G0E080", E80},
+            {"G0E081", E81},
+            {"G0E082", E82},
+            {"G0E083", E83},
+            {"G0E084", E84},
+            {"G0E085", E85},
+            {"G0E086", E86},
+            {"G0E087", E87},
+            {"G0E088", E88},
+            {"G0E089", E89},
+            {"G0E090", E90},
+            {"G0E178", E178},
+            {"G0E179", E179},
+            {"G0E180", E180},
+            {"G0E181", E181},
+            {"G0E182", E182},
+            {"G0E140", E140},
+            {"G0E141", E141},
+            {"G0E142", E142},
+            {"G0E143", E143},
+            {"G0E144", E144},
+            {"RITU01", E率1},
+            {"RITU02", E率2},
+            {"RITU03", E率3},
+            {"G0E148", YB9_1},
+            {"G0E149", YB9_2},
+            {"G0E150", YB10_1},
+            {"G0E147", YB10_2},
+            {"MSG101", 備考１01.Text},
+            {"MSG102", 備考１02.Text},
+            {"MSG103", 備考１03.Text}}, gupdchk(1), prm)
     End Function
 
     ''' <summary>
@@ -576,9 +604,39 @@ Partial Public Class GE0画6
                 tb.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(tb.Text))
             End If
         Next
-        If IsNumeric(E率1.Text) = False Then E率1.Text = "0"
-        If IsNumeric(E率2.Text) = False Then E率2.Text = "0"
-        If IsNumeric(E率3.Text) = False Then E率3.Text = "0"
+        '計算で求める項目（様式５・１１：ClsKousing.GE0更6 と同じ式）
+        Dim N = Function(tb As TextBox) Decimal.Parse(tb.Text)
+        Dim F = Function(d As Decimal) String.Format("{0:###,###,###,##0}", d)
+        E20.Text = F(N(E12) + N(E16))
+        E165.Text = F(N(E162))
+        E30.Text = F(N(E156) + N(E183) + N(E29))
+        E42.Text = F(N(E40) + N(E41))
+        E44.Text = F(N(E42) + N(E43) + N(E136) + N(E177))
+        E47.Text = F(N(E44) + N(E184) + N(E45) + N(E46))
+        E52.Text = F(N(E48) - N(E49) - N(E51))
+        E58.Text = F(N(E54) - N(E55) - N(E57))
+        E60.Text = F(N(E48) + N(E54))
+        E61.Text = F(N(E49) + N(E55))
+        E62.Text = F(N(E50) + N(E56))
+        E63.Text = F(N(E51) + N(E57))
+        E64.Text = F(N(E52) + N(E58))
+        E139.Text = F(N(E137) + N(E138))
+        E70.Text = F(N(E66) - N(E67) + N(E68) + N(E69))
+        E75.Text = F(N(E71) - N(E72) + N(E73) + N(E74))
+        E80.Text = F(N(E76) - N(E77) + N(E78) + N(E79))
+        E85.Text = F(N(E81) - N(E82) + N(E83) + N(E84))
+        E90.Text = F(N(E86) - N(E87) + N(E88) + N(E89))
+        E182.Text = F(N(E178) - N(E179) + N(E180) + N(E181))
+        E144.Text = F(N(E140) - N(E141) + N(E142) + N(E143))
+        '率（分子 ÷（分母 − 控除）× 100）：県・市計・組計と分母 0 は 0、絶対値が 999.99 を超えると 999.99（様式５ と同じ）
+        Dim 率 = Function(bunsi As Decimal, bunbo As Decimal) As String
+                    If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 0 Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 888 Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 999 Or bunbo = 0 Then Return String.Format("{0:##0.00}", 0)
+                    Dim r As Decimal = bunsi / bunbo * 100
+                    Return If(Math.Abs(r) > 999.99D, "999.99", String.Format("{0:##0.00}", r))
+                End Function
+        E率1.Text = 率(N(E49), N(E48) - N(E137))
+        E率2.Text = 率(N(E55), N(E54) - N(E138))
+        E率3.Text = 率(N(E61), N(E60) - N(E139))
         備考１01.Text = cm.StrCut(備考１01.Text, 備考１01.MaxLength)
         備考１02.Text = cm.StrCut(備考１02.Text, 備考１02.MaxLength)
         備考１03.Text = cm.StrCut(備考１03.Text, 備考１03.MaxLength)
@@ -635,19 +693,20 @@ Partial Public Class GE0画6
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "事業月報", "入力処理　Ｅ表", "")
         Else
             If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
-                Dim sql As String = ""
-                sql &= "Delete From GETUE0 Where NENDO ='" & gﾈﾝﾄﾞ & "' And TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+                '前年度Ｅ表（４・５月で年度と年が違う）は FLG08
                 Dim flg As String = "FLG05"
-                If (gﾈﾝｹﾞﾂ.ToString("MM") = "04" Or gﾈﾝｹﾞﾂ.ToString("MM") = "05") And modString.Left(gﾈﾝﾄﾞ, 4) <> modString.Left(gﾈﾝｹﾞﾂ, 4) Then
+                If (gﾈﾝｹﾞﾂ.Month = 4 Or gﾈﾝｹﾞﾂ.Month = 5) And gﾈﾝﾄﾞ.Year <> gﾈﾝｹﾞﾂ.Year Then
                     flg = "FLG08"
                 End If
-                If cm.Refer2("月年有無表", flg, "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1", "") = 0 Then
-                    Dim odbcDB As New OdbcDbIf
-                    odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
-                    odbcDB.ExecuteSql5(sql, -1)
-                    odbcDB.Disconnect()
-                    odbcDB.Dispose()
+                '月年有無表のフラグが 0 の時のみ、開いたときに追加した行を消す
+                Dim odbcDB As New OdbcDbIf
+                odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+                Dim dt As DataTable = odbcDB.ExecuteParam("SELECT " & flg & " FROM 月年有無表 WHERE TUKI = ? AND TCD = ? AND HCD = ? AND DIV = 1", gﾈﾝｹﾞﾂ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
+                If dt.Rows.Count = 0 OrElse Val(dt.Rows(0)(0).ToString) = 0 Then
+                    odbcDB.ExecuteParam("DELETE FROM GETUE0 WHERE NENDO = ? AND TUKI = ? AND TCD = ? AND HCD = ?", gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
                 End If
+                odbcDB.Disconnect()
+                odbcDB.Dispose()
             End If
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "事業月報", "入力処理　Ｅ表（キャンセル）", "")
         End If
@@ -673,5 +732,30 @@ Partial Public Class GE0画6
         pMsg2 = pMsg2.Replace(vbCr, "").Replace(vbLf, "").Replace("'", "").Replace("""", "")
         ClientScript.RegisterClientScriptBlock(Me.GetType, "Mess1", "<script type='text/javascript'>alert('" & pMsg1 & "\n" & pMsg2 & "'); </script>")
     End Sub
+
+    ''' <summary>
+    ''' 表 tbl にキー行（年度・年月・都道府県・保険者・区分・チェックキー）を追加する INSERT。値は prm に入る
+    ''' </summary>
+    Private Function Sql_Insert_Prm(ByVal tbl As String, ByRef prm As Object()) As String
+        prm = New Object() {gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gdiv, gchkkey}
+        Return "INSERT INTO " & tbl & " (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, CDATE) VALUES (?, ?, ?, ?, ?, ?, 0, now())"
+    End Function
+
+    ''' <summary>
+    ''' 表 tbl の項目（列名, テキストボックス＝数値 または 文字列）を更新する UPDATE。値は prm に入る。
+    ''' UPDCHK が読んだとき（oldchk）のままの行だけを新しい UPDCHK（gupdchk(0)）にし、その行を返す（0 行は他のユーザが更新済）
+    ''' </summary>
+    Private Function Sql_Update_Prm(ByVal tbl As String, ByVal 項目(,) As Object, ByVal oldchk As String, ByRef prm As Object()) As String
+        Dim Sql As String = "WITH u AS (UPDATE " & tbl & " SET UPDCHK = ?"
+        Dim p As New List(Of Object) From {gupdchk(0)}
+        For i As Integer = 0 To 項目.GetUpperBound(0)
+            Sql &= ", " & 項目(i, 0) & " = ?"
+            p.Add(If(TypeOf 項目(i, 1) Is TextBox, Decimal.Parse(項目(i, 1).Text), 項目(i, 1)))
+        Next
+        Sql &= " WHERE TCD = ? AND HCD = ? AND NENDO = ? AND TUKI = ? AND UPDCHK = ? RETURNING UPDCHK) SELECT UPDCHK FROM u"
+        p.AddRange(New Object() {gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, oldchk})
+        prm = p.ToArray
+        Return Sql
+    End Function
 
 End Class

@@ -550,6 +550,15 @@ Partial Public Class GF0画52
             NENDO.Visible = False
             TUKI.Visible = False
             エラー数.Visible = False
+            エラー表示.Visible = False
+            '計算で求める項目（背景が薄黄色）は入力させない
+            For Each tb As TextBox In {F68, F74, F80, F86, F93, F100, F70, F76, F82, F88, F95, F102, F519, F527, F535, F523, F531, F539, エラー表示}
+                tb.ReadOnly = True
+            Next
+            '保険者（様式３・５・６）は集計表を使わない
+            If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
+                集計表.Visible = False
+            End If
             様式名.Text = IIf(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887, "様式６", "様式１２")
             集計表.Text = "集計表"
             If (gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 299) Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 999 Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 0 Then
@@ -561,8 +570,13 @@ Partial Public Class GF0画52
             年月.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度　：　" & cm.GetWareki(gﾈﾝｹﾞﾂ.ToString("yyyyMMdd")) & "年" & gﾈﾝｹﾞﾂ.ToString("M月") & "（" & 診療月.Text & "）"
             TCD.Text = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00")
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            '都道府県名・保険者名
+            Dim mdb As New OdbcDbIf
+            mdb.Connect("kokuho", "kokuho", "kokuho", -1)
+            Dim mdt As DataTable = mdb.ExecuteParam("SELECT (SELECT TNM FROM 都道府県ﾏｽﾀ WHERE TCD = ?), (SELECT HNM FROM 保険者マスタ WHERE TCD = ? AND HCD = ?)", gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
+            mdb.Dispose()
+            TNM.Text = mdt.Rows(0)(0).ToString
+            HNM.Text = mdt.Rows(0)(1).ToString
             NENDO.Text = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
             TUKI.Text = gﾈﾝｹﾞﾂ.ToString("yyyy/MM/dd")
 
@@ -614,7 +628,12 @@ Partial Public Class GF0画52
             odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
             Trans = True
             odbcDB.BeginTransaction()
-            odbcDB.ExecuteSql(Sql_Insert_Set_01() & Sql_Insert_Set_02() & Sql_Insert_Set_03() & Sql_Insert_Set_04() & Sql_Insert_Set_05(), -1)
+            Dim prm As Object() = Nothing
+            odbcDB.ExecuteParam(Sql_Insert_Set_01(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_02(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_03(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_04(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_05(prm), prm)
             odbcDB.CommitTransaction()
             odbcDB.Disconnect()
             Success = True
@@ -644,10 +663,14 @@ Partial Public Class GF0画52
             odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
             Trans = True
             odbcDB.BeginTransaction()
-            If odbcDB.ExecuteSql5(Sql_Update_Set_01(), -1) = 0 Then
+            Dim prm As Object() = Nothing
+            Dim sql As String
+            sql = Sql_Update_Set_01(prm)
+            If odbcDB.ExecuteParam(sql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
-            If odbcDB.ExecuteSql5(Sql_Update_Set_02(), -1) = 0 Then
+            sql = Sql_Update_Set_02(prm)
+            If odbcDB.ExecuteParam(sql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
             odbcDB.CommitTransaction()
@@ -669,157 +692,127 @@ Partial Public Class GF0画52
     End Function
 
     ''' <summary>
-    ''' GETUF0 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUF0 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_01() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUF0 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_01(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUF0", prm)
     End Function
 
     ''' <summary>
-    ''' GETUF04 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUF04 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_02() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUF04 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_02(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUF04", prm)
     End Function
 
     ''' <summary>
-    ''' GETUF02 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUF02 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_03() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUF02 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_03(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUF02", prm)
     End Function
 
     ''' <summary>
-    ''' GETUF03 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUF03 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_04() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUF03 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_04(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUF03", prm)
     End Function
 
     ''' <summary>
-    ''' GETUF05 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUF05 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_05() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUF05 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_05(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUF05", prm)
     End Function
 
     ''' <summary>
-    ''' GETUF0 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUF0 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_01() As String
-        Dim Sql As String
-        Sql = "UPDATE GETUF0 SET "
-        Sql = Sql & " G0F065 =  " & Decimal.Parse(F65.Text).ToString
-        Sql = Sql & ",G0F071 =  " & Decimal.Parse(F71.Text).ToString
-        Sql = Sql & ",G0F077 =  " & Decimal.Parse(F77.Text).ToString
-        Sql = Sql & ",G0F083 =  " & Decimal.Parse(F83.Text).ToString
-        Sql = Sql & ",G0F090 =  " & Decimal.Parse(F90.Text).ToString
-        Sql = Sql & ",G0F097 =  " & Decimal.Parse(F97.Text).ToString
-        Sql = Sql & ",G0F066 =  " & Decimal.Parse(F66.Text).ToString
-        Sql = Sql & ",G0F072 =  " & Decimal.Parse(F72.Text).ToString
-        Sql = Sql & ",G0F078 =  " & Decimal.Parse(F78.Text).ToString
-        Sql = Sql & ",G0F084 =  " & Decimal.Parse(F84.Text).ToString
-        Sql = Sql & ",G0F091 =  " & Decimal.Parse(F91.Text).ToString
-        Sql = Sql & ",G0F098 =  " & Decimal.Parse(F98.Text).ToString
-        Sql = Sql & ",G0F067 =  " & Decimal.Parse(F67.Text).ToString
-        Sql = Sql & ",G0F073 =  " & Decimal.Parse(F73.Text).ToString
-        Sql = Sql & ",G0F079 =  " & Decimal.Parse(F79.Text).ToString
-        Sql = Sql & ",G0F085 =  " & Decimal.Parse(F85.Text).ToString
-        Sql = Sql & ",G0F092 =  " & Decimal.Parse(F92.Text).ToString
-        Sql = Sql & ",G0F099 =  " & Decimal.Parse(F99.Text).ToString
-        Sql = Sql & ",G0F068 =  " & Decimal.Parse(F68.Text).ToString
-        Sql = Sql & ",G0F074 =  " & Decimal.Parse(F74.Text).ToString
-        Sql = Sql & ",G0F080 =  " & Decimal.Parse(F80.Text).ToString
-        Sql = Sql & ",G0F086 =  " & Decimal.Parse(F86.Text).ToString
-        Sql = Sql & ",G0F093 =  " & Decimal.Parse(F93.Text).ToString
-        Sql = Sql & ",G0F100 =  " & Decimal.Parse(F100.Text).ToString
-        Sql = Sql & ",G0F069 =  " & Decimal.Parse(F69.Text).ToString
-        Sql = Sql & ",G0F075 =  " & Decimal.Parse(F75.Text).ToString
-        Sql = Sql & ",G0F081 =  " & Decimal.Parse(F81.Text).ToString
-        Sql = Sql & ",G0F087 =  " & Decimal.Parse(F87.Text).ToString
-        Sql = Sql & ",G0F094 =  " & Decimal.Parse(F94.Text).ToString
-        Sql = Sql & ",G0F101 =  " & Decimal.Parse(F101.Text).ToString
-        Sql = Sql & ",G0F120 =  " & Decimal.Parse(F120.Text).ToString
-        Sql = Sql & ",G0F121 =  " & Decimal.Parse(F121.Text).ToString
-        Sql = Sql & ",G0F122 =  " & Decimal.Parse(F122.Text).ToString
-        Sql = Sql & ",G0F123 =  " & Decimal.Parse(F123.Text).ToString
-        Sql = Sql & ",G0F124 =  " & Decimal.Parse(F124.Text).ToString
-        Sql = Sql & ",G0F125 =  " & Decimal.Parse(F125.Text).ToString
-        Sql = Sql & ",G0F126 =  " & Decimal.Parse(F126.Text).ToString
-        Sql = Sql & ",G0F127 =  " & Decimal.Parse(F127.Text).ToString
-        Sql = Sql & ",G0F128 =  " & Decimal.Parse(F128.Text).ToString
-        Sql = Sql & ",G0F129 =  " & Decimal.Parse(F129.Text).ToString
-        Sql = Sql & ",G0F130 =  " & Decimal.Parse(F130.Text).ToString
-        Sql = Sql & ",G0F131 =  " & Decimal.Parse(F131.Text).ToString
-        Sql = Sql & ",G0F070 =  " & Decimal.Parse(F70.Text).ToString
-        Sql = Sql & ",G0F076 =  " & Decimal.Parse(F76.Text).ToString
-        Sql = Sql & ",G0F082 =  " & Decimal.Parse(F82.Text).ToString
-        Sql = Sql & ",G0F088 =  " & Decimal.Parse(F88.Text).ToString
-        Sql = Sql & ",G0F095 =  " & Decimal.Parse(F95.Text).ToString
-        Sql = Sql & ",G0F102 =  " & Decimal.Parse(F102.Text).ToString
-        Sql = Sql & ",MSG301 = '" & Replace(備考１01.Text, "'", "''") & "'"
-        Sql = Sql & ",MSG302 = '" & Replace(備考１02.Text, "'", "''") & "'"
-        Sql = Sql & ",MSG303 = '" & Replace(備考１03.Text, "'", "''") & "'"
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(1) & "';"
-        Return Sql
+    Private Function Sql_Update_Set_01(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUF0", New Object(,) {
+            {"G0F065", F65},
+            {"G0F071", F71},
+            {"G0F077", F77},
+            {"G0F083", F83},
+            {"G0F090", F90},
+            {"G0F097", F97},
+            {"G0F066", F66},
+            {"G0F072", F72},
+            {"G0F078", F78},
+            {"G0F084", F84},
+            {"G0F091", F91},
+            {"G0F098", F98},
+            {"G0F067", F67},
+            {"G0F073", F73},
+            {"G0F079", F79},
+            {"G0F085", F85},
+            {"G0F092", F92},
+            {"G0F099", F99},
+            {"G0F068", F68},
+            {"G0F074", F74},
+            {"G0F080", F80},
+            {"G0F086", F86},
+            {"G0F093", F93},
+            {"G0F100", F100},
+            {"G0F069", F69},
+            {"G0F075", F75},
+            {"G0F081", F81},
+            {"G0F087", F87},
+            {"G0F094", F94},
+            {"G0F101", F101},
+            {"G0F120", F120},
+            {"G0F121", F121},
+            {"G0F122", F122},
+            {"G0F123", F123},
+            {"G0F124", F124},
+            {"G0F125", F125},
+            {"G0F126", F126},
+            {"G0F127", F127},
+            {"G0F128", F128},
+            {"G0F129", F129},
+            {"G0F130", F130},
+            {"G0F131", F131},
+            {"G0F070", F70},
+            {"G0F076", F76},
+            {"G0F082", F82},
+            {"G0F088", F88},
+            {"G0F095", F95},
+            {"G0F102", F102},
+            {"MSG301", 備考１01.Text},
+            {"MSG302", 備考１02.Text},
+            {"MSG303", 備考１03.Text}}, gupdchk(1), prm)
     End Function
 
     ''' <summary>
-    ''' GETUF04 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUF04 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_02() As String
-        Dim Sql As String
-        Sql = "UPDATE GETUF04 SET "
-        Sql = Sql & " G0F516 =  " & Decimal.Parse(F516.Text).ToString
-        Sql = Sql & ",G0F524 =  " & Decimal.Parse(F524.Text).ToString
-        Sql = Sql & ",G0F532 =  " & Decimal.Parse(F532.Text).ToString
-        Sql = Sql & ",G0F517 =  " & Decimal.Parse(F517.Text).ToString
-        Sql = Sql & ",G0F525 =  " & Decimal.Parse(F525.Text).ToString
-        Sql = Sql & ",G0F533 =  " & Decimal.Parse(F533.Text).ToString
-        Sql = Sql & ",G0F518 =  " & Decimal.Parse(F518.Text).ToString
-        Sql = Sql & ",G0F526 =  " & Decimal.Parse(F526.Text).ToString
-        Sql = Sql & ",G0F534 =  " & Decimal.Parse(F534.Text).ToString
-        Sql = Sql & ",G0F519 =  " & Decimal.Parse(F519.Text).ToString
-        Sql = Sql & ",G0F527 =  " & Decimal.Parse(F527.Text).ToString
-        Sql = Sql & ",G0F535 =  " & Decimal.Parse(F535.Text).ToString
-        Sql = Sql & ",G0F520 =  " & Decimal.Parse(F520.Text).ToString
-        Sql = Sql & ",G0F528 =  " & Decimal.Parse(F528.Text).ToString
-        Sql = Sql & ",G0F536 =  " & Decimal.Parse(F536.Text).ToString
-        Sql = Sql & ",G0F521 =  " & Decimal.Parse(F521.Text).ToString
-        Sql = Sql & ",G0F529 =  " & Decimal.Parse(F529.Text).ToString
-        Sql = Sql & ",G0F537 =  " & Decimal.Parse(F537.Text).ToString
-        Sql = Sql & ",G0F522 =  " & Decimal.Parse(F522.Text).ToString
-        Sql = Sql & ",G0F530 =  " & Decimal.Parse(F530.Text).ToString
-        Sql = Sql & ",G0F538 =  " & Decimal.Parse(F538.Text).ToString
-        Sql = Sql & ",G0F523 =  " & Decimal.Parse(F523.Text).ToString
-        Sql = Sql & ",G0F531 =  " & Decimal.Parse(F531.Text).ToString
-        Sql = Sql & ",G0F539 =  " & Decimal.Parse(F539.Text).ToString
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(2) & "';"
-        Return Sql
+    Private Function Sql_Update_Set_02(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUF04", New Object(,) {
+            {"G0F516", F516},
+            {"G0F524", F524},
+            {"G0F532", F532},
+            {"G0F517", F517},
+            {"G0F525", F525},
+            {"G0F533", F533},
+            {"G0F518", F518},
+            {"G0F526", F526},
+            {"G0F534", F534},
+            {"G0F519", F519},
+            {"G0F527", F527},
+            {"G0F535", F535},
+            {"G0F520", F520},
+            {"G0F528", F528},
+            {"G0F536", F536},
+            {"G0F521", F521},
+            {"G0F529", F529},
+            {"G0F537", F537},
+            {"G0F522", F522},
+            {"G0F530", F530},
+            {"G0F538", F538},
+            {"G0F523", F523},
+            {"G0F531", F531},
+            {"G0F539", F539}}, gupdchk(2), prm)
     End Function
 
     Protected Sub ﾁｪｯｸボタン_Click(sender As Object, e As EventArgs) Handles ﾁｪｯｸボタン.Click
@@ -867,20 +860,18 @@ Partial Public Class GF0画52
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "事業月報", "入力処理　Ｆ表（２）", "")
         Else
             If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
-                Dim sql As String = ""
-                sql &= "Delete From GETUF0 Where NENDO ='" & gﾈﾝﾄﾞ & "' And TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
-                sql &= "Delete From GETUF04 Where NENDO ='" & gﾈﾝﾄﾞ & "' And TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
-                sql &= "Delete From GETUF02 Where NENDO ='" & gﾈﾝﾄﾞ & "' And TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
-                sql &= "Delete From GETUF03 Where NENDO ='" & gﾈﾝﾄﾞ & "' And TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
-                sql &= "Delete From GETUF05 Where NENDO ='" & gﾈﾝﾄﾞ & "' And TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
                 Dim flg As String = "FLG06"
-                If cm.Refer2("月年有無表", flg, "TUKI ='" & gﾈﾝｹﾞﾂ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1", "") = 0 Then
-                    Dim odbcDB As New OdbcDbIf
-                    odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
-                    odbcDB.ExecuteSql5(sql, -1)
-                    odbcDB.Disconnect()
-                    odbcDB.Dispose()
+                '月年有無表のフラグが 0 の時のみ、開いたときに追加した行を消す
+                Dim odbcDB As New OdbcDbIf
+                odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+                Dim dt As DataTable = odbcDB.ExecuteParam("SELECT " & flg & " FROM 月年有無表 WHERE TUKI = ? AND TCD = ? AND HCD = ? AND DIV = 1", gﾈﾝｹﾞﾂ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
+                If dt.Rows.Count = 0 OrElse Val(dt.Rows(0)(0).ToString) = 0 Then
+                    For Each tbl As String In {"GETUF0", "GETUF02", "GETUF03", "GETUF04", "GETUF05"}
+                        odbcDB.ExecuteParam("DELETE FROM " & tbl & " WHERE NENDO = ? AND TUKI = ? AND TCD = ? AND HCD = ?", gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
+                    Next
                 End If
+                odbcDB.Disconnect()
+                odbcDB.Dispose()
             End If
             Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "事業月報", "入力処理　Ｆ表（２）（キャンセル）", "")
         End If
@@ -890,5 +881,30 @@ Partial Public Class GF0画52
             Response.Redirect(gmenu)
         End If
     End Sub
+
+    ''' <summary>
+    ''' 表 tbl にキー行（年度・年月・都道府県・保険者・区分・チェックキー）を追加する INSERT。値は prm に入る
+    ''' </summary>
+    Private Function Sql_Insert_Prm(ByVal tbl As String, ByRef prm As Object()) As String
+        prm = New Object() {gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gdiv, gchkkey}
+        Return "INSERT INTO " & tbl & " (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, CDATE) VALUES (?, ?, ?, ?, ?, ?, 0, now())"
+    End Function
+
+    ''' <summary>
+    ''' 表 tbl の項目（列名, テキストボックス＝数値 または 文字列）を更新する UPDATE。値は prm に入る。
+    ''' UPDCHK が読んだとき（oldchk）のままの行だけを新しい UPDCHK（gupdchk(0)）にし、その行を返す（0 行は他のユーザが更新済）
+    ''' </summary>
+    Private Function Sql_Update_Prm(ByVal tbl As String, ByVal 項目(,) As Object, ByVal oldchk As String, ByRef prm As Object()) As String
+        Dim Sql As String = "WITH u AS (UPDATE " & tbl & " SET UPDCHK = ?"
+        Dim p As New List(Of Object) From {gupdchk(0)}
+        For i As Integer = 0 To 項目.GetUpperBound(0)
+            Sql &= ", " & 項目(i, 0) & " = ?"
+            p.Add(If(TypeOf 項目(i, 1) Is TextBox, Decimal.Parse(項目(i, 1).Text), 項目(i, 1)))
+        Next
+        Sql &= " WHERE TCD = ? AND HCD = ? AND TUKI = ? AND UPDCHK = ? RETURNING UPDCHK) SELECT UPDCHK FROM u"
+        p.AddRange(New Object() {gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gﾈﾝｹﾞﾂ, oldchk})
+        prm = p.ToArray
+        Return Sql
+    End Function
 
 End Class

@@ -737,6 +737,15 @@ Partial Public Class GF0画61
             NENDO.Visible = False
             TUKI.Visible = False
             エラー数.Visible = False
+            エラー表示.Visible = False
+            '計算で求める項目（背景が薄黄色）は入力させない
+            For Each tb As TextBox In {F04, F214, F111, F10, F543, F548, F553, F558, F16, F19, F20, F21, F22, F24, F179, F117, F25, F26, F27, F28, F30, F328, F334, F339, F357, F363, F369, F372, F373, F374, F375, F377, F36, F48, F455, F467, エラー表示}
+                tb.ReadOnly = True
+            Next
+            '保険者（様式３・５・６）は集計表を使わない
+            If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
+                集計表.Visible = False
+            End If
             様式名.Text = IIf(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887, "様式６", "様式１２")
             集計表.Text = "集計表"
             If (gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 299) Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 999 Or gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 0 Then
@@ -748,8 +757,13 @@ Partial Public Class GF0画61
             年月.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度　：　" & cm.GetWareki(gﾈﾝｹﾞﾂ.ToString("yyyyMMdd")) & "年" & gﾈﾝｹﾞﾂ.ToString("M月") & "（" & 診療月.Text & "）"
             TCD.Text = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00")
             HCD.Text = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
-            TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD = " & TCD.Text, "")
-            HNM.Text = cm.Refer("保険者マスタ", "HNM", "HCD = " & HCD.Text, "")
+            '都道府県名・保険者名
+            Dim mdb As New OdbcDbIf
+            mdb.Connect("kokuho", "kokuho", "kokuho", -1)
+            Dim mdt As DataTable = mdb.ExecuteParam("SELECT (SELECT TNM FROM 都道府県ﾏｽﾀ WHERE TCD = ?), (SELECT HNM FROM 保険者マスタ WHERE TCD = ? AND HCD = ?)", gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ)
+            mdb.Dispose()
+            TNM.Text = mdt.Rows(0)(0).ToString
+            HNM.Text = mdt.Rows(0)(1).ToString
             NENDO.Text = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
             TUKI.Text = gﾈﾝｹﾞﾂ.ToString("yyyy/MM/dd")
 
@@ -801,7 +815,12 @@ Partial Public Class GF0画61
             odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
             Trans = True
             odbcDB.BeginTransaction()
-            odbcDB.ExecuteSql(Sql_Insert_Set_01() & Sql_Insert_Set_02() & Sql_Insert_Set_03() & Sql_Insert_Set_04() & Sql_Insert_Set_05(), -1)
+            Dim prm As Object() = Nothing
+            odbcDB.ExecuteParam(Sql_Insert_Set_01(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_02(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_03(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_04(prm), prm)
+            odbcDB.ExecuteParam(Sql_Insert_Set_05(prm), prm)
             odbcDB.CommitTransaction()
             odbcDB.Disconnect()
             Success = True
@@ -831,13 +850,18 @@ Partial Public Class GF0画61
             odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
             Trans = True
             odbcDB.BeginTransaction()
-            If odbcDB.ExecuteSql5(Sql_Update_Set_01(), -1) = 0 Then
+            Dim prm As Object() = Nothing
+            Dim sql As String
+            sql = Sql_Update_Set_01(prm)
+            If odbcDB.ExecuteParam(sql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
-            If odbcDB.ExecuteSql5(Sql_Update_Set_02(), -1) = 0 Then
+            sql = Sql_Update_Set_02(prm)
+            If odbcDB.ExecuteParam(sql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
-            If odbcDB.ExecuteSql5(Sql_Update_Set_03(), -1) = 0 Then
+            sql = Sql_Update_Set_03(prm)
+            If odbcDB.ExecuteParam(sql, prm).Rows.Count = 0 Then
                 Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
             End If
             odbcDB.CommitTransaction()
@@ -860,232 +884,197 @@ Partial Public Class GF0画61
     End Function
 
     ''' <summary>
-    ''' GETUF0 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUF0 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_01() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUF0 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_01(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUF0", prm)
     End Function
 
     ''' <summary>
-    ''' GETUF04 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUF04 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_02() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUF04 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_02(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUF04", prm)
     End Function
 
     ''' <summary>
-    ''' GETUF05 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUF05 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_03() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUF05 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_03(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUF05", prm)
     End Function
 
     ''' <summary>
-    ''' GETUF02 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUF02 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_04() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUF02 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_04(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUF02", prm)
     End Function
 
     ''' <summary>
-    ''' GETUF03 のキー行を追加する INSERT（項目は表の既定値）
+    ''' GETUF03 のキー行を追加する INSERT（項目は表の既定値）。値は prm に入る
     ''' </summary>
-    Private Function Sql_Insert_Set_05() As String
-        Dim Sql As String
-        Sql = "INSERT INTO GETUF03 (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, UPDCHK, CDATE) VALUES ("
-        Sql = Sql & "'" & gﾈﾝﾄﾞ & "', '" & gﾈﾝｹﾞﾂ & "', " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ", " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ", " & gdiv.ToString
-        Sql = Sql & ", '" & gchkkey & "', 0, '" & Now.ToString("yyyy/MM/dd HH:mm:ss") & "0', now());"
-        Return Sql
+    Private Function Sql_Insert_Set_05(ByRef prm As Object()) As String
+        Return Sql_Insert_Prm("GETUF03", prm)
     End Function
 
     ''' <summary>
-    ''' GETUF0 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUF0 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_01() As String
-        Dim Sql As String
-        Sql = "UPDATE GETUF0 SET "
-        Sql = Sql & " G0F001 =  " & Decimal.Parse(F01.Text).ToString
-        Sql = Sql & ",G0F002 =  " & Decimal.Parse(F02.Text).ToString
-        Sql = Sql & ",G0F003 =  " & Decimal.Parse(F03.Text).ToString
-        Sql = Sql & ",G0F004 =  " & Decimal.Parse(F04.Text).ToString
-        Sql = Sql & ",G0F006 =  " & Decimal.Parse(F06.Text).ToString
-        Sql = Sql & ",G0F211 =  " & Decimal.Parse(F211.Text).ToString
-        Sql = Sql & ",G0F212 =  " & Decimal.Parse(F212.Text).ToString
-        Sql = Sql & ",G0F213 =  " & Decimal.Parse(F213.Text).ToString
-        Sql = Sql & ",G0F214 =  " & Decimal.Parse(F214.Text).ToString
-        Sql = Sql & ",G0F216 =  " & Decimal.Parse(F216.Text).ToString
-        Sql = Sql & ",G0F109 =  " & Decimal.Parse(F109.Text).ToString
-        Sql = Sql & ",G0F110 =  " & Decimal.Parse(F110.Text).ToString
-        Sql = Sql & ",G0F111 =  " & Decimal.Parse(F111.Text).ToString
-        Sql = Sql & ",G0F113 =  " & Decimal.Parse(F113.Text).ToString
-        Sql = Sql & ",G0F007 =  " & Decimal.Parse(F07.Text).ToString
-        Sql = Sql & ",G0F008 =  " & Decimal.Parse(F08.Text).ToString
-        Sql = Sql & ",G0F009 =  " & Decimal.Parse(F09.Text).ToString
-        Sql = Sql & ",G0F010 =  " & Decimal.Parse(F10.Text).ToString
-        Sql = Sql & ",G0F012 =  " & Decimal.Parse(F12.Text).ToString
-        Sql = Sql & ",G0F013 =  " & Decimal.Parse(F13.Text).ToString
-        Sql = Sql & ",G0F014 =  " & Decimal.Parse(F14.Text).ToString
-        Sql = Sql & ",G0F015 =  " & Decimal.Parse(F15.Text).ToString
-        Sql = Sql & ",G0F016 =  " & Decimal.Parse(F16.Text).ToString
-        Sql = Sql & ",G0F018 =  " & Decimal.Parse(F18.Text).ToString
-        Sql = Sql & ",G0F019 =  " & Decimal.Parse(F19.Text).ToString
-        Sql = Sql & ",G0F020 =  " & Decimal.Parse(F20.Text).ToString
-        Sql = Sql & ",G0F021 =  " & Decimal.Parse(F21.Text).ToString
-        Sql = Sql & ",G0F022 =  " & Decimal.Parse(F22.Text).ToString
-        Sql = Sql & ",G0F024 =  " & Decimal.Parse(F24.Text).ToString
-        Sql = Sql & ",G0F176 =  " & Decimal.Parse(F176.Text).ToString
-        Sql = Sql & ",G0F177 =  " & Decimal.Parse(F177.Text).ToString
-        Sql = Sql & ",G0F178 =  " & Decimal.Parse(F178.Text).ToString
-        Sql = Sql & ",G0F179 =  " & Decimal.Parse(F179.Text).ToString
-        Sql = Sql & ",G0F182 =  " & Decimal.Parse(F182.Text).ToString
-        Sql = Sql & ",G0F114 =  " & Decimal.Parse(F114.Text).ToString
-        Sql = Sql & ",G0F115 =  " & Decimal.Parse(F115.Text).ToString
-        Sql = Sql & ",G0F116 =  " & Decimal.Parse(F116.Text).ToString
-        Sql = Sql & ",G0F117 =  " & Decimal.Parse(F117.Text).ToString
-        Sql = Sql & ",G0F119 =  " & Decimal.Parse(F119.Text).ToString
-        Sql = Sql & ",G0F025 =  " & Decimal.Parse(F25.Text).ToString
-        Sql = Sql & ",G0F026 =  " & Decimal.Parse(F26.Text).ToString
-        Sql = Sql & ",G0F027 =  " & Decimal.Parse(F27.Text).ToString
-        Sql = Sql & ",G0F028 =  " & Decimal.Parse(F28.Text).ToString
-        Sql = Sql & ",G0F030 =  " & Decimal.Parse(F30.Text).ToString
-        Sql = Sql & ",G0F031 =  " & Decimal.Parse(F31.Text).ToString
-        Sql = Sql & ",G0F032 =  " & Decimal.Parse(F32.Text).ToString
-        Sql = Sql & ",G0F033 =  " & Decimal.Parse(F33.Text).ToString
-        Sql = Sql & ",G0F034 =  " & Decimal.Parse(F34.Text).ToString
-        Sql = Sql & ",G0F035 =  " & Decimal.Parse(F35.Text).ToString
-        Sql = Sql & ",G0F036 =  " & Decimal.Parse(F36.Text).ToString
-        Sql = Sql & ",G0F043 =  " & Decimal.Parse(F43.Text).ToString
-        Sql = Sql & ",G0F044 =  " & Decimal.Parse(F44.Text).ToString
-        Sql = Sql & ",G0F045 =  " & Decimal.Parse(F45.Text).ToString
-        Sql = Sql & ",G0F046 =  " & Decimal.Parse(F46.Text).ToString
-        Sql = Sql & ",G0F047 =  " & Decimal.Parse(F47.Text).ToString
-        Sql = Sql & ",G0F048 =  " & Decimal.Parse(F48.Text).ToString
-        Sql = Sql & ",G0F064 =  " & Decimal.Parse(F64.Text).ToString
-        Sql = Sql & ",MSG101 = '" & Replace(備考１01.Text, "'", "''") & "'"
-        Sql = Sql & ",MSG102 = '" & Replace(備考１02.Text, "'", "''") & "'"
-        Sql = Sql & ",MSG103 = '" & Replace(備考１03.Text, "'", "''") & "'"
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(1) & "';"
-        Return Sql
+    Private Function Sql_Update_Set_01(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUF0", New Object(,) {
+            {"G0F001", F01},
+            {"G0F002", F02},
+            {"G0F003", F03},
+            {"G0F004", F04},
+            {"G0F006", F06},
+            {"G0F211", F211},
+            {"G0F212", F212},
+            {"G0F213", F213},
+            {"G0F214", F214},
+            {"G0F216", F216},
+            {"G0F109", F109},
+            {"G0F110", F110},
+            {"G0F111", F111},
+            {"G0F113", F113},
+            {"G0F007", F07},
+            {"G0F008", F08},
+            {"G0F009", F09},
+            {"G0F010", F10},
+            {"G0F012", F12},
+            {"G0F013", F13},
+            {"G0F014", F14},
+            {"G0F015", F15},
+            {"G0F016", F16},
+            {"G0F018", F18},
+            {"G0F019", F19},
+            {"G0F020", F20},
+            {"G0F021", F21},
+            {"G0F022", F22},
+            {"G0F024", F24},
+            {"G0F176", F176},
+            {"G0F177", F177},
+            {"G0F178", F178},
+            {"G0F179", F179},
+            {"G0F182", F182},
+            {"G0F114", F114},
+            {"G0F115", F115},
+            {"G0F116", F116},
+            {"G0F117", F117},
+            {"G0F119", F119},
+            {"G0F025", F25},
+            {"G0F026", F26},
+            {"G0F027", F27},
+            {"G0F028", F28},
+            {"G0F030", F30},
+            {"G0F031", F31},
+            {"G0F032", F32},
+            {"G0F033", F33},
+            {"G0F034", F34},
+            {"G0F035", F35},
+            {"G0F036", F36},
+            {"G0F043", F43},
+            {"G0F044", F44},
+            {"G0F045", F45},
+            {"G0F046", F46},
+            {"G0F047", F47},
+            {"G0F048", F48},
+            {"G0F064", F64},
+            {"MSG101", 備考１01.Text},
+            {"MSG102", 備考１02.Text},
+            {"MSG103", 備考１03.Text}}, gupdchk(1), prm)
     End Function
 
     ''' <summary>
-    ''' GETUF04 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUF04 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_02() As String
-        Dim Sql As String
-        Sql = "UPDATE GETUF04 SET "
-        Sql = Sql & " G0F325 =  " & Decimal.Parse(F325.Text).ToString
-        Sql = Sql & ",G0F326 =  " & Decimal.Parse(F326.Text).ToString
-        Sql = Sql & ",G0F327 =  " & Decimal.Parse(F327.Text).ToString
-        Sql = Sql & ",G0F328 =  " & Decimal.Parse(F328.Text).ToString
-        Sql = Sql & ",G0F330 =  " & Decimal.Parse(F330.Text).ToString
-        Sql = Sql & ",G0F331 =  " & Decimal.Parse(F331.Text).ToString
-        Sql = Sql & ",G0F332 =  " & Decimal.Parse(F332.Text).ToString
-        Sql = Sql & ",G0F333 =  " & Decimal.Parse(F333.Text).ToString
-        Sql = Sql & ",G0F334 =  " & Decimal.Parse(F334.Text).ToString
-        Sql = Sql & ",G0F336 =  " & Decimal.Parse(F336.Text).ToString
-        Sql = Sql & ",G0F337 =  " & Decimal.Parse(F337.Text).ToString
-        Sql = Sql & ",G0F338 =  " & Decimal.Parse(F338.Text).ToString
-        Sql = Sql & ",G0F339 =  " & Decimal.Parse(F339.Text).ToString
-        Sql = Sql & ",G0F341 =  " & Decimal.Parse(F341.Text).ToString
-        Sql = Sql & ",G0F354 =  " & Decimal.Parse(F354.Text).ToString
-        Sql = Sql & ",G0F355 =  " & Decimal.Parse(F355.Text).ToString
-        Sql = Sql & ",G0F356 =  " & Decimal.Parse(F356.Text).ToString
-        Sql = Sql & ",G0F357 =  " & Decimal.Parse(F357.Text).ToString
-        Sql = Sql & ",G0F359 =  " & Decimal.Parse(F359.Text).ToString
-        Sql = Sql & ",G0F360 =  " & Decimal.Parse(F360.Text).ToString
-        Sql = Sql & ",G0F361 =  " & Decimal.Parse(F361.Text).ToString
-        Sql = Sql & ",G0F362 =  " & Decimal.Parse(F362.Text).ToString
-        Sql = Sql & ",G0F363 =  " & Decimal.Parse(F363.Text).ToString
-        Sql = Sql & ",G0F365 =  " & Decimal.Parse(F365.Text).ToString
-        Sql = Sql & ",G0F366 =  " & Decimal.Parse(F366.Text).ToString
-        Sql = Sql & ",G0F367 =  " & Decimal.Parse(F367.Text).ToString
-        Sql = Sql & ",G0F368 =  " & Decimal.Parse(F368.Text).ToString
-        Sql = Sql & ",G0F369 =  " & Decimal.Parse(F369.Text).ToString
-        Sql = Sql & ",G0F371 =  " & Decimal.Parse(F371.Text).ToString
-        Sql = Sql & ",G0F372 =  " & Decimal.Parse(F372.Text).ToString
-        Sql = Sql & ",G0F373 =  " & Decimal.Parse(F373.Text).ToString
-        Sql = Sql & ",G0F374 =  " & Decimal.Parse(F374.Text).ToString
-        Sql = Sql & ",G0F375 =  " & Decimal.Parse(F375.Text).ToString
-        Sql = Sql & ",G0F377 =  " & Decimal.Parse(F377.Text).ToString
-        Sql = Sql & ",G0F450 =  " & Decimal.Parse(F450.Text).ToString
-        Sql = Sql & ",G0F451 =  " & Decimal.Parse(F451.Text).ToString
-        Sql = Sql & ",G0F452 =  " & Decimal.Parse(F452.Text).ToString
-        Sql = Sql & ",G0F453 =  " & Decimal.Parse(F453.Text).ToString
-        Sql = Sql & ",G0F566 =  " & Decimal.Parse(F566.Text).ToString
-        Sql = Sql & ",G0F454 =  " & Decimal.Parse(F454.Text).ToString
-        Sql = Sql & ",G0F567 =  " & Decimal.Parse(F567.Text).ToString
-        Sql = Sql & ",G0F455 =  " & Decimal.Parse(F455.Text).ToString
-        Sql = Sql & ",G0F462 =  " & Decimal.Parse(F462.Text).ToString
-        Sql = Sql & ",G0F463 =  " & Decimal.Parse(F463.Text).ToString
-        Sql = Sql & ",G0F464 =  " & Decimal.Parse(F464.Text).ToString
-        Sql = Sql & ",G0F465 =  " & Decimal.Parse(F465.Text).ToString
-        Sql = Sql & ",G0F568 =  " & Decimal.Parse(F568.Text).ToString
-        Sql = Sql & ",G0F466 =  " & Decimal.Parse(F466.Text).ToString
-        Sql = Sql & ",G0F569 =  " & Decimal.Parse(F569.Text).ToString
-        Sql = Sql & ",G0F467 =  " & Decimal.Parse(F467.Text).ToString
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(2) & "';"
-        Return Sql
+    Private Function Sql_Update_Set_02(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUF04", New Object(,) {
+            {"G0F325", F325},
+            {"G0F326", F326},
+            {"G0F327", F327},
+            {"G0F328", F328},
+            {"G0F330", F330},
+            {"G0F331", F331},
+            {"G0F332", F332},
+            {"G0F333", F333},
+            {"G0F334", F334},
+            {"G0F336", F336},
+            {"G0F337", F337},
+            {"G0F338", F338},
+            {"G0F339", F339},
+            {"G0F341", F341},
+            {"G0F354", F354},
+            {"G0F355", F355},
+            {"G0F356", F356},
+            {"G0F357", F357},
+            {"G0F359", F359},
+            {"G0F360", F360},
+            {"G0F361", F361},
+            {"G0F362", F362},
+            {"G0F363", F363},
+            {"G0F365", F365},
+            {"G0F366", F366},
+            {"G0F367", F367},
+            {"G0F368", F368},
+            {"G0F369", F369},
+            {"G0F371", F371},
+            {"G0F372", F372},
+            {"G0F373", F373},
+            {"G0F374", F374},
+            {"G0F375", F375},
+            {"G0F377", F377},
+            {"G0F450", F450},
+            {"G0F451", F451},
+            {"G0F452", F452},
+            {"G0F453", F453},
+            {"G0F566", F566},
+            {"G0F454", F454},
+            {"G0F567", F567},
+            {"G0F455", F455},
+            {"G0F462", F462},
+            {"G0F463", F463},
+            {"G0F464", F464},
+            {"G0F465", F465},
+            {"G0F568", F568},
+            {"G0F466", F466},
+            {"G0F569", F569},
+            {"G0F467", F467}}, gupdchk(2), prm)
     End Function
 
     ''' <summary>
-    ''' GETUF05 の画面項目を更新する UPDATE。UPDCHK が読んだときのままの行だけを更新する
+    ''' GETUF05 の画面項目を更新する UPDATE（値は prm）。UPDCHK が読んだときのままの行だけを更新する
     ''' </summary>
-    Private Function Sql_Update_Set_03() As String
-        Dim Sql As String
-        Sql = "UPDATE GETUF05 SET "
-        Sql = Sql & " G0F540 =  " & Decimal.Parse(F540.Text).ToString
-        Sql = Sql & ",G0F541 =  " & Decimal.Parse(F541.Text).ToString
-        Sql = Sql & ",G0F542 =  " & Decimal.Parse(F542.Text).ToString
-        Sql = Sql & ",G0F543 =  " & Decimal.Parse(F543.Text).ToString
-        Sql = Sql & ",G0F544 =  " & Decimal.Parse(F544.Text).ToString
-        Sql = Sql & ",G0F545 =  " & Decimal.Parse(F545.Text).ToString
-        Sql = Sql & ",G0F546 =  " & Decimal.Parse(F546.Text).ToString
-        Sql = Sql & ",G0F547 =  " & Decimal.Parse(F547.Text).ToString
-        Sql = Sql & ",G0F548 =  " & Decimal.Parse(F548.Text).ToString
-        Sql = Sql & ",G0F549 =  " & Decimal.Parse(F549.Text).ToString
-        Sql = Sql & ",G0F550 =  " & Decimal.Parse(F550.Text).ToString
-        Sql = Sql & ",G0F551 =  " & Decimal.Parse(F551.Text).ToString
-        Sql = Sql & ",G0F552 =  " & Decimal.Parse(F552.Text).ToString
-        Sql = Sql & ",G0F553 =  " & Decimal.Parse(F553.Text).ToString
-        Sql = Sql & ",G0F554 =  " & Decimal.Parse(F554.Text).ToString
-        Sql = Sql & ",G0F555 =  " & Decimal.Parse(F555.Text).ToString
-        Sql = Sql & ",G0F556 =  " & Decimal.Parse(F556.Text).ToString
-        Sql = Sql & ",G0F557 =  " & Decimal.Parse(F557.Text).ToString
-        Sql = Sql & ",G0F558 =  " & Decimal.Parse(F558.Text).ToString
-        Sql = Sql & ",G0F559 =  " & Decimal.Parse(F559.Text).ToString
-        Sql = Sql & ",G0F560 =  " & Decimal.Parse(F560.Text).ToString
-        Sql = Sql & ",G0F561 =  " & Decimal.Parse(F561.Text).ToString
-        Sql = Sql & ",G0F562 =  " & Decimal.Parse(F562.Text).ToString
-        Sql = Sql & ",G0F563 =  " & Decimal.Parse(F563.Text).ToString
-        Sql = Sql & ",G0F564 =  " & Decimal.Parse(F564.Text).ToString
-        Sql = Sql & ",G0F565 =  " & Decimal.Parse(F565.Text).ToString
-        Sql = Sql & ",G0F570 =  " & Decimal.Parse(F570.Text).ToString
-        Sql = Sql & ",G0F571 =  " & Decimal.Parse(F571.Text).ToString
-        Sql = Sql & ",UPDCHK = '" & gupdchk(0) & "'"
-        Sql = Sql & "  where TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "  and  HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & "  and  TUKI = '" & gﾈﾝｹﾞﾂ & "'"
-        Sql = Sql & " AND UPDCHK = '" & gupdchk(3) & "';"
-        Return Sql
+    Private Function Sql_Update_Set_03(ByRef prm As Object()) As String
+        Return Sql_Update_Prm("GETUF05", New Object(,) {
+            {"G0F540", F540},
+            {"G0F541", F541},
+            {"G0F542", F542},
+            {"G0F543", F543},
+            {"G0F544", F544},
+            {"G0F545", F545},
+            {"G0F546", F546},
+            {"G0F547", F547},
+            {"G0F548", F548},
+            {"G0F549", F549},
+            {"G0F550", F550},
+            {"G0F551", F551},
+            {"G0F552", F552},
+            {"G0F553", F553},
+            {"G0F554", F554},
+            {"G0F555", F555},
+            {"G0F556", F556},
+            {"G0F557", F557},
+            {"G0F558", F558},
+            {"G0F559", F559},
+            {"G0F560", F560},
+            {"G0F561", F561},
+            {"G0F562", F562},
+            {"G0F563", F563},
+            {"G0F564", F564},
+            {"G0F565", F565},
+            {"G0F570", F570},
+            {"G0F571", F571}}, gupdchk(3), prm)
     End Function
 
     Protected Sub ﾁｪｯｸボタン_Click(sender As Object, e As EventArgs) Handles ﾁｪｯｸボタン.Click
@@ -1111,5 +1100,30 @@ Partial Public Class GF0画61
             Call Window_Open("PDF/GF0画61S.pdf", "計算式表示")
         End If
     End Sub
+
+    ''' <summary>
+    ''' 表 tbl にキー行（年度・年月・都道府県・保険者・区分・チェックキー）を追加する INSERT。値は prm に入る
+    ''' </summary>
+    Private Function Sql_Insert_Prm(ByVal tbl As String, ByRef prm As Object()) As String
+        prm = New Object() {gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gdiv, gchkkey}
+        Return "INSERT INTO " & tbl & " (NENDO, TUKI, TCD, HCD, DIV, CHKKEY, SEL, CDATE) VALUES (?, ?, ?, ?, ?, ?, 0, now())"
+    End Function
+
+    ''' <summary>
+    ''' 表 tbl の項目（列名, テキストボックス＝数値 または 文字列）を更新する UPDATE。値は prm に入る。
+    ''' UPDCHK が読んだとき（oldchk）のままの行だけを新しい UPDCHK（gupdchk(0)）にし、その行を返す（0 行は他のユーザが更新済）
+    ''' </summary>
+    Private Function Sql_Update_Prm(ByVal tbl As String, ByVal 項目(,) As Object, ByVal oldchk As String, ByRef prm As Object()) As String
+        Dim Sql As String = "WITH u AS (UPDATE " & tbl & " SET UPDCHK = ?"
+        Dim p As New List(Of Object) From {gupdchk(0)}
+        For i As Integer = 0 To 項目.GetUpperBound(0)
+            Sql &= ", " & 項目(i, 0) & " = ?"
+            p.Add(If(TypeOf 項目(i, 1) Is TextBox, Decimal.Parse(項目(i, 1).Text), 項目(i, 1)))
+        Next
+        Sql &= " WHERE TCD = ? AND HCD = ? AND TUKI = ? AND UPDCHK = ? RETURNING UPDCHK) SELECT UPDCHK FROM u"
+        p.AddRange(New Object() {gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gﾈﾝｹﾞﾂ, oldchk})
+        prm = p.ToArray
+        Return Sql
+    End Function
 
 End Class
