@@ -48,9 +48,14 @@ CREATE TABLE GENGO2 (
 );
 
 -- 運用環境（1 行）。SYSTEM 1: 保険者メニュー 2: 県メニュー
+-- NETSELECT 1: 選択なし 2: GFD使用 3: 自社システム使用, NETWORK / NETREPORT 1: ネットワーク選択・使用, HSCD 支庁番号
 CREATE TABLE 運用環境 (
     SYSTEM integer NOT NULL DEFAULT 0,
-    ZKM integer NOT NULL DEFAULT 0
+    ZKM integer NOT NULL DEFAULT 0,
+    NETSELECT integer NOT NULL DEFAULT 1,
+    NETWORK integer NOT NULL DEFAULT 0,
+    NETREPORT integer NOT NULL DEFAULT 0,
+    HSCD integer NOT NULL DEFAULT 0
 );
 
 -- ログインユーザー（DSN klkyo）
@@ -104,6 +109,7 @@ CREATE TABLE 状況F (
     印刷時間 time,
     ﾌﾛｯﾋﾟｨF integer NOT NULL DEFAULT 0,
     完了F integer NOT NULL DEFAULT 0,
+    報告日付 date,
     UPDCHK varchar(40)
 );
 
@@ -683,6 +689,7 @@ CREATE TABLE GETUA0 (
     SEL integer,
     UPDCHK varchar(40) DEFAULT '',
     CDATE timestamp,
+    FDATE timestamp,
     G0A005 numeric DEFAULT 0,
     G0A006 numeric DEFAULT 0,
     G0A007 numeric DEFAULT 0,
@@ -809,6 +816,7 @@ CREATE TABLE GETUB0 (
     SEL integer,
     UPDCHK varchar(40) DEFAULT '',
     CDATE timestamp,
+    FDATE timestamp,
     G0B001 numeric DEFAULT 0,
     G0B002 numeric DEFAULT 0,
     G0B003 numeric DEFAULT 0,
@@ -1050,6 +1058,7 @@ CREATE TABLE GETUB02 (
     SEL integer,
     UPDCHK varchar(40) DEFAULT '',
     CDATE timestamp,
+    FDATE timestamp,
     G0B220 numeric DEFAULT 0,
     G0B221 numeric DEFAULT 0,
     G0B222 numeric DEFAULT 0,
@@ -1421,6 +1430,7 @@ CREATE TABLE GETUC02 (
     SEL integer,
     UPDCHK varchar(40) DEFAULT '',
     CDATE timestamp,
+    FDATE timestamp,
     G0C180 numeric DEFAULT 0,
     G0C187 numeric DEFAULT 0,
     G0C188 numeric DEFAULT 0,
@@ -1544,6 +1554,7 @@ CREATE TABLE GETUC03 (
     SEL integer,
     UPDCHK varchar(40) DEFAULT '',
     CDATE timestamp,
+    FDATE timestamp,
     G0C240 numeric DEFAULT 0,
     G0C241 numeric DEFAULT 0,
     G0C242 numeric DEFAULT 0,
@@ -1667,6 +1678,7 @@ CREATE TABLE GETUC04 (
     SEL integer,
     UPDCHK varchar(40) DEFAULT '',
     CDATE timestamp,
+    FDATE timestamp,
     G0C294 numeric DEFAULT 0,
     G0C295 numeric DEFAULT 0,
     G0C296 numeric DEFAULT 0,
@@ -1782,6 +1794,7 @@ CREATE TABLE GETUC05 (
     SEL integer,
     UPDCHK varchar(40) DEFAULT '',
     CDATE timestamp,
+    FDATE timestamp,
     G0C510 numeric DEFAULT 0,
     G0C511 numeric DEFAULT 0,
     G0C512 numeric DEFAULT 0,

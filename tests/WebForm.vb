@@ -139,3 +139,21 @@ Public Class WebForm
     End Function
 
 End Class
+
+''' <summary>テストからデータベース（DSN kokuho）を読み書きする（値は ? のパラメタ）</summary>
+Public Module TestDb
+    Public Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
+        Using d As New NORRABEX.OdbcDbIf
+            d.Connect("kokuho", "kokuho", "kokuho", -1)
+            d.ExecuteParam(sql, values)
+        End Using
+    End Sub
+
+    Public Function Value(ByVal sql As String, ByVal ParamArray values() As Object) As Object
+        Using d As New NORRABEX.OdbcDbIf
+            d.Connect("kokuho", "kokuho", "kokuho", -1)
+            Dim dt As DataTable = d.ExecuteParam(sql, values)
+            Return If(dt.Rows.Count = 0, Nothing, dt.Rows(0)(0))
+        End Using
+    End Function
+End Module

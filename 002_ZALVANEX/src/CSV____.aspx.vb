@@ -228,7 +228,7 @@ Public Class CSV選択画面
                     'ファイルのダウンロードを促す
                     .AddHeader("content-disposition", "attachment; filename=" & System.Web.HttpUtility.UrlEncode(wCls.DWNFILE.DWNNAME))
                     'ファイルを転送する
-                    .TransmitFile(wCls.DWNFILE.DWNPATH, 0, -1)
+                    .TransmitFile(wCls.DWNFILE.DWNPATH)
                     '現在緩衝している全てのレスポンスを送信する
                     .Flush()
                     'Responseを終了する

@@ -152,7 +152,7 @@ Partial Public Class ClsSumm
         sqlINS = sqlINS + ",fdate"
         sqlINS = sqlINS + ")"
         ' Values follow the column list position by position: five key values, the chkkey, 108
-        ' zeros for the g0c columns, then two timestamps. Adding or removing a column means adding
+        ' zeros for the g0c columns, one for sel, then two timestamps. Adding or removing a column means adding
         ' or removing its value at the same place.
         sqlINS = sqlINS + " VALUES("
         sqlINS = sqlINS + " '" & gﾈﾝﾄﾞ & "'"
@@ -269,6 +269,7 @@ Partial Public Class ClsSumm
         sqlINS = sqlINS + ",0"
         sqlINS = sqlINS + ",0"
         sqlINS = sqlINS + ",0"
+        sqlINS = sqlINS + ",0"  'sel
         ' cdate and fdate both get the insertion time, and the update below changes neither.
         sqlINS = sqlINS + ", now()" '日付　追加
         sqlINS = sqlINS + ", now()" '日付　更新

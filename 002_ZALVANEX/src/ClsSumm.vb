@@ -31,7 +31,7 @@ Partial Public Class ClsSumm
         Open = False
 
         Try
-            db.Connect("kokuho", "YOUR_DB_PASSWORD", "kokuho", -1)
+            db.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
             ' Set only after Connect returns, so a failed connect leaves ConFlg False.
             ConFlg = True
 

@@ -56,7 +56,7 @@ Partial Public Class ClsTokuCheck
         Const ﾒｿｯﾄﾞ_NAME = "Open"
         Open = False
         Try
-            dbj.Connect(pDsn, "<DB_USER>", "<DB_PASSWORD>", 0)
+            dbj.Connect(pDsn, "kokuho", "<DB_PASSWORD>", 0)
             ConFlg = True
             Open = True
         Catch ex As Exception

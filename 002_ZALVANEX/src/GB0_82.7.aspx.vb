@@ -194,7 +194,7 @@ Partial Public Class GB0画82
                     If Kbn = 0 Then
                         ' The connection is opened only on the delete path, so a cancel that
                         ' deletes nothing makes no ODBC connection.
-                        odbc.Connect("kokuho", "YOUR_DB_USER", "YOUR_DB_PASSWORD", -1)
+                        odbc.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
                         odbc.ExecuteSql5(Sql, -1)
                         odbc.Disconnect()
                         odbc.Dispose()
@@ -209,7 +209,7 @@ Partial Public Class GB0画82
                             "TUKI ='" & gﾈﾝｹﾞﾂ & "'" & " And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & " And DIV = 1",
                             "")
                     If Kbn = 0 Then
-                        odbc.Connect("kokuho", "YOUR_DB_USER", "YOUR_DB_PASSWORD", -1)
+                        odbc.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
                         odbc.ExecuteSql5(Sql, -1)
                         odbc.Disconnect()
                         odbc.Dispose()

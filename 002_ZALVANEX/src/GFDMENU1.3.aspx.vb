@@ -17,6 +17,11 @@ Partial Public Class GFDMENU1
 
 #End Region
 
+    Private Sub GFDMENU1_Init(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Init
+        'Server.Transfer で開かれたときも、全角英数字の ID のコントロールを結び付ける（Mono補正.vb）
+        Mono補正.全角ID結合(Me, e)
+    End Sub
+
     Protected Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         If IsPostBack = False Then

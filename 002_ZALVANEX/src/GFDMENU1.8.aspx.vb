@@ -310,7 +310,7 @@ Partial Public Class GFDMENU1
         If IsDate(終了年月.Text & "/01") Then E_DATE = 終了年月.Text & "/01"
 
         Try
-            db.ConnectKyo("klkyo", "<DB_USER>", "<DB_PASSWORD>", -1)
+            db.ConnectKyo("klkyo", "kokuho", "<DB_PASSWORD>", -1)
             'レセプトデータのロック状況の確認
             wSQL = ""
             wSQL = wSQL & " select"

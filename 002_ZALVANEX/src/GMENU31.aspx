@@ -35,13 +35,13 @@
 <asp:UpdatePanel ID="UpdatePanel1" runat="server"><ContentTemplate></ContentTemplate></asp:UpdatePanel>
 <asp:Label ID="ﾁｪｯｸ日時" runat="server" />
 <asp:Label ID="印刷日時" runat="server" />
-<asp:RadioButton ID="処理1" runat="server" AutoPostBack="True" GroupName="処理_G" />
+<asp:RadioButton ID="処理1" runat="server" AutoPostBack="True" GroupName="処理_G" Checked="True" />
 <asp:RadioButton ID="処理2" runat="server" AutoPostBack="True" GroupName="処理_G" />
 <asp:RadioButton ID="処理3" runat="server" AutoPostBack="True" GroupName="処理_G" />
 <asp:RadioButton ID="処理4" runat="server" AutoPostBack="True" GroupName="処理_G" />
 <asp:RadioButton ID="処理5" runat="server" AutoPostBack="True" GroupName="処理_G" />
 <asp:Label ID="Label15" runat="server" />
-<asp:RadioButton ID="県計" runat="server" AutoPostBack="True" GroupName="県計_G" />
+<asp:RadioButton ID="県計" runat="server" AutoPostBack="True" GroupName="県計_G" Checked="True" />
 <asp:RadioButton ID="市計" runat="server" AutoPostBack="True" GroupName="県計_G" />
 <asp:RadioButton ID="組計" runat="server" AutoPostBack="True" GroupName="県計_G" />
 <asp:RadioButton ID="全計" runat="server" AutoPostBack="True" GroupName="県計_G" />

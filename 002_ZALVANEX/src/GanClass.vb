@@ -148,12 +148,11 @@ Public Class GanClass
                             End Sub)
     End Function
 
-    ''' <summary>特殊チェック実行の日時（g複数F = 1 は選択した保険者）</summary>
+    ''' <summary>特殊チェック実行済：集計F = 1（データ入出力が 特ﾁｪｯｸF として読む）。g複数F = 1 は選択した保険者</summary>
     Public Function GS特(ByVal gTCD As Integer, ByVal gHCD As Integer, ByVal gTUKI As Date, ByVal g複数F As Integer) As Boolean
         Return Run("GS特", Sub(db)
                                For Each h In Hokensya(db, gTCD, gHCD, g複数F, 1, 887)
-                                   db.ExecuteParam("Update 状況F Set ﾁｪｯｸ日付 = ?, ﾁｪｯｸ時間 = ? Where TUKI = ? And TCD = ? And HCD = ? And DIV = 'G'",
-                                                   Date.Today, Now.ToString("HH:mm:ss"), Tuki(gTUKI), gTCD, h)
+                                   db.ExecuteParam("Update 状況F Set 集計F = 1 Where TUKI = ? And TCD = ? And HCD = ? And DIV = 'G'", Tuki(gTUKI), gTCD, h)
                                Next
                            End Sub)
     End Function
@@ -261,10 +260,10 @@ Public Class GanClass
         Return Run("GSK印", Sub(db) KenUpdate(db, gTCD, Tuki(gTUKI), "印刷日付 = ?, 印刷時間 = ?", Date.Today, Now.ToString("HH:mm:ss")))
     End Function
 
-    ''' <summary>計の入力画面から戻った：チェック以降の段階を戻す</summary>
+    ''' <summary>計の入力画面で登録して戻った：入力済（ﾁｪｯｸF = 1、一括チェックができる）にし、印刷以降の段階を戻す</summary>
     Public Function GSK戻(ByVal gTCD As Integer, ByVal gTUKI As Date) As Boolean
         Return Run("GSK戻", Sub(db) KenUpdate(db, gTCD, Tuki(gTUKI),
-                                             "ﾁｪｯｸF = 0, 印刷F = 0, ﾌﾛｯﾋﾟｨF = 0, 完了F = 0, ﾁｪｯｸ日付 = Null, ﾁｪｯｸ時間 = Null, 印刷日付 = Null, 印刷時間 = Null"))
+                                             "ﾁｪｯｸF = 1, 印刷F = 0, ﾌﾛｯﾋﾟｨF = 0, 完了F = 0, ﾁｪｯｸ日付 = Null, ﾁｪｯｸ時間 = Null, 印刷日付 = Null, 印刷時間 = Null"))
     End Function
 
     ''' <summary>国への報告済：ﾌﾛｯﾋﾟｨF・完了F を 1</summary>

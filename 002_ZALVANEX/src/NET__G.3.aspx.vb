@@ -4,6 +4,11 @@ Imports System.Web.UI.WebControls
 Partial Public Class NET読選G : Inherits System.Web.UI.Page
 
 
+    Private Sub NET読選G_Init(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Init
+        'Server.Transfer で開かれたときも、全角英数字の ID のコントロールを結び付ける（Mono補正.vb）
+        Mono補正.全角ID結合(Me, e)
+    End Sub
+
     ''' <summary>
     ''' Runs the setup only on the first request. Postbacks create a new page object, so the
     ''' g-prefixed fields keep their default values there.

@@ -57,7 +57,7 @@ Partial Public Class J06031画
             ' Rows are deleted only when the FLG27 lookup returns 0; the cancel log line is
             ' written either way.
             If cm.Refer2("実績有無表", "FLG27", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
-                da1.Connect("kokuho", "YOUR_DB_USER", "YOUR_DB_PASSWORD", -1)
+                da1.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
                 da1.ExecuteSql5(s病院, -1)
                 da1.Disconnect()
                 da1.Dispose()

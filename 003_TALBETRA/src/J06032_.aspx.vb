@@ -79,7 +79,7 @@ Public Class J06032印
 
 
         Try
-            da.Connect("kokuho", "YOUR_DB_USER", "YOUR_DB_PASSWORD", -1)
+            da.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
             ds = da.ExecuteSql3(sqlstr, -1)
 
             ' Reset clears any earlier report state before the path and data source are set.

@@ -10,19 +10,19 @@ Imports NORRABEX
 Public Class NorrabexJobTests
 
     Public Sub New()
-        NorrabexDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 26")
-        NorrabexDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, TNM, HNM) VALUES (26, 381, '京都府', ?), (26, 382, '京都府', ?)", "京都テスト組合", "京都第二組合")
+        TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 26")
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, TNM, HNM) VALUES (26, 381, '京都府', ?), (26, 382, '京都府', ?)", "京都テスト組合", "京都第二組合")
         For Each t As String In {"HENKT01", "HENKT12", "HENKT122", "HENKT123", "HENKT124", "HENKT125", "HENKT02", "HENKT22", "HENKT222", "HENKT223",
                                  "HENKT224", "HENKT225", "JISKT02", "JISKT22", "JISKT222", "JISKT223", "JISKT224", "JISKT225", "状況F"}
-            NorrabexDb.Exec("DELETE FROM " & t & " WHERE TCD = 26")
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 26")
         Next
         '別添１（ZALVANEX の表）の月の値：2024/02～2025/04、H0004 は月 × 10、H0011 は 7
         For m As Integer = 0 To 14
             Dim tuki As Date = New Date(2024, 2, 1).AddMonths(m)
-            NorrabexDb.Exec("INSERT INTO HENKT01 (NENDO, TUKI, TCD, HCD, H0004, H0061) VALUES (?, ?, 26, 381, ?, ?)", New Date(2024, 1, 1), tuki, tuki.Month * 10, tuki.Month * 100)
-            NorrabexDb.Exec("INSERT INTO HENKT12 (NENDO, TUKI, TCD, HCD, H0011) VALUES (?, ?, 26, 381, 7)", New Date(2024, 1, 1), tuki)
+            TestDb.Exec("INSERT INTO HENKT01 (NENDO, TUKI, TCD, HCD, H0004, H0061) VALUES (?, ?, 26, 381, ?, ?)", New Date(2024, 1, 1), tuki, tuki.Month * 10, tuki.Month * 100)
+            TestDb.Exec("INSERT INTO HENKT12 (NENDO, TUKI, TCD, HCD, H0011) VALUES (?, ?, 26, 381, 7)", New Date(2024, 1, 1), tuki)
             For Each t As String In {"HENKT122", "HENKT123", "HENKT124", "HENKT125"}
-                NorrabexDb.Exec("INSERT INTO " & t & " (NENDO, TUKI, TCD, HCD) VALUES (?, ?, 26, 381)", New Date(2024, 1, 1), tuki)
+                TestDb.Exec("INSERT INTO " & t & " (NENDO, TUKI, TCD, HCD) VALUES (?, ?, 26, 381)", New Date(2024, 1, 1), tuki)
             Next
         Next
     End Sub
@@ -69,10 +69,10 @@ Public Class NorrabexJobTests
         Dim w As WebForm = Menu("B2MENU11")
         w.Post("一括処理", Mode(1))
         Assert.Contains("一括集計処理が完了しました", w.Html)
-        Assert.Equal(100D, NorrabexDb.Value("SELECT H0004 FROM HENKT02 WHERE TCD = 26 AND HCD = 381"))   '10 月の値
-        Assert.Equal(56D, NorrabexDb.Value("SELECT H0011 FROM HENKT22 WHERE TCD = 26 AND HCD = 381"))    '5～12 月の和
-        Assert.Equal(1, CInt(NorrabexDb.Value("SELECT 画面F FROM 状況F WHERE TCD = 26 AND HCD = 381 AND DIV = 'K'")))
-        Assert.Equal(1, CInt(NorrabexDb.Value("SELECT COUNT(*) FROM HENKT225 WHERE TCD = 26 AND HCD = 381")))
+        Assert.Equal(100D, TestDb.Value("SELECT H0004 FROM HENKT02 WHERE TCD = 26 AND HCD = 381"))   '10 月の値
+        Assert.Equal(56D, TestDb.Value("SELECT H0011 FROM HENKT22 WHERE TCD = 26 AND HCD = 381"))    '5～12 月の和
+        Assert.Equal(1, CInt(TestDb.Value("SELECT 画面F FROM 状況F WHERE TCD = 26 AND HCD = 381 AND DIV = 'K'")))
+        Assert.Equal(1, CInt(TestDb.Value("SELECT COUNT(*) FROM HENKT225 WHERE TCD = 26 AND HCD = 381")))
     End Sub
 
     <Fact>
@@ -80,9 +80,9 @@ Public Class NorrabexJobTests
         Dim w As WebForm = Menu("B2MENU61")
         w.Post("一括処理", Mode(1))
         Assert.Contains("一括集計処理が完了しました", w.Html)
-        Assert.Equal(84D, NorrabexDb.Value("SELECT J0011 FROM JISKT22 WHERE TCD = 26 AND HCD = 381"))    '5 月～翌 4 月の和
-        Assert.Equal(Date.Parse("2025/02/01"), NorrabexDb.Value("SELECT ETUKI FROM JISKT02 WHERE TCD = 26 AND HCD = 381"))
-        Assert.Equal(1, CInt(NorrabexDb.Value("SELECT 画面F FROM 状況F WHERE TCD = 26 AND HCD = 381 AND DIV = 'S'")))
+        Assert.Equal(84D, TestDb.Value("SELECT J0011 FROM JISKT22 WHERE TCD = 26 AND HCD = 381"))    '5 月～翌 4 月の和
+        Assert.Equal(Date.Parse("2025/02/01"), TestDb.Value("SELECT ETUKI FROM JISKT02 WHERE TCD = 26 AND HCD = 381"))
+        Assert.Equal(1, CInt(TestDb.Value("SELECT 画面F FROM 状況F WHERE TCD = 26 AND HCD = 381 AND DIV = 'S'")))
     End Sub
 
     ''' <summary>入力画面：開く（行ができる）、登録、ﾁｪｯｸ（HJERR とエラー印刷）、仕様、戻る</summary>
@@ -100,17 +100,17 @@ Public Class NorrabexJobTests
         AtPage(w, page)
         w.Post("登録ボタン", New Dictionary(Of String, String) From {{box, "1,234"}})
         Assert.Contains("入力したデータを登録しました", w.Html)
-        Assert.Equal(1234D, NorrabexDb.Value("SELECT " & col & " FROM " & table & " WHERE TCD = 26 AND HCD = 381 AND NENDO = ?", New Date(nendo, 1, 1)))
+        Assert.Equal(1234D, TestDb.Value("SELECT " & col & " FROM " & table & " WHERE TCD = 26 AND HCD = 381 AND NENDO = ?", New Date(nendo, 1, 1)))
         If page <> "JT022画62" Then   '62 にはﾁｪｯｸボタンがない
             w.Post("ﾁｪｯｸボタン")
             Assert.Contains("BPRINT.aspx?P=ERR1", w.Html)
-            Assert.True(CInt(NorrabexDb.Value("SELECT COUNT(*) FROM HJERR WHERE TCD = 26 AND HCD = 381")) > 0)
+            Assert.True(CInt(TestDb.Value("SELECT COUNT(*) FROM HJERR WHERE TCD = 26 AND HCD = 381")) > 0)
         End If
         w.Post("仕様ボタン")
         Assert.Contains("PDF/" & page.Replace("画7", "画6"), w.Html)
         w.Post("戻るボタン")
         Assert.EndsWith("/NORRABEX/" & menuName & ".aspx", w.Url.AbsolutePath)
-        Assert.Equal(1, CInt(NorrabexDb.Value("SELECT 画面F FROM 状況F WHERE TCD = 26 AND HCD = 381 AND NENDO = ?", New Date(nendo, 1, 1))))
+        Assert.Equal(1, CInt(TestDb.Value("SELECT 画面F FROM 状況F WHERE TCD = 26 AND HCD = 381 AND NENDO = ?", New Date(nendo, 1, 1))))
         If page <> "JT022画62" Then
             'ﾁｪｯｸで開いたエラー印刷の窓
             w.Get("/NORRABEX/BPRINT.aspx?P=ERR1")
@@ -130,7 +130,7 @@ Public Class NorrabexJobTests
         a.Post("登録ボタン", New Dictionary(Of String, String) From {{"H061", "1"}})
         b.Post("登録ボタン", New Dictionary(Of String, String) From {{"H061", "2"}})
         Assert.Contains("他のユーザが処理しました", b.Html)
-        Assert.Equal(1D, NorrabexDb.Value("SELECT H0061 FROM HENKT02 WHERE TCD = 26 AND HCD = 381"))
+        Assert.Equal(1D, TestDb.Value("SELECT H0061 FROM HENKT02 WHERE TCD = 26 AND HCD = 381"))
     End Sub
 
     ''' <summary>一括チェック → BCHECK → エラー一覧 HJERR様（詳細は BPRINT）→ 終了 → BSCK1 → 状況F のﾁｪｯｸ日付</summary>
@@ -141,7 +141,7 @@ Public Class NorrabexJobTests
         Dim w As WebForm = Menu(menuName)
         w.Post("一括処理", Mode(1))
         '一括チェックは 別添２－２（３）の入力が済んでから（ﾁｪｯｸF = 1）
-        NorrabexDb.Exec("UPDATE 状況F SET ﾁｪｯｸF = 1 WHERE TCD = 26 AND HCD = 381")
+        TestDb.Exec("UPDATE 状況F SET ﾁｪｯｸF = 1 WHERE TCD = 26 AND HCD = 381")
         w.Get("/NORRABEX/" & menuName & ".aspx")
         w.Post("一括処理", Mode(3))
         RunCheck(w)
@@ -158,7 +158,7 @@ Public Class NorrabexJobTests
         Assert.EndsWith("/NORRABEX/BSCK1.aspx", w.Url.AbsolutePath)
         w.Post("終了", New Dictionary(Of String, String) From {{"チェック完了", "on"}})
         Assert.EndsWith("/NORRABEX/" & menuName & ".aspx", w.Url.AbsolutePath)
-        Assert.Equal(Date.Today, NorrabexDb.Value("SELECT ﾁｪｯｸ日付 FROM 状況F WHERE TCD = 26 AND HCD = 381 AND DIV = ?", div))
+        Assert.Equal(Date.Today, TestDb.Value("SELECT ﾁｪｯｸ日付 FROM 状況F WHERE TCD = 26 AND HCD = 381 AND DIV = ?", div))
     End Sub
 
     ''' <summary>県のメニュー：複数保険者設定（SEL）→ 複保で一括チェック → HCD選択 → HJERR様 → HCD選択 → BSCK2</summary>
@@ -168,12 +168,12 @@ Public Class NorrabexJobTests
         w.Post("一括処理", Mode(1))
         w = Menu("B2MENU21", 0)
         Assert.Equal("京都テスト組合", w.Value("HNM"))
-        NorrabexDb.Exec("UPDATE 状況F SET ﾁｪｯｸF = 1 WHERE TCD = 26")
+        TestDb.Exec("UPDATE 状況F SET ﾁｪｯｸF = 1 WHERE TCD = 26")
         w.Get("/NORRABEX/B2MENU21.aspx")
         w.Post("複数保険者設定")
         AtPage(w, "複数選択")
         w.Post("設定", New Dictionary(Of String, String) From {{"HCDLIST$1", "382"}})
-        Assert.Equal(1, CInt(NorrabexDb.Value("SELECT SEL FROM 保険者マスタ WHERE TCD = 26 AND HCD = 382")))
+        Assert.Equal(1, CInt(TestDb.Value("SELECT SEL FROM 保険者マスタ WHERE TCD = 26 AND HCD = 382")))
         w.Post(Nothing, New Dictionary(Of String, String) From {{"__EVENTTARGET", "複保"}, {"複保", "on"}})
         w.Post("一括処理", Mode(2))
         RunCheck(w)
@@ -188,8 +188,8 @@ Public Class NorrabexJobTests
         Assert.EndsWith("/NORRABEX/BSCK2.aspx", w.Url.AbsolutePath)
         w.Post("終了", New Dictionary(Of String, String) From {{"チェック完了", "on"}})
         Assert.EndsWith("/NORRABEX/B2MENU21.aspx", w.Url.AbsolutePath)
-        Assert.Equal(Date.Today, NorrabexDb.Value("SELECT ﾁｪｯｸ日付 FROM 状況F WHERE TCD = 26 AND HCD = 382 AND DIV = 'K'"))
-        Assert.True(IsDBNull(NorrabexDb.Value("SELECT ﾁｪｯｸ日付 FROM 状況F WHERE TCD = 26 AND HCD = 381 AND DIV = 'K'")))
+        Assert.Equal(Date.Today, TestDb.Value("SELECT ﾁｪｯｸ日付 FROM 状況F WHERE TCD = 26 AND HCD = 382 AND DIV = 'K'"))
+        Assert.True(IsDBNull(TestDb.Value("SELECT ﾁｪｯｸ日付 FROM 状況F WHERE TCD = 26 AND HCD = 381 AND DIV = 'K'")))
     End Sub
 
     ''' <summary>一括印刷：BPRINT が選ばれた様式（PriSel）を ClsPrint で PDF にして結合し、その PDF へ進む</summary>
@@ -201,7 +201,7 @@ Public Class NorrabexJobTests
         w.Post("一括処理", Mode(1))
         w.Post("一括処理", Mode(4))
         Assert.Contains("BPRINT.aspx?P=" & p, w.Html)
-        Assert.Equal(Date.Today, NorrabexDb.Value("SELECT 印刷日付 FROM 状況F WHERE TCD = 26 AND HCD = 381"))
+        Assert.Equal(Date.Today, TestDb.Value("SELECT 印刷日付 FROM 状況F WHERE TCD = 26 AND HCD = 381"))
         w.Get("/NORRABEX/BPRINT.aspx?P=" & p)
         w.Post(Nothing)
         Assert.StartsWith("/pdfout/Pdfg381", w.Url.AbsolutePath)
@@ -275,21 +275,3 @@ Public Class NorrabexJobTests
     End Sub
 
 End Class
-
-''' <summary>テストからデータベース（DSN kokuho）を読み書きする</summary>
-Friend Module NorrabexDb
-    Public Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
-        Using d As New OdbcDbIf
-            d.Connect("kokuho", "kokuho", "kokuho", -1)
-            d.ExecuteParam(sql, values)
-        End Using
-    End Sub
-
-    Public Function Value(ByVal sql As String, ByVal ParamArray values() As Object) As Object
-        Using d As New OdbcDbIf
-            d.Connect("kokuho", "kokuho", "kokuho", -1)
-            Dim dt As DataTable = d.ExecuteParam(sql, values)
-            Return If(dt.Rows.Count = 0, Nothing, dt.Rows(0)(0))
-        End Using
-    End Function
-End Module

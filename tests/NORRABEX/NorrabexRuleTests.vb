@@ -14,7 +14,7 @@ Public Class NorrabexRuleTests
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ja-JP")
         For Each t As String In {"HENKT01", "HENKT02", "HENKT22", "HENKT222", "HENKT223", "HENKT224", "HENKT225",
                                  "JISKT22", "JISKT222", "JISKT223", "JISKT224", "JISKT225"}
-            NorrabexDb.Exec("DELETE FROM " & t & " WHERE TCD = 26 AND HCD = 383")
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 26 AND HCD = 383")
         Next
     End Sub
 
@@ -46,8 +46,8 @@ Public Class NorrabexRuleTests
     ''' <summary>別添２（変更申請）：繰越額 H0061 は 別添２－２ の H0013 + H0023 と等しい（EHB2006）</summary>
     <Fact>
     Public Sub HT02CHK4_繰越額は別添２の２の和と等しい()
-        NorrabexDb.Exec("INSERT INTO HENKT02 (NENDO, TCD, HCD, H0061, H0071) VALUES (?, 26, 383, 30, 5)", 年度)
-        NorrabexDb.Exec("INSERT INTO HENKT22 (NENDO, TCD, HCD, H0013, H0023, H0053) VALUES (?, 26, 383, 10, 20, 6)", 年度)
+        TestDb.Exec("INSERT INTO HENKT02 (NENDO, TCD, HCD, H0061, H0071) VALUES (?, 26, 383, 30, 5)", 年度)
+        TestDb.Exec("INSERT INTO HENKT22 (NENDO, TCD, HCD, H0013, H0023, H0053) VALUES (?, 26, 383, 10, 20, 6)", 年度)
         Dim r As Dictionary(Of String, String) = Check(Sub(c) c.HT02CHK4(0), 8)
         Assert.Equal("○", r("EHB2006"))
         Assert.Equal("×", r("EHB2007"))    'H0071 = 5 と H0053 = 6
@@ -56,9 +56,9 @@ Public Class NorrabexRuleTests
     ''' <summary>別添２－２（１）（実績報告）：J0011 = J0251 なら ○（EJB2201）、J0012 と J0253 が違えば ×（EJB2202）</summary>
     <Fact>
     Public Sub JT22CHK41_項目の一致()
-        NorrabexDb.Exec("INSERT INTO JISKT22 (NENDO, TCD, HCD, J0011, J0251, J0012, J0253) VALUES (?, 26, 383, 4, 4, 1, 2)", 年度)
+        TestDb.Exec("INSERT INTO JISKT22 (NENDO, TCD, HCD, J0011, J0251, J0012, J0253) VALUES (?, 26, 383, 4, 4, 1, 2)", 年度)
         For Each t As String In {"JISKT222", "JISKT223", "JISKT224", "JISKT225"}
-            NorrabexDb.Exec("INSERT INTO " & t & " (NENDO, TCD, HCD) VALUES (?, 26, 383)", 年度)
+            TestDb.Exec("INSERT INTO " & t & " (NENDO, TCD, HCD) VALUES (?, 26, 383)", 年度)
         Next
         Dim r As Dictionary(Of String, String) = Check(Sub(c) c.JT22CHK41(0), 35)
         Assert.Equal("○", r("EJB2201"))
@@ -71,17 +71,17 @@ Public Class NorrabexRuleTests
     ''' </summary>
     <Fact>
     Public Sub HT02集6_平均の丸めと期正()
-        NorrabexDb.Exec("INSERT INTO HENKT02 (NENDO, TCD, HCD, STUKI, ETUKI) VALUES (?, 26, 383, ?, ?)", 年度, New Date(2024, 3, 1), New Date(2024, 10, 1))
+        TestDb.Exec("INSERT INTO HENKT02 (NENDO, TCD, HCD, STUKI, ETUKI) VALUES (?, 26, 383, ?, ?)", 年度, New Date(2024, 3, 1), New Date(2024, 10, 1))
         For m As Integer = 2 To 10
-            NorrabexDb.Exec("INSERT INTO HENKT01 (NENDO, TUKI, TCD, HCD, H0004, H0061) VALUES (?, ?, 26, 383, ?, ?)", 年度, New Date(2024, m, 1), If(m = 10, 104, 100), m * 10)
+            TestDb.Exec("INSERT INTO HENKT01 (NENDO, TUKI, TCD, HCD, H0004, H0061) VALUES (?, ?, 26, 383, ?, ?)", 年度, New Date(2024, m, 1), If(m = 10, 104, 100), m * 10)
         Next
         Dim s As New ClsSum With {.gﾈﾝﾄﾞ = 年度, .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 26, .gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 383}
         s.Open()
         s.HT02集6(0)
         s.Close()
-        Assert.Equal(100D, NorrabexDb.Value("SELECT H0005 FROM HENKT02 WHERE TCD = 26 AND HCD = 383"))
-        Assert.Equal(104D, NorrabexDb.Value("SELECT H0004 FROM HENKT02 WHERE TCD = 26 AND HCD = 383"))
-        Assert.Equal(110D, NorrabexDb.Value("SELECT H0061 FROM HENKT02 WHERE TCD = 26 AND HCD = 383"))
+        Assert.Equal(100D, TestDb.Value("SELECT H0005 FROM HENKT02 WHERE TCD = 26 AND HCD = 383"))
+        Assert.Equal(104D, TestDb.Value("SELECT H0004 FROM HENKT02 WHERE TCD = 26 AND HCD = 383"))
+        Assert.Equal(110D, TestDb.Value("SELECT H0061 FROM HENKT02 WHERE TCD = 26 AND HCD = 383"))
     End Sub
 
 End Class

@@ -9,9 +9,9 @@ Public Class FormCheckRuleTests
 
     Public Sub New()
         For Each t As String In {"GETUE0", "GETUC0", "GETUC02", "GETUC03", "GETUC04", "GETUC05", "HENKT12", "HENKT122", "HENKT123", "HENKT124", "HENKT125"}
-            FormDb.Exec("DELETE FROM " & t & " WHERE TCD = 22")
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 22")
         Next
-        FormDb.Exec("DELETE FROM GNERRMST2 WHERE エラー = 'EGEC050'")
+        TestDb.Exec("DELETE FROM GNERRMST2 WHERE エラー = 'EGEC050'")
     End Sub
 
     ''' <summary>ClsCheck で一つの様式のﾁｪｯｸを動かし、GETUERRW を GNERR に書く（入力画面の Data_Check と同じ順）</summary>
@@ -32,18 +32,18 @@ Public Class FormCheckRuleTests
     End Sub
 
     Private Shared Function Err(ByVal code As String, ByVal col As String) As Object
-        Return FormDb.Value("SELECT " & col & " FROM GNERR WHERE TCD = 22 AND ERRCD = ?", code)
+        Return TestDb.Value("SELECT " & col & " FROM GNERR WHERE TCD = 22 AND ERRCD = ?", code)
     End Function
 
     ''' <summary>Ｅ表（GE0CHK6）：公費内訳（E60 = E61 + E63 + E64）は合い、一部負担金（E136 = E141）は合わない。内容は GNERRMST2 から</summary>
     <Fact>
     Public Sub Ｅ表_公費内訳は合い一部負担金は合わない()
-        FormDb.Exec("INSERT INTO GETUE0 (NENDO, TUKI, TCD, HCD, G0E060, G0E061, G0E063, G0E064, G0E136, G0E141) VALUES ('2024/01/01', '2024/05/01', 22, 101, 100, 60, 40, 0, 5, 7)")
-        FormDb.Exec("INSERT INTO GNERRMST2 (様式, エラー, 内容) VALUES ('事業月報Ｅ表', 'EGEC050', ?)", "一部負担金の確認")
+        TestDb.Exec("INSERT INTO GETUE0 (NENDO, TUKI, TCD, HCD, G0E060, G0E061, G0E063, G0E064, G0E136, G0E141) VALUES ('2024/01/01', '2024/05/01', 22, 101, 100, 60, 40, 0, 5, 7)")
+        TestDb.Exec("INSERT INTO GNERRMST2 (様式, エラー, 内容) VALUES ('事業月報Ｅ表', 'EGEC050', ?)", "一部負担金の確認")
         Try
             RunCheck(New Date(2024, 5, 1), 101, Sub(c) c.GE0CHK6(0))
         Finally
-            FormDb.Exec("DELETE FROM GNERRMST2 WHERE エラー = 'EGEC050'")
+            TestDb.Exec("DELETE FROM GNERRMST2 WHERE エラー = 'EGEC050'")
         End Try
         Assert.Equal("○", Err("EGEC021", "正誤"))
         Assert.Equal("×", Err("EGEC050", "正誤"))
@@ -55,10 +55,10 @@ Public Class FormCheckRuleTests
     ''' <summary>Ｃ表（２）（GC0CHK521）：前年同月比（C036）が 200% を超えると要注意（△）、10% 以上は○。C069 の内訳は合わない（×）</summary>
     <Fact>
     Public Sub Ｃ表２_前年同月比は要注意で内訳は合わない()
-        FormDb.Exec("INSERT INTO GETUC0 (NENDO, TUKI, TCD, HCD, G0C036) VALUES ('2023/01/01', '2023/07/01', 22, 101, 100)")
-        FormDb.Exec("INSERT INTO GETUC0 (NENDO, TUKI, TCD, HCD, G0C036, G0C069) VALUES ('2024/01/01', '2024/07/01', 22, 101, 300, 5)")
+        TestDb.Exec("INSERT INTO GETUC0 (NENDO, TUKI, TCD, HCD, G0C036) VALUES ('2023/01/01', '2023/07/01', 22, 101, 100)")
+        TestDb.Exec("INSERT INTO GETUC0 (NENDO, TUKI, TCD, HCD, G0C036, G0C069) VALUES ('2024/01/01', '2024/07/01', 22, 101, 300, 5)")
         For Each t As String In {"GETUC02", "GETUC03", "GETUC04", "GETUC05"}
-            FormDb.Exec("INSERT INTO " & t & " (NENDO, TUKI, TCD, HCD) VALUES ('2024/01/01', '2024/07/01', 22, 101)")
+            TestDb.Exec("INSERT INTO " & t & " (NENDO, TUKI, TCD, HCD) VALUES ('2024/01/01', '2024/07/01', 22, 101)")
         Next
         RunCheck(New Date(2024, 7, 1), 101, Sub(c) c.GC0CHK521(0))
         Assert.Equal("△", Err("EGCC364", "正誤"))
@@ -70,9 +70,9 @@ Public Class FormCheckRuleTests
     ''' <summary>別添１－２（１）（HT012CHK31 → HJERR作）：H0011 = H0251 は○、H0012 = H0253 は×。使わない枠（16～20）は書かない</summary>
     <Fact>
     Public Sub 別添１_２_合うものと合わないもの_使わない枠は書かない()
-        FormDb.Exec("INSERT INTO HENKT12 (NENDO, TUKI, TCD, HCD, H0011, H0251, H0012, H0253) VALUES ('2024/01/01', '2024/05/01', 22, 301, 7, 7, 3, 0)")
+        TestDb.Exec("INSERT INTO HENKT12 (NENDO, TUKI, TCD, HCD, H0011, H0251, H0012, H0253) VALUES ('2024/01/01', '2024/05/01', 22, 301, 7, 7, 3, 0)")
         For Each t As String In {"HENKT122", "HENKT123", "HENKT124", "HENKT125"}
-            FormDb.Exec("INSERT INTO " & t & " (NENDO, TUKI, TCD, HCD) VALUES ('2024/01/01', '2024/05/01', 22, 301)")
+            TestDb.Exec("INSERT INTO " & t & " (NENDO, TUKI, TCD, HCD) VALUES ('2024/01/01', '2024/05/01', 22, 301)")
         Next
         Dim chk As New ClsCheckB1
         chk.Open()
@@ -87,9 +87,9 @@ Public Class FormCheckRuleTests
         Finally
             chk.Close()
         End Try
-        Assert.Equal("○", FormDb.Value("SELECT 正誤 FROM HJERR WHERE TCD = 22 AND ERRCD = 'EHB1221'"))
-        Assert.Equal("×", FormDb.Value("SELECT 正誤 FROM HJERR WHERE TCD = 22 AND ERRCD = 'EHB1222'"))
-        Assert.Equal(15, CInt(FormDb.Value("SELECT COUNT(*) FROM HJERR WHERE TCD = 22")))
+        Assert.Equal("○", TestDb.Value("SELECT 正誤 FROM HJERR WHERE TCD = 22 AND ERRCD = 'EHB1221'"))
+        Assert.Equal("×", TestDb.Value("SELECT 正誤 FROM HJERR WHERE TCD = 22 AND ERRCD = 'EHB1222'"))
+        Assert.Equal(15, CInt(TestDb.Value("SELECT COUNT(*) FROM HJERR WHERE TCD = 22")))
     End Sub
 
 End Class

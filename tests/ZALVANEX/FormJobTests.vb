@@ -13,10 +13,10 @@ Public Class FormJobTests
         For Each t As String In {"GETUB0", "GETUB02", "GETUC0", "GETUC02", "GETUC03", "GETUC04", "GETUC05", "GETUE0",
                                  "GETUF0", "GETUF02", "GETUF03", "GETUF04", "GETUF05", "HENKT12", "HENKT122", "HENKT123", "HENKT124", "HENKT125",
                                  "状況F", "保険者マスタ"}
-            FormDb.Exec("DELETE FROM " & t & " WHERE TCD = 22")
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 22")
         Next
-        FormDb.Exec("DELETE FROM log情報 WHERE hnm IN (?, ?)", "静岡テスト市", "静岡テスト組合")
-        FormDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM) VALUES (22, 101, ?), (22, 301, ?)", "静岡テスト市", "静岡テスト組合")
+        TestDb.Exec("DELETE FROM log情報 WHERE hnm IN (?, ?)", "静岡テスト市", "静岡テスト組合")
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM) VALUES (22, 101, ?), (22, 301, ?)", "静岡テスト市", "静岡テスト組合")
     End Sub
 
     ''' <summary>KLKYO でログインし（静岡県、保険者 hcd、年月 ym）、メニュー menu で処理 mode を選ぶ</summary>
@@ -74,16 +74,16 @@ Public Class FormJobTests
     Public Sub Ｂ表_開く_登録_チェック_仕様_戻る()
         Dim ym As New Date(2024, 5, 1)
         Dim w As WebForm = Open(101, ym, "月B", "GB0画101")
-        Assert.Equal(1, CInt(FormDb.Value("SELECT COUNT(*) FROM GETUB02 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym)))
+        Assert.Equal(1, CInt(TestDb.Value("SELECT COUNT(*) FROM GETUB02 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym)))
 
         w.Post("登録ボタン", Values("B71", "4,321", "B220", "5", "備考01", "テスト'備考"))
         Assert.Contains("入力したデータを登録しました", w.Html)
-        Assert.Equal(4321D, CDec(FormDb.Value("SELECT G0B071 FROM GETUB0 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym)))
-        Assert.Equal("テスト'備考", FormDb.Value("SELECT MSG101 FROM GETUB0 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym))
-        Assert.Equal(FormDb.Value("SELECT UPDCHK FROM GETUB0 WHERE TCD = 22 AND HCD = 101"), FormDb.Value("SELECT UPDCHK FROM GETUB02 WHERE TCD = 22 AND HCD = 101"))
+        Assert.Equal(4321D, CDec(TestDb.Value("SELECT G0B071 FROM GETUB0 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym)))
+        Assert.Equal("テスト'備考", TestDb.Value("SELECT MSG101 FROM GETUB0 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym))
+        Assert.Equal(TestDb.Value("SELECT UPDCHK FROM GETUB0 WHERE TCD = 22 AND HCD = 101"), TestDb.Value("SELECT UPDCHK FROM GETUB02 WHERE TCD = 22 AND HCD = 101"))
 
         w.Post("ﾁｪｯｸボタン")
-        Assert.Equal("×", FormDb.Value("SELECT 正誤 FROM GNERR WHERE TCD = 22 AND HCD = 101 AND ERRCD = 'EGBC155'"))     'B220 = B231
+        Assert.Equal("×", TestDb.Value("SELECT 正誤 FROM GNERR WHERE TCD = 22 AND HCD = 101 AND ERRCD = 'EGBC155'"))     'B220 = B231
         Assert.Matches("id=""B220MK""[^>]*>ERR<", w.Html)
         ErrorPrint(w, "ERR1")
 
@@ -93,8 +93,8 @@ Public Class FormJobTests
         Assert.Contains("PDF/GB0画101.pdf", w.Html)
         w.Post("戻るボタン")
         Assert.EndsWith("/ZALVANEX/GMENU11.aspx", w.Url.AbsolutePath)
-        Assert.Equal(1, CInt(FormDb.Value("SELECT 画面F FROM 状況F WHERE TCD = 22 AND HCD = 101 AND TUKI = ? AND DIV = 'G'", ym)))
-        Assert.Equal(4321D, CDec(FormDb.Value("SELECT G0B071 FROM GETUB0 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym)))
+        Assert.Equal(1, CInt(TestDb.Value("SELECT 画面F FROM 状況F WHERE TCD = 22 AND HCD = 101 AND TUKI = ? AND DIV = 'G'", ym)))
+        Assert.Equal(4321D, CDec(TestDb.Value("SELECT G0B071 FROM GETUB0 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym)))
     End Sub
 
     ''' <summary>登録：読んだあとに他の利用者が登録した行（UPDCHK が変わった行）は更新しない</summary>
@@ -106,7 +106,7 @@ Public Class FormJobTests
         b.Post("登録ボタン", Values("B71", "1"))
         a.Post("登録ボタン", Values("B71", "2"))
         Assert.Contains("他のユーザが処理しました", a.Html)
-        Assert.Equal(1D, CDec(FormDb.Value("SELECT G0B071 FROM GETUB0 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym)))
+        Assert.Equal(1D, CDec(TestDb.Value("SELECT G0B071 FROM GETUB0 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym)))
     End Sub
 
     ''' <summary>戻る：登録しないで戻ると、開いたときに作った行（Ｆ表の５つの表）を消してログに残す</summary>
@@ -114,25 +114,25 @@ Public Class FormJobTests
     Public Sub 戻る_登録しないと開いたときの行を消す()
         Dim ym As New Date(2024, 7, 1)
         Dim w As WebForm = Open(101, ym, "月F2", "GF0画52")
-        Assert.Equal(1, CInt(FormDb.Value("SELECT COUNT(*) FROM GETUF05 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym)))
+        Assert.Equal(1, CInt(TestDb.Value("SELECT COUNT(*) FROM GETUF05 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym)))
         w.Post("戻るボタン")
         Assert.EndsWith("/ZALVANEX/GMENU11.aspx", w.Url.AbsolutePath)
-        Assert.Equal(0, CInt(FormDb.Value("SELECT COUNT(*) FROM GETUF0 WHERE TCD = 22 AND HCD = 101")))
-        Assert.Equal(0, CInt(FormDb.Value("SELECT COUNT(*) FROM GETUF05 WHERE TCD = 22 AND HCD = 101")))
-        Assert.Equal(1, CInt(FormDb.Value("SELECT COUNT(*) FROM log情報 WHERE hnm = ? AND 動作内容 = ?", "静岡テスト市", "入力処理　Ｆ表（２）（キャンセル）")))
+        Assert.Equal(0, CInt(TestDb.Value("SELECT COUNT(*) FROM GETUF0 WHERE TCD = 22 AND HCD = 101")))
+        Assert.Equal(0, CInt(TestDb.Value("SELECT COUNT(*) FROM GETUF05 WHERE TCD = 22 AND HCD = 101")))
+        Assert.Equal(1, CInt(TestDb.Value("SELECT COUNT(*) FROM log情報 WHERE hnm = ? AND 動作内容 = ?", "静岡テスト市", "入力処理　Ｆ表（２）（キャンセル）")))
     End Sub
 
     ''' <summary>Ｃ表（２）（GC0画52）：登録すると合計（C036）を求め、ﾁｪｯｸで前年同月比の要注意（△）に CHK が付いてエラー印刷が開く</summary>
     <Fact>
     Public Sub Ｃ表２_登録_チェックで要注意に印が付く()
-        FormDb.Exec("INSERT INTO GETUC0 (NENDO, TUKI, TCD, HCD, G0C036) VALUES ('2023/01/01', '2023/07/01', 22, 101, 100)")
+        TestDb.Exec("INSERT INTO GETUC0 (NENDO, TUKI, TCD, HCD, G0C036) VALUES ('2023/01/01', '2023/07/01', 22, 101, 100)")
         Dim w As WebForm = Open(101, New Date(2024, 7, 1), "月C2", "GC0画52")
         w.Post("登録ボタン", Values("C031", "250", "C032", "50"))
-        Assert.Equal(300D, CDec(FormDb.Value("SELECT G0C036 FROM GETUC0 WHERE TCD = 22 AND HCD = 101 AND TUKI = '2024/07/01'")))
+        Assert.Equal(300D, CDec(TestDb.Value("SELECT G0C036 FROM GETUC0 WHERE TCD = 22 AND HCD = 101 AND TUKI = '2024/07/01'")))
         w.Post("ﾁｪｯｸボタン")
         Assert.Matches("id=""C36MK""[^>]*>CHK<", w.Html)
         Assert.Contains("エラー　1 件", w.Html)
-        Assert.Equal("△", FormDb.Value("SELECT 正誤 FROM GNERR WHERE TCD = 22 AND ERRCD = 'EGCC364'"))
+        Assert.Equal("△", TestDb.Value("SELECT 正誤 FROM GNERR WHERE TCD = 22 AND ERRCD = 'EGCC364'"))
         Assert.Contains("GPRINT.aspx?P=ERR1", w.Html)
     End Sub
 
@@ -144,8 +144,8 @@ Public Class FormJobTests
         w.Post("登録ボタン", Values("E12", "10", "E16", "20", "E48", "1,000", "E49", "250", "E66", "100", "E67", "30", "E68", "5", "E69", "2"))
         Assert.Equal("30", w.Value("E20"))
         Assert.Equal("25.00", w.Value("E率1"))
-        Assert.Equal(77D, CDec(FormDb.Value("SELECT G0E070 FROM GETUE0 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym)))
-        Assert.Equal(25D, CDec(FormDb.Value("SELECT RITU01 FROM GETUE0 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym)))
+        Assert.Equal(77D, CDec(TestDb.Value("SELECT G0E070 FROM GETUE0 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym)))
+        Assert.Equal(25D, CDec(TestDb.Value("SELECT RITU01 FROM GETUE0 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym)))
         w.Post("仕様ボタン")
         Assert.Contains("PDF/GE0画6.pdf", w.Html)
     End Sub
@@ -156,13 +156,13 @@ Public Class FormJobTests
         Dim ym As New Date(2024, 7, 1)
         Dim w As WebForm = Open(101, ym, "月F1", "GF0画61")
         w.Post("登録ボタン", Values("F01", "12"))
-        Assert.Equal(12D, CDec(FormDb.Value("SELECT G0F001 FROM GETUF0 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym)))
+        Assert.Equal(12D, CDec(TestDb.Value("SELECT G0F001 FROM GETUF0 WHERE TCD = 22 AND HCD = 101 AND TUKI = ?", ym)))
         w.Post("ﾁｪｯｸボタン")
-        Assert.True(CInt(FormDb.Value("SELECT COUNT(*) FROM GNERR WHERE TCD = 22 AND ERRCD LIKE 'EGF%'")) > 0)
+        Assert.True(CInt(TestDb.Value("SELECT COUNT(*) FROM GNERR WHERE TCD = 22 AND ERRCD LIKE 'EGF%'")) > 0)
         Assert.Matches(">ERR</span>", w.Html)
         w.Post("戻るボタン")
         Assert.EndsWith("/ZALVANEX/GMENU11.aspx", w.Url.AbsolutePath)
-        Assert.Equal(1, CInt(FormDb.Value("SELECT COUNT(*) FROM GETUF0 WHERE TCD = 22 AND HCD = 101")))
+        Assert.Equal(1, CInt(TestDb.Value("SELECT COUNT(*) FROM GETUF0 WHERE TCD = 22 AND HCD = 101")))
     End Sub
 
     ''' <summary>別添１－２（１）（HT012画51）：B1MENU11 から開く、登録、ﾁｪｯｸ（HJERR とエラー印刷）、戻る</summary>
@@ -171,16 +171,16 @@ Public Class FormJobTests
         Dim ym As New Date(2024, 5, 1)
         Dim w As WebForm = Open(301, ym, "別01021", "HT012画51", "B1MENU11")
         w.Post("登録ボタン", Values("H011", "7"))
-        Assert.Equal(7D, CDec(FormDb.Value("SELECT H0011 FROM HENKT12 WHERE TCD = 22 AND HCD = 301 AND TUKI = ?", ym)))
+        Assert.Equal(7D, CDec(TestDb.Value("SELECT H0011 FROM HENKT12 WHERE TCD = 22 AND HCD = 301 AND TUKI = ?", ym)))
         w.Post("ﾁｪｯｸボタン")
-        Assert.Equal(0, CInt(FormDb.Value("SELECT COUNT(*) FROM HJERR WHERE TCD = 22 AND COALESCE(ERRCD, '') = ''")))
-        Assert.True(CInt(FormDb.Value("SELECT COUNT(*) FROM HJERR WHERE TCD = 22 AND ERRCD LIKE 'EHB%'")) > 0)
+        Assert.Equal(0, CInt(TestDb.Value("SELECT COUNT(*) FROM HJERR WHERE TCD = 22 AND COALESCE(ERRCD, '') = ''")))
+        Assert.True(CInt(TestDb.Value("SELECT COUNT(*) FROM HJERR WHERE TCD = 22 AND ERRCD LIKE 'EHB%'")) > 0)
         ErrorPrint(w, "ERR3")
         w = Open(301, ym, "別01021", "HT012画51", "B1MENU11")
         w.Post("登録ボタン")
         w.Post("戻るボタン")
         Assert.EndsWith("/ZALVANEX/B1MENU11.aspx", w.Url.AbsolutePath)
-        Assert.Equal(1, CInt(FormDb.Value("SELECT 画面F FROM 状況F WHERE TCD = 22 AND HCD = 301 AND DIV = 'B'")))
+        Assert.Equal(1, CInt(TestDb.Value("SELECT 画面F FROM 状況F WHERE TCD = 22 AND HCD = 301 AND DIV = 'B'")))
     End Sub
 
     ''' <summary>県のメニュー（GMENU31）：市計（999）のＢ表を入力する。仕様は県計用（…S.pdf）</summary>
@@ -192,7 +192,7 @@ Public Class FormJobTests
         w.Post("月B")
         AtPage(w, "GB0画101")
         w.Post("登録ボタン", Values("B71", "55"))
-        Assert.Equal(55D, CDec(FormDb.Value("SELECT G0B071 FROM GETUB0 WHERE TCD = 22 AND HCD = 999 AND TUKI = ?", ym)))
+        Assert.Equal(55D, CDec(TestDb.Value("SELECT G0B071 FROM GETUB0 WHERE TCD = 22 AND HCD = 999 AND TUKI = ?", ym)))
         w.Post("仕様ボタン")
         Assert.Contains("PDF/GB0画101S.pdf", w.Html)
         w.Post("戻るボタン")
@@ -281,20 +281,3 @@ Public Class FormJobTests
     End Function
 
 End Class
-
-Friend Module FormDb
-    Public Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
-        Using d As New OdbcDbIf
-            d.Connect("kokuho", "kokuho", "kokuho", -1)
-            d.ExecuteParam(sql, values)
-        End Using
-    End Sub
-
-    Public Function Value(ByVal sql As String, ByVal ParamArray values() As Object) As Object
-        Using d As New OdbcDbIf
-            d.Connect("kokuho", "kokuho", "kokuho", -1)
-            Dim dt As DataTable = d.ExecuteParam(sql, values)
-            Return If(dt.Rows.Count = 0, Nothing, dt.Rows(0)(0))
-        End Using
-    End Function
-End Module
