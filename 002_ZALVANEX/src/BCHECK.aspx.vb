@@ -231,6 +231,7 @@ Public Class BCHECK
                 End Select
 
         End Select
+        gﾈﾝﾄﾞ = pm.gﾈﾝﾄﾞ                                           'チェック（HJERRMST の年度）へ渡す
 
         gikbn1 = 0
         gikbn2 = 0

@@ -189,11 +189,11 @@ Partial Public Class ClsTokuCheck
                             '最初にワークテーブルへSELECTしておいたｴﾗｰﾏｽﾀから内容を設定している
                             nr = errmast.Select("エラー='" & SqlLiteral(GETUERRW(5 + i, ii)) & "'")
                             'パフォーマンス改善 END
-                            Dim strNO As String = ""
+                            Dim strNO As String = GETUERRW(5 + i, ii).Trim()   'ｴﾗｰｺｰﾄﾞはチェックの値（ClsCheck.GNERR作 と同じ）
                             Dim strNM As String = ""
                             Dim strKN As String = ""
-                            ' With no catalogue match the record is still written, with an empty
-                            ' error code and empty check text.
+                            ' With no catalogue match the record is still written, with the
+                            ' check's own error code and empty check text.
                             If nr Is Nothing = False Then
                                 If nr.Length > 0 Then
                                     strNO = nr(0).Item("エラー")

@@ -13,7 +13,7 @@ Public Class MenuTests
         Dim db As New OdbcDbIf
         db.Connect("kokuho", "kokuho", "kokuho", -1)
         Try
-            db.ExecuteSql("DELETE FROM 保険者マスタ WHERE TCD = 13 AND HCD = 301;", -1)
+            db.ExecuteSql("DELETE FROM 保険者マスタ WHERE HCD = 301;", -1)
             db.ExecuteParam("INSERT INTO 保険者マスタ (TCD, HCD, HNM) VALUES (13, 301, ?)", 組合名)
         Finally
             db.Dispose()

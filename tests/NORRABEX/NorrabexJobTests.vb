@@ -10,7 +10,7 @@ Imports NORRABEX
 Public Class NorrabexJobTests
 
     Public Sub New()
-        TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 26")
+        TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 26 OR HCD IN (381, 382)")
         TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, TNM, HNM) VALUES (26, 381, '京都府', ?), (26, 382, '京都府', ?)", "京都テスト組合", "京都第二組合")
         For Each t As String In {"HENKT01", "HENKT12", "HENKT122", "HENKT123", "HENKT124", "HENKT125", "HENKT02", "HENKT22", "HENKT222", "HENKT223",
                                  "HENKT224", "HENKT225", "JISKT02", "JISKT22", "JISKT222", "JISKT223", "JISKT224", "JISKT225", "状況F"}

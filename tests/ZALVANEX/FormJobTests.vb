@@ -15,6 +15,7 @@ Public Class FormJobTests
                                  "状況F", "保険者マスタ"}
             TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 22")
         Next
+        TestDb.Exec("DELETE FROM 保険者マスタ WHERE HCD IN (101, 301)")
         TestDb.Exec("DELETE FROM log情報 WHERE hnm IN (?, ?)", "静岡テスト市", "静岡テスト組合")
         TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM) VALUES (22, 101, ?), (22, 301, ?)", "静岡テスト市", "静岡テスト組合")
     End Sub

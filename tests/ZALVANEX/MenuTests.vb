@@ -13,7 +13,7 @@ Public NotInheritable Class ZalvanexMenu
 
     Public Shared Sub 準備()
         Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ja-JP")
-        Exec("DELETE FROM 保険者マスタ WHERE TCD = 45")
+        Exec("DELETE FROM 保険者マスタ WHERE TCD = 45 OR HCD IN (181, 182, 381)")
         Exec("DELETE FROM 報告マスタ WHERE TCD = 45")
         For Each t As String In {"状況F", "状況県F", "月年有無表", "GETUA0", "GETUB0", "GETUB02", "GETUC0", "GETUC02", "GETUC03", "GETUC04", "GETUC05",
                                  "GETUE0", "GETUF0", "GETUF02", "GETUF03", "GETUF04", "GETUF05", "HENKT01", "HENKT12", "HENKT122", "HENKT123",
