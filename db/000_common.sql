@@ -3044,3 +3044,10 @@ CREATE TABLE JISKT225 (
     J4097 numeric DEFAULT 0,
     J4098 numeric DEFAULT 0
 );
+
+-- 保険者選択: 一括チェックの対象保険者 (TALBETRA ClsCheck.HJERR削, ZALVANEX ClsCheckB1 が削除で使う)
+CREATE TABLE 保険者選択 (
+    TCD integer,
+    HCD integer,
+    SEL integer DEFAULT 0
+);
