@@ -249,7 +249,6 @@ Partial Public Class ClsSumm
                     strSQL &= "," & 0
                     strSQL &= "," & 0
                     strSQL &= "," & 0
-                    strSQL &= "," & 0
 
                     strSQL &= ");"
                     db.ExecuteSql(strSQL)

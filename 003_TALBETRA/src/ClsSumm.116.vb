@@ -384,6 +384,8 @@ Partial Public Class ClsSumm
                     wSQL &= "," & 0
                     wSQL &= "," & 0
                     wSQL &= "," & 0
+                    wSQL &= "," & 0
+                    wSQL &= "," & 0
                     wSQL &= ");"
 
                     db.ExecuteSql(wSQL)
