@@ -1,0 +1,123 @@
+''' <summary>
+''' 事業年報の業務がよりどころにする決まり：ClsTenki の転記、ClsKousin の再計算と SQL 文字列、ClsSumm の県計、ClsCheck のﾁｪｯｸ。
+''' TALBETRA のクラスをテスト用データベースで直に呼ぶ。徳島県（36）、年度 2024/04/01 の行を使う。
+''' </summary>
+<Collection("TALBETRA")>
+Public Class ClassRuleTests
+
+    Private ReadOnly 年度 As New Date(2024, 4, 1)
+
+    Public Sub New()
+        'クラスは日付を文字にして SQL に入れる（サーバーと同じ ja-JP で yyyy/MM/dd）
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ja-JP")
+        For Each t As String In {"GETUC05", "JISNC13", "JISY08F221", "JISY08KF721", "JISY07WK", "JISY06", "JISY10", "JISY10公",
+                                 "報告マスタ", "保険者マスタ", "HJERR"}
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 36 OR HCD IN (101, 102, 301, 999)")
+        Next
+    End Sub
+
+    ''' <summary>ClsTenki.TALRORA13転5（一括データ集計）：組合（300～）は年度の 4～15 か月後の月報 GETUC05 を足して年報 JISNC13 に写す</summary>
+    <Fact>
+    Public Sub 転記_月報の12か月を年報に写す()
+        TestDb.Exec("INSERT INTO JISNC13 (NENDO, TCD, HCD, DIV) VALUES ('2024/04/01', 36, 301, 0)")
+        TestDb.Exec("INSERT INTO GETUC05 (NENDO, TUKI, TCD, HCD, G0C603, G0C623) VALUES " &
+                    "('2024/04/01', '2024/08/01', 36, 301, 100, 7), ('2025/04/01', '2025/07/01', 36, 301, 20, 1), ('2024/04/01', '2024/07/01', 36, 301, 5000, 0)")
+        Dim ten As New TALBETRA.ClsTenki
+        ten.Open()
+        Try
+            ten.gﾈﾝﾄﾞ = 年度
+            ten.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 36
+            ten.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 301
+            ten.TALRORA13転5(0)
+        Finally
+            ten.Close()
+        End Try
+        Assert.Equal(120D, CDec(TestDb.Value("SELECT J6011 FROM JISNC13 WHERE TCD = 36 AND HCD = 301")))
+        Assert.Equal(8D, CDec(TestDb.Value("SELECT J6073 FROM JISNC13 WHERE TCD = 36 AND HCD = 301")))
+    End Sub
+
+    ''' <summary>ClsKousin.J060113更21（SqlTextQuoted）：引用符を含む事業名（J0010）も SQL を壊さずワーク JISY07WK に写る</summary>
+    <Fact>
+    Public Sub 引用符を含む事業名をそのまま写す()
+        TestDb.Exec("INSERT INTO JISY08F221 (NENDO, TCD, HCD, DIV, J0001, J0010, J0011, J0014) VALUES ('2024/04/01', 36, 301, 1, '01', ?, 500, 100)", "O'Brien")
+        Dim kou As New TALBETRA.ClsKousin
+        kou.Open()
+        Try
+            kou.gﾈﾝﾄﾞ = 年度
+            kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 36
+            kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 301
+            kou.J060113更21(0)
+        Finally
+            kou.Close()
+        End Try
+        Assert.Equal("O'Brien", TestDb.Value("SELECT J0040 FROM JISY07WK WHERE TCD = 36 AND HCD = 301"))
+        Assert.Equal(400D, CDec(TestDb.Value("SELECT J0041SORT FROM JISY07WK WHERE TCD = 36 AND HCD = 301")))
+    End Sub
+
+    ''' <summary>ClsSumm.J09001公集1（JSUMM）：報告マスタ.J_ADD = 1 の二つの保険者の様式９を県計（HCD 999）に足す</summary>
+    <Fact>
+    Public Sub 県計_二つの保険者を足す()
+        TestDb.Exec("INSERT INTO 報告マスタ (TCD, HCD, J_ADD) VALUES (36, 101, 1), (36, 102, 1)")
+        TestDb.Exec("INSERT INTO JISY10 (NENDO, TCD, HCD, DIV, J0111, J0511, J0521) VALUES ('2024/04/01', 36, 101, 0, 1000, 10, 5), ('2024/04/01', 36, 102, 0, 234, 1, 0)")
+        Dim sm As New TALBETRA.ClsSumm
+        sm.Open()
+        Try
+            sm.gﾈﾝﾄﾞ = 年度
+            sm.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 36
+            sm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 999
+            sm.gdiv = 0
+            sm.J09001公集1()
+        Finally
+            sm.Close()
+        End Try
+        Assert.Equal(1234D, CDec(TestDb.Value("SELECT J0111 FROM JISY10公 WHERE TCD = 36 AND HCD = 999 AND DIV = 0")))
+        Assert.Equal(16D, CDec(TestDb.Value("SELECT J0531 FROM JISY10公 WHERE TCD = 36 AND HCD = 999 AND DIV = 0")))
+    End Sub
+
+    ''' <summary>ClsKousin.J09001更（様式９の登録）：J0051 = 様式６の DIV 00 − DIV 01、J0071 = J0051 + J0061、J0082 = J0081 / 2（四捨五入）</summary>
+    <Fact>
+    Public Sub 再計算_様式９の派生項目()
+        TestDb.Exec("INSERT INTO JISY10 (NENDO, TCD, HCD, DIV, J0081) VALUES ('2024/04/01', 36, 101, 0, 5)")
+        TestDb.Exec("INSERT INTO JISY06 (NENDO, TCD, HCD, DIV, J0151, J0154, J0162) VALUES ('2024/04/01', 36, 101, 0, 100, 30, 20), ('2024/04/01', 36, 101, 1, 10, 0, 0)")
+        Dim kou As New TALBETRA.ClsKousin
+        kou.Open()
+        Try
+            kou.gﾈﾝﾄﾞ = 年度
+            kou.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 36
+            kou.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 101
+            kou.J09001更(0)
+        Finally
+            kou.Close()
+        End Try
+        Assert.Equal(60D, CDec(TestDb.Value("SELECT J0051 FROM JISY10 WHERE TCD = 36 AND HCD = 101")))
+        Assert.Equal(80D, CDec(TestDb.Value("SELECT J0071 FROM JISY10 WHERE TCD = 36 AND HCD = 101")))
+        Assert.Equal(3D, CDec(TestDb.Value("SELECT J0082 FROM JISY10 WHERE TCD = 36 AND HCD = 101")))
+    End Sub
+
+    ''' <summary>ClsCheck.J09001CHK → HJERR作（様式９のﾁｪｯｸ、選択した保険者）：EJ09102（J0051 = 様式６の差）は合う保険者で○、合わない保険者で×</summary>
+    <Fact>
+    Public Sub ﾁｪｯｸ_合うものと合わないもの()
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, SEL) VALUES (36, 101, 1), (36, 102, 1)")
+        TestDb.Exec("INSERT INTO JISY10 (NENDO, TCD, HCD, DIV, J0051) VALUES ('2024/04/01', 36, 101, 0, 70), ('2024/04/01', 36, 102, 0, 69)")
+        TestDb.Exec("INSERT INTO JISY06 (NENDO, TCD, HCD, DIV, J0151) VALUES ('2024/04/01', 36, 101, 0, 70), ('2024/04/01', 36, 102, 0, 70)")
+        TestDb.Exec("DELETE FROM HJERRMST WHERE ERRCD = 'EJ09102'")
+        TestDb.Exec("INSERT INTO HJERRMST (NENDO, ERRCD, LEVEL, 対象項目, ﾁｪｯｸ内容) VALUES ('2024/04/01', 'EJ09102', 1, 'J0051', ?)", "職員拠出金の確認")
+        Dim chk As New TALBETRA.ClsCheck
+        chk.Open()
+        Try
+            chk.gﾈﾝﾄﾞ = 年度
+            chk.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 36
+            chk.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 101
+            chk.HJERRW削()
+            chk.J09001CHK(1)
+            chk.HJERR作(26)
+        Finally
+            chk.Close()
+            TestDb.Exec("DELETE FROM HJERRMST WHERE ERRCD = 'EJ09102'")
+        End Try
+        Assert.Equal("○", TestDb.Value("SELECT 正誤 FROM HJERR WHERE TCD = 36 AND HCD = 101 AND ERRCD = 'EJ09102'"))
+        Assert.Equal("×", TestDb.Value("SELECT 正誤 FROM HJERR WHERE TCD = 36 AND HCD = 102 AND ERRCD = 'EJ09102'"))
+        Assert.Equal("職員拠出金の確認", TestDb.Value("SELECT ﾁｪｯｸ内容 FROM HJERR WHERE TCD = 36 AND HCD = 102 AND ERRCD = 'EJ09102'"))
+    End Sub
+
+End Class
