@@ -471,16 +471,16 @@ Partial Public Class FPDCLASSjH30
 
                     ' Flags are appended as stored, each expected to be one character (see the
                     ' padding after them).
-                    buf += dr("tb1_入力フラグ01")
-                    buf += dr("tb1_入力フラグ02")
-                    buf += dr("tb1_入力フラグ03")
-                    buf += dr("tb1_入力フラグ04")
-                    buf += dr("tb1_入力フラグ05")
-                    buf += dr("tb1_入力フラグ06")
-                    buf += dr("tb1_入力フラグ07")
-                    buf += dr("tb1_入力フラグ08")
-                    buf += dr("tb1_入力フラグ09")
-                    buf += dr("tb1_入力フラグ10")
+                    buf &= dr("tb1_入力フラグ01")
+                    buf &= dr("tb1_入力フラグ02")
+                    buf &= dr("tb1_入力フラグ03")
+                    buf &= dr("tb1_入力フラグ04")
+                    buf &= dr("tb1_入力フラグ05")
+                    buf &= dr("tb1_入力フラグ06")
+                    buf &= dr("tb1_入力フラグ07")
+                    buf &= dr("tb1_入力フラグ08")
+                    buf &= dr("tb1_入力フラグ09")
+                    buf &= dr("tb1_入力フラグ10")
 
                     ' Record 04 carries ten flag columns. The sum 100 + 10 + 914 = 1024 holds only
                     ' when each flag is exactly one character.

@@ -443,16 +443,16 @@ Partial Public Class FPDCLASSjH30
                     wHD1 += Space(84)
 
                     '入力フラグ
-                    wHD1 += rs("tb1_入力フラグ01")
-                    wHD1 += rs("tb1_入力フラグ02")
-                    wHD1 += rs("tb1_入力フラグ03")
-                    wHD1 += rs("tb1_入力フラグ04")
-                    wHD1 += rs("tb1_入力フラグ05")
-                    wHD1 += rs("tb1_入力フラグ06")
-                    wHD1 += rs("tb1_入力フラグ07")
-                    wHD1 += rs("tb1_入力フラグ08")
-                    wHD1 += rs("tb1_入力フラグ09")
-                    wHD1 += rs("tb1_入力フラグ10")
+                    wHD1 &= rs("tb1_入力フラグ01")
+                    wHD1 &= rs("tb1_入力フラグ02")
+                    wHD1 &= rs("tb1_入力フラグ03")
+                    wHD1 &= rs("tb1_入力フラグ04")
+                    wHD1 &= rs("tb1_入力フラグ05")
+                    wHD1 &= rs("tb1_入力フラグ06")
+                    wHD1 &= rs("tb1_入力フラグ07")
+                    wHD1 &= rs("tb1_入力フラグ08")
+                    wHD1 &= rs("tb1_入力フラグ09")
+                    wHD1 &= rs("tb1_入力フラグ10")
 
                     ' 100 + 10 flag characters + 914 = 1024. This holds only while each of the ten
                     ' flags is exactly one character.

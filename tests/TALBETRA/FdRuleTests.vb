@@ -1,0 +1,66 @@
+Imports System.IO
+Imports System.Text
+Imports TALBETRA
+
+''' <summary>
+''' FD ファイルの決まり（FPDCLASSjH30 をテストのデータベースで直接呼ぶ）：保存した様式の 1 行は 1024 バイトの固定長
+''' （Shift_JIS、金額は符号＋12 桁）で、読込（DJIALL13）で同じ値に戻る。文字の項目は LenB（Shift_JIS のバイト数）で詰める。
+''' 山口県（35）の市 103、令和４年度。
+''' </summary>
+<Collection("TALBETRA")>
+Public Class FdRuleTests
+
+    Private Shared ReadOnly SJIS As Encoding = Encoding.GetEncoding(932)
+
+    Public Sub New()
+        TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 35 AND HCD = 103")
+        TestDb.Exec("DELETE FROM 報告マスタ WHERE TCD = 35 AND HCD = 103")
+        TestDb.Exec("DELETE FROM JISY01 WHERE TCD = 35 AND HCD = 103")
+        TestDb.Exec("DELETE FROM JISY06 WHERE TCD = 35 AND HCD = 103")
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM, TNM, DIV) VALUES (35, 103, ?, ?, 1)", "山口テスト村", "山口県")
+        TestDb.Exec("INSERT INTO 報告マスタ (TCD, HCD, J_FPD) VALUES (35, 103, 1)")
+    End Sub
+
+    ''' <summary>FD の 1 行を書き出す（export は出力先のファイル名を受け取る）</summary>
+    Private Shared Function 書出(ByVal export As Action(Of FPDCLASSjH30, String)) As Byte()
+        Dim f As String = Path.GetTempFileName()
+        Dim fd As New FPDCLASSjH30
+        fd.Open("kokuho")
+        Try
+            export(fd, f)
+        Finally
+            fd.Close()
+        End Try
+        Return File.ReadAllBytes(f)
+    End Function
+
+    <Fact>
+    Public Sub 様式5の行は1024バイトの固定長で読込で同じ値に戻る()
+        TestDb.Exec("INSERT INTO JISY06 (NENDO, TCD, HCD, DIV, J0011, J0012) VALUES ('2022/01/01', 35, 103, 0, 111, -222)")
+        Dim bytes() As Byte = 書出(Sub(fd, f) fd.DJOY0500("2022/01/01", "2022/01/01", f, "35", "103"))
+        Dim recs() As String = SJIS.GetString(bytes).Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Equal(2, recs.Length)
+        Assert.Equal(2 * (1024 + 2), bytes.Length)
+        Assert.Equal("223510301", recs(0).Substring(0, 9))
+        Assert.Equal("223510302", recs(1).Substring(0, 9))
+        Assert.Equal("0000000000111-000000000222", recs(0).Substring(100, 26))
+
+        Dim f2 As String = Path.GetTempFileName()
+        File.WriteAllBytes(f2, bytes)
+        Dim rd As New FPDCLASSjH30
+        Assert.True(rd.DJIALL13(f2))
+        Assert.Equal({111D, -222D}, {Val(rd.JISYFDW2(8, 0)), Val(rd.JISYFDW2(9, 0))}.Select(Function(x) CDec(x)))
+    End Sub
+
+    <Fact>
+    Public Sub 文字の項目はShift_JISのバイト数で詰める()
+        TestDb.Exec("INSERT INTO JISY01 (NENDO, TCD, HCD, DIV, J0021, J0023_A) VALUES ('2022/01/01', 35, 103, 0, 5, ?)", "有")
+        Dim bytes() As Byte = 書出(Sub(fd, f) fd.DJOY0100("2022/01/01", "2022/01/01", f, "35", "103"))
+        Dim rec As String = SJIS.GetString(bytes).TrimEnd(ChrW(13), ChrW(10))
+        Assert.Equal(1024, SJIS.GetByteCount(rec))
+        Assert.Equal(1023, rec.Length)
+        Assert.Equal("0000000000005", rec.Substring(106, 13))
+        Assert.Equal("有", rec.Substring(132, 1))
+    End Sub
+
+End Class
