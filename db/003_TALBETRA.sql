@@ -6305,3 +6305,16 @@ CREATE TABLE 附表大区分 (
     大CD varchar,
     大名称 varchar  -- 型は使い方から分からない: 名前から
 );
+
+-- FormsA: added for J06001Z画 (様式６の続紙): ClsMaej.JIS前 が作るキー行の名前・割合区分の列を ClsKousin.J06001Z更51 などが
+-- String で読むので、様式６の表（JISY070…）の文字の列は既定値を空文字にする
+DO $$
+DECLARE c record;
+BEGIN
+    FOR c IN SELECT table_name, column_name FROM information_schema.columns
+             WHERE table_schema = 'public' AND table_name LIKE 'jisy070%' AND data_type = 'character varying'
+               AND column_default IS NULL AND column_name <> 'chkkey'
+    LOOP
+        EXECUTE format('ALTER TABLE %I ALTER COLUMN %I SET DEFAULT %L', c.table_name, c.column_name, '');
+    END LOOP;
+END $$;

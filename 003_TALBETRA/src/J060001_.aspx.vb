@@ -45,7 +45,7 @@ Partial Public Class J06001Z画
             '★★2015/12/08　グレースケール化作業　START================================================================
             Array.Copy(gupdchk, gupdchk_wk, 9)
             Try
-                new_cn.Connect("<dsn>", "<user>", "<password>", -1)
+                new_cn.Connect("kokuho", "kokuho", "<password>", -1)
                 new_cn.BeginTransaction()
                 'データ更新
                 Data_Update(new_cn)
@@ -118,7 +118,7 @@ Partial Public Class J06001Z画
             ' The rows are deleted only when Refer2 returns 0 for FLG215 of this year, prefecture
             ' and insurer.
             If cm.Refer2("実績有無表", "FLG215", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
-                new_cn.Connect("<dsn>", "<user>", "<password>", -1)
+                new_cn.Connect("kokuho", "kokuho", "<password>", -1)
                 new_cn.ExecuteSql5(SQL, -1)
                 new_cn.Disconnect()
                 new_cn.Dispose()

@@ -311,14 +311,14 @@ Public Class J060111Z画
 
             '--- データセット
             Call Data_Set()
-            ' Focuses a visible, editable TextBox one level under each top-level control. And
-            ' binds tighter than AndAlso, so ReadOnly is read only after the type check passes.
+            ' Focuses a visible, editable TextBox one level under each top-level control. The
+            ' parentheses keep ReadOnly from being read before the type check passes.
             ' Visible and ReadOnly are read late-bound on an Object. Exit For leaves only the
             ' inner loop, so a match in a later container calls Focus again, and the last call is
             ' the one used.
             For Each objCtl In Page.Controls
                 For Each o In objCtl.Controls
-                    If o.GetType().ToString() = "System.Web.UI.WebControls.TextBox" AndAlso o.Visible = True And o.ReadOnly = False Then
+                    If o.GetType().ToString() = "System.Web.UI.WebControls.TextBox" AndAlso (o.Visible = True And o.ReadOnly = False) Then
                         o.Focus()
                         Exit For
                     End If

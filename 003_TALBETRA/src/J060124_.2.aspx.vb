@@ -244,8 +244,8 @@ Partial Public Class J060124画
                 Dim ctr As Object
                 For Each ctr In child.Controls
                     If ctr.GetType().ToString() = "System.Web.UI.WebControls.TextBox" _
-                    AndAlso ctr.Visible = True _
-                    And ctr.ReadOnly = False Then
+                    AndAlso (ctr.Visible = True _
+                    And ctr.ReadOnly = False) Then
                         ctr.Focus()
                         ' Exit For leaves only the inner loop. The outer loop goes on, and a later
                         ' Focus call on another match replaces the earlier one.

@@ -235,7 +235,7 @@ Partial Public Class JBB0画
         strSelect = Sql_Select_Set()
 
         Try
-            dbIF.Connect("kokuho", "DB_USER", "DB_PASSWORD", -1)
+            dbIF.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)
 
             objReader = dbIF.ExecuteSql2(strSelect, -1)
             ' When no row exists the boxes keep their markup values and the stamp is not read from
@@ -275,7 +275,7 @@ Partial Public Class JBB0画
 
         Try
             'DB接続
-            dbIF.Connect("kokuho", "DB_USER", "DB_PASSWORD", -1)
+            dbIF.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)
 
             'トランザクション開始
             blnTran = True

@@ -175,7 +175,7 @@ Public Class JBC12画
             ' visible editable text box.
             For Each Ctrl As Object In Me.Page.Controls
                 For Each ChildCtrl As Object In Ctrl.Controls
-                    If ChildCtrl.GetType().ToString() = "System.Web.UI.WebControls.TextBox" AndAlso ChildCtrl.Visible = True And ChildCtrl.ReadOnly = False Then
+                    If ChildCtrl.GetType().ToString() = "System.Web.UI.WebControls.TextBox" AndAlso (ChildCtrl.Visible = True And ChildCtrl.ReadOnly = False) Then
                         ChildCtrl.Focus()
                         Exit For
                     End If

@@ -310,7 +310,7 @@ Partial Public Class JBC13画
                     ' not qualify. The read-only totals are skipped because their ReadOnly is
                     ' True.
                     If c.GetType().ToString() = "System.Web.UI.WebControls.TextBox" _
-                        AndAlso c.Visible = True And c.ReadOnly = False Then
+                        AndAlso (c.Visible = True And c.ReadOnly = False) Then
                         c.Focus()
                         Exit For
                     End If

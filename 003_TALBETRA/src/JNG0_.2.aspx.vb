@@ -1299,8 +1299,7 @@ Public Class JNG0画
 
         End If
 
-        ' The default target here is JMENU1.aspx, while the lock branch above falls back to
-        ' JMENU.aspx.
+        ' The default target here is JMENU1.aspx, as in the lock branch above.
         If gmenu = "" Then
             Response.Redirect("JMENU1.aspx")
         Else
