@@ -310,7 +310,7 @@ Partial Public Class J070211画
             For Each ctl As Object In Me.Page.Controls
                 For Each ctl2 As Object In ctl.Controls
                     If ctl2.GetType().ToString() = "System.Web.UI.WebControls.TextBox" _
-                        AndAlso ctl2.Visible = True And ctl2.ReadOnly = False Then
+                        AndAlso ctl2.Visible = True AndAlso ctl2.ReadOnly = False Then
                         ctl2.Focus()
                         Exit For
                     End If

@@ -298,7 +298,7 @@ Partial Public Class J07024画
                 ' Text boxes nested deeper are never found. The members are called late-bound on
                 ' Object.
                 For Each fc As Object In c.Controls
-                    If fc.GetType.ToString = "System.Web.UI.WebControls.TextBox" AndAlso fc.Visible = True And fc.ReadOnly = False Then
+                    If fc.GetType.ToString = "System.Web.UI.WebControls.TextBox" AndAlso fc.Visible = True AndAlso fc.ReadOnly = False Then
                         fc.Focus()
                         ' Exit For leaves only the inner loop. Each later container with an
                         ' editable text box calls Focus again, and the last call decides where

@@ -114,7 +114,7 @@ Partial Public Class J07032F画
         strSql = strSql & "  where tb1.NENDO =  '" & gﾈﾝﾄﾞ & "' " & " " & "and  tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() & "  and  tb1.HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
 
         Try
-            cn.Connect("kokuho", "<user>", "<password>", -1) 'コネクション取得
+            cn.Connect("kokuho", "kokuho", "<password>", -1) 'コネクション取得
             wOpen = True
             cn.BeginTransaction()
             'データリーダー取得
@@ -246,7 +246,7 @@ Partial Public Class J07032F画
 
         Try
 
-            db.Connect("kokuho", "<user>", "<password>", -1) 'コネクション取得
+            db.Connect("kokuho", "kokuho", "<password>", -1) 'コネクション取得
             db.BeginTransaction()
 
             ' The row update, the two recalculations and Data_Set run in this order inside one
@@ -333,7 +333,7 @@ Partial Public Class J07032F画
             ' The rows are deleted only when cm.Refer2 on FLG22 in 実績有無表 returns 0 for this year,
             ' prefecture and insurer. Otherwise they stay, and only the cancel is logged.
             If cm.Refer2("実績有無表", "FLG22", "NENDO =" & "'" & gﾈﾝﾄﾞ & "' " & "And " & "TCD" & " = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And " & "HCD" & " = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
-                db.Connect("kokuho", "<user>", "<password>", -1)
+                db.Connect("kokuho", "kokuho", "<password>", -1)
                 db.ExecuteSql5(strSql, -1)
                 db.Disconnect()
                 db.Dispose()

@@ -994,7 +994,7 @@ Partial Public Class J07036F画
                     ' The type is matched by its exact full name, so a control derived from
                     ' TextBox does not match. ctrlname is typed Object, so Visible, ReadOnly and
                     ' Focus are resolved by late binding at run time.
-                    If ctrlname.GetType().ToString() = "System.Web.UI.WebControls.TextBox" AndAlso ctrlname.Visible = True And ctrlname.ReadOnly = False Then
+                    If ctrlname.GetType().ToString() = "System.Web.UI.WebControls.TextBox" AndAlso ctrlname.Visible = True AndAlso ctrlname.ReadOnly = False Then
                         ctrlname.Focus()
                         ' Exit For leaves only the inner loop. The outer loop goes on to the next
                         ' top-level control, and a matching TextBox there calls Focus again.

@@ -979,7 +979,7 @@ Partial Public Class J070411F画
                     ' The check compares the exact type name, so a control of a class derived from
                     ' TextBox does not match. Because ct is declared as Object, Visible and
                     ' ReadOnly are resolved by late binding at run time.
-                    If ct.GetType.ToString = "System.Web.UI.WebControls.TextBox" AndAlso ct.Visible = True And ct.ReadOnly = False Then
+                    If ct.GetType.ToString = "System.Web.UI.WebControls.TextBox" AndAlso ct.Visible = True AndAlso ct.ReadOnly = False Then
                         ' Focus only records the control on the page. The script that moves the
                         ' cursor is written out when the page renders, and a later Focus call
                         ' replaces an earlier one.

@@ -296,7 +296,7 @@ Partial Public Class J07046画
                     ' so Visible and ReadOnly are read late-bound only on TextBoxes; another
                     ' control type would throw on ReadOnly. The exact type name also excludes
                     ' subclasses of TextBox.
-                    If targetTextBox.GetType.ToString = "System.Web.UI.WebControls.TextBox" AndAlso targetTextBox.Visible = True And targetTextBox.ReadOnly = False Then
+                    If targetTextBox.GetType.ToString = "System.Web.UI.WebControls.TextBox" AndAlso targetTextBox.Visible = True AndAlso targetTextBox.ReadOnly = False Then
                         targetTextBox.Focus()
                         ' Exit For leaves only the inner loop, so the outer loop goes on to the
                         ' next top-level control.

@@ -745,6 +745,7 @@ Partial Public Class J08021FZ画
 
         If Rd("tb1_DIV") = 1 Then
             DIV01.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY701.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000101.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001001.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001101.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -797,6 +798,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 2 Then
             DIV02.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY702.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000102.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001002.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001102.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -811,6 +813,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 3 Then
             DIV03.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY703.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000103.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001003.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001103.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -825,6 +828,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 4 Then
             DIV04.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY704.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000104.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001004.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001104.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -839,6 +843,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 5 Then
             DIV05.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY705.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000105.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001005.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001105.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -853,6 +858,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 6 Then
             DIV06.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY706.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000106.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001006.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001106.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -867,6 +873,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 7 Then
             DIV07.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY707.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000107.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001007.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001107.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -881,6 +888,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 8 Then
             DIV08.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY708.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000108.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001008.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001108.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -895,6 +903,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 9 Then
             DIV09.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY709.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000109.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001009.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001109.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -909,6 +918,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 16 Then
             DIV10.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY710.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000110.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001010.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001110.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -923,6 +933,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 17 Then
             DIV11.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY711.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000111.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001011.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001111.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -937,6 +948,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 18 Then
             DIV12.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY712.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000112.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001012.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001112.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -951,6 +963,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 19 Then
             DIV13.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY713.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000113.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001013.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001113.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -965,6 +978,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 20 Then
             DIV14.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY714.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000114.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001014.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001114.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -979,6 +993,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 21 Then
             DIV15.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY715.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000115.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001015.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001115.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -993,6 +1008,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 22 Then
             DIV16.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY716.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000116.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001016.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001116.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1007,6 +1023,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 23 Then
             DIV17.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY717.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000117.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001017.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001117.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1021,6 +1038,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 24 Then
             DIV18.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY718.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000118.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001018.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001118.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1035,6 +1053,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 31 Then
             DIV19.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY719.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000119.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001019.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001119.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1049,6 +1068,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 32 Then
             DIV20.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY720.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000120.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001020.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001120.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1063,6 +1083,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 33 Then
             DIV21.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY721.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000121.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001021.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001121.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1077,6 +1098,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 34 Then
             DIV22.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY722.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000122.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001022.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001122.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1091,6 +1113,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 35 Then
             DIV23.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY723.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000123.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001023.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001123.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1105,6 +1128,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 36 Then
             DIV24.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY724.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000124.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001024.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001124.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1119,6 +1143,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 37 Then
             DIV25.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY725.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000125.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001025.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001125.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1133,6 +1158,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 38 Then
             DIV26.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY726.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000126.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001026.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001126.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1147,6 +1173,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 39 Then
             DIV27.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY727.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000127.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001027.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001127.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1161,6 +1188,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 46 Then
             DIV28.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY728.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000128.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001028.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001128.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1175,6 +1203,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 47 Then
             DIV29.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY729.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000129.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001029.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001129.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1189,6 +1218,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 48 Then
             DIV30.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY730.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000130.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001030.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001130.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1203,6 +1233,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 49 Then
             DIV31.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY731.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000131.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001031.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001131.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1217,6 +1248,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 50 Then
             DIV32.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY732.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000132.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001032.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001132.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1231,6 +1263,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 51 Then
             DIV33.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY733.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000133.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001033.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001133.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1245,6 +1278,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 52 Then
             DIV34.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY734.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000134.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001034.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001134.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1259,6 +1293,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 53 Then
             DIV35.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY735.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000135.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001035.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001135.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
@@ -1273,6 +1308,7 @@ Partial Public Class J08021FZ画
         End If
         If Rd("tb1_DIV") = 54 Then
             DIV36.Text = IIf(IsDBNull(Rd("tb1_DIV")) = False, String.Format("{0:00}", Rd("tb1_DIV")), "0")
+            DIVY736.Text = IIf(IsDBNull(Rd("tb1_DIVY7")) = False, Rd("tb1_DIVY7"), "0")
             J000136.Text = IIf(IsDBNull(Rd("tb1_J0001")) = False, Rd("tb1_J0001"), "")
             J001036.Text = IIf(IsDBNull(Rd("tb1_J0010")) = False, Rd("tb1_J0010"), "")
             J001136.Text = IIf(IsDBNull(Rd("tb1_J0011")) = False, String.Format("{0:###,###,###,##0}", Rd("tb1_J0011")), "0")
