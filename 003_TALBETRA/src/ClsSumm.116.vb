@@ -47,7 +47,7 @@ Partial Public Class ClsSumm
             wSQL &= " inner join JB08011 as tb2 on tb1.NENDO =  tb2.NENDO and tb1.TCD =  tb2.TCD"
             ' Only report codes 300 to 887 inclusive are read. A JB08012 row joined to several
             ' JB08011 rows is visited once per joined row, and each visit adds that row's figures.
-            wSQL &= " " & " where tb1.NENDO =  '" & gﾈﾝﾄﾞ & "'" & " " & " and " & " tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "and " & " tb1.NENDO = tb2.NENDO " & " and " & " tb1.TCD = tb2.TCD " & " and " & " tb2.HCD between 300 and 887"
+            wSQL &= " " & " where tb1.NENDO =  '" & gﾈﾝﾄﾞ & "'" & " " & " and " & " tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and " & " tb1.NENDO = tb2.NENDO " & " and " & " tb1.TCD = tb2.TCD " & " and " & " tb2.HCD between 300 and 887"
 
             dao0 = db.ExecuteSql2(wSQL)
             If dao0.HasRows = True Then

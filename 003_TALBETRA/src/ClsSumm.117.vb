@@ -17,7 +17,7 @@ Partial Public Class ClsSumm
         strSQL += ",tb2.JB0014 as tb2_JB0014"
         strSQL += " from JB08022 as tb1"
         strSQL += " inner join JB08021 as tb2 on tb1.NENDO =  tb2.NENDO and tb1.TCD =  tb2.TCD"
-        strSQL += "  where tb1.NENDO =  '" & gﾈﾝﾄﾞ & "' " & " and " & " tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "and  tb1.NENDO = tb2.NENDO  and  tb1.TCD = tb2.TCD  and  tb2.HCD between 300 and 887"
+        strSQL += "  where tb1.NENDO =  '" & gﾈﾝﾄﾞ & "' " & " and " & " tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and  tb1.NENDO = tb2.NENDO  and  tb1.TCD = tb2.TCD  and  tb2.HCD between 300 and 887"
 
         Try
             myReader1 = db.ExecuteSql2(strSQL)

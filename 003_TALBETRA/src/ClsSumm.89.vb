@@ -109,7 +109,7 @@ Partial Public Class ClsSumm
         ' If more than one JB05132 row matches a year and TCD, each of them receives every
         ' insurer's figures.
         sSql += " inner join JB05131 as tb2 on tb1.NENDO = " & " tb2.NENDO and tb1.TCD = " & " tb2.TCD"
-        sSql += "  where tb1.NENDO = " & " '" & gﾈﾝﾄﾞ & "' " & " and " & " tb1.TCD = " & " " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & "and " & " tb1.NENDO = tb2.NENDO " & " and " & " tb1.TCD = tb2.TCD " & " and " & " tb2.HCD between 001 and 299"
+        sSql += "  where tb1.NENDO = " & " '" & gﾈﾝﾄﾞ & "' " & " and " & " tb1.TCD = " & " " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " and " & " tb1.NENDO = tb2.NENDO " & " and " & " tb1.TCD = tb2.TCD " & " and " & " tb2.HCD between 001 and 299"
 
         Try
             dr = db.ExecuteSql2(sSql)

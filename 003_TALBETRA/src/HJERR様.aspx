@@ -4,6 +4,7 @@
 <head runat="server"><meta charset="utf-8"><title>HJERR様</title></head>
 <body>
 <form id="form1" runat="server" defaultbutton="ButtonDefault">
+<asp:ScriptManager ID="ScriptManager1" runat="server" />
 <asp:Button ID="ButtonDefault" runat="server" Text="ButtonDefault" style="display:none" />
 <asp:Label ID="見出し" runat="server" />
 <asp:Label ID="Label4" runat="server" />

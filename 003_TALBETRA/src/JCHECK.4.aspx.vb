@@ -35,7 +35,7 @@ Partial Public Class JCHECK
             g有無f3(ix) = 0
         Next
         Try
-            odb.Connect(vﾃﾞｰﾀ, "<db-user>", "<db-password>", -1)
+            odb.Connect(vﾃﾞｰﾀ, "kokuho", "<db-password>", -1)
             dr = odb.ExecuteSql2(sSql, -1)
             ' Only the first matching row is read, and any further rows are ignored. When no row
             ' matches, all three arrays stay at the zeros set above.

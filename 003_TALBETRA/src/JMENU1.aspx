@@ -302,7 +302,7 @@
 <asp:TextBox ID="HCD" runat="server" AutoPostBack="True" />
 <asp:TextBox ID="HNM" runat="server" />
 <asp:RadioButton ID="処理1" runat="server" AutoPostBack="True" GroupName="処理_G" />
-<asp:RadioButton ID="処理2" runat="server" AutoPostBack="True" GroupName="処理_G" />
+<asp:RadioButton ID="処理2" runat="server" AutoPostBack="True" GroupName="処理_G" Checked="True" />
 <asp:RadioButton ID="処理3" runat="server" AutoPostBack="True" GroupName="処理_G" />
 <asp:RadioButton ID="処理4" runat="server" AutoPostBack="True" GroupName="処理_G" />
 <asp:RadioButton ID="処理5" runat="server" AutoPostBack="True" GroupName="処理_G" />

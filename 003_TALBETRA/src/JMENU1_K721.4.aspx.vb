@@ -46,7 +46,7 @@ Partial Public Class JMENU1_K721
         Next
 
         Try
-            cnOraDB.Connect("kokuho", "<user>", "<password>", -1)
+            cnOraDB.Connect("kokuho", "kokuho", "<password>", -1)
             ' The reader stays open until the dispose below. Every column access in the blocks
             ' that follow depends on it.
             drSql = cnOraDB.ExecuteSql2(strSQL, -1)

@@ -30,7 +30,7 @@
 <asp:Label ID="印刷日時" runat="server" />
 <asp:Label ID="lbl報告" runat="server" />
 <asp:RadioButton ID="処理1" runat="server" AutoPostBack="True" GroupName="処理_G" />
-<asp:RadioButton ID="処理2" runat="server" AutoPostBack="True" GroupName="処理_G" />
+<asp:RadioButton ID="処理2" runat="server" AutoPostBack="True" GroupName="処理_G" Checked="True" />
 <asp:RadioButton ID="処理3" runat="server" AutoPostBack="True" GroupName="処理_G" />
 <asp:RadioButton ID="処理4" runat="server" AutoPostBack="True" GroupName="処理_G" />
 <asp:RadioButton ID="処理5" runat="server" AutoPostBack="True" GroupName="処理_G" />

@@ -61,7 +61,7 @@ Partial Public Class JMENU2
                 Throw New ArgumentException("出力ファイル名が正しくありません。")
             End If
 
-            CSV64.DBJ.Connect("kokuho", "<DB_PASSWORD>", "kokuho", -1)
+            CSV64.DBJ.Connect("kokuho", "kokuho", "<DB_PASSWORD>", -1)
 
 
             ' This flag is set only after Connect returns. If Connect throws, Finally skips

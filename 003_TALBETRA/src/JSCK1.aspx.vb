@@ -40,6 +40,13 @@ Public Class JSCK1
 
     Dim pm As ClsCommon.Param_Struct = New ClsCommon.Param_Struct
 
+    '選択区分（0:個別 1:選択保険者。JSCK2 は 1）
+    Protected Overridable ReadOnly Property gSEL As Integer
+        Get
+            Return 0
+        End Get
+    End Property
+
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         If Session("Param") Is Nothing Then
             ' Redirect ends the request, so the copying below runs only when a Param is in
@@ -78,7 +85,7 @@ Public Class JSCK1
 
         If チェック完了.Checked = True Then
             ' SEL 0 limits the update to the session insurer, which must also lie within 1 to 887.
-            Call JSCKUPDATE1(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, 1, 887)
+            Call JSCKUPDATE1(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gSEL, 1, 887)
         End If
 
         ' Runs whether or not the box is ticked; an exception from the update skips it.

@@ -44,7 +44,7 @@ Partial Public Class ClsSumm
         ' TCD and DIV are placed unquoted, so both must be numeric. NENDO is quoted as text.
         sql += " and  tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & " " 'センター
         sql += " and  tb1.DIV01 =  " & gDIV.ToString 'DIV
-        sql += "and  tb1.NENDO = tb2.NENDO " '年度(テーブルを紐づけるのに
+        sql += " and  tb1.NENDO = tb2.NENDO " '年度(テーブルを紐づけるのに
         sql += " and  tb1.TCD = tb2.TCD "  'センター(テーブルを紐づけるのに
         sql += " and  tb1.DIV01 = tb2.DIV "  'DIV(テーブルを紐づけるのに
         ' This range is also what makes the two IIf branches below cover every selected row.
