@@ -2,6 +2,7 @@
 -- server/start と server/test が db/001〜003・data.sql より先に読み込む（データベースは毎回作り直す）。
 -- 項目はコードが読み書きするもの。型は使い方から: NENDO/TUKI… date, TCD/HCD integer, 件数・金額 numeric,
 -- 名前・キー varchar, コードが値なしで INSERT する PKSEQ は serial。状況・有無のフラグは 0 で始まる。
+-- 使い方から型が分からない列は、その横にそう書き、いちばん近い兄弟表の同じ名前の列の型にする。
 
 -- 都道府県マスタ
 CREATE TABLE 都道府県ﾏｽﾀ (
@@ -9,26 +10,20 @@ CREATE TABLE 都道府県ﾏｽﾀ (
     TNM varchar
 );
 
--- 保険者マスタ（項目は ClsCsvB2 の転送定義のとおり）。SEL = 1 が複数保険者処理の選択
+-- 保険者マスタ（転送定義 FDWFLD の項目のうち SQL が読み書きするもの）。SEL = 1 が複数保険者処理の選択
 CREATE TABLE 保険者マスタ (
     TCD integer NOT NULL,
     HCD integer NOT NULL,
-    HCD8 integer,
-    PARENTCD integer,
     DIV integer DEFAULT 0,
-    DIVX integer,
     TNM varchar DEFAULT '',
     HNM varchar,
-    ZIP varchar,
     ADD1 varchar,
     ADD2 varchar,
     SEL integer NOT NULL DEFAULT 0,
-    SEL2 integer NOT NULL DEFAULT 0,
     ZKM integer NOT NULL DEFAULT 0,
     OLDKBN integer NOT NULL DEFAULT 0,
     OLDHCD integer NOT NULL DEFAULT 0,
     NEWHCD integer NOT NULL DEFAULT 0,
-    KOUKBN integer NOT NULL DEFAULT 0,
     PRIMARY KEY (TCD, HCD)
 );
 
@@ -39,9 +34,8 @@ CREATE TABLE GENGO (
     EDATE varchar(8) NOT NULL
 );
 
--- 元号（GetSeireki 用: 和暦年 + ADDNEN = 西暦年）
+-- 元号（GetSeireki 用: 和暦年 + ADDNEN = 西暦年）。SDATE/EDATE は GetSeireki が和暦の日付文字列と文字列で比べる
 CREATE TABLE GENGO2 (
-    GENGO varchar,
     SDATE varchar(8),
     EDATE varchar(8),
     ADDNEN integer
@@ -52,9 +46,9 @@ CREATE TABLE GENGO2 (
 CREATE TABLE 運用環境 (
     SYSTEM integer NOT NULL DEFAULT 0,
     ZKM integer NOT NULL DEFAULT 0,
-    NETSELECT integer NOT NULL DEFAULT 1,
-    NETWORK integer NOT NULL DEFAULT 0,
-    NETREPORT integer NOT NULL DEFAULT 0,
+    NETSELECT integer NOT NULL DEFAULT 1,  -- 型は使い方から分からない（画面の値として "1" などと比べるだけ）: 同じ表の SYSTEM・ZKM（数で比べる）に合わせる
+    NETWORK integer NOT NULL DEFAULT 0,  -- 型は使い方から分からない（同上）: SYSTEM・ZKM に合わせる
+    NETREPORT integer NOT NULL DEFAULT 0,  -- 型は使い方から分からない（同上）: SYSTEM・ZKM に合わせる
     HSCD integer NOT NULL DEFAULT 0
 );
 
@@ -110,7 +104,8 @@ CREATE TABLE 状況F (
     ﾌﾛｯﾋﾟｨF integer NOT NULL DEFAULT 0,
     完了F integer NOT NULL DEFAULT 0,
     報告日付 date,
-    UPDCHK varchar(40)
+    UPDCHK varchar(40),
+    FLG integer NOT NULL DEFAULT 0  -- 訂正報.FLG と結ぶ（ZALVANEX H_CHK完）
 );
 
 -- 県の処理状況
@@ -452,7 +447,7 @@ CREATE TABLE 基礎率 (
     年度 date,
     区分コード integer,
     率 numeric,
-    高額使用 numeric
+    高額使用 numeric  -- 型は使い方から分からない（画面で "0"・"1" の文字と比べるだけ）: 同じ表の 率 に合わせる
 );
 
 -- 読込ファイル（ClsCsvB2 の転送定義のとおり）
@@ -494,9 +489,7 @@ CREATE TABLE HJERR (
     ﾁｪｯｸ内容 varchar,
     左辺 varchar,
     右辺 varchar,
-    正誤 varchar,
-    LEVEL integer,
-    DIV varchar(2)
+    正誤 varchar
 );
 
 -- チェック結果の作業表（ClsCheck.HJERR作 が HJERR へ展開する）
@@ -680,14 +673,11 @@ CREATE TABLE GETUA0 (
     PKSEQ serial PRIMARY KEY,
     NENDO date,
     TUKI date,
-    STUKI date,
-    ETUKI date,
     TCD integer,
     HCD integer,
     DIV integer,
     CHKKEY varchar(40),
     SEL integer,
-    UPDCHK varchar(40) DEFAULT '',
     CDATE timestamp,
     FDATE timestamp,
     G0A005 numeric DEFAULT 0,
@@ -807,8 +797,6 @@ CREATE TABLE GETUB0 (
     PKSEQ serial PRIMARY KEY,
     NENDO date,
     TUKI date,
-    STUKI date,
-    ETUKI date,
     TCD integer,
     HCD integer,
     DIV integer,
@@ -1041,16 +1029,13 @@ CREATE TABLE GETUB0 (
     MSG103 varchar,
     RITU01 numeric DEFAULT 0,
     RITU02 numeric DEFAULT 0,
-    RITU03 numeric DEFAULT 0,
-    YYYYMMDDYYYYMMDDYYYYMMDD05 numeric DEFAULT 0
+    RITU03 numeric DEFAULT 0
 );
 
 CREATE TABLE GETUB02 (
     PKSEQ serial PRIMARY KEY,
     NENDO date,
     TUKI date,
-    STUKI date,
-    ETUKI date,
     TCD integer,
     HCD integer,
     DIV integer,
@@ -1193,8 +1178,6 @@ CREATE TABLE GETUC0 (
     PKSEQ serial PRIMARY KEY,
     NENDO date,
     TUKI date,
-    STUKI date,
-    ETUKI date,
     TCD integer,
     HCD integer,
     DIV integer,
@@ -1421,8 +1404,6 @@ CREATE TABLE GETUC02 (
     PKSEQ serial PRIMARY KEY,
     NENDO date,
     TUKI date,
-    STUKI date,
-    ETUKI date,
     TCD integer,
     HCD integer,
     DIV integer,
@@ -1545,8 +1526,6 @@ CREATE TABLE GETUC03 (
     PKSEQ serial PRIMARY KEY,
     NENDO date,
     TUKI date,
-    STUKI date,
-    ETUKI date,
     TCD integer,
     HCD integer,
     DIV integer,
@@ -1669,8 +1648,6 @@ CREATE TABLE GETUC04 (
     PKSEQ serial PRIMARY KEY,
     NENDO date,
     TUKI date,
-    STUKI date,
-    ETUKI date,
     TCD integer,
     HCD integer,
     DIV integer,
@@ -1785,8 +1762,6 @@ CREATE TABLE GETUC05 (
     PKSEQ serial PRIMARY KEY,
     NENDO date,
     TUKI date,
-    STUKI date,
-    ETUKI date,
     TCD integer,
     HCD integer,
     DIV integer,
@@ -1905,11 +1880,8 @@ CREATE TABLE GETUC05 (
 
 -- ZALVANEX の別添１・別添１－２（NORRABEX の集計が読む）。数値項目は 0 で始まる
 CREATE TABLE HENKT01 (
-    PKSEQ serial PRIMARY KEY,
     NENDO date,
     TUKI date,
-    STUKI date,
-    ETUKI date,
     TCD integer,
     HCD integer,
     DIV integer,
@@ -1973,11 +1945,8 @@ CREATE TABLE HENKT01 (
 );
 
 CREATE TABLE HENKT12 (
-    PKSEQ serial PRIMARY KEY,
     NENDO date,
     TUKI date,
-    STUKI date,
-    ETUKI date,
     TCD integer,
     HCD integer,
     DIV integer,
@@ -2063,11 +2032,8 @@ CREATE TABLE HENKT12 (
 );
 
 CREATE TABLE HENKT122 (
-    PKSEQ serial PRIMARY KEY,
     NENDO date,
     TUKI date,
-    STUKI date,
-    ETUKI date,
     TCD integer,
     HCD integer,
     DIV integer,
@@ -2147,11 +2113,8 @@ CREATE TABLE HENKT122 (
 );
 
 CREATE TABLE HENKT123 (
-    PKSEQ serial PRIMARY KEY,
     NENDO date,
     TUKI date,
-    STUKI date,
-    ETUKI date,
     TCD integer,
     HCD integer,
     DIV integer,
@@ -2231,11 +2194,8 @@ CREATE TABLE HENKT123 (
 );
 
 CREATE TABLE HENKT124 (
-    PKSEQ serial PRIMARY KEY,
     NENDO date,
     TUKI date,
-    STUKI date,
-    ETUKI date,
     TCD integer,
     HCD integer,
     DIV integer,
@@ -2315,11 +2275,8 @@ CREATE TABLE HENKT124 (
 );
 
 CREATE TABLE HENKT125 (
-    PKSEQ serial PRIMARY KEY,
     NENDO date,
     TUKI date,
-    STUKI date,
-    ETUKI date,
     TCD integer,
     HCD integer,
     DIV integer,

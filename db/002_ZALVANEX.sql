@@ -2,17 +2,11 @@
 -- 列はコードが読み書きする列。GETU* の数値項目は既定値 0（入力画面はキー行を追加してから更新する）。
 
 CREATE TABLE GETUD0 (
-    pkseq serial,
     nendo date,
     tuki date,
     tcd integer,
     hcd integer,
     div integer,
-    chkkey varchar(20),
-    sel integer DEFAULT 0,
-    updchk varchar(30) DEFAULT '',
-    cdate timestamp,
-    fdate timestamp,
     g0d001 numeric DEFAULT 0,
     g0d002 numeric DEFAULT 0,
     g0d003 numeric DEFAULT 0,
@@ -1116,7 +1110,7 @@ CREATE TABLE 作成者マスタ (
     hcd integer,
     scd integer,
     div varchar(2),
-    name varchar(100)
+    name varchar(100)  -- 型は使い方から分からない（印刷の行に選ぶだけ）: 兄弟表に同じ名前の列がないので名前から
 );
 
 CREATE TABLE CSV_TBLNM (
