@@ -138,6 +138,61 @@ Public Class WebForm
         Return WebUtility.HtmlDecode(m.Groups(1).Value)
     End Function
 
+    ''' <summary>今のページのフォームを multipart/form-data で送る（Post と同じ値に、file の入力項目 fileField のファイル fileName・中身 data を添える）</summary>
+    Public Function PostFile(ByVal button As String, ByVal fileField As String, ByVal fileName As String, ByVal data() As Byte,
+                             Optional ByVal values As IDictionary(Of String, String) = Nothing) As String
+        Dim fields As New Dictionary(Of String, String)
+        For Each m As Match In Regex.Matches(Html, "<input\b[^>]*>", RegexOptions.IgnoreCase)
+            Dim name As String = Attr(m.Value, "name")
+            Dim type As String = If(Attr(m.Value, "type"), "text").ToLowerInvariant
+            If name Is Nothing OrElse {"submit", "button", "image", "file"}.Contains(type) Then Continue For
+            Dim check As Boolean = type = "checkbox" OrElse type = "radio"
+            If check AndAlso Not Regex.IsMatch(m.Value, "\schecked\b", RegexOptions.IgnoreCase) Then Continue For
+            fields(name) = If(Attr(m.Value, "value"), If(check, "on", ""))
+        Next
+        For Each m As Match In Regex.Matches(Html, "<select\b[^>]*>.*?</select>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            Dim opt As Match = Regex.Match(m.Value, "<option\b[^>]*selected[^>]*>", RegexOptions.IgnoreCase)
+            If Attr(m.Value, "name") IsNot Nothing AndAlso opt.Success Then fields(Attr(m.Value, "name")) = Attr(opt.Value, "value")
+        Next
+        If values IsNot Nothing Then
+            For Each kv In values
+                fields(kv.Key) = kv.Value
+            Next
+        End If
+        If button IsNot Nothing Then fields(button) = button
+
+        '本体は自分で組む（項目名は UTF-8 のまま。HttpClient の MultipartFormDataContent は日本語の名前を MIME 符号化する）
+        Dim boundary As String = "----WebForm" & Guid.NewGuid.ToString("N")
+        Dim body As New MemoryStream
+        Dim put As Action(Of String) = Sub(t) body.Write(Encoding.UTF8.GetBytes(t), 0, Encoding.UTF8.GetByteCount(t))
+        For Each kv In fields
+            put("--" & boundary & vbCrLf & "Content-Disposition: form-data; name=""" & kv.Key & """" & vbCrLf & vbCrLf & kv.Value & vbCrLf)
+        Next
+        put("--" & boundary & vbCrLf & "Content-Disposition: form-data; name=""" & fileField & """; filename=""" & fileName & """" & vbCrLf &
+            "Content-Type: application/octet-stream" & vbCrLf & vbCrLf)
+        body.Write(data, 0, data.Length)
+        put(vbCrLf & "--" & boundary & "--" & vbCrLf)
+
+        Dim action As Match = Regex.Match(Html, "<form\b[^>]*action=""([^""]*)""", RegexOptions.IgnoreCase)
+        Dim target As Uri = If(action.Success, New Uri(Url, WebUtility.HtmlDecode(action.Groups(1).Value)), Url)
+        Dim req As New HttpRequestMessage(HttpMethod.Post, target) With {.Content = New ByteArrayContent(body.ToArray)}
+        req.Content.Headers.TryAddWithoutValidation("Content-Type", "multipart/form-data; boundary=" & boundary)
+        Dim ck As String = CookieHeader(target)
+        If ck <> "" Then req.Headers.TryAddWithoutValidation("Cookie", ck)
+        Using res As HttpResponseMessage = Client.SendAsync(req).Result
+            Dim sc As IEnumerable(Of String) = Nothing
+            If res.Headers.TryGetValues("Set-Cookie", sc) Then
+                For Each h As String In sc
+                    StoreCookie(h)
+                Next
+            End If
+            'リダイレクトは GET でたどる
+            If res.Headers.Location IsNot Nothing Then Return Send(New Uri(target, res.Headers.Location.OriginalString), Nothing)
+            Url = target
+            Html = Encoding.UTF8.GetString(res.Content.ReadAsByteArrayAsync().Result)
+            Return Html
+        End Using
+    End Function
 End Class
 
 ''' <summary>テストからデータベース（DSN kokuho）を読み書きする（値は ? のパラメタ）</summary>

@@ -76,9 +76,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J1031 = " & Val(JISYFDW2(9, i1)) '受診率）
                         '行1・特定健診の実施に関する達成状況
                         S = S & ",J100101 = '" & JISYFDW2(10, i1) & "'" 'Y
-                        S = S & ",J100201 = '" & IIf(L項目4.Trim <> "", L項目4.Substring(0, 2), "") & "'"
-                        S = S & ",J100301 = '" & IIf(L項目4.Trim <> "", L項目4.Substring(2, 2), "") & "'"
-                        S = S & ",J100401 = '" & IIf(L項目4.Trim <> "", L項目4.Substring(4, 2), "") & "'"
+                        S = S & ",J100201 = '" & If(L項目4.Trim <> "", L項目4.Substring(0, 2), "") & "'"
+                        S = S & ",J100301 = '" & If(L項目4.Trim <> "", L項目4.Substring(2, 2), "") & "'"
+                        S = S & ",J100401 = '" & If(L項目4.Trim <> "", L項目4.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And L項目4.Trim <> "" Then
                             S = S & ",J104001 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目4.Trim & "'") & "'"
                         Else
@@ -89,9 +89,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104501 = " & Val(JISYFDW2(13, i1)) ' 対象率
                         '行2・
                         S = S & ",J100102 = '" & JISYFDW2(14, i1) & "'" 'Y
-                        S = S & ",J100202 = '" & IIf(L項目5.Trim <> "", L項目5.Substring(0, 2), "") & "'"
-                        S = S & ",J100302 = '" & IIf(L項目5.Trim <> "", L項目5.Substring(2, 2), "") & "'"
-                        S = S & ",J100402 = '" & IIf(L項目5.Trim <> "", L項目5.Substring(4, 2), "") & "'"
+                        S = S & ",J100202 = '" & If(L項目5.Trim <> "", L項目5.Substring(0, 2), "") & "'"
+                        S = S & ",J100302 = '" & If(L項目5.Trim <> "", L項目5.Substring(2, 2), "") & "'"
+                        S = S & ",J100402 = '" & If(L項目5.Trim <> "", L項目5.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And L項目5.Trim <> "" Then
                             S = S & ",J104002 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目5.Trim & "'") & "'"
                         Else
@@ -102,9 +102,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104502 = " & Val(JISYFDW2(17, i1)) ' 対象率
                         '行3・
                         S = S & ",J100103 = '" & JISYFDW2(18, i1) & "'" 'Y
-                        S = S & ",J100203 = '" & IIf(L項目6.Trim <> "", L項目6.Substring(0, 2), "") & "'"
-                        S = S & ",J100303 = '" & IIf(L項目6.Trim <> "", L項目6.Substring(2, 2), "") & "'"
-                        S = S & ",J100403 = '" & IIf(L項目6.Trim <> "", L項目6.Substring(4, 2), "") & "'"
+                        S = S & ",J100203 = '" & If(L項目6.Trim <> "", L項目6.Substring(0, 2), "") & "'"
+                        S = S & ",J100303 = '" & If(L項目6.Trim <> "", L項目6.Substring(2, 2), "") & "'"
+                        S = S & ",J100403 = '" & If(L項目6.Trim <> "", L項目6.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And L項目6.Trim <> "" Then
                             S = S & ",J104003 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目6.Trim & "'") & "'"
                         Else
@@ -115,9 +115,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104503 = " & Val(JISYFDW2(21, i1)) ' 対象率
                         '行4・
                         S = S & ",J100104 = '" & JISYFDW2(22, i1) & "'" 'Y
-                        S = S & ",J100204 = '" & IIf(L項目7.Trim <> "", L項目7.Substring(0, 2), "") & "'"
-                        S = S & ",J100304 = '" & IIf(L項目7.Trim <> "", L項目7.Substring(2, 2), "") & "'"
-                        S = S & ",J100404 = '" & IIf(L項目7.Trim <> "", L項目7.Substring(4, 2), "") & "'"
+                        S = S & ",J100204 = '" & If(L項目7.Trim <> "", L項目7.Substring(0, 2), "") & "'"
+                        S = S & ",J100304 = '" & If(L項目7.Trim <> "", L項目7.Substring(2, 2), "") & "'"
+                        S = S & ",J100404 = '" & If(L項目7.Trim <> "", L項目7.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And L項目7.Trim <> "" Then
                             S = S & ",J104004 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目7.Trim & "'") & "'"
                         Else
@@ -128,9 +128,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104504 = " & Val(JISYFDW2(25, i1)) ' 対象率
                         '行5・
                         S = S & ",J100105 = '" & JISYFDW2(26, i1) & "'" 'Y
-                        S = S & ",J100205 = '" & IIf(L項目8.Trim <> "", L項目8.Substring(0, 2), "") & "'"
-                        S = S & ",J100305 = '" & IIf(L項目8.Trim <> "", L項目8.Substring(2, 2), "") & "'"
-                        S = S & ",J100405 = '" & IIf(L項目8.Trim <> "", L項目8.Substring(4, 2), "") & "'"
+                        S = S & ",J100205 = '" & If(L項目8.Trim <> "", L項目8.Substring(0, 2), "") & "'"
+                        S = S & ",J100305 = '" & If(L項目8.Trim <> "", L項目8.Substring(2, 2), "") & "'"
+                        S = S & ",J100405 = '" & If(L項目8.Trim <> "", L項目8.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And L項目8.Trim <> "" Then
                             S = S & ",J104005 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目8.Trim & "'") & "'"
                         Else
@@ -141,9 +141,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104505 = " & Val(JISYFDW2(29, i1)) ' 対象率
                         '行6・
                         S = S & ",J100106 = '" & JISYFDW2(30, i1) & "'" 'Y
-                        S = S & ",J100206 = '" & IIf(L項目9.Trim <> "", L項目9.Substring(0, 2), "") & "'"
-                        S = S & ",J100306 = '" & IIf(L項目9.Trim <> "", L項目9.Substring(2, 2), "") & "'"
-                        S = S & ",J100406 = '" & IIf(L項目9.Trim <> "", L項目9.Substring(4, 2), "") & "'"
+                        S = S & ",J100206 = '" & If(L項目9.Trim <> "", L項目9.Substring(0, 2), "") & "'"
+                        S = S & ",J100306 = '" & If(L項目9.Trim <> "", L項目9.Substring(2, 2), "") & "'"
+                        S = S & ",J100406 = '" & If(L項目9.Trim <> "", L項目9.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And L項目9.Trim <> "" Then
                             S = S & ",J104006 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目9.Trim & "'") & "'"
                         Else
@@ -154,9 +154,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104506 = " & Val(JISYFDW2(33, i1)) ' 対象率
                         '行7・
                         S = S & ",J100107 = '" & JISYFDW2(34, i1) & "'" 'Y
-                        S = S & ",J100207 = '" & IIf(L項目10.Trim <> "", L項目10.Substring(0, 2), "") & "'"
-                        S = S & ",J100307 = '" & IIf(L項目10.Trim <> "", L項目10.Substring(2, 2), "") & "'"
-                        S = S & ",J100407 = '" & IIf(L項目10.Trim <> "", L項目10.Substring(4, 2), "") & "'"
+                        S = S & ",J100207 = '" & If(L項目10.Trim <> "", L項目10.Substring(0, 2), "") & "'"
+                        S = S & ",J100307 = '" & If(L項目10.Trim <> "", L項目10.Substring(2, 2), "") & "'"
+                        S = S & ",J100407 = '" & If(L項目10.Trim <> "", L項目10.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And L項目10.Trim <> "" Then
                             S = S & ",J104007 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目10.Trim & "'") & "'"
                         Else
@@ -167,9 +167,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104507 = " & Val(JISYFDW2(37, i1)) ' 対象率
                         '行8 ･
                         S = S & ",J100108 = '" & JISYFDW2(38, i1) & "'" 'Y
-                        S = S & ",J100208 = '" & IIf(L項目11.Trim <> "", L項目11.Substring(0, 2), "") & "'"
-                        S = S & ",J100308 = '" & IIf(L項目11.Trim <> "", L項目11.Substring(2, 2), "") & "'"
-                        S = S & ",J100408 = '" & IIf(L項目11.Trim <> "", L項目11.Substring(4, 2), "") & "'"
+                        S = S & ",J100208 = '" & If(L項目11.Trim <> "", L項目11.Substring(0, 2), "") & "'"
+                        S = S & ",J100308 = '" & If(L項目11.Trim <> "", L項目11.Substring(2, 2), "") & "'"
+                        S = S & ",J100408 = '" & If(L項目11.Trim <> "", L項目11.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And L項目11.Trim <> "" Then
                             S = S & ",J104008 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目11.Trim & "'") & "'"
                         Else
@@ -180,9 +180,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104508 = " & Val(JISYFDW2(41, i1)) ' 対象率
                         '行9 その他 記入項目
                         S = S & ",J100109 = '" & JISYFDW2(42, i1) & "'" 'Y
-                        S = S & ",J100209 = '" & IIf(L項目12.Trim <> "", L項目12.Substring(0, 2), "") & "'"
-                        S = S & ",J100309 = '" & IIf(L項目12.Trim <> "", L項目12.Substring(2, 2), "") & "'"
-                        S = S & ",J100409 = '" & IIf(L項目12.Trim <> "", L項目12.Substring(4, 2), "") & "'"
+                        S = S & ",J100209 = '" & If(L項目12.Trim <> "", L項目12.Substring(0, 2), "") & "'"
+                        S = S & ",J100309 = '" & If(L項目12.Trim <> "", L項目12.Substring(2, 2), "") & "'"
+                        S = S & ",J100409 = '" & If(L項目12.Trim <> "", L項目12.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And L項目12.Trim <> "" Then
                             S = S & ",J104009 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目12.Trim & "'") & "'"
                         Else
@@ -193,9 +193,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104509 = " & Val(JISYFDW2(45, i1)) ' 対象率
                         '行10 その他 記入項目
                         S = S & ",J100110 = '" & JISYFDW2(46, i1) & "'" 'Y
-                        S = S & ",J100210 = '" & IIf(L項目13.Trim <> "", L項目13.Substring(0, 2), "") & "'"
-                        S = S & ",J100310 = '" & IIf(L項目13.Trim <> "", L項目13.Substring(2, 2), "") & "'"
-                        S = S & ",J100410 = '" & IIf(L項目13.Trim <> "", L項目13.Substring(4, 2), "") & "'"
+                        S = S & ",J100210 = '" & If(L項目13.Trim <> "", L項目13.Substring(0, 2), "") & "'"
+                        S = S & ",J100310 = '" & If(L項目13.Trim <> "", L項目13.Substring(2, 2), "") & "'"
+                        S = S & ",J100410 = '" & If(L項目13.Trim <> "", L項目13.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And L項目13.Trim <> "" Then
                             S = S & ",J104010 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目13.Trim & "'") & "'"
                         Else
@@ -206,9 +206,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104510 = " & Val(JISYFDW2(49, i1)) ' 対象率
                         '行11 その他 記入項目
                         S = S & ",J100111 = '" & JISYFDW2(50, i1) & "'" 'Y
-                        S = S & ",J100211 = '" & IIf(L項目14.Trim <> "", L項目14.Substring(0, 2), "") & "'"
-                        S = S & ",J100311 = '" & IIf(L項目14.Trim <> "", L項目14.Substring(2, 2), "") & "'"
-                        S = S & ",J100411 = '" & IIf(L項目14.Trim <> "", L項目14.Substring(4, 2), "") & "'"
+                        S = S & ",J100211 = '" & If(L項目14.Trim <> "", L項目14.Substring(0, 2), "") & "'"
+                        S = S & ",J100311 = '" & If(L項目14.Trim <> "", L項目14.Substring(2, 2), "") & "'"
+                        S = S & ",J100411 = '" & If(L項目14.Trim <> "", L項目14.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And L項目14.Trim <> "" Then
                             S = S & ",J104011 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目14.Trim & "'") & "'"
                         Else
@@ -219,9 +219,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104511 = " & Val(JISYFDW2(53, i1)) ' 対象率
                         '行12 その他 記入項目
                         S = S & ",J100112 = '" & JISYFDW2(54, i1) & "'" 'Y
-                        S = S & ",J100212 = '" & IIf(L項目15.Trim <> "", L項目15.Substring(0, 2), "") & "'"
-                        S = S & ",J100312 = '" & IIf(L項目15.Trim <> "", L項目15.Substring(2, 2), "") & "'"
-                        S = S & ",J100412 = '" & IIf(L項目15.Trim <> "", L項目15.Substring(4, 2), "") & "'"
+                        S = S & ",J100212 = '" & If(L項目15.Trim <> "", L項目15.Substring(0, 2), "") & "'"
+                        S = S & ",J100312 = '" & If(L項目15.Trim <> "", L項目15.Substring(2, 2), "") & "'"
+                        S = S & ",J100412 = '" & If(L項目15.Trim <> "", L項目15.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And L項目15.Trim <> "" Then
                             S = S & ",J104012 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目15.Trim & "'") & "'"
                         Else
@@ -232,9 +232,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104512 = " & Val(JISYFDW2(57, i1)) ' 対象率
                         '行13 その他 記入項目
                         S = S & ",J100113 = '" & JISYFDW2(58, i1) & "'" 'Y
-                        S = S & ",J100213 = '" & IIf(L項目16.Trim <> "", L項目16.Substring(0, 2), "") & "'"
-                        S = S & ",J100313 = '" & IIf(L項目16.Trim <> "", L項目16.Substring(2, 2), "") & "'"
-                        S = S & ",J100413 = '" & IIf(L項目16.Trim <> "", L項目16.Substring(4, 2), "") & "'"
+                        S = S & ",J100213 = '" & If(L項目16.Trim <> "", L項目16.Substring(0, 2), "") & "'"
+                        S = S & ",J100313 = '" & If(L項目16.Trim <> "", L項目16.Substring(2, 2), "") & "'"
+                        S = S & ",J100413 = '" & If(L項目16.Trim <> "", L項目16.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And L項目16.Trim <> "" Then
                             S = S & ",J104013 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目16.Trim & "'") & "'"
                         Else
@@ -245,9 +245,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104513 = " & Val(JISYFDW2(61, i1)) ' 対象率
                         '行14 その他 記入項目
                         S = S & ",J100114 = '" & JISYFDW2(62, i1) & "'" 'Y
-                        S = S & ",J100214 = '" & IIf(L項目17.Trim <> "", L項目17.Substring(0, 2), "") & "'"
-                        S = S & ",J100314 = '" & IIf(L項目17.Trim <> "", L項目17.Substring(2, 2), "") & "'"
-                        S = S & ",J100414 = '" & IIf(L項目17.Trim <> "", L項目17.Substring(4, 2), "") & "'"
+                        S = S & ",J100214 = '" & If(L項目17.Trim <> "", L項目17.Substring(0, 2), "") & "'"
+                        S = S & ",J100314 = '" & If(L項目17.Trim <> "", L項目17.Substring(2, 2), "") & "'"
+                        S = S & ",J100414 = '" & If(L項目17.Trim <> "", L項目17.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And L項目17.Trim <> "" Then
                             S = S & ",J104014 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目17.Trim & "'") & "'"
                         Else
@@ -258,9 +258,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J104514 = " & Val(JISYFDW2(65, i1)) ' 対象率
                         '行15 その他 記入項目
                         S = S & ",J100115 = '" & JISYFDW2(66, i1) & "'" 'Y
-                        S = S & ",J100215 = '" & IIf(L項目18.Trim <> "", L項目18.Substring(0, 2), "") & "'"
-                        S = S & ",J100315 = '" & IIf(L項目18.Trim <> "", L項目18.Substring(2, 2), "") & "'"
-                        S = S & ",J100415 = '" & IIf(L項目18.Trim <> "", L項目18.Substring(4, 2), "") & "'"
+                        S = S & ",J100215 = '" & If(L項目18.Trim <> "", L項目18.Substring(0, 2), "") & "'"
+                        S = S & ",J100315 = '" & If(L項目18.Trim <> "", L項目18.Substring(2, 2), "") & "'"
+                        S = S & ",J100415 = '" & If(L項目18.Trim <> "", L項目18.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And L項目18.Trim <> "" Then
                             S = S & ",J104015 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目18.Trim & "'") & "'"
                         Else
@@ -278,9 +278,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J2021 = " & Val(L別項目(0))
                         S = S & ",J2031 = " & Val(L別項目(1))
                         S = S & ",J200101 = '" & L別項目(2) & "'"
-                        S = S & ",J200201 = '" & IIf(J項目2.Trim <> "", J項目2.Substring(0, 2), "") & "'"
-                        S = S & ",J200301 = '" & IIf(J項目2.Trim <> "", J項目2.Substring(2, 2), "") & "'"
-                        S = S & ",J200401 = '" & IIf(J項目2.Trim <> "", J項目2.Substring(4, 2), "") & "'"
+                        S = S & ",J200201 = '" & If(J項目2.Trim <> "", J項目2.Substring(0, 2), "") & "'"
+                        S = S & ",J200301 = '" & If(J項目2.Trim <> "", J項目2.Substring(2, 2), "") & "'"
+                        S = S & ",J200401 = '" & If(J項目2.Trim <> "", J項目2.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And J項目2.Trim <> "" Then
                             S = S & ",J204001 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目2.Trim & "'") & "'"
                         Else
@@ -290,9 +290,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J204401 = " & Val(L別項目(4)) / 100000 ' 対象者数
                         S = S & ",J204501 = " & Val(L別項目(5)) ' 対象率
                         S = S & ",J200102 = '" & L別項目(6) & "'"
-                        S = S & ",J200202 = '" & IIf(J項目6.Trim <> "", J項目6.Substring(0, 2), "") & "'"
-                        S = S & ",J200302 = '" & IIf(J項目6.Trim <> "", J項目6.Substring(2, 2), "") & "'"
-                        S = S & ",J200402 = '" & IIf(J項目6.Trim <> "", J項目6.Substring(4, 2), "") & "'"
+                        S = S & ",J200202 = '" & If(J項目6.Trim <> "", J項目6.Substring(0, 2), "") & "'"
+                        S = S & ",J200302 = '" & If(J項目6.Trim <> "", J項目6.Substring(2, 2), "") & "'"
+                        S = S & ",J200402 = '" & If(J項目6.Trim <> "", J項目6.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And J項目6.Trim <> "" Then
                             S = S & ",J204002 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目6.Trim & "'") & "'"
                         Else
@@ -302,9 +302,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J204402 = " & Val(L別項目(8)) / 100000 ' 対象者数
                         S = S & ",J204502 = " & Val(L別項目(9)) ' 対象率
                         S = S & ",J200103 = '" & L別項目(10) & "'"
-                        S = S & ",J200203 = '" & IIf(J項目10.Trim <> "", J項目10.Substring(0, 2), "") & "'"
-                        S = S & ",J200303 = '" & IIf(J項目10.Trim <> "", J項目10.Substring(2, 2), "") & "'"
-                        S = S & ",J200403 = '" & IIf(J項目10.Trim <> "", J項目10.Substring(4, 2), "") & "'"
+                        S = S & ",J200203 = '" & If(J項目10.Trim <> "", J項目10.Substring(0, 2), "") & "'"
+                        S = S & ",J200303 = '" & If(J項目10.Trim <> "", J項目10.Substring(2, 2), "") & "'"
+                        S = S & ",J200403 = '" & If(J項目10.Trim <> "", J項目10.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And J項目10.Trim <> "" Then
                             S = S & ",J204003 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目10.Trim & "'") & "'"
                         Else
@@ -314,9 +314,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J204403 = " & Val(L別項目(12)) / 100000 ' 対象者数
                         S = S & ",J204503 = " & Val(L別項目(13)) ' 対象率
                         S = S & ",J200104 = '" & L別項目(14) & "'"
-                        S = S & ",J200204 = '" & IIf(J項目14.Trim <> "", J項目14.Substring(0, 2), "") & "'"
-                        S = S & ",J200304 = '" & IIf(J項目14.Trim <> "", J項目14.Substring(2, 2), "") & "'"
-                        S = S & ",J200404 = '" & IIf(J項目14.Trim <> "", J項目14.Substring(4, 2), "") & "'"
+                        S = S & ",J200204 = '" & If(J項目14.Trim <> "", J項目14.Substring(0, 2), "") & "'"
+                        S = S & ",J200304 = '" & If(J項目14.Trim <> "", J項目14.Substring(2, 2), "") & "'"
+                        S = S & ",J200404 = '" & If(J項目14.Trim <> "", J項目14.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And J項目14.Trim <> "" Then
                             S = S & ",J204004 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目14.Trim & "'") & "'"
                         Else
@@ -326,9 +326,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J204404 = " & Val(L別項目(16)) / 100000 ' 対象者数
                         S = S & ",J204504 = " & Val(L別項目(17)) ' 対象率
                         S = S & ",J200105 = '" & L別項目(18) & "'"
-                        S = S & ",J200205 = '" & IIf(J項目18.Trim <> "", J項目18.Substring(0, 2), "") & "'"
-                        S = S & ",J200305 = '" & IIf(J項目18.Trim <> "", J項目18.Substring(2, 2), "") & "'"
-                        S = S & ",J200405 = '" & IIf(J項目18.Trim <> "", J項目18.Substring(4, 2), "") & "'"
+                        S = S & ",J200205 = '" & If(J項目18.Trim <> "", J項目18.Substring(0, 2), "") & "'"
+                        S = S & ",J200305 = '" & If(J項目18.Trim <> "", J項目18.Substring(2, 2), "") & "'"
+                        S = S & ",J200405 = '" & If(J項目18.Trim <> "", J項目18.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And J項目18.Trim <> "" Then
                             S = S & ",J204005 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目18.Trim & "'") & "'"
                         Else
@@ -338,9 +338,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J204405 = " & Val(L別項目(20)) / 100000 ' 対象者数
                         S = S & ",J204505 = " & Val(L別項目(21)) ' 対象率
                         S = S & ",J200106 = '" & L別項目(22) & "'"
-                        S = S & ",J200206 = '" & IIf(J項目22.Trim <> "", J項目22.Substring(0, 2), "") & "'"
-                        S = S & ",J200306 = '" & IIf(J項目22.Trim <> "", J項目22.Substring(2, 2), "") & "'"
-                        S = S & ",J200406 = '" & IIf(J項目22.Trim <> "", J項目22.Substring(4, 2), "") & "'"
+                        S = S & ",J200206 = '" & If(J項目22.Trim <> "", J項目22.Substring(0, 2), "") & "'"
+                        S = S & ",J200306 = '" & If(J項目22.Trim <> "", J項目22.Substring(2, 2), "") & "'"
+                        S = S & ",J200406 = '" & If(J項目22.Trim <> "", J項目22.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And J項目22.Trim <> "" Then
                             S = S & ",J204006 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目22.Trim & "'") & "'"
                         Else
@@ -350,9 +350,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J204406 = " & Val(L別項目(24)) / 100000 ' 対象者数
                         S = S & ",J204506 = " & Val(L別項目(25)) ' 対象率
                         S = S & ",J200107 = '" & L別項目(26) & "'"
-                        S = S & ",J200207 = '" & IIf(J項目26.Trim <> "", J項目26.Substring(0, 2), "") & "'"
-                        S = S & ",J200307 = '" & IIf(J項目26.Trim <> "", J項目26.Substring(2, 2), "") & "'"
-                        S = S & ",J200407 = '" & IIf(J項目26.Trim <> "", J項目26.Substring(4, 2), "") & "'"
+                        S = S & ",J200207 = '" & If(J項目26.Trim <> "", J項目26.Substring(0, 2), "") & "'"
+                        S = S & ",J200307 = '" & If(J項目26.Trim <> "", J項目26.Substring(2, 2), "") & "'"
+                        S = S & ",J200407 = '" & If(J項目26.Trim <> "", J項目26.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And J項目26.Trim <> "" Then
                             S = S & ",J204007 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目26.Trim & "'") & "'"
                         Else
@@ -362,9 +362,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J204407 = " & Val(L別項目(28)) / 100000 ' 対象者数
                         S = S & ",J204507 = " & Val(L別項目(29)) ' 対象率
                         S = S & ",J200108 = '" & L別項目(30) & "'"
-                        S = S & ",J200208 = '" & IIf(J項目30.Trim <> "", J項目30.Substring(0, 2), "") & "'"
-                        S = S & ",J200308 = '" & IIf(J項目30.Trim <> "", J項目30.Substring(2, 2), "") & "'"
-                        S = S & ",J200408 = '" & IIf(J項目30.Trim <> "", J項目30.Substring(4, 2), "") & "'"
+                        S = S & ",J200208 = '" & If(J項目30.Trim <> "", J項目30.Substring(0, 2), "") & "'"
+                        S = S & ",J200308 = '" & If(J項目30.Trim <> "", J項目30.Substring(2, 2), "") & "'"
+                        S = S & ",J200408 = '" & If(J項目30.Trim <> "", J項目30.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And J項目30.Trim <> "" Then
                             S = S & ",J204008 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目30.Trim & "'") & "'"
                         Else
@@ -374,9 +374,9 @@ Partial Public Class FPDCLASSjH30
                         S = S & ",J204408 = " & Val(L別項目(32)) / 100000 ' 対象者数
                         S = S & ",J204508 = " & Val(L別項目(33)) ' 対象率
                         S = S & ",J200109 = '" & L別項目(34) & "'"
-                        S = S & ",J200209 = '" & IIf(J項目34.Trim <> "", J項目34.Substring(0, 2), "") & "'"
-                        S = S & ",J200309 = '" & IIf(J項目34.Trim <> "", J項目34.Substring(2, 2), "") & "'"
-                        S = S & ",J200409 = '" & IIf(J項目34.Trim <> "", J項目34.Substring(4, 2), "") & "'"
+                        S = S & ",J200209 = '" & If(J項目34.Trim <> "", J項目34.Substring(0, 2), "") & "'"
+                        S = S & ",J200309 = '" & If(J項目34.Trim <> "", J項目34.Substring(2, 2), "") & "'"
+                        S = S & ",J200409 = '" & If(J項目34.Trim <> "", J項目34.Substring(4, 2), "") & "'"
                         If wNENDO.Trim <> "" And J項目34.Trim <> "" Then
                             S = S & ",J204009 = '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目34.Trim & "'") & "'"
                         Else
@@ -621,9 +621,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(9, i1)) '受診率）
                             '行1・特定健診の実施に関する達成状況
                             S = S & ", '" & JISYFDW2(10, i1) & "'" 'Y
-                            S = S & ",'" & IIf(L項目4.Trim <> "", L項目4.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目4.Trim <> "", L項目4.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目4.Trim <> "", L項目4.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(L項目4.Trim <> "", L項目4.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(L項目4.Trim <> "", L項目4.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(L項目4.Trim <> "", L項目4.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And L項目4.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目4.Trim & "'") & "'"
                             Else
@@ -634,9 +634,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(13, i1)) ' 対象率
                             '行2・
                             S = S & ", '" & JISYFDW2(14, i1) & "'" 'Y
-                            S = S & ",'" & IIf(L項目5.Trim <> "", L項目5.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目5.Trim <> "", L項目5.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目5.Trim <> "", L項目5.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(L項目5.Trim <> "", L項目5.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(L項目5.Trim <> "", L項目5.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(L項目5.Trim <> "", L項目5.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And L項目5.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目5.Trim & "'") & "'"
                             Else
@@ -647,9 +647,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(17, i1)) ' 対象率
                             '行3・
                             S = S & ", '" & JISYFDW2(18, i1) & "'" 'Y
-                            S = S & ",'" & IIf(L項目6.Trim <> "", L項目6.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目6.Trim <> "", L項目6.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目6.Trim <> "", L項目6.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(L項目6.Trim <> "", L項目6.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(L項目6.Trim <> "", L項目6.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(L項目6.Trim <> "", L項目6.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And L項目6.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目6.Trim & "'") & "'"
                             Else
@@ -660,9 +660,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(21, i1)) ' 対象率
                             '行4・
                             S = S & ", '" & JISYFDW2(22, i1) & "'" 'Y
-                            S = S & ",'" & IIf(L項目7.Trim <> "", L項目7.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目7.Trim <> "", L項目7.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目7.Trim <> "", L項目7.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(L項目7.Trim <> "", L項目7.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(L項目7.Trim <> "", L項目7.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(L項目7.Trim <> "", L項目7.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And L項目7.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目7.Trim & "'") & "'"
                             Else
@@ -673,9 +673,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(25, i1)) ' 対象率
                             '行5・
                             S = S & ", '" & JISYFDW2(26, i1) & "'" 'Y
-                            S = S & ",'" & IIf(L項目8.Trim <> "", L項目8.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目8.Trim <> "", L項目8.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目8.Trim <> "", L項目8.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(L項目8.Trim <> "", L項目8.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(L項目8.Trim <> "", L項目8.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(L項目8.Trim <> "", L項目8.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And L項目8.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目8.Trim & "'") & "'"
                             Else
@@ -686,9 +686,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(29, i1)) ' 対象率
                             '行6・
                             S = S & ", '" & JISYFDW2(30, i1) & "'" 'Y
-                            S = S & ",'" & IIf(L項目9.Trim <> "", L項目9.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目9.Trim <> "", L項目9.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目9.Trim <> "", L項目9.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(L項目9.Trim <> "", L項目9.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(L項目9.Trim <> "", L項目9.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(L項目9.Trim <> "", L項目9.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And L項目9.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目9.Trim & "'") & "'"
                             Else
@@ -699,9 +699,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(33, i1)) ' 対象率
                             '行7・
                             S = S & ", '" & JISYFDW2(34, i1) & "'" 'Y
-                            S = S & ",'" & IIf(L項目10.Trim <> "", L項目10.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目10.Trim <> "", L項目10.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目10.Trim <> "", L項目10.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(L項目10.Trim <> "", L項目10.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(L項目10.Trim <> "", L項目10.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(L項目10.Trim <> "", L項目10.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And L項目10.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目10.Trim & "'") & "'"
                             Else
@@ -712,9 +712,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(37, i1)) ' 対象率
                             '行8 ･
                             S = S & ", '" & JISYFDW2(38, i1) & "'" 'Y
-                            S = S & ",'" & IIf(L項目11.Trim <> "", L項目11.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目11.Trim <> "", L項目11.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目11.Trim <> "", L項目11.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(L項目11.Trim <> "", L項目11.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(L項目11.Trim <> "", L項目11.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(L項目11.Trim <> "", L項目11.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And L項目11.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目11.Trim & "'") & "'"
                             Else
@@ -725,9 +725,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(41, i1)) ' 対象率
                             '行9 その他 記入項目
                             S = S & ", '" & JISYFDW2(42, i1) & "'" 'Y
-                            S = S & ",'" & IIf(L項目12.Trim <> "", L項目12.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目12.Trim <> "", L項目12.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目12.Trim <> "", L項目12.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(L項目12.Trim <> "", L項目12.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(L項目12.Trim <> "", L項目12.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(L項目12.Trim <> "", L項目12.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And L項目12.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目12.Trim & "'") & "'"
                             Else
@@ -738,9 +738,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(45, i1)) ' 対象率
                             '行10 その他 記入項目
                             S = S & ", '" & JISYFDW2(46, i1) & "'" 'Y
-                            S = S & ",'" & IIf(L項目13.Trim <> "", L項目13.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目13.Trim <> "", L項目13.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目13.Trim <> "", L項目13.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(L項目13.Trim <> "", L項目13.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(L項目13.Trim <> "", L項目13.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(L項目13.Trim <> "", L項目13.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And L項目13.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目13.Trim & "'") & "'"
                             Else
@@ -751,9 +751,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(49, i1)) ' 対象率
                             '行11 その他 記入項目
                             S = S & ", '" & JISYFDW2(50, i1) & "'" 'Y
-                            S = S & ",'" & IIf(L項目14.Trim <> "", L項目14.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目14.Trim <> "", L項目14.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目14.Trim <> "", L項目14.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(L項目14.Trim <> "", L項目14.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(L項目14.Trim <> "", L項目14.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(L項目14.Trim <> "", L項目14.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And L項目14.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目14.Trim & "'") & "'"
                             Else
@@ -764,9 +764,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(53, i1)) ' 対象率
                             '行12 その他 記入項目
                             S = S & ", '" & JISYFDW2(54, i1) & "'" 'Y
-                            S = S & ",'" & IIf(L項目15.Trim <> "", L項目15.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目15.Trim <> "", L項目15.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目15.Trim <> "", L項目15.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(L項目15.Trim <> "", L項目15.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(L項目15.Trim <> "", L項目15.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(L項目15.Trim <> "", L項目15.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And L項目15.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目15.Trim & "'") & "'"
                             Else
@@ -777,9 +777,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(57, i1)) ' 対象率
                             '行13 その他 記入項目
                             S = S & ", '" & JISYFDW2(58, i1) & "'" 'Y
-                            S = S & ",'" & IIf(L項目16.Trim <> "", L項目16.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目16.Trim <> "", L項目16.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目16.Trim <> "", L項目16.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(L項目16.Trim <> "", L項目16.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(L項目16.Trim <> "", L項目16.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(L項目16.Trim <> "", L項目16.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And L項目16.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目16.Trim & "'") & "'"
                             Else
@@ -790,9 +790,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(61, i1)) ' 対象率
                             '行14 その他 記入項目
                             S = S & ", '" & JISYFDW2(62, i1) & "'" 'Y
-                            S = S & ",'" & IIf(L項目17.Trim <> "", L項目17.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目17.Trim <> "", L項目17.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目17.Trim <> "", L項目17.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(L項目17.Trim <> "", L項目17.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(L項目17.Trim <> "", L項目17.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(L項目17.Trim <> "", L項目17.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And L項目17.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目17.Trim & "'") & "'"
                             Else
@@ -803,9 +803,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(JISYFDW2(65, i1)) ' 対象率
                             '行15 その他 記入項目
                             S = S & ", '" & JISYFDW2(66, i1) & "'" 'Y
-                            S = S & ",'" & IIf(L項目18.Trim <> "", L項目18.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目18.Trim <> "", L項目18.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(L項目18.Trim <> "", L項目18.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(L項目18.Trim <> "", L項目18.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(L項目18.Trim <> "", L項目18.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(L項目18.Trim <> "", L項目18.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And L項目18.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & L項目18.Trim & "'") & "'"
                             Else
@@ -823,9 +823,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(L別項目(0))
                             S = S & "," & Val(L別項目(1))
                             S = S & ", '" & L別項目(2) & "'"
-                            S = S & ",'" & IIf(J項目2.Trim <> "", J項目2.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目2.Trim <> "", J項目2.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目2.Trim <> "", J項目2.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(J項目2.Trim <> "", J項目2.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(J項目2.Trim <> "", J項目2.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(J項目2.Trim <> "", J項目2.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And J項目2.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目2.Trim & "'") & "'"
                             Else
@@ -835,9 +835,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(L別項目(4)) / 100000 ' 対象者数
                             S = S & "," & Val(L別項目(5)) ' 対象率
                             S = S & ", '" & L別項目(6) & "'"
-                            S = S & ",'" & IIf(J項目6.Trim <> "", J項目6.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目6.Trim <> "", J項目6.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目6.Trim <> "", J項目6.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(J項目6.Trim <> "", J項目6.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(J項目6.Trim <> "", J項目6.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(J項目6.Trim <> "", J項目6.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And J項目6.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目6.Trim & "'") & "'"
                             Else
@@ -847,9 +847,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(L別項目(8)) / 100000 ' 対象者数
                             S = S & "," & Val(L別項目(9)) ' 対象率
                             S = S & ", '" & L別項目(10) & "'"
-                            S = S & ",'" & IIf(J項目10.Trim <> "", J項目10.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目10.Trim <> "", J項目10.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目10.Trim <> "", J項目10.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(J項目10.Trim <> "", J項目10.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(J項目10.Trim <> "", J項目10.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(J項目10.Trim <> "", J項目10.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And J項目10.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目10.Trim & "'") & "'"
                             Else
@@ -859,9 +859,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(L別項目(12)) / 100000 ' 対象者数
                             S = S & "," & Val(L別項目(13)) ' 対象率
                             S = S & ", '" & L別項目(14) & "'"
-                            S = S & ",'" & IIf(J項目14.Trim <> "", J項目14.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目14.Trim <> "", J項目14.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目14.Trim <> "", J項目14.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(J項目14.Trim <> "", J項目14.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(J項目14.Trim <> "", J項目14.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(J項目14.Trim <> "", J項目14.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And J項目14.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目14.Trim & "'") & "'"
                             Else
@@ -871,9 +871,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(L別項目(16)) / 100000 ' 対象者数
                             S = S & "," & Val(L別項目(17)) ' 対象率
                             S = S & ", '" & L別項目(18) & "'"
-                            S = S & ",'" & IIf(J項目18.Trim <> "", J項目18.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目18.Trim <> "", J項目18.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目18.Trim <> "", J項目18.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(J項目18.Trim <> "", J項目18.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(J項目18.Trim <> "", J項目18.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(J項目18.Trim <> "", J項目18.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And J項目18.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目18.Trim & "'") & "'"
                             Else
@@ -883,9 +883,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(L別項目(20)) / 100000 ' 対象者数
                             S = S & "," & Val(L別項目(21)) ' 対象率
                             S = S & ", '" & L別項目(22) & "'"
-                            S = S & ",'" & IIf(J項目22.Trim <> "", J項目22.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目22.Trim <> "", J項目22.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目22.Trim <> "", J項目22.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(J項目22.Trim <> "", J項目22.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(J項目22.Trim <> "", J項目22.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(J項目22.Trim <> "", J項目22.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And J項目22.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目22.Trim & "'") & "'"
                             Else
@@ -895,9 +895,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(L別項目(24)) / 100000 ' 対象者数
                             S = S & "," & Val(L別項目(25)) ' 対象率
                             S = S & ", '" & L別項目(26) & "'"
-                            S = S & ",'" & IIf(J項目26.Trim <> "", J項目26.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目26.Trim <> "", J項目26.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目26.Trim <> "", J項目26.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(J項目26.Trim <> "", J項目26.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(J項目26.Trim <> "", J項目26.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(J項目26.Trim <> "", J項目26.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And J項目26.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目26.Trim & "'") & "'"
                             Else
@@ -907,9 +907,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(L別項目(28)) / 100000 ' 対象者数
                             S = S & "," & Val(L別項目(29)) ' 対象率
                             S = S & ", '" & L別項目(30) & "'"
-                            S = S & ",'" & IIf(J項目30.Trim <> "", J項目30.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目30.Trim <> "", J項目30.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目30.Trim <> "", J項目30.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(J項目30.Trim <> "", J項目30.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(J項目30.Trim <> "", J項目30.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(J項目30.Trim <> "", J項目30.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And J項目30.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目30.Trim & "'") & "'"
                             Else
@@ -919,9 +919,9 @@ Partial Public Class FPDCLASSjH30
                             S = S & "," & Val(L別項目(32)) / 100000 ' 対象者数
                             S = S & "," & Val(L別項目(33)) ' 対象率
                             S = S & ", '" & L別項目(34) & "'"
-                            S = S & ",'" & IIf(J項目34.Trim <> "", J項目34.Substring(0, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目34.Trim <> "", J項目34.Substring(2, 2), "") & "'"
-                            S = S & ",'" & IIf(J項目34.Trim <> "", J項目34.Substring(4, 2), "") & "'"
+                            S = S & ",'" & If(J項目34.Trim <> "", J項目34.Substring(0, 2), "") & "'"
+                            S = S & ",'" & If(J項目34.Trim <> "", J項目34.Substring(2, 2), "") & "'"
+                            S = S & ",'" & If(J項目34.Trim <> "", J項目34.Substring(4, 2), "") & "'"
                             If wNENDO.Trim <> "" And J項目34.Trim <> "" Then
                                 S = S & ", '" & Refer("附表事業名", "中名称", "NENDO='" & sNENDO & "' AND 区分=2 AND CD='" & J項目34.Trim & "'") & "'"
                             Else

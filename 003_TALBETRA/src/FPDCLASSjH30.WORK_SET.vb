@@ -31,6 +31,12 @@ Partial Public Class FPDCLASSjH30
         ワークレイアウト設定(2, "JISYFDW2", "NENDO,TCD,HCD,REC,作成日,種別,予備,様式")
         '保険者別データ（DJIY01 の読込：年度,都道府県,保険者,…）
         ワークレイアウト設定(3, "JISY01W1", "NENDO,TCD,HCD,REC,作成日,種別,予備")
+        '交付要綱４-５（DJIK040511/12 の読込。DJIK04052 がワーク参照2 で REC 02 の 71～78 列を引く：JISK042 の J0002～J0004, J0151～J0154）
+        ワークレイアウト設定(4, "JISK042W1", "NENDO,TCD,HCD,REC,作成日,DIV,予備")
+        Dim 交付() As String = CStr(FDWFLD(4, 1)).Split(","c)
+        交付(71) = "J0002" : 交付(72) = "J0003" : 交付(73) = "J0004"
+        交付(75) = "J0151" : 交付(76) = "J0152" : 交付(77) = "J0153" : 交付(78) = "J0154"
+        FDWFLD(4, 1) = String.Join(",", 交付)
 
         If FLG = "0" Then
             保険者マスタ_READ()

@@ -4,7 +4,8 @@ Imports System.Threading
 
 ''' <summary>
 ''' 実績報告のデータ入出力（CSV、FD 出力・ネットワーク報告・読込、県の FD 出力）を、ログイン（KLKYO）からメニューを通して
-''' 利用者と同じ手順で動かし、落としたファイル・書庫の中・表の行を見る。山口県（35）の市 101・102、令和４年度（2022）。
+''' 利用者と同じ手順で動かし、落としたファイル・書庫の中・表の行を見る。山口県（35）の市 101・102 と組合 377、令和４年度（2022）。
+''' 保険者マスタは保険者番号だけで引かれる（FPDCLASSjH30.保険者マスタ_READ）ので、ほかの県に同じ番号を置かない。
 ''' </summary>
 <Collection("TALBETRA")>
 Public Class FdJobTests
@@ -14,7 +15,7 @@ Public Class FdJobTests
 
     Public Sub New()
         Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ja-JP")
-        TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 35 OR HCD IN (101, 102)")
+        TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 35 OR HCD IN (101, 102, 377)")
         For Each t As String In {"報告マスタ", "状況F", "状況県F", "ﾈｯﾄﾜｰｸＦ", "JISY01", "JISY06"}
             TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 35")
         Next
@@ -75,24 +76,34 @@ Public Class FdJobTests
         Assert.Equal("0000000000111", files("JIS05000").Substring(100, 13))
     End Sub
 
-    ''' <summary>県の読込：ネットワークで届いた書庫（手で作った FD ファイル）を NET読選 で選び、実行中 で JISY01・JISY06 に読み込む</summary>
+    ''' <summary>組合の読込：手で作った FD ファイルの書庫を JFDMENU1 でアップロードし（読込チェック → NET読選 → 実行中）、JISY01・様式３（JISY041）と交付要綱４-５（JISK042）に読み込む</summary>
     <Fact>
-    Public Sub FD読込_県がネットワークの書庫を読む()
-        TestDb.Exec("DELETE FROM JISY01 WHERE TCD = 35")
-        TestDb.Exec("DELETE FROM JISY06 WHERE TCD = 35")
+    Public Sub FD読込_組合がアップロードした書庫を読む()
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM, TNM, DIV) VALUES (35, 377, ?, ?, 2)", "山口テスト組合", "山口県")
+        TestDb.Exec("INSERT INTO 報告マスタ (TCD, HCD, J_FPD, J_ADD) VALUES (35, 377, 1, 1)")
+        TestDb.Exec("DELETE FROM JISY041 WHERE TCD = 35")
+        TestDb.Exec("DELETE FROM JISK042 WHERE TCD = 35")
         Dim dir As String = Path.Combine(Path.GetTempPath(), "fd35_" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(dir)
-        File.WriteAllText(Path.Combine(dir, "JIS01000"), 記録("01", "000000", 金額(54321), 金額(-9)) & vbCrLf, SJIS)
-        File.WriteAllText(Path.Combine(dir, "JIS05000"), 記録("01", 金額(777), 金額(888)) & vbCrLf & 記録("02", 金額(5)) & vbCrLf, SJIS)
-        Lha("ao5", Path.Combine(UpPath, "dj351012022.lzh"), dir, "JIS01000", "JIS05000")
+        File.WriteAllText(Path.Combine(dir, "JIS01000"), 記録("377", "01", "000000", 金額(2468)) & vbCrLf, SJIS)
+        File.WriteAllText(Path.Combine(dir, "JIS03000"), 記録("377", "01", 金額(777)) & vbCrLf, SJIS)
+        File.WriteAllText(Path.Combine(dir, "JIS00420"), 記録("377", "01", 金額(135)) & vbCrLf & 記録("377", "02", "共済" & Space(12)) & vbCrLf, SJIS)
+        Lha("ao5", Path.Combine(dir, "up.lzh"), dir, "JIS01000", "JIS03000", "JIS00420")
 
-        県読込("dj351012022.lzh")
-        Assert.Equal(54321D, CDec(TestDb.Value("SELECT J0021 FROM JISY01 WHERE TCD = 35 AND HCD = 101 AND NENDO = ?", 年度)))
-        Assert.Equal(-9D, CDec(TestDb.Value("SELECT J0022 FROM JISY01 WHERE TCD = 35 AND HCD = 101 AND NENDO = ?", 年度)))
-        Assert.Equal(777D, CDec(TestDb.Value("SELECT J0011 FROM JISY06 WHERE TCD = 35 AND HCD = 101 AND NENDO = ?", 年度)))
-        Assert.Equal(5D, CDec(TestDb.Value("SELECT J0111 FROM JISY06 WHERE TCD = 35 AND HCD = 101 AND NENDO = ?", 年度)))
-        Assert.Equal(1, CInt(TestDb.Value("SELECT 完了F FROM 状況F WHERE TCD = 35 AND HCD = 101 AND NENDO = ? AND DIV = 'J'", 年度)))
-        Assert.False(File.Exists(Path.Combine(UpPath, "dj351012022.lzh")))
+        Dim w As WebForm = Open("JMENU1", 377)
+        w.Post("データ入出力")
+        w.Post(Nothing, V("入出_G", "入出2", "__EVENTTARGET", "入出2"))
+        w.PostFile("事業月報保険者", "FileUp市", "dj353772022.lzh", File.ReadAllBytes(Path.Combine(dir, "up.lzh")))
+        Assert.Equal("読込選択", w.Value("YES処理"))
+        w.Post("Button4")
+        Assert.Contains("dj353772022.lzh", w.Html)
+        w.Post("実行ボタン")
+        実行中まで(w)
+        Assert.Equal(2468D, CDec(TestDb.Value("SELECT J0021 FROM JISY01 WHERE TCD = 35 AND HCD = 377 AND NENDO = ?", 年度)))
+        Assert.Equal(777D, CDec(TestDb.Value("SELECT J0011 FROM JISY041 WHERE TCD = 35 AND HCD = 377 AND NENDO = ?", 年度)))
+        Assert.Equal(135D, CDec(TestDb.Value("SELECT J0011 FROM JISK042 WHERE TCD = 35 AND HCD = 377 AND NENDO = ?", 年度)))
+        Assert.Equal("共済", CStr(TestDb.Value("SELECT J0002 FROM JISK042 WHERE TCD = 35 AND HCD = 377 AND NENDO = ?", 年度)))
+        Assert.Equal(1, CInt(TestDb.Value("SELECT MIN(完了F) FROM 状況F WHERE TCD = 35 AND HCD = 377 AND NENDO = ? AND DIV = 'J'", 年度)))
     End Sub
 
     ''' <summary>往復：保険者がネットワーク報告した書庫を、空にした年度へ県が読み込むと同じ値に戻る</summary>
@@ -162,6 +173,12 @@ Public Class FdJobTests
         w.Post("Button4")
         Assert.Contains(file, w.Html)
         w.Post("実行ボタン")
+        実行中まで(w)
+        Assert.False(IO.File.Exists(Path.Combine(UpPath, file)))
+    End Sub
+
+    ''' <summary>NET読選 から戻った JFDMENU1 で解凍（Button3）を進め、実行中 の Timer を回して JFDMENU1 に戻るまで</summary>
+    Private Shared Sub 実行中まで(ByVal w As WebForm)
         For i As Integer = 1 To 5
             If w.Value("処理") = "" Then Exit For
             w.Post("Button3")
@@ -176,9 +193,9 @@ Public Class FdJobTests
         Assert.Equal("「実績報告」データ入力処理が完了しました。", w.Value("MSG_STR"))
     End Sub
 
-    ''' <summary>FD の 1 レコード（年度 22・県 35・保険者 101・識別 rec、見出し 100 桁、続けて values、1024 桁まで 0）</summary>
-    Private Shared Function 記録(ByVal rec As String, ByVal ParamArray values() As String) As String
-        Return ("2235101" & rec & "000000" & "1" & New String(" "c, 84) & String.Concat(values)).PadRight(1024, "0"c)
+    ''' <summary>FD の 1 レコード（年度 22・県 35・保険者 hcd・識別 rec、見出し 100 桁、続けて values、1024 桁まで 0）</summary>
+    Private Shared Function 記録(ByVal hcd As String, ByVal rec As String, ByVal ParamArray values() As String) As String
+        Return ("2235" & hcd & rec & "000000" & "1" & New String(" "c, 84) & String.Concat(values)).PadRight(1024, "0"c)
     End Function
 
     Private Shared Function 金額(ByVal v As Decimal) As String

@@ -63,4 +63,26 @@ Public Class FdRuleTests
         Assert.Equal("有", rec.Substring(132, 1))
     End Sub
 
+    ''' <summary>CSV の 1 行：ClsMaej.JIS前 が作ったキー行（文字の列は既定の空文字）に値を入れると、様式１の行にその値が並ぶ</summary>
+    <Fact>
+    Public Sub 様式1のCSVの行はキー行の値を持つ()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ja-JP")  '和暦と日付の文字列はサーバーと同じ
+        Dim mae As New ClsMaej
+        mae.Open()
+        mae.JIS前("JISY01", #1/1/2022#, 35, 103, 0, 0, 1, 887)
+        mae.Close()
+        TestDb.Exec("UPDATE JISY01 SET J0021 = 5, J0031 = 6 WHERE TCD = 35 AND HCD = 103")
+        Dim f As String = Path.GetTempFileName()
+        Dim csv As New FPDCLASSjcsv
+        csv.DBJ.Connect("kokuho", "kokuho", "kokuho", -1)
+        Try
+            csv.JY01CV(0, f, "2022/01/01", "35", "103")
+        Finally
+            csv.DBJ.Disconnect()
+        End Try
+        Dim lines() As String = File.ReadAllLines(f, SJIS)
+        Assert.Equal(2, lines.Length)
+        Assert.StartsWith("""令和04年度"",103,""山口テスト村"",5,6,0,0,,0,", lines(1))
+    End Sub
+
 End Class
