@@ -17,6 +17,8 @@ Public Class WebForm
 
     ''' <summary>最後に受け取ったページの HTML</summary>
     Public Property Html As String = ""
+    ''' <summary>最後に受け取った応答の本体（PDF などを読むとき）</summary>
+    Public Property Bytes As Byte() = {}
     ''' <summary>リダイレクトのあとのアドレス</summary>
     Public Property Url As Uri
 
@@ -95,7 +97,8 @@ Public Class WebForm
                     Continue For
                 End If
                 Url = target
-                Html = Encoding.UTF8.GetString(res.Content.ReadAsByteArrayAsync().Result)
+                Bytes = res.Content.ReadAsByteArrayAsync().Result
+                Html = Encoding.UTF8.GetString(Bytes)
                 Return Html
             End Using
         Next

@@ -79,7 +79,7 @@ Public Class J070221F印
         ' Both failures and the normal end of the response land in the Catch blocks below.
         Try
             'DB接続
-            objDbif.Connect("kokuho", "<db-user>", "<db-password>", -1)
+            objDbif.Connect("kokuho", "kokuho", "<db-password>", -1)
 
             'データソース作成
             ds = objDbif.ExecuteSql3(strSelSql, -1)

@@ -81,7 +81,7 @@ Public Class J070321F印
         ' GetWareki, bypasses JMsgBox and propagates out of Page_Load unhandled.
         Dim strSQL As String = Sql_Select_Set()
         Try
-            oﾃﾞｰﾀﾍﾞｰｽ.Connect("kokuho", "<db-user>", "<db-password>", -1)
+            oﾃﾞｰﾀﾍﾞｰｽ.Connect("kokuho", "kokuho", "<db-password>", -1)
 
             ds1 = oﾃﾞｰﾀﾍﾞｰｽ.ExecuteSql3(strSQL, -1)
 

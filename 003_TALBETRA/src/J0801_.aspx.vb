@@ -73,7 +73,7 @@ Partial Public Class J0801印
         selstr = Sql_Select_Set()
 
         Try
-            odbc.Connect("kokuho", "DB_USER_PLACEHOLDER", "DB_PASSWORD_PLACEHOLDER", -1)
+            odbc.Connect("kokuho", "kokuho", "DB_PASSWORD_PLACEHOLDER", -1)
 
             ds = odbc.ExecuteSql3(selstr, -1)
 
