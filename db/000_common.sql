@@ -677,6 +677,7 @@ CREATE TABLE GETUA0 (
     HCD integer,
     DIV integer,
     CHKKEY varchar(40),
+    UPDCHK varchar(40) DEFAULT '',
     SEL integer,
     CDATE timestamp,
     FDATE timestamp,
