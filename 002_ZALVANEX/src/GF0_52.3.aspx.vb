@@ -853,7 +853,8 @@ Partial Public Class GF0画52
         If 戻るボタン.OnClientClick = "" Then
             Dim gs As New GanClass
             If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 1 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 887 Then
-                Call gs.GS画(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gﾈﾝｹﾞﾂ, 0)
+                '市町村（1～299）の 2026/03 までは Ｆ表（２）が最後の様式なので入力済（ﾁｪｯｸF = 1）にする（Ｃ表（３）と同じ）
+                Call gs.GS画(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gﾈﾝｹﾞﾂ, If(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 299 And gﾈﾝｹﾞﾂ < CDate("2026/04/01"), 1, 0))
             Else
                 Call gs.GSK戻(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾈﾝｹﾞﾂ)
             End If
