@@ -115,7 +115,7 @@ Public Class FPDCLASSg
 #Region " 書出し（DGxOSnn） "
 
     ''' <summary>
-    ''' 様式 pKind の区切り pSeq を、年月 pFrom～pTo、都道府県 pTcd、保険者 pHcd（"" は全保険者）の行ごとに１レコード書き出す。
+    ''' 様式 pKind の区切り pSeq を、年月 pFrom～pTo、都道府県 pTcd、保険者 pHcd（"" は県計と報告する全保険者）の行ごとに１レコード書き出す。
     ''' 行は様式の最初の表の行で、ほかの表の項目は同じ 年度・年月・都道府県・保険者 の行から取る
     ''' </summary>
     Private Sub OutRec(ByVal pKind As String, ByVal pSeq As Integer, ByVal pYmKind As Integer,
@@ -139,6 +139,9 @@ Public Class FPDCLASSg
         If pHcd <> "" Then
             sql &= " And tb0.HCD = ?"
             prm.Add(CInt(Val(pHcd)))
+        Else
+            '全保険者：県計・市町村計・組合計と、報告する保険者（報告選択GF で選んだ 報告マスタ.G_FPD = 1）
+            sql &= " And (tb0.HCD Not Between 1 And 887 Or Exists (Select HCD From 報告マスタ As ho Where ho.TCD = tb0.TCD And ho.HCD = tb0.HCD And ho.G_FPD = 1))"
         End If
         sql &= " Order By tb0.TUKI, tb0.TCD, tb0.HCD, tb0.NENDO"
         For Each r As DataRow In db.ExecuteParam(sql, prm.ToArray).Rows
