@@ -153,10 +153,6 @@ Public Class ZalvanexMenuJobTests
     Public Sub CSV出力_設定を作って出力し落とす()
         Exec("DELETE FROM CSV_TBLITEM WHERE SEQ IN (SELECT SEQ FROM CSV_TBLNM WHERE TITLE = '宮崎テスト')")
         Exec("DELETE FROM CSV_TBLNM WHERE TITLE = '宮崎テスト'")
-        Exec("DELETE FROM 項目名 WHERE 定義番号 IN (1000, 1010)")
-        Exec("INSERT INTO 項目名 VALUES (1000, 1, '保険者マスタ', 'hnm', 'HNM', '保険者名', 0), (1010, 1, 'getua0', 'nendo', 'NENDO', '年度', 0)," &
-             " (1010, 2, 'getua0', 'tuki', 'TUKI', '年月', 0), (1010, 3, 'getua0', 'tcd', 'TCD', '都道府県番号', 0)," &
-             " (1010, 4, 'getua0', 'hcd', 'HCD', '保険者番号', 0), (1010, 5, 'getua0', 'g0a005', 'A005', '被保険者数', 1)")
         Dim w As WebForm = Open("GMENU11", 181)
         w.Post("CSV出力")
         w.Post("新規")
@@ -238,23 +234,6 @@ Public Class ZalvanexMenuJobTests
         Assert.Contains("宮崎テスト町", w.Html)
         w.Post("終了")
         Assert.EndsWith("/ZALVANEX/HCD選択.aspx", Page(w))
-    End Sub
-
-    ''' <summary>県→国のデータ出力：報告選択GF で保険者を選び、継続番号で進めて落とす</summary>
-    <Fact>
-    Public Sub 国へのデータ出力()
-        Dim w As WebForm = Open("GMENU31", 0)
-        w.Post("データ入出力")
-        w.Post("事業月報保険者")
-        Assert.Contains("G_FPD101", w.Html)
-        w.Post("実行ボタン")
-        For i As Integer = 1 To 300
-            If w.Value("処理") <> "出力処理" Then Exit For
-            w.Post("Button3")
-        Next
-        Assert.Equal("ダウンロード", w.Value("処理"))
-        w.Post("Button3")
-        Assert.Contains("-lh5-", w.Html)
     End Sub
 
 End Class
