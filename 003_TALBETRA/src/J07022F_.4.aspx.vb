@@ -128,7 +128,7 @@ Partial Public Class J07022F画
                     sqlUP &= ",J0004 =  " & QuoteText(Refer("JISY08F21C", "J0004", "NENDO = '" & DateAdd("yyyy", -1, odRd("tb1_NENDO")) & "' And TCD = " & odRd("tb1_TCD") & " And " & "HCD" & " = " & odRd("tb1_HCD") & " And " & "DIV" & " = " & odRd("tb1_DIV"), db))
                     sqlUP &= ",J0010 =  " & QuoteText(Refer("JISY08F21C", "J0010", "NENDO = '" & DateAdd("yyyy", -1, odRd("tb1_NENDO")) & "' And TCD = " & odRd("tb1_TCD") & " And " & "HCD" & " = " & odRd("tb1_HCD") & " And " & "DIV" & " = " & odRd("tb1_DIV"), db))
                     ' J0017 is inserted without quotes, as a number.
-                    sqlUP &= ",J0017 =  " & Refer("JISY08F21C", "J0017", "NENDO = '" & DateAdd("yyyy", -1, odRd("tb1_NENDO")) & "' And TCD = " & odRd("tb1_TCD") & " And " & "HCD" & " = " & odRd("tb1_HCD") & " And " & "DIV" & " = " & odRd("tb1_DIV"), db)
+                    sqlUP &= ",J0017 =  " & Refer2("JISY08F21C", "J0017", "NENDO = '" & DateAdd("yyyy", -1, odRd("tb1_NENDO")) & "' And TCD = " & odRd("tb1_TCD") & " And " & "HCD" & " = " & odRd("tb1_HCD") & " And " & "DIV" & " = " & odRd("tb1_DIV"), db)
                     sqlUP += " where PKSEQ = " & odRd("tb1_PKSEQ") & ";"
                     db.ExecuteSql(sqlUP, -1)
 

@@ -909,7 +909,7 @@ Partial Public Class J07041画
         If 戻るボタン.OnClientClick = "" Then
             '場所ｸﾘｱ
             Dim jan As New ClsJan
-            jan.JS画(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, 0, 1, 887)
+            jan.JS画(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, If(gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 299, 1, 0), 0, 1, 887)
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－４（１）", "")
         Else
             Dim OdbcDb As New OdbcDbIf

@@ -100,11 +100,32 @@ Partial Public Class 報告選択JF
     End Sub
 
     ''' <summary>
-    ''' 表示中の選択を報告マスタ.J_FPD に書き、結果（OK／NG）を Session("報告選択JF") に置いて JFDMENU2 に戻る。
+    ''' 報告マスタでチェックを書く列。報告選択JS（県の集計保険者）は J_ADD。
+    ''' </summary>
+    Protected Overridable ReadOnly Property 選択列 As String
+        Get
+            Return "J_FPD"
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' 実行（結果 OK／NG を Session("報告選択JF") に置く）・中断（結果なし）のあと JFDMENU2 に戻る。
+    ''' </summary>
+    Protected Overridable Sub 戻る(結果 As String)
+        If 結果 = "" Then
+            Server.Transfer("JFDMENU2.aspx")
+        End If
+        Session.Add("報告選択JF", 結果)
+        Response.Redirect("JFDMENU2.aspx")
+    End Sub
+
+    ''' <summary>
+    ''' 表示中の選択を報告マスタ（選択列）に書き、結果（OK／NG）を持って戻る。
     ''' </summary>
     Protected Sub 実行ボタン_Click(sender As Object, e As EventArgs) Handles 実行ボタン.Click
         Dim MYDB As New OdbcDbIf
         Dim bInTrans As Boolean = False    '　接続中状態
+        Dim 結果 As String
 
         Try
             MYDB.Connect("kokuho", "kokuho", "kokuho", -1)
@@ -113,10 +134,10 @@ Partial Public Class 報告選択JF
             '   ***    DB更新処理  ***
             GAMEN_UPDATE(MYDB)
 
-            Session.Add("報告選択JF", "OK")
+            結果 = "OK"
 
         Catch ex As Exception
-            Session.Add("報告選択JF", "NG")
+            結果 = "NG"
 
         Finally
             '接続中であれば、切断
@@ -126,7 +147,7 @@ Partial Public Class 報告選択JF
         End Try
 
         ' Redirect は ThreadAbortException で終わるので Try の外に置く
-        Response.Redirect("JFDMENU2.aspx")
+        戻る(結果)
 
     End Sub
 
@@ -140,7 +161,7 @@ Partial Public Class 報告選択JF
 
     Protected Sub 中断ボタン_Click(sender As Object, e As EventArgs) Handles 中断ボタン.Click
         '結果は置かずにメニューへ戻る
-        Server.Transfer("JFDMENU2.aspx")
+        戻る("")
     End Sub
 
 End Class

@@ -69,7 +69,7 @@ Partial Public Class 報告選択JF
 
                         WY = WY + 1
 
-                        ITEM_DSP(WX, WY, Reader("TCD"), Reader("HCD"), Reader("J_FPD"), db)
+                        ITEM_DSP(WX, WY, Reader("TCD"), Reader("HCD"), Reader(選択列), db)
 
                         ' The 66th row fills cell 322. Its code becomes the start point of the
                         ' next page and reading stops. With fewer rows LAST_HCD stays empty, which
@@ -224,7 +224,7 @@ Partial Public Class 報告選択JF
 
                         WY = WY + 1
 
-                        ITEM_DSP(WX, WY, Reader("TCD"), Reader("HCD"), Reader("J_FPD"), db)
+                        ITEM_DSP(WX, WY, Reader("TCD"), Reader("HCD"), Reader(選択列), db)
 
                         ' Unlike the first-page branch, this stores the field value without
                         ' ToString. Both end up as the code text used by the next-page query.
@@ -352,7 +352,7 @@ Partial Public Class 報告選択JF
     End Function
 
     ''' <summary>
-    ''' Writes the tick of each displayed cell to j_fpd in 報告マスタ, one UPDATE per insurer in the
+    ''' Writes the tick of each displayed cell to 選択列 (j_fpd) in 報告マスタ, one UPDATE per insurer in the
     ''' region. It stops at the first empty cell.
     ''' </summary>
     Private Function GAMEN_UPDATE(db As OdbcDbIf) As Boolean
@@ -389,9 +389,9 @@ Partial Public Class 報告選択JF
                     ' Every displayed row is written, whether ticked or not. Boxes that ITEM_DSP
                     ' disabled were left unticked, so they write 0.
                     If WCHK.Checked = False Then
-                        WSTR = WSTR & " SET j_fpd = 0"
+                        WSTR = WSTR & " SET " & 選択列 & " = 0"
                     Else
-                        WSTR = WSTR & " SET j_fpd = 1"
+                        WSTR = WSTR & " SET " & 選択列 & " = 1"
                     End If
 
                     WSTR = WSTR & " WHERE TCD = " & WTCD
