@@ -6,6 +6,7 @@
 <form id="form1" runat="server" defaultbutton="ButtonDefault">
 <asp:Button ID="ButtonDefault" runat="server" Text="ButtonDefault" style="display:none" />
 <asp:Label ID="NENDO" runat="server" />
+<asp:Label ID="見出し" runat="server" />
 <asp:Label ID="TCD" runat="server" />
 <asp:Label ID="TNM" runat="server" />
 <asp:Label ID="HCD" runat="server" />

@@ -3,7 +3,7 @@
 ''' 項目はすべて J09003更 が他の様式から計算するので表示だけ（入力項目 に挙げた項目だけ入力できる）。
 ''' 登録：表示の値を UPDCHK の更新チェック付きで書き戻し、J09003更 と再表示を一つのトランザクションで行う。
 ''' ﾁｪｯｸ：J09003CHK → HJERR作 → × の項目に ERR → JPRINT.aspx?P=ERR1。戻る：登録済なら JS画、未登録なら
-''' 実績有無表の FLG が 0 のとき行を消す。同じ形の様式 ９（５）・９－２（１）・９－２（２） はこのクラスを継承し、
+''' 実績有無表の FLG が 0 のとき行を消す。同じ形の様式 ９（５）・９－２（１）・９－２（２）・１（市町村） はこのクラスを継承し、
 ''' New で表・区分・項目を、チェック と 更新 でその様式のメソッドを替える。
 ''' </summary>
 Public Class J09003画
@@ -20,7 +20,7 @@ Public Class J09003画
     Protected WithEvents 仕様ボタン As Button
     Protected WithEvents 戻るボタン As Button
 
-    '様式ごとの設定（区分 -1 は DIV で絞らない。下限～上限 は HCD の範囲、JS画 は 下限～887）
+    '様式ごとの設定（区分 -1 は DIV で絞らない。下限～上限 は HCD の範囲）
     Protected 表 As String = "JISY10"
     Protected 区分 As Integer = 2
     Protected 下限 As Integer = 1
@@ -29,6 +29,8 @@ Public Class J09003画
     Protected 帳票名 As String = "様式第９（その３）"
     Protected PDF As String = "J090003"
     Protected FLG As String = "FLG87"
+    '戻るで JS画 に渡す FLG：1 は 更新F・ﾁｪｯｸF を立てる（その提出の最後の様式。JMENU1 の一括チェックの条件）
+    Protected 入力完了 As Integer = 0
     Protected 項目 As String() = {"J0111", "J0121", "J0131", "J0132", "J0133", "J0211", "J0221", "J0231", "J0232", "J0233",
                                   "J0311", "J0321", "J0331", "J0332", "J0333", "J0411", "J0421", "J0431", "J0432", "J0433",
                                   "J0511", "J0521", "J0531", "J0532", "J0533"}
@@ -129,9 +131,10 @@ Public Class J09003画
         gupdchk(0) = (dtNow.ToString("yyyy/MM/dd HH:mm:ss") & dtNow.Millisecond).Substring(0, 20)
         Dim 値 As New List(Of Object)(項目.Select(Function(f) CObj(Decimal.Parse(欄(f).Text))))
         値.Add(gupdchk(0))
-        Dim sql As String = "UPDATE " & 表 & " SET " & String.Join(", ", 項目.Select(Function(f) f & " = ?")) & ", UPDCHK = ?" & 条件(値) & " AND UPDCHK = ? RETURNING PKSEQ"
+        Dim sql As String = "WITH u AS (UPDATE " & 表 & " SET " & String.Join(", ", 項目.Select(Function(f) f & " = ?")) & ", UPDCHK = ?" &
+                            条件(値) & " AND UPDCHK = ? RETURNING PKSEQ) SELECT COUNT(*) FROM u"
         値.Add(gupdchk(1))
-        If db.ExecuteParam(sql, 値.ToArray).Rows.Count = 0 Then
+        If CInt(db.ExecuteParam(sql, 値.ToArray).Rows(0)(0)) = 0 Then
             Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
         End If
         gupdchk(1) = gupdchk(0)
@@ -223,7 +226,7 @@ Public Class J09003画
             If 戻るボタン.OnClientClick = "" Then
                 '登録済
                 Dim au As New ClsJan
-                au.JS画(pm.gﾈﾝﾄﾞ, pm.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, pm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, 0, 下限, 887)
+                au.JS画(pm.gﾈﾝﾄﾞ, pm.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, pm.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 入力完了, 0, 下限, 上限)
                 cm.Log_Put(pm.guserid, pm.gﾈﾝﾄﾞ, pm.gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　" & 様式, "")
             Else
                 'キャンセル：実績有無表の FLG が 0（行なしを含む）なら登録されていない行を消す
