@@ -41,8 +41,8 @@ Public Class J09003画
     Protected ｴﾗｰｺｰﾄﾞ As String() = Enumerable.Range(5, 18).Select(Function(i) "EJ093" & i.ToString("00")).ToArray
     Protected ﾁｪｯｸ件数 As Integer = 18
 
-    Protected cm As New ClsCommon
-    Protected pm As New ClsCommon.Param_Struct
+    Dim cm As New ClsCommon
+    Dim pm As New ClsCommon.Param_Struct
     Dim gupdchk(8) As String
 
     Protected Overridable Sub チェック(ByVal ck As ClsCheck)
