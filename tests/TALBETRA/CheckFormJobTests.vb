@@ -16,9 +16,6 @@ Public Class CheckFormJobTests
         TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 37 OR HCD IN (271, 571)")
         TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, TNM, HNM) VALUES (37, 271, '香川県', ?), (37, 571, '香川県', ?)", "香川テスト市", "香川テスト組合")
         TestDb.Exec("DELETE FROM log情報 WHERE id = 'user37'")
-        'HJERR作 はその年度のｴﾗｰマスタにあるｺｰﾄﾞだけを書く
-        TestDb.Exec("INSERT INTO HJERRMST (NENDO, ERRCD, LEVEL, 対象項目, ﾁｪｯｸ内容) SELECT ?, c, 1, c, '' FROM unnest(ARRAY['EJ01006', 'EJ01027']) AS c" &
-                    " WHERE NOT EXISTS (SELECT 1 FROM HJERRMST WHERE NENDO = ? AND ERRCD = c)", 年度, 年度)
     End Sub
 
     ''' <summary>ログインし（香川県、保険者 hcd、2021 年度）、JMENU1 を開く</summary>
