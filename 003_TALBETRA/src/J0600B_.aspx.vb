@@ -39,6 +39,16 @@ Public Class J0600B画
     'パラメータ
     Dim pm As New ClsCommon.Param_Struct
 
+    ' 入力する表と保険者番号の範囲、計算式の PDF。様式６－Ｂの県の画面 J0600B公画（市町村計 999）はこのクラスを継ぎ、
+    ' これらと登録時の更新処理、戻るを替える
+    Protected g入力表 As String = "JISY07001C"
+    Protected gHCD範囲 As String = "between 001 and 299"
+    Protected g計算式 As String = "J06000B"
+
+    Protected Overridable Sub 登録更新(ByVal cKousin As ClsKousin)
+        cKousin.J0600B更(0)
+    End Sub
+
 
     ''' <summary>
     ''' Page fields are rebuilt on every request. Everything they hold must therefore come from
@@ -416,14 +426,14 @@ Public Class J0600B画
         Sql_Select_Set = Sql_Select_Set & ",tb1.J5313 as tb1_J5313"
         Sql_Select_Set = Sql_Select_Set & ",tb1.UPDCHK as tb1_UPDCHK"
 
-        Sql_Select_Set = Sql_Select_Set & " from JISY07001C as tb1"
+        Sql_Select_Set = Sql_Select_Set & " from " & g入力表 & " as tb1"
         ' The Date is joined with its default string form. Update and delete use the same form, so
         ' all three match the same row.
         Sql_Select_Set = Sql_Select_Set & "  where tb1.NENDO =  '" & gﾈﾝﾄﾞ & "'"
         Sql_Select_Set = Sql_Select_Set & "  and  tb1.TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ""
         Sql_Select_Set = Sql_Select_Set & "  and  tb1.HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ""
         ' Insurer codes outside 1–299 never match, on read or on update.
-        Sql_Select_Set = Sql_Select_Set & " and  tb1.HCD between 001 and 299"
+        Sql_Select_Set = Sql_Select_Set & " and  tb1.HCD " & gHCD範囲
         Sql_Select_Set = Sql_Select_Set & ";"
 
         Return Sql_Select_Set
@@ -614,7 +624,7 @@ Public Class J0600B画
     ''' </summary>
     Private Function Sql_Update_Set_01() As String
 
-        Sql_Update_Set_01 = "UPDATE JISY07001C SET "
+        Sql_Update_Set_01 = "UPDATE " & g入力表 & " SET "
         ' Decimal.Parse accepts the thousands separators that Gamen_Check and Gamen_Set insert.
         Sql_Update_Set_01 = Sql_Update_Set_01 & " J5222 =  " & Decimal.Parse(J5222.Text).ToString
         Sql_Update_Set_01 = Sql_Update_Set_01 & ",J5223 =  " & Decimal.Parse(J5223.Text).ToString
@@ -636,7 +646,7 @@ Public Class J0600B画
         Sql_Update_Set_01 = Sql_Update_Set_01 & "  where NENDO =  '" & gﾈﾝﾄﾞ & "'"
         Sql_Update_Set_01 = Sql_Update_Set_01 & "  and  TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString & ""
         Sql_Update_Set_01 = Sql_Update_Set_01 & "  and  HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString & ""
-        Sql_Update_Set_01 = Sql_Update_Set_01 & " and  HCD between 001 and 299"
+        Sql_Update_Set_01 = Sql_Update_Set_01 & " and  HCD " & gHCD範囲
         ' The optimistic concurrency guard. Another save in between has changed UPDCHK, so this
         ' matches nothing.
         Sql_Update_Set_01 = Sql_Update_Set_01 & " AND UPDCHK = '" & gupdchk(1) & "'"
@@ -686,7 +696,7 @@ Public Class J0600B画
             cKousin.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             cKousin.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
             cKousin.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
-            cKousin.J0600B更(0)
+            Call 登録更新(cKousin)
 
             ' The screen and the token are refreshed from the row as it stands after J0600B更,
             ' before commit.
@@ -724,13 +734,13 @@ Public Class J0600B画
 
     Protected Sub 仕様ボタン_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 仕様ボタン.Click
         ' One PDF per fiscal year, so a new year needs its own file.
-        Window_Open("PDF/J06000B_" & gﾈﾝﾄﾞ.ToString("yyyy") & ".pdf", "計算式表示")
+        Window_Open("PDF/" & g計算式 & "_" & gﾈﾝﾄﾞ.ToString("yyyy") & ".pdf", "計算式表示")
     End Sub
 
     ''' <summary>
     ''' Leaves the screen. A row never saved from this page is deleted first when FLG41 is 0.
     ''' </summary>
-    Protected Sub 戻るボタン_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 戻るボタン.Click
+    Protected Overridable Sub 戻るボタン_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 戻るボタン.Click
         '更新権限なしの場合の処理
         If pm.gLock = 1 Then
             ' Locked users leave here without the delete or the log entry.

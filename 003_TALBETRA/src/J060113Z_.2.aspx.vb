@@ -37,6 +37,17 @@ Partial Public Class J060113Z画
     Private cm As New ClsCommon
     Dim pm As ClsCommon.Param_Struct
 
+    ' 続紙の区分（JISY07011 / JISY07012 の DIV）、計算式の PDF、未登録で戻るとき行を消すかを決める実績有無表の FLG、
+    ' ログの様式名。様式６－１（その１－４）の続紙 J060114Z画 はこのクラスを継ぎ、これらと登録時の更新処理だけを替える
+    Protected g続紙DIV As Integer = 10
+    Protected g計算式 As String = "J0601013Z"
+    Protected g有無FLG As String = "FLG355"
+    Protected g様式名 As String = "様式６－１（その１－３）（続紙）"
+
+    Protected Overridable Sub 続紙更新(ByVal clsKous As ClsKousin)
+        clsKous.J060113Z更51(0)
+    End Sub
+
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Response.Redirect ends the request, so pm is never read uninitialised when the session
         ' has expired.
@@ -550,7 +561,7 @@ Partial Public Class J060113Z画
         ' The same HCD range appears in the UPDATE and in the JS画 call. An insurer outside it
         ' never matches, so it gets an empty screen and a failing save.
         strSQL += " and  tb1.HCD between 300 and 887"
-        strSQL += "  and  tb1.DIV = 10"
+        strSQL += "  and  tb1.DIV = " & g続紙DIV
         strSQL += ";"
 
 
@@ -802,7 +813,7 @@ Partial Public Class J060113Z画
         strSQL += "  and  TCD =  " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString
         strSQL += "  and  HCD =  " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString
         strSQL += " and  HCD between 300 and 887"
-        strSQL += "  and  DIV = 10"
+        strSQL += "  and  DIV = " & g続紙DIV
         ' This is the optimistic lock. The row is updated only if its UPDCHK still equals
         ' gupdchk(1), the value read when the screen was last filled. The row's UPDCHK is then
         ' replaced with gupdchk(0). If another session saved in between, the two values differ and
@@ -855,7 +866,7 @@ Partial Public Class J060113Z画
                 clsKous.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 ' The ClsKousin object was built with the same db, so its work commits or rolls
                 ' back together with the UPDATE above.
-                clsKous.J060113Z更51(0)
+                Call 続紙更新(clsKous)
 
 
                 'データ再表示
@@ -909,7 +920,7 @@ Partial Public Class J060113Z画
     Protected Sub 仕様ボタン_Click(sender As Object, e As EventArgs) Handles 仕様ボタン.Click
         ' For fiscal year 2023 this opens PDF/J0601013Z_2023.pdf, a path relative to this page's
         ' folder.
-        Call Window_Open("PDF/J0601013Z_" + gﾈﾝﾄﾞ.ToString("yyyy") + ".pdf", "計算式表示")
+        Call Window_Open("PDF/" & g計算式 & "_" + gﾈﾝﾄﾞ.ToString("yyyy") + ".pdf", "計算式表示")
     End Sub
     ''' <summary>
     ''' 戻るボタン
@@ -939,27 +950,27 @@ Partial Public Class J060113Z画
             objJan.JS画(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, 0, 300, 887)
 
             'ログ出力
-            cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６－１（その１－３）（続紙）", "")
+            cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　" & g様式名, "")
         Else
 
-            'キャンセル処理(FLG355)=0
+            'キャンセル処理(g有無FLG)=0
             Dim db As New OdbcDbIf
             ' Both tables are cleared with the same NENDO, DIV and TCD/HCD keys. Unlike the SELECT
             ' and UPDATE, these deletes carry no HCD range condition.
-            Dim Strsql As String = "Delete From JISY07011 Where NENDO ='" & gﾈﾝﾄﾞ & "' And DIV = 10 " & " And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
-            Strsql += "Delete From JISY07012 Where NENDO ='" & gﾈﾝﾄﾞ & "' And DIV = 10 " & " And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+            Dim Strsql As String = "Delete From JISY07011 Where NENDO ='" & gﾈﾝﾄﾞ & "' And DIV = " & g続紙DIV & " And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
+            Strsql += "Delete From JISY07012 Where NENDO ='" & gﾈﾝﾄﾞ & "' And DIV = " & g続紙DIV & " And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
 
-            ' The cancel path deletes the rows only when FLG355 in 実績有無表 is 0 for this year,
+            ' The cancel path deletes the rows only when g有無FLG in 実績有無表 is 0 for this year,
             ' prefecture and insurer. Otherwise nothing is deleted, and only the cancel log line
             ' is written.
-            If cm.Refer2("実績有無表", "FLG355", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
+            If cm.Refer2("実績有無表", g有無FLG, "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 db.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)
                 db.ExecuteSql5(Strsql, -1)
                 db.Disconnect()
                 db.Dispose()
             End If
             'ログ出力
-            cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６－１（その１－３）（続紙）（キャンセル）", "")
+            cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　" & g様式名 & "（キャンセル）", "")
         End If
 
         If gmenu = "" Then
