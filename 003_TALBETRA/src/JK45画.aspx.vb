@@ -125,16 +125,7 @@ Public Class JK45画
         Session("UpdChk") = gupdchk
     End Sub
 
-    ''' <summary>記入者の欄をテキストボックスの長さまでに切る</summary>
-    Private Function Gamen_Check() As Boolean
-        For Each id As String In 記入
-            項目(id).Text = cm.StrCut(項目(id).Text, 項目(id).MaxLength)
-        Next
-        Return True
-    End Function
-
     Protected Sub 登録ボタン_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 登録ボタン.Click
-        If Gamen_Check() = False Then Exit Sub
         Dim keepchk(8) As String
         Array.Copy(gupdchk, keepchk, 9)
         Dim db As New OdbcDbIf

@@ -76,6 +76,18 @@ Public Class OtherFormJobTests
         Assert.Contains("tb1_j0051=630", PrintJobTests.PdfText(w.Bytes))
     End Sub
 
+    ''' <summary>更新チェック（UPDCHK）：二人が同じ行を開き、先の人が登録したあとの古い画面の登録は断られ、表は先の人の値のまま</summary>
+    <Fact>
+    Public Sub 様式21_古い画面の登録は断られる()
+        Dim first As WebForm = Open("JMENU1", 386, 2, "様21", "J21画")
+        Dim second As WebForm = Open("JMENU1", 386, 2, "様21", "J21画")
+        first.Post("登録ボタン", New Dictionary(Of String, String) From {{"J0011", "1000"}})
+        Assert.Contains("入力したデータを登録しました", first.Html)
+        second.Post("登録ボタン", New Dictionary(Of String, String) From {{"J0011", "5"}})
+        Assert.Contains("他のユーザが処理しました", second.Html)
+        Assert.Equal(1000D, CDec(JISY21("J0011")))
+    End Sub
+
     ''' <summary>
     ''' 様式６－１（１－４）続紙（J060114Z画）は（１－３）の続紙 J060113Z画 を継いで区分だけを替える：様式７－２（１）附表続紙に
     ''' 事業が 10 あると開いたとき DIV 13 の行が残って事業名が出る。登録しないで戻ると DIV 13 だけを消して（１－３）の
