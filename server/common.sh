@@ -135,13 +135,15 @@ web_stop() {
     fi
 }
 
-# サーバーが応答するまで待つ (初回はページのコンパイルで時間がかかる)
+# サーバーが応答するまで待つ (初回はページのコンパイルで時間がかかる)。各アプリも一度開いておく
+# (アプリの最初の要求でアプリケーションの作成が失敗し 502 になることがあるので、応答するまで開き直す)
 web_wait() {
-    local i
-    for i in $(seq 1 120); do
-        if curl -s -o /dev/null -w '%{http_code}' "http://127.0.0.1:$PORT/KLKYO/login.aspx" | grep -q '^200$'; then return 0; fi
-        sleep 1
+    local i url
+    for url in KLKYO/login.aspx NORRABEX/B2MENU11.aspx ZALVANEX/GMENU11.aspx TALBETRA/JMENU1.aspx; do
+        for i in $(seq 1 121); do
+            [ "$i" = 121 ] && { echo "サーバーが応答しません: $LOG を見てください" >&2; return 1; }
+            if curl -s -o /dev/null -w '%{http_code}' "http://127.0.0.1:$PORT/$url" | grep -Eq '^(200|302)$'; then break; fi
+            sleep 1
+        done
     done
-    echo "サーバーが応答しません: $LOG を見てください" >&2
-    return 1
 }
