@@ -112,12 +112,17 @@ Public Class ClsCommon
         Return s.Substring(0, i)
     End Function
 
-    ''' <summary>割合区分（負担割合）の表示文字列</summary>
+    ''' <summary>割合区分（負担割合）の表示文字列。事業コードの 5～6 文字目が 16～18 なら「１」、30～34 なら「２」</summary>
     Public Function 割合区分表示(ByVal code As Object) As String
-        If code Is Nothing OrElse IsDBNull(code) OrElse CStr(code).Trim = "" Then Return ""
-        Dim v As Decimal
-        If Not Decimal.TryParse(CStr(code), v) Then Return CStr(code)
-        Return v.ToString("0.00000000")
+        If code Is Nothing OrElse IsDBNull(code) OrElse CStr(code).Length < 6 Then Return ""
+        Select Case Val(CStr(code).Substring(4, 2))
+            Case 16, 17, 18
+                Return "１"
+            Case 30, 31, 32, 33, 34
+                Return "２"
+            Case Else
+                Return ""
+        End Select
     End Function
 
 #End Region

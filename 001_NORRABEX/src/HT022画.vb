@@ -161,7 +161,7 @@ Public MustInherit Class HT022画
             dbOpen = True
             db.BeginTransaction()
             For i As Integer = 0 To 表.Length - 1
-                Dim sql As String = "update " & 表(i) & " set UPDCHK = ?"
+                Dim sql As String = "WITH u AS (update " & 表(i) & " set UPDCHK = ?"
                 Dim values As New List(Of Object) From {gupdchk(0)}
                 For Each col As DataColumn In Sql_Select(db, i).Columns
                     Dim tbx As TextBox = 項目(col.ColumnName)
@@ -170,7 +170,7 @@ Public MustInherit Class HT022画
                         values.Add(Decimal.Parse(tbx.Text))
                     End If
                 Next
-                sql &= " where NENDO = ? and TCD = ? and HCD = ? and UPDCHK = ? returning HCD"
+                sql &= " where NENDO = ? and TCD = ? and HCD = ? and UPDCHK = ? returning HCD) select HCD from u"
                 values.AddRange({gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gupdchk(i + 1)})
                 If db.ExecuteParam(sql, values.ToArray).Rows.Count = 0 Then
                     Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")

@@ -86,6 +86,20 @@ Public Class HenkouInputTests
         Assert.True(CInt(TestDb.Value("SELECT COUNT(*) FROM HJERR WHERE TCD = 27 AND HCD = 471 AND ERRCD LIKE 'EHB22%'")) > 0)
     End Sub
 
+    ''' <summary>同じ組合の入力（２）を二つの画面で開き、先に登録した値が残って、後の登録は UPDCHK で断られる</summary>
+    <Fact>
+    Public Sub 入力_別添２の２_他のユーザが先に登録()
+        Dim w1 As WebForm = Menu("B2MENU11", 471)
+        Open(w1, "別02022", "HT022画22")
+        Dim w2 As WebForm = Menu("B2MENU11", 471)
+        Open(w2, "別02022", "HT022画22")
+        w1.Post("登録ボタン", New Dictionary(Of String, String) From {{"H092", "10"}})
+        Assert.Contains("入力したデータを登録しました", w1.Html)
+        w2.Post("登録ボタン", New Dictionary(Of String, String) From {{"H092", "20"}})
+        Assert.Contains("他のユーザが処理しました。メニューに戻ってください。", w2.Html)
+        Assert.Equal(10D, TestDb.Value("SELECT H0092 FROM HENKT22 WHERE TCD = 27 AND HCD = 471"))
+    End Sub
+
     ''' <summary>県のメニューの進行状況確認：組合ごとの状況F（変更申請）の PDF</summary>
     <Fact>
     Public Sub 進行状況確認()

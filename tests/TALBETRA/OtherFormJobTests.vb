@@ -90,7 +90,7 @@ Public Class OtherFormJobTests
 
     ''' <summary>
     ''' 様式６－１（１－４）続紙（J060114Z画）は（１－３）の続紙 J060113Z画 を継いで区分だけを替える：様式７－２（１）附表続紙に
-    ''' 事業が 10 あると開いたとき DIV 13 の行が残って事業名が出る。登録しないで戻ると DIV 13 だけを消して（１－３）の
+    ''' 事業が 10 あると開いたとき DIV 13 の行が残って事業名と割合区分（事業コード 281016 は「１」）が出る。登録しないで戻ると DIV 13 だけを消して（１－３）の
     ''' DIV 10 の行は残し、登録は DIV 13 の行を書く
     ''' </summary>
     <Fact>
@@ -98,8 +98,10 @@ Public Class OtherFormJobTests
         TestDb.Exec("INSERT INTO JISY08F21F (NENDO, TCD, HCD, DIV, CHKKEY, J0001, J0002, J0003, J0004, J0010, J0011)" &
                     " SELECT ?, 38, 386, d, '202400000038386' || d, '', '', '', '', ? || d, d * 100 FROM generate_series(1, 10) AS d", 年度, "事業")
         TestDb.Exec("INSERT INTO JISY07011 (NENDO, TCD, HCD, DIV, J2201) VALUES (?, 38, 386, 10, 5)", 年度)
+        TestDb.Exec("UPDATE JISY08F21F SET J0001 = '281016' WHERE TCD = 38 AND DIV = 1")
         Dim w As WebForm = Open("JMENU1", 386, 2, "様060114Z", "J060114Z画")
         Assert.Equal("事業1", w.Value("J204001"))
+        Assert.Matches("id=""割合区分01"">１<", w.Html)
         w.Post("戻るボタン")
         Assert.EndsWith("/TALBETRA/JMENU1.aspx", w.Url.AbsolutePath)
         Assert.Equal("10", CStr(TestDb.Value("SELECT string_agg(DIV::text, ',') FROM JISY07011 WHERE TCD = 38 AND HCD = 386")))
