@@ -102,7 +102,7 @@ Public Class B2MENU11
                     gdiv = CInt(param(5))
                     gken = param(6)
                     ggap = param(7)
-                    gopt3 = param(12)
+                    If param.Length > 12 Then gopt3 = param(12)
 
                 End If
                 'cookie消す
@@ -602,7 +602,7 @@ Public Class B2MENU11
         Finally
             If firstflg = True Then
                 dbj.Disconnect()
-                rsv.Dispose()
+                If rsv IsNot Nothing Then rsv.Dispose()
             End If
             dbj.Dispose()
         End Try
@@ -1284,7 +1284,7 @@ Public Class B2MENU11
                 Me.DWNAME.Value = ""
                 Me.DWPATH.Value = ""
 
-                If Not IsUnderWorkPath(dwPath) Then Exit Try
+                If Not String.Equals(dwPath, CType(Session("B2MENU11_DWPATH"), String)) OrElse Not IsUnderWorkPath(dwPath) Then Exit Try
 
                 Dim res As System.Web.HttpResponse = System.Web.HttpContext.Current.Response
                 res.Clear()
@@ -1297,6 +1297,13 @@ Public Class B2MENU11
                 res.SuppressContent = True
 
             Catch ex As Exception
+                With System.Web.HttpContext.Current.Response
+                    .ClearHeaders()
+                    .ClearContent()
+                    .ContentType = "text/html"
+                End With
+                MSG_STR.Value = ex.Message
+                MSG_KBN.Value = "1"
             End Try
         End If
         If 処理.Value = "出力処理" Then
@@ -1326,12 +1333,12 @@ Public Class B2MENU11
 
         CSV出力処理 = False
 
-        年度 = 年度_SV.Value
+        年度 = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
 
         '業務選択画面で選択した都道府県・保険者
 
-        都道府県番号 = Val(TCD_SV.Value)
-        保険者番号 = Val(HCD_SV.Value)
+        都道府県番号 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        保険者番号 = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
 
         Dim strWorkPath = System.Configuration.ConfigurationManager.AppSettings("WorkPath")
         Dim strTempFPath = "OUT_" + 都道府県番号 + 保険者番号 + "_" + DateTime.Now.ToString("yyyyMMdd") + "_" + DateTime.Now.ToString("HHmmss") + DateTime.Now.Millisecond.ToString("000")
@@ -1365,6 +1372,7 @@ Public Class B2MENU11
             Else
                 DWNAME.Value = csvName
                 DWPATH.Value = strWorkPath & "\" & strTempFPath & "\" & csvName
+                Session("B2MENU11_DWPATH") = DWPATH.Value
                 処理.Value = "ダウンロード"
             End If
 
@@ -1556,9 +1564,9 @@ Public Class B2MENU11
 
         Catch ex As Exception
         Finally
-            rdm.Dispose()
-            dbj.Dispose()
+            If rdm IsNot Nothing Then rdm.Dispose()
             dbj.Disconnect()
+            dbj.Dispose()
         End Try
 
     End Function
