@@ -79,7 +79,7 @@ Public Class B2MENU21
                     gdiv = cPara(5)
                     gken = cPara(6)
                     ggap = cPara(7)
-                    gopt3 = cPara(12)
+                    If cPara.Length > 12 Then gopt3 = cPara(12)
                 End If
 
                 '取得したクッキーをクリア（変な値を取得し続けるため）
@@ -529,7 +529,7 @@ Public Class B2MENU21
         Finally
             If DBClosed = True Then
                 dbj.Disconnect()
-                OdbcReader.Dispose()
+                If OdbcReader IsNot Nothing Then OdbcReader.Dispose()
             End If
             dbj.Dispose()
         End Try
@@ -1051,7 +1051,7 @@ Public Class B2MENU21
                 Me.DWNAME.Value = ""
                 Me.DWPATH.Value = ""
                 Dim dwResponse As HttpResponse = HttpContext.Current.Response
-                If IsUnderWorkPath(dwPath) = False Then
+                If Not String.Equals(dwPath, CType(Session("B2MENU21_DWPATH"), String)) OrElse IsUnderWorkPath(dwPath) = False Then
                     Exit Try
                 End If
                 dwResponse.Clear()
@@ -1063,6 +1063,13 @@ Public Class B2MENU21
                 dwResponse.Flush()
                 dwResponse.SuppressContent = True
             Catch ex As Exception
+                With HttpContext.Current.Response
+                    .ClearHeaders()
+                    .ClearContent()
+                    .ContentType = "text/html"
+                End With
+                MSG_STR.Value = ex.Message
+                MSG_KBN.Value = "1"
             End Try
         End If
         If 処理.Value = "出力処理" Then
@@ -1089,9 +1096,9 @@ Public Class B2MENU21
 
         CSV出力処理 = False
 
-        strWareki = 年度_SV.Value
-        strDBName = Val(TCD_SV.Value)
-        wfn = Val(HCD_SV.Value)
+        strWareki = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+        strDBName = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        wfn = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
         Dim csvName As String = Path.GetFileName(CSV.Value)
 
         Dim strWorkPath As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath")
@@ -1121,6 +1128,7 @@ Public Class B2MENU21
             End If
             DWNAME.Value = csvName
             DWPATH.Value = strWorkPath & "\" & fn & "\" & csvName
+            Session("B2MENU21_DWPATH") = DWPATH.Value
 
             処理.Value = "ダウンロード"
             cm.Log_Put(userid.Value, strWareki, strWareki, HNM.Text, "組合特定", "ＣＳＶ出力処理　" & 様式名 & "（正常終了）", "")
@@ -1276,9 +1284,11 @@ Public Class B2MENU21
 
         Catch ex As Exception
         Finally
-            OdbcReader.Dispose()
-            dbj.Dispose()
+            If OdbcReader IsNot Nothing Then
+                OdbcReader.Dispose()
+            End If
             dbj.Disconnect()
+            dbj.Dispose()
         End Try
         Return rtn
 
