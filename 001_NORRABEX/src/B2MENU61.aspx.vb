@@ -91,7 +91,7 @@ Public Class B2MENU61
                     gdiv = splited(5)
                     gken = splited(6)
                     ggap = splited(7)
-                    gopt3 = splited(12)
+                    If splited.Length > 12 Then gopt3 = splited(12)
 
                 End If
                 ' 消す
@@ -543,7 +543,7 @@ Public Class B2MENU61
         Finally
             If IsConnect = True Then
                 db.Disconnect()
-                dr.Dispose()
+                If dr IsNot Nothing Then dr.Dispose()
             End If
             db.Dispose()
         End Try
@@ -1175,7 +1175,7 @@ Public Class B2MENU61
             Try
                 DWNAME.Value = ""
                 DWPATH.Value = ""
-                If Not IsInWorkPath(wpath) Then
+                If Not String.Equals(wpath, CType(Session("B2MENU61_DWPATH"), String)) OrElse Not IsInWorkPath(wpath) Then
                     Exit Try
                 End If
                 Dim res As HttpResponse = System.Web.HttpContext.Current.Response
@@ -1191,6 +1191,13 @@ Public Class B2MENU61
                 res.Flush()
                 res.SuppressContent = True
             Catch ex As Exception
+                With System.Web.HttpContext.Current.Response
+                    .ClearHeaders()
+                    .ClearContent()
+                    .ContentType = "text/html"
+                End With
+                MSG_STR.Value = ex.Message
+                MSG_KBN.Value = "1"
             Finally
             End Try
         End If
@@ -1222,9 +1229,9 @@ Public Class B2MENU61
 
         result = False
 
-        wDir = 年度_SV.Value
-        wTCD = Val(TCD_SV.Value)
-        wHCD = Val(HCD_SV.Value)
+        wDir = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+        wTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        wHCD = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
         Dim out_dir As String = ConfigurationManager.AppSettings("WorkPath")
         Dim OutputDir As String = "OUT_" + wTCD + wHCD + "_" + DateTime.Now.ToString("yyyyMMdd") + "_" + DateTime.Now.ToString("HHmmss") + DateTime.Now.Millisecond.ToString("000")
         Try
@@ -1254,6 +1261,7 @@ Public Class B2MENU61
             Else
                 DWNAME.Value = csvName
                 DWPATH.Value = out_dir + "\" + OutputDir + "\" + csvName
+                Session("B2MENU61_DWPATH") = DWPATH.Value
                 処理.Value = "ダウンロード"
                 cm.Log_Put(userid.Value, wDir, wDir, HNM.Text, "組合特定", "ＣＳＶ出力処理　" & 様式名 & "（正常終了）", "")
                 result = True
@@ -1425,9 +1433,9 @@ Public Class B2MENU61
         Catch ex As Exception
 
         Finally
-            dr.Dispose()
-            db.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
             db.Disconnect()
+            db.Dispose()
 
         End Try
 
