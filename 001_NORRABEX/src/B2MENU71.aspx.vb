@@ -77,7 +77,7 @@ Partial Public Class B2MENU71
                     gdiv = CInt(pPara(5))
                     gken = pPara(6)
                     ggap = pPara(7)
-                    gopt3 = pPara(12)
+                    If pPara.Length > 12 Then gopt3 = pPara(12)
                 End If
                 '
                 Response.Cookies("klparam").Value = Nothing
@@ -532,7 +532,9 @@ Partial Public Class B2MENU71
         Finally
             If IsOpen = True Then
                 cn.Disconnect()
-                rs.Dispose()
+                If rs IsNot Nothing Then
+                    rs.Dispose()
+                End If
             End If
             cn.Dispose()
         End Try
@@ -1150,7 +1152,7 @@ Partial Public Class B2MENU71
                 DWNAME.Value = ""
                 DWPATH.Value = ""
 
-                If IsInWorkPath(strWPATH) Then
+                If String.Equals(strWPATH, CType(Session.Item("B2MENU71_DWPATH"), String)) AndAlso IsInWorkPath(strWPATH) Then
                     With System.Web.HttpContext.Current.Response
                         .Clear()
                         .Buffer = True
@@ -1168,7 +1170,13 @@ Partial Public Class B2MENU71
                 End If
 
             Catch ex As Exception
-
+                With System.Web.HttpContext.Current.Response
+                    .ClearHeaders()
+                    .ClearContent()
+                    .ContentType = "text/html"
+                End With
+                MSG_STR.Value = ex.Message
+                MSG_KBN.Value = "1"
             End Try
 
         End If
@@ -1195,9 +1203,9 @@ Partial Public Class B2MENU71
 
         CSV出力処理 = False
 
-        nd = 年度_SV.Value
-        tcd = Val(TCD_SV.Value)
-        hcd = Val(HCD_SV.Value)
+        nd = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+        tcd = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        hcd = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
 
         Dim WORK_DIR As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath")
         Dim WORK_DIR1 As String = "OUT_" & tcd & hcd & "_" & System.DateTime.Now.ToString("yyyyMMdd") & "_" & System.DateTime.Now.ToString("HHmmss") & System.DateTime.Now.Millisecond.ToString("000")
@@ -1236,6 +1244,7 @@ Partial Public Class B2MENU71
 
             DWNAME.Value = CSV.Value
             DWPATH.Value = WORK_DIR & "\" & WORK_DIR1 & "\" & CSV.Value
+            Session.Item("B2MENU71_DWPATH") = DWPATH.Value
             処理.Value = "ダウンロード"
 
             cm.Log_Put(userid.Value, nd, nd, HNM.Text, "組合特定", "ＣＳＶ出力処理　" & 様式名 & "（正常終了）", "")
@@ -1409,9 +1418,11 @@ Partial Public Class B2MENU71
 
         Catch ex As Exception
         Finally
-            rs.Dispose()
-            Db_pp.Dispose()
+            If rs IsNot Nothing Then
+                rs.Dispose()
+            End If
             Db_pp.Disconnect()
+            Db_pp.Dispose()
         End Try
     End Function
 
