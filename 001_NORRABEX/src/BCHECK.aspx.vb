@@ -52,9 +52,9 @@ Public Class BCHECK
             Timer1.Interval = 10000
 
             ' The name is unique per user and start time down to milliseconds. It is kept in the
-            ' session so later ticks read the same file.
+            ' page's view state so later ticks of this page read the same file.
             Dim pResultFile As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath") + "\" + guserid + DateTime.Now.ToString("yyyyMMddhhmmssfff") + ".tmp"
-            Session("ResultFile") = pResultFile
+            ViewState("ResultFile") = pResultFile
             Dim wDB As String = "kokuho"
             If Not Session("DSN") Is Nothing Then
                 wDB = CStr(Session("DSN"))
@@ -86,7 +86,7 @@ Public Class BCHECK
             End If
         End If
 
-        Dim pResultFile1 As String = Session("ResultFile")
+        Dim pResultFile1 As String = ViewState("ResultFile")
         ' Status formats are "M,step,total" for progress, "9,message" for failure and "0,..." for
         ' success. An empty read means nothing has been written yet, so polling continues.
         Dim wStr As String = cm2.TaskRead(pResultFile1)

@@ -274,4 +274,27 @@ Public Class NorrabexJobTests
         Assert.Equal("?mode=error", w.Url.Query)
     End Sub
 
+    ''' <summary>同じセッションの二つの窓で一括チェック（変更申請、続けて実績報告）を始めても、先の窓は自分の結果（変更申請）へ進む（長崎県 42）</summary>
+    <Fact>
+    Public Sub 二つの窓の一括チェック()
+        TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 42")
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, TNM, HNM) VALUES (42, 742, '長崎県', ?)", "長崎テスト組合")
+        Dim w As New WebForm
+        w.Get("/KLKYO/login.aspx")
+        w.Post("LOGIN", New Dictionary(Of String, String) From {
+            {"USERID", "user42"}, {"TCD", "42"}, {"HCD", "742"}, {"NENGETSU", "2024/04/01"}, {"NENDO", "2024/01/01"}})
+        w.Get("/NORRABEX/B2MENU11.aspx")
+        Dim tick As New Dictionary(Of String, String) From {{"__EVENTTARGET", "Timer1"}, {"__EVENTARGUMENT", ""}}
+        w.Get("/NORRABEX/BCHECK.aspx?P=K1,1,1,0")
+        w.Post(Nothing, tick)
+        Dim aHtml As String = w.Html, aUrl As Uri = w.Url
+        w.Get("/NORRABEX/BCHECK.aspx?P=S1,1,1,0")
+        w.Post(Nothing, tick)
+        w.Html = aHtml
+        w.Url = aUrl
+        RunCheck(w)
+        AtPage(w, "HJERR様")
+        Assert.Contains("変更申請チェック結果", w.Html)
+    End Sub
+
 End Class
