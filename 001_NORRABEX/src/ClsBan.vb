@@ -178,6 +178,7 @@ Public Class ClsBan
                 ' An insurer with no status row for the year is skipped silently; HT2作 must have
                 ' created it first.
                 If dr2.HasRows Then
+                    dr2.Read()
                     Dim strSQL3 As String
                     strSQL3 = ""
                     strSQL3 += " Update 状況F"
@@ -277,6 +278,7 @@ Public Class ClsBan
                 dr2 = db.ExecuteSql2(strSQL2, -1)
                 ' Only existing rows are stamped; missing rows are skipped without an error.
                 If dr2.HasRows Then
+                    dr2.Read()
                     Dim strSQL3 As String
                     strSQL3 = ""
                     strSQL3 += " Update 状況F"
@@ -433,6 +435,7 @@ Public Class ClsBan
                 strSQL2 += ";"
                 dr2 = db.ExecuteSql2(strSQL2, -1)
                 If dr2.HasRows Then
+                    dr2.Read()
                     Dim strSQL3 As String
                     strSQL3 = ""
                     strSQL3 += " Update 状況F"
@@ -525,6 +528,7 @@ Public Class ClsBan
                 strSQL2 += ";"
                 dr2 = db.ExecuteSql2(strSQL2, -1)
                 If dr2.HasRows Then
+                    dr2.Read()
                     Dim strSQL3 As String
                     strSQL3 = ""
                     strSQL3 += " Update 状況F"
@@ -788,7 +792,7 @@ Public Class ClsBan
         Catch ex As Exception
             Throw New Exception("GetWareki" & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
         Return rtn
