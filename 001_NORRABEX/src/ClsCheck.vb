@@ -180,7 +180,7 @@ Public Class ClsCheck
         Catch ex As Exception
             Throw New Exception("HJERR作 " & ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 
@@ -486,7 +486,7 @@ Public Class ClsCheck
         Catch ex As Exception
             Throw New Exception("HT022CHK2 " & ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 
@@ -628,7 +628,7 @@ Public Class ClsCheck
         Catch ex As Exception
             Throw New Exception("HT02CHK4 " & ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 
@@ -750,7 +750,7 @@ Public Class ClsCheck
         Catch ex As Exception
             Throw New Exception("JT02CHK3 " & ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 
@@ -1159,7 +1159,7 @@ Public Class ClsCheck
         Catch ex As Exception
             Throw New Exception("JT22CHK41 " & ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 
@@ -1501,7 +1501,7 @@ Public Class ClsCheck
         Catch ex As Exception
             Throw New Exception("JT22CHK43 " & ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 
@@ -1572,7 +1572,8 @@ Public Class ClsCheck
             myReader.Dispose()
         Catch ex As Exception
             Throw New Exception("Refer " & ex.Message, ex)
-
+        Finally
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 
@@ -1600,7 +1601,8 @@ Public Class ClsCheck
             myReader.Dispose()
         Catch ex As Exception
             Throw New Exception("Refer2 " & ex.Message, ex)
-
+        Finally
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 
