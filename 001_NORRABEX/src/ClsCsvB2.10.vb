@@ -639,17 +639,22 @@ Partial Public Class ClsCsvB2
             ' the inner exception.
             Throw New Exception("JB02023CV " & ex.Message, ex)
         Finally
+            ' This closes the reader when the Try exited before disposing it.
+            If tas IsNot Nothing Then
+                tas.Dispose()
+            End If
             ' This closes the writer when the Try exited early. Otherwise the file would still be
             ' held open when the delete below runs.
+            Dim wErr As Boolean = flgOpen
             If flgOpen Then
                 swHD03.Close()
             End If
-            ' This runs on success and on failure alike. With zero data rows the header-only file
-            ' is removed. With one or more rows the file is kept and wCnt is added to BETCNT, even
-            ' when an exception interrupted the loop partway and only some rows were written.
-            If wCnt = 0 And System.IO.File.Exists(pPATH) Then
+            ' This runs on success and on failure alike. With zero data rows, or when the Try
+            ' exited early, the file is removed. Otherwise the file is kept and wCnt is added to
+            ' BETCNT.
+            If (wCnt = 0 Or wErr) And System.IO.File.Exists(pPATH) Then
                 System.IO.File.Delete(pPATH)
-            Else
+            ElseIf Not wErr Then
                 BETCNT += wCnt
             End If
         End Try
