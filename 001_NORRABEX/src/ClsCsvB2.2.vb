@@ -36,11 +36,11 @@ Partial Public Class ClsCsvB2
 
             'UPGRADE_WARNING: オブジェクト FDWFLD() の既定プロパティを解決できませんでした。 詳細については、'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"' をクリックしてください。
             If 項目.IndexOf("&") >= 0 Then
-                ' Each part joined by "&" is looked up on its own, always starting at record 1,
+                ' Each part joined by "&" is looked up on its own, starting at the same record,
                 ' and the results are concatenated. A part with no match adds an empty string.
                 Dim br項目() As String = Split(項目, "&")
                 For i1 As Integer = 0 To br項目.Length - 1
-                    戻り値 &= ワーク参照2(テーブル, br項目(i1), 条件, 1)
+                    戻り値 &= ワーク参照2(テーブル, br項目(i1), 条件, ST_POS)
                 Next
                 Return 戻り値
             End If
@@ -70,9 +70,11 @@ Partial Public Class ClsCsvB2
 
             'UPGRADE_WARNING: オブジェクト FDWFLD() の既定プロパティを解決できませんでした。 詳細については、'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"' をクリックしてください。
             WFELD = Split(CStr(FDWFLD(TBL_CNT, 1)), ",")
+            For I = 0 To WFELD.Length - 1
+                WFELD(I) = WFELD(I).Replace(Chr(34), "")
+            Next
 
             For J = 0 To 条件テーブル.GetLength(0) - 1
-                WFELD(I) = WFELD(I).Replace(Chr(34), "")
                 If 条件テーブル(J, 0) = "" Then Exit For
                 For I = 0 To WFELD.Length - 1
                     If 条件テーブル(J, 0) = WFELD(I) Then
@@ -342,7 +344,7 @@ Partial Public Class ClsCsvB2
         Catch ex As Exception
             Throw New Exception("保険者マスタ取得エラー " & ex.Message, ex)
         Finally
-            DR.Dispose()
+            If DR IsNot Nothing Then DR.Dispose()
 
         End Try
     End Function
@@ -449,7 +451,7 @@ Partial Public Class ClsCsvB2
 
             Throw New Exception("FILENAME " & ex.Message, ex)
         Finally
-            DR.Dispose()
+            If DR IsNot Nothing Then DR.Dispose()
         End Try
 
     End Function
