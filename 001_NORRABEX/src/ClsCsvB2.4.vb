@@ -691,19 +691,24 @@ Partial Public Class ClsCsvB2
             '
         Catch ex As Exception
             ' Adds the method name to the message and keeps the original exception as the inner
-            ' exception. The Finally block still runs, so rows written before the failure are kept
-            ' and counted in BETCNT even though the call throws.
+            ' exception. The Finally block still runs, and removes a file left partly written by the
+            ' failure without adding its rows to BETCNT.
             Throw New Exception("HB02021CV " & ex.Message, ex)
         Finally
+            If rs IsNot Nothing Then
+                rs.Dispose()
+            End If
             ' Closing here flushes whatever was buffered when an exception left the writer open.
+            Dim wErr As Boolean = FileOpen
             If FileOpen Then
                 sw.Close()
             End If
             ' Zero rows means either the query found nothing or it failed before the first line
-            ' was written. In both cases the header-only file is removed.
-            If wRecCount = 0 And System.IO.File.Exists(pPATH) Then
+            ' was written. In both cases the header-only file is removed, and so is a partial file
+            ' after a failure.
+            If (wRecCount = 0 Or wErr) And System.IO.File.Exists(pPATH) Then
                 System.IO.File.Delete(pPATH)
-            Else
+            ElseIf Not wErr Then
                 ' BETCNT accumulates across calls and is never reset in this method, so a run over
                 ' several years or selections adds up every exported row.
                 BETCNT = BETCNT + wRecCount
