@@ -424,19 +424,24 @@ Partial Public Class ClsCsvB2
 
         Catch ex As Exception
             ' The message is prefixed with the method name, and the original exception is kept as
-            ' InnerException. The Finally block still runs, closing the writer and applying the
-            ' delete-or-count step.
+            ' InnerException. The Finally block still runs, closing the writer and deleting the
+            ' partial file.
             Throw New Exception("HB02022CV" + " " + ex.Message, ex)
         Finally
+            If dbSELECT IsNot Nothing Then
+                dbSELECT.Dispose()
+                dbSELECT = Nothing
+            End If
+            Dim wErr As Boolean = sw
             If sw = True Then
                 sw1.Close()
 
             End If
 
             '件数ゼロならファイル消す
-            If intRCNT = 0 And (System.IO.File.Exists(pPATH)) Then
+            If (intRCNT = 0 Or wErr) And (System.IO.File.Exists(pPATH)) Then
                 System.IO.File.Delete(pPATH)
-            Else
+            ElseIf Not wErr Then
                 'ファイル件数
                 BETCNT = BETCNT + intRCNT
 
