@@ -483,19 +483,20 @@ Partial Public Class ClsCsvB2
 
         Catch ex As Exception
             ' The method name is prefixed to the message and the original is kept as the inner
-            ' exception. Finally still runs first, closing the writer and deleting or counting the
+            ' exception. Finally still runs first, closing the writer and deleting the partial
             ' file.
             Throw New Exception("HB02023CV " & ex.Message, ex)
         Finally
+            If dbReader1 IsNot Nothing Then dbReader1.Dispose()
+            Dim wErr As Boolean = blnOut
             If blnOut = True Then sw.Close()
             ' A run that wrote no data rows deletes the file, header included, so an empty export
-            ' leaves no file behind. The check also runs after an exception, when partial rows may
-            ' already exist.
-            If i_cnt = 0 And IO.File.Exists(pPATH) Then
+            ' leaves no file behind. After an exception the partial file is deleted as well.
+            If (i_cnt = 0 Or wErr) And IO.File.Exists(pPATH) Then
                 IO.File.Delete(pPATH)
-            Else
-                ' BETCNT grows across calls by the rows written here. When rows were written
-                ' before an exception, they are still added here before the exception propagates.
+            ElseIf Not wErr Then
+                ' BETCNT grows across calls by the rows written here. Rows of a failed run are
+                ' not added.
                 BETCNT += i_cnt
             End If
         End Try
