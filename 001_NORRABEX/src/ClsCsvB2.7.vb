@@ -200,14 +200,18 @@ Partial Public Class ClsCsvB2
             ' inner exception.
             Throw New Exception("JB02CV2 " & ex.Message, ex)
         Finally
+            If ds IsNot Nothing Then
+                ds.Dispose()
+            End If
+            Dim wErr As Boolean = fileOpen
             If fileOpen Then
                 swFile.Close()
             End If
             ' A file holding only the header (no data rows) is removed. If rows were written
-            ' before an exception, the partial file is kept and those rows are still counted.
-            If Hcnt = 0 And System.IO.File.Exists(pPATH) = True Then
+            ' before an exception, the partial file is removed too and those rows are not counted.
+            If (Hcnt = 0 Or wErr) And System.IO.File.Exists(pPATH) = True Then
                 Call System.IO.File.Delete(pPATH)
-            Else
+            ElseIf Not wErr Then
                 BETCNT = BETCNT + Hcnt
             End If
         End Try
