@@ -884,16 +884,20 @@ Partial Public Class ClsCsvB2
             ' set at the start is never what a caller receives.
             Throw New Exception("JB02021CV " + ex.Message, ex)
         Finally
+            If cmp IsNot Nothing Then
+                cmp.Dispose()
+            End If
+            Dim wErr As Boolean = bOpenFlag
             If bOpenFlag = True Then
                 objFile.Close()
             End If
 
-            ' The file is deleted only when no data row was written; the header line alone does
-            ' not count. Otherwise the number of rows written is added to BETCNT. This also
-            ' happens when an exception stopped the loop after some rows, so a partial file is
-            ' kept and counted. The delete must come after the close above, because File.Delete
-            ' cannot remove a file this process still holds open through the writer.
-            If nCount = 0 And System.IO.File.Exists(pPATH) = True Then System.IO.File.Delete(pPATH) Else BETCNT += nCount
+            ' The file is deleted when no data row was written; the header line alone does
+            ' not count. It is also deleted, uncounted, when an exception stopped the loop after
+            ' some rows. Otherwise the number of rows written is added to BETCNT. The delete must
+            ' come after the close above, because File.Delete cannot remove a file this process
+            ' still holds open through the writer.
+            If (nCount = 0 Or wErr) And System.IO.File.Exists(pPATH) = True Then System.IO.File.Delete(pPATH) Else If Not wErr Then BETCNT += nCount
 
         End Try
 
