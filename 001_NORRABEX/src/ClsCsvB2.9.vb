@@ -484,19 +484,23 @@ Partial Public Class ClsCsvB2
             ' the message.
             Throw New Exception("JB02022CV " & ex.Message, ex)
         Finally
+            If myReader IsNot Nothing Then
+                myReader.Dispose()
+            End If
             'ファイルを閉じる
+            Dim wErr As Boolean = FileOpenFlg
             If FileOpenFlg = True Then
                 ' Reached only when an exception skipped the normal close, so the file handle is
                 ' released before the delete check.
                 myWriter.Close()
             End If
             'BET-CSVファイルを削除
-            If iCnt = 0 And File.Exists(pPATH) Then
+            If (iCnt = 0 Or wErr) And File.Exists(pPATH) Then
                 ' Also runs after an exception. A file holding only the title row is removed. If
-                ' some rows were written before a failure, the file is kept and those rows are
-                ' still added to BETCNT.
+                ' some rows were written before a failure, the partial file is removed too and
+                ' those rows are not added to BETCNT.
                 File.Delete(pPATH)
-            Else
+            ElseIf Not wErr Then
                 ' Adds this call's rows to the running total shared by all calls on this instance.
                 BETCNT = BETCNT + iCnt
             End If
