@@ -98,7 +98,7 @@ Partial Public Class ClsCsvB2
         Catch ex As Exception
             Throw New Exception("GetWareki " & ex.Message, ex)
         Finally
-            rsG.Dispose()
+            If rsG IsNot Nothing Then rsG.Dispose()
         End Try
     End Function
     Public Function GetWarekiYM(pDate As String) As String
@@ -128,7 +128,7 @@ Partial Public Class ClsCsvB2
         Catch ex As Exception
             Throw New Exception("GetWarekiYM " & ex.Message, ex)
         Finally
-            rsG.Dispose()
+            If rsG IsNot Nothing Then rsG.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -169,7 +169,7 @@ Partial Public Class ClsCsvB2
         Catch ex As Exception
             Throw New Exception("GetWarekiYM " & ex.Message, ex)
         Finally
-            rsG.Dispose()
+            If rsG IsNot Nothing Then rsG.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -252,15 +252,15 @@ Partial Public Class ClsCsvB2
 
             WK_KEKKA = ""
             WK_SUU1 = -1
-            ' Here rows are the first dimension of the loaded table. WK_KEKKA becomes "1" on
+            ' Here rows are the second dimension of the loaded table. WK_KEKKA becomes "1" on
             ' each equal key and is cleared at the first unequal one, so it ends as "1" only
             ' when every key matched.
-            For LOOP1 = 0 To wk_kensaku.GetLength(0) - 1
+            For LOOP1 = 0 To wk_kensaku.GetLength(1) - 1
                 WK_KEKKA = ""
                 ' With no key found in SAKI's field list, WK_SUU2 is -1, this loop never runs
                 ' and no row can match.
                 For LOOP2 = 0 To WK_SUU2
-                    If wk_kensaku(LOOP1, WK_KEY2(LOOP2)) <> wk_source(MOTO_POS, WK_KEY1(LOOP2)) Then
+                    If wk_kensaku(WK_KEY2(LOOP2), LOOP1) <> wk_source(WK_KEY1(LOOP2), MOTO_POS) Then
                         WK_KEKKA = ""
                         Exit For
                     Else
@@ -359,6 +359,8 @@ Partial Public Class ClsCsvB2
             rd.Dispose()
         Catch ex As Exception
             Throw New Exception("Refer", ex)
+        Finally
+            If rd IsNot Nothing Then rd.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -393,6 +395,8 @@ Partial Public Class ClsCsvB2
             rd.Dispose()
         Catch ex As Exception
             Throw New Exception("Refer2 " & ex.Message, ex)
+        Finally
+            If rd IsNot Nothing Then rd.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -468,7 +472,7 @@ Partial Public Class ClsCsvB2
         Catch ex As Exception
             Throw New Exception("Exist1 " & ex.Message, ex)
         Finally
-            rd.Dispose()
+            If rd IsNot Nothing Then rd.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -482,7 +486,7 @@ Partial Public Class ClsCsvB2
         sql = "SELECT " & pItem & " FROM " & pTable &
               " Where " & pItem & "= " & pData
         If pCond <> "" Then
-            sql = sql & "AND " & pCond
+            sql = sql & " AND " & pCond
         End If
         sql = sql & ";"
         Try
@@ -505,7 +509,7 @@ Partial Public Class ClsCsvB2
         Catch ex As Exception
             Throw New Exception("Exist2 " & ex.Message, ex)
         Finally
-            rd.Dispose()
+            If rd IsNot Nothing Then rd.Dispose()
         End Try
     End Function
     Private Function Exist(ByVal pKbn As Integer, ByVal pData As Decimal, ByVal pTable As String,
@@ -516,7 +520,7 @@ Partial Public Class ClsCsvB2
         sql = "SELECT " & pItem & " FROM " & pTable &
               " Where " & pItem & "= " & pData
         If pCond <> "" Then
-            sql = sql & "AND " & pCond
+            sql = sql & " AND " & pCond
         End If
         sql = sql & ";"
         Try
@@ -539,7 +543,7 @@ Partial Public Class ClsCsvB2
         Catch ex As Exception
             Throw New Exception("Exist3 " & ex.Message, ex)
         Finally
-            rd.Dispose()
+            If rd IsNot Nothing Then rd.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -675,11 +679,11 @@ Partial Public Class ClsCsvB2
             Next
             wk_FLDARY = Split(FDWFLD(WK_KEY_TBLNO, 1), ",")
             For L2 = 0 To WK_KEY_WKNO.GetLength(0) - 1
-                wk_FLDARY(L1) = wk_FLDARY(L1).Replace("""", "")
                 If WK_KEY_WKNO(L2, 0) = "" Then
                     Exit For
                 End If
                 For L1 = 0 To wk_FLDARY.Length - 1
+                    wk_FLDARY(L1) = wk_FLDARY(L1).Replace("""", "")
                     If WK_KEY_WKNO(L2, 0) = wk_FLDARY(L1) Then
                         WK_KEY_WKNO(L2, 2) = L1
                         Exit For
