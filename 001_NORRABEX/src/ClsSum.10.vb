@@ -201,12 +201,10 @@ Partial Public Class ClsSum
                         JT02673x2 = cm.Refer2("HENKT01", "H0064", wKey2, "")            '　 査定減の再審査等による増加
                         JT02673x3 = cm.Refer2("HENKT01", "H0064", wKey1, "")            '　 査定減の再審査等による減少
                         JT02673 = JT02673x1 + JT02673x2 - JT02673x3                     '　 査定減
-                        ' JT02672 is never reset inside the loop, so each row's 計 adds onto the
-                        ' value written for the previous insurer row, and the first row starts
-                        ' from zero. The same carry-over holds for JT02712, JT02732, JT02752 and
-                        ' JT02775, so the order of rows from the first query decides every written
-                        ' 計 after the first.
-                        JT02672 = JT02643 - JT02653 + JT02663 + JT02672                 '　 計
+                        ' JT02672 is built from this row's values only, so each insurer row's 計
+                        ' is independent of the others. The same holds for JT02712, JT02732,
+                        ' JT02752 and JT02775.
+                        JT02672 = JT02643 - JT02653 + JT02663 + JT02673                 '　 計
                         '  (4)入院外1日あたり点数
                         JT02683x1 = cm.Refer2("HENKT01", "H0071", wKey, "")             '　 診療（決定）費用額(被保険者)
                         JT02683x2 = cm.Refer2("HENKT01", "H0071", wKey2, "")            '　 診療（決定）による増加
@@ -225,7 +223,7 @@ Partial Public Class ClsSum
                         JT02713x2 = cm.Refer2("HENKT01", "H0074", wKey2, "")            '　 診療（決定）による増加
                         JT02713x3 = cm.Refer2("HENKT01", "H0074", wKey1, "")            '　 診療（決定）による減少
                         JT02713 = JT02713x1 + JT02713x2 - JT02713x3                     '　 診療（決定）費用額(被保険者)
-                        JT02712 = JT02683 - JT02693 + JT02703 + JT02712                 '　 計
+                        JT02712 = JT02683 - JT02693 + JT02703 + JT02713                 '　 計
                         '(6)入院外1件あたり日数
                         JT02723x1 = cm.Refer2("HENKT01", "H0081", wKey, "")             '　 診療（決定）費用額(被保険者)
                         JT02723x2 = cm.Refer2("HENKT01", "H0081", wKey2, "")            '　 診療（決定）による増加
@@ -244,7 +242,7 @@ Partial Public Class ClsSum
                         JT02734x2 = cm.Refer2("HENKT01", "H0084", wKey2, "")            '　 診療（決定）による増加
                         JT02734x3 = cm.Refer2("HENKT01", "H0084", wKey1, "")            '　 診療（決定）による減少
                         JT02734 = JT02734x1 + JT02734x2 - JT02734x3                     '　 診療（決定）費用額(被扶養者)
-                        JT02732 = JT02723 - JT02724 + JT02733 + JT02732                 '　 計
+                        JT02732 = JT02723 - JT02724 + JT02733 + JT02734                 '　 計
                         '(8)1件あたり日数
                         JT02743x1 = cm.Refer2("HENKT01", "H0091", wKey, "")             '　 診療（決定）費用額(被保険者)
                         JT02743x2 = cm.Refer2("HENKT01", "H0091", wKey2, "")            '　 診療（決定）による増加
@@ -263,7 +261,7 @@ Partial Public Class ClsSum
                         JT02754x2 = cm.Refer2("HENKT01", "H0094", wKey2, "")            '　 診療（決定）による増加
                         JT02754x3 = cm.Refer2("HENKT01", "H0094", wKey1, "")            '　 診療（決定）による減少
                         JT02754 = JT02754x1 + JT02754x2 - JT02754x3                     '　 診療（決定）費用額(被扶養者)
-                        JT02752 = JT02743 - JT02744 + JT02753 + JT02752                 '　 計
+                        JT02752 = JT02743 - JT02744 + JT02753 + JT02754                 '　 計
                         '(10)調剤被保険者1人あたり日数及び点数
                         JT02763x1 = cm.Refer2("HENKT01", "H0141", wKey, "")             '　 診療（決定）費用額(被保険者)
                         JT02763x2 = cm.Refer2("HENKT01", "H0141", wKey2, "")            '　 診療（決定）による増加
@@ -281,7 +279,7 @@ Partial Public Class ClsSum
                         JT02774x2 = cm.Refer2("HENKT01", "H0144", wKey2, "")            '　 診療（決定）による増加
                         JT02774x3 = cm.Refer2("HENKT01", "H0144", wKey1, "")            '　 診療（決定）による減少
                         JT02774 = JT02774x1 + JT02774x2 - JT02774x3                     '　 診療（決定）費用額(被扶養者)
-                        JT02775 = JT02763 - JT02764 + JT02773 + JT02775                 '　 計
+                        JT02775 = JT02763 - JT02764 + JT02773 + JT02774                 '　 計
 
                         '--------------------------------------------------------
                         ' 更新処理
@@ -363,7 +361,10 @@ Partial Public Class ClsSum
             Throw New Exception("JT02集8 " & ex.Message, ex)
         Finally
             ' The outer reader is released here on both success and failure. The inner reader is
-            ' released only inside the loop.
+            ' released inside the loop and again here in case a row failed while it was open.
+            If OdbcDR2 IsNot Nothing Then
+                OdbcDR2.Dispose()
+            End If
             If OdbcDR1 IsNot Nothing Then
                 OdbcDR1.Dispose()
             End If

@@ -297,4 +297,33 @@ Public Class NorrabexJobTests
         Assert.Contains("変更申請チェック結果", w.Html)
     End Sub
 
+    ''' <summary>
+    ''' 一括集計（実績報告）JT02集8：計 J0065 ＝ J0061 − J0062 ＋ J0063 ＋ J0064（査定減を含み、前の行から持ち越さない）。
+    ''' 熊本県（43）の組合 343 を使う。
+    ''' </summary>
+    <Fact>
+    Public Sub 一括集計_実績報告_計は査定減を含む()
+        TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 43")
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, TNM, HNM) VALUES (43, 343, '熊本県', ?)", "熊本テスト組合")
+        For Each t As String In {"HENKT01", "HENKT12", "HENKT125", "JISKT02", "JISKT22", "JISKT222", "JISKT223", "JISKT224", "JISKT225", "状況F"}
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 43")
+        Next
+        'H0061 は月 × 100、査定減 H0064 は月
+        For m As Integer = 0 To 14
+            Dim tuki As Date = New Date(2024, 2, 1).AddMonths(m)
+            TestDb.Exec("INSERT INTO HENKT01 (NENDO, TUKI, TCD, HCD, H0061, H0064) VALUES (?, ?, 43, 343, ?, ?)", New Date(2024, 1, 1), tuki, tuki.Month * 100, tuki.Month)
+        Next
+        Dim w As New WebForm
+        w.Get("/KLKYO/login.aspx")
+        w.Post("LOGIN", New Dictionary(Of String, String) From {
+            {"USERID", "user43"}, {"TCD", "43"}, {"HCD", "343"}, {"NENGETSU", "2024/04/01"}, {"NENDO", "2024/01/01"}})
+        w.Get("/NORRABEX/B2MENU61.aspx")
+        w.Post("一括処理", Mode(1))
+        Assert.Contains("一括集計処理が完了しました", w.Html)
+        '2025/02 ＋ 2024/03 − 2024/02 の月：J0061 = 200 + 300 − 200、J0064 = 2 + 3 − 2
+        Assert.Equal(300D, TestDb.Value("SELECT J0061 FROM JISKT02 WHERE TCD = 43 AND HCD = 343"))
+        Assert.Equal(3D, TestDb.Value("SELECT J0064 FROM JISKT02 WHERE TCD = 43 AND HCD = 343"))
+        Assert.Equal(303D, TestDb.Value("SELECT J0065 FROM JISKT02 WHERE TCD = 43 AND HCD = 343"))
+    End Sub
+
 End Class
