@@ -77,7 +77,7 @@ Partial Public Class ClsSum
 
         Finally
 
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
 
         End Try
     End Function
