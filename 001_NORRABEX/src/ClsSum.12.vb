@@ -317,7 +317,8 @@ Partial Public Class ClsSum
             ' the inner exception.
             Throw New Exception("JT22集31 " & ex.Message, ex)
         Finally
-            udr.Dispose()
+            If rdr IsNot Nothing Then rdr.Dispose()
+            If udr IsNot Nothing Then udr.Dispose()
         End Try
 
         Return Ret
