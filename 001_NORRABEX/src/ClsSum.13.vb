@@ -253,7 +253,12 @@ Partial Public Class ClsSum
             ' the function name.
             Throw New Exception("JT22集32 " & ex.Message(), ex)
         Finally
-            dr609.Dispose()
+            If dr619 IsNot Nothing Then
+                dr619.Dispose()
+            End If
+            If dr609 IsNot Nothing Then
+                dr609.Dispose()
+            End If
         End Try
         Return res
     End Function
