@@ -244,7 +244,8 @@ Partial Public Class ClsSum
             Throw New Exception("JT22集33 " & ex.Message, ex)
         Finally
             ' The outer reader is closed on both the success path and the error path.
-            rs.Dispose() 'レコードセットのクローズ
+            If rs2 IsNot Nothing Then rs2.Dispose()
+            If rs IsNot Nothing Then rs.Dispose() 'レコードセットのクローズ
         End Try
 
     End Function
