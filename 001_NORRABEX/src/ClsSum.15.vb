@@ -214,6 +214,9 @@ Partial Public Class ClsSum
             Throw New Exception("JT22集34 " + ex.Message, ex)
         Finally
             ' The outer reader is closed on both success and failure.
+            If rs2 IsNot Nothing Then
+                rs2.Dispose()
+            End If
             If rs IsNot Nothing Then
                 rs.Dispose()
             End If
