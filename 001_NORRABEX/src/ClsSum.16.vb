@@ -222,7 +222,12 @@ Partial Public Class ClsSum
             ' Prefixes the method name and keeps the original exception as InnerException.
             Throw New Exception("JT22集35 " & ex.Message, ex)
         Finally
-            reader.Dispose()
+            If reader2 IsNot Nothing Then
+                reader2.Dispose()
+            End If
+            If reader IsNot Nothing Then
+                reader.Dispose()
+            End If
         End Try
         Return ret
     End Function
@@ -300,6 +305,10 @@ Partial Public Class ClsSum
 
         Catch ex As Exception
             Throw New Exception("Refer " & ex.Message, ex)
+        Finally
+            If reader IsNot Nothing Then
+                reader.Dispose()
+            End If
         End Try
 
         Return myRecord
