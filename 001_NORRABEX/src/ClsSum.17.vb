@@ -34,13 +34,17 @@ Partial Public Class ClsSum
             rscnt = myReader.HasRows
             If rscnt = True Then
                 myReader.Read()
-                Refer2 = CType(myReader(0), Decimal)
+                If Not myReader.IsDBNull(0) Then
+                    Refer2 = CType(myReader(0), Decimal)
+                End If
             End If
             '後処理
             myReader.Dispose()
 
         Catch ex As Exception
             Throw New Exception("Refer2 " + ex.Message, ex)
+        Finally
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 
@@ -48,7 +52,7 @@ Partial Public Class ClsSum
                    , ByVal pItem As String, Optional ByVal pCond As String = "") As Boolean
 
         Exist = False
-        Dim myReader As OdbcDataReader
+        Dim myReader As OdbcDataReader = Nothing
         Dim strSQL As String = ""
         Dim rscnt As Boolean            ' レコード数
 
@@ -79,6 +83,8 @@ Partial Public Class ClsSum
 
         Catch ex As Exception
             Throw New Exception("Exist " + ex.Message, ex)
+        Finally
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 
@@ -86,7 +92,7 @@ Partial Public Class ClsSum
                             , ByVal pItem As String, Optional ByVal pCond As String = "") As Boolean
 
         Exist = False
-        Dim myReader As OdbcDataReader
+        Dim myReader As OdbcDataReader = Nothing
         Dim strSQL As String = ""
         Dim rscnt As Boolean            ' レコード数
 
@@ -117,6 +123,8 @@ Partial Public Class ClsSum
 
         Catch ex As Exception
             Throw New Exception("Exist " + ex.Message, ex)
+        Finally
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 
@@ -124,7 +132,7 @@ Partial Public Class ClsSum
                        , ByVal pItem As String, Optional ByVal pCond As String = "") As Boolean
 
         Exist = False
-        Dim myReader As OdbcDataReader
+        Dim myReader As OdbcDataReader = Nothing
         Dim strSQL As String = ""
         Dim rscnt As Boolean            ' レコード数
 
@@ -156,6 +164,8 @@ Partial Public Class ClsSum
 
         Catch ex As Exception
             Throw New Exception("Exist " + ex.Message, ex)
+        Finally
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 
@@ -188,6 +198,7 @@ Partial Public Class ClsSum
         Catch ex As Exception
             Throw New Exception("GetWareki " + ex.Message, ex)
         Finally
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
 
     End Function
@@ -218,6 +229,7 @@ Partial Public Class ClsSum
         Catch ex As Exception
             Throw New Exception("GetSeireki " + ex.Message, ex)
         Finally
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 
