@@ -242,7 +242,8 @@ Partial Public Class ClsSum
             End If
             Throw New Exception("HT02集6 " & ex.Message, ex)
         Finally
-            oraReader1.Dispose()
+            If oraReader1 IsNot Nothing Then oraReader1.Dispose()
+            If oraReader2 IsNot Nothing Then oraReader2.Dispose()
         End Try
         Return RtnCod
     End Function
