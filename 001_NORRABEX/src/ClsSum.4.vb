@@ -233,7 +233,8 @@ Partial Public Class ClsSum
             Throw New Exception("HT022集31 " & ex.Message, ex)
         Finally
             ' The outer reader is closed on both success and failure.
-            myReader.Dispose()
+            If sReader IsNot Nothing Then sReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
 
         ' A normal return always gives True, because every failure path throws instead.
