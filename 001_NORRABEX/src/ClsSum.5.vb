@@ -238,7 +238,8 @@ Partial Public Class ClsSum
             ' exception. Callers see a failure as this exception, never as a False return.
             Throw New Exception("HT022集32 " & ex.Message, ex)
         Finally
-            rs.Dispose()
+            If rs1 IsNot Nothing Then rs1.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
 
         ' On failure the exception is rethrown, so this only ever returns True.
