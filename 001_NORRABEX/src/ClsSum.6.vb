@@ -256,7 +256,8 @@ Partial Public Class ClsSum
             If ConFlg = True Then db.RollbackTransaction()
             Throw New Exception("HT022集33 " & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr2 IsNot Nothing Then dr2.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
         Return Success
     End Function
