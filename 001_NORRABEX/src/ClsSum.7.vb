@@ -227,8 +227,9 @@ Partial Public Class ClsSum
             ' as the inner exception.
             Throw New Exception("HT022集34 " + ex.Message, ex)
         Finally
-            ' The outer reader is released whether the run succeeds or fails.
-            dr.Dispose()
+            ' The readers are released whether the run succeeds or fails.
+            If dr2 IsNot Nothing Then dr2.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
         Return rtn
     End Function
