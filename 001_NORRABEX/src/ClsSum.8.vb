@@ -292,7 +292,8 @@ Partial Public Class ClsSum
             Throw New Exception("HT022集35 " + ex.Message, ex)
         Finally
             ' The outer reader is disposed whether the run succeeds or fails.
-            myDataReader1.Dispose()
+            If myDataReader2 IsNot Nothing Then myDataReader2.Dispose()
+            If myDataReader1 IsNot Nothing Then myDataReader1.Dispose()
         End Try
 
         Return bln
