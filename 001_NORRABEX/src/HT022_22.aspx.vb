@@ -86,15 +86,16 @@ Partial Public Class HT022印22
             ' below absorbs it, so JMsgBox never writes script text after the PDF bytes.
             Response.End()
 
+        Catch ex As System.Threading.ThreadAbortException
+        Catch ex As Exception
+            JMsgBox("Page_Load", ex.Message)
+        Finally
             '------------------------------------------------------------------
             'リソースの開放もする
             con.Disconnect()
             ds.Dispose()
             rds = Nothing
             '------------------------------------------------------------------
-        Catch ex As System.Threading.ThreadAbortException
-        Catch ex As Exception
-            JMsgBox("Page_Load", ex.Message)
         End Try
 
     End Sub
@@ -267,9 +268,14 @@ Partial Public Class HT022印22
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim strScript As String
         strScript = "<script language=javascript>"
-        strScript += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strScript += "alert('" & JsText(pMsg1) & "\n" & JsText(pMsg2) & "');"
         strScript += "<" & "/script>"
         Response.Write(strScript)
     End Sub
+
+    Private Function JsText(ByVal pText As String) As String
+        If pText Is Nothing Then Return ""
+        Return pText.Replace("\", "\\").Replace("'", "\'").Replace(vbCr, "\r").Replace(vbLf, "\n").Replace("<", "\x3C")
+    End Function
 
 End Class
