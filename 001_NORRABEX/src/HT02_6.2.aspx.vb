@@ -174,6 +174,7 @@ Public Class HT02画6
         Dim Rd As System.Data.Odbc.OdbcDataReader = Nothing
         Dim strSQL As String = ""
         Dim db_HT01 As New OdbcDbIf
+        Dim dbstop As Boolean = False
         Data_Set = False
 
         ' 取得用SQL （見出部分）
@@ -183,6 +184,7 @@ Public Class HT02画6
 
             ' DB接続
             db_HT01.Connect("kokuho", "kokuho", "kokuho", -1)
+            dbstop = True
 
             ' SQL発行
             Rd = db_HT01.ExecuteSql2(strSQL, -1)
@@ -198,14 +200,22 @@ Public Class HT02画6
 
             ' 切断
             db_HT01.Disconnect()
+            dbstop = False
 
             Rd.Dispose()
+            Rd = Nothing
 
             Data_Set = True
 
         Catch ex As Exception
-            ' A failure before Disconnect leaves the connection to OdbcDbIf. Only the alert is
-            ' raised here.
+            ' A failure before Disconnect releases the reader and the connection, then raises the
+            ' alert.
+            If Rd IsNot Nothing Then
+                Rd.Dispose()
+            End If
+            If dbstop = True Then
+                db_HT01.Disconnect()
+            End If
             JMsgBox("Data_Set", ex.Message)
         End Try
 
@@ -504,8 +514,8 @@ Public Class HT02画6
         H094.Text = IIf(Not IsDBNull(Rd("tb1_H0094")) = True, String.Format("{0:###,###,###,##0}", Rd("tb1_H0094")), "0")
         H095.Text = IIf(Not IsDBNull(Rd("tb1_H0095")) = True, String.Format("{0:###,###,###,##0}", Rd("tb1_H0095")), "0")
 
-        ' A null STUKI or ETUKI leaves an empty string. Date.Parse below then throws, and
-        ' Data_Set's catch reports it.
+        ' A null STUKI or ETUKI leaves an empty string, and the range label below is then left
+        ' empty.
         STUKI.Text = IIf(Not IsDBNull(Rd("tb1_STUKI")) = True, String.Format("{0:yyyy/MM/dd}", Rd("tb1_STUKI")), "")
         ETUKI.Text = IIf(Not IsDBNull(Rd("tb1_ETUKI")) = True, String.Format("{0:yyyy/MM/dd}", Rd("tb1_ETUKI")), "")
 
@@ -513,7 +523,9 @@ Public Class HT02画6
         ' below carries the visible period.
         NENDO.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度"
         NENDO.Visible = False
-        年月範囲1.Text = "（" & cm.GetWareki(Date.Parse(STUKI.Text).ToString("yyyyMMdd")) & Date.Parse(STUKI.Text).ToString("年MM月分") & "　～　" & cm.GetWareki(Date.Parse(ETUKI.Text).ToString("yyyyMMdd")) & Date.Parse(ETUKI.Text).ToString("年MM月分") & "）"
+        If STUKI.Text <> "" And ETUKI.Text <> "" Then
+            年月範囲1.Text = "（" & cm.GetWareki(Date.Parse(STUKI.Text).ToString("yyyyMMdd")) & Date.Parse(STUKI.Text).ToString("年MM月分") & "　～　" & cm.GetWareki(Date.Parse(ETUKI.Text).ToString("yyyyMMdd")) & Date.Parse(ETUKI.Text).ToString("年MM月分") & "）"
+        End If
 
         ' These lookups replace the ones made in Page_Load, and the insurer name is now also
         ' narrowed by prefecture. They only run when a row was found.
@@ -553,7 +565,7 @@ Public Class HT02画6
             ' Re-displays with thousands separators, for example 1234567 becomes "1,234,567".
             ' Decimal.Parse with its default number style accepts these separators, so later
             ' parses of the same text work.
-            H004.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H004.Text))
+            H004.Text = String.Format("{0:###,###,###,##0}", CDec(H004.Text))
         End If
         H014.Text = StrConv(H014.Text, VbStrConv.Narrow)
         If IsNumeric(H014.Text) = False Then
@@ -562,7 +574,7 @@ Public Class HT02画6
                 FirstErr = H014
             End If
         Else
-            H014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H014.Text))
+            H014.Text = String.Format("{0:###,###,###,##0}", CDec(H014.Text))
         End If
         H101.Text = StrConv(H101.Text, VbStrConv.Narrow)
         If IsNumeric(H101.Text) = False Then
@@ -571,7 +583,7 @@ Public Class HT02画6
                 FirstErr = H101
             End If
         Else
-            H101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H101.Text))
+            H101.Text = String.Format("{0:###,###,###,##0}", CDec(H101.Text))
         End If
         H105.Text = StrConv(H105.Text, VbStrConv.Narrow)
         If IsNumeric(H105.Text) = False Then
@@ -580,7 +592,7 @@ Public Class HT02画6
                 FirstErr = H105
             End If
         Else
-            H105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H105.Text))
+            H105.Text = String.Format("{0:###,###,###,##0}", CDec(H105.Text))
         End If
         H102.Text = StrConv(H102.Text, VbStrConv.Narrow)
         If IsNumeric(H102.Text) = False Then
@@ -589,7 +601,7 @@ Public Class HT02画6
                 FirstErr = H102
             End If
         Else
-            H102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H102.Text))
+            H102.Text = String.Format("{0:###,###,###,##0}", CDec(H102.Text))
         End If
         H103.Text = StrConv(H103.Text, VbStrConv.Narrow)
         If IsNumeric(H103.Text) = False Then
@@ -598,7 +610,7 @@ Public Class HT02画6
                 FirstErr = H103
             End If
         Else
-            H103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H103.Text))
+            H103.Text = String.Format("{0:###,###,###,##0}", CDec(H103.Text))
         End If
         H294.Text = StrConv(H294.Text, VbStrConv.Narrow)
         If IsNumeric(H294.Text) = False Then
@@ -607,7 +619,7 @@ Public Class HT02画6
                 FirstErr = H294
             End If
         Else
-            H294.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H294.Text))
+            H294.Text = String.Format("{0:###,###,###,##0}", CDec(H294.Text))
         End If
         H005.Text = StrConv(H005.Text, VbStrConv.Narrow)
         If IsNumeric(H005.Text) = False Then
@@ -616,7 +628,7 @@ Public Class HT02画6
                 FirstErr = H005
             End If
         Else
-            H005.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H005.Text))
+            H005.Text = String.Format("{0:###,###,###,##0}", CDec(H005.Text))
         End If
         H015.Text = StrConv(H015.Text, VbStrConv.Narrow)
         If IsNumeric(H015.Text) = False Then
@@ -625,7 +637,7 @@ Public Class HT02画6
                 FirstErr = H015
             End If
         Else
-            H015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H015.Text))
+            H015.Text = String.Format("{0:###,###,###,##0}", CDec(H015.Text))
         End If
         H121.Text = StrConv(H121.Text, VbStrConv.Narrow)
         If IsNumeric(H121.Text) = False Then
@@ -634,7 +646,7 @@ Public Class HT02画6
                 FirstErr = H121
             End If
         Else
-            H121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H121.Text))
+            H121.Text = String.Format("{0:###,###,###,##0}", CDec(H121.Text))
         End If
         H122.Text = StrConv(H122.Text, VbStrConv.Narrow)
         If IsNumeric(H122.Text) = False Then
@@ -643,7 +655,7 @@ Public Class HT02画6
                 FirstErr = H122
             End If
         Else
-            H122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H122.Text))
+            H122.Text = String.Format("{0:###,###,###,##0}", CDec(H122.Text))
         End If
         H123.Text = StrConv(H123.Text, VbStrConv.Narrow)
         If IsNumeric(H123.Text) = False Then
@@ -652,7 +664,7 @@ Public Class HT02画6
                 FirstErr = H123
             End If
         Else
-            H123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H123.Text))
+            H123.Text = String.Format("{0:###,###,###,##0}", CDec(H123.Text))
         End If
         H124.Text = StrConv(H124.Text, VbStrConv.Narrow)
         If IsNumeric(H124.Text) = False Then
@@ -661,7 +673,7 @@ Public Class HT02画6
                 FirstErr = H124
             End If
         Else
-            H124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H124.Text))
+            H124.Text = String.Format("{0:###,###,###,##0}", CDec(H124.Text))
         End If
         H295.Text = StrConv(H295.Text, VbStrConv.Narrow)
         If IsNumeric(H295.Text) = False Then
@@ -670,7 +682,7 @@ Public Class HT02画6
                 FirstErr = H295
             End If
         Else
-            H295.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H295.Text))
+            H295.Text = String.Format("{0:###,###,###,##0}", CDec(H295.Text))
         End If
         H061.Text = StrConv(H061.Text, VbStrConv.Narrow)
         If IsNumeric(H061.Text) = False Then
@@ -679,7 +691,7 @@ Public Class HT02画6
                 FirstErr = H061
             End If
         Else
-            H061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H061.Text))
+            H061.Text = String.Format("{0:###,###,###,##0}", CDec(H061.Text))
         End If
         H062.Text = StrConv(H062.Text, VbStrConv.Narrow)
         If IsNumeric(H062.Text) = False Then
@@ -688,7 +700,7 @@ Public Class HT02画6
                 FirstErr = H062
             End If
         Else
-            H062.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H062.Text))
+            H062.Text = String.Format("{0:###,###,###,##0}", CDec(H062.Text))
         End If
         H063.Text = StrConv(H063.Text, VbStrConv.Narrow)
         If IsNumeric(H063.Text) = False Then
@@ -697,7 +709,7 @@ Public Class HT02画6
                 FirstErr = H063
             End If
         Else
-            H063.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H063.Text))
+            H063.Text = String.Format("{0:###,###,###,##0}", CDec(H063.Text))
         End If
         H064.Text = StrConv(H064.Text, VbStrConv.Narrow)
         If IsNumeric(H064.Text) = False Then
@@ -706,7 +718,7 @@ Public Class HT02画6
                 FirstErr = H064
             End If
         Else
-            H064.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H064.Text))
+            H064.Text = String.Format("{0:###,###,###,##0}", CDec(H064.Text))
         End If
 
         H071.Text = StrConv(H071.Text, VbStrConv.Narrow)
@@ -716,7 +728,7 @@ Public Class HT02画6
                 FirstErr = H071
             End If
         Else
-            H071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H071.Text))
+            H071.Text = String.Format("{0:###,###,###,##0}", CDec(H071.Text))
         End If
         H072.Text = StrConv(H072.Text, VbStrConv.Narrow)
         If IsNumeric(H072.Text) = False Then
@@ -725,7 +737,7 @@ Public Class HT02画6
                 FirstErr = H072
             End If
         Else
-            H072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H072.Text))
+            H072.Text = String.Format("{0:###,###,###,##0}", CDec(H072.Text))
         End If
         H073.Text = StrConv(H073.Text, VbStrConv.Narrow)
         If IsNumeric(H073.Text) = False Then
@@ -734,7 +746,7 @@ Public Class HT02画6
                 FirstErr = H073
             End If
         Else
-            H073.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H073.Text))
+            H073.Text = String.Format("{0:###,###,###,##0}", CDec(H073.Text))
         End If
         H074.Text = StrConv(H074.Text, VbStrConv.Narrow)
         If IsNumeric(H074.Text) = False Then
@@ -743,7 +755,7 @@ Public Class HT02画6
                 FirstErr = H074
             End If
         Else
-            H074.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H074.Text))
+            H074.Text = String.Format("{0:###,###,###,##0}", CDec(H074.Text))
         End If
 
         H081.Text = StrConv(H081.Text, VbStrConv.Narrow)
@@ -753,7 +765,7 @@ Public Class HT02画6
                 FirstErr = H081
             End If
         Else
-            H081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H081.Text))
+            H081.Text = String.Format("{0:###,###,###,##0}", CDec(H081.Text))
         End If
         H082.Text = StrConv(H082.Text, VbStrConv.Narrow)
         If IsNumeric(H082.Text) = False Then
@@ -762,7 +774,7 @@ Public Class HT02画6
                 FirstErr = H082
             End If
         Else
-            H082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H082.Text))
+            H082.Text = String.Format("{0:###,###,###,##0}", CDec(H082.Text))
         End If
         H083.Text = StrConv(H083.Text, VbStrConv.Narrow)
         If IsNumeric(H083.Text) = False Then
@@ -771,7 +783,7 @@ Public Class HT02画6
                 FirstErr = H083
             End If
         Else
-            H083.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H083.Text))
+            H083.Text = String.Format("{0:###,###,###,##0}", CDec(H083.Text))
         End If
         H084.Text = StrConv(H084.Text, VbStrConv.Narrow)
         If IsNumeric(H084.Text) = False Then
@@ -780,7 +792,7 @@ Public Class HT02画6
                 FirstErr = H084
             End If
         Else
-            H084.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H084.Text))
+            H084.Text = String.Format("{0:###,###,###,##0}", CDec(H084.Text))
         End If
 
         H141.Text = StrConv(H141.Text, VbStrConv.Narrow)
@@ -790,7 +802,7 @@ Public Class HT02画6
                 FirstErr = H141
             End If
         Else
-            H141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H141.Text))
+            H141.Text = String.Format("{0:###,###,###,##0}", CDec(H141.Text))
         End If
         H142.Text = StrConv(H142.Text, VbStrConv.Narrow)
         If IsNumeric(H142.Text) = False Then
@@ -799,7 +811,7 @@ Public Class HT02画6
                 FirstErr = H142
             End If
         Else
-            H142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H142.Text))
+            H142.Text = String.Format("{0:###,###,###,##0}", CDec(H142.Text))
         End If
         H143.Text = StrConv(H143.Text, VbStrConv.Narrow)
         If IsNumeric(H143.Text) = False Then
@@ -808,7 +820,7 @@ Public Class HT02画6
                 FirstErr = H143
             End If
         Else
-            H143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H143.Text))
+            H143.Text = String.Format("{0:###,###,###,##0}", CDec(H143.Text))
         End If
         H144.Text = StrConv(H144.Text, VbStrConv.Narrow)
         If IsNumeric(H144.Text) = False Then
@@ -817,7 +829,7 @@ Public Class HT02画6
                 FirstErr = H144
             End If
         Else
-            H144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H144.Text))
+            H144.Text = String.Format("{0:###,###,###,##0}", CDec(H144.Text))
         End If
 
         H091.Text = StrConv(H091.Text, VbStrConv.Narrow)
@@ -827,7 +839,7 @@ Public Class HT02画6
                 FirstErr = H091
             End If
         Else
-            H091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H091.Text))
+            H091.Text = String.Format("{0:###,###,###,##0}", CDec(H091.Text))
         End If
         H092.Text = StrConv(H092.Text, VbStrConv.Narrow)
         If IsNumeric(H092.Text) = False Then
@@ -836,7 +848,7 @@ Public Class HT02画6
                 FirstErr = H092
             End If
         Else
-            H092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H092.Text))
+            H092.Text = String.Format("{0:###,###,###,##0}", CDec(H092.Text))
         End If
         H093.Text = StrConv(H093.Text, VbStrConv.Narrow)
         If IsNumeric(H093.Text) = False Then
@@ -845,7 +857,7 @@ Public Class HT02画6
                 FirstErr = H093
             End If
         Else
-            H093.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H093.Text))
+            H093.Text = String.Format("{0:###,###,###,##0}", CDec(H093.Text))
         End If
         H094.Text = StrConv(H094.Text, VbStrConv.Narrow)
         If IsNumeric(H094.Text) = False Then
@@ -854,7 +866,7 @@ Public Class HT02画6
                 FirstErr = H094
             End If
         Else
-            H094.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H094.Text))
+            H094.Text = String.Format("{0:###,###,###,##0}", CDec(H094.Text))
         End If
         ' Derived totals are always recomputed from the inputs, so anything typed into the
         ' read-only total boxes is ignored. Example: H061 1,000 − H062 200 + H063 30 + H064 4 =
@@ -952,7 +964,7 @@ Public Class HT02画6
 
         If Gamen_Check() = True Then
             ' 更新
-            Call Data_Update()
+            If Data_Update() = False Then Exit Sub
             戻るボタン.OnClientClick = ""
 
             ' 完了メッセージ
