@@ -109,6 +109,8 @@ Public Class HT02印6
         Catch ex As Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            dbCn.Disconnect()
         End Try
 
     End Sub
@@ -272,7 +274,7 @@ Public Class HT02印6
         Dim msg As String
 
         msg = "<script language=javascript>"
-        msg = msg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg = msg & "alert('" & HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg = msg & "<" & "/script>"
 
         Response.Write(msg)
