@@ -165,6 +165,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
         '******************************************************************************
         Dim SQLCmd As String = ""
         Dim odbc As New OdbcDbIf
+        Dim connFlg As Boolean = False
         Data_Set = False
 
         'SQL文の編集
@@ -173,6 +174,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
         Try
             'データベース接続
             odbc.Connect("kokuho", "kokuho", "<password>", -1)
+            connFlg = True
             Rd = odbc.ExecuteSql2(SQLCmd, -1)
             ' With no matching row, the fields keep their markup values and the method still
             ' returns True. Only an exception gives False.
@@ -180,11 +182,16 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 Rd.Read()
                 Call Gamen_Set(Rd)
             End If
-            odbc.Disconnect()
-            Rd.Dispose()
             Data_Set = True
         Catch oExcept As Exception
             Call JMsgBox("Data_Set", oExcept.Message)
+        Finally
+            If connFlg = True Then
+                odbc.Disconnect()
+            End If
+            If Not Rd Is Nothing Then
+                Rd.Dispose()
+            End If
         End Try
     End Function
 
@@ -417,8 +424,10 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
         ETUKI.Text = IIf(Not IsDBNull(Rd("tb1_ETUKI")), String.Format("{0:yyyy/MM/dd}", Rd("tb1_ETUKI")), "")
         NENDO.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度"
         NENDO.Visible = False
-        年月範囲1.Text = "（" & cm.GetWareki(DateTime.Parse(STUKI.Text).ToString("yyyyMMdd")) & DateTime.Parse(STUKI.Text).ToString("年MM月分") & "　～　"
-        年月範囲1.Text &= cm.GetWareki(DateTime.Parse(ETUKI.Text).ToString("yyyyMMdd")) & DateTime.Parse(ETUKI.Text).ToString("年MM月分") & "）"
+        If STUKI.Text <> "" And ETUKI.Text <> "" Then
+            年月範囲1.Text = "（" & cm.GetWareki(DateTime.Parse(STUKI.Text).ToString("yyyyMMdd")) & DateTime.Parse(STUKI.Text).ToString("年MM月分") & "　～　"
+            年月範囲1.Text &= cm.GetWareki(DateTime.Parse(ETUKI.Text).ToString("yyyyMMdd")) & DateTime.Parse(ETUKI.Text).ToString("年MM月分") & "）"
+        End If
         ' These lookups overwrite the names set in Page_Load. The insurer lookup here also filters
         ' on TCD.
         TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD=" & TCD.Text, "")
@@ -460,7 +469,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H004
             End If
         Else
-            H004.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H004.Text))
+            H004.Text = String.Format("{0:###,###,###,##0}", CDec(H004.Text))
         End If
         H014.Text = StrConv(H014.Text, VbStrConv.Narrow)
         If IsNumeric(H014.Text) = False Then
@@ -470,7 +479,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H014
             End If
         Else
-            H014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H014.Text))
+            H014.Text = String.Format("{0:###,###,###,##0}", CDec(H014.Text))
         End If
         H101.Text = StrConv(H101.Text, VbStrConv.Narrow)
         If IsNumeric(H101.Text) = False Then
@@ -480,7 +489,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H101
             End If
         Else
-            H101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H101.Text))
+            H101.Text = String.Format("{0:###,###,###,##0}", CDec(H101.Text))
         End If
         H105.Text = StrConv(H105.Text, VbStrConv.Narrow)
         If IsNumeric(H105.Text) = False Then
@@ -490,7 +499,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H105
             End If
         Else
-            H105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H105.Text))
+            H105.Text = String.Format("{0:###,###,###,##0}", CDec(H105.Text))
         End If
         H102.Text = StrConv(H102.Text, VbStrConv.Narrow)
         If IsNumeric(H102.Text) = False Then
@@ -500,7 +509,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H102
             End If
         Else
-            H102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H102.Text))
+            H102.Text = String.Format("{0:###,###,###,##0}", CDec(H102.Text))
         End If
         H103.Text = StrConv(H103.Text, VbStrConv.Narrow)
         If IsNumeric(H103.Text) = False Then
@@ -510,7 +519,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H103
             End If
         Else
-            H103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H103.Text))
+            H103.Text = String.Format("{0:###,###,###,##0}", CDec(H103.Text))
         End If
         H294.Text = StrConv(H294.Text, VbStrConv.Narrow)
         If IsNumeric(H294.Text) = False Then
@@ -520,7 +529,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H294
             End If
         Else
-            H294.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H294.Text))
+            H294.Text = String.Format("{0:###,###,###,##0}", CDec(H294.Text))
         End If
         H005.Text = StrConv(H005.Text, VbStrConv.Narrow)
         If IsNumeric(H005.Text) = False Then
@@ -530,7 +539,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H005
             End If
         Else
-            H005.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H005.Text))
+            H005.Text = String.Format("{0:###,###,###,##0}", CDec(H005.Text))
         End If
         H015.Text = StrConv(H015.Text, VbStrConv.Narrow)
         If IsNumeric(H015.Text) = False Then
@@ -540,7 +549,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H015
             End If
         Else
-            H015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H015.Text))
+            H015.Text = String.Format("{0:###,###,###,##0}", CDec(H015.Text))
         End If
         H121.Text = StrConv(H121.Text, VbStrConv.Narrow)
         If IsNumeric(H121.Text) = False Then
@@ -550,7 +559,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H121
             End If
         Else
-            H121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H121.Text))
+            H121.Text = String.Format("{0:###,###,###,##0}", CDec(H121.Text))
         End If
         H122.Text = StrConv(H122.Text, VbStrConv.Narrow)
         If IsNumeric(H122.Text) = False Then
@@ -560,7 +569,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H122
             End If
         Else
-            H122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H122.Text))
+            H122.Text = String.Format("{0:###,###,###,##0}", CDec(H122.Text))
         End If
         H123.Text = StrConv(H123.Text, VbStrConv.Narrow)
         If IsNumeric(H123.Text) = False Then
@@ -570,7 +579,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H123
             End If
         Else
-            H123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H123.Text))
+            H123.Text = String.Format("{0:###,###,###,##0}", CDec(H123.Text))
         End If
         H124.Text = StrConv(H124.Text, VbStrConv.Narrow)
         If IsNumeric(H124.Text) = False Then
@@ -580,7 +589,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H124
             End If
         Else
-            H124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H124.Text))
+            H124.Text = String.Format("{0:###,###,###,##0}", CDec(H124.Text))
         End If
         H295.Text = StrConv(H295.Text, VbStrConv.Narrow)
         If IsNumeric(H295.Text) = False Then
@@ -590,7 +599,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H295
             End If
         Else
-            H295.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H295.Text))
+            H295.Text = String.Format("{0:###,###,###,##0}", CDec(H295.Text))
         End If
         H061.Text = StrConv(H061.Text, VbStrConv.Narrow)
         If IsNumeric(H061.Text) = False Then
@@ -600,7 +609,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H061
             End If
         Else
-            H061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H061.Text))
+            H061.Text = String.Format("{0:###,###,###,##0}", CDec(H061.Text))
         End If
         H062.Text = StrConv(H062.Text, VbStrConv.Narrow)
         If IsNumeric(H062.Text) = False Then
@@ -610,7 +619,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H062
             End If
         Else
-            H062.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H062.Text))
+            H062.Text = String.Format("{0:###,###,###,##0}", CDec(H062.Text))
         End If
         H063.Text = StrConv(H063.Text, VbStrConv.Narrow)
         If IsNumeric(H063.Text) = False Then
@@ -620,7 +629,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H063
             End If
         Else
-            H063.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H063.Text))
+            H063.Text = String.Format("{0:###,###,###,##0}", CDec(H063.Text))
         End If
         H064.Text = StrConv(H064.Text, VbStrConv.Narrow)
         If IsNumeric(H064.Text) = False Then
@@ -630,7 +639,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H064
             End If
         Else
-            H064.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H064.Text))
+            H064.Text = String.Format("{0:###,###,###,##0}", CDec(H064.Text))
         End If
         H071.Text = StrConv(H071.Text, VbStrConv.Narrow)
         If IsNumeric(H071.Text) = False Then
@@ -640,7 +649,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H071
             End If
         Else
-            H071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H071.Text))
+            H071.Text = String.Format("{0:###,###,###,##0}", CDec(H071.Text))
         End If
         H072.Text = StrConv(H072.Text, VbStrConv.Narrow)
         If IsNumeric(H072.Text) = False Then
@@ -650,7 +659,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H072
             End If
         Else
-            H072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H072.Text))
+            H072.Text = String.Format("{0:###,###,###,##0}", CDec(H072.Text))
         End If
         H073.Text = StrConv(H073.Text, VbStrConv.Narrow)
         If IsNumeric(H073.Text) = False Then
@@ -660,7 +669,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H073
             End If
         Else
-            H073.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H073.Text))
+            H073.Text = String.Format("{0:###,###,###,##0}", CDec(H073.Text))
         End If
         H074.Text = StrConv(H074.Text, VbStrConv.Narrow)
         If IsNumeric(H074.Text) = False Then
@@ -670,7 +679,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H074
             End If
         Else
-            H074.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H074.Text))
+            H074.Text = String.Format("{0:###,###,###,##0}", CDec(H074.Text))
         End If
         H081.Text = StrConv(H081.Text, VbStrConv.Narrow)
         If IsNumeric(H081.Text) = False Then
@@ -680,7 +689,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H081
             End If
         Else
-            H081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H081.Text))
+            H081.Text = String.Format("{0:###,###,###,##0}", CDec(H081.Text))
         End If
         H082.Text = StrConv(H082.Text, VbStrConv.Narrow)
         If IsNumeric(H082.Text) = False Then
@@ -690,7 +699,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H082
             End If
         Else
-            H082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H082.Text))
+            H082.Text = String.Format("{0:###,###,###,##0}", CDec(H082.Text))
         End If
         H083.Text = StrConv(H083.Text, VbStrConv.Narrow)
         If IsNumeric(H083.Text) = False Then
@@ -700,7 +709,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H083
             End If
         Else
-            H083.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H083.Text))
+            H083.Text = String.Format("{0:###,###,###,##0}", CDec(H083.Text))
         End If
         H084.Text = StrConv(H084.Text, VbStrConv.Narrow)
         If IsNumeric(H084.Text) = False Then
@@ -710,7 +719,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H084
             End If
         Else
-            H084.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H084.Text))
+            H084.Text = String.Format("{0:###,###,###,##0}", CDec(H084.Text))
         End If
         H141.Text = StrConv(H141.Text, VbStrConv.Narrow)
         If IsNumeric(H141.Text) = False Then
@@ -720,7 +729,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H141
             End If
         Else
-            H141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H141.Text))
+            H141.Text = String.Format("{0:###,###,###,##0}", CDec(H141.Text))
         End If
         H142.Text = StrConv(H142.Text, VbStrConv.Narrow)
         If IsNumeric(H142.Text) = False Then
@@ -730,7 +739,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H142
             End If
         Else
-            H142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H142.Text))
+            H142.Text = String.Format("{0:###,###,###,##0}", CDec(H142.Text))
         End If
         H143.Text = StrConv(H143.Text, VbStrConv.Narrow)
         If IsNumeric(H143.Text) = False Then
@@ -740,7 +749,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H143
             End If
         Else
-            H143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H143.Text))
+            H143.Text = String.Format("{0:###,###,###,##0}", CDec(H143.Text))
         End If
         H144.Text = StrConv(H144.Text, VbStrConv.Narrow)
         If IsNumeric(H144.Text) = False Then
@@ -750,7 +759,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H144
             End If
         Else
-            H144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H144.Text))
+            H144.Text = String.Format("{0:###,###,###,##0}", CDec(H144.Text))
         End If
         H091.Text = StrConv(H091.Text, VbStrConv.Narrow)
         If IsNumeric(H091.Text) = False Then
@@ -760,7 +769,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H091
             End If
         Else
-            H091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H091.Text))
+            H091.Text = String.Format("{0:###,###,###,##0}", CDec(H091.Text))
         End If
         H092.Text = StrConv(H092.Text, VbStrConv.Narrow)
         If IsNumeric(H092.Text) = False Then
@@ -770,7 +779,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H092
             End If
         Else
-            H092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H092.Text))
+            H092.Text = String.Format("{0:###,###,###,##0}", CDec(H092.Text))
         End If
         H093.Text = StrConv(H093.Text, VbStrConv.Narrow)
         If IsNumeric(H093.Text) = False Then
@@ -780,7 +789,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H093
             End If
         Else
-            H093.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H093.Text))
+            H093.Text = String.Format("{0:###,###,###,##0}", CDec(H093.Text))
         End If
         H094.Text = StrConv(H094.Text, VbStrConv.Narrow)
         If IsNumeric(H094.Text) = False Then
@@ -790,7 +799,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
                 ctl1 = H094
             End If
         Else
-            H094.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H094.Text))
+            H094.Text = String.Format("{0:###,###,###,##0}", CDec(H094.Text))
         End If
 
         '計算項目
@@ -879,7 +888,9 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
         If Gamen_Check() = False Then
             Exit Sub
         End If
-        Call Data_Update()
+        If Data_Update() = False Then
+            Exit Sub
+        End If
         戻るボタン.OnClientClick = ""
         Call JMsgBox("データ登録", "入力したデータを登録しました。")
         戻るボタン.Focus()

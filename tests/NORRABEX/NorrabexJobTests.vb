@@ -326,4 +326,55 @@ Public Class NorrabexJobTests
         Assert.Equal(303D, TestDb.Value("SELECT J0065 FROM JISKT02 WHERE TCD = 43 AND HCD = 343"))
     End Sub
 
+    ''' <summary>大分県（44）の組合 441 で nendo 年度にログインし、メニュー menuName の様式 form を入力モードで開く</summary>
+    Private Shared Function 入力画面44(ByVal menuName As String, ByVal form As String, ByVal nendo As Integer, ByVal page As String) As WebForm
+        TestDb.Exec("DELETE FROM 保険者マスタ WHERE TCD = 44")
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, TNM, HNM) VALUES (44, 441, '大分県', ?)", "大分テスト組合")
+        For Each t As String In {"HENKT02", "JISKT02", "JISKT22", "JISKT222", "JISKT223", "JISKT224", "JISKT225", "状況F"}
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 44")
+        Next
+        Dim w As New WebForm
+        w.Get("/KLKYO/login.aspx")
+        w.Post("LOGIN", New Dictionary(Of String, String) From {
+            {"USERID", "user44"}, {"TCD", "44"}, {"HCD", "441"}, {"NENGETSU", nendo & "/04/01"}, {"NENDO", nendo & "/01/01"}})
+        w.Get("/NORRABEX/" & menuName & ".aspx")
+        w.Post(form, Mode(2))
+        AtPage(w, page)
+        Return w
+    End Function
+
+    ''' <summary>開始月・終了月が NULL の行（BET前 だけが作ったキー行）でも入力画面が読み込めて、登録できる</summary>
+    <Theory>
+    <InlineData("B2MENU11", "別02", 2024, "HT02画6", "HENKT02", "H061", "H0061")>
+    <InlineData("B2MENU11", "別02", 2025, "HT02画7", "HENKT02", "H061", "H0061")>
+    <InlineData("B2MENU61", "別02", 2024, "JT02画6", "JISKT02", "J061", "J0061")>
+    <InlineData("B2MENU61", "別02", 2025, "JT02画7", "JISKT02", "J061", "J0061")>
+    <InlineData("B2MENU61", "別02022", 2024, "JT022画62", "JISKT22", "J674", "J0674")>
+    Public Sub 入力_開始月と終了月がない行(ByVal menuName As String, ByVal form As String, ByVal nendo As Integer, ByVal page As String, ByVal table As String, ByVal box As String, ByVal col As String)
+        Dim w As WebForm = 入力画面44(menuName, form, nendo, page)
+        TestDb.Exec("UPDATE " & table & " SET STUKI = NULL, ETUKI = NULL WHERE TCD = 44")
+        w.Get("/NORRABEX/" & page & ".aspx")
+        Assert.DoesNotContain("Data_Set", w.Html)
+        w.Post("登録ボタン", New Dictionary(Of String, String) From {{box, "12"}})
+        Assert.Contains("入力したデータを登録しました", w.Html)
+        Dim t As String = If(page = "JT022画62", "JISKT222", table)
+        Assert.Equal(12D, TestDb.Value("SELECT " & col & " FROM " & t & " WHERE TCD = 44 AND HCD = 441"))
+    End Sub
+
+    ''' <summary>登録が断られた（他の利用者が先に登録した）あとの戻るは、登録済みとして状況F の画面F を進めない</summary>
+    <Theory>
+    <InlineData("B2MENU11", 2024, "HT02画6", "HENKT02", "H061")>
+    <InlineData("B2MENU11", 2025, "HT02画7", "HENKT02", "H061")>
+    <InlineData("B2MENU61", 2024, "JT02画6", "JISKT02", "J061")>
+    <InlineData("B2MENU61", 2025, "JT02画7", "JISKT02", "J061")>
+    Public Sub 登録が断られたあとの戻るは登録済みにしない(ByVal menuName As String, ByVal nendo As Integer, ByVal page As String, ByVal table As String, ByVal box As String)
+        Dim w As WebForm = 入力画面44(menuName, "別02", nendo, page)
+        TestDb.Exec("UPDATE " & table & " SET UPDCHK = 'x' WHERE TCD = 44")
+        w.Post("登録ボタン", New Dictionary(Of String, String) From {{box, "5"}})
+        Assert.Contains("他のユーザが処理しました", w.Html)
+        w.Post("戻るボタン")
+        Assert.EndsWith("/NORRABEX/" & menuName & ".aspx", w.Url.AbsolutePath)
+        Assert.NotEqual(1, CInt(TestDb.Value("SELECT COALESCE(MAX(画面F), 0) FROM 状況F WHERE TCD = 44 AND HCD = 441")))
+    End Sub
+
 End Class
