@@ -102,13 +102,13 @@ Public Class HT02印7
             ' Response.End stops the request with a ThreadAbortException, and the empty Catch
             ' below absorbs it so a sent PDF is not reported as an error.
             Response.End()
-
-            dbCn.Disconnect()
-            dstbl.Dispose()
-            RptDataSource = Nothing
         Catch ex As Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            dbCn.Disconnect()
+            dstbl.Dispose()
+            RptDataSource = Nothing
         End Try
 
     End Sub
@@ -272,7 +272,7 @@ Public Class HT02印7
         Dim msg As String
 
         msg = "<script language=javascript>"
-        msg = msg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg = msg & "alert('" & HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg = msg & "<" & "/script>"
 
         Response.Write(msg)
