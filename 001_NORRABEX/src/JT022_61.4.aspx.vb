@@ -434,10 +434,12 @@ Partial Class JT022画61
         Dim dr As OdbcDataReader = Nothing
         Dim strSQL As String = ""
         Dim odbc As New OdbcDbIf
+        Dim dbOpen As Boolean = False
         Data_Set = False
         strSQL = Sql_Select_Set()
         Try
             odbc.Connect("kokuho", "kokuho", "kokuho", -1)
+            dbOpen = True
             dr = odbc.ExecuteSql2(strSQL, -1)
             If dr.HasRows = True Then
                 ' Only the first row is read. Any further rows are ignored.
@@ -446,11 +448,13 @@ Partial Class JT022画61
             End If
 
             ' These two calls run only when no exception was thrown. After an error, the Catch
-            ' block neither disconnects nor disposes the reader.
+            ' block disposes the reader and disconnects.
             odbc.Disconnect()
             dr.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
+            If dbOpen = True Then odbc.Disconnect()
             Call JMsgBox("Data_Set", ex.Message)
         End Try
     End Function
