@@ -100,6 +100,10 @@ Public Class JT022印61
         Catch ex As Exception
             ' Errors before the PDF is written reach the browser as an alert in place of the
             ' report.
+            Try
+                objDbIf.Disconnect()
+            Catch
+            End Try
             JMsgBox("Page_Load", ex.Message)
         End Try
     End Sub
@@ -423,11 +427,11 @@ Public Class JT022印61
     End Function
 
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
-        ' The two messages are placed as they are inside a single-quoted JavaScript string and
+        ' The two messages are encoded for a single-quoted JavaScript string and
         ' shown on separate lines.
         Dim strScript As String = "<script language=javascript>"
 
-        strScript += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strScript += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strScript += "<" & "/script>"
         Response.Write(strScript)
     End Sub
