@@ -192,11 +192,13 @@ Partial Public Class JT022画62
         Dim strSQL As String = ""                               'SQLステートメント
         Dim OdbcDB As New OdbcDbIf.OdbcDbIf
         Dim ret As Boolean = False
+        Dim bConn As Boolean = False
 
         strSQL = Sql_Select_Set()
         Try
             ' DB接続
             OdbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+            bConn = True
             ' SQL実行
             MyDR = OdbcDB.ExecuteSql2(strSQL, -1)
 
@@ -206,14 +208,17 @@ Partial Public Class JT022画62
                 '各項目にデータをセットする
                 Gamen_Set(MyDR)
             End If
-            ' DB切断
-            OdbcDB.Disconnect()
-            MyDR.Dispose()
 
             ret = True
         Catch ex As Exception
             ' Errors are shown to the user rather than rethrown, so the page still renders.
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If bConn Then
+                ' DB切断
+                OdbcDB.Disconnect()
+            End If
+            If MyDR IsNot Nothing Then MyDR.Dispose()
         End Try
         Return ret
     End Function
