@@ -103,7 +103,11 @@ Partial Public Class JT022画62
 
         NENDO.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) + "年度"
         NENDO.Visible = False
-        年月範囲1.Text = "（" + cm.GetWareki(DateTime.Parse(STUKI.Text).ToString("yyyyMMdd")) + DateTime.Parse(STUKI.Text).ToString("年MM月分") + "　～　" + cm.GetWareki(DateTime.Parse(ETUKI.Text).ToString("yyyyMMdd")) + DateTime.Parse(ETUKI.Text).ToString("年MM月分") + "）"
+        If STUKI.Text <> "" AndAlso ETUKI.Text <> "" Then
+            年月範囲1.Text = "（" + cm.GetWareki(DateTime.Parse(STUKI.Text).ToString("yyyyMMdd")) + DateTime.Parse(STUKI.Text).ToString("年MM月分") + "　～　" + cm.GetWareki(DateTime.Parse(ETUKI.Text).ToString("yyyyMMdd")) + DateTime.Parse(ETUKI.Text).ToString("年MM月分") + "）"
+        Else
+            年月範囲1.Text = ""
+        End If
         NENDO.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) + "年度"
         TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD=" & TCD.Text, "")
         HNM.Text = cm.Refer("保険者マスタ", "HNM", "TCD=" & TCD.Text & " And HCD=" & HCD.Text, "")
