@@ -99,8 +99,6 @@ Public Class JT022印62
             Response.End()
 
 
-            DbIf.Disconnect()
-
             DsMain.Dispose()
             Rptdatasource = Nothing
 
@@ -109,6 +107,8 @@ Public Class JT022印62
         Catch ex As Exception
             ' The alert is written into the page output instead of the report.
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            DbIf.Disconnect()
         End Try
     End Sub
     '------------------------------------------------------------------------------------
