@@ -1511,4 +1511,13 @@ Partial Public Class JT022画63
 
     End Function
 
+    ''' <summary>
+    ''' Takes the place of the library numeric test for the field checks above, so a field passes
+    ''' only when Decimal.Parse, with its default style and the current culture, can read it.
+    ''' </summary>
+    Private Shared Function IsNumeric(ByVal value As String) As Boolean
+        Dim parsed As Decimal
+        Return Decimal.TryParse(value, parsed)
+    End Function
+
 End Class
