@@ -73,11 +73,13 @@ Public Class JT022印63
 
         Dim pSQL As String
         pSQL = Sql_Select_Set()
+        Dim connected As Boolean = False
 
         Try
 
             With dbif
                 .Connect("kokuho", "kokuho", "DB_PASSWORD_PLACEHOLDER", -1)
+                connected = True
                 ds = .ExecuteSql3(pSQL, -1)
 
                 ' Reset clears the data sources and path from any earlier render before new ones
@@ -101,6 +103,7 @@ Public Class JT022印63
                 Response.End()
 
                 .Disconnect()
+                connected = False
 
                 ds.Dispose()
                 rds = Nothing
@@ -113,6 +116,10 @@ Public Class JT022印63
             ' carries a script rather than a PDF.
             Call JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            If connected Then
+                dbif.Disconnect()
+            End If
         End Try
 
     End Sub
@@ -377,7 +384,7 @@ Public Class JT022印63
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
 
         Dim pMsg As String = "<script language=javascript>"
-        pMsg = pMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        pMsg = pMsg & "alert('" & HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         pMsg = pMsg & "</script>"
         Response.Write(pMsg)
 
