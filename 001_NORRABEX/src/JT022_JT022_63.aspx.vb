@@ -320,6 +320,7 @@ Partial Public Class JT022画63
         Dim dbdouhuken As OdbcDataReader = Nothing
         Dim strsql As String = ""
         Dim odbc As New OdbcDbIf
+        Dim blnConect As Boolean = False
         Data_Set = False
 
 
@@ -327,6 +328,7 @@ Partial Public Class JT022画63
 
         Try
             odbc.Connect("kokuho", "kokuho", "DB_PASSWORD_PLACEHOLDER", -1)
+            blnConect = True
             dbdouhuken = odbc.ExecuteSql2(strsql, -1)
             ' Read is called only when rows exist, so Gamen_Set never sees an empty reader.
             If dbdouhuken.HasRows Then
@@ -337,6 +339,12 @@ Partial Public Class JT022画63
             dbdouhuken.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If dbdouhuken IsNot Nothing Then
+                dbdouhuken.Dispose()
+            End If
+            If blnConect Then
+                odbc.Disconnect()
+            End If
             JMsgBox("Data_Set", ex.Message)
         End Try
 
