@@ -180,11 +180,13 @@ Public Class JT02画6
 
         Dim cn As New OdbcDbIf   'DB操作クラス
         Dim result As Boolean = False
+        Dim cnst As Boolean = False
 
         SqlStr = Sql_Select_Set()
         Try
             'DB Open
             cn.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)
+            cnst = True
 
             Rd = cn.ExecuteSql2(SqlStr, -1)
 
@@ -194,11 +196,14 @@ Public Class JT02画6
                 Rd.Read()
                 Call Gamen_Set(Rd)
             End If
-            ' When the query throws, these lines are skipped and the Catch shows the error.
+            ' When the query throws, these lines are skipped and the Catch closes the reader and
+            ' connection and shows the error.
             cn.Disconnect()
             Rd.Dispose()
             result = True
         Catch ex As Exception
+            If Rd IsNot Nothing Then Rd.Dispose()
+            If cnst Then cn.Disconnect()
             JMsgBox("Data_Set", ex.Message)
         End Try
         Return result
@@ -448,8 +453,11 @@ Public Class JT02画6
         NENDO.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度"
         '隠し
         NENDO.Visible = False
-        年月範囲1.Text = "（" & cm.GetWareki(DateTime.Parse(STUKI.Text).ToString("yyyyMMdd")) & DateTime.Parse(STUKI.Text).ToString("年MM月分") _
-            & "　～　" & cm.GetWareki(DateTime.Parse(ETUKI.Text).ToString("yyyyMMdd")) & DateTime.Parse(ETUKI.Text).ToString("年MM月分") & "）"
+        ' A null STUKI or ETUKI leaves the range label empty.
+        If STUKI.Text <> "" And ETUKI.Text <> "" Then
+            年月範囲1.Text = "（" & cm.GetWareki(DateTime.Parse(STUKI.Text).ToString("yyyyMMdd")) & DateTime.Parse(STUKI.Text).ToString("年MM月分") _
+                & "　～　" & cm.GetWareki(DateTime.Parse(ETUKI.Text).ToString("yyyyMMdd")) & DateTime.Parse(ETUKI.Text).ToString("年MM月分") & "）"
+        End If
 
         ' The names are read again, and the insurer name is now looked up by both TCD and HCD.
         TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD=" & TCD.Text, "")
@@ -462,6 +470,10 @@ Public Class JT02画6
         Session("UpdChk") = gupdchk
 
         Return True
+    End Function
+    Private Function IsDecimalText(ByVal s As String) As Boolean
+        Dim d As Decimal
+        Return Decimal.TryParse(s, d)
     End Function
     Private Function Gamen_Check() As Boolean
 
@@ -476,13 +488,13 @@ Public Class JT02画6
         lErr = False
         firstTextBox = Nothing
 
-        ' Narrow turns full-width input into half-width, so "１２３" becomes "123". IsNumeric and
+        ' Narrow turns full-width input into half-width, so "１２３" becomes "123". IsDecimalText and
         ' Decimal.Parse both accept thousands separators, so reformatted text like "1,234" passes
         ' again on the next save.
         J004.Text = StrConv(J004.Text, VbStrConv.Narrow)
         ' Empty or non-numeric input is replaced by 0, and only the first failing box is kept for
         ' focus. Every box is still normalised so the whole screen shows consistent values.
-        If Not IsNumeric(J004.Text) Then
+        If Not IsDecimalText(J004.Text) Then
             J004.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -494,7 +506,7 @@ Public Class JT02画6
             J004.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J004.Text))
         End If
         J014.Text = StrConv(J014.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J014.Text) Then
+        If Not IsDecimalText(J014.Text) Then
             J014.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -504,7 +516,7 @@ Public Class JT02画6
             J014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J014.Text))
         End If
         J101.Text = StrConv(J101.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J101.Text) Then
+        If Not IsDecimalText(J101.Text) Then
             J101.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -514,7 +526,7 @@ Public Class JT02画6
             J101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J101.Text))
         End If
         J105.Text = StrConv(J105.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J105.Text) Then
+        If Not IsDecimalText(J105.Text) Then
             J105.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -524,7 +536,7 @@ Public Class JT02画6
             J105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J105.Text))
         End If
         J102.Text = StrConv(J102.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J102.Text) Then
+        If Not IsDecimalText(J102.Text) Then
             J102.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -534,7 +546,7 @@ Public Class JT02画6
             J102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J102.Text))
         End If
         J103.Text = StrConv(J103.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J103.Text) Then
+        If Not IsDecimalText(J103.Text) Then
             J103.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -544,7 +556,7 @@ Public Class JT02画6
             J103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J103.Text))
         End If
         J294.Text = StrConv(J294.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J294.Text) Then
+        If Not IsDecimalText(J294.Text) Then
             J294.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -554,7 +566,7 @@ Public Class JT02画6
             J294.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J294.Text))
         End If
         J005.Text = StrConv(J005.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J005.Text) Then
+        If Not IsDecimalText(J005.Text) Then
             J005.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -564,7 +576,7 @@ Public Class JT02画6
             J005.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J005.Text))
         End If
         J015.Text = StrConv(J015.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J015.Text) Then
+        If Not IsDecimalText(J015.Text) Then
             J015.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -574,7 +586,7 @@ Public Class JT02画6
             J015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J015.Text))
         End If
         J121.Text = StrConv(J121.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J121.Text) Then
+        If Not IsDecimalText(J121.Text) Then
             J121.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -584,7 +596,7 @@ Public Class JT02画6
             J121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J121.Text))
         End If
         J122.Text = StrConv(J122.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J122.Text) Then
+        If Not IsDecimalText(J122.Text) Then
             J122.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -594,7 +606,7 @@ Public Class JT02画6
             J122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J122.Text))
         End If
         J123.Text = StrConv(J123.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J123.Text) Then
+        If Not IsDecimalText(J123.Text) Then
             J123.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -604,7 +616,7 @@ Public Class JT02画6
             J123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J123.Text))
         End If
         J124.Text = StrConv(J124.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J124.Text) Then
+        If Not IsDecimalText(J124.Text) Then
             J124.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -614,7 +626,7 @@ Public Class JT02画6
             J124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J124.Text))
         End If
         J295.Text = StrConv(J295.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J295.Text) Then
+        If Not IsDecimalText(J295.Text) Then
             J295.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -624,7 +636,7 @@ Public Class JT02画6
             J295.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J295.Text))
         End If
         J061.Text = StrConv(J061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J061.Text) Then
+        If Not IsDecimalText(J061.Text) Then
             J061.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -634,7 +646,7 @@ Public Class JT02画6
             J061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J061.Text))
         End If
         J062.Text = StrConv(J062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J062.Text) Then
+        If Not IsDecimalText(J062.Text) Then
             J062.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -644,7 +656,7 @@ Public Class JT02画6
             J062.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J062.Text))
         End If
         J063.Text = StrConv(J063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J063.Text) Then
+        If Not IsDecimalText(J063.Text) Then
             J063.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -654,7 +666,7 @@ Public Class JT02画6
             J063.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J063.Text))
         End If
         J064.Text = StrConv(J064.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J064.Text) Then
+        If Not IsDecimalText(J064.Text) Then
             J064.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -664,7 +676,7 @@ Public Class JT02画6
             J064.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J064.Text))
         End If
         J071.Text = StrConv(J071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J071.Text) Then
+        If Not IsDecimalText(J071.Text) Then
             J071.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -674,7 +686,7 @@ Public Class JT02画6
             J071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J071.Text))
         End If
         J072.Text = StrConv(J072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J072.Text) Then
+        If Not IsDecimalText(J072.Text) Then
             J072.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -684,7 +696,7 @@ Public Class JT02画6
             J072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J072.Text))
         End If
         J073.Text = StrConv(J073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J073.Text) Then
+        If Not IsDecimalText(J073.Text) Then
             J073.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -694,7 +706,7 @@ Public Class JT02画6
             J073.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J073.Text))
         End If
         J074.Text = StrConv(J074.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J074.Text) Then
+        If Not IsDecimalText(J074.Text) Then
             J074.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -704,7 +716,7 @@ Public Class JT02画6
             J074.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J074.Text))
         End If
         J081.Text = StrConv(J081.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J081.Text) Then
+        If Not IsDecimalText(J081.Text) Then
             J081.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -714,7 +726,7 @@ Public Class JT02画6
             J081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J081.Text))
         End If
         J082.Text = StrConv(J082.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J082.Text) Then
+        If Not IsDecimalText(J082.Text) Then
             J082.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -724,7 +736,7 @@ Public Class JT02画6
             J082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J082.Text))
         End If
         J083.Text = StrConv(J083.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J083.Text) Then
+        If Not IsDecimalText(J083.Text) Then
             J083.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -734,7 +746,7 @@ Public Class JT02画6
             J083.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J083.Text))
         End If
         J084.Text = StrConv(J084.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J084.Text) Then
+        If Not IsDecimalText(J084.Text) Then
             J084.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -744,7 +756,7 @@ Public Class JT02画6
             J084.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J084.Text))
         End If
         J141.Text = StrConv(J141.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J141.Text) Then
+        If Not IsDecimalText(J141.Text) Then
             J141.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -754,7 +766,7 @@ Public Class JT02画6
             J141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J141.Text))
         End If
         J142.Text = StrConv(J142.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J142.Text) Then
+        If Not IsDecimalText(J142.Text) Then
             J142.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -764,7 +776,7 @@ Public Class JT02画6
             J142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J142.Text))
         End If
         J143.Text = StrConv(J143.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J143.Text) Then
+        If Not IsDecimalText(J143.Text) Then
             J143.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -774,7 +786,7 @@ Public Class JT02画6
             J143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J143.Text))
         End If
         J144.Text = StrConv(J144.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J144.Text) Then
+        If Not IsDecimalText(J144.Text) Then
             J144.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -784,7 +796,7 @@ Public Class JT02画6
             J144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J144.Text))
         End If
         J091.Text = StrConv(J091.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J091.Text) Then
+        If Not IsDecimalText(J091.Text) Then
             J091.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -794,7 +806,7 @@ Public Class JT02画6
             J091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J091.Text))
         End If
         J092.Text = StrConv(J092.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J092.Text) Then
+        If Not IsDecimalText(J092.Text) Then
             J092.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -804,7 +816,7 @@ Public Class JT02画6
             J092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J092.Text))
         End If
         J093.Text = StrConv(J093.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J093.Text) Then
+        If Not IsDecimalText(J093.Text) Then
             J093.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -814,7 +826,7 @@ Public Class JT02画6
             J093.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J093.Text))
         End If
         J094.Text = StrConv(J094.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J094.Text) Then
+        If Not IsDecimalText(J094.Text) Then
             J094.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -911,7 +923,7 @@ Public Class JT02画6
         ' On invalid input nothing is written and the back button keeps its confirm, so leaving
         ' would still delete the row.
         If Not Gamen_Check() Then Exit Sub
-        Call Data_Update()
+        If Not Data_Update() Then Exit Sub
         '+++++++++++++++++++++
         '　更新時処理（全半共通）
         '+++++++++++++++++++++
@@ -939,7 +951,7 @@ Public Class JT02画6
                 Response.Redirect(gmenu)
             End If
         End If
-        ' OnClientClick is kept in view state. It is empty only after 登録ボタン_Click has run, or
+        ' OnClientClick is kept in view state. It is empty only after 登録ボタン_Click has saved, or
         ' under gLock, which has already redirected. So an empty value here means the entry is
         ' being finalised.
         If 戻るボタン.OnClientClick = "" Then
