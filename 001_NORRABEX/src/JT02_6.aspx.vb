@@ -92,7 +92,6 @@ Public Class JT02印6
             ' Response.End stops the page with a ThreadAbortException, so no page markup is
             ' appended to the PDF bytes.
             Response.End()
-            OraDB.Disconnect()
             ds.Dispose()
             rd1 = Nothing
         Catch ex As Threading.ThreadAbortException
@@ -100,6 +99,8 @@ Public Class JT02印6
             ' The ThreadAbortException from Response.End is caught on its own above, so a
             ' successful render never reaches this alert.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            OraDB.Disconnect()
         End Try
 
     End Sub
