@@ -198,11 +198,13 @@ Public Class JT02画7
         Dim Sql As String = ""
         Dim db As New OdbcDbIf
         Dim rtn As Boolean = False
+        Dim ConF As Boolean = False
 
         Sql = Sql_Select_Set()
         Try
             '読取データがあったとき画面設定
             db.Connect("kokuho", "kokuho", "kokuho", -1)            'ＤＢオープン
+            ConF = True
             Rd = db.ExecuteSql2(Sql, -1)
             ' Only the first row is used.
             If Rd.HasRows Then
@@ -210,9 +212,12 @@ Public Class JT02画7
                 Call Gamen_Set(Rd)                              'コントロールへデータ設定
             End If
             db.Disconnect()
+            ConF = False
             Rd.Dispose()
             rtn = True
         Catch ex As Exception
+            If Not Rd Is Nothing Then Rd.Dispose()
+            If ConF Then db.Disconnect()
             Call JMsgBox("Data_Set", ex.Message)
         End Try
         Data_Set = rtn
@@ -549,9 +554,8 @@ Public Class JT02画7
         J095.Text = IIf(Not IsDBNull(Rd("tb1_J0095")), _
                   String.Format("{0:###,###,###,##0}", Rd("tb1_J0095")), "0")         '7Byte_半角
 
-        ' STUKI and ETUKI must be non-null. An empty text makes Date.Parse in the range label
-        ' throw, so Gamen_Set stops before the UPDCHK stamp is stored and Data_Set shows the
-        ' message.
+        ' A null STUKI or ETUKI leaves an empty text, and the range label below is then left
+        ' empty.
         STUKI.Text = IIf(Not IsDBNull(Rd("tb1_STUKI")), _
                      String.Format("{0:yyyy/MM/dd}", Rd("tb1_STUKI")), "")
 
@@ -562,7 +566,9 @@ Public Class JT02画7
         NENDO.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) + "年度"
         NENDO.Visible = False
         '年月範囲取得
-        年月範囲1.Text = "（" + cm.GetWareki(Date.Parse(Me.STUKI.Text).ToString("yyyyMMdd")) + Date.Parse(Me.STUKI.Text).ToString("年MM月分") + "　～　" + cm.GetWareki(Date.Parse(Me.ETUKI.Text).ToString("yyyyMMdd")) + Date.Parse(Me.ETUKI.Text).ToString("年MM月分") + "）"
+        If Me.STUKI.Text <> "" And Me.ETUKI.Text <> "" Then
+            年月範囲1.Text = "（" + cm.GetWareki(Date.Parse(Me.STUKI.Text).ToString("yyyyMMdd")) + Date.Parse(Me.STUKI.Text).ToString("年MM月分") + "　～　" + cm.GetWareki(Date.Parse(Me.ETUKI.Text).ToString("yyyyMMdd")) + Date.Parse(Me.ETUKI.Text).ToString("年MM月分") + "）"
+        End If
 
         '2021/3/4 道府県⇒都道府県
         TNM.Text = cm.Refer("都道府県ﾏｽﾀ", "TNM", "TCD=" + TCD.Text, "")
@@ -609,7 +615,7 @@ Public Class JT02画7
             ' Re-formats with thousands separators and no decimals, so 1234567.4 shows as
             ' "1,234,567". IsNumeric and Decimal.Parse both accept this grouped text on the next
             ' check.
-            J004.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J004.Text))
+            J004.Text = String.Format("{0:###,###,###,##0}", CDec(J004.Text))
         End If
 
 
@@ -621,7 +627,7 @@ Public Class JT02画7
                 Errfld = J014
             End If
         Else
-            J014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J014.Text))
+            J014.Text = String.Format("{0:###,###,###,##0}", CDec(J014.Text))
         End If
 
 
@@ -633,7 +639,7 @@ Public Class JT02画7
                 Errfld = J101
             End If
         Else
-            J101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J101.Text))
+            J101.Text = String.Format("{0:###,###,###,##0}", CDec(J101.Text))
         End If
 
 
@@ -645,7 +651,7 @@ Public Class JT02画7
                 Errfld = J105
             End If
         Else
-            J105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J105.Text))
+            J105.Text = String.Format("{0:###,###,###,##0}", CDec(J105.Text))
         End If
 
 
@@ -657,7 +663,7 @@ Public Class JT02画7
                 Errfld = J102
             End If
         Else
-            J102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J102.Text))
+            J102.Text = String.Format("{0:###,###,###,##0}", CDec(J102.Text))
         End If
 
 
@@ -669,7 +675,7 @@ Public Class JT02画7
                 Errfld = J103
             End If
         Else
-            J103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J103.Text))
+            J103.Text = String.Format("{0:###,###,###,##0}", CDec(J103.Text))
         End If
 
 
@@ -681,7 +687,7 @@ Public Class JT02画7
                 Errfld = J294
             End If
         Else
-            J294.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J294.Text))
+            J294.Text = String.Format("{0:###,###,###,##0}", CDec(J294.Text))
         End If
 
 
@@ -693,7 +699,7 @@ Public Class JT02画7
                 Errfld = J005
             End If
         Else
-            J005.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J005.Text))
+            J005.Text = String.Format("{0:###,###,###,##0}", CDec(J005.Text))
         End If
 
 
@@ -705,7 +711,7 @@ Public Class JT02画7
                 Errfld = J015
             End If
         Else
-            J015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J015.Text))
+            J015.Text = String.Format("{0:###,###,###,##0}", CDec(J015.Text))
         End If
 
 
@@ -717,7 +723,7 @@ Public Class JT02画7
                 Errfld = J121
             End If
         Else
-            J121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J121.Text))
+            J121.Text = String.Format("{0:###,###,###,##0}", CDec(J121.Text))
         End If
 
 
@@ -729,7 +735,7 @@ Public Class JT02画7
                 Errfld = J122
             End If
         Else
-            J122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J122.Text))
+            J122.Text = String.Format("{0:###,###,###,##0}", CDec(J122.Text))
         End If
 
 
@@ -741,7 +747,7 @@ Public Class JT02画7
                 Errfld = J123
             End If
         Else
-            J123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J123.Text))
+            J123.Text = String.Format("{0:###,###,###,##0}", CDec(J123.Text))
         End If
 
 
@@ -753,7 +759,7 @@ Public Class JT02画7
                 Errfld = J124
             End If
         Else
-            J124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J124.Text))
+            J124.Text = String.Format("{0:###,###,###,##0}", CDec(J124.Text))
         End If
 
 
@@ -765,7 +771,7 @@ Public Class JT02画7
                 Errfld = J295
             End If
         Else
-            J295.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J295.Text))
+            J295.Text = String.Format("{0:###,###,###,##0}", CDec(J295.Text))
         End If
 
 
@@ -777,7 +783,7 @@ Public Class JT02画7
                 Errfld = J061
             End If
         Else
-            J061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J061.Text))
+            J061.Text = String.Format("{0:###,###,###,##0}", CDec(J061.Text))
         End If
 
 
@@ -789,7 +795,7 @@ Public Class JT02画7
                 Errfld = J062
             End If
         Else
-            J062.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J062.Text))
+            J062.Text = String.Format("{0:###,###,###,##0}", CDec(J062.Text))
         End If
 
 
@@ -801,7 +807,7 @@ Public Class JT02画7
                 Errfld = J063
             End If
         Else
-            J063.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J063.Text))
+            J063.Text = String.Format("{0:###,###,###,##0}", CDec(J063.Text))
         End If
 
 
@@ -813,7 +819,7 @@ Public Class JT02画7
                 Errfld = J064
             End If
         Else
-            J064.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J064.Text))
+            J064.Text = String.Format("{0:###,###,###,##0}", CDec(J064.Text))
         End If
 
 
@@ -825,7 +831,7 @@ Public Class JT02画7
                 Errfld = J071
             End If
         Else
-            J071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J071.Text))
+            J071.Text = String.Format("{0:###,###,###,##0}", CDec(J071.Text))
         End If
 
 
@@ -837,7 +843,7 @@ Public Class JT02画7
                 Errfld = J072
             End If
         Else
-            J072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J072.Text))
+            J072.Text = String.Format("{0:###,###,###,##0}", CDec(J072.Text))
         End If
 
 
@@ -849,7 +855,7 @@ Public Class JT02画7
                 Errfld = J073
             End If
         Else
-            J073.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J073.Text))
+            J073.Text = String.Format("{0:###,###,###,##0}", CDec(J073.Text))
         End If
 
 
@@ -861,7 +867,7 @@ Public Class JT02画7
                 Errfld = J074
             End If
         Else
-            J074.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J074.Text))
+            J074.Text = String.Format("{0:###,###,###,##0}", CDec(J074.Text))
         End If
 
 
@@ -873,7 +879,7 @@ Public Class JT02画7
                 Errfld = J081
             End If
         Else
-            J081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J081.Text))
+            J081.Text = String.Format("{0:###,###,###,##0}", CDec(J081.Text))
         End If
 
 
@@ -885,7 +891,7 @@ Public Class JT02画7
                 Errfld = J082
             End If
         Else
-            J082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J082.Text))
+            J082.Text = String.Format("{0:###,###,###,##0}", CDec(J082.Text))
         End If
 
 
@@ -897,7 +903,7 @@ Public Class JT02画7
                 Errfld = J083
             End If
         Else
-            J083.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J083.Text))
+            J083.Text = String.Format("{0:###,###,###,##0}", CDec(J083.Text))
         End If
 
 
@@ -909,7 +915,7 @@ Public Class JT02画7
                 Errfld = J084
             End If
         Else
-            J084.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J084.Text))
+            J084.Text = String.Format("{0:###,###,###,##0}", CDec(J084.Text))
         End If
 
 
@@ -921,7 +927,7 @@ Public Class JT02画7
                 Errfld = J141
             End If
         Else
-            J141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J141.Text))
+            J141.Text = String.Format("{0:###,###,###,##0}", CDec(J141.Text))
         End If
 
 
@@ -933,7 +939,7 @@ Public Class JT02画7
                 Errfld = J142
             End If
         Else
-            J142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J142.Text))
+            J142.Text = String.Format("{0:###,###,###,##0}", CDec(J142.Text))
         End If
 
 
@@ -945,7 +951,7 @@ Public Class JT02画7
                 Errfld = J143
             End If
         Else
-            J143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J143.Text))
+            J143.Text = String.Format("{0:###,###,###,##0}", CDec(J143.Text))
         End If
 
 
@@ -957,7 +963,7 @@ Public Class JT02画7
                 Errfld = J144
             End If
         Else
-            J144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J144.Text))
+            J144.Text = String.Format("{0:###,###,###,##0}", CDec(J144.Text))
         End If
 
 
@@ -969,7 +975,7 @@ Public Class JT02画7
                 Errfld = J091
             End If
         Else
-            J091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J091.Text))
+            J091.Text = String.Format("{0:###,###,###,##0}", CDec(J091.Text))
         End If
 
 
@@ -981,7 +987,7 @@ Public Class JT02画7
                 Errfld = J092
             End If
         Else
-            J092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J092.Text))
+            J092.Text = String.Format("{0:###,###,###,##0}", CDec(J092.Text))
         End If
 
 
@@ -993,7 +999,7 @@ Public Class JT02画7
                 Errfld = J093
             End If
         Else
-            J093.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J093.Text))
+            J093.Text = String.Format("{0:###,###,###,##0}", CDec(J093.Text))
         End If
 
 
@@ -1005,7 +1011,7 @@ Public Class JT02画7
                 Errfld = J094
             End If
         Else
-            J094.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J094.Text))
+            J094.Text = String.Format("{0:###,###,###,##0}", CDec(J094.Text))
         End If
 
         ' Each total is the first value minus the second plus the third and fourth of its group.
@@ -1125,8 +1131,7 @@ Public Class JT02画7
     Protected Sub 登録ボタン_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 登録ボタン.Click
         ' 登録ボタン
         If Gamen_Check() Then
-            Call Data_Update()
-            戻るボタン.OnClientClick = ""
+            If Data_Update() Then 戻るボタン.OnClientClick = ""
             ' JMsgBox always uses the same script key. When Data_Update has already shown an
             ' error, this message is not added to the page.
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
@@ -1164,7 +1169,7 @@ Public Class JT02画7
         If 戻るボタン.OnClientClick = "" Then
             'ログ出力
             Dim bclass As New ClsBan
-            ' An empty OnClientClick means 登録ボタン_Click ran in an earlier postback. The button
+            ' An empty OnClientClick means 登録ボタン_Click saved in an earlier postback. The button
             ' keeps this property in view state, so the cleared value reaches this click. In that
             ' case the row is kept and only logged.
             bclass.JT2画(gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, 0, 0, 300, 887)
