@@ -94,7 +94,6 @@ Public Class JT02印7
             ' Response.End stops the page with a ThreadAbortException, so no page markup is
             ' appended to the PDF bytes.
             Response.End()
-            OraDB.Disconnect()
             ds.Dispose()
             rd1 = Nothing
         Catch ex As Threading.ThreadAbortException
@@ -102,6 +101,8 @@ Public Class JT02印7
             ' The ThreadAbortException from Response.End is caught on its own above, so a
             ' successful render never reaches this alert.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            OraDB.Disconnect()
         End Try
 
     End Sub
