@@ -59,12 +59,12 @@ Public Class OdbcDbIf2
 
         Catch oex As OdbcException
             str = ""
-            ' The throw sits inside the loop, so the new exception carries only the first ODBC
-            ' error's message and no inner exception. The other methods repeat this pattern.
+            ' The messages of all ODBC errors are joined, and the original is kept as the inner
+            ' exception. The other methods repeat this pattern.
             For i As Integer = 0 To oex.Errors.Count - 1
                 str &= oex.Errors.Item(i).Message & " "
-                Throw New Exception(str)
             Next
+            Throw New Exception(str, oex)
 
         Catch mex As Exception
             Throw New Exception("Connect Error " & mex.Message, mex)
@@ -86,8 +86,8 @@ Public Class OdbcDbIf2
             Dim str As String = ""
             For i As Integer = 0 To oex.Errors.Count - 1
                 str &= oex.Errors.Item(i).Message & " "
-                Throw New Exception(str)
             Next
+            Throw New Exception(str, oex)
 
         Catch mex As Exception
             Throw New Exception("Disconnect Error " & mex.Message, mex)
@@ -122,8 +122,8 @@ Public Class OdbcDbIf2
             Dim str As String = ""
             For i As Integer = 0 To oex.Errors.Count - 1
                 str &= oex.Errors.Item(i).Message & " "
-                Throw New Exception(str)
             Next
+            Throw New Exception(str, oex)
 
         Catch mex As Exception
             Throw New Exception("ExecuteSql Error " & mex.Message, mex)
@@ -155,8 +155,8 @@ Public Class OdbcDbIf2
             Dim str As String = ""
             For i As Integer = 0 To oex.Errors.Count - 1
                 str &= oex.Errors.Item(i).Message & " "
-                Throw New Exception(str)
             Next
+            Throw New Exception(str, oex)
 
         Catch mex As Exception
             Throw New Exception("ExecuteSql2 Error " & mex.Message, mex)
@@ -187,8 +187,8 @@ Public Class OdbcDbIf2
             Dim str As String = ""
             For i As Integer = 0 To oex.Errors.Count - 1
                 str &= oex.Errors.Item(i).Message & " "
-                Throw New Exception(str)
             Next
+            Throw New Exception(str, oex)
 
         Catch mex As Exception
             Throw New Exception("ExecuteSql3 Error " & mex.Message, mex)
@@ -223,8 +223,8 @@ Public Class OdbcDbIf2
             Dim str As String = ""
             For i As Integer = 0 To oex.Errors.Count - 1
                 str &= oex.Errors.Item(i).Message & " "
-                Throw New Exception(str)
             Next
+            Throw New Exception(str, oex)
 
         Catch mex As Exception
             Throw New Exception("ExecuteSql5 Error " & mex.Message, mex)
@@ -299,8 +299,8 @@ Public Class OdbcDbIf2
             Dim str As String = ""
             For i As Integer = 0 To oex.Errors.Count - 1
                 str &= oex.Errors.Item(i).Message & " "
-                Throw New Exception(str)
             Next
+            Throw New Exception(str, oex)
 
         Catch mex As Exception
             Throw New Exception("BeginTransaction Error " & mex.Message, mex)
@@ -322,8 +322,8 @@ Public Class OdbcDbIf2
             Dim str As String = ""
             For i As Integer = 0 To oex.Errors.Count - 1
                 str &= oex.Errors.Item(i).Message & " "
-                Throw New Exception(str)
             Next
+            Throw New Exception(str, oex)
 
         Catch mex As Exception
             Throw New Exception("CommitTransaction Error " & mex.Message, mex)
@@ -350,8 +350,8 @@ Public Class OdbcDbIf2
             Dim str As String = ""
             For i As Integer = 0 To oex.Errors.Count - 1
                 str &= oex.Errors.Item(i).Message & " "
-                Throw New Exception(str)
             Next
+            Throw New Exception(str, oex)
 
         Catch mex As Exception
             Throw New Exception("RollbackTransaction Error " & mex.Message, mex)
@@ -389,8 +389,8 @@ Public Class OdbcDbIf2
             str = ""
             For i As Integer = 0 To oex.Errors.Count - 1
                 str &= oex.Errors.Item(i).Message & " "
-                Throw New Exception(str)
             Next
+            Throw New Exception(str, oex)
 
         Catch mex As Exception
             Throw New Exception("GetSchema Error " & mex.Message, mex)
