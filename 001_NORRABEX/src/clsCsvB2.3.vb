@@ -202,15 +202,19 @@ Partial Public Class ClsCsvB2
         Finally
             ' After an error the writer is closed here, so the file is released before the delete
             ' below.
+            If dbReader IsNot Nothing Then
+                dbReader.Dispose()
+            End If
+            Dim wErr As Boolean = fileOpened
             If fileOpened = True Then
                 sw1.Close()
             End If
             ' When no data row was written, the file, which holds only the header, is deleted and
-            ' BETCNT is left unchanged. If an error comes after some rows, the partial file stays
-            ' and those rows are still counted.
-            If outCnt = 0 And System.IO.File.Exists(pPATH) Then
+            ' BETCNT is left unchanged. If an error comes after some rows, the partial file is
+            ' deleted too and those rows are not counted.
+            If (outCnt = 0 Or wErr) And System.IO.File.Exists(pPATH) Then
                 System.IO.File.Delete(pPATH)
-            Else
+            ElseIf Not wErr Then
                 ' BETCNT is only added to here and is never reset, so it grows across calls.
                 BETCNT = BETCNT + outCnt
             End If
