@@ -161,6 +161,8 @@ Public Class ClsMaeb
         Catch ex As Exception
             Throw New Exception($"{MethodBase.GetCurrentMethod.Name} {ex.Message}", ex)
         Finally
+            If Rs2 IsNot Nothing Then Rs2.Dispose()
+            If Rs IsNot Nothing Then Rs.Dispose()
         End Try
         Return func
     End Function
@@ -237,6 +239,7 @@ Public Class ClsMaeb
         Catch ex As Exception
             Throw New Exception($"{MethodBase.GetCurrentMethod.Name} {ex.Message}", ex)
         Finally
+            If Rs IsNot Nothing Then Rs.Dispose()
         End Try
         Return func
     End Function
