@@ -511,7 +511,7 @@ Public Class B1MENU11
         Finally
             If IsConnected = True Then
                 dbc.Disconnect()
-                dbr.Dispose()
+                If dbr IsNot Nothing Then dbr.Dispose()
             End If
             dbc.Dispose()
         End Try
@@ -869,7 +869,7 @@ Public Class B1MENU11
             param = param + "," + g有無f1(1).ToString
             param = param + "," + g有無f1(2).ToString
             param = param + "," + wオプション.ToString
-            Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "組合特定", "別添１チェック処理（一括）", "")
+            Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "組合特定", "別添１チェック処理（一括）", "")
             Response.Redirect(param)
         End If
 
@@ -877,10 +877,10 @@ Public Class B1MENU11
             Call Prs_ParamSet("")
             If SelStatus() Then
                 Call PriSelSet(999)
-                Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "組合特定", "別添１印刷処理（選択）", "")
+                Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "組合特定", "別添１印刷処理（選択）", "")
             Else
                 Call PriSelSet(0)
-                Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "組合特定", "別添１印刷処理（一括）", "")
+                Call cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝｹﾞﾂ, HNM.Text, "組合特定", "別添１印刷処理（一括）", "")
             End If
             Call Window_Open("GPRINT.aspx?P=BT1", "一括印刷")
             Call gan.HT印(gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gﾈﾝｹﾞﾂ, Mn.複保F, StHcd組, EdHcd組)
@@ -1008,7 +1008,7 @@ Public Class B1MENU11
         If NenGetsuY.Items(NenGetsuY.SelectedIndex).Value.Substring(0, 4) = "2019" Then
             If NenGetsuM.Items(NenGetsuM.SelectedIndex).Value > 4 Then
                 If NenGetsuY.Items(NenGetsuY.SelectedIndex).Text.IndexOf("平成") >= 0 Then
-                    NenGetsuY.SelectedIndex += 1
+                    NenGetsuY.SelectedIndex -= 1
                 End If
             Else
                 If NenGetsuY.Items(NenGetsuY.SelectedIndex).Text.IndexOf("令和") >= 0 Then
@@ -1050,6 +1050,9 @@ Public Class B1MENU11
                     .SuppressContent = True
                 End With
             Catch ex As Exception
+                System.Web.HttpContext.Current.Response.ClearHeaders()
+                MSG_STR.Value = ex.Message
+                MSG_KBN.Value = "1"
             Finally
             End Try
         End If
@@ -1087,8 +1090,8 @@ Public Class B1MENU11
         '
         '===
         wTUKI = 年度_SV.Value
-        wTCD = Val(TCD_SV.Value)
-        wHCD = Val(HCD_SV.Value)
+        wTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString
+        wHCD = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString
         wTUKI1 = TUKI1_SV.Value
         wTUKI2 = TUKI2_SV.Value
         '作業パス取得
@@ -1104,6 +1107,7 @@ Public Class B1MENU11
             IsConnected1 = True
             Directory.CreateDirectory(wZIPフォルダ & "\" & wPath)
             OBJCsv.HENCNT = 0
+            CSV.Value = Path.GetFileName(CSV.Value)
             Select Case 様式.Value
                 Case "HB1"              ' 別01
                     OBJCsv.HB01CV(wTUKI1, wTUKI2, 複数保険者, wZIPフォルダ & "\" & wPath & "\" & CSV.Value, wTCD, wHCD)
@@ -1269,10 +1273,14 @@ Public Class B1MENU11
             End If
             Session("Param") = pm
         Catch ex As Exception
+            SysLock_Get = 1
+            pm.gLock = 1
+            Session("Param") = pm
+            Call JMsgBox("SysLock_Get", ex.Message)
         Finally
-            dbr.Dispose()
-            dbc.Dispose()
+            If dbr IsNot Nothing Then dbr.Dispose()
             dbc.Disconnect()
+            dbc.Dispose()
 
         End Try
     End Function
