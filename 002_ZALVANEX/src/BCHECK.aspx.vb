@@ -148,6 +148,7 @@ Public Class BCHECK
         Select Case pPara(0)
             Case "B" : Check01(pPara)
             Case Else
+                cm2.TaskWrite(Result, pPara(5))
         End Select
         Return Result
     End Function
@@ -178,7 +179,7 @@ Public Class BCHECK
                 c1.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
                 c1.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
                 c1.gﾈﾝｹﾞﾂ = gﾈﾝｹﾞﾂ
-                c1.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
+                c1.gﾈﾝﾄﾞ = pm.gﾈﾝﾄﾞ
                 c1.gdiv = gdiv
                 c1.HT012CHK31(0)
                 c1.HT012CHK32(0)
