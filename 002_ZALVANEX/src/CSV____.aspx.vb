@@ -147,7 +147,9 @@ Public Class CSV選択画面
                 End If
                 開始年月.Text = 項目保持.開始年月
                 終了年月.Text = 項目保持.終了年月
-                SEQ.Value = 設定名.Items.Item(設定名.SelectedIndex).Value
+                If 設定名.SelectedIndex > -1 Then
+                    SEQ.Value = 設定名.Items.Item(設定名.SelectedIndex).Value
+                End If
                 GAMEN_DISP(0)
                 Session.Remove("項目保持")
 
@@ -197,6 +199,8 @@ Public Class CSV選択画面
             Catch ex As System.Threading.ThreadAbortException
                 'Response.Endしたことによって発生する例外を捕捉する
             Catch ex As Exception
+                MSG_STR.Value = "エラー " & ex.Message
+                MSG_KBN.Value = "1"
             End Try
 
         End If
@@ -338,6 +342,9 @@ Public Class CSV選択画面
                 zYM = "年月"
                 sFYM = 開始年月.Text & "/01"
                 sTYM = 終了年月.Text & "/01"
+            Else
+                sFYM = 開始年月.Text & "/01/01"
+                sTYM = 終了年月.Text & "/01/01"
             End If
             'パラメータチェック
             If 開始年月.Text = "" Then
@@ -482,7 +489,7 @@ Public Class CSV選択画面
                     S = 1
                     X = 0
                     TOP_NO.Value = 0
-                    LAST_NO.Value = 0
+                    LAST_NO.Value = ""
                     TNMFLG = 0
                     HNMFLG = 0
                     Do Until R.Read = False
@@ -905,7 +912,11 @@ Public Class CSV選択画面
                                 rdm = DB.ExecuteSql2(SQL, -1)
                                 If rdm.HasRows Then
                                     rdm.Read()
-                                    ITM_NO = rdm("MX")
+                                    If IsDBNull(rdm("MX")) Then
+                                        ITM_NO = 0
+                                    Else
+                                        ITM_NO = rdm("MX")
+                                    End If
                                 End If
                                 rdm.Close()
                                 rdm = Nothing
@@ -919,7 +930,11 @@ Public Class CSV選択画面
                                 rdm = DB.ExecuteSql2(SQL, -1)
                                 If rdm.HasRows Then
                                     rdm.Read()
-                                    dSEQ = rdm("DMX")
+                                    If IsDBNull(rdm("DMX")) Then
+                                        dSEQ = 0
+                                    Else
+                                        dSEQ = rdm("DMX")
+                                    End If
                                 End If
                                 rdm.Close()
                                 rdm = Nothing
@@ -988,8 +1003,14 @@ Public Class CSV選択画面
             CSV_ITEM_ADD = True
             Exit Try
         Catch ex As Exception
-            Exit Try
+            Throw New Exception("CSV_ITEM_ADD " & ex.Message, ex)
         Finally
+            If rdm IsNot Nothing Then
+                rdm.Close()
+            End If
+            If rd IsNot Nothing Then
+                rd.Close()
+            End If
         End Try
 
     End Function
@@ -1028,7 +1049,7 @@ Public Class CSV選択画面
                                 Continue For
                             Case "tcd"
                                 Continue For
-                            Case "hcd"",pkseq"
+                            Case "hcd", "pkseq"
                                 Continue For
                             Case "updchk"
                                 Continue For
@@ -1041,7 +1062,8 @@ Public Class CSV選択画面
                         End Select
                         Dim strDATA_TYPE As String = COL.Rows(j)("TYPE_NAME")
                         Dim strDSP As String = COL.Rows(j)("COLUMN_NAME").ToString
-                        TBL_ITEM(i, j) = strDSP
+                        TBL_ITEM(i, CNT) = strDSP
+                        CNT = CNT + 1
                     Next
                     Exit For
                 End If
@@ -1092,7 +1114,7 @@ Public Class CSV選択画面
 
                 If rd.HasRows Then
                     Do Until rd.Read = False
-                        For n As Integer = 1 To 500
+                        For n As Integer = 0 To 500
                             If TBL_ITEM(m, n) = "" Then
                                 Exit For
                             End If

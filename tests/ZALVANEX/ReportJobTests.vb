@@ -128,4 +128,29 @@ Public Class ZalvanexReportJobTests
         Assert.Contains("2024/01/01,2024/05/01,""24"",""241"",""三重テスト市"",2411", csv)
     End Sub
 
+    ''' <summary>CSV選択画面：項目が１頁（88 項目）に収まる設定で次頁を押しても頁は進まず、同じ項目を２頁目として出さない</summary>
+    <Fact>
+    Public Sub CSV選択_１頁に収まる設定は次頁で進まない()
+        Exec("DELETE FROM CSV_TBLITEM WHERE KIND = 'G' AND SEQ = 4646")
+        Exec("DELETE FROM CSV_TBLNM WHERE KIND = 'G' AND SEQ = 4646")
+        Exec("INSERT INTO CSV_TBLNM (KIND, SEQ, TITLE) VALUES ('G', 4646, ?)", "鹿児島テスト")
+        Exec("INSERT INTO CSV_TBLITEM (KIND, SEQ, ITM_NO, TBL_NM, ITM_NM, ITM_DSP, USE, SEL, SRT, DSEQ, ISRT) VALUES ('G', 4646, 1, 'getub0', 'g0b023', 'G0B023', 1, 1, 1, 1, 1)")
+        Try
+            Dim w As New WebForm
+            w.Get("/KLKYO/login.aspx")
+            w.Post("LOGIN", New Dictionary(Of String, String) From {
+                {"USERID", "user46"}, {"TCD", "46"}, {"HCD", "101"}, {"NENGETSU", "2024/05/01"}, {"NENDO", "2024/01/01"}, {"GOPT1", "0"}})
+            w.Get("/ZALVANEX/GMENU11.aspx")
+            w.Post("CSV出力")
+            w.Post(Nothing, New Dictionary(Of String, String) From {{"設定名", "4646"}, {"__EVENTTARGET", "設定名"}})
+            Assert.Equal("4646", w.Value("SEQ"))
+            w.Post("次頁")
+            Assert.Equal("1", w.Value("NOW_PAGE"))
+            Assert.Equal(StrConv("G0B023", VbStrConv.Wide) & "　:テーブル1.①上期決算事業年度始期", w.Value("G_NM101"))
+        Finally
+            Exec("DELETE FROM CSV_TBLITEM WHERE KIND = 'G' AND SEQ = 4646")
+            Exec("DELETE FROM CSV_TBLNM WHERE KIND = 'G' AND SEQ = 4646")
+        End Try
+    End Sub
+
 End Class
