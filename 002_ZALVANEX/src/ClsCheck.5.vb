@@ -79,7 +79,7 @@ Partial Public Class ClsCheck
         WHERESTR &= ", tb3.G0E177 As tb3_G0E177"                ' ２　健康診断
         WHERESTR &= ", tb3.G0E061 As tb3_G0E061"                ' ２　健康診断
         WHERESTR &= ", tb3.G0E062 As tb3_G0E062"                ' ２　健康診断
-        WHERESTR &= ", tb3.G0E067+tb3.G0E077+tb3.G0E148+tb3.G0E149 As tb3_G0E067W"    ' ２　健康診断
+        WHERESTR &= ", tb3.G0E067+tb3.G0E077+tb3.G0E148+tb3.G0E149 As tb3_G0E067T"    ' ２　健康診断
         WHERESTR &= ", tb3.G0E042 As tb3_G0E042"                            ' ３　重症化予防
         WHERESTR &= ", tb3.G0E043 As tb3_G0E043"                            ' ３　重症化予防
         WHERESTR &= ", tb3.G0E044 As tb3_G0E044"                            ' ３　重症化予防
@@ -139,7 +139,7 @@ Partial Public Class ClsCheck
                         If Not IsDBNull(MyReader.Item("tb3_G0E177")) Then wStr(1) = MyReader.Item("tb3_G0E177")         ' 被扶養者(任継)
                         If Not IsDBNull(MyReader.Item("tb3_G0E061")) Then wStr(2) = MyReader.Item("tb3_G0E061")         ' 個人負担金被保険者
                         If Not IsDBNull(MyReader.Item("tb3_G0E062")) Then wStr(3) = MyReader.Item("tb3_G0E062")         ' 個人負担金被扶養者
-                        If Not IsDBNull(MyReader.Item("tb3_G0E067W")) Then wStr(4) = MyReader.Item("tb3_G0E067W")       ' 合計
+                        If Not IsDBNull(MyReader.Item("tb3_G0E067T")) Then wStr(4) = MyReader.Item("tb3_G0E067T")       ' 合計
                         If Not IsDBNull(MyReader.Item("tb3_G0E042")) Then wStr(5) = MyReader.Item("tb3_G0E042")         ' 重症化予防報酬
                         If Not IsDBNull(MyReader.Item("tb3_G0E043")) Then wStr(6) = MyReader.Item("tb3_G0E043")         ' 重症化予防個人負担金被保険者
                         If Not IsDBNull(MyReader.Item("tb3_G0E044")) Then wStr(7) = MyReader.Item("tb3_G0E044")         ' 重症化予防個人負担金被扶養者

@@ -92,4 +92,30 @@ Public Class FormCheckRuleTests
         Assert.Equal(15, CInt(TestDb.Value("SELECT COUNT(*) FROM HJERR WHERE TCD = 22")))
     End Sub
 
+    ''' <summary>Ｂ表（GB0CHK7）：EGBC024 は B81 を Ｅ表の４項目の和（E067 + E077 + E148 + E149）と比べる。２項目の和（E067 + E077）と比べない</summary>
+    <Fact>
+    Public Sub Ｂ表_EGBC024は４項目の和と比べる()
+        For Each t As String In {"GETUB0", "GETUB02", "GETUE0"}
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 46")
+        Next
+        TestDb.Exec("INSERT INTO GETUB0 (NENDO, TUKI, TCD, HCD, G0B081) VALUES ('2024/01/01', '2024/06/01', 46, 101, 10)")
+        TestDb.Exec("INSERT INTO GETUB02 (NENDO, TUKI, TCD, HCD) VALUES ('2024/01/01', '2024/06/01', 46, 101)")
+        TestDb.Exec("INSERT INTO GETUE0 (NENDO, TUKI, TCD, HCD, G0E067, G0E077, G0E148, G0E149) VALUES ('2024/01/01', '2024/06/01', 46, 101, 4, 3, 2, 1)")
+        Dim chk As New ClsCheck
+        chk.Open()
+        Try
+            chk.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = 46
+            chk.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = 101
+            chk.gﾈﾝｹﾞﾂ = New Date(2024, 6, 1)
+            chk.gﾈﾝﾄﾞ = New Date(2024, 1, 1)
+            chk.GERRW削()
+            chk.GB0CHK7(0)
+            chk.GNERR作(65)
+        Finally
+            chk.Close()
+        End Try
+        Assert.Equal("10", TestDb.Value("SELECT 右辺 FROM GNERR WHERE TCD = 46 AND ERRCD = 'EGBC024'"))
+        Assert.Equal("○", TestDb.Value("SELECT 正誤 FROM GNERR WHERE TCD = 46 AND ERRCD = 'EGBC024'"))
+    End Sub
+
 End Class
