@@ -105,7 +105,7 @@ Partial Public Class ClsCheck
         Catch ex As Exception
             Throw New Exception("GetWareki " & ex.Message, ex)
         Finally
-            dbRecord.Dispose()
+            If dbRecord IsNot Nothing Then dbRecord.Dispose()
         End Try
 
         Return Wareki
@@ -143,7 +143,7 @@ Partial Public Class ClsCheck
         Catch ex As Exception
             Throw New Exception("GetWarekiYM " & ex.Message, ex)
         Finally
-            dbRecord.Dispose()
+            If dbRecord IsNot Nothing Then dbRecord.Dispose()
         End Try
 
         Return Wareki
@@ -186,7 +186,7 @@ Partial Public Class ClsCheck
         Catch ex As Exception
             Throw New Exception("GetWarekiYM " & ex.Message, ex)
         Finally
-            dbRecord.Dispose()
+            If dbRecord IsNot Nothing Then dbRecord.Dispose()
         End Try
 
         Return Wareki
@@ -280,6 +280,8 @@ Partial Public Class ClsCheck
 
         Catch ex As Exception
             Throw New Exception("Refer", ex)
+        Finally
+            If dbRecord IsNot Nothing Then dbRecord.Dispose()
         End Try
     End Function
     '****************************************
@@ -307,12 +309,14 @@ Partial Public Class ClsCheck
             If dbRecord.HasRows Then
                 dbRecord.Read()
                 ' Only the first column of the first row is used.
-                Refer2 = dbRecord(0)
+                If Not dbRecord.IsDBNull(0) Then Refer2 = dbRecord(0)
             End If
             dbRecord.Dispose()
 
         Catch ex As Exception
             Throw New Exception("Refer2 " & ex.Message, ex)
+        Finally
+            If dbRecord IsNot Nothing Then dbRecord.Dispose()
         End Try
     End Function
     '****************************************
@@ -396,7 +400,7 @@ Partial Public Class ClsCheck
         Catch ex As Exception
             Throw New Exception("Exist1 " & ex.Message, ex)
         Finally
-            dbRecord.Dispose()
+            If dbRecord IsNot Nothing Then dbRecord.Dispose()
         End Try
     End Function
     '****************************************
@@ -429,7 +433,7 @@ Partial Public Class ClsCheck
         Catch ex As Exception
             Throw New Exception("Exist2 " & ex.Message, ex)
         Finally
-            dbRecord.Dispose()
+            If dbRecord IsNot Nothing Then dbRecord.Dispose()
         End Try
     End Function
     '****************************************
@@ -462,7 +466,7 @@ Partial Public Class ClsCheck
         Catch ex As Exception
             Throw New Exception("Exist3 " & ex.Message, ex)
         Finally
-            dbRecord.Dispose()
+            If dbRecord IsNot Nothing Then dbRecord.Dispose()
         End Try
     End Function
 
