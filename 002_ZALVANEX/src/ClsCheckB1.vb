@@ -308,7 +308,7 @@ Public Class ClsCheckB1
         Catch ex As Exception
             Throw New Exception("HT012CHK31 " + ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -382,7 +382,7 @@ Public Class ClsCheckB1
         Catch ex As Exception
             Throw New Exception("HT012CHK32 " + ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -543,7 +543,7 @@ Public Class ClsCheckB1
         Catch ex As Exception
             Throw New Exception("HT012CHK33 " + ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -675,7 +675,7 @@ Public Class ClsCheckB1
         Catch ex As Exception
             Throw New Exception("HJERR作 " + ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -796,8 +796,8 @@ Public Class ClsCheckB1
         End Try
     End Function
     ''' <summary>
-    ''' Sums pItem over the matching rows. It calls Connect and Disconnect on the shared dbj itself
-    ''' around the query. An aggregate with no GROUP BY always returns one row, so HasRows is true
+    ''' Sums pItem over the matching rows. It calls Connect and Disconnect on its own separate
+    ''' connection around the query. An aggregate with no GROUP BY always returns one row, so HasRows is true
     ''' even when nothing matches, and the value read is then null, not 0.
     ''' </summary>
     Public Function Refer3(ByVal pTable As String, ByVal pItem As String, Optional ByVal pCond As String = "", Optional ByVal pDsn As String = "") As Decimal
@@ -815,13 +815,13 @@ Public Class ClsCheckB1
         strSQL += ";"
         Try
             '2個目オープン
-            dbj.Connect()
-            myReader = dbj.ExecuteSql2(strSQL)
+            dbFB.Connect()
+            myReader = dbFB.ExecuteSql2(strSQL)
             If myReader.HasRows = True Then
                 myReader.Read()
-                Refer3 = myReader(0)
+                If Not IsDBNull(myReader(0)) Then Refer3 = myReader(0)
             End If
-            dbj.Disconnect()
+            dbFB.Disconnect()
             myReader.Dispose()
         Catch ex As Exception
             Throw New Exception("Refer3 " + ex.Message, ex)
@@ -846,13 +846,13 @@ Public Class ClsCheckB1
         strSQL += ";"
         Try
             '2個目オープン
-            dbj.Connect()
-            myReader = dbj.ExecuteSql2(strSQL)
+            dbFB.Connect()
+            myReader = dbFB.ExecuteSql2(strSQL)
             If myReader.HasRows = True Then
                 myReader.Read()
-                Last = myReader(0)
+                If Not IsDBNull(myReader(0)) Then Last = myReader(0)
             End If
-            dbj.Disconnect()
+            dbFB.Disconnect()
             myReader.Dispose()
         Catch ex As Exception
             Throw New Exception("Refer3 " + ex.Message, ex)
