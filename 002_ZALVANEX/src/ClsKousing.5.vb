@@ -849,7 +849,7 @@ Partial Public Class ClsKousing
             Throw New Exception("GB0更82 " & ex.Message, ex)
 
         Finally
-            rdW.Dispose()
+            If rdW IsNot Nothing Then rdW.Dispose()
         End Try
 
         Return bln
