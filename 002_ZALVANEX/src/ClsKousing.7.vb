@@ -870,7 +870,7 @@ Partial Public Class ClsKousing
             ' InnerException. Rows updated before the failure keep their new values.
             Throw New Exception("GC0更41 " & ex.Message, ex)
         Finally
-            dataReader.Dispose()
+            If dataReader IsNot Nothing Then dataReader.Dispose()
         End Try
 
     End Function
