@@ -100,6 +100,9 @@ Partial Public Class ClsPrint
         Dim fname As String = "Pdfg" + gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") + DateTime.Now.ToString("yyyyMMddhhmmssfff") + ".pdf"
 
         Try
+            If pPdf.Count = 0 Then
+                Return False
+            End If
             For i As Integer = 0 To pPdf.Count - 1
                 If i = 0 Then
                     ' The output is cleared first, so if the merge throws, the caller never sees a
@@ -135,9 +138,9 @@ Partial Public Class ClsPrint
                 End While
                 If Not IsNothing(pdfReader.AcroForm) Then
                     aCopy.CopyAcroForm(pdfReader)
-                    pdfReader.Close()
-                    pdfReader = Nothing
                 End If
+                pdfReader.Close()
+                pdfReader = Nothing
                 ' Each source file is removed once its pages are copied. If a later input fails,
                 ' the earlier inputs are already gone and cannot be merged again.
                 File.Delete(pPdf(i))
@@ -193,10 +196,11 @@ Partial Public Class ClsPrint
             Dim bytes() As Byte = lr.Render("PDF")
             Dim fname As String = "Pdf" + gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("d3") + DateTime.Now.ToString("yyyyMMddhhmmssfff") + ".pdf"
 
-            Dim fs As New System.IO.FileStream(PdfPath + "/" + fname, IO.FileMode.Create)
-            fs.Write(bytes, 0, bytes.Length)
-            fs.Close()
-            fs.Dispose()
+            Using fs As New System.IO.FileStream(PdfPath + "/" + fname, IO.FileMode.Create)
+                fs.Write(bytes, 0, bytes.Length)
+                fs.Close()
+                fs.Dispose()
+            End Using
             gPdfFile = PdfPath + "/" + fname
             gPdfFileUrl = PdfUrl + "/" + fname
 
@@ -287,11 +291,11 @@ Partial Public Class ClsPrint
         ' overlapping ranges would duplicate rows.
         sSql += " left join GENGO as gm1 on gm1.SDATE <= '" + gﾈﾝﾄﾞ.ToString("yyyyMMdd") + "' AND gm1.EDATE >= '" + gﾈﾝﾄﾞ.ToString("yyyyMMdd") + "'"
         sSql += " left join GENGO as gm2 on gm2.SDATE <= '" + gﾈﾝｹﾞﾂ.ToString("yyyyMMdd") + "' AND gm2.EDATE >= '" + gﾈﾝｹﾞﾂ.ToString("yyyyMMdd") + "'"
-        ' The TUKI filter uses the implicit Date-to-String conversion of gﾈﾝｹﾞﾂ, which follows the
-        ' current culture, not the yyyyMMdd format used above. gikbn1 = 0 selects only insurer
+        ' The TUKI filter formats gﾈﾝｹﾞﾂ as yyyy/MM/dd with the invariant culture, not the
+        ' yyyyMMdd format used above. gikbn1 = 0 selects only insurer
         ' gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, and gikbn1 = 1 selects every insurer whose 保険者マスタ.SEL is 1. Any other
         ' value matches nothing.
-        sSql += "  where tb1.TUKI =  '" + gﾈﾝｹﾞﾂ + "'  and  tb1.TCD =  " + gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString + "  and  tb1.HCD between 001 and 887  and  (( " + gikbn1.ToString + " = 0  and  tb1.HCD =  " + gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString + ")  or  ( " + gikbn1.ToString + "= 1  and   (select SEL from 保険者マスタ where  TCD = tb1.TCD and HCD = tb1.HCD)  = 1)) "
+        sSql += "  where tb1.TUKI =  '" + gﾈﾝｹﾞﾂ.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) + "'  and  tb1.TCD =  " + gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString + "  and  tb1.HCD between 001 and 887  and  (( " + gikbn1.ToString + " = 0  and  tb1.HCD =  " + gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString + ")  or  ( " + gikbn1.ToString + "= 1  and   (select SEL from 保険者マスタ where  TCD = tb1.TCD and HCD = tb1.HCD)  = 1)) "
         ' This order decides the page order in the rendered PDF.
         sSql += " order by tb1.tcd, tb1.hcd"
         sSql += ";"
@@ -380,7 +384,7 @@ Partial Public Class ClsPrint
         sSql += " left join 作成者マスタ as sm1 on sm1.TCD=tb1.TCD and sm1.HCD=tb1.HCD and sm1.SCD=1 and sm1.DIV='A'"
         sSql += " left join GENGO as gm1 on gm1.SDATE <= '" + gﾈﾝﾄﾞ.ToString("yyyyMMdd") + "' AND gm1.EDATE >= '" + gﾈﾝﾄﾞ.ToString("yyyyMMdd") + "'"
         sSql += " left join GENGO as gm2 on gm2.SDATE <= '" + gﾈﾝｹﾞﾂ.ToString("yyyyMMdd") + "' AND gm2.EDATE >= '" + gﾈﾝｹﾞﾂ.ToString("yyyyMMdd") + "'"
-        sSql += "  where tb1.TUKI =  '" + gﾈﾝｹﾞﾂ + "'  and  tb1.TCD =  " + gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString + "  and  tb1.HCD between 001 and 887  and  (( " + gikbn1.ToString + " = 0  and  tb1.HCD =  " + gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString + ")  or  ( " + gikbn1.ToString + "= 1  and   (select SEL from 保険者マスタ where  TCD = tb1.TCD and HCD = tb1.HCD)  = 1)) "
+        sSql += "  where tb1.TUKI =  '" + gﾈﾝｹﾞﾂ.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) + "'  and  tb1.TCD =  " + gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString + "  and  tb1.HCD between 001 and 887  and  (( " + gikbn1.ToString + " = 0  and  tb1.HCD =  " + gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString + ")  or  ( " + gikbn1.ToString + "= 1  and   (select SEL from 保険者マスタ where  TCD = tb1.TCD and HCD = tb1.HCD)  = 1)) "
         sSql += " order by tb1.tcd, tb1.hcd"
         sSql += ";"
 
@@ -461,7 +465,7 @@ Partial Public Class ClsPrint
         sSql += " left join 作成者マスタ as sm1 on sm1.TCD=tb1.TCD and sm1.HCD=tb1.HCD and sm1.SCD=1 and sm1.DIV='A'"
         sSql += " left join GENGO as gm1 on gm1.SDATE <= '" + gﾈﾝﾄﾞ.ToString("yyyyMMdd") + "' AND gm1.EDATE >= '" + gﾈﾝﾄﾞ.ToString("yyyyMMdd") + "'"
         sSql += " left join GENGO as gm2 on gm2.SDATE <= '" + gﾈﾝｹﾞﾂ.ToString("yyyyMMdd") + "' AND gm2.EDATE >= '" + gﾈﾝｹﾞﾂ.ToString("yyyyMMdd") + "'"
-        sSql += "  where tb1.TUKI =  '" + gﾈﾝｹﾞﾂ + "'  and  tb1.TCD =  " + gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString + "  and  tb1.HCD between 001 and 887  and  (( " + gikbn1.ToString + " = 0  and  tb1.HCD =  " + gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString + ")  or  ( " + gikbn1.ToString + "= 1  and   (select SEL from 保険者マスタ where  TCD = tb1.TCD and HCD = tb1.HCD)  = 1)) "
+        sSql += "  where tb1.TUKI =  '" + gﾈﾝｹﾞﾂ.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) + "'  and  tb1.TCD =  " + gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString + "  and  tb1.HCD between 001 and 887  and  (( " + gikbn1.ToString + " = 0  and  tb1.HCD =  " + gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString + ")  or  ( " + gikbn1.ToString + "= 1  and   (select SEL from 保険者マスタ where  TCD = tb1.TCD and HCD = tb1.HCD)  = 1)) "
         sSql += " order by tb1.tcd, tb1.hcd"
         sSql += ";"
 
@@ -546,7 +550,7 @@ Partial Public Class ClsPrint
         sSql += " left join GENGO as gm2 on gm2.SDATE <= '" + gﾈﾝｹﾞﾂ.ToString("yyyyMMdd") + "' AND gm2.EDATE >= '" + gﾈﾝｹﾞﾂ.ToString("yyyyMMdd") + "'"
         ' With gikbn1 = 0, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ must also be 000 or above 887, or no row passes both
         ' conditions.
-        sSql += "  where tb1.TUKI =  '" + gﾈﾝｹﾞﾂ + "'  and  tb1.TCD =  " + gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString + "  and  (tb1.HCD = 000 or tb1.HCD>887)  and  (( " + gikbn1.ToString + " = 0  and  tb1.HCD =  " + gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString + ")  or  ( " + gikbn1.ToString + "= 1  and   (select SEL from 保険者マスタ where  TCD = tb1.TCD and HCD = tb1.HCD)  = 1)) "
+        sSql += "  where tb1.TUKI =  '" + gﾈﾝｹﾞﾂ.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) + "'  and  tb1.TCD =  " + gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString + "  and  (tb1.HCD = 000 or tb1.HCD>887)  and  (( " + gikbn1.ToString + " = 0  and  tb1.HCD =  " + gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString + ")  or  ( " + gikbn1.ToString + "= 1  and   (select SEL from 保険者マスタ where  TCD = tb1.TCD and HCD = tb1.HCD)  = 1)) "
         sSql += " order by tb1.tcd, tb1.hcd"
         sSql += ";"
 
