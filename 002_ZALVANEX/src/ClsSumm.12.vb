@@ -673,7 +673,7 @@ Partial Public Class ClsSumm
 
         Finally
 
-            dbRecR.Dispose()
+            If dbRecR IsNot Nothing Then dbRecR.Dispose()
 
         End Try
 
