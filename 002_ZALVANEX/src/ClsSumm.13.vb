@@ -630,7 +630,7 @@ Partial Public Class ClsSumm
             ' InnerException.
             Throw New Exception("GE0集9", ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 End Class
