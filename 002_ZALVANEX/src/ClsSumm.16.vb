@@ -545,7 +545,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New System.Exception("GF0集03", ex)
         Finally
-            d1Reader.Dispose()
+            If d1Reader IsNot Nothing Then d1Reader.Dispose()
         End Try
 
 
