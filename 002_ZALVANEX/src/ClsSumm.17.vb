@@ -522,7 +522,7 @@ Partial Public Class ClsSumm
             ' exception.
             Throw New Exception("GF0集04", ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
         Return fl
     End Function
