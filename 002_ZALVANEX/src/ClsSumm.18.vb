@@ -182,7 +182,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("GF0集05", ex)
         Finally
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
         Return rtn
     End Function
@@ -251,6 +251,8 @@ Partial Public Class ClsSumm
             rs.Dispose()
         Catch ex As Exception
             Throw New Exception("Refer " & ex.Message, ex)
+        Finally
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
         Return rtn
     End Function
@@ -277,11 +279,13 @@ Partial Public Class ClsSumm
             rs = db.ExecuteSql2(sqlSelect, -1)
             If rs.HasRows Then
                 rs.Read()
-                rtn = rs.Item(0)
+                If Not rs.IsDBNull(0) Then rtn = rs.Item(0)
             End If
             rs.Dispose()
         Catch ex As Exception
             Throw New Exception("Refer2 " & ex.Message, ex)
+        Finally
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
         Return rtn
     End Function
@@ -402,6 +406,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("GetWareki " & ex.Message, ex)
         Finally
+            If rs IsNot Nothing Then rs.Dispose()
 
         End Try
         Return rtn
@@ -426,6 +431,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("GetSeireki " & ex.Message, ex)
         Finally
+            If rs IsNot Nothing Then rs.Dispose()
 
         End Try
         Return rtn
