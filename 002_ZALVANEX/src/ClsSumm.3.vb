@@ -1089,7 +1089,7 @@ Partial Public Class ClsSumm
             ' exception.
             Throw New Exception("GB0集0", ex)
         Finally
-            dr1.Dispose()
+            If dr1 IsNot Nothing Then dr1.Dispose()
         End Try
 
         Return bRet
