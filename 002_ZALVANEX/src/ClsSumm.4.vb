@@ -326,7 +326,7 @@ Partial Public Class ClsSumm
             ' False from a failure.
             Throw New Exception("GB0集02", ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
         GB0集02 = bl
