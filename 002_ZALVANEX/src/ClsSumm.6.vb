@@ -425,6 +425,7 @@ Partial Public Class ClsSumm
             rs = db.ExecuteSql2(CHKSQL, -1)
 
             If Not rs.HasRows Then
+                rs.Dispose()
                 db.ExecuteSql(INSERTSQL, -1)
             End If
 
@@ -560,7 +561,7 @@ Partial Public Class ClsSumm
             ' callers can tell which summary step failed.
             Throw New Exception("GB0集92", ex)
         Finally
-            ' Covers the sum reader, and also the check reader if the insert threw before it was
+            ' Covers the sum reader, and also the check reader if an error came before it was
             ' disposed.
             If rs IsNot Nothing Then rs.Dispose()
         End Try
