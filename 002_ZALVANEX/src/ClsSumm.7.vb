@@ -977,7 +977,7 @@ Partial Public Class ClsSumm
             sqle = New Exception("GC0集0", ex)
             Throw sqle
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
         Return rtn

@@ -236,4 +236,30 @@ Public Class ZalvanexMenuJobTests
         Assert.EndsWith("/ZALVANEX/HCD選択.aspx", Page(w))
     End Sub
 
+    ''' <summary>Ｃ表の集計（沖縄県 47）：県計・市町村計の GETUC0 行がなければ作り、選んだ市（147）の数字が入る</summary>
+    <Fact>
+    Public Sub 集計_Ｃ表の県計行を作る()
+        For Each t As String In {"保険者マスタ", "報告マスタ", "状況F", "GETUC0", "GETUC02", "GETUC03", "GETUC04", "GETUC05"}
+            Exec("DELETE FROM " & t & " WHERE TCD = 47")
+        Next
+        Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM) VALUES (47, 147, ?)", "沖縄テスト市")
+        Exec("INSERT INTO 報告マスタ (TCD, HCD, G_FPD, G_ADD) VALUES (47, 147, 1, 1)")
+        For Each t As String In {"GETUC0", "GETUC02", "GETUC03", "GETUC04", "GETUC05"}
+            Exec("INSERT INTO " & t & " (NENDO, TUKI, TCD, HCD, DIV, SEL) VALUES ('2023/01/01', '2024/05/01', 47, 147, 0, 0)")
+        Next
+        Exec("UPDATE GETUC0 SET G0C001 = 1471 WHERE TCD = 47")
+        Dim w As New WebForm
+        w.Get("/KLKYO/login.aspx")
+        w.Post("LOGIN", V("USERID", "user47", "TCD", "47", "HCD", "0", "NENGETSU", "2024/05/01", "NENDO", "2024/01/01", "GOPT1", "0"))
+        w.Get("/ZALVANEX/GMENU31.aspx")
+        Exec("UPDATE 状況F SET 完了F = 1 WHERE TCD = 47 AND TUKI = '2024/05/01' AND DIV = 'G'")
+        w.Get("/ZALVANEX/GMENU31.aspx")
+        w.Post("月C1")
+        Assert.EndsWith("/ZALVANEX/報告選択GS.aspx", Page(w))
+        w.Post("実行ボタン", V("HCDLIST$0", "147"))
+        Assert.EndsWith("/ZALVANEX/GMENU31.aspx", Page(w))
+        Assert.Equal(1471D, CDec(Value("SELECT G0C001 FROM GETUC0 WHERE TCD = 47 AND HCD = 0")))
+        Assert.Equal(1471D, CDec(Value("SELECT G0C001 FROM GETUC0 WHERE TCD = 47 AND HCD = 999")))
+    End Sub
+
 End Class
