@@ -579,7 +579,9 @@ Partial Public Class ClsSumm
             ' Wraps any failure with the method name, so the caller can tell which rollup failed.
             Throw New Exception("GC0集03", ex)
         Finally
-            objdata.Dispose()
+            If objdata IsNot Nothing Then
+                objdata.Dispose()
+            End If
         End Try
         '#########################################################################
         Return result
