@@ -305,7 +305,7 @@ Partial Public Class ClsSummGpig
             ' inner exception, so callers see which step failed.
             Throw New Exception("合_GF合03 " & ex.Message, ex)
         Finally
-            Rs.Dispose()
+            If Rs IsNot Nothing Then Rs.Dispose()
         End Try
         Return myFlg
     End Function
