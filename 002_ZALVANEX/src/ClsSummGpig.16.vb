@@ -250,6 +250,10 @@ Partial Public Class ClsSummGpig
 
         Catch ex As Exception
             Throw New Exception("Refer " & ex.Message, ex)
+        Finally
+            If dr IsNot Nothing Then
+                dr.Dispose()
+            End If
         End Try
 
         Return retVal
@@ -287,13 +291,17 @@ Partial Public Class ClsSummGpig
             If dr.HasRows = True Then
                 dr.Read()
                 ' The first column of the first row is returned, whatever the item's alias.
-                retVal = dr.Item(0)
+                If Not dr.IsDBNull(0) Then retVal = dr.Item(0)
             End If
 
             dr.Dispose()
 
         Catch ex As Exception
             Throw New Exception("Refer2 " & ex.Message, ex)
+        Finally
+            If dr IsNot Nothing Then
+                dr.Dispose()
+            End If
         End Try
 
         Return retVal
@@ -481,6 +489,9 @@ Partial Public Class ClsSummGpig
         Catch ex As Exception
             Throw New Exception("GetWareki " & ex.Message, ex)
         Finally
+            If dr IsNot Nothing Then
+                dr.Dispose()
+            End If
 
         End Try
 
@@ -525,6 +536,9 @@ Partial Public Class ClsSummGpig
         Catch ex As Exception
             Throw New Exception("GetSeireki " & ex.Message, ex)
         Finally
+            If dr IsNot Nothing Then
+                dr.Dispose()
+            End If
 
         End Try
 
