@@ -588,7 +588,9 @@ Partial Public Class ClsSummGpig
             Throw New Exception("合_GB合 " & ex.Message, ex)
         Finally
             ' Runs after commit or after rollback, so the reader stays open through every update.
-            dr.Dispose()
+            If dr IsNot Nothing Then
+                dr.Dispose()
+            End If
 
         End Try
 
