@@ -271,7 +271,9 @@ Partial Public Class ClsSummGpig
             ' back. The function either returns True or throws.
             Throw New Exception("合_GB合02 " & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then
+                dr.Dispose()
+            End If
         End Try
 
         Return ret
