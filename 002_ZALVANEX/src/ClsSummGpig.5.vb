@@ -522,7 +522,7 @@ Partial Public Class ClsSummGpig
         Finally
             ' Finally also runs after the Return above, so the reader is disposed on both the
             ' success and the failure path.
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
     End Function
 
