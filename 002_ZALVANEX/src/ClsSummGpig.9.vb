@@ -201,7 +201,7 @@ Partial Public Class ClsSummGpig
 
                     ' Each sum is spliced in as text. A sum that comes back NULL, which happens
                     ' when every value in that column is NULL, leaves nothing after the equals
-                    ' sign, and the statement fails and aborts the whole run.
+                    ' sign, so such empty assignments are filled with NULL before the where clause.
                     updateSql += " G0C510 = " & readODBC("tb1_G0C510")
                     updateSql += ",G0C511 = " & readODBC("tb1_G0C511")
                     updateSql += ",G0C512 = " & readODBC("tb1_G0C512")
@@ -309,6 +309,7 @@ Partial Public Class ClsSummGpig
                     updateSql += ",G0C630 = " & readODBC("tb1_G0C630")
                     updateSql += ",G0C631 = " & readODBC("tb1_G0C631")
 
+                    updateSql = (updateSql & ",").Replace(" = ,", " = NULL,").TrimEnd(","c)
                     updateSql += wrhereSql
 
                     Call db.ExecuteSql(updateSql, -1)
