@@ -661,6 +661,9 @@ Partial Public Class FPDCLASS別添
             ' written stay in the file and are added to HENCNT.
             Throw New Exception("HB01021CV " & ex.Message, ex)
         Finally
+            If eReader IsNot Nothing Then
+                eReader.Close()
+            End If
             ' The writer must be closed before the delete below, because File.Delete fails on a
             ' file the writer still holds open.
             If FileOpen Then
