@@ -359,6 +359,7 @@ Partial Public Class FPDCLASS別添
             ' that is still open. A header-only file is removed. If some rows were written before
             ' an error, the partial file is kept and its count is added.
             If FileOpenFlag = True Then cpFILE.Close()
+            If odrA IsNot Nothing Then odrA.Close()
 
             'ファイルがない・出力件数がゼロの時ファイル削除
             If OUTCNT = 0 And System.IO.File.Exists(pPATH) Then
