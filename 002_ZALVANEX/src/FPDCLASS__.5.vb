@@ -483,6 +483,9 @@ Partial Public Class FPDCLASS別添
             If SW_Open = True Then
                 mySR.Close()
             End If
+            If MyRec IsNot Nothing Then
+                MyRec.Close()
+            End If
 
             ' This runs on success and on failure alike. If no data row was written, the file is
             ' removed even though it already holds the header. An empty result is not an error,
