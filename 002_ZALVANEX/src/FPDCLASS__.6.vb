@@ -207,10 +207,11 @@ Partial Public Class FPDCLASS別添
             ' If an exception skipped the normal Close, the writer is closed here so that the file
             ' handle is released before the delete below.
             If iFlug Then wWriter.Close()
-            ' A file with only a header, or one abandoned by an exception before any row was
-            ' written, is removed. HENCNT adds only the rows from kept files.
-            If OUTCNT = 0 And System.IO.File.Exists(pPATH) = True Then
-                System.IO.File.Delete(pPATH)
+            If dr IsNot Nothing Then dr.Close()
+            ' A file with only a header, or one abandoned by an exception, is removed.
+            ' HENCNT adds only the rows from kept files.
+            If iFlug Or OUTCNT = 0 Then
+                If System.IO.File.Exists(pPATH) = True Then System.IO.File.Delete(pPATH)
             Else
                 HENCNT = HENCNT + OUTCNT
 
