@@ -70,7 +70,7 @@ Partial Public Class FPDCLASS別添
         Catch ex As Exception
             Throw New Exception("GetWareki " + ex.Message, ex)
         Finally
-            tReader.Dispose()
+            If tReader IsNot Nothing Then tReader.Dispose()
         End Try
         Return pWareki
     End Function
@@ -96,7 +96,7 @@ Partial Public Class FPDCLASS別添
         Catch ex As Exception
             Throw New Exception("GetWarekiYM " + ex.Message, ex)
         Finally
-            tReader.Dispose()
+            If tReader IsNot Nothing Then tReader.Dispose()
         End Try
         Return pWareki
     End Function
@@ -129,7 +129,7 @@ Partial Public Class FPDCLASS別添
         Catch ex As Exception
             Throw New Exception("GetWarekiYM " + ex.Message, ex)
         Finally
-            tReader.Dispose()
+            If tReader IsNot Nothing Then tReader.Dispose()
         End Try
         Return pWareki
     End Function
@@ -281,6 +281,8 @@ Partial Public Class FPDCLASS別添
             tReader.Dispose()
         Catch ex As Exception
             Throw New Exception("Refer", ex)
+        Finally
+            If tReader IsNot Nothing Then tReader.Dispose()
         End Try
     End Function
     Public Function Refer2(pTable As String, pItem As String, Optional pCond As String = "") As Decimal
@@ -301,11 +303,13 @@ Partial Public Class FPDCLASS別添
             tReader = dbj.ExecuteSql2(SQL, -1)
             If tReader.HasRows Then
                 tReader.Read()
-                Refer2 = CDec(tReader(0))
+                If Not tReader.IsDBNull(0) Then Refer2 = CDec(tReader(0))
             End If
             tReader.Dispose()
         Catch ex As Exception
             Throw New Exception("Refer2 " + ex.Message, ex)
+        Finally
+            If tReader IsNot Nothing Then tReader.Dispose()
         End Try
     End Function
     Public Function GetValue(myReader As OdbcDataReader, strName As String, pNum As Boolean) As String
@@ -364,7 +368,7 @@ Partial Public Class FPDCLASS別添
         Catch ex As Exception
             Throw New Exception("Exist1 " + ex.Message, ex)
         Finally
-            tReader.Dispose()
+            If tReader IsNot Nothing Then tReader.Dispose()
         End Try
     End Function
     Private Function Exist(pKbn As Integer, pData As Int64, pTable As String, pItem As String, Optional pCond As String = "") As Boolean
@@ -396,7 +400,7 @@ Partial Public Class FPDCLASS別添
         Catch ex As Exception
             Throw New Exception("Exist2 " + ex.Message, ex)
         Finally
-            tReader.Dispose()
+            If tReader IsNot Nothing Then tReader.Dispose()
         End Try
     End Function
     Private Function Exist(pKbn As Integer, pData As Decimal, pTable As String, pItem As String, Optional pCond As String = "") As Boolean
@@ -428,7 +432,7 @@ Partial Public Class FPDCLASS別添
         Catch ex As Exception
             Throw New Exception("Exist3 " + ex.Message, ex)
         Finally
-            tReader.Dispose()
+            If tReader IsNot Nothing Then tReader.Dispose()
         End Try
     End Function
     Function ワーク有(値 As String, テーブル As String, 項目 As String, Optional 条件 As String = "") As Boolean
@@ -533,8 +537,10 @@ Partial Public Class FPDCLASS別添
                 End If
             Next
             ITM_ARY = Split(FDWFLD(SMCNT, 1), ",")  '項目配列
-            For J = 0 To JKEY_ARY.GetLength(0) - 1 '条件項目の位置
+            For I = 0 To ITM_ARY.Length - 1
                 ITM_ARY(I) = ITM_ARY(I).Replace("""", "")
+            Next
+            For J = 0 To JKEY_ARY.GetLength(0) - 1 '条件項目の位置
                 If JKEY_ARY(J, 0) = "" Then Exit For
                 For I = 0 To ITM_ARY.Length - 1
                     If JKEY_ARY(J, 0) = ITM_ARY(I) Then
