@@ -29,7 +29,7 @@ Partial Public Class FPDCLASS別添
             If 項目.IndexOf("&") >= 0 Then
                 wkSTR = Split(項目, "&")
                 For ix = 0 To wkSTR.Length - 1
-                    wkSTR2 &= ワーク参照2(テーブル, wkSTR(ix), 条件, 1)
+                    wkSTR2 &= ワーク参照2(テーブル, wkSTR(ix), 条件, ST_POS)
                 Next
                 Return wkSTR2
             End If
@@ -48,10 +48,9 @@ Partial Public Class FPDCLASS別添
                     Exit For
                 End If
             Next
-            wkSTR = Split(FDWFLD(wkIPOS, 1), ",")
+            wkSTR = Split(FDWFLD(wkIPOS, 1).Replace(Chr(34), ""), ",")
             '配列にチェックフラグを用意
             For CNT = 0 To wkKEY.GetLength(0) - 1
-                wkSTR(SCNT) = wkSTR(SCNT).Replace(Chr(34), "")
                 If wkKEY(CNT, 0) = "" Then
                     Exit For
                 End If
