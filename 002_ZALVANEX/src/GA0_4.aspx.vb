@@ -97,13 +97,14 @@ Public Class GA0印4
             ' Response.End aborts the thread with ThreadAbortException. The matching Catch below
             ' keeps that from being reported as an error.
             Response.End()
-            db.Disconnect()
             ds.Dispose()
             datasource = Nothing
         Catch ex As System.Threading.ThreadAbortException
             ' なにもしない
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            db.Disconnect()
         End Try
     End Sub
     Private Function Sql_Select_Set() As String
