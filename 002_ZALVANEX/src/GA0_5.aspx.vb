@@ -94,6 +94,7 @@ Partial Public Class GA0印5
 
         Catch expn As System.Threading.ThreadAbortException
         Catch expn As Exception
+            odbc.Disconnect()
             JMsgBox("Page_Load", expn.Message)
         End Try
 
