@@ -93,6 +93,10 @@ Partial Public Class GA0印6
         Catch expn As System.Threading.ThreadAbortException
         Catch expn As Exception
             JMsgBox("Page_Load", expn.Message)
+            Try
+                odbc.Disconnect()
+            Catch
+            End Try
         End Try
 
 
