@@ -421,12 +421,14 @@ Partial Public Class GB0画101
     ''' </summary>
     Private Function Data_Set() As Boolean
         Dim myReader As OdbcDataReader = Nothing
+        Dim conn_flg As Boolean = False
         Dim strSQL As String = ""
         Dim dbsys As New OdbcDbIf
         Data_Set = False
         strSQL = Sql_Select_Set()
         Try
             dbsys.Connect("kokuho", "kokuho", "DB_PASSWORD_PLACEHOLDER", -1)
+            conn_flg = True
             myReader = dbsys.ExecuteSql2(strSQL, -1)
 
             If myReader.HasRows = True Then
@@ -445,12 +447,19 @@ Partial Public Class GB0画101
                     Gamen_Set(myReader)
                 End If
             End If
+            conn_flg = False
             dbsys.Disconnect()
             myReader.Dispose()
             Return True
         Catch ex As Exception
             ' Errors are shown to the user and not rethrown, so Page_Load carries on to the focus
             ' step.
+            If conn_flg Then
+                If Not myReader Is Nothing Then
+                    myReader.Dispose()
+                End If
+                dbsys.Disconnect()
+            End If
             JMsgBox("Data_Set", ex.Message)
         End Try
     End Function
