@@ -78,14 +78,14 @@ Partial Public Class GB0印101
             ' Catch below swallows.
             Response.End()
 
-            OdbcDbIf.Disconnect()
-
             ds.Dispose()
             rds = Nothing
         Catch ex As ThreadAbortException
             '※Responce.End で発生
         Catch ex As Exception
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            OdbcDbIf.Disconnect()
         End Try
     End Sub
 
