@@ -402,11 +402,13 @@ Partial Public Class GB0画111
 
         Dim OdbcDb As New OdbcDbIf
         Dim rtn As Boolean = False
+        Dim conn_flg As Boolean = False
 
         strSQL = Sql_Select_Set()
 
         Try
             OdbcDb.Connect("kokuho", "kokuho", "DB_PASSWORD_PLACEHOLDER", -1)
+            conn_flg = True
             dbReader = OdbcDb.ExecuteSql2(strSQL, -1)
 
             If dbReader.HasRows Then
@@ -432,6 +434,10 @@ Partial Public Class GB0画111
             rtn = True
 
         Catch ex As Exception
+            If conn_flg Then
+                If Not dbReader Is Nothing Then dbReader.Dispose()
+                OdbcDb.Disconnect()
+            End If
             JMsgBox("Data_Set", ex.Message)
         End Try
 
