@@ -15,8 +15,8 @@ Partial Public Class GB0画111
     ' 
     Private Function Data_Check() As Boolean
 
-        ' The Try path always ends with Return True, whatever the error count, so this default
-        ' False is returned only when the Catch block runs.
+        ' The Try path returns its result from the error count, and the Catch block sets True, so
+        ' this default False is only the starting value.
         Data_Check = False
 
         ' This runs before any check so that a field turned red on an earlier postback does not
@@ -24,7 +24,7 @@ Partial Public Class GB0画111
         BkColorReset()
 
         ' The checker is opened here and closed in the Finally block, so it is closed on success,
-        ' on exception and after Return True alike.
+        ' on exception and after Return alike.
         Dim chk As New ClsCheck
         chk.Open()
 
@@ -231,16 +231,17 @@ Partial Public Class GB0画111
             '----------------------------
             エラー表示.Text = "エラー　" + Err数.ToString("#0") + " 件"
 
-            Return True
+            Return Err数 > 0
 
         Catch ex As Exception
             ' Any exception from the checker or from a lookup lands here. The message is shown,
-            ' and the function then returns the default False.
+            ' and the function then returns True (異常).
+            Data_Check = True
             JMsgBox("Data_Check", ex.Message)
             'アラート後に赤発光をリセットする
             BkColorReset()
         Finally
-            ' This runs on every path, including after Return True.
+            ' This runs on every path, including after Return.
             chk.Close()
         End Try
 
