@@ -98,12 +98,13 @@ Public Class GB0印111
             ' not shown as an error.
             Response.End()
 
-            db_handler.Disconnect()
             dsP.Dispose()
             rd = Nothing
         Catch ex As Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            db_handler.Disconnect()
         End Try
     End Sub
 
@@ -283,7 +284,7 @@ Public Class GB0印111
         ' alert.
         Dim msg As String
         msg = "<script language=javascript>"
-        msg += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg += "alert('" & HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg += "<" & "/script>"
         Response.Write(msg)
     End Sub
