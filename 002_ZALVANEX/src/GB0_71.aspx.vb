@@ -104,15 +104,15 @@ Public Class GB0印71
             ' whole response body.
             Response.End()
 
-            dbif.Disconnect()
-            myDs.Dispose()
-
             rds = Nothing
         Catch ex As Threading.ThreadAbortException
         Catch ex As Exception
             ' On failure the response carries a script alert instead of a PDF.
             Call JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            dbif.Disconnect()
+            myDs.Dispose()
         End Try
 
     End Sub
