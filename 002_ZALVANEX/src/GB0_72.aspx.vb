@@ -101,12 +101,13 @@ Public Class GB0印72
             ' Response.End raises ThreadAbortException. The empty Catch keeps it out of the
             ' generic handler, which would otherwise append an alert script to the PDF output.
             Response.End()
-            db.Disconnect()
             ds.Dispose()
             rds = Nothing
         Catch ex As System.Threading.ThreadAbortException
         Catch ex As Exception
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            db.Disconnect()
         End Try
     End Sub
 
