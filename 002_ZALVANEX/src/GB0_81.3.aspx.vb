@@ -395,12 +395,14 @@ Partial Public Class GB0画81
         Dim myReader As OdbcDataReader = Nothing
         Dim strSQL As String = ""
         Dim DB As New OdbcDbIf
+        Dim NowConn As Boolean = False
         Dim RV As Boolean = False
         '----ＳＱＬ文字列の生成----
         strSQL = Sql_Select_Set()
         Try
             '----データベースを開いてデータセット
             Call DB.Connect("kokuho", "kokuho", "kokuho", -1)
+            NowConn = True
             ' The reader stays open while Data_Insert uses its own connection, so the insert does
             ' not depend on this one.
             myReader = DB.ExecuteSql2(strSQL, -1)
@@ -425,12 +427,15 @@ Partial Public Class GB0画81
             End If
 
             Call DB.Disconnect()
+            NowConn = False
 
             myReader.Dispose()
 
             RV = True
 
         Catch ex As Exception
+            If myReader IsNot Nothing Then myReader.Dispose()
+            If NowConn Then DB.Disconnect()
             ' Any failure during loading is reported here, and the function returns False.
             Call JMsgBox("Data_Set", ex.Message)
         End Try
