@@ -385,8 +385,14 @@ Partial Public Class GB0画81
                 B111MK.Text = "ERR"
                 B112MK.Text = "ERR"
                 kensuu = kensuu + 1
-
+                If SetFocus Is Nothing Then SetFocus = B108
+                B108.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                B109.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                B111.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                B112.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
             End If
+
+            If Not SetFocus Is Nothing Then SetFocus.Focus()
 
             エラー表示.Visible = True
             エラー数.Text = kensuu
