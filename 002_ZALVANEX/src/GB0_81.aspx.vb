@@ -42,9 +42,8 @@ Public Class GB0印81
         '画面パラメーターの設定
 
         If Session("Param") Is Nothing Then
-            ' With no session parameters, an empty Param_Struct is stored and the user is sent to
-            ' login. Redirect ends the request, so nothing below runs in that case.
-            Session("Param") = pm
+            ' With no session parameters, the user is sent to login. Redirect ends the request,
+            ' so nothing below runs in that case.
             Response.Redirect("../KLKYO/login.aspx?mode=timeout")
         Else
             pm = DirectCast(Session("Param"), ClsCommon.Param_Struct)
@@ -113,10 +112,6 @@ Public Class GB0印81
             ' below expects and ignores.
             Response.End()
 
-
-            '電団ＤＢクローズ
-            DBm.Disconnect()
-
             ds.Dispose()
             rptDs = Nothing
 
@@ -127,6 +122,9 @@ Public Class GB0印81
             ' Any other failure, including a query error, reaches the browser as an alert instead
             ' of a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            '電団ＤＢクローズ
+            DBm.Disconnect()
         End Try
     End Sub
 
@@ -309,7 +307,7 @@ Public Class GB0印81
 
         Dim sMsg As String
         sMsg = "<script language=javascript>"
-        sMsg += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        sMsg += "alert('" & HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         sMsg += "</script>"
         Response.Write(sMsg)
     End Sub
