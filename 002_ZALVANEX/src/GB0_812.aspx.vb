@@ -32,7 +32,6 @@ Public Class GB0印812
 
         '戻り時と初期起動時の処理
         If Session("Param") Is Nothing Then
-            Session("Param") = pm
             ' Redirect ends the response by throwing ThreadAbortException outside the Try, so
             ' nothing below runs for a timed-out session.
             Response.Redirect("../KLKYO/login.aspx?mode=timeout")
@@ -67,10 +66,12 @@ Public Class GB0印812
         Dim datasource As New Microsoft.Reporting.WebForms.ReportDataSource
 
         Dim sqlstr As String = Sql_Select_Set()
+        Dim connected As Boolean = False
 
         Try
 
             odbdb.Connect("kokuho", "kokuho", "<password>", -1)
+            connected = True
 
             pData = odbdb.ExecuteSql3(sqlstr, -1)
 
@@ -94,8 +95,6 @@ Public Class GB0印812
             ' Response.End throws ThreadAbortException, which is caught below.
             Response.End()
 
-            odbdb.Disconnect()
-
             pData.Dispose()
             datasource = Nothing
 
@@ -105,6 +104,10 @@ Public Class GB0印812
             Exit Sub
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            If connected Then
+                odbdb.Disconnect()
+            End If
         End Try
 
     End Sub
@@ -246,7 +249,7 @@ Public Class GB0印812
 
         strMsg = "<script language=javascript>"
         ' The "\n" is left for JavaScript, which shows it as a line break.
-        strMsg = strMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strMsg = strMsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strMsg = strMsg & "</script>"
         Response.Write(strMsg)
 
