@@ -392,6 +392,7 @@ Partial Public Class GB0画82
         Dim reader As OdbcDataReader = Nothing
         Dim strSQL As String = ""                    'SQL文編集域
         Dim cnb As New OdbcDbIf
+        Dim myConn As Boolean = False
         Data_Set = False
 
 
@@ -400,6 +401,7 @@ Partial Public Class GB0画82
         Try
 
             cnb.Connect("kokuho", "kokuho", "kokuho", -1)
+            myConn = True
             reader = cnb.ExecuteSql2(strSQL, -1)
             ' One row is expected for the key. Only the first row is read.
             If reader.HasRows = True Then
@@ -411,6 +413,7 @@ Partial Public Class GB0画82
                 ' read back on the same connection. If the insert fails, the message is shown and
                 ' the read is still tried. If no row comes back even then, the inputs stay empty
                 ' and Data_Set still returns True.
+                reader.Close()
                 Data_Insert()
                 strSQL = Sql_Select_Set()
                 reader = cnb.ExecuteSql2(strSQL, -1)
@@ -420,11 +423,14 @@ Partial Public Class GB0画82
                 End If
             End If
             cnb.Disconnect()
+            myConn = False
             reader.Dispose()
 
             Data_Set = True
 
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Dispose()
+            If myConn Then cnb.Disconnect()
             ' Any error is reported by message, and the function returns False.
             JMsgBox("Data_Set", ex.Message)
         End Try
