@@ -53,6 +53,10 @@ Partial Public Class GB0画82
             B284MK.Text = ""
             B287MK.Text = ""
             B253MK.Text = ""
+            B108MK.Text = ""
+            B109MK.Text = ""
+            B111MK.Text = ""
+            B112MK.Text = ""
             ' From here on, ctrl holds the first faulty text box in the order of the checks below.
             ' A later check never replaces it, so reordering the blocks changes which field it
             ' holds.
