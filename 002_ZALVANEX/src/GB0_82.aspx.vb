@@ -34,7 +34,6 @@ Public Class GB0印82
         If Session("Param") Is Nothing Then
             ' Response.Redirect ends the request by throwing, so nothing below runs when the
             ' session has expired.
-            Session("Param") = pm
             Response.Redirect("../KLKYO/login.aspx?mode=timeout")
         Else
             'パラメータから各値を取得
@@ -112,6 +111,7 @@ Public Class GB0印82
 
         Catch ex As Exception
             Call JMsgBox("Page_Load", ex.Message)
+            DbCls.Disconnect()
         End Try
 
     End Sub
@@ -270,7 +270,7 @@ Public Class GB0印82
         strScript = "<script language=javascript>"
         ' "\n" is written out literally as a JavaScript escape, so the method name and the message
         ' appear on separate lines.
-        strScript = strScript & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strScript = strScript & "alert('" & HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strScript = strScript & "<" & "/script>"
         Response.Write(strScript)
     End Sub
