@@ -36,10 +36,10 @@ Public Class GB0印822
         Dim ds As DataSet
         Dim Sql As String
 
-        ' A missing Param means the session has expired. A default Param is stored before
-        ' redirecting, so the next request finds a value in the session.
+        ' A missing Param means the session has expired. No Param is stored before
+        ' redirecting, so the next request also goes back to the login page.
         If Session("Param") Is Nothing Then
-            Session("Param") = pm
+            Session.Remove("Param")
             '再ログイン
             Response.Redirect("../KLKYO/login.aspx?mode=timeout")
         Else
@@ -110,22 +110,24 @@ Public Class GB0印822
                 'クライアントへの書き出し
                 Response.ContentType = "Application/pdf" 'ポップアップの表示
                 Response.BinaryWrite(bytes)
-                ' Response.End raises ThreadAbortException. The empty Catch below absorbs it so it
-                ' is not shown as an error.
-                Response.End() 'メッセージは無視
 
-                'DBクローズ
-                .Disconnect()
                 'データセットを開放
                 ds.Dispose()
 
                 rds = Nothing
+
+                ' Response.End raises ThreadAbortException. The empty Catch below absorbs it so it
+                ' is not shown as an error.
+                Response.End() 'メッセージは無視
 
             Catch ex As Threading.ThreadAbortException   'response.end例外
             Catch ex As Exception
                 ' The error is shown as a browser alert, and no PDF is sent.
                 JMsgBox("Page_Load", ex.Message)
                 Exit Sub
+            Finally
+                'DBクローズ
+                .Disconnect()
             End Try
         End With
 

@@ -281,4 +281,14 @@ Public Class FormJobTests
         Return sb.ToString
     End Function
 
+    ''' <summary>時間切れの印刷ページ（GB0印822）はログインへ戻し、空の Param を残さないので、同じセッションで開くメニューもログインへ戻る</summary>
+    <Fact>
+    Public Sub 印刷_時間切れのあとメニューもログインへ戻る()
+        Dim w As New WebForm
+        w.Get("/ZALVANEX/GB0印822.aspx")
+        Assert.EndsWith("/KLKYO/login.aspx", w.Url.AbsolutePath)
+        w.Get("/ZALVANEX/GMENU11.aspx")
+        Assert.EndsWith("/KLKYO/login.aspx", w.Url.AbsolutePath)
+    End Sub
+
 End Class
