@@ -472,6 +472,7 @@ Partial Public Class GB0画91
         Dim dr As System.Data.Odbc.OdbcDataReader = Nothing
         Dim strSQL As String = ""
         Dim odbc As New OdbcDbIf
+        Dim IsConnect As Boolean = False
         Data_Set = False
         '１．ＳＱＬ作成
         strSQL = Sql_Select_Set()
@@ -479,6 +480,7 @@ Partial Public Class GB0画91
         Try
             '２．データベース接続
             odbc.Connect("kokuho", "kokuho", "kokuho", -1)
+            IsConnect = True
             '３．ＳＱＬ実行
             dr = odbc.ExecuteSql2(strSQL, -1)
 
@@ -490,6 +492,7 @@ Partial Public Class GB0画91
                 Gamen_Set(dr)
             Else
                 'データが無い
+                dr.Close()
                 Data_Insert()
 
                 '１．ＳＱＬ作成
@@ -510,6 +513,12 @@ Partial Public Class GB0画91
             Data_Set = True
         Catch ex As Exception
             ' On any error the message is shown and Data_Set returns False.
+            If Not (dr Is Nothing) Then
+                dr.Dispose()
+            End If
+            If IsConnect Then
+                odbc.Disconnect()
+            End If
             JMsgBox("Data_Set", ex.Message)
         End Try
     End Function
