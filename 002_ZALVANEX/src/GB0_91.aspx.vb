@@ -107,6 +107,9 @@ Public Class GB0印91
             ' Reports the failure to the browser as an alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
             Return
+        Finally
+            '切断
+            odbc.Disconnect()
         End Try
 
     End Sub
@@ -309,10 +312,15 @@ Public Class GB0印91
         wScript = "<script language=javascript>"
         ' "\n" is written for the JavaScript string, so the alert shows the two messages on
         ' separate lines.
-        wScript = wScript + "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        wScript = wScript + "alert('" & JsEsc(pMsg1) & "\n" & JsEsc(pMsg2) & "');"
         wScript = wScript + "</script>"
         Response.Write(wScript)
 
     End Sub
+
+    Private Function JsEsc(ByVal s As String) As String
+        If s Is Nothing Then Return ""
+        Return s.Replace("\", "\\").Replace("'", "\'").Replace(vbCr, "\r").Replace(vbLf, "\n").Replace("<", "\x3C")
+    End Function
 
 End Class
