@@ -37,7 +37,6 @@ Public Class GB0印912
         ' Response.Redirect ends the request by raising ThreadAbortException, so nothing below
         ' runs once the session has expired.
         If Session("Param") Is Nothing Then
-            Session("Param") = pm
             Response.Redirect("../KLKYO/login.aspx?mode=timeout")
         Else
             pm = CType(Session("Param"), ClsCommon.Param_Struct)
@@ -117,14 +116,15 @@ Public Class GB0印912
             ' clause.
             Response.End()       '不要？
 
-            '抹消(あれば)
-            db_appl.Disconnect()
-            ds2.Dispose()
-            RptDataSource = Nothing
         Catch ex As System.Threading.ThreadAbortException
             ' 何もしない(response.endに対する正常動作の為)
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            '抹消(あれば)
+            db_appl.Disconnect()
+            ds2.Dispose()
+            RptDataSource = Nothing
         End Try
         '*** 20131217 一発印刷対応 mod end ***
 
@@ -278,7 +278,7 @@ Public Class GB0印912
 
         Dim wMsg As String = "<script language=javascript>"
 
-        wMsg = wMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        wMsg = wMsg & "alert('" & HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
 
         wMsg = wMsg & "</script>"
 
