@@ -367,16 +367,20 @@ Partial Public Class GB0画92
         Dim strSQL As String = ""
         Dim dbcls As OdbcDbIf = New OdbcDbIf
 
+        Dim blnCon As Boolean = False
+
         Data_Set = False
         strSQL = Sql_Select_Set()
 
         Try
             dbcls.Connect("kokuho", "kokuho", "kokuho", -1)
+            blnCon = True
             reader = dbcls.ExecuteSql2(strSQL, -1)
             If reader.HasRows Then
                 reader.Read()
                 Call Gamen_Set(reader)
             Else
+                reader.Dispose()
                 Call Data_Insert()
                 strSQL = Sql_Select_Set()
                 reader = dbcls.ExecuteSql2(strSQL, -1)
@@ -385,13 +389,17 @@ Partial Public Class GB0画92
                     Call Gamen_Set(reader)
                 End If
             End If
-            dbcls.Disconnect()
-            reader.Dispose()
-
             Data_Set = True
 
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
+        Finally
+            If reader IsNot Nothing Then
+                reader.Dispose()
+            End If
+            If blnCon Then
+                dbcls.Disconnect()
+            End If
         End Try
 
 
