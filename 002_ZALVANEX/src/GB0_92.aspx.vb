@@ -62,6 +62,7 @@ Public Partial Class GB0印92
         Dim gDs As DataSet = New DataSet("DataSet1")
         Dim ReportDs As New ReportDataSource
         Dim SqlTxt As String
+        Dim connected As Boolean = False
 
 
         '印刷対象データの取得()
@@ -70,6 +71,7 @@ Public Partial Class GB0印92
         'データベース接続処理。
         Try
             gDbClass.Connect("kokuho", "kokuho", "kokuho", -1)
+            connected = True
             gDs = gDbClass.ExecuteSql3(SqlTxt, -1)
 
 
@@ -95,7 +97,6 @@ Public Partial Class GB0印92
             Response.End()
 
             '終了処理
-            gDbClass.Disconnect()
             gDs.Dispose()
             ReportDs = Nothing
 
@@ -103,6 +104,10 @@ Public Partial Class GB0印92
         Catch ex As Exception
             ' Any other failure goes to the browser as a script alert naming this method.
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            If connected Then
+                gDbClass.Disconnect()
+            End If
         End Try
     End Sub
     'データの取得処理
@@ -287,8 +292,14 @@ Public Partial Class GB0印92
         Dim wMsg As String = "<script language=javascript>"
         ' "\n" here is passed through as text and becomes a line break inside the JavaScript
         ' string.
-        wMsg = wMsg + "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        wMsg = wMsg + "alert('" & JsEsc(pMsg1) & "\n" & JsEsc(pMsg2) & "');"
         wMsg = wMsg + "</script>"
         Response.Write(wMsg)
     End Sub
+
+    Private Function JsEsc(ByVal s As String) As String
+        If s Is Nothing Then Return ""
+        Return s.Replace("\", "\\").Replace("'", "\'").Replace(vbCr, "\r").Replace(vbLf, "\n") _
+                .Replace("<", "\x3c").Replace(ChrW(&H2028), "\u2028").Replace(ChrW(&H2029), "\u2029")
+    End Function
 End Class
