@@ -27,7 +27,6 @@ Public Class GB0印922
 
         'セッションタイムアウトのチェック
         If Session("Param") Is Nothing Then
-            Session("Param") = pm
             ' Redirect ends the request by aborting the thread. It sits outside the Try, so
             ' nothing below runs without a session.
             Response.Redirect("../KLKYO/login.aspx?mode=timeout")
@@ -86,6 +85,7 @@ Public Class GB0印922
         Catch ex As Threading.ThreadAbortException
         Catch ex As Exception
             ' On failure the browser receives a script alert instead of a PDF.
+            oBD.Disconnect()
             JMsgBox("Page_Load", ex.Message)
         End Try
     End Sub
