@@ -1089,18 +1089,21 @@ Public Class GCHECK
     Public Function ERRCD削(pDsn As String) As Boolean
         Dim ODB As New OdbcDbIf
         Dim rtn = False
+        Dim cnnflg As Boolean = False
 
         Dim sql = "  Delete From GNERR as tb1 "
         sql &= " where tb1.ERRCD = '' "
         Try
             ODB.Connect(pDsn, "kokuho", "YOUR_DB_PASSWORD", -1)
+            cnnflg = True
             ODB.ExecuteSql(sql, -1)
-            ODB.Disconnect()
             rtn = True
         Catch ex As Exception
             Throw New Exception("ERRCD削 " & ex.Message, ex)
         Finally
-
+            If cnnflg Then
+                ODB.Disconnect()
+            End If
         End Try
 
         Return rtn
