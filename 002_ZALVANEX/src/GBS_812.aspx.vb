@@ -42,9 +42,8 @@ Public Class GBS印812
         'セッション情報の復元
         '********************************************************************************************
         If Session("Param") Is Nothing Then
-            ' An empty parameter set is stored before leaving; Response.Redirect ends the request
+            ' No parameter set is stored before leaving; Response.Redirect ends the request
             ' here, so nothing below runs without a session.
-            Session("Param") = pm
             Response.Redirect("../KLKYO/login.aspx?mode=timeout")
         Else
             pm = CType(Session("Param"), ClsCommon.Param_Struct)
@@ -134,8 +133,10 @@ Public Class GBS印812
 
         Catch ex As Exception
             ' The alert is written to the response ahead of the normal page output.
-            JMsgBox("Page_Load", ex.Message)
+            JMsgBox("Page_Load", System.Web.HttpUtility.JavaScriptStringEncode(ex.Message))
             Exit Sub
+        Finally
+            db_getdata.Disconnect()
         End Try
 
     End Sub
