@@ -42,9 +42,8 @@ Public Class GBS印82
         'セッション情報の復元
         '********************************************************************************************
         If Session("Param") Is Nothing Then
-            ' An empty parameter set is stored before leaving; Response.Redirect ends the request
+            ' No parameter set is stored before leaving; Response.Redirect ends the request
             ' here, so nothing below runs without a session.
-            Session("Param") = pm
             Response.Redirect("../KLKYO/login.aspx?mode=timeout")
         Else
             pm = CType(Session("Param"), ClsCommon.Param_Struct)
@@ -122,10 +121,6 @@ Public Class GBS印82
             ' finished download is not shown as an error.
             Response.End()
 
-            'クローズ処理
-            db_getdata.Disconnect()
-            ds_getdata.Dispose()
-            report_ds = Nothing
             '***************************************************************************************
             'End: 実装処理   <---- 実装処理をここに記述 ----> *
             '***************************************************************************************
@@ -134,8 +129,13 @@ Public Class GBS印82
 
         Catch ex As Exception
             ' The alert is written to the response ahead of the normal page output.
-            JMsgBox("Page_Load", ex.Message)
+            JMsgBox("Page_Load", System.Web.HttpUtility.JavaScriptStringEncode(ex.Message))
             Exit Sub
+        Finally
+            'クローズ処理
+            db_getdata.Disconnect()
+            ds_getdata.Dispose()
+            report_ds = Nothing
         End Try
 
     End Sub
