@@ -44,7 +44,6 @@ Public Class GBS印822
 
         'ﾊﾟﾗﾒｰﾀｰ情報の取得
         If Session("Param") Is Nothing Then
-            Session("Param") = pm
             ' Response.Redirect ends the request here, so nothing below runs without a session
             ' parameter.
             Response.Redirect("../KLKYO/login.aspx?mode=timeout")
@@ -102,16 +101,17 @@ Public Class GBS印822
             mimetype, encoding, extension, streams, warnings)
             Response.ContentType = "Application/pdf"
             Response.BinaryWrite(bytes)
-            ' Response.End stops the request by raising ThreadAbortException. The empty catch
-            ' below keeps that from being reported to the user through JMsgBox.
-            Response.End()
             myConnection.Disconnect()
             myDataSet.Dispose()
             DS1 = Nothing
+            ' Response.End stops the request by raising ThreadAbortException. The empty catch
+            ' below keeps that from being reported to the user through JMsgBox.
+            Response.End()
 
         Catch ex1 As Threading.ThreadAbortException
 
         Catch ex As Exception
+            myConnection.Disconnect()
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
         End Try
@@ -245,7 +245,7 @@ Public Class GBS印822
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim wMsg As String
         wMsg = "<script language=javascript>"
-        wMsg = wMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        wMsg = wMsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         wMsg = wMsg & "</script>"
         Response.Write(wMsg)
     End Sub
