@@ -115,13 +115,14 @@ Partial Public Class GBS印91
             ' alert script after the PDF bytes.
             Response.End()
 
-            db.Disconnect()
             dsI.Dispose()
             odsI = Nothing
 
         Catch ex2 As Threading.ThreadAbortException         		'ThreadAbortExceptionｴﾗｰ(処理なし)
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            db.Disconnect()
         End Try
     End Sub
 
@@ -315,7 +316,7 @@ Partial Public Class GBS印91
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim script As String = "<script language=javascript>"
 
-        script = script & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        script = script & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         script = script & "</script>"
         Response.Write(script)
 
