@@ -32,10 +32,10 @@ Public Class GBS印912
 
 		Dim rtpath As String
 
-        ' A default Param_Struct is stored before redirecting. Redirect ends the request, so the
+        ' No Param_Struct is stored before redirecting. Redirect ends the request, so the
         ' code below runs only with a session.
         If Session("Param") Is Nothing Then
-            Session("Param") = pm
+            Session.Remove("Param")
             Response.Redirect("../KLKYO/login.aspx?mode=timeout")
         Else
             ' CType throws if the session holds another type, and this happens outside the Try.
@@ -89,7 +89,6 @@ Public Class GBS印912
 			Dim bytes() As Byte = ReportViewer1.LocalReport.Render("PDF", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
 			Response.ContentType = "Application/pdf"
 			Response.BinaryWrite(bytes)
-			cl1.Disconnect()
 			ds1.Dispose()
 			rd1 = Nothing
 			' Response.End throws ThreadAbortException, which the empty Catch absorbs, so any
@@ -99,6 +98,8 @@ Public Class GBS印912
 			' Response.End等で発生するスレッド中断例外をキャッチし何もしない
 		Catch ex As Exception
 			JMsgBox("Page_Load", ex.Message)
+		Finally
+			cl1.Disconnect()
 		End Try
 	End Sub
 
@@ -226,7 +227,7 @@ Public Class GBS印912
 
 		Dim msg As String = "<script language=javascript>"
 
-		msg = msg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+		msg = msg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
 		msg = msg & "</script>"
 
 		Response.Write(msg)
