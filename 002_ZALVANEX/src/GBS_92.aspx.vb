@@ -96,7 +96,6 @@ Public Class GBS印92
             ' not reported as an error.
             Response.End()
 
-            objDb.Disconnect()
             objDs.Dispose()
             objReportDataSource = Nothing
         Catch ex As System.Threading.ThreadAbortException
@@ -104,6 +103,8 @@ Public Class GBS印92
         Catch ex As Exception
             ' Any other failure is shown in the browser as an alert instead of the PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            objDb.Disconnect()
         End Try
 
     End Sub
