@@ -38,7 +38,6 @@ Public Class GBS印922
     Protected Sub Page_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         'セッション情報なしの場合、ログインにとばす
         If (Session("Param")) Is Nothing Then
-            Session("Param") = pm
             ' Redirect ends the response by default, so the rest of Page_Load runs only when a
             ' session Param exists.
             Response.Redirect("../KLKYO/login.aspx?mode=timeout")
@@ -73,9 +72,11 @@ Public Class GBS印922
         Dim sql As String
 
         sql = Sql_Select_Set()
+        Dim connected As Boolean = False
         Try
             '接続
             db.Connect("kokuho", "kokuho", "your-db-password", -1)
+            connected = True
             'クエリ実行、現在のテーブルに反映
             ds = db.ExecuteSql3(sql, -1)
 
@@ -106,13 +107,16 @@ Public Class GBS印922
             ' below, so it is not reported through JMsgBox.
             Response.End()
             'CLOSE&DISPOSE
-            db.Disconnect()
             ds.Dispose()
             dataSource = Nothing
         Catch tae As Threading.ThreadAbortException
         Catch ex As Exception
             ' Errors reach the user only as a script alert written into the response.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            If connected Then
+                db.Disconnect()
+            End If
         End Try
     End Sub
 
