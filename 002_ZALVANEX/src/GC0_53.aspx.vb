@@ -88,9 +88,6 @@ Public Class GC0印53
             Response.ContentType = "Application/pdf"
             Response.BinaryWrite(byteViewer)
 
-            'DB切断
-            odbc.Disconnect()
-
             ds.Dispose()
             rds = Nothing
 
@@ -101,6 +98,9 @@ Public Class GC0印53
 
         Catch ex As Exception
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            'DB切断
+            odbc.Disconnect()
         End Try
 
     End Sub
