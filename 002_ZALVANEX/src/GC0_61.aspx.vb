@@ -152,6 +152,8 @@ Public Class GC0印61
             ' Shows the error as a browser alert. The page then ends normally with no PDF.
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            db_odbc.Disconnect()
         End Try
 
 
