@@ -105,9 +105,6 @@ Public Class GC0印一11
             ' absorbs so that a successful render is not shown as an error.
             Response.End()
 
-            ' DB切断
-            db.Disconnect()
-
             ' 後処理
             ds.Dispose()
             ' Releases the reference to the data source after rendering.
@@ -120,6 +117,9 @@ Public Class GC0印一11
             ' message, and no PDF is sent.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            ' DB切断
+            db.Disconnect()
         End Try
 
     End Sub
@@ -468,7 +468,7 @@ Public Class GC0印一11
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim jscript As String
         jscript = "<script language=javascript>"
-        jscript = jscript & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        jscript = jscript & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         jscript = jscript & "</script>"
         Response.Write(jscript)
     End Sub
