@@ -303,10 +303,12 @@ Public Class GCHK4
         End If
         ' From the cutoff month on, E stays disabled even when its table flag is set.
         If g有無f(5) = 0 Or gﾈﾝｹﾞﾂ >= "2026/04/01" Then
+            g有無f(5) = 0
             月E.Enabled = False
             月E.ForeColor = Color.Gray
         End If
         If g有無f(6) = 0 Or gﾈﾝｹﾞﾂ >= "2026/04/01" Then
+            g有無f(6) = 0
             月F1.Enabled = False
             月F2.Enabled = False
             月F1.ForeColor = Color.Gray
@@ -318,6 +320,7 @@ Public Class GCHK4
             月BZ.ForeColor = Color.Gray
         End If
         If g有無f(8) = 0 Or gﾈﾝｹﾞﾂ >= "2026/04/01" Then
+            g有無f(8) = 0
             月EZ.Enabled = False
             月EZ.ForeColor = Color.Gray
         End If
@@ -329,9 +332,12 @@ Public Class GCHK4
             月EZ.ForeColor = Color.Gray
 
         End If
-        ' Insurer numbers 300 to 888 inclusive never get the E, F or EZ buttons. Only the buttons
-        ' change; the flags sent by 一括処理 stay as read from the table.
+        ' Insurer numbers 300 to 888 inclusive never get the E, F or EZ buttons, and their flags
+        ' are cleared so 一括処理 does not run those checks either.
         If gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ >= 300 And gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ <= 888 Then
+            g有無f(5) = 0
+            g有無f(6) = 0
+            g有無f(8) = 0
             月E.Enabled = False
             月F1.Enabled = False
             月F2.Enabled = False
