@@ -196,7 +196,7 @@ Public Class GCSVCRT
         IN位置.Value = "0"
         OUT位置.Value = "0"
 
-        項目名取得()
+        If 項目名取得() = False Then Exit Sub
 
         PRM = Me.Page.Request.QueryString.Get("P")
         If PRM = "" Then
@@ -231,12 +231,15 @@ Public Class GCSVCRT
 
     ''' <summary>
     ''' 確認番号 is 1 from 全解除, 2 from 保存 and 3 from 別名保存. Values 2 and 3 both lead to 保存処理. What
-    ''' separates them is MODE, which 別名保存_Click has already set to "1".
+    ''' separates them is MODE, which is set to "1" here for value 3.
     ''' </summary>
     Private Sub 確認処理(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
         If 確認番号.Value = "1" Then 処理.Value = "全解除処理"
         If 確認番号.Value = "2" Then 処理.Value = "保存処理"
-        If 確認番号.Value = "3" Then 処理.Value = "保存処理"
+        If 確認番号.Value = "3" Then
+            処理.Value = "保存処理"
+            MODE.Value = "1"
+        End If
     End Sub
     ''' <summary>
     ''' Clears the pending action, so a following Button3 click does nothing.
@@ -923,9 +926,11 @@ Public Class GCSVCRT
 
             If Session("項目名") IsNot Nothing Then Session.Remove("項目名")
             Session.Add("項目名", 項目名)
+            項目名取得 = True
 
         Catch ex As Exception
-            MsgBox(ex.Message)
+            MSG_STR.Value = ex.Message
+            MSG_KBN.Value = "1"
         Finally
             If flg = True Then ODBC.Disconnect()
             ODR = Nothing
@@ -1111,7 +1116,8 @@ Public Class GCSVCRT
             ' Written back so that 様式 and 様式SUB persist to the next postback.
             Session.Add("項目名", 項目名)
         Catch ex As Exception
-            MsgBox(ex.Message)
+            MSG_STR.Value = ex.Message
+            MSG_KBN.Value = "1"
         Finally
 
         End Try
@@ -1450,11 +1456,10 @@ Public Class GCSVCRT
                     Session.Remove("項目名")
                     Session.Add("項目名", 項目名)
                     '入選択行位置
-                    Dim im As Integer = 0
+                    Dim im As Integer = -1
 
-                    ' The insertion point is the first selected lstOUT row. im stays 0 both when
-                    ' nothing is selected and when row 0 is selected, and both cases append at the
-                    ' end.
+                    ' The insertion point is the first selected lstOUT row. im stays -1 when
+                    ' nothing is selected, and the item is then appended at the end.
                     For h As Integer = 0 To lstOUT.Items.Count - 1
 
                         If lstOUT.Items(h).Selected = True Then
@@ -1465,7 +1470,7 @@ Public Class GCSVCRT
                     '同上選択解除
                     lstIN.Items(i).Selected = False
                     '入力値書き換え
-                    If im = 0 Then
+                    If im < 0 Then
                         lstOUT.Items.Add(lstIN.Items(i))
                     Else
                         lstOUT.Items(im).Selected = False
@@ -1485,7 +1490,8 @@ Public Class GCSVCRT
             Next
             lstIN_DEL = True
         Catch ex As Exception
-            MsgBox("lstIN_DEL " & ex.Message)
+            MSG_STR.Value = "lstIN_DEL " & ex.Message
+            MSG_KBN.Value = "1"
         End Try
 
     End Function
@@ -1886,6 +1892,8 @@ Public Class GCSVCRT
             lstOUT_DEL = True
 
         Catch ex As Exception
+            MSG_STR.Value = "lstOUT_DEL " & ex.Message
+            MSG_KBN.Value = "1"
         End Try
 
     End Function
@@ -1999,9 +2007,8 @@ Public Class GCSVCRT
 
     End Sub
     ''' <summary>
-    ''' Forces MODE to "1" so that 保存処理 allocates a new SEQ under the same KIND instead of
-    ''' overwriting TEIGINO. MODE is a hidden field and stays "1" on later postbacks, even if the
-    ''' dialog is declined.
+    ''' Once confirmed, 確認処理 sets MODE to "1" so that 保存処理 allocates a new SEQ under the same KIND
+    ''' instead of overwriting TEIGINO. MODE is a hidden field and stays "1" on later postbacks.
     ''' </summary>
     Private Sub 別名保存_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 別名保存.Click
         '明示　選択
@@ -2017,7 +2024,6 @@ Public Class GCSVCRT
         Next
         If 保存チェック() = False Then Exit Sub
         処理内容.Value = "別名保存"
-        MODE.Value = "1"
 
         '確認ダイアログ
         確認MES1.Text = "　　　　　　保存してもよろしいですか？"

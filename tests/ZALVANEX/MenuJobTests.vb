@@ -262,4 +262,48 @@ Public Class ZalvanexMenuJobTests
         Assert.Equal(1471D, CDec(Value("SELECT G0C001 FROM GETUC0 WHERE TCD = 47 AND HCD = 999")))
     End Sub
 
+    ''' <summary>CSV作成（県 30）：lstOUT の先頭行を選んで項目を足すと、末尾でなく選んだ行のすぐ後に入る</summary>
+    <Fact>
+    Public Sub CSV作成_選んだ行の後に項目が入る()
+        Dim w As New WebForm
+        w.Get("/KLKYO/login.aspx")
+        w.Post("LOGIN", V("USERID", "user30", "TCD", "30", "HCD", "181", "NENGETSU", "2024/05/01", "NENDO", "2024/01/01", "GOPT1", "0"))
+        w.Get("/ZALVANEX/GMENU11.aspx")
+        w.Post("CSV出力")
+        w.Post("新規")
+        w.Post("BtnR", V("lstIN", "getua0,g0a005"))
+        Dim first As String = Regex.Match(w.Html, "id=""lstOUT""[\s\S]*?<option[^>]*value=""([^""]*)""").Groups(1).Value
+        w.Post("BtnR", V("lstIN", "getua0,g0a006", "lstOUT", first))
+        Dim outs = Regex.Matches(Regex.Match(w.Html, "id=""lstOUT""[\s\S]*?</select>").Value, "value=""([^""]*)""").Cast(Of Match).Select(Function(m) m.Groups(1).Value).ToList
+        Assert.Equal(first, outs(0))
+        Assert.Equal("getua0,g0a006", outs(1))
+    End Sub
+
+    ''' <summary>CSV作成（県 30）：修正で別名保存を取り消してから保存すると、新しい設定を作らずその設定を上書きする</summary>
+    <Fact>
+    Public Sub CSV作成_別名保存を取り消した後の保存は上書き()
+        Exec("DELETE FROM CSV_TBLITEM WHERE SEQ IN (SELECT SEQ FROM CSV_TBLNM WHERE TITLE = 'TCD30別名')")
+        Exec("DELETE FROM CSV_TBLNM WHERE TITLE = 'TCD30別名'")
+        Dim w As New WebForm
+        w.Get("/KLKYO/login.aspx")
+        w.Post("LOGIN", V("USERID", "user30", "TCD", "30", "HCD", "181", "NENGETSU", "2024/05/01", "NENDO", "2024/01/01", "GOPT1", "0"))
+        w.Get("/ZALVANEX/GMENU11.aspx")
+        w.Post("CSV出力")
+        w.Post("新規")
+        w.Post("BtnR", V("lstIN", "getua0,g0a005"))
+        w.Post("保存", V("設定名", "TCD30別名"))
+        w.Post("Button2")
+        w.Post("Button3")
+        Dim seq As String = Value("SELECT SEQ FROM CSV_TBLNM WHERE TITLE = 'TCD30別名'").ToString
+        w.Post("修正", V("設定名", seq, "SEQ", seq))
+        w.Post("別名保存")
+        w.Post("Button4")
+        w.Post("保存", V("設定名", "TCD30別名"))
+        w.Post("Button2")
+        w.Post("Button3")
+        Assert.Equal(1, CInt(Value("SELECT COUNT(*) FROM CSV_TBLNM WHERE TITLE = 'TCD30別名'")))
+        Exec("DELETE FROM CSV_TBLITEM WHERE SEQ IN (SELECT SEQ FROM CSV_TBLNM WHERE TITLE = 'TCD30別名')")
+        Exec("DELETE FROM CSV_TBLNM WHERE TITLE = 'TCD30別名'")
+    End Sub
+
 End Class
