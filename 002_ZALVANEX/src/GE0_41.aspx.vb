@@ -51,10 +51,12 @@ Public Class GE0印41
         Dim Ds As New DataSet("DataSet1")
         Dim rdsDataSource As New ReportDataSource
         Dim sqlstr As String = Sql_Select_Set()
+        Dim blnConnected As Boolean = False
 
         Try
             ' 接続                connection，user 名，passﾜｰﾄﾞ
             Call tOdbcDbIf.Connect("kokuho", "kokuho", "<db-password>", -1)
+            blnConnected = True
             ' SQL実行
             Ds = tOdbcDbIf.ExecuteSql3(sqlstr, -1)
 
@@ -68,6 +70,7 @@ Public Class GE0印41
             renderedBytes = ReportViewer1.LocalReport.Render("PDF")
             ' 切断
             Call tOdbcDbIf.Disconnect()
+            blnConnected = False
             Ds.Dispose()
             rdsDataSource = Nothing
             Response.ContentType = "Application/pdf"
@@ -79,6 +82,7 @@ Public Class GE0印41
             ' ＰＤＦ表示では認証されない為、こちらが表示される
             '----------------------------------------------------------------------------------
         Catch ex As Exception
+            If blnConnected Then Call tOdbcDbIf.Disconnect()
             ' MSG
             Call JMsgBox("Page_Load", ex.Message)
         End Try
