@@ -79,6 +79,8 @@ Public Class GE0印42
             ' ＰＤＦ表示では認証されない為、こちらが表示される
             '----------------------------------------------------------------------------------
         Catch ex As Exception
+            ' 切断
+            Call tOdbcDbIf.Disconnect()
             ' MSG
             Call JMsgBox("Page_Load", ex.Message)
         End Try
