@@ -313,7 +313,11 @@ Partial Public Class GE0画5
             Else
                 'データが存在しない場合
                 '初期レコード作成
-                Call Data_Insert()
+                ader.Close()
+                If Not Data_Insert() Then
+                    ODBC.Disconnect()
+                    Exit Function
+                End If
 
                 sql = Sql_Select_Set()
                 ader = ODBC.ExecuteSql2(sql)
@@ -326,8 +330,8 @@ Partial Public Class GE0画5
 
             ODBC.Disconnect()
             ader.Dispose()
-            ' rtn becomes True even when the re-select found nothing. It stays False only when an
-            ' exception is caught.
+            ' rtn becomes True even when the re-select found nothing. It stays False when an
+            ' exception is caught or the initial insert fails.
             rtn = True
 
         Catch ex As Exception
