@@ -1,4 +1,5 @@
 Imports System.Data.OleDb
+Imports System.Globalization
 Imports System.Web.UI.WebControls
 Imports System.Web.UI
 
@@ -38,7 +39,7 @@ Partial Public Class GE0画5
             ' The format keeps at least one digit, groups thousands and drops the fraction by
             ' rounding. Example: 1234567.6 shows as "1,234,568". The totals below parse this
             ' rounded text, so fractions never reach them.
-            E04.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E04.Text))
+            E04.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E04.Text, NumberStyles.Any))
         End If
 
         ' Every block below follows the same rule: narrow, then test, then either 0 plus a
@@ -52,7 +53,7 @@ Partial Public Class GE0画5
                 FocusItem = E08
             End If
         Else
-            E08.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E08.Text))
+            E08.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E08.Text, NumberStyles.Any))
         End If
 
         E12.Text = StrConv(E12.Text, VbStrConv.Narrow)
@@ -63,7 +64,7 @@ Partial Public Class GE0画5
                 FocusItem = E12
             End If
         Else
-            E12.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E12.Text))
+            E12.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E12.Text, NumberStyles.Any))
         End If
 
         E16.Text = StrConv(E16.Text, VbStrConv.Narrow)
@@ -74,7 +75,7 @@ Partial Public Class GE0画5
                 FocusItem = E16
             End If
         Else
-            E16.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E16.Text))
+            E16.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E16.Text, NumberStyles.Any))
         End If
 
         E162.Text = StrConv(E162.Text, VbStrConv.Narrow)
@@ -85,7 +86,7 @@ Partial Public Class GE0画5
                 FocusItem = E162
             End If
         Else
-            E162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E162.Text))
+            E162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E162.Text, NumberStyles.Any))
         End If
 
         E156.Text = StrConv(E156.Text, VbStrConv.Narrow)
@@ -96,7 +97,7 @@ Partial Public Class GE0画5
                 FocusItem = E156
             End If
         Else
-            E156.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E156.Text))
+            E156.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E156.Text, NumberStyles.Any))
         End If
 
         E40.Text = StrConv(E40.Text, VbStrConv.Narrow)
@@ -107,7 +108,7 @@ Partial Public Class GE0画5
                 FocusItem = E40
             End If
         Else
-            E40.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E40.Text))
+            E40.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E40.Text, NumberStyles.Any))
         End If
 
         E27.Text = StrConv(E27.Text, VbStrConv.Narrow)
@@ -118,7 +119,7 @@ Partial Public Class GE0画5
                 FocusItem = E27
             End If
         Else
-            E27.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E27.Text))
+            E27.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E27.Text, NumberStyles.Any))
         End If
 
         E41.Text = StrConv(E41.Text, VbStrConv.Narrow)
@@ -129,7 +130,7 @@ Partial Public Class GE0画5
                 FocusItem = E41
             End If
         Else
-            E41.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E41.Text))
+            E41.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E41.Text, NumberStyles.Any))
         End If
 
         E28.Text = StrConv(E28.Text, VbStrConv.Narrow)
@@ -140,7 +141,7 @@ Partial Public Class GE0画5
                 FocusItem = E28
             End If
         Else
-            E28.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E28.Text))
+            E28.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E28.Text, NumberStyles.Any))
         End If
 
         E29.Text = StrConv(E29.Text, VbStrConv.Narrow)
@@ -151,7 +152,7 @@ Partial Public Class GE0画5
                 FocusItem = E29
             End If
         Else
-            E29.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E29.Text))
+            E29.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E29.Text, NumberStyles.Any))
         End If
 
         E43.Text = StrConv(E43.Text, VbStrConv.Narrow)
@@ -162,7 +163,7 @@ Partial Public Class GE0画5
                 FocusItem = E43
             End If
         Else
-            E43.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E43.Text))
+            E43.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E43.Text, NumberStyles.Any))
         End If
 
         E177.Text = StrConv(E177.Text, VbStrConv.Narrow)
@@ -173,7 +174,7 @@ Partial Public Class GE0画5
                 FocusItem = E177
             End If
         Else
-            E177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E177.Text))
+            E177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E177.Text, NumberStyles.Any))
         End If
 
         E136.Text = StrConv(E136.Text, VbStrConv.Narrow)
@@ -184,7 +185,7 @@ Partial Public Class GE0画5
                 FocusItem = E136
             End If
         Else
-            E136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E136.Text))
+            E136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E136.Text, NumberStyles.Any))
         End If
 
         E45.Text = StrConv(E45.Text, VbStrConv.Narrow)
@@ -195,7 +196,7 @@ Partial Public Class GE0画5
                 FocusItem = E45
             End If
         Else
-            E45.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E45.Text))
+            E45.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E45.Text, NumberStyles.Any))
         End If
 
         E46.Text = StrConv(E46.Text, VbStrConv.Narrow)
@@ -206,7 +207,7 @@ Partial Public Class GE0画5
                 FocusItem = E46
             End If
         Else
-            E46.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E46.Text))
+            E46.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E46.Text, NumberStyles.Any))
         End If
 
         E48.Text = StrConv(E48.Text, VbStrConv.Narrow)
@@ -217,7 +218,7 @@ Partial Public Class GE0画5
                 FocusItem = E48
             End If
         Else
-            E48.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E48.Text))
+            E48.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E48.Text, NumberStyles.Any))
         End If
 
         E49.Text = StrConv(E49.Text, VbStrConv.Narrow)
@@ -228,7 +229,7 @@ Partial Public Class GE0画5
                 FocusItem = E49
             End If
         Else
-            E49.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E49.Text))
+            E49.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E49.Text, NumberStyles.Any))
         End If
 
         E50.Text = StrConv(E50.Text, VbStrConv.Narrow)
@@ -239,7 +240,7 @@ Partial Public Class GE0画5
                 FocusItem = E50
             End If
         Else
-            E50.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E50.Text))
+            E50.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E50.Text, NumberStyles.Any))
         End If
 
         E51.Text = StrConv(E51.Text, VbStrConv.Narrow)
@@ -250,7 +251,7 @@ Partial Public Class GE0画5
                 FocusItem = E51
             End If
         Else
-            E51.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E51.Text))
+            E51.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E51.Text, NumberStyles.Any))
         End If
 
         E137.Text = StrConv(E137.Text, VbStrConv.Narrow)
@@ -261,7 +262,7 @@ Partial Public Class GE0画5
                 FocusItem = E137
             End If
         Else
-            E137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E137.Text))
+            E137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E137.Text, NumberStyles.Any))
         End If
 
         E54.Text = StrConv(E54.Text, VbStrConv.Narrow)
@@ -272,7 +273,7 @@ Partial Public Class GE0画5
                 FocusItem = E54
             End If
         Else
-            E54.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E54.Text))
+            E54.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E54.Text, NumberStyles.Any))
         End If
 
         E55.Text = StrConv(E55.Text, VbStrConv.Narrow)
@@ -283,7 +284,7 @@ Partial Public Class GE0画5
                 FocusItem = E55
             End If
         Else
-            E55.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E55.Text))
+            E55.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E55.Text, NumberStyles.Any))
         End If
 
         E56.Text = StrConv(E56.Text, VbStrConv.Narrow)
@@ -294,7 +295,7 @@ Partial Public Class GE0画5
                 FocusItem = E56
             End If
         Else
-            E56.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E56.Text))
+            E56.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E56.Text, NumberStyles.Any))
         End If
 
         E57.Text = StrConv(E57.Text, VbStrConv.Narrow)
@@ -305,7 +306,7 @@ Partial Public Class GE0画5
                 FocusItem = E57
             End If
         Else
-            E57.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E57.Text))
+            E57.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E57.Text, NumberStyles.Any))
         End If
 
         E138.Text = StrConv(E138.Text, VbStrConv.Narrow)
@@ -316,7 +317,7 @@ Partial Public Class GE0画5
                 FocusItem = E138
             End If
         Else
-            E138.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E138.Text))
+            E138.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E138.Text, NumberStyles.Any))
         End If
 
         E66.Text = StrConv(E66.Text, VbStrConv.Narrow)
@@ -327,7 +328,7 @@ Partial Public Class GE0画5
                 FocusItem = E66
             End If
         Else
-            E66.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E66.Text))
+            E66.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E66.Text, NumberStyles.Any))
         End If
 
         E67.Text = StrConv(E67.Text, VbStrConv.Narrow)
@@ -338,7 +339,7 @@ Partial Public Class GE0画5
                 FocusItem = E67
             End If
         Else
-            E67.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E67.Text))
+            E67.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E67.Text, NumberStyles.Any))
         End If
 
         E68.Text = StrConv(E68.Text, VbStrConv.Narrow)
@@ -349,7 +350,7 @@ Partial Public Class GE0画5
                 FocusItem = E68
             End If
         Else
-            E68.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E68.Text))
+            E68.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E68.Text, NumberStyles.Any))
         End If
 
         E69.Text = StrConv(E69.Text, VbStrConv.Narrow)
@@ -360,7 +361,7 @@ Partial Public Class GE0画5
                 FocusItem = E69
             End If
         Else
-            E69.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E69.Text))
+            E69.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E69.Text, NumberStyles.Any))
         End If
 
         E71.Text = StrConv(E71.Text, VbStrConv.Narrow)
@@ -371,7 +372,7 @@ Partial Public Class GE0画5
                 FocusItem = E71
             End If
         Else
-            E71.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E71.Text))
+            E71.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E71.Text, NumberStyles.Any))
         End If
 
         E72.Text = StrConv(E72.Text, VbStrConv.Narrow)
@@ -382,7 +383,7 @@ Partial Public Class GE0画5
                 FocusItem = E72
             End If
         Else
-            E72.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E72.Text))
+            E72.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E72.Text, NumberStyles.Any))
         End If
 
         E73.Text = StrConv(E73.Text, VbStrConv.Narrow)
@@ -393,7 +394,7 @@ Partial Public Class GE0画5
                 FocusItem = E73
             End If
         Else
-            E73.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E73.Text))
+            E73.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E73.Text, NumberStyles.Any))
         End If
 
         E74.Text = StrConv(E74.Text, VbStrConv.Narrow)
@@ -404,7 +405,7 @@ Partial Public Class GE0画5
                 FocusItem = E74
             End If
         Else
-            E74.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E74.Text))
+            E74.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E74.Text, NumberStyles.Any))
         End If
 
         E76.Text = StrConv(E76.Text, VbStrConv.Narrow)
@@ -415,7 +416,7 @@ Partial Public Class GE0画5
                 FocusItem = E76
             End If
         Else
-            E76.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E76.Text))
+            E76.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E76.Text, NumberStyles.Any))
         End If
 
         E77.Text = StrConv(E77.Text, VbStrConv.Narrow)
@@ -426,7 +427,7 @@ Partial Public Class GE0画5
                 FocusItem = E77
             End If
         Else
-            E77.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E77.Text))
+            E77.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E77.Text, NumberStyles.Any))
         End If
 
         E78.Text = StrConv(E78.Text, VbStrConv.Narrow)
@@ -437,7 +438,7 @@ Partial Public Class GE0画5
                 FocusItem = E78
             End If
         Else
-            E78.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E78.Text))
+            E78.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E78.Text, NumberStyles.Any))
         End If
 
         E79.Text = StrConv(E79.Text, VbStrConv.Narrow)
@@ -448,7 +449,7 @@ Partial Public Class GE0画5
                 FocusItem = E79
             End If
         Else
-            E79.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E79.Text))
+            E79.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E79.Text, NumberStyles.Any))
         End If
 
         E81.Text = StrConv(E81.Text, VbStrConv.Narrow)
@@ -459,7 +460,7 @@ Partial Public Class GE0画5
                 FocusItem = E81
             End If
         Else
-            E81.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E81.Text))
+            E81.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E81.Text, NumberStyles.Any))
         End If
 
         E82.Text = StrConv(E82.Text, VbStrConv.Narrow)
@@ -470,7 +471,7 @@ Partial Public Class GE0画5
                 FocusItem = E82
             End If
         Else
-            E82.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E82.Text))
+            E82.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E82.Text, NumberStyles.Any))
         End If
 
         E83.Text = StrConv(E83.Text, VbStrConv.Narrow)
@@ -481,7 +482,7 @@ Partial Public Class GE0画5
                 FocusItem = E83
             End If
         Else
-            E83.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E83.Text))
+            E83.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E83.Text, NumberStyles.Any))
         End If
 
         E84.Text = StrConv(E84.Text, VbStrConv.Narrow)
@@ -492,7 +493,7 @@ Partial Public Class GE0画5
                 FocusItem = E84
             End If
         Else
-            E84.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E84.Text))
+            E84.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E84.Text, NumberStyles.Any))
         End If
 
         E86.Text = StrConv(E86.Text, VbStrConv.Narrow)
@@ -503,7 +504,7 @@ Partial Public Class GE0画5
                 FocusItem = E86
             End If
         Else
-            E86.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E86.Text))
+            E86.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E86.Text, NumberStyles.Any))
         End If
 
         E87.Text = StrConv(E87.Text, VbStrConv.Narrow)
@@ -514,7 +515,7 @@ Partial Public Class GE0画5
                 FocusItem = E87
             End If
         Else
-            E87.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E87.Text))
+            E87.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E87.Text, NumberStyles.Any))
         End If
 
         E88.Text = StrConv(E88.Text, VbStrConv.Narrow)
@@ -525,7 +526,7 @@ Partial Public Class GE0画5
                 FocusItem = E88
             End If
         Else
-            E88.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E88.Text))
+            E88.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E88.Text, NumberStyles.Any))
         End If
 
         E89.Text = StrConv(E89.Text, VbStrConv.Narrow)
@@ -536,7 +537,7 @@ Partial Public Class GE0画5
                 FocusItem = E89
             End If
         Else
-            E89.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E89.Text))
+            E89.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E89.Text, NumberStyles.Any))
         End If
 
         E178.Text = StrConv(E178.Text, VbStrConv.Narrow)
@@ -547,7 +548,7 @@ Partial Public Class GE0画5
                 FocusItem = E178
             End If
         Else
-            E178.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E178.Text))
+            E178.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E178.Text, NumberStyles.Any))
         End If
 
         E179.Text = StrConv(E179.Text, VbStrConv.Narrow)
@@ -558,7 +559,7 @@ Partial Public Class GE0画5
                 FocusItem = E179
             End If
         Else
-            E179.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E179.Text))
+            E179.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E179.Text, NumberStyles.Any))
         End If
 
         E180.Text = StrConv(E180.Text, VbStrConv.Narrow)
@@ -569,7 +570,7 @@ Partial Public Class GE0画5
                 FocusItem = E180
             End If
         Else
-            E180.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E180.Text))
+            E180.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E180.Text, NumberStyles.Any))
         End If
 
         E181.Text = StrConv(E181.Text, VbStrConv.Narrow)
@@ -580,7 +581,7 @@ Partial Public Class GE0画5
                 FocusItem = E181
             End If
         Else
-            E181.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E181.Text))
+            E181.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E181.Text, NumberStyles.Any))
         End If
 
         E140.Text = StrConv(E140.Text, VbStrConv.Narrow)
@@ -591,7 +592,7 @@ Partial Public Class GE0画5
                 FocusItem = E140
             End If
         Else
-            E140.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E140.Text))
+            E140.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E140.Text, NumberStyles.Any))
         End If
 
         E141.Text = StrConv(E141.Text, VbStrConv.Narrow)
@@ -602,7 +603,7 @@ Partial Public Class GE0画5
                 FocusItem = E141
             End If
         Else
-            E141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E141.Text))
+            E141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E141.Text, NumberStyles.Any))
         End If
 
         E142.Text = StrConv(E142.Text, VbStrConv.Narrow)
@@ -613,7 +614,7 @@ Partial Public Class GE0画5
                 FocusItem = E142
             End If
         Else
-            E142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E142.Text))
+            E142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E142.Text, NumberStyles.Any))
         End If
 
         E143.Text = StrConv(E143.Text, VbStrConv.Narrow)
@@ -624,7 +625,7 @@ Partial Public Class GE0画5
                 FocusItem = E143
             End If
         Else
-            E143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E143.Text))
+            E143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(E143.Text, NumberStyles.Any))
         End If
 
         ' The YB fields are validated and formatted like the others, but none of the totals or
@@ -637,7 +638,7 @@ Partial Public Class GE0画5
                 FocusItem = YB9_1
             End If
         Else
-            YB9_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB9_1.Text))
+            YB9_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB9_1.Text, NumberStyles.Any))
         End If
 
         YB9_2.Text = StrConv(YB9_2.Text, VbStrConv.Narrow)
@@ -648,7 +649,7 @@ Partial Public Class GE0画5
                 FocusItem = YB9_2
             End If
         Else
-            YB9_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB9_2.Text))
+            YB9_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB9_2.Text, NumberStyles.Any))
         End If
 
         YB10_1.Text = StrConv(YB10_1.Text, VbStrConv.Narrow)
@@ -659,7 +660,7 @@ Partial Public Class GE0画5
                 FocusItem = YB10_1
             End If
         Else
-            YB10_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB10_1.Text))
+            YB10_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB10_1.Text, NumberStyles.Any))
         End If
 
         YB10_2.Text = StrConv(YB10_2.Text, VbStrConv.Narrow)
@@ -670,7 +671,7 @@ Partial Public Class GE0画5
                 FocusItem = YB10_2
             End If
         Else
-            YB10_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB10_2.Text))
+            YB10_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB10_2.Text, NumberStyles.Any))
         End If
 
         ' The totals parse the field texts just rewritten above. Each is either "0" or formatted
