@@ -38,7 +38,6 @@ Public Class GE0印51
 
         'セッション情報破棄の場合は再度ログイン画面に戻す
         If Session("Param") Is Nothing Then
-            Session("Param") = pm
             ' Redirect ends the response, so the assignments below never run with an empty
             ' session.
             Response.Redirect("../KLKYO/login.aspx?mode=timeout")
@@ -102,9 +101,6 @@ Public Class GE0印51
             Response.BinaryWrite(bytes)
             Response.End()
 
-            'Close
-            oDb.Disconnect()
-
             oDataSet.Dispose()
             rds = Nothing
 
@@ -113,6 +109,9 @@ Public Class GE0印51
         Catch ex As Exception
             ' All other failures reach the user only as a browser alert.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            'Close
+            oDb.Disconnect()
         End Try
 
     End Sub
@@ -268,9 +267,10 @@ Public Class GE0印51
 
         'メッセージを作成します。
         msTxt = "<script language=javascript>"
-        ' The message is placed inside a single-quoted JavaScript string. "\n" is sent as written
-        ' and becomes a line break only inside alert.
-        msTxt = msTxt & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        ' The message is placed inside a single-quoted JavaScript string, escaped so quotes and
+        ' line breaks in it cannot end that string. "\n" is sent as written and becomes a line
+        ' break only inside alert.
+        msTxt = msTxt & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msTxt = msTxt & "</script>"
 
         '画面にメッセージを表示します。
