@@ -93,7 +93,6 @@ Public Class GES印41
             ' swallows it so the general handler does not write an alert into the PDF output.
             Response.End()
 
-            cn.Disconnect()
             ds.Dispose()
             rd = Nothing
 
@@ -104,6 +103,8 @@ Public Class GES印41
             ' PDF.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            cn.Disconnect()
         End Try
 
     End Sub
