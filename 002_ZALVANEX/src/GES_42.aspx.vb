@@ -86,7 +86,6 @@ Public Class GES印42
             ' is appended to the PDF.
             Response.End()
 
-            cn.Disconnect()
             ds.Dispose()
             rd = Nothing
 
@@ -95,6 +94,8 @@ Public Class GES印42
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            cn.Disconnect()
         End Try
 
 
