@@ -102,6 +102,9 @@ Partial Public Class GF0画61
         ' Next(99999) yields 0 to 99998, formatted to five digits, e.g. 42 gives "Key00042", so
         ' several windows in one response get separate script keys.
         Dim MyKey As Integer = random.Next(99999)
+        Do While ClientScript.IsStartupScriptRegistered(Me.GetType(), "Key" + MyKey.ToString("00000"))
+            MyKey = random.Next(99999)
+        Loop
 
         ClientScript.RegisterStartupScript(Me.GetType(), "Key" + MyKey.ToString("00000"), "<script type='text/javascript'>" +
                     "window.open('" & pName & "','" & pTitle & "','scrollbars=yes,left=0,top=0,resizable=yes,width=900,height=750')" +
