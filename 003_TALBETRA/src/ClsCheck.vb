@@ -417,7 +417,7 @@ Partial Public Class ClsCheck
 
         sql = "SELECT " & pItem & " FROM " & pTable & " Where " & pItem & "= " & pData
         If pCond <> "" Then
-            sql = sql & "AND " & pCond
+            sql = sql & " AND " & pCond
         End If
         sql = sql & ";"
 
@@ -458,7 +458,7 @@ Partial Public Class ClsCheck
 
         sql = "SELECT " & pItem & " FROM " & pTable & " Where " & pItem & "= " & pData
         If pCond <> "" Then
-            sql = sql & "AND " & pCond
+            sql = sql & " AND " & pCond
         End If
         sql = sql & ";"
 

@@ -15,7 +15,7 @@ Partial Public Class FPDCLASSjH30
 
         sql = "SELECT " & pItem & " FROM " & pTable & " Where " & pItem & "= " & pData
         If pCond <> "" Then
-            sql = sql & "AND " & pCond
+            sql = sql & " AND " & pCond
         End If
         sql = sql + ";"
 
@@ -63,7 +63,7 @@ Partial Public Class FPDCLASSjH30
 
         sql = "SELECT " & pItem & " FROM " & pTable & " Where " & pItem & "= " & pData
         If pCond <> "" Then
-            sql = sql & "AND " & pCond
+            sql = sql & " AND " & pCond
         End If
         sql = sql + ";"
 
