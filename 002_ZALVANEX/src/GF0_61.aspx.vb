@@ -87,7 +87,6 @@ Public Class GF0印61
             ' finished PDF is not reported as an error.
             Response.End()
 
-            ODBC.Disconnect()
             DS.Dispose()
             rds = Nothing
         Catch ex1 As Threading.ThreadAbortException
@@ -96,6 +95,8 @@ Public Class GF0印61
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            ODBC.Disconnect()
         End Try
     End Sub
 

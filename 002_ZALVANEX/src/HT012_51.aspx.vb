@@ -102,7 +102,6 @@ Public Class HT012印51
             ' not followed by an alert.
             Response.End()
 
-            ODBC.Disconnect()
             DS.Dispose()
             RDS = Nothing
 
@@ -113,6 +112,8 @@ Public Class HT012印51
         Catch ex As Exception
             ' Any other failure is written into the response as a script alert instead of the PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            ODBC.Disconnect()
         End Try
 
     End Sub

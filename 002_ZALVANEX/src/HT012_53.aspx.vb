@@ -97,7 +97,6 @@ Public Class HT012印53
             Response.BinaryWrite(byt)
             Response.End()
 
-            DB.Disconnect()
             DSet.Dispose()
             RDSource = Nothing
 
@@ -108,6 +107,8 @@ Public Class HT012印53
             ' literal.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            DB.Disconnect()
         End Try
 
 

@@ -99,9 +99,6 @@ Public Class HT01印9
             ' the statements after this line are not reached when the PDF is written.
             Response.End()
 
-            'DB切断
-            objDbCls.Disconnect()
-
             DtTbl.Dispose()
             rdsD = Nothing
 
@@ -109,6 +106,9 @@ Public Class HT01印9
         Catch Exp As Exception
             JMsgBox("Page_Load", Exp.Message)
 
+        Finally
+            'DB切断
+            objDbCls.Disconnect()
         End Try
 
     End Sub

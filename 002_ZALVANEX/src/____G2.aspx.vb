@@ -88,7 +88,6 @@ Public Class 進行状況G2
             Response.BinaryWrite(bytes)
             'Flush()を実行するとiframe内のPDF表示後にサーバーエラーとなる 2015/09/01
             Response.End()
-            mdb.Disconnect()
             ds.Dispose()
             rptDs = Nothing
 
@@ -96,6 +95,8 @@ Public Class 進行状況G2
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            mdb.Disconnect()
         End Try
     End Sub
     ''' <summary>
