@@ -93,9 +93,6 @@ Public Class J0102印
             ' Catch absorbs so no error alert is written after the PDF.
             Response.End()
 
-            ' DB更新処理(クローズ)
-            dbif.Disconnect()
-
             ' データセットの破棄
             ds.Dispose()
             rd = Nothing
@@ -108,6 +105,9 @@ Public Class J0102印
             ' on separate lines.
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            ' DB更新処理(クローズ)
+            dbif.Disconnect()
         End Try
 
     End Sub

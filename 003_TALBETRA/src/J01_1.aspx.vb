@@ -96,8 +96,6 @@ Public Class J01印1
             ' shown as an error.
             Response.End()
 
-            obj.Disconnect()
-
             ds.Dispose()
             rd = Nothing
 
@@ -105,6 +103,8 @@ Public Class J01印1
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            obj.Disconnect()
         End Try
 
     End Sub

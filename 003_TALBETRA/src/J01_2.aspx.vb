@@ -101,7 +101,6 @@ Partial Public Class J01印2
             Response.End()
 
 
-            Call odbc.Disconnect()
             ds1.Dispose()
             rds = Nothing
 
@@ -110,6 +109,8 @@ Partial Public Class J01印2
         Catch ex As Exception
             ' Failures are shown as a browser alert, so the user gets no PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            Call odbc.Disconnect()
         End Try
 
     End Sub

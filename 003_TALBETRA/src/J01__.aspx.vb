@@ -93,13 +93,14 @@ Partial Public Class J01公印
             ' JMsgBox.
             Response.End()
 
-            oDbIfObj.Disconnect()
             oDsObj.Dispose()
             oRdsObj = Nothing
 
         Catch exTh As System.Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            oDbIfObj.Disconnect()
         End Try
 
     End Sub

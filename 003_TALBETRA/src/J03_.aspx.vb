@@ -95,7 +95,6 @@ Public Class J03印
             ' for that exception keeps it from being reported as an error.
             Response.End()
 
-            objDb.Disconnect()
             ds.Dispose()
             reportDataSet = Nothing
         Catch ex As Threading.ThreadAbortException
@@ -103,6 +102,8 @@ Public Class J03印
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            objDb.Disconnect()
         End Try
 
 

@@ -108,7 +108,6 @@ Public Class J04印
             ' sent PDF is not followed by an error alert; control does not reach the steps after
             ' it.
             Response.End()
-            Odbc.Disconnect()
 
             DsTmp.Dispose()
             RdsDataset = Nothing
@@ -116,6 +115,8 @@ Public Class J04印
         Catch ex As Exception
             ' Any other failure is shown as a browser alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            Odbc.Disconnect()
         End Try
     End Sub
 

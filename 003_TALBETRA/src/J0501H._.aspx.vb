@@ -102,7 +102,6 @@ Public Class J0501H印
             ' below keeps that from being shown through JMsgBox.
             Response.End()
             '↑↑SQLSERVER,ODBC共通↑↑
-            cn.Disconnect()
 
             ds.Dispose()
             rd = Nothing
@@ -110,6 +109,8 @@ Public Class J0501H印
         Catch ex As System.Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            cn.Disconnect()
         End Try
     End Sub
 

@@ -114,7 +114,6 @@ Public Class J0501印
             ' as an error alert.
             Response.End()
 
-            tODBC.Disconnect()
             tDs.Dispose()
             tRptDs = Nothing
 
@@ -123,6 +122,8 @@ Public Class J0501印
         Catch ex As Exception
 
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            tODBC.Disconnect()
         End Try
 
     End Sub

@@ -91,14 +91,14 @@ Public Class J0502H印
             ' Catch absorbs so that no alert script is appended to the PDF.
             Response.End()
 
-            xodbc.Disconnect()
-
             xds.Dispose()
             xrd = Nothing
         Catch ex As System.Threading.ThreadAbortException
             '対応不要
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            xodbc.Disconnect()
         End Try
     End Sub
 

@@ -94,8 +94,6 @@ Public Class J0502印
             ' show an error alert.
             Response.End()
 
-            tmpConnect.Disconnect()     'DB切断
-
             tmpDs.Dispose()      'データセットリソース解放
             rdsEntity = Nothing         'データソースエンティティのリソース解放
 
@@ -104,6 +102,8 @@ Public Class J0502印
         Catch ex As Exception
             ' The error becomes a script alert in the response instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            tmpConnect.Disconnect()     'DB切断
         End Try
 
     End Sub

@@ -86,8 +86,6 @@ Public Class J05H印
             Response.BinaryWrite(bytes)
             Response.End()
 
-            ' '接続を閉じる
-            odbcCon.Disconnect()
             DsRptt.Dispose()
             'キャッシュ削除
             rptDataSource = Nothing
@@ -97,6 +95,9 @@ Public Class J05H印
         Catch ex As Exception
             Call JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            ' '接続を閉じる
+            odbcCon.Disconnect()
         End Try
 
     End Sub

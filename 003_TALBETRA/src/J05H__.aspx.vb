@@ -96,8 +96,6 @@ Public Class J05H公印
             Response.BinaryWrite(myBuffer)
             Response.End()
 
-            'Close temp...
-            MyOdbcDbIf.Disconnect()
             myDs.Dispose()
             MyRds = Nothing
 
@@ -106,6 +104,9 @@ Public Class J05H公印
             'MsgBoxの表示
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            'Close temp...
+            MyOdbcDbIf.Disconnect()
         End Try
 
     End Sub

@@ -88,8 +88,6 @@ Public Class J05印
             ' does not produce an error alert after the PDF.
             Response.End()
 
-            '//切断
-            odbView.Disconnect()
             ds.Dispose()
             rds = Nothing
 
@@ -97,6 +95,9 @@ Public Class J05印
         Catch ex As Exception
             ' The method name and exception text are shown to the user as a browser alert.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            '//切断
+            odbView.Disconnect()
         End Try
     End Sub
 

@@ -104,8 +104,6 @@ Partial Public Class J05公印
             ' render is not reported as an error.
             Response.End()
 
-            '切断
-            odbc.Disconnect()
             ds.Dispose()
             rds = Nothing
         Catch ex As System.Threading.ThreadAbortException
@@ -113,6 +111,9 @@ Partial Public Class J05公印
         Catch ex As Exception
             ' Any other failure is written into the response as an alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            '切断
+            odbc.Disconnect()
         End Try
     End Sub
 

@@ -108,8 +108,6 @@ Partial Public Class J06001Z印
             ' Response.End raises ThreadAbortException, which the first Catch below absorbs.
             Response.End()
 
-            'DBから切断
-            Db.Disconnect()
             '資源開放
             Ds.Dispose()
             Rds = Nothing
@@ -120,6 +118,9 @@ Partial Public Class J06001Z印
             ' On error the page answers with an HTML script alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            'DBから切断
+            Db.Disconnect()
         End Try
 
     End Sub

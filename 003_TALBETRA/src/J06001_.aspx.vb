@@ -118,8 +118,6 @@ Public Class J06001印
             ' empty Catch for that exception keeps it from being reported through JMsgBox.
             Response.End()
 
-            OdbcDbIf1.Disconnect()
-
             'リソースを開放する
             Userds.Dispose()
             objDs = Nothing
@@ -128,6 +126,8 @@ Public Class J06001印
         Catch ex As Exception
             ' Other failures reach the user only as an alert naming the method and the message.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            OdbcDbIf1.Disconnect()
         End Try
 
     End Sub

@@ -122,7 +122,6 @@ Public Class J06002印
             ' appended after the PDF bytes.
             Response.End()
 
-            _db.Disconnect()
             ds.Dispose()
             rds = Nothing
 
@@ -131,6 +130,8 @@ Public Class J06002印
             ' Any failure reaches the browser as an alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            _db.Disconnect()
         End Try
 
     End Sub

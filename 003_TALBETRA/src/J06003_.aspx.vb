@@ -98,14 +98,14 @@ Public Class J06003印
             ' body.
             Response.End()
 
-            db.Disconnect()
-
             ds.Dispose()
             rptds = Nothing
 
         Catch ex As Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            db.Disconnect()
         End Try
 
     End Sub

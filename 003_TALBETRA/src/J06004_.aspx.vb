@@ -84,7 +84,6 @@ Public Class J06004印
             ' successful download is not reported as an error.
             Response.End()
 
-            Odbc.Disconnect()
             ds.Dispose()
             rd = Nothing
 
@@ -94,6 +93,8 @@ Public Class J06004印
             ' the message.
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            Odbc.Disconnect()
         End Try
 
     End Sub

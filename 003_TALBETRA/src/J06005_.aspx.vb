@@ -100,8 +100,6 @@ Public Class J06005印
             ' Statements after this line are not reached when it does.
             Response.End()
 
-            MF.Disconnect()
-
             ds.Dispose()
             rds = Nothing
 
@@ -110,6 +108,8 @@ Public Class J06005印
         Catch ex As Exception
             ' Any other failure is shown to the user as a browser alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            MF.Disconnect()
         End Try
     End Sub
 

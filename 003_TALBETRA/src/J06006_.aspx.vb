@@ -93,7 +93,6 @@ Public Class J06006印
             ' Ends the response so that no page markup is appended after the PDF bytes.
             Response.End()
 
-            db1.Disconnect()
             dt.Dispose()
             rds = Nothing
 
@@ -102,6 +101,8 @@ Public Class J06006印
 
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            db1.Disconnect()
         End Try
 
     End Sub

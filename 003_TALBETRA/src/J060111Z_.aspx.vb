@@ -97,7 +97,6 @@ Public Class J060111Z印
             ' stay ahead of the general one.
             Response.End()
 
-            cn.Disconnect()
             ds.Dispose()
             rds = Nothing
 
@@ -106,6 +105,8 @@ Public Class J060111Z印
 
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            cn.Disconnect()
         End Try
 
     End Sub

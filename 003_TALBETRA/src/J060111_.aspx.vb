@@ -104,7 +104,6 @@ Public Class J060111印
             ' Response.End ends the request by raising ThreadAbortException. The empty catch for
             ' that type stops it from reaching the general handler and showing as an error alert.
             Response.End()
-            cn.Disconnect()
             ds.Dispose()
             rptds = Nothing
 
@@ -114,7 +113,7 @@ Public Class J060111印
             ' and it is not rethrown.
             JMsgBox("Page_Load", ex.Message)
         Finally
-
+            cn.Disconnect()
         End Try
 
     End Sub

@@ -114,7 +114,6 @@ Partial Public Class J060112印
             ' in this block runs when rendering succeeds.
             Response.End()
 
-            Call dbif.Disconnect()
             ds.Dispose()
             rds = Nothing
         Catch thex As System.Threading.ThreadAbortException
@@ -122,6 +121,8 @@ Partial Public Class J060112印
         Catch ex As Exception
             Call JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            Call dbif.Disconnect()
         End Try
     End Sub
 

@@ -98,9 +98,6 @@ Public Class J060113Z印
             ' finished PDF is not followed by an error alert.
             Response.End()
 
-            ' ＤＢ切断
-            Call Con.Disconnect()
-
             ' データセットの破棄
             ds.Dispose()
             rds = Nothing
@@ -108,6 +105,9 @@ Public Class J060113Z印
         Catch ex As Exception
             ' エラー処理
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            ' ＤＢ切断
+            Call Con.Disconnect()
         End Try
 
     End Sub

@@ -100,8 +100,6 @@ Public Class J060113印
       ' takes it so that a finished PDF is not shown as an error.
       Response.End()
 
-      MyOdbc.Disconnect()
-
       Ds.Dispose()
       rd = Nothing
 
@@ -109,6 +107,8 @@ Public Class J060113印
     Catch ex As Exception
       ' The error is not rethrown. The response carries only the alert script.
       JMsgBox("Page_Load", ex.Message)
+    Finally
+        MyOdbc.Disconnect()
     End Try
 
   End Sub

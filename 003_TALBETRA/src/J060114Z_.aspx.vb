@@ -90,7 +90,6 @@ Public Class J060114Z印
             Response.BinaryWrite(bytes)
             Response.End()
 
-            db.Disconnect()
             ds.Dispose()
             ds1 = Nothing
 
@@ -98,6 +97,8 @@ Public Class J060114Z印
         Catch ex As System.Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            db.Disconnect()
         End Try
 
     End Sub

@@ -111,8 +111,6 @@ Partial Public Class J060114印
             ' is appended after the PDF bytes.
             Response.End()
 
-            MainDB.Disconnect()
-
             DsRep.Dispose()
 
             rds = Nothing
@@ -123,6 +121,8 @@ Partial Public Class J060114印
             ' Any other failure, including a failed connect or query, ends as a browser alert
             ' instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            MainDB.Disconnect()
         End Try
 
     End Sub

@@ -107,8 +107,6 @@ Public Class J06011Z印
             ' below swallows it so a successful download is not reported as an error.
             Response.End()
 
-            'データベース処理の切断
-            db.Disconnect()
             ds.Dispose()
             ReportDataSource = Nothing
 
@@ -116,6 +114,9 @@ Public Class J06011Z印
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            'データベース処理の切断
+            db.Disconnect()
         End Try
     End Sub
     'SQL文作成メソッド

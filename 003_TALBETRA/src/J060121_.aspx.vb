@@ -99,8 +99,6 @@ Public Class J060121印
             ' is written. The statements after this in the Try are not reached on this path.
             Response.End()
 
-            'クローズ処理
-            LOdbc.Disconnect()
             LDs.Dispose()
 
             LReportDs = Nothing
@@ -110,6 +108,9 @@ Public Class J060121印
             ' Any other error is reported as a browser alert written into the response instead of
             ' a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            'クローズ処理
+            LOdbc.Disconnect()
         End Try
     End Sub
 

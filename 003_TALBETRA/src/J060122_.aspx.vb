@@ -101,8 +101,6 @@ Public Class J060122印
             ' keeps that from being shown as an error alert.
             Response.End()
 
-            '　DBクローズ
-            cn.Disconnect()
             ds.Dispose()
             rds = Nothing
 
@@ -112,6 +110,9 @@ Public Class J060122印
             ' Any other failure is reported to the browser as an alert carrying the exception
             ' message.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            '　DBクローズ
+            cn.Disconnect()
         End Try
         Exit Sub
     End Sub

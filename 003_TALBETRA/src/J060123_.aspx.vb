@@ -86,8 +86,6 @@ Public Class J060123印
             ' script is added after the PDF bytes.
             Response.End()
 
-            dbif.Disconnect()
-
             ds1.Dispose()
             rptDs = Nothing
 
@@ -96,6 +94,8 @@ Public Class J060123印
         Catch ex As Exception
             '''' ｴﾗｰ処理()
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            dbif.Disconnect()
         End Try
 
     End Sub

@@ -99,7 +99,6 @@ Public Class J06012印
             ' Response.End ends the request by throwing ThreadAbortException, which the first
             ' Catch below takes.
             Response.End()
-            OdbcDbIf.Disconnect()
             Ds1.Dispose()
             rd = Nothing
 
@@ -110,6 +109,8 @@ Public Class J06012印
             ' end of every successful render would be reported as an error.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            OdbcDbIf.Disconnect()
         End Try
 
     End Sub

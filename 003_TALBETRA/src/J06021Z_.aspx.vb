@@ -101,7 +101,6 @@ Public Class J06021Z印
             ' Catch absorbs so it is not shown as an error.
             Response.End()
 
-            cn06.Disconnect()
             ds1.Dispose()
             datasource = Nothing
 
@@ -111,6 +110,8 @@ Public Class J06021Z印
 
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            cn06.Disconnect()
         End Try
 
     End Sub

@@ -98,7 +98,6 @@ Public Class J06021印
             ' below keeps that from reaching JMsgBox as an error.
             Response.End()
 
-            MC.Disconnect()
             DS.Dispose()
             rptds = Nothing
 
@@ -107,6 +106,8 @@ Public Class J06021印
         Catch ex As Exception    ' 例外が発生した時の処理
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            MC.Disconnect()
         End Try
 
 

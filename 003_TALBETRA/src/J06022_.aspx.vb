@@ -94,7 +94,6 @@ Public Class J06022印
             ' before this call.
             Response.End()
 
-            db.Disconnect()
             dd.Dispose()
             rd = Nothing
 
@@ -103,6 +102,8 @@ Public Class J06022印
             'エラーメッセージ出力
             Call JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            db.Disconnect()
         End Try
 
 

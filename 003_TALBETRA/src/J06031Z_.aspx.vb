@@ -111,7 +111,6 @@ Public Class J06031Z印
             ' it keeps a normal finish from being reported through JMsgBox.
             Response.End()
 
-            OdbcDb.Disconnect()
             ds.Dispose()
             rds = Nothing
 
@@ -119,6 +118,8 @@ Public Class J06031Z印
         Catch ex As Exception
             '例外が発生した時の処理
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            OdbcDb.Disconnect()
         End Try
 
 

@@ -96,7 +96,6 @@ Public Class J06031印
             Response.End()
 
 
-            OdbcDbIf.Disconnect()
             dts.Dispose()
             rds = Nothing
         Catch tae As System.Threading.ThreadAbortException
@@ -105,6 +104,8 @@ Public Class J06031印
             ' Any failure in connecting, querying or rendering is shown to the user as an alert,
             ' not as an error page.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            OdbcDbIf.Disconnect()
         End Try
 
     End Sub

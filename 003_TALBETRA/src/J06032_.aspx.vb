@@ -106,7 +106,6 @@ Public Class J06032印
             ' render. The empty Catch keeps that abort from being shown as an error.
             Response.End()
 
-            da.Disconnect()
             ds.Dispose()
             ds1 = Nothing
 
@@ -114,6 +113,8 @@ Public Class J06032印
         Catch ex As Exception
             ' Any other failure, such as a database or render error, becomes a browser alert.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            da.Disconnect()
         End Try
     End Sub
     ''' <summary>

@@ -119,8 +119,6 @@ Public Class J0604印
                 Response.End()
             End With
 
-            ' データベース切断
-            odb.Disconnect()
             '
             'オブジェクトを解放
             ds.Dispose()
@@ -132,6 +130,9 @@ Public Class J0604印
         Catch ex As Exception
             Call JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            ' データベース切断
+            odb.Disconnect()
         End Try
 
     End Sub

@@ -140,8 +140,6 @@ Partial Public Class J070111F印
             ' error.
             Response.End()
 
-            DbAccess.Disconnect()
-
             ds.Dispose()
             rds = Nothing
         Catch ex As System.Threading.ThreadAbortException
@@ -149,6 +147,8 @@ Partial Public Class J070111F印
             ' Any other failure is reported to the browser as a JavaScript alert headed
             ' "Page_Load", and no PDF is sent.
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            DbAccess.Disconnect()
         End Try
 
     End Sub

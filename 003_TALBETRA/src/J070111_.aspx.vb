@@ -128,7 +128,6 @@ Public Class J070111印
             Response.End()
 
             '処理終了
-            odbcDB.Disconnect()
             ds.Dispose()
             rds = Nothing
         Catch ex1 As System.Threading.ThreadAbortException
@@ -137,6 +136,8 @@ Public Class J070111印
             ' Any other failure produces no PDF. The user sees only a browser alert naming the
             ' method and the exception message.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            odbcDB.Disconnect()
         End Try
     End Sub
 

@@ -92,13 +92,14 @@ Public Class J070112F印
             ' absorbs it so the finished PDF is not followed by an error alert.
             Response.End()
 
-            odbc.Disconnect()
             odbcDs.Dispose()
             rptDs1 = Nothing
         Catch ex As Threading.ThreadAbortException
         Catch ex As Exception
             ' Any other failure reaches the browser as an alert in place of the PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            odbc.Disconnect()
         End Try
 
     End Sub

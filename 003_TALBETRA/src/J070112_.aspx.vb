@@ -97,14 +97,14 @@ Public Class J070112印
             ' JMsgBox.
             Response.End()
 
-            db.Disconnect()
-
             dssub.Dispose()
             dt = Nothing
 
         Catch ex As System.Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            db.Disconnect()
         End Try
     End Sub
 

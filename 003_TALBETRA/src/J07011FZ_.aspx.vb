@@ -102,7 +102,6 @@ Public Class J07011FZ印
             ' normal finish would be reported through JMsgBox after the PDF bytes.
             Response.End()
 
-            mcn.Disconnect()
             pDs1.Dispose()
             mReportDataSource1 = Nothing
         Catch ex As System.Threading.ThreadAbortException
@@ -110,6 +109,8 @@ Public Class J07011FZ印
         Catch ex As Exception
             ' On failure the response body is the alert script from JMsgBox instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            mcn.Disconnect()
         End Try
 
     End Sub

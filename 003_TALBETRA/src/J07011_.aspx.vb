@@ -103,8 +103,6 @@ Public Class J07011印
             Response.End()
 
 
-            'クローズ
-            oDBIf.Disconnect()
             oDs.Dispose()
             oRDs = Nothing
         Catch ex As Threading.ThreadAbortException
@@ -112,6 +110,9 @@ Public Class J07011印
         Catch ex As Exception
             ' Connect, SQL or render failures produce an alert script instead of a PDF.
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            'クローズ
+            oDBIf.Disconnect()
         End Try
     End Sub
 

@@ -123,7 +123,6 @@ Public Class J07013F印
             ' written. The empty Catch below swallows it, so it is never reported as an error.
             Response.End()
 
-            cn.Disconnect()
             dsOdbc.Dispose()
 
             rds1 = Nothing
@@ -133,6 +132,8 @@ Public Class J07013F印
             ' Any other failure is shown as a browser alert, with the method name on the first
             ' line and the exception text on the second.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            cn.Disconnect()
         End Try
 
     End Sub

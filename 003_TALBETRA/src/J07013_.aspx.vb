@@ -115,8 +115,6 @@ Public Class J07013印
             ' finished PDF is not reported through JMsgBox.
             Response.End()
 
-            MyDB.Disconnect()
-
             ds1.Dispose()
             rds0 = Nothing
 
@@ -124,6 +122,8 @@ Public Class J07013印
         Catch ex As Exception
             ' Any other failure is shown as a browser alert rather than a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            MyDB.Disconnect()
         End Try
     End Sub
 

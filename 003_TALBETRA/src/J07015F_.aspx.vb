@@ -119,8 +119,6 @@ Public Class J07015F印
             ' below takes it, which is why that Catch must stay ahead of the general one.
             Response.End()
 
-            ' データベースから切断
-            odbc.Disconnect()
             ds1.Dispose()
             ds2 = Nothing
 
@@ -131,6 +129,9 @@ Public Class J07015F印
             ' script instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            ' データベースから切断
+            odbc.Disconnect()
         End Try
 
     End Sub

@@ -107,14 +107,14 @@ Public Class J07015印
             ' bytes.
             Response.End()
 
-            Cn.Disconnect()
-
             ds.Dispose()
             rds = Nothing
         Catch nx As Threading.ThreadAbortException
             'Response.End()例外対応2重にしないとだめ！ 必ず入れるべし
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            Cn.Disconnect()
         End Try
     End Sub
 

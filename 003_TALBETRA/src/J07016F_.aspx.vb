@@ -117,8 +117,6 @@ Public Class J07016F印
             ' general handler, so a normal finish is never shown as an error alert.
             Response.End()
 
-            odb.Disconnect()
-
             myDs.Dispose()          '後処理
             rds = Nothing
         Catch ex As System.Threading.ThreadAbortException
@@ -129,6 +127,8 @@ Public Class J07016F印
             ' switched, the response stays HTML and the script is written ahead of the page
             ' markup.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            odb.Disconnect()
         End Try
 
     End Sub

@@ -83,7 +83,6 @@ Public Class J07016印
                 ' Catch keeps that from reaching the error alert.
                 Response.End()
 
-                Rpt1.Disconnect()
                 ds1.Dispose()
 
                 rds1 = Nothing
@@ -95,6 +94,8 @@ Public Class J07016印
             ' Any query or render failure shows a browser alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            Rpt1.Disconnect()
         End Try
 
     End Sub

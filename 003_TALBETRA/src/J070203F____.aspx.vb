@@ -116,7 +116,6 @@ Public Class J07023公印
             ' below lets that pass without showing an error.
             Response.End()
 
-            db.Disconnect()
             ds_01.Dispose()
             rd_01 = Nothing
 
@@ -129,7 +128,7 @@ Public Class J07023公印
             Exit Sub
 
         Finally
-
+            db.Disconnect()
         End Try
 
 

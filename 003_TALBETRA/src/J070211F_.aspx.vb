@@ -85,7 +85,6 @@ Public Class J070211F印
             Response.BinaryWrite(bytes)
             Response.End()
 
-            dbcn.Disconnect()
             dbds_seikyu.Dispose()
             rpData = Nothing
 
@@ -94,6 +93,8 @@ Public Class J070211F印
         Catch ex As Exception
             Call JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            dbcn.Disconnect()
         End Try
     End Sub
 

@@ -99,8 +99,6 @@ Public Class J070211印
             Response.End()
 
 
-            'クローズ処理
-            oDbAccess.Disconnect()
             oDset.Dispose()
 
             oDsrc = Nothing
@@ -111,6 +109,9 @@ Public Class J070211印
 
             strMessage = ex.Message
             Call JMsgBox("Page_Load", strMessage)
+        Finally
+            'クローズ処理
+            oDbAccess.Disconnect()
         End Try
 
     End Sub

@@ -135,7 +135,6 @@ Public Class J07021FZ印
 
             End With
 
-            db.Disconnect()
             dsRepo.Dispose()
             mydsc = Nothing
 
@@ -147,6 +146,8 @@ Public Class J07021FZ印
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
 
+        Finally
+            db.Disconnect()
         End Try
 
     End Sub

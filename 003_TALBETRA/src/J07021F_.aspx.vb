@@ -111,7 +111,6 @@ Partial Public Class J07021F印
             ' below absorbs.
             Response.End()
 
-            ODBCDB.Disconnect()
             DSet.Dispose()
             RDSet = Nothing
 
@@ -124,6 +123,8 @@ Partial Public Class J07021F印
             ' instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            ODBCDB.Disconnect()
         End Try
     End Sub
     ''' <summary>

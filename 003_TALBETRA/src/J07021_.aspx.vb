@@ -100,9 +100,6 @@ Public Class J07021印
             ' is not reported as an error.
             Response.End()
 
-            'データベースのクローズ
-            objDB.Disconnect()
-
             ' 後処理
             ds.Dispose()
             adapter = Nothing
@@ -112,6 +109,9 @@ Public Class J07021印
         Catch ex As System.Exception
             ' Any other failure is reported as a browser alert in place of the PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            'データベースのクローズ
+            objDB.Disconnect()
         End Try
 
 

@@ -107,8 +107,6 @@ Public Class J070221F印
             ' below so a normal end is not reported as an error.
             Response.End()
 
-            'DB切断
-            objDbif.Disconnect()
             ds.Dispose()
             rds = Nothing
 
@@ -118,6 +116,9 @@ Public Class J070221F印
             ' On any other failure no PDF is produced. The message goes to the browser as an alert
             ' via JMsgBox.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            'DB切断
+            objDbif.Disconnect()
         End Try
 
     End Sub

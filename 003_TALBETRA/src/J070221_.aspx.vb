@@ -113,7 +113,6 @@ Public Class J070221印
             Response.End()
 
 
-            Call ODBC.Disconnect()
             ds.Dispose()
 
             rds = Nothing
@@ -123,6 +122,8 @@ Public Class J070221印
         Catch ex As Exception
             ' The message reaches the user only as a script alert written into the response.
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            Call ODBC.Disconnect()
         End Try
 
     End Sub

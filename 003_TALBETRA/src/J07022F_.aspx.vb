@@ -102,7 +102,6 @@ Public Class J07022F印
             ' alert script after the PDF bytes.
             Response.End()
 
-            odb.Disconnect()
             ds3.Dispose()
 
             rds3 = Nothing
@@ -113,6 +112,8 @@ Public Class J07022F印
             ' Any other failure, such as the connection, the query, the report file or the render,
             ' ends as a browser alert naming this method instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            odb.Disconnect()
         End Try
     End Sub
 

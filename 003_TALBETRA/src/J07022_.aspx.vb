@@ -97,7 +97,6 @@ Public Class J07022印
             ' is not shown as an error alert.
             Response.End()
 
-            MyOdbc.Disconnect()
             myds.Dispose()
 
             rptDS = Nothing
@@ -107,6 +106,8 @@ Public Class J07022印
             ' Any other failure is shown to the user as a browser alert carrying the method name
             ' and the exception message.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            MyOdbc.Disconnect()
         End Try
 
     End Sub

@@ -80,8 +80,6 @@ Partial Public Class J07023F印
             Response.BinaryWrite(bytes)
             Response.End()
 
-            Odbc.Disconnect()
-
 
             ds.Dispose()
             rds = Nothing
@@ -90,6 +88,8 @@ Partial Public Class J07023F印
             '　通常通過
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            Odbc.Disconnect()
         End Try
     End Sub
 

@@ -91,13 +91,14 @@ Public Class J07023印
             ' shown as an error, and that Catch must stay ahead of the general Exception handler.
             Response.End()
             '-----------------------------------
-            objdb.Disconnect()
             objds.Dispose()
             rptds = Nothing
         Catch taex As Threading.ThreadAbortException
             'Response.End発生時のエラー回避
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            objdb.Disconnect()
         End Try
 
     End Sub

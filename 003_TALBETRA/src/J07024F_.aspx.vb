@@ -110,13 +110,14 @@ Public Class J07024F印
             ' alert. That Catch has to stay ahead of the general Exception Catch, otherwise a
             ' successful download would also write an error script.
             Response.End()
-            odbc.Disconnect()
             ds.Dispose()
             rd = Nothing
         Catch ex As System.Threading.ThreadAbortException
             'Response.End完了時生じるSystem.Threading.ThreadAbortExceptionを無視
         Catch ex As System.Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            odbc.Disconnect()
         End Try
 
     End Sub

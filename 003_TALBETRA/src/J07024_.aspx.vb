@@ -110,7 +110,6 @@ Public Class J07024印
             ' never reaches JMsgBox.
             Response.End()
 
-            MDB.Disconnect()
             RS1.Dispose()
             rds = Nothing
 
@@ -120,6 +119,8 @@ Public Class J07024印
             ' Any other failure appears as a browser alert, with the method name on the first line
             ' and the error text on the second.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            MDB.Disconnect()
         End Try
     End Sub
 

@@ -93,8 +93,6 @@ Public Class J07024公印
             Response.BinaryWrite(bytes)
             Response.End()
 
-            '切断処理
-            DB_GAKUGE.Disconnect()
             ds_Upd.Dispose()
             rds_upd = Nothing
         Catch ex As System.Threading.ThreadAbortException
@@ -103,6 +101,9 @@ Public Class J07024公印
             ' Any other failure, whether in connecting, reading or rendering, is shown as an alert
             ' titled Page_Load.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            '切断処理
+            DB_GAKUGE.Disconnect()
         End Try
 
     End Sub

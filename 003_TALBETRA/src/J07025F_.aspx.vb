@@ -110,10 +110,6 @@ Public Class J07025F印
             Response.ContentType = "Application/pdf"
             Response.BinaryWrite(bytes)
             Response.End()
-            '***********************************
-            '**　6. DB切断
-            '***********************************
-            db_handle.Disconnect()
 
             ds.Dispose()
             reportDataSource = Nothing
@@ -125,6 +121,10 @@ Public Class J07025F印
             JMsgBox("Page_Load", ex.Message)
 
         Finally
+            '***********************************
+            '**　6. DB切断
+            '***********************************
+            db_handle.Disconnect()
         End Try
     End Sub
 

@@ -103,7 +103,6 @@ Partial Public Class J07025印
             Response.ContentType = "Application/pdf"
             Response.BinaryWrite(bytes)
             Response.End()
-            dbif.Disconnect()
             returnDataSet.Dispose()
             returnDataSource = Nothing
         Catch ex As System.Threading.ThreadAbortException
@@ -111,6 +110,8 @@ Partial Public Class J07025印
         Catch ex As Exception
             ' The error is shown as a browser alert instead of the PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            dbif.Disconnect()
         End Try
     End Sub
 

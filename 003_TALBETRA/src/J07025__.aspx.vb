@@ -83,12 +83,13 @@ Partial Public Class J07025公印
             ' Response.End raises ThreadAbortException. The empty catch below keeps it out of the
             ' general handler, which would otherwise write an alert into the PDF response.
             Response.End()
-            db_J070.Disconnect()
             ds.Dispose()
             rds = Nothing
         Catch ThreadAbortEx As Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            db_J070.Disconnect()
         End Try
     End Sub
     ''' <summary>

@@ -129,8 +129,6 @@ Public Class J07026F印
             ' clause below.
             Response.End()
 
-            '接続クローズ
-            odbconn.Disconnect()
             DS_MsPrint.Dispose()
             rd = Nothing
 
@@ -144,6 +142,9 @@ Public Class J07026F印
             ' Return leaves Page_Load, and the page then renders its own markup after the alert
             ' script already written.
             Return
+        Finally
+            '接続クローズ
+            odbconn.Disconnect()
         End Try
 
     End Sub

@@ -106,13 +106,14 @@ Public Class J07026公印
             ' keeps that from being reported through JMsgBox.
             Response.End()
 
-            Db1.Disconnect()
             ds.Dispose()
             datasource = Nothing
 
         Catch ex As Threading.ThreadAbortException
         Catch ex As Exception
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            Db1.Disconnect()
         End Try
 
     End Sub

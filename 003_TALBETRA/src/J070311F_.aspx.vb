@@ -112,8 +112,6 @@ Public Class J070311F印
             ' that type keeps it from being shown as an error.
             Response.End()
 
-            ' DB切断
-            OdbcDB.Disconnect()
             setDs.Dispose()
             rds = Nothing
 
@@ -121,6 +119,9 @@ Public Class J070311F印
         Catch ex As Exception
             ' Any other failure is shown to the user as a browser alert rather than an error page.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            ' DB切断
+            OdbcDB.Disconnect()
         End Try
     End Sub
 

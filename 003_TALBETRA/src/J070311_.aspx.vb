@@ -118,7 +118,6 @@ Partial Public Class J070311印
             ' Catch below swallows so it is not shown as an error.
             Response.End()
 
-            objODbConnection.Disconnect()
             ds.Dispose()
             rds = Nothing
 
@@ -128,6 +127,8 @@ Partial Public Class J070311印
             Exit Sub
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            objODbConnection.Disconnect()
         End Try
     End Sub
 

@@ -118,8 +118,6 @@ Public Class J07031F印
             ' no alert script is written after the PDF bytes.
             Response.End()
 
-            'DB切断
-            Db1.Disconnect()
             Odr1.Dispose()
             rds1 = Nothing
         Catch exp As System.Threading.ThreadAbortException
@@ -127,6 +125,9 @@ Public Class J07031F印
             ' Any other failure is shown to the user as a browser alert holding the method name
             ' and the exception message.
             JMsgBox("Page_Load", exp.Message)
+        Finally
+            'DB切断
+            Db1.Disconnect()
         End Try
     End Sub
 

@@ -95,12 +95,13 @@ Public Class J07031印
             ' finished PDF is not reported as an error through JMsgBox.
             Response.End()
 
-            odb.Disconnect()
             rptTable.Dispose()
             rptds = Nothing
         Catch exThreadAbort As System.Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            odb.Disconnect()
         End Try
     End Sub
 

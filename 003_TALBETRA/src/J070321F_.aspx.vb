@@ -106,7 +106,6 @@ Public Class J070321F印
             ' takes that exception, so a normal finish is not reported through JMsgBox.
             Response.End()
 
-            oﾃﾞｰﾀﾍﾞｰｽ.Disconnect()
             ds1.Dispose()
             rds = Nothing
         Catch ex As System.Threading.ThreadAbortException
@@ -115,6 +114,8 @@ Public Class J070321F印
             ' Any other failure, such as a connection, query or render error, answers with an
             ' alert script instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            oﾃﾞｰﾀﾍﾞｰｽ.Disconnect()
         End Try
     End Sub
 

@@ -98,7 +98,6 @@ Public Class J070321印
             ' an error alert.
             Response.End()
 
-            Ocm.Disconnect()
             ds.Dispose()
             rds = Nothing
 
@@ -109,6 +108,8 @@ Public Class J070321印
             ' the exception message, in place of the PDF.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            Ocm.Disconnect()
         End Try
 
     End Sub

@@ -129,7 +129,6 @@ Partial Public Class J07032F印
             Response.End()
 
             ''//後処理
-            MyOCDB.Disconnect()
             RepDs.Dispose()
             RepDs1 = Nothing
 
@@ -138,6 +137,8 @@ Partial Public Class J07032F印
         Catch ex As Exception
             ''//例外が発生した時の処理
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            MyOCDB.Disconnect()
         End Try
 
     End Sub

@@ -98,7 +98,6 @@ Partial Public Class J07032印
             ' reaching JMsgBox as an error, and the runtime raises it again when the Catch ends.
             Response.End()
 
-            dba.Disconnect()
             'データベース切断
             ds.Dispose()
             da = Nothing
@@ -108,6 +107,8 @@ Partial Public Class J07032印
             ' Any other failure before the PDF is written is shown as a browser alert in place of
             ' the report.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            dba.Disconnect()
         End Try
     End Sub
 

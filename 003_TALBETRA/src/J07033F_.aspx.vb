@@ -109,7 +109,6 @@ Public Class J07033F印
             ' in the Try do not run.
             Response.End()
 
-            odbc.Disconnect()
             ds.Dispose()
             rds = Nothing
 
@@ -118,6 +117,8 @@ Public Class J07033F印
             ' A failure in connecting, querying or rendering ends up here as a browser alert that
             ' carries the exception message.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            odbc.Disconnect()
         End Try
     End Sub
 

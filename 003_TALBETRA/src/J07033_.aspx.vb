@@ -120,7 +120,6 @@ Public Class J07033印
             ' swallows so it is not reported as an error.
             Response.End()
 
-            odbc0.Disconnect()
             ds0.Dispose()
             report_ds = Nothing
 
@@ -131,6 +130,8 @@ Public Class J07033印
             ' Any other failure is shown as a browser alert in place of the PDF.
             JMsgBox("Page_Load", ex.Message)
             Exit Try
+        Finally
+            odbc0.Disconnect()
         End Try
     End Sub
 

@@ -126,7 +126,6 @@ Partial Public Class J07033公印
             'この例外は、Response.End()呼び出しにより、クライアントに結果が送信されているために発生するものであり、コードによる処理は不要です
             Response.End()
 
-            cn.Disconnect()
             ds.Dispose()
             rds = Nothing
 
@@ -137,6 +136,8 @@ Partial Public Class J07033公印
             ' after that block, which ends the request.
             Call JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            cn.Disconnect()
         End Try
     End Sub
 #End Region

@@ -93,7 +93,6 @@ Public Class J07034印
             ' absorbs it, so it never reaches JMsgBox.
             Response.End()
 
-            CnDB.Disconnect()
             SelDB.Dispose()
             Source = Nothing
 
@@ -101,6 +100,8 @@ Public Class J07034印
 
         Catch Exp As Exception
             JMsgBox("Page_Load", Exp.Message)
+        Finally
+            CnDB.Disconnect()
         End Try
 
     End Sub

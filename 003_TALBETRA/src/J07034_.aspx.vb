@@ -77,7 +77,6 @@ Partial Public Class J07034公印
             Response.BinaryWrite(bytes)
             Response.End()
 
-            Odbc.Disconnect()
             ds.Dispose()
             rd = Nothing
 
@@ -85,6 +84,8 @@ Partial Public Class J07034公印
             'レポート出力処理を行うと上記例外が発生します。
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            Odbc.Disconnect()
         End Try
     End Sub
 

@@ -117,7 +117,6 @@ Public Class J07035F印
             ' by raising ThreadAbortException, which the first Catch below absorbs so that it does
             ' not reach the alert.
             Response.End()
-            odbc.Disconnect()
 
             ds.Dispose()
             dsrd = Nothing
@@ -130,6 +129,7 @@ Public Class J07035F印
             ' alert in place of the PDF.
             JMsgBox("Page_Load", ex.Message)
         Finally
+            odbc.Disconnect()
         End Try
     End Sub
 

@@ -94,9 +94,6 @@ Public Class J07035印
             ' error alert.
             Response.End()
 
-            '切断
-            db_J07035印.Disconnect()
-
             'オブジェクトを破棄
             ds.Dispose()
             obj = Nothing
@@ -108,6 +105,9 @@ Public Class J07035印
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
 
+        Finally
+            '切断
+            db_J07035印.Disconnect()
         End Try
 
     End Sub

@@ -110,13 +110,14 @@ Partial Public Class J07035公印
             ' end from being reported as an error.
             Response.End()
 
-            odbc.Disconnect()
             ds1.Dispose()
             rd = Nothing
         Catch exThreadAbort As Threading.ThreadAbortException
         Catch ex As Exception
             ' On failure no PDF is sent; the browser gets only the alert written by JMsgBox.
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            odbc.Disconnect()
         End Try
 
     End Sub

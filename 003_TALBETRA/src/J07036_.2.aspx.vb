@@ -107,8 +107,6 @@ Public Class J07036印
             ' HTTP出力
             Response.End()
 
-            'データベース切断
-            con.Disconnect()
             ds.Dispose()
             RepDataSource = Nothing
 
@@ -116,6 +114,9 @@ Public Class J07036印
         Catch ex As Exception
             '99.予期せぬエラー
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            'データベース切断
+            con.Disconnect()
         End Try
 
     End Sub

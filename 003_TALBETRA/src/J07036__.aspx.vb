@@ -100,14 +100,15 @@ Public Class J07036公印
             ' this call.
             Response.End()
 
-            '切断
-            odbcDB.Disconnect()                             'データベースの切断
             dsTbl.Dispose()                                 'DataSet削除
             rptDs = Nothing
         Catch ex As Threading.ThreadAbortException
             'PDF出力のResponse.Endが発生させる別スレッドエクセプションキャッチの為何もしない
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            '切断
+            odbcDB.Disconnect()                             'データベースの切断
         End Try
     End Sub
     ''' <summary>

@@ -103,7 +103,6 @@ Public Class J070411F印
             ' Catch absorbs it, so a PDF already sent is not reported as an error.
             Response.End()                                              'end追加
 
-            ODAdapter.Disconnect()
             pODds.Dispose()
             rptDs = Nothing
 
@@ -115,6 +114,8 @@ Public Class J070411F印
             ' browser alert written into the response, with the method name and the exception
             ' text.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            ODAdapter.Disconnect()
         End Try
 
     End Sub

@@ -87,13 +87,14 @@ Public Class J070411印
             ' Response.End stops the request by throwing ThreadAbortException. The first Catch
             ' below absorbs it, so a finished PDF is not followed by an error alert.
             Response.End()
-            cnDB.Disconnect()
             dsData.Dispose()
             rptDS = Nothing
 
         Catch ex As Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            cnDB.Disconnect()
         End Try
 
     End Sub

@@ -122,8 +122,6 @@ Public Class J07041F印
 
             ' PDFストリームのレスポンス出力抑止
             Response.End()
-            '切断
-            OdbcDbIf.Disconnect()
             Ds.Dispose()
             datasource1 = Nothing
 
@@ -134,6 +132,9 @@ Public Class J07041F印
             ' which ends the request. Any other failure, from connecting through rendering, lands
             ' here and shows as a browser alert instead of a PDF.
             JMsgBox("Page_Load", nEx.Message)
+        Finally
+            '切断
+            OdbcDbIf.Disconnect()
         End Try
 
     End Sub

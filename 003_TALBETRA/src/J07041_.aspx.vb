@@ -92,8 +92,6 @@ Public Class J07041印
             ' call in the Try are not reached.
             Response.End()
 
-            'DBClose
-            oraDB.Disconnect()
             ds.Dispose()
             rds = Nothing
             'End report
@@ -103,6 +101,9 @@ Public Class J07041印
         Catch ex As Exception
             ' Any other failure is shown to the user as a browser alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            'DBClose
+            oraDB.Disconnect()
         End Try
 
     End Sub

@@ -124,7 +124,6 @@ Public Class J07043F印
             ' into the PDF.
             Response.End()
 
-            objODBCDB1.Disconnect()
             ds1.Dispose()
             rds1 = Nothing
 
@@ -134,6 +133,8 @@ Public Class J07043F印
             ' name, instead of as an error page.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            objODBCDB1.Disconnect()
         End Try
 
     End Sub

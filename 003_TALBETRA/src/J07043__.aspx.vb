@@ -108,9 +108,6 @@ Partial Public Class J07043公印
             ' statements after it in this Try run only if End returns.
             Response.End()
 
-            'データベース切断
-            odbc.Disconnect()
-
 
             tds.Dispose()
             rds = Nothing
@@ -119,6 +116,9 @@ Partial Public Class J07043公印
         Catch ex As Exception
             ' Any other failure is written to the response as an alert script.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            'データベース切断
+            odbc.Disconnect()
         End Try
 
     End Sub

@@ -104,7 +104,6 @@ Public Class J07045F印
             ' Response.End raises ThreadAbortException. The empty catch below takes it before the
             ' general handler, so a finished PDF is not followed by an error alert.
             Response.End()
-            My_Db.Disconnect()
             DataSet10.Dispose()
             DataSet11 = Nothing
         Catch ex As System.Threading.ThreadAbortException
@@ -112,6 +111,8 @@ Public Class J07045F印
             ' Only errors other than the end of the response reach here. The message is shown as a
             ' browser alert instead of the PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            My_Db.Disconnect()
         End Try
 
     End Sub

@@ -83,12 +83,13 @@ Public Class J07045印
             ' never reaches JMsgBox.
             Response.End()
 
-            objDbIf.Disconnect()
             ds.Dispose()
             DataSource = Nothing
         Catch ex As System.Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            objDbIf.Disconnect()
         End Try
     End Sub
 

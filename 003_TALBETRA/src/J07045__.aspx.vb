@@ -104,7 +104,6 @@ Public Class J07045公印
             Response.End()
             '----------------------------------------------
             ' Release objects
-            odb.Disconnect()
 
             ds.Dispose()
 
@@ -118,6 +117,8 @@ Public Class J07045公印
             ' Any other failure is reported to the browser as an alert.
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            odb.Disconnect()
         End Try
 
     End Sub

@@ -375,7 +375,6 @@ Partial Public Class J07046公印
             Response.BinaryWrite(DefaultReportExportPDF)
             Response.End()      'スレッドをアボートし、例外を投げます
 
-            w_cn.Disconnect()
             w_ds.Dispose()
             myRds = Nothing
 
@@ -385,6 +384,8 @@ Partial Public Class J07046公印
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            w_cn.Disconnect()
         End Try
     End Sub
 

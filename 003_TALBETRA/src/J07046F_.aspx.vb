@@ -106,8 +106,6 @@ Public Class J07046F印
             Response.End()
 
 
-            '切断
-            iDb.Disconnect()
             ds.Dispose()
             rds = Nothing
 
@@ -118,6 +116,9 @@ Public Class J07046F印
             ' line and the exception text on the second.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            '切断
+            iDb.Disconnect()
         End Try
     End Sub
 

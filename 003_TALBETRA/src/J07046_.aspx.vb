@@ -96,7 +96,6 @@ Public Class J07046印
             Response.End()
 
             'オブジェクトの開放
-            dbCls.Disconnect()
             ds.Dispose()
             gr_rep = Nothing
         Catch tex As System.Threading.ThreadAbortException
@@ -105,6 +104,8 @@ Public Class J07046印
         Catch ex As Exception
             ' Any other failure is shown to the user as a browser alert.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            dbCls.Disconnect()
         End Try
     End Sub
 

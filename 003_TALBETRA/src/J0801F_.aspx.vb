@@ -130,10 +130,6 @@ Public Class J0801F印
             ' below, and the runtime raises it again when that Catch block ends.
             Response.End()
             '----------------------------------------------------
-            '切断処理
-            '----------------------------------------------------
-            OdbcDB.Disconnect()
-            '----------------------------------------------------
             'データセット解放
             '----------------------------------------------------
             ds.Dispose()
@@ -147,6 +143,11 @@ Public Class J0801F印
             ' script is written into the response instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            '----------------------------------------------------
+            '切断処理
+            '----------------------------------------------------
+            OdbcDB.Disconnect()
         End Try
 
     End Sub

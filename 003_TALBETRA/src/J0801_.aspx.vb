@@ -104,7 +104,6 @@ Partial Public Class J0801印
             ' Response.End raises ThreadAbortException here, which the first Catch absorbs.
             Response.End()
 
-            odbc.Disconnect()
             ds.Dispose()
             rs = Nothing
 
@@ -114,6 +113,8 @@ Partial Public Class J0801印
             ' The alert is written into the response and the page then renders normally.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            odbc.Disconnect()
         End Try
     End Sub
     ''' <summary>

@@ -123,8 +123,6 @@ Partial Public Class J08021FZ印
             ' that type keeps it from reaching the general handler and showing an alert.
             Response.End()
 
-            '切断
-            Call oDbAccess.Disconnect()
             ds.Dispose()
             rd = Nothing
 
@@ -133,6 +131,9 @@ Partial Public Class J08021FZ印
             ' Any other failure is reported as a browser alert carrying the exception message, in
             ' place of the PDF.
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            '切断
+            Call oDbAccess.Disconnect()
         End Try
 
 

@@ -106,7 +106,6 @@ Public Class J08021印
             ' block runs.
             Response.End()
 
-            MyTable.Disconnect()
             ds1.Dispose()
             rd1 = Nothing
 
@@ -116,6 +115,8 @@ Public Class J08021印
             ' On any other error the response holds this alert script instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            MyTable.Disconnect()
         End Try
 
     End Sub

@@ -129,7 +129,6 @@ Public Class J08021F印
             '****************************************
             '**** 後処理。ファイルポインタの解放
             '****************************************
-            odbchd.Disconnect()
             ds.Dispose()
             rds = Nothing
         Catch thx As Threading.ThreadAbortException 'Response.End対策
@@ -138,6 +137,8 @@ Public Class J08021F印
             ' finish does not end up here as an alert. The runtime raises that exception again at
             ' the end of its Catch.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            odbchd.Disconnect()
         End Try
 
     End Sub

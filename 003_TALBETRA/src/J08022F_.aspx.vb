@@ -81,9 +81,6 @@ Public Class J08022F印
             Response.BinaryWrite(bytes)
             Response.End()
 
-            ' DB切断
-            objDB.Disconnect()                                                                 'DB切断
-
             ' オブジェクト開放
             ds.Dispose()                                                                            'データセット開放
             rd = Nothing
@@ -93,6 +90,9 @@ Public Class J08022F印
 
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            ' DB切断
+            objDB.Disconnect()                                                                 'DB切断
         End Try
 
     End Sub

@@ -101,13 +101,14 @@ Public Class J08022印
                 ' catch below absorbs so that no alert script is written into the PDF.
                 Response.End()
             End With
-            con.Disconnect()
 
             DsetW.Dispose()
             rd = Nothing
         Catch ex As System.Threading.ThreadAbortException
         Catch ex As Exception
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            con.Disconnect()
         End Try
 
     End Sub

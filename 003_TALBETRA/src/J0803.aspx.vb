@@ -81,12 +81,13 @@ Partial Public Class J08032印
             ' absorbs it, so JMsgBox does not write an error script after the PDF bytes.
             Response.End()
 
-            objDb.Disconnect()
             ds1.Dispose()
             ds1DataSource = Nothing
         Catch exp As System.Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            objDb.Disconnect()
         End Try
     End Sub
 

@@ -127,7 +127,6 @@ Public Class J08031F印
             'System.Threading.ThreadAbortException を発生させないようにする
             Response.End()
 
-            oDbIf.Disconnect()
             dsReport.Dispose()
             rds = Nothing
 
@@ -140,6 +139,8 @@ Public Class J08031F印
             ' alert script can run in the page.
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            oDbIf.Disconnect()
         End Try
 
     End Sub

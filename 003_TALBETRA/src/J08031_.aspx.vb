@@ -83,7 +83,6 @@ Public Class J08031印
             ' Response.End raises ThreadAbortException. The empty catch below absorbs it so that a
             ' normal finish is not shown as an error alert.
             Response.End()
-            OdbcDbIf.Disconnect()
             dataSet.Dispose()
             dataSource = Nothing
         Catch ex As Threading.ThreadAbortException
@@ -92,6 +91,8 @@ Public Class J08031印
             ' Any other failure is shown to the user as a browser alert through JMsgBox instead of
             ' a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            OdbcDbIf.Disconnect()
         End Try
     End Sub
     ''' <summary>

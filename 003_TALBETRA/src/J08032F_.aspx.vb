@@ -111,7 +111,6 @@ Public Class J08032F印
             Response.End()
 
             '***************************************************************************************************
-            db.Disconnect()
             ds.Dispose()
             rds = Nothing
 
@@ -120,6 +119,8 @@ Public Class J08032F印
         Catch ex As Exception
             ' On failure, no PDF is sent. The error appears as a browser alert naming this method.
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            db.Disconnect()
         End Try
 
     End Sub

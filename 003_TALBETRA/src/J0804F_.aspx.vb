@@ -95,13 +95,14 @@ Public Class J0804F印
             ' it, so a successful PDF is not followed by a JMsgBox alert.
             Response.End()
 
-            db.Disconnect()
             ds.Dispose()
             objReportDataSource = Nothing
 
         Catch ex As Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            db.Disconnect()
         End Try
     End Sub
     ''' <summary>

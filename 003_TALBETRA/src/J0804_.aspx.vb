@@ -91,7 +91,6 @@ Public Class J0804印
             ' for that type keeps it from being shown through JMsgBox.
             Response.End()
 
-            odbcDB.Disconnect()
             ds1.Dispose()
             rd1 = Nothing
 
@@ -100,6 +99,7 @@ Public Class J0804印
             ' The error is shown to the user as a browser alert.
             JMsgBox("Page_Load", ex.Message)
         Finally
+            odbcDB.Disconnect()
         End Try
 
 

@@ -92,8 +92,6 @@ Public Class J09001印
             '----追加 2011.2.28 end
 
 
-            'DB切断 
-            myOdbcDb.Disconnect()
             lp_DsJnt01.Dispose()
 
             rd = Nothing
@@ -105,6 +103,9 @@ Public Class J09001印
             ' Catch takes. Only other failures reach this browser alert.
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            'DB切断 
+            myOdbcDb.Disconnect()
         End Try
 
     End Sub

@@ -89,7 +89,6 @@ Public Class J09001公印
             ' this raises is caught below.
             Response.End()
 
-            cn.Disconnect()
             ds.Dispose()
 
             rd = Nothing
@@ -99,6 +98,8 @@ Public Class J09001公印
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            cn.Disconnect()
         End Try
 
 

@@ -93,8 +93,6 @@ Public Class J09002印
             ' Response.End raises ThreadAbortException, which the empty handler below absorbs.
             Response.End()
 
-            objODBC.Disconnect()
-
             dsList.Dispose()
             datasource = Nothing
 
@@ -102,6 +100,8 @@ Public Class J09002印
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            objODBC.Disconnect()
         End Try
 
     End Sub

@@ -98,8 +98,6 @@ Public Class J09002公印
             ' from being shown as an error.
             Response.End()
 
-            objODBC.Disconnect()
-
             dsList.Dispose()
             datasource = Nothing
 
@@ -107,6 +105,8 @@ Public Class J09002公印
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            objODBC.Disconnect()
         End Try
 
     End Sub

@@ -85,7 +85,6 @@ Public Class J09003印
             Response.BinaryWrite(buffer)
             Response.End()
 
-            odbc.Disconnect()
             ds.Dispose()
             rd = Nothing
 
@@ -94,6 +93,8 @@ Public Class J09003印
 
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            odbc.Disconnect()
         End Try
 
     End Sub

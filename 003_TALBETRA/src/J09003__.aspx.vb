@@ -87,7 +87,6 @@ Public Class J09003公印
             Response.BinaryWrite(buffer)
             Response.End()
 
-            odbc.Disconnect()
             ds.Dispose()
             rd = Nothing
 
@@ -96,6 +95,8 @@ Public Class J09003公印
 
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            odbc.Disconnect()
         End Try
 
     End Sub

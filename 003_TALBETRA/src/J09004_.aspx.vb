@@ -88,13 +88,14 @@ Public Class J09004印
             ' Response.End raises ThreadAbortException, which the first Catch below absorbs.
             Response.End()
 
-            Db.Disconnect()
             ds.Dispose()
             rds = Nothing
         Catch ex As Threading.ThreadAbortException
             ''Response.End()の例外は無視して次に進むようにします
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            Db.Disconnect()
         End Try
     End Sub
 

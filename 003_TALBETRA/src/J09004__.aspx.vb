@@ -93,7 +93,6 @@ Public Class J09004公印
             ' is not shown as an error.
             Response.End()
 
-            Db.Disconnect()
             ds.Dispose()
             rds = Nothing
         Catch ex As Threading.ThreadAbortException
@@ -101,6 +100,8 @@ Public Class J09004公印
         Catch ex As Exception
             ' Any other failure reaches the user as a browser alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            Db.Disconnect()
         End Try
     End Sub
 

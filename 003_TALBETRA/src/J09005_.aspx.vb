@@ -92,9 +92,6 @@ Public Class J09005印
             ' Ends the response so nothing follows the PDF bytes.
             Response.End()
 
-            ' DB切断
-            Call odbdb.Disconnect()
-
             DS.Dispose()
             rds = Nothing
 
@@ -103,6 +100,8 @@ Public Class J09005印
         Catch ex As Exception
             Call JMsgBox("Page_Load", ex.Message)
         Finally
+            ' DB切断
+            Call odbdb.Disconnect()
         End Try
     End Sub
 

@@ -99,9 +99,6 @@ Public Class J09005公印
             ' Ends the response here so no page markup is appended after the PDF bytes.
             Response.End()
 
-            ' DB切断
-            Call odbdb.Disconnect()
-
             DS.Dispose()
             rds = Nothing
 
@@ -111,6 +108,8 @@ Public Class J09005公印
             ' Reached only for exceptions other than the thread abort raised by Response.End.
             Call JMsgBox("Page_Load", ex.Message)
         Finally
+            ' DB切断
+            Call odbdb.Disconnect()
         End Try
     End Sub
 

@@ -102,7 +102,6 @@ Public Class J09006公印
             ' below takes it, so a finished PDF is not followed by an error alert.
             Response.End()
 
-            objOdbcDbIf.Disconnect()
             ds1.Dispose()
             rds1 = Nothing
 
@@ -112,6 +111,8 @@ Public Class J09006公印
             ' message, and no PDF is sent.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            objOdbcDbIf.Disconnect()
         End Try
 
     End Sub

@@ -104,7 +104,6 @@ Public Class J09006印
             ' sent PDF gets no alert.
             Response.End()
 
-            objOdbcDbIf.Disconnect()
             ds1.Dispose()
             rds1 = Nothing
 
@@ -113,6 +112,8 @@ Public Class J09006印
             ' Any other failure is shown as a browser alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            objOdbcDbIf.Disconnect()
         End Try
 
     End Sub

@@ -94,7 +94,6 @@ Public Class J090111印
             ' Response.End raises ThreadAbortException. The first Catch below absorbs it so it
             ' never reaches JMsgBox.
             Response.End()
-            CN.Disconnect()
 
             DS.Dispose()
             rds = Nothing
@@ -104,6 +103,7 @@ Public Class J090111印
             ' Any other failure is reported to the browser as an alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message) '20170603Cnote
         Finally
+            CN.Disconnect()
         End Try
 
     End Sub

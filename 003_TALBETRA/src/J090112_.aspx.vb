@@ -93,8 +93,6 @@ Partial Public Class J090112印
             ' successful PDF would also produce an alert.
             Response.End()
 
-            odb.Disconnect()
-
             '単票開放
             ds2.Dispose()
             rds1 = Nothing
@@ -104,6 +102,8 @@ Partial Public Class J090112印
         Catch oExcept As Exception
             ' The alert script is written to the response in place of the PDF.
             JMsgBox("Page_Load", oExcept.Message)
+        Finally
+            odb.Disconnect()
         End Try
     End Sub
 

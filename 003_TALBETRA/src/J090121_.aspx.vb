@@ -88,13 +88,14 @@ Public Class J090121印
             Response.BinaryWrite(cBinary)
             Response.End()
 
-            cDbIf.Disconnect()
             cDstbl.Dispose()
             rDs = Nothing
         Catch threadExc As System.Threading.ThreadAbortException
             ' Response.End()で発生する
         Catch exc As Exception
             JMsgBox("Page_Load", exc.Message)
+        Finally
+            cDbIf.Disconnect()
         End Try
 
     End Sub

@@ -107,8 +107,6 @@ Public Class J090122印
             Response.End()
 
 
-            report.Disconnect()
-
             dts.Dispose()
             rd = Nothing
 
@@ -119,6 +117,8 @@ Public Class J090122印
             ' The error is shown as a browser alert written into the response instead of the PDF.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            report.Disconnect()
         End Try
 
     End Sub

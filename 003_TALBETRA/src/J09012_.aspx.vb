@@ -88,8 +88,6 @@ Public Class J09012印
             Response.BinaryWrite(bytesPdf)
             Response.End()
 
-            odb.Disconnect()
-
             ds.Dispose()
             rds = Nothing
 
@@ -99,6 +97,8 @@ Public Class J09012印
             'キャッチしてスルーしないと動きがおかしい
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            odb.Disconnect()
         End Try
 
     End Sub

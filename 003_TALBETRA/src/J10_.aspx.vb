@@ -95,7 +95,6 @@ Public Class J10印
 
             End With
 
-            dbaccs.Disconnect()
             'データセット破棄
             ds.Dispose()
             rds = Nothing
@@ -105,6 +104,8 @@ Public Class J10印
         Catch ex As Exception
             ' Any other failure is shown as a browser alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            dbaccs.Disconnect()
         End Try
 
     End Sub

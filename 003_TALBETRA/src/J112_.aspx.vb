@@ -105,9 +105,6 @@ Public Class J112印
             ' PDF is not reported as an error.
             Response.End()
 
-            'データベース切断
-            objDb.Disconnect()
-
             objDs.Dispose()
 
             objRds = Nothing
@@ -116,6 +113,9 @@ Public Class J112印
         Catch ex As Exception
             ' On failure, the alert is written into the response instead of a PDF.
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            'データベース切断
+            objDb.Disconnect()
         End Try
 
     End Sub

@@ -108,9 +108,6 @@ Public Class J11印
             ' alert script is appended to the PDF bytes.
             Response.End()
 
-            'データベース切断
-            db1.Disconnect()
-
             'データセットの内容を消去
             ds1.Dispose()
 
@@ -121,6 +118,9 @@ Public Class J11印
         Catch ex As Exception
             ' Any other failure is reported as a browser alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            'データベース切断
+            db1.Disconnect()
         End Try
     End Sub
 

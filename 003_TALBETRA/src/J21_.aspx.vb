@@ -76,13 +76,14 @@ Public Class J21印
             ' below absorbs.
             Response.End()
 
-            Call dbif.Disconnect()
             odataset.Dispose()
             DataSource = Nothing
         Catch ex As System.Threading.ThreadAbortException
             'スレッドの例外はキャッチしてはいけないが、PDFを選択すると例外はここにくる・・・なぜ？
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            Call dbif.Disconnect()
         End Try
 
     End Sub

@@ -88,13 +88,14 @@ Public Class JB401印
             Response.BinaryWrite(pdfByte)
             Response.End()
 
-            dba.Disconnect()
             ds.Dispose()
             rds = Nothing
 
         Catch te As System.Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            dba.Disconnect()
         End Try
 
     End Sub

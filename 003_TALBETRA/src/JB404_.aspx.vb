@@ -105,12 +105,13 @@ Public Class JB404印
             ' Response.End raises ThreadAbortException, and the empty first Catch keeps it away
             ' from the alert handler.
             Response.End()
-            db_St.Disconnect()
             ds_St.Dispose()
             rds_St = Nothing
         Catch ex1 As System.Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            db_St.Disconnect()
         End Try
     End Sub
     ''' <summary>

@@ -83,13 +83,13 @@ Public Class JB405印
             ' finished PDF is not reported as an error.
             Response.End()
 
-            dba.Disconnect()
-
             ds.Dispose()
             rds = Nothing
         Catch ex As Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            dba.Disconnect()
         End Try
 
     End Sub

@@ -100,7 +100,6 @@ Public Class JB412印
             Response.BinaryWrite(bytes)
             Response.End()
 
-            dbAccess.Disconnect()
             dgv.Dispose()
             rdc = Nothing
 
@@ -109,6 +108,8 @@ Public Class JB412印
         Catch ex As Exception
             ' Any other failure reaches the browser as an alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            dbAccess.Disconnect()
         End Try
 
     End Sub

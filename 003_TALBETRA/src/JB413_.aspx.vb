@@ -105,9 +105,6 @@ Public Class JB413印
                 Response.End()
 
 
-                'oDbAccessIf DB接続解除
-                .Disconnect()
-
 
                 'データセットインスタンス解放
                 adoDs.Dispose()
@@ -116,6 +113,9 @@ Public Class JB413印
             Catch ex As System.Threading.ThreadAbortException
             Catch ex As Exception
                 JMsgBox("Page_Load", ex.Message)
+            Finally
+                'oDbAccessIf DB接続解除
+                .Disconnect()
             End Try
         End With
 

@@ -106,9 +106,6 @@ Public Class JB414印
                 Response.End()
 
 
-                'oDbAccessIf DB接続解除
-                .Disconnect()
-
 
                 'データセットインスタンス解放
                 adoDs.Dispose()
@@ -117,6 +114,9 @@ Public Class JB414印
             Catch ex As System.Threading.ThreadAbortException
             Catch ex As Exception
                 JMsgBox("Page_Load", ex.Message)
+            Finally
+                'oDbAccessIf DB接続解除
+                .Disconnect()
             End Try
         End With
 

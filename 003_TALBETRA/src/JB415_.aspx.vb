@@ -88,8 +88,6 @@ Public Class JB415印
             ' appended to the PDF.
             Response.End()
 
-            Call DB.Disconnect()
-
             ds.Dispose()
             rds = Nothing
 
@@ -97,6 +95,8 @@ Public Class JB415印
 
         Catch ex As Exception
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            Call DB.Disconnect()
         End Try
 
     End Sub

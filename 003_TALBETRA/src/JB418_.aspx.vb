@@ -88,8 +88,6 @@ Public Class JB418印
             ' appended to the PDF.
             Response.End()
 
-            Call DB.Disconnect()
-
             ds.Dispose()
             rds = Nothing
 
@@ -98,6 +96,8 @@ Public Class JB418印
         Catch ex As Exception
             ' Any other failure becomes a browser alert written into the page in place of the PDF.
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            Call DB.Disconnect()
         End Try
 
     End Sub

@@ -88,13 +88,14 @@ Public Class JB419印
             ' Response.End throws ThreadAbortException; the empty catch below keeps it out of the
             ' error alert.
             Response.End()
-            cn.Disconnect()
             DsData.Dispose()
             ReportDataSource1 = Nothing
         Catch eTAE As System.Threading.ThreadAbortException
         Catch ex As Exception
             ' Errors reach the user only as a browser alert, not as a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            cn.Disconnect()
         End Try
     End Sub
     Private Function Sql_Select_Set() As String

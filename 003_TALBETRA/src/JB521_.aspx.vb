@@ -101,7 +101,6 @@ Public Class JB521印
 
             ' End raises ThreadAbortException, which the first Catch swallows.
             Response.End()
-            dbAccess.Disconnect()
             todo.Dispose()
             reportDataSource = Nothing
         Catch ex As System.Threading.ThreadAbortException
@@ -109,6 +108,8 @@ Public Class JB521印
         Catch ex As Exception
             ' Failures appear as a browser alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            dbAccess.Disconnect()
         End Try
 
 

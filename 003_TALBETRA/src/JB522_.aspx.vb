@@ -105,7 +105,6 @@ Public Class JB522印
             End With
             'FINALLY
             Response.End()
-            ODBCDB.Disconnect()
             DSet1.Dispose()
             DSource = Nothing
 
@@ -113,6 +112,8 @@ Public Class JB522印
             'Response.End()によりスレッドが中止
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            ODBCDB.Disconnect()
         End Try
 
     End Sub

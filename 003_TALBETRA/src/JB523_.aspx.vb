@@ -113,9 +113,6 @@ Public Class JB523印
             ' it, so the general handler does not append an alert script to the PDF output.
             Response.End()
 
-            'データベース切断
-            Conn.Disconnect()
-
             ds.Dispose()
             rd = Nothing
 
@@ -127,6 +124,9 @@ Public Class JB523印
             '他の例外に対する処理
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            'データベース切断
+            Conn.Disconnect()
         End Try
 
     End Sub

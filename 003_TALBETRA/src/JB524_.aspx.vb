@@ -106,12 +106,13 @@ Public Class JB524印
             ' Response.End raises ThreadAbortException, and the empty Catch below swallows it so a
             ' normal finish does not show an error alert.
             Response.End()
-            odb.Disconnect()
             ds1.Dispose()
             rds = Nothing
         Catch ex As Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            odb.Disconnect()
         End Try
     End Sub
 

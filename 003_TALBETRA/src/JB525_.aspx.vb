@@ -89,7 +89,6 @@ Public Class JB525印
 
             ' Response.End stops the response here, so nothing further is written after the PDF.
             Response.End()
-            cn.Disconnect()
             DS.Dispose()
             RDS = Nothing
         Catch ex2 As System.Threading.ThreadAbortException
@@ -98,6 +97,8 @@ Public Class JB525印
             ' The error is shown as a browser alert and is not rethrown.
             JMsgBox("Page_Load", ex.Message)
             Return
+        Finally
+            cn.Disconnect()
         End Try
 
 

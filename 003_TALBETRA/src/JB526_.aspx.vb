@@ -98,7 +98,6 @@ Partial Public Class JB526印
             ' is not shown as an error alert.
             Response.End()
 
-            oDbAccess.Disconnect()
             ds.Dispose()
             reportDatas = Nothing
 
@@ -108,6 +107,8 @@ Partial Public Class JB526印
             ' Any other failure is reported to the browser as a JavaScript alert headed by the
             ' method name.
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            oDbAccess.Disconnect()
         End Try
 
     End Sub

@@ -102,13 +102,14 @@ Public Class JB53印
             Response.BinaryWrite(bytes)
 
             Response.End()
-            oraDb.Disconnect()
             ds.Dispose()
             rd = Nothing
         Catch threx As System.Threading.ThreadAbortException
             '正式に終了するとスレッドアボートが発生する。
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            oraDb.Disconnect()
         End Try
 
     End Sub

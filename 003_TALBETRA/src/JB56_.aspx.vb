@@ -103,13 +103,14 @@ Public Class JB56印
             Response.End()
 
 
-            con.Disconnect()
             ds.Dispose()
             rptDS = Nothing
         Catch exT As System.Threading.ThreadAbortException
             'Let (ThreadAbort) pass.
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            con.Disconnect()
         End Try
     End Sub
     ''' <summary>

@@ -90,8 +90,6 @@ Public Class JB58印
             ' Response.End raises ThreadAbortException, which the first Catch swallows so it is
             ' not shown as an error.
             Response.End()
-            'DBのクローズ
-            odbcDB.Disconnect()
             ds.Dispose()
             rds = Nothing
 
@@ -101,6 +99,9 @@ Public Class JB58印
             ' The error is written into the page as a browser alert.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            'DBのクローズ
+            odbcDB.Disconnect()
         End Try
     End Sub
 

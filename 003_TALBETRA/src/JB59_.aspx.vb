@@ -88,8 +88,6 @@ Public Class JB59印
             ' Response.End ends the request by throwing ThreadAbortException, which the first
             ' Catch ignores.
             Response.End()
-            'DBのクローズ
-            odbcDB.Disconnect()
             ds.Dispose()
             rds = Nothing
 
@@ -99,6 +97,9 @@ Public Class JB59印
             ' The exception text reaches the user as a script alert.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            'DBのクローズ
+            odbcDB.Disconnect()
         End Try
     End Sub
 

@@ -93,7 +93,6 @@ Public Class JB5A印
             ' so that a finished PDF is not reported as an error.
             Response.End()
 
-            dbif.Disconnect()
             dts.Dispose()
             rptds = Nothing
 
@@ -103,6 +102,8 @@ Public Class JB5A印
         Catch ex As Exception
             ' Any other failure is shown as a browser alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            dbif.Disconnect()
         End Try
 
     End Sub

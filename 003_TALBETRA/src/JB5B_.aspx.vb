@@ -92,7 +92,6 @@ Public Class JB5B印
             ' so that a finished PDF is not shown as an error.
             Response.End()
 
-            dbif.Disconnect()
             dts.Dispose()
             rptds = Nothing
 
@@ -100,6 +99,8 @@ Public Class JB5B印
             '何もしない
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            dbif.Disconnect()
         End Try
 
     End Sub

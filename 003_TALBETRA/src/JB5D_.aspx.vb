@@ -113,7 +113,6 @@ Public Class JB5D印
             Response.BinaryWrite(bytes)
             Response.End()
 
-            odbc.Disconnect()
             ds.Dispose()
             rds = Nothing
 
@@ -121,6 +120,8 @@ Public Class JB5D印
         Catch ex As Exception
             ' Any other failure reaches the browser as a script alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            odbc.Disconnect()
         End Try
 
     End Sub

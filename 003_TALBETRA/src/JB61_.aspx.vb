@@ -94,8 +94,6 @@ Public Class JB61印
             ' Response.End raises ThreadAbortException, which the first Catch absorbs.
             Response.End()
 
-            'データベースを切断
-            obj.Disconnect()
             rs.Dispose()
 
             rd = Nothing
@@ -106,6 +104,9 @@ Public Class JB61印
         Catch ex As Exception
             'エラー処理
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            'データベースを切断
+            obj.Disconnect()
         End Try
 
 

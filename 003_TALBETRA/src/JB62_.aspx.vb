@@ -106,7 +106,6 @@ Public Class JB62印
             ' Catch absorbs so it is not shown as an error.
             Response.End()
 
-            odbObj.Disconnect()
             ds.Dispose()
             rs = Nothing
 
@@ -114,6 +113,8 @@ Public Class JB62印
             'Response.End による例外は無視
         Catch ex As Exception
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            odbObj.Disconnect()
         End Try
 
     End Sub

@@ -89,8 +89,6 @@ Public Class JB81印
             Response.End()
 
 
-            mydb.Disconnect()
-
             ds.Dispose()
             DataSource = Nothing
 
@@ -101,6 +99,8 @@ Public Class JB81印
         Catch ex As Exception
             ' Other errors reach the user only as a browser alert written into the response.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            mydb.Disconnect()
         End Try
 
     End Sub

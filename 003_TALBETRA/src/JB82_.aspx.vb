@@ -86,8 +86,6 @@ Public Class JB82印
             Response.End()
 
 
-            mydb.Disconnect()
-
             ds.Dispose()
             DataSource = Nothing
 
@@ -97,6 +95,8 @@ Public Class JB82印
             '
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            mydb.Disconnect()
         End Try
 
     End Sub

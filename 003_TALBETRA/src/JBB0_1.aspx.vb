@@ -90,14 +90,14 @@ Partial Public Class JBB0印1
             ' keeps it out of the general handler, which would append an alert script to the PDF.
             Response.End()
 
-            con.Disconnect()
-
             DS_Report.Dispose()
             rptDataSouce = Nothing
 
         Catch thEx As System.Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            con.Disconnect()
         End Try
 
     End Sub

@@ -89,8 +89,6 @@ Partial Public Class JBB0印2
             ' reaching the general handler, which would write an alert script after the PDF bytes.
             Response.End()
 
-            con.Disconnect()
-
             DS_Report.Dispose()
             rptDataSouce = Nothing
 
@@ -98,6 +96,8 @@ Partial Public Class JBB0印2
         Catch ex As Exception
             ' Any other exception becomes a browser alert titled Page_Load.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            con.Disconnect()
         End Try
 
     End Sub

@@ -93,7 +93,6 @@ Public Class JBC11印
             ' normal PDF download is not reported as an error.
             Response.End()
 
-            op.Disconnect()
             ds.Dispose()
             rds = Nothing
         Catch ex As System.Threading.ThreadAbortException
@@ -106,6 +105,8 @@ Public Class JBC11印
             ' into the response, and no PDF is sent.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            op.Disconnect()
         End Try
 
     End Sub

@@ -93,7 +93,6 @@ Public Class JBC12印
             ' Response.End stops the request by raising ThreadAbortException. The empty catch
             ' below takes it, so it is not shown to the user as an error.
             Response.End()
-            objOdbc.Disconnect()
             ds.Dispose()
 
             dsRpt = Nothing
@@ -101,6 +100,8 @@ Public Class JBC12印
         Catch ex As Exception
             '２重trap回避
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            objOdbc.Disconnect()
         End Try
 
     End Sub

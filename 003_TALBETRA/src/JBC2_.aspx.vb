@@ -98,7 +98,6 @@ Public Class JBC2印
             Response.BinaryWrite(bytes)
             Response.End()
 
-            odbc.Disconnect()
             ds.Dispose()
             report_ds = Nothing
 
@@ -109,6 +108,8 @@ Public Class JBC2印
             ' Errors are shown to the user as a browser alert instead of a page.
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            odbc.Disconnect()
         End Try
 
     End Sub

@@ -88,12 +88,13 @@ Partial Public Class JBG公印
             Response.End()
 
 
-            cnDB.Disconnect()
             ds.Dispose()
             rds = Nothing
         Catch tx As Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            cnDB.Disconnect()
         End Try
 
     End Sub

@@ -80,7 +80,6 @@ Partial Public Class JK41B公印
             ' not reported as an error.
             Response.End()
 
-            dbm.Disconnect()
             ds.Dispose()
             dataSource1 = Nothing
 
@@ -89,6 +88,8 @@ Partial Public Class JK41B公印
             ' Any other failure is shown to the user as a browser alert.
             Call JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            dbm.Disconnect()
         End Try
     End Sub
 

@@ -88,8 +88,6 @@ Public Class JK41公印
             ' Response.End raises ThreadAbortException, which the empty catch below absorbs so it
             ' is not shown as an error.
             Response.End()
-            'データベースからの切断
-            odbn.Disconnect()
 
             ds.Dispose()
             rds = Nothing
@@ -97,6 +95,9 @@ Public Class JK41公印
         Catch ex As Threading.ThreadAbortException
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            'データベースからの切断
+            odbn.Disconnect()
         End Try
     End Sub
     Private Function Sql_Select_Set() As String

@@ -83,7 +83,6 @@ Public Class JK44B印
             ' absorbs it so that a finished PDF is not followed by an error alert.
             Response.End()
 
-            odbObj.Disconnect()
             ds.Dispose()
             rpds = Nothing
             Exit Sub
@@ -94,6 +93,8 @@ Public Class JK44B印
             '例外が発生した時の処理
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            odbObj.Disconnect()
         End Try
         Exit Sub
     End Sub

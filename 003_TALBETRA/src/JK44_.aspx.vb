@@ -94,13 +94,14 @@ Public Class JK44印
             ' ThreadAbortException handler keeps that from being shown as an error.
             Response.End()
 
-            objODBC.Disconnect()                                                     'データベースへの接続解除
             ds.Dispose()
             rds = Nothing
 
         Catch ex1 As System.Threading.ThreadAbortException
         Catch ex As Exception
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            objODBC.Disconnect()                                                     'データベースへの接続解除
         End Try
     End Sub
 

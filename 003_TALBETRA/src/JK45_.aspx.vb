@@ -75,7 +75,6 @@ Public Class JK45印
             Response.BinaryWrite(barrray)
             Response.End()
 
-            myodbc.Disconnect()
             mydst.Dispose()
             myRptds = Nothing
 
@@ -87,6 +86,8 @@ Public Class JK45印
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            myodbc.Disconnect()
         End Try
 
     End Sub

@@ -79,7 +79,6 @@ Public Class JNB0印1
             Response.ContentType = "Application/pdf"
             Response.BinaryWrite(output)
             Response.End()
-            dbif.Disconnect()
             ds.Dispose()
             rds = Nothing
 
@@ -89,6 +88,8 @@ Public Class JNB0印1
         Catch ex As Exception
             'エラー処理
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            dbif.Disconnect()
         End Try
 
 

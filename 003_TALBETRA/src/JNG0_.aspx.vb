@@ -99,7 +99,6 @@ Public Class JNG0印
                 Response.End()
             End With
 
-            cOdbc.Disconnect()
             ds.Dispose()
             'ReportDataSource廃棄
             rds = Nothing
@@ -107,6 +106,8 @@ Public Class JNG0印
             ' スレッドの強制終了
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            cOdbc.Disconnect()
         End Try
 
     End Sub

@@ -89,7 +89,6 @@ Public Class TALRORA11印
             Response.End()
 
 
-            odbc.Disconnect()
             ds.Dispose()
             rds = Nothing
         Catch ex As Threading.ThreadAbortException
@@ -98,6 +97,8 @@ Public Class TALRORA11印
             ' message.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            odbc.Disconnect()
         End Try
 
 

@@ -71,12 +71,13 @@ Public Class TALRORA12印
             ' Response.End stops the request by raising ThreadAbortException, which the first
             ' Catch lets pass without an alert.
             Response.End()
-            lcls_DB.Disconnect()
             lcls_DS.Dispose()
             lcls_RepDS = Nothing
         Catch ex1 As System.Threading.ThreadAbortException
         Catch ex As Exception
             Call JMsgBox("Page_Load", ex.Message)
+        Finally
+            lcls_DB.Disconnect()
         End Try
 
     End Sub

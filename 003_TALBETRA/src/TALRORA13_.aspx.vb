@@ -89,8 +89,6 @@ Partial Public Class TALRORA13印
             Response.BinaryWrite(bytes)
             Response.End()
 
-            OraDb.Disconnect()
-
             ds.Dispose()
             Rds = Nothing
 
@@ -100,6 +98,8 @@ Partial Public Class TALRORA13印
             ' Only exceptions other than the thread abort from Response.End reach here. That abort
             ' is caught above so it never shows as an alert.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            OraDb.Disconnect()
         End Try
 
     End Sub

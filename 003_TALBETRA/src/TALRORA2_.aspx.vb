@@ -86,7 +86,6 @@ Public Class TALRORA2印
             ' from being reported as an error.
             Response.End()
 
-            dbif.Disconnect()
             ds.Dispose()
             rs = Nothing
 
@@ -94,6 +93,8 @@ Public Class TALRORA2印
         Catch ex As Exception
             ' Errors are shown in a browser alert that starts with the procedure name.
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            dbif.Disconnect()
         End Try
 
 
