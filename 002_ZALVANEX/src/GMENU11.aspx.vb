@@ -1988,7 +1988,7 @@ Public Class GMENU11
 
         Catch ex As Exception
         Finally
-            oDR.Dispose()
+            If oDR IsNot Nothing Then oDR.Dispose()
             sDB.Dispose()
             sDB.Disconnect()
         End Try

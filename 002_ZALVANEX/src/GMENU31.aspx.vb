@@ -2391,7 +2391,7 @@ Public Class GMENU31
             Session("Param") = pm
         Catch ex As Exception
         Finally
-            dbDR.Dispose()
+            If dbDR IsNot Nothing Then dbDR.Dispose()
             odbc.Dispose()
             odbc.Disconnect()
         End Try

@@ -1936,7 +1936,7 @@ Public Class GMENU21
         Catch ex As Exception
 
         Finally
-            dbDataReader.Dispose()
+            If dbDataReader IsNot Nothing Then dbDataReader.Dispose()
             OdbcDb.Dispose()
             OdbcDb.Disconnect()
 

@@ -239,7 +239,7 @@ Partial Public Class NET読選G
         Catch ex As Exception
             Throw New Exception("GetWareki " & ex.Message, ex)
         Finally
-            msdr.Dispose()
+            If msdr IsNot Nothing Then msdr.Dispose()
         End Try
     End Function
 

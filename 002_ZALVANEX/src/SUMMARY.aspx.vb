@@ -519,7 +519,7 @@ Partial Public Class ClsSumm
             Throw New System.Exception("GC0集04", ex)
 
         Finally
-            dR.Dispose()
+            If dR IsNot Nothing Then dR.Dispose()
         End Try
 
         Return rtn
