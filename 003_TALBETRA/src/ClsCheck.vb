@@ -100,7 +100,7 @@ Partial Public Class ClsCheck
             Throw New Exception("GetWareki " & ex.Message, ex)
         Finally
 
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
 
         End Try
 
@@ -144,7 +144,7 @@ Partial Public Class ClsCheck
             Throw New Exception("GetWarekiYM " & ex.Message, ex)
         Finally
 
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
 
         End Try
 
@@ -199,7 +199,7 @@ Partial Public Class ClsCheck
             Throw New Exception("GetWarekiYM " & ex.Message, ex)
         Finally
 
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
 
         End Try
 
@@ -400,7 +400,7 @@ Partial Public Class ClsCheck
         Catch ex As Exception
             Throw New Exception("Exist1 " & ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
 
     End Function
@@ -442,7 +442,7 @@ Partial Public Class ClsCheck
         Catch ex As Exception
             Throw New Exception("Exist2 " & ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 
@@ -483,7 +483,7 @@ Partial Public Class ClsCheck
         Catch ex As Exception
             Throw New Exception("Exist3 " & ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 

@@ -134,7 +134,7 @@ Partial Public Class ClsKousin
             ' inner exception, so the function either returns True or throws.
             Throw New System.Exception(constFncName & " " & e.Message, e)
         Finally
-            read_Renamed.Dispose()
+            If read_Renamed IsNot Nothing Then read_Renamed.Dispose()
         End Try
 
     End Function
@@ -439,7 +439,7 @@ Partial Public Class ClsKousin
             ' throws.
             Throw New System.Exception(constFncName & " " & e.Message, e)
         Finally
-            read_Renamed.Dispose()
+            If read_Renamed IsNot Nothing Then read_Renamed.Dispose()
         End Try
 
     End Function

@@ -120,7 +120,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J06004更23 " + ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
     End Function
 
@@ -192,7 +192,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J06004更31 " + ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
     End Function
 

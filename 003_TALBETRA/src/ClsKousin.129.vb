@@ -203,7 +203,7 @@ Partial Public Class ClsKousin
             ' the inner one. Statements that already ran are not undone here.
             Throw New Exception("J06005更13" & " " & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 exitSub:
     End Function
@@ -308,7 +308,7 @@ exitSub:
         Catch ex As Exception
             Throw New Exception("J06005更21" & " " & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 exitSub:
     End Function

@@ -143,7 +143,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J07021FZ更1 " & ex.Message, ex)
         Finally
-            rd.Dispose()
+            If rd IsNot Nothing Then rd.Dispose()
         End Try
         Return ret
     End Function

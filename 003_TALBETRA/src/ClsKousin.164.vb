@@ -111,7 +111,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J07022F更1 " & ex.Message, ex)
         Finally
-            reader.Dispose()
+            If reader IsNot Nothing Then reader.Dispose()
         End Try
         Return ret
     End Function

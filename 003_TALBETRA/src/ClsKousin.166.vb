@@ -113,7 +113,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J07023F更1 " & ex.Message, ex)
         Finally
-            dbReader.Dispose()
+            If dbReader IsNot Nothing Then dbReader.Dispose()
         End Try
 
     End Function

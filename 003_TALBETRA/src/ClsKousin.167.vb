@@ -376,7 +376,7 @@ Partial Public Class ClsKousin
             ' the inner exception.
             Throw New Exception("J07023更 " & ex.Message, ex)
         Finally
-            Reader.Dispose()
+            If Reader IsNot Nothing Then Reader.Dispose()
         End Try
     End Function
 End Class

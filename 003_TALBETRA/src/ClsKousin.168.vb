@@ -111,7 +111,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J07024F更1 " + ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
         Return flg
 

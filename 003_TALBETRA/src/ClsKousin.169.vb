@@ -505,7 +505,7 @@ Partial Public Class ClsKousin '更新用サブルーチン（出力エリアへ
             ' the inner exception. bl is never returned as False, because every failure rethrows.
             Throw New Exception("J07024更 " & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
         Return bl

@@ -376,7 +376,7 @@ Partial Public Class ClsKousin
             Throw New Exception("J07025更 " & ex.Message, ex)
 
         Finally
-            dR.Dispose()
+            If dR IsNot Nothing Then dR.Dispose()
         End Try
     End Function
 

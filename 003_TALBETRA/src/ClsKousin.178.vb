@@ -148,7 +148,7 @@ Partial Public Class ClsKousin
             Throw New Exception("J07033F更1 " & ex.Message, ex)
         Finally
 
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
 
         End Try
 

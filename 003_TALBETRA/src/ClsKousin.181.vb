@@ -136,7 +136,7 @@ Partial Public Class ClsKousin
             Throw New Exception("J07035F更1 " + ex.Message, ex)
 
         Finally
-            dbreadJ4.Dispose()
+            If dbreadJ4 IsNot Nothing Then dbreadJ4.Dispose()
         End Try
     End Function
 

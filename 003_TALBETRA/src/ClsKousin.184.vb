@@ -438,7 +438,7 @@ Partial Public Class ClsKousin
             ' exception is kept as InnerException.
             Throw New Exception("J07036更 " & ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
 
         Return rtn

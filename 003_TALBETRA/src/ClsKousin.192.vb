@@ -393,7 +393,7 @@ Partial Public Class ClsKousin
             ' InnerException.
             Throw New Exception("J07046更 " & ex.Message, ex)
         Finally
-            dg.Dispose()
+            If dg IsNot Nothing Then dg.Dispose()
         End Try
 
     End Function

@@ -169,7 +169,7 @@ Partial Public Class ClsKousin
             ' Prefixes the function name and keeps the original exception as the inner one.
             Throw New Exception("J09002更 " & ex.Message, ex)
         Finally
-            rSET.Dispose()
+            If rSET IsNot Nothing Then rSET.Dispose()
         End Try
 
         Return retValue

@@ -168,7 +168,7 @@ Partial Public Class ClsKousin
             ' inner exception.
             Throw New System.Exception("JNB0更 " & ex.Message, ex)
         Finally
-            reader.Dispose()
+            If reader IsNot Nothing Then reader.Dispose()
         End Try
 
         Return rtn

@@ -383,7 +383,7 @@ Partial Public Class ClsKousin
             ' as InnerException, so callers can see which update step failed.
             Throw New Exception("J0501H更 " & ex.Message, ex)
         Finally
-            odrV.Dispose()
+            If odrV IsNot Nothing Then odrV.Dispose()
         End Try
 
     End Function

@@ -296,7 +296,7 @@ Partial Public Class ClsKousin
             ' keeps the original exception as InnerException.
             Throw New Exception("J060112更22 " & ex.Message, ex)
         Finally
-            r.Dispose()
+            If r IsNot Nothing Then r.Dispose()
         End Try
 
     End Function

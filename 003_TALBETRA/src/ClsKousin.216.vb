@@ -168,7 +168,7 @@ Partial Public Class ClsKousin
             ' exception is kept as InnerException.
             Throw New Exception("J070221F更1(" & g区分 & ") " + ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
         Return flg
     End Function

@@ -124,7 +124,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J0804F更1 " + ex.Message, ex)
         Finally
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
 
         End Try
 

@@ -323,7 +323,7 @@ Partial Public Class ClsKousin
 
         Finally
 
-            OdrDr.Dispose()
+            If OdrDr IsNot Nothing Then OdrDr.Dispose()
 
         End Try
 
@@ -465,7 +465,7 @@ Partial Public Class ClsKousin
 
         Finally
 
-            OdrDr.Dispose()
+            If OdrDr IsNot Nothing Then OdrDr.Dispose()
 
         End Try
 

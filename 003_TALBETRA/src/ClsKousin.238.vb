@@ -69,7 +69,7 @@ Partial Public Class ClsKousin
         Catch exp As Exception
             Throw New Exception("J06011更ST " & exp.Message, exp)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
     End Function
@@ -268,7 +268,7 @@ Partial Public Class ClsKousin
         Catch exp As Exception
             Throw New Exception("J06011更12 " & exp.Message, exp)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
     End Function
@@ -428,7 +428,7 @@ Partial Public Class ClsKousin
         Catch exp As Exception
             Throw New Exception("J06011更13 " & exp.Message, exp)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
     End Function

@@ -105,7 +105,7 @@ Partial Public Class ClsKousin
             ' Keeps the method name in the message and the original exception as inner.
             Throw New Exception("J06011更21 " & ex.Message, ex)
         Finally
-            dbReader.Dispose()
+            If dbReader IsNot Nothing Then dbReader.Dispose()
         End Try
 
     End Function
@@ -203,7 +203,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J06011Z更21 " & ex.Message, ex)
         Finally
-            dbReader.Dispose()
+            If dbReader IsNot Nothing Then dbReader.Dispose()
         End Try
 
     End Function

@@ -413,7 +413,7 @@ Partial Public Class ClsKousin
             ' the inner exception, so callers can tell which clear step failed.
             Throw New Exception("J06011Z更CL1 " & ex.Message, ex)
         Finally
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
         Return J06011Z更CL1
     End Function

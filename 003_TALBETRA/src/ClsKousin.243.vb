@@ -184,7 +184,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J06011Z更51 " & ex.Message, ex)
         Finally
-            rs3.Dispose()
+            If rs3 IsNot Nothing Then rs3.Dispose()
         End Try
 
     End Function
@@ -256,7 +256,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J06011Z更24 " & ex.Message, ex)
         Finally
-            rs2.Dispose()
+            If rs2 IsNot Nothing Then rs2.Dispose()
         End Try
     End Function
 
@@ -407,7 +407,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J06011更31 " & ex.Message, ex)
         Finally
-            rs10.Dispose()
+            If rs10 IsNot Nothing Then rs10.Dispose()
         End Try
     End Function
 

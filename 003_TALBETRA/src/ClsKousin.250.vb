@@ -317,7 +317,7 @@ Partial Public Class ClsKousin
         Finally
             ' This runs whether the loop finished or threw, so the reader is disposed before any
             ' exception leaves the method.
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
     End Function
 

@@ -200,7 +200,7 @@ Partial Public Class ClsKousin
         Finally
             ' The reader is disposed here, so it is also released when an UPDATE or a conversion
             ' throws inside the loop.
-            dr1.Dispose()
+            If dr1 IsNot Nothing Then dr1.Dispose()
         End Try
         Return rtn
     End Function

@@ -247,7 +247,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J060112更42 " & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
     End Function
@@ -446,7 +446,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J060112更43 " & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
     End Function

@@ -235,7 +235,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J060111更32 " & ex.Message, ex)
         Finally
-            itemReader.Dispose()
+            If itemReader IsNot Nothing Then itemReader.Dispose()
         End Try
 
     End Function
@@ -434,7 +434,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J060111更33 " & ex.Message, ex)
         Finally
-            itemReader.Dispose()
+            If itemReader IsNot Nothing Then itemReader.Dispose()
         End Try
 
     End Function

@@ -571,7 +571,7 @@ Partial Public Class ClsKousin
             Throw New Exception("J060112更51 " & ex.Message, ex)
         Finally
 
-            dr51.Dispose()
+            If dr51 IsNot Nothing Then dr51.Dispose()
 
         End Try
 

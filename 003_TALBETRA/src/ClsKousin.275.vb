@@ -238,7 +238,7 @@ Partial Public Class ClsKousin
             ' InnerException, so the failing routine can be traced.
             Throw New System.Exception("J060121更22 " & ex.Message, ex)
         Finally
-            tb1.Dispose()
+            If tb1 IsNot Nothing Then tb1.Dispose()
         End Try
 
         Return ret
@@ -436,7 +436,7 @@ Partial Public Class ClsKousin
             ' InnerException.
             Throw New System.Exception("J060121更23 " & ex.Message, ex)
         Finally
-            tb1.Dispose()
+            If tb1 IsNot Nothing Then tb1.Dispose()
         End Try
 
         Return ret

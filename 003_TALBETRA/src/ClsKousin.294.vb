@@ -109,7 +109,7 @@ Partial Public Class ClsKousin
             ' inner exception.
             Throw New Exception("J06022更31 " & ex.Message, ex)
         Finally
-            DR.Dispose()
+            If DR IsNot Nothing Then DR.Dispose()
         End Try
         Return Result_J06022更31
     End Function
@@ -280,7 +280,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J06022更32 " & ex.Message, ex)
         Finally
-            DR.Dispose()
+            If DR IsNot Nothing Then DR.Dispose()
         End Try
         Return Result_J06022更32
     End Function

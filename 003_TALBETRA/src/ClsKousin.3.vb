@@ -168,7 +168,7 @@ Partial Public Class ClsKousin
             ' The method name is prefixed and the original error is kept as the inner exception.
             Throw New Exception("JBG公集2 " & ex.Message, ex)
         Finally
-            RecJ.Dispose()
+            If RecJ IsNot Nothing Then RecJ.Dispose()
         End Try
     End Function
 

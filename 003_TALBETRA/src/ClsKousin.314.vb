@@ -259,7 +259,7 @@ Partial Public Class ClsKousin
             ' InnerException.
             Throw New Exception("J06031更42 " & ex.Message, ex)
         Finally
-            ds.Dispose()
+            If ds IsNot Nothing Then ds.Dispose()
         End Try
 
         Return ret

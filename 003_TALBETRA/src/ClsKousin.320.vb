@@ -168,7 +168,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J06032更21 " & ex.Message, ex)
         Finally
-            rsl.Dispose()
+            If rsl IsNot Nothing Then rsl.Dispose()
         End Try
 
         Return s
@@ -241,7 +241,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J06032更ST " & ex.Message, ex)
         Finally
-            rsl.Dispose()
+            If rsl IsNot Nothing Then rsl.Dispose()
         End Try
 
         Return s

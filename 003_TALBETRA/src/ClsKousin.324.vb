@@ -267,7 +267,7 @@ Partial Public Class ClsKousin
             Throw New Exception("J06032更32 " + ex.Message, ex)
 
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
 

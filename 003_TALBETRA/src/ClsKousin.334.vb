@@ -350,7 +350,7 @@ Partial Public Class ClsKousin
             Throw New Exception("JK45更 " & ex.Message, ex)
         Finally
             ' The reader is disposed on both the success path and the failure path.
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
         Return retBln

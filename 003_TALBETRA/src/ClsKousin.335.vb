@@ -92,7 +92,7 @@ Partial Public Class ClsKousin
             ' the inner exception.
             Throw New Exception("JK45B更 " & ex.Message, ex)
         Finally
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
 
     End Function
@@ -173,7 +173,7 @@ Partial Public Class ClsKousin
             Throw New Exception("J09001公集2 " & ex.Message, ex)
 
         Finally
-            rs1.Dispose()
+            If rs1 IsNot Nothing Then rs1.Dispose()
         End Try
 
     End Function

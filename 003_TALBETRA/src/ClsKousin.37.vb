@@ -275,7 +275,7 @@ Partial Public Class ClsKousin
             ' inner exception, so the caller can tell which step failed.
             Throw New Exception("J060113更32 " & ex.Message, ex)
         Finally
-            jiRd1.Dispose()
+            If jiRd1 IsNot Nothing Then jiRd1.Dispose()
         End Try
         Return rtn
     End Function
@@ -490,7 +490,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J060113更33 " & ex.Message, ex)
         Finally
-            jiRd1.Dispose()
+            If jiRd1 IsNot Nothing Then jiRd1.Dispose()
         End Try
         Return rtn
     End Function

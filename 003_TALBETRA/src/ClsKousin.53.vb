@@ -207,7 +207,7 @@ Partial Public Class ClsKousin
             ' method name.
             Throw New Exception("J060114更23 " & ex.Message, ex)
         Finally
-            RS.Dispose()
+            If RS IsNot Nothing Then RS.Dispose()
         End Try
 
         Return J060114更23
@@ -317,7 +317,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J060114更31 " & ex.Message, ex)
         Finally
-            RS.Dispose()
+            If RS IsNot Nothing Then RS.Dispose()
         End Try
 
     End Function

@@ -231,7 +231,7 @@ Partial Public Class ClsKousin
 			' inner one.
 			Throw New Exception("J060114更32 " & ex.Message, ex)
 		Finally
-			myReader.Dispose()
+			If myReader IsNot Nothing Then myReader.Dispose()
 		End Try
 	End Function
 
@@ -409,7 +409,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J060114更33 " & ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
     End Function
 

@@ -221,7 +221,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J060123更22 " & ex.Message, ex)
         Finally
-            Call dataReader.Dispose()
+            If dataReader IsNot Nothing Then Call dataReader.Dispose()
         End Try
         Return rtn
     End Function
@@ -419,7 +419,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J060123更23 " & ex.Message, ex)
         Finally
-            Call dataReader.Dispose()
+            If dataReader IsNot Nothing Then Call dataReader.Dispose()
         End Try
         Return rtn
     End Function

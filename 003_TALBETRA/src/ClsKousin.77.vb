@@ -346,7 +346,7 @@ Partial Public Class ClsKousin
             ' the inner exception.
             Throw New Exception("J060123更51 " & ex.Message, ex)
         Finally
-            dRead.Dispose()
+            If dRead IsNot Nothing Then dRead.Dispose()
         End Try
 
         Return flg_ret

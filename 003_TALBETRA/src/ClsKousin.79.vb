@@ -431,7 +431,7 @@ Partial Public Class ClsKousin
             ' the inner exception, so the failing statement's cause stays available.
             Throw New Exception("J060123更CL2 " & ex.Message, ex)
         Finally
-            taaa.Dispose()
+            If taaa IsNot Nothing Then taaa.Dispose()
         End Try
 
         Return bRet

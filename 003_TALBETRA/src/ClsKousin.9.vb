@@ -528,7 +528,7 @@ Partial Public Class ClsKousin
         Finally
             ' Runs after both success and rethrow, releasing the reader before control returns to
             ' the caller.
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
 
     End Function

@@ -253,7 +253,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J06001Z更13 " + ex.Message, ex)
         Finally
-            cn.Dispose()
+            If cn IsNot Nothing Then cn.Dispose()
         End Try
 
         Return rtnSts
@@ -369,7 +369,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J06001更21 " + ex.Message, ex)
         Finally
-            cn.Dispose()
+            If cn IsNot Nothing Then cn.Dispose()
         End Try
 
         Return rtnSts

@@ -268,7 +268,7 @@ Partial Public Class ClsKousin
             Throw New Exception("J06001更23 " + ex.Message, ex)
         Finally
             ' The reader is released whether or not the loop completes.
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
     End Function
 
@@ -387,7 +387,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J06001更31 " + ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
     End Function
 

@@ -119,7 +119,7 @@ Partial Public Class ClsKousin
         Finally
             ' This runs after both success and failure, so the reader is released before the
             ' exception reaches the caller.
-            OdRead.Dispose()
+            If OdRead IsNot Nothing Then OdRead.Dispose()
         End Try
 
         Return flg
@@ -224,7 +224,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J06021Z更21 " & ex.Message, ex)
         Finally
-            OdRead.Dispose()
+            If OdRead IsNot Nothing Then OdRead.Dispose()
         End Try
 
         Return flg

@@ -298,7 +298,7 @@ Partial Public Class ClsPrtput
         Catch ex As Exception
             Throw New Exception("J07041FS5 " & ex.Message, ex)
         Finally
-            odbcDR.Dispose()
+            If odbcDR IsNot Nothing Then odbcDR.Dispose()
 
         End Try
 

@@ -387,7 +387,7 @@ Partial Public Class ClsPrtput
             ' InnerException.
             Throw New Exception("J07043FS3 " & ex.Message, ex)
         Finally
-            DR.Dispose()
+            If DR IsNot Nothing Then DR.Dispose()
         End Try
 
     End Function
@@ -763,7 +763,7 @@ Partial Public Class ClsPrtput
             ' InnerException.
             Throw New Exception("J07043FS4 " & ex.Message, ex)
         Finally
-            DR.Dispose()
+            If DR IsNot Nothing Then DR.Dispose()
         End Try
 
     End Function

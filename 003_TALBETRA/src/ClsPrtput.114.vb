@@ -416,7 +416,7 @@ Partial Public Class ClsPrtput
             ' InnerException, so a caller can tell which table failed.
             Throw New Exception("J07045FS1 " & ex.Message, ex)
         Finally
-            odbdrTemp.Dispose()
+            If odbdrTemp IsNot Nothing Then odbdrTemp.Dispose()
         End Try
         ' flg is True whenever this line is reached, because every failure leaves through the
         ' Throw above. The result is never False.
@@ -828,7 +828,7 @@ Partial Public Class ClsPrtput
             ' InnerException.
             Throw New Exception("J07045FS2 " & ex.Message, ex)
         Finally
-            odbdrTemp.Dispose()
+            If odbdrTemp IsNot Nothing Then odbdrTemp.Dispose()
         End Try
         ' Every failure leaves through the Throw, so this line only ever returns True.
         Return flg

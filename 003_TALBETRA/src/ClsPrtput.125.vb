@@ -444,7 +444,7 @@ Partial Public Class ClsPrtput
         Finally
             ' Runs on both the normal path and the throwing path, releasing the reader after the
             ' inserts.
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
 
         End Try
 
@@ -869,7 +869,7 @@ Partial Public Class ClsPrtput
 
         Finally
             ' Runs on both the normal and the throwing path.
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
 
         End Try
 

@@ -455,7 +455,7 @@ Partial Public Class ClsPrtput
                ' a caller can tell which staging table failed.
                Throw New Exception("J08021FS1 " & ex.Message, ex)
            Finally
-               reader.Dispose()
+               If reader IsNot Nothing Then reader.Dispose()
            End Try
 
            Return ret
@@ -883,7 +883,7 @@ Partial Public Class ClsPrtput
                ' Prefixes the method name and keeps the original exception as InnerException.
                Throw New Exception("J08021FS2 " & ex.Message, ex)
            Finally
-               reader.Dispose()
+               If reader IsNot Nothing Then reader.Dispose()
            End Try
 
            Return ret

@@ -363,7 +363,7 @@ Partial Public Class ClsPrtput
             ' InnerException.
             Throw New Exception("J08021FS3 " & ex.Message, ex)
         Finally
-            readJISY09F21.Dispose()
+            If readJISY09F21 IsNot Nothing Then readJISY09F21.Dispose()
         End Try
 
     End Function
@@ -703,7 +703,7 @@ Partial Public Class ClsPrtput
             ' InnerException.
             Throw New Exception("J08021FS4 " & ex.Message, ex)
         Finally
-            readJISY09F21.Dispose()
+            If readJISY09F21 IsNot Nothing Then readJISY09F21.Dispose()
         End Try
 
     End Function

@@ -481,7 +481,7 @@ Partial Public Class ClsPrtput
             ' the inner one. Callers see a failure as this exception, never as a False result.
             Throw New Exception("J08021FZS1 " & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
         Return ret
@@ -949,7 +949,7 @@ Partial Public Class ClsPrtput
             ' the inner one.
             Throw New Exception("J08021FZS2 " & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
         Return ret

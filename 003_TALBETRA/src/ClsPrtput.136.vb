@@ -385,7 +385,7 @@ Partial Public Class ClsPrtput
         Finally
             ' Runs on both the success path and the rethrow path, so the reader is released either
             ' way.
-            reader.Dispose()
+            If reader IsNot Nothing Then reader.Dispose()
         End Try
 
         Return rtn
@@ -760,7 +760,7 @@ Partial Public Class ClsPrtput
             ' Carries the method name and keeps the original exception as InnerException.
             Throw New Exception("J08021FZS4 " & ex.Message, ex)
         Finally
-            reader.Dispose()
+            If reader IsNot Nothing Then reader.Dispose()
         End Try
 
         Return rtn

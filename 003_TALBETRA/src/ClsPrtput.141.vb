@@ -447,7 +447,7 @@ Partial Public Class ClsPrtput
             Throw New Exception("J08022FS1 " & ex.Message, ex)
 
         Finally
-            dbredr.Dispose()
+            If dbredr IsNot Nothing Then dbredr.Dispose()
         End Try
 
         Return ret
@@ -881,7 +881,7 @@ Partial Public Class ClsPrtput
             Throw New Exception("J08022FS2 " & ex.Message, ex)
 
         Finally
-            dbredr.Dispose()
+            If dbredr IsNot Nothing Then dbredr.Dispose()
         End Try
 
         Return ret

@@ -475,7 +475,7 @@ Partial Public Class ClsPrtput
         Finally
             ' Closing the reader here releases it whether the loop ends normally or through an
             ' exception.
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
     End Function

@@ -372,7 +372,7 @@ Partial Public Class ClsPrtput
             ' original is kept as InnerException.
             Throw New Exception("J07013FS7 " & ex.Message, ex)
         Finally
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
 
     End Function

@@ -288,7 +288,7 @@ Partial Public Class ClsPrtput
             ' the inner exception.
             Throw New Exception("J08031FS7 " + ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
     End Function

@@ -421,7 +421,7 @@ Partial Public Class ClsPrtput
             Throw New Exception("J0804FS7 " & ex.Message, ex)
         Finally
             ' Releases the reader whether the loop finished or failed.
-            weReader.Dispose()
+            If weReader IsNot Nothing Then weReader.Dispose()
         End Try
 
     End Function

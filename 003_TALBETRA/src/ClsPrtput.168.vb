@@ -644,7 +644,7 @@ Partial Public Class ClsPrtput
             Throw New Exception("J070111FS7 " & ex.Message, ex)
 
         Finally
-            OdrData.Dispose()
+            If OdrData IsNot Nothing Then OdrData.Dispose()
 
         End Try
 

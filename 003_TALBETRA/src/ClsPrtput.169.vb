@@ -657,7 +657,7 @@ Partial Public Class ClsPrtput
             ' InnerException. This lets the caller tell which print step failed.
             Throw New Exception("J070111FS8 " + ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
 
     End Function

@@ -518,7 +518,7 @@ Partial Public Class ClsPrtput
             '例外が発生した時の処理
             Throw New Exception("J070112FS1 " + ex.Message, ex)
         Finally
-            ad.Dispose()
+            If ad IsNot Nothing Then ad.Dispose()
             'オブジェクトの破棄
         End Try
     End Function
@@ -1024,7 +1024,7 @@ Partial Public Class ClsPrtput
             '例外が発生した時の処理
             Throw New Exception("J070112FS2 " + ex.Message, ex)
         Finally
-            ad.Dispose()
+            If ad IsNot Nothing Then ad.Dispose()
             'オブジェクトの破棄
         End Try
     End Function

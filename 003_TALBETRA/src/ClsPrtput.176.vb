@@ -370,7 +370,7 @@ Partial Public Class ClsPrtput
             ' inner exception, so the ODBC error stays available to the caller.
             Throw New Exception("J070211FS3 " & ex.Message, ex)
         Finally
-            db_reader.Dispose()
+            If db_reader IsNot Nothing Then db_reader.Dispose()
         End Try
 
     End Function
@@ -729,7 +729,7 @@ Partial Public Class ClsPrtput
             ' inner exception.
             Throw New Exception("J070211FS4 " & ex.Message, ex)
         Finally
-            db_reader.Dispose()
+            If db_reader IsNot Nothing Then db_reader.Dispose()
         End Try
 
     End Function

@@ -429,7 +429,7 @@ Partial Public Class ClsPrtput
             ' front of its message so callers can tell which of the two table builders failed.
             Throw New Exception("J070221FS1 " & ex.Message, ex)
         Finally
-            ObjDR.Dispose()
+            If ObjDR IsNot Nothing Then ObjDR.Dispose()
 
         End Try
 
@@ -841,7 +841,7 @@ Partial Public Class ClsPrtput
             ' exception, which tells this failure apart from one in J070221FS1.
             Throw New Exception("J070221FS2 " & ex.Message, ex)
         Finally
-            ObjDR.Dispose()
+            If ObjDR IsNot Nothing Then ObjDR.Dispose()
 
         End Try
 

@@ -387,7 +387,7 @@ Partial Public Class ClsPrtput
             Throw New Exception("J070311FS3 " + ex.Message, ex)
         Finally
             ' The reader is released only here, after the loop has finished.
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
     End Function
 
@@ -747,7 +747,7 @@ Partial Public Class ClsPrtput
             ' exception.
             Throw New Exception("J070311FS4 " + ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
     End Function
 

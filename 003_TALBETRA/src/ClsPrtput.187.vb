@@ -539,7 +539,7 @@ Partial Public Class ClsPrtput
         Finally
             ' This also runs after the Return above, so the reader is closed both on success and
             ' when an exception is raised inside the loop.
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
     End Function
 End Class

@@ -522,7 +522,7 @@ Partial Public Class ClsPrtput
         Finally
             ' Releases the reader whether the loop finished or stopped on an error during reading
             ' or updating.
-            drJS6.Dispose()
+            If drJS6 IsNot Nothing Then drJS6.Dispose()
         End Try
 
         Return bRtn

@@ -376,7 +376,7 @@ Partial Public Class ClsPrtput
             Throw New Exception("J070411FS3 " & ex.Message, ex)
         Finally
             ' This runs on both the success and the error path.
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
 
     End Function
@@ -741,7 +741,7 @@ Partial Public Class ClsPrtput
             ' inner exception.
             Throw New Exception("J070411FS4 " & ex.Message, ex)
         Finally
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
 
     End Function

@@ -472,7 +472,7 @@ Partial Public Class ClsPrtput
             Throw New Exception("J070411FS7 " & ex.Message, ex)
         Finally
             ' Disposes the reader whether the loop finished or an exception was thrown.
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
     End Function
 

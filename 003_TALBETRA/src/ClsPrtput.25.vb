@@ -820,7 +820,7 @@ Partial Public Class ClsPrtput
             ' the underlying error.
             Throw New Exception("J07016FS6 " + ex.Message, ex)
         Finally
-            reader.Dispose()
+            If reader IsNot Nothing Then reader.Dispose()
         End Try
     End Function
 

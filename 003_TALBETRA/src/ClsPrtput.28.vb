@@ -431,7 +431,7 @@ Partial Public Class ClsPrtput
         Finally
             ' Runs on both the return and the rethrow paths, so the reader is released either
             ' way.
-            odr.Dispose()
+            If odr IsNot Nothing Then odr.Dispose()
         End Try
     End Function
 
@@ -838,7 +838,7 @@ Partial Public Class ClsPrtput
             Throw New Exception("J07021FS2 " & ex.Message, ex)
         Finally
             ' Runs on both the return and the rethrow paths.
-            odr.Dispose()
+            If odr IsNot Nothing Then odr.Dispose()
         End Try
     End Function
 

@@ -335,7 +335,7 @@ Partial Public Class ClsPrtput
             ' kept as the inner exception, so it stays clear which step failed.
             Throw New Exception("J07022FS5 " + ex.Message, ex)
         Finally
-            r.Dispose()
+            If r IsNot Nothing Then r.Dispose()
         End Try
         ' This line is reached only when every update has run without an exception.
         Return True

@@ -526,7 +526,7 @@ Partial Public Class ClsPrtput
             ' step failed. The original exception is kept as the inner exception.
             Throw New Exception("J07023FS6 " & ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
 
         Return Ret

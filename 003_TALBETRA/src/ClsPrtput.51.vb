@@ -431,7 +431,7 @@ Partial Public Class ClsPrtput
         Finally
             ' Runs after the Return as well as after an exception, so the reader is closed on both
             ' paths.
-            dr_J.Dispose()
+            If dr_J IsNot Nothing Then dr_J.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -850,7 +850,7 @@ Partial Public Class ClsPrtput
         Finally
             ' Runs on both the success and failure paths, after the Return or the Throw, so the
             ' reader is always closed.
-            dr_J.Dispose()
+            If dr_J IsNot Nothing Then dr_J.Dispose()
         End Try
     End Function
 #End Region

@@ -424,7 +424,7 @@ Partial Public Class ClsPrtput
             ' failed. The original exception is kept as InnerException.
             Throw New Exception("J07026FS1 " & ex.Message, ex)
         Finally
-            reader.Dispose()
+            If reader IsNot Nothing Then reader.Dispose()
         End Try
 
         ' This line is reached only with OK True, because every failure path rethrows. Callers
@@ -845,7 +845,7 @@ Partial Public Class ClsPrtput
             ' The prefix names this method, and the original exception stays as InnerException.
             Throw New Exception("J07026FS2 " & ex.Message, ex)
         Finally
-            reader.Dispose()
+            If reader IsNot Nothing Then reader.Dispose()
         End Try
 
         ' This line is reached only with OK True, because every failure path rethrows.

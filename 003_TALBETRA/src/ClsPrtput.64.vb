@@ -367,7 +367,7 @@ Partial Public Class ClsPrtput
             ' InnerException, so callers can tell a J07026FS3 failure from a J07026FS4 one.
             Throw New Exception("J07026FS3 " & ex.Message, ex)
         Finally
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -716,7 +716,7 @@ Partial Public Class ClsPrtput
             ' InnerException.
             Throw New Exception("J07026FS4 " & ex.Message, ex)
         Finally
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
     End Function
 End Class

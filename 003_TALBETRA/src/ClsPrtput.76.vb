@@ -417,7 +417,7 @@ Partial Public Class ClsPrtput
             Throw New Exception("J07032FS3 " + ex.Message, ex)
 
         Finally
-            objRs.Dispose()
+            If objRs IsNot Nothing Then objRs.Dispose()
         End Try
 
 
@@ -823,7 +823,7 @@ Partial Public Class ClsPrtput
             Throw New Exception("J07032FS4 " + ex.Message, ex)
 
         Finally
-            objRs.Dispose()
+            If objRs IsNot Nothing Then objRs.Dispose()
         End Try
 
     End Function

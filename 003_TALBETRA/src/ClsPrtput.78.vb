@@ -585,7 +585,7 @@ Partial Public Class ClsPrtput
         Catch ex As Exception
             Throw New Exception("J07032FS6 " & ex.Message, ex)
         Finally
-            dbReader.Dispose()
+            If dbReader IsNot Nothing Then dbReader.Dispose()
         End Try
         Return rtn
     End Function

@@ -343,7 +343,7 @@ Partial Public Class ClsPrtput
             ' as the inner one, so the caller can tell which staging step failed.
             Throw New Exception("J07011FZS3 " + ex.Message, ex)
         Finally
-            db_reader.Dispose()
+            If db_reader IsNot Nothing Then db_reader.Dispose()
         End Try
 
     End Function
@@ -682,7 +682,7 @@ Partial Public Class ClsPrtput
             ' as the inner one, so a failure here can be told apart from one in J07011FZS3.
             Throw New Exception("J07011FZS4 " + ex.Message, ex)
         Finally
-            db_reader.Dispose()
+            If db_reader IsNot Nothing Then db_reader.Dispose()
         End Try
 
     End Function

@@ -419,7 +419,7 @@ Partial Public Class ClsPrtput
         Finally
             ' This runs on both paths, so the reader from the select is released even when an
             ' insert inside the loop throws.
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
         ' bRtn is always True here. Every failure leaves through the rethrow in the Catch, so a
@@ -836,7 +836,7 @@ Partial Public Class ClsPrtput
             Throw New Exception("J07034FS2 " & ex.Message, ex)
         Finally
             ' This releases the reader on both paths, including when an insert in the loop throws.
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
         ' Always True here; failures reach the caller only as exceptions.

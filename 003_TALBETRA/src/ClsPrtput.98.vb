@@ -348,7 +348,7 @@ Partial Public Class ClsPrtput
             ' being built, and the first exception is kept as the inner exception.
             Throw New Exception("J07036FS3 " & ex.Message, ex)
         Finally
-            rds.Dispose()
+            If rds IsNot Nothing Then rds.Dispose()
         End Try
 
         Return rtn
@@ -692,7 +692,7 @@ Partial Public Class ClsPrtput
             ' being built, and the first exception is kept as the inner exception.
             Throw New Exception("J07036FS4 " & ex.Message, ex)
         Finally
-            rds.Dispose()
+            If rds IsNot Nothing Then rds.Dispose()
         End Try
 
         Return rtn

@@ -382,7 +382,7 @@ Partial Public Class ClsSumm
             ' the inner one.
             Throw New Exception("JB61集85 " & ex.Message, ex)
         Finally
-            IDR1.Dispose()
+            If IDR1 IsNot Nothing Then IDR1.Dispose()
         End Try
 
         Return RetBool

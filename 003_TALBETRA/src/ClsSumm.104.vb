@@ -304,7 +304,7 @@ Partial Public Class ClsSumm
             ' the inner exception.
             Throw New Exception("JB62集3 " & ex.Message, ex)
         Finally
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
     End Function
 

@@ -195,7 +195,7 @@ Partial Public Class ClsSumm
             Throw New Exception("JB62集5 " & ex.Message, ex)
 
         Finally
-            dr1.Dispose()
+            If dr1 IsNot Nothing Then dr1.Dispose()
 
         End Try
 

@@ -281,7 +281,7 @@ Partial Public Class ClsSumm
             ' the inner exception.
             Throw New Exception("JB62集85 " & ex.Message, ex)
         Finally
-            MyDset.Dispose()
+            If MyDset IsNot Nothing Then MyDset.Dispose()
         End Try
     End Function
 

@@ -218,7 +218,7 @@ Partial Public Class ClsSumm
             ' inner exception.
             Throw New Exception("JB62集9 " & ex.Message, ex)
         Finally
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
         Return flg
     End Function

@@ -197,7 +197,7 @@ Partial Public Class ClsSumm
             ' inner one.
             Throw New Exception("JB81集3 " & ex.Message, ex)
         Finally
-            dao0.Dispose()
+            If dao0 IsNot Nothing Then dao0.Dispose()
         End Try
 
         Exit Function
@@ -300,7 +300,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("JB82集1 " & ex.Message, ex)
         Finally
-            dao0.Dispose()
+            If dao0 IsNot Nothing Then dao0.Dispose()
         End Try
 
         Exit Function
@@ -399,7 +399,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("JB82集2 " & ex.Message, ex)
         Finally
-            dao0.Dispose()
+            If dao0 IsNot Nothing Then dao0.Dispose()
         End Try
 
         Exit Function

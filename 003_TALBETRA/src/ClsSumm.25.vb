@@ -705,7 +705,7 @@ Partial Public Class ClsSumm
             ' the inner exception.
             Throw New Exception("J07032公集1 " & ex.Message, ex)
         Finally
-            rd.Dispose()
+            If rd IsNot Nothing Then rd.Dispose()
         End Try
         Return RtnFlg
     End Function

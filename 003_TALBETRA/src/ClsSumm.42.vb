@@ -239,7 +239,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("J09001公集1 " & ex.Message, ex)
         Finally
-            Reader.Dispose()
+            If Reader IsNot Nothing Then Reader.Dispose()
         End Try
 
     End Function

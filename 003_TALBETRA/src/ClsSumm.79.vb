@@ -191,7 +191,7 @@ Partial Public Class ClsSumm
             Throw New Exception("JB53集1 " & ex.Message, ex)
 
         Finally
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
 
         Return ret
@@ -259,7 +259,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("JB53集2 " & ex.Message, ex)
         Finally
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
 
         Return ret

@@ -106,7 +106,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("JB55集1 " & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
         Return rtn
     End Function
@@ -182,7 +182,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("JB55集3 " & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
         Return rtn
     End Function
@@ -231,7 +231,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("JB55集7 " & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
         Return rtn
     End Function

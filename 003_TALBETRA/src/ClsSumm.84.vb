@@ -119,7 +119,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("JB57集1 " & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
         Return blnExists
@@ -190,7 +190,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("JB57集3 " & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
         Return blnExists
@@ -237,7 +237,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("JB57集7 " & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
 
         Return blnExists

@@ -84,7 +84,7 @@ Partial Public Class ClsSumm
             Throw New Exception("JB59集1 " & ex.Message, ex)
 
         Finally
-            ODR.Dispose()
+            If ODR IsNot Nothing Then ODR.Dispose()
 
         End Try
 
@@ -151,7 +151,7 @@ Partial Public Class ClsSumm
             Throw New Exception("JB59集3 " & ex.Message, ex)
 
         Finally
-            ODR.Dispose()
+            If ODR IsNot Nothing Then ODR.Dispose()
 
         End Try
     End Function
@@ -196,7 +196,7 @@ Partial Public Class ClsSumm
             Throw New Exception("JB59集7 " & ex.Message, ex)
 
         Finally
-            ODR.Dispose()
+            If ODR IsNot Nothing Then ODR.Dispose()
 
         End Try
     End Function

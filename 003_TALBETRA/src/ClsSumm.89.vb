@@ -79,7 +79,7 @@ Partial Public Class ClsSumm
             ' function either returns True or throws, never False.
             Throw New Exception("JB5D集2 " & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
     End Function
 
@@ -176,7 +176,7 @@ Partial Public Class ClsSumm
         Catch ex As Exception
             Throw New Exception("JB5D集3 " & ex.Message, ex)
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
         End Try
     End Function
 

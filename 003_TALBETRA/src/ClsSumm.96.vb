@@ -291,7 +291,7 @@ Partial Public Class ClsSumm
             ' returns True or throws, and a caller never receives False.
             Throw New Exception("JB61集6 " & ex.Message, ex)
         Finally
-            myReader.Dispose()
+            If myReader IsNot Nothing Then myReader.Dispose()
         End Try
         Return blnRetValue
     End Function

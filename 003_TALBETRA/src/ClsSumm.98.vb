@@ -259,7 +259,7 @@ Partial Public Class ClsSumm
             ' for earlier units stay in place; nothing here wraps the loop in a transaction.
             Throw New Exception("JB61集75 " & ex.Message, ex)
         Finally
-            reader01.Dispose()
+            If reader01 IsNot Nothing Then reader01.Dispose()
         End Try
     End Function
 #End Region

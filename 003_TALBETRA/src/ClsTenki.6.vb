@@ -181,7 +181,7 @@ Partial Public Class ClsTenki
             Throw New Exception("JNB0転7 " & ex.Message, ex)
 
         Finally
-            reader.Dispose()
+            If reader IsNot Nothing Then reader.Dispose()
         End Try
 
     End Function
@@ -291,7 +291,7 @@ Partial Public Class ClsTenki
             Throw New Exception("TALRORA11転1 " & ex.Message, ex)
 
         Finally
-            reader.Dispose()
+            If reader IsNot Nothing Then reader.Dispose()
         End Try
 
     End Function
@@ -388,7 +388,7 @@ Partial Public Class ClsTenki
             Throw New Exception("TALRORA11転2 " & ex.Message, ex)
 
         Finally
-            reader.Dispose()
+            If reader IsNot Nothing Then reader.Dispose()
         End Try
 
     End Function

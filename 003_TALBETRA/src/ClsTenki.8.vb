@@ -77,7 +77,7 @@ Partial Public Class ClsTenki
             Throw New Exception("TALRORA12転4 " & ex.Message, ex)
 
         Finally
-            selectrs.Dispose()
+            If selectrs IsNot Nothing Then selectrs.Dispose()
         End Try
 
         Return myReturn1
@@ -146,7 +146,7 @@ Partial Public Class ClsTenki
             Throw New Exception("TALRORA12転5 " & ex.Message, ex)
 
         Finally
-            selectrs.Dispose()
+            If selectrs IsNot Nothing Then selectrs.Dispose()
         End Try
 
         Return myReturn1
@@ -226,7 +226,7 @@ Partial Public Class ClsTenki
             Throw New Exception("TALRORA13転1 " & ex.Message, ex)
 
         Finally
-            selectrs.Dispose()
+            If selectrs IsNot Nothing Then selectrs.Dispose()
         End Try
 
         Return myReturn1
@@ -304,7 +304,7 @@ Partial Public Class ClsTenki
             Throw New Exception("TALRORA13転2 " & ex.Message, ex)
 
         Finally
-            selectrs.Dispose()
+            If selectrs IsNot Nothing Then selectrs.Dispose()
         End Try
 
         Return myReturn1
@@ -381,7 +381,7 @@ Partial Public Class ClsTenki
             Throw New Exception("TALRORA13転3 " & ex.Message, ex)
 
         Finally
-            selectrs.Dispose()
+            If selectrs IsNot Nothing Then selectrs.Dispose()
         End Try
 
         Return myReturn1
@@ -463,7 +463,7 @@ Partial Public Class ClsTenki
             Throw New Exception("TALRORA13転4 " & ex.Message, ex)
 
         Finally
-            selectrs.Dispose()
+            If selectrs IsNot Nothing Then selectrs.Dispose()
         End Try
 
         Return myReturn1

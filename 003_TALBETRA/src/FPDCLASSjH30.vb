@@ -138,7 +138,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("GetWareki " & ex.Message, ex)
         Finally
-            Reader.Dispose()
+            If Reader IsNot Nothing Then Reader.Dispose()
         End Try
     End Function
     Public Function GetWarekiYM(ByVal pDate As String) As String
@@ -163,7 +163,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("GetWarekiYM " & ex.Message, ex)
         Finally
-            Reader.Dispose()
+            If Reader IsNot Nothing Then Reader.Dispose()
         End Try
     End Function
     Public Function GetWareki2(ByVal pDate As String, ByVal FMT As String) As String
@@ -194,7 +194,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("GetWarekiYM " & ex.Message, ex)
         Finally
-            Reader.Dispose()
+            If Reader IsNot Nothing Then Reader.Dispose()
         End Try
     End Function
     Public Function DSPFLG(ByVal SRTWK As String(,), ByVal CNT As Integer) As String
@@ -468,7 +468,7 @@ Partial Public Class FPDCLASSjH30
         Catch ex As Exception
             Throw New Exception("Exist1 " & ex.Message, ex)
         Finally
-            Reader.Dispose()
+            If Reader IsNot Nothing Then Reader.Dispose()
         End Try
     End Function
 End Class

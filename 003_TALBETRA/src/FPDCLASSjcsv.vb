@@ -72,7 +72,7 @@ Partial Public Class FPDCLASSjcsv
         Catch ex As Exception
             Throw New Exception("GetWareki " + ex.Message(), ex)
         Finally
-            Reader.Dispose()
+            If Reader IsNot Nothing Then Reader.Dispose()
         End Try
 
         Return rtn
@@ -111,7 +111,7 @@ Partial Public Class FPDCLASSjcsv
         Catch ex As Exception
             Throw New Exception("GetWarekiYM " + ex.Message(), ex)
         Finally
-            Reader.Dispose()
+            If Reader IsNot Nothing Then Reader.Dispose()
         End Try
 
         Return rtn
@@ -173,7 +173,7 @@ Partial Public Class FPDCLASSjcsv
         Catch ex As Exception
             Throw New Exception("GetWarekiYM2 " + ex.Message(), ex)
         Finally
-            Reader.Dispose()
+            If Reader IsNot Nothing Then Reader.Dispose()
         End Try
 
         Return rtn
@@ -469,7 +469,7 @@ Partial Public Class FPDCLASSjcsv
         Catch ex As Exception
             Throw New Exception("Exist1 " + ex.Message(), ex)
         Finally
-            Reader.Dispose()
+            If Reader IsNot Nothing Then Reader.Dispose()
         End Try
 
         Return rtn
@@ -507,7 +507,7 @@ Partial Public Class FPDCLASSjcsv
         Catch ex As Exception
             Throw New Exception("Exist2 " + ex.Message(), ex)
         Finally
-            Reader.Dispose()
+            If Reader IsNot Nothing Then Reader.Dispose()
         End Try
 
         Return rtn
@@ -548,7 +548,7 @@ Partial Public Class FPDCLASSjcsv
         Catch ex As Exception
             Throw New Exception("Exist3 " + ex.Message(), ex)
         Finally
-            Reader.Dispose()
+            If Reader IsNot Nothing Then Reader.Dispose()
         End Try
 
         Return rtn

@@ -240,7 +240,7 @@ Partial Public Class JMENU1
 
         Finally
 
-            k_Reader.Dispose()
+            If k_Reader IsNot Nothing Then k_Reader.Dispose()
 
             kokuho.Dispose()
             kokuho.Disconnect()

@@ -374,7 +374,7 @@ Partial Public Class JMENU1_K721
         Catch ex As Exception
         Finally
 
-            DR.Dispose()
+            If DR IsNot Nothing Then DR.Dispose()
             DBCls.Dispose()
             DBCls.Disconnect()
 

@@ -417,7 +417,7 @@ Partial Public Class JMENU1_K731
 
         Catch ex As Exception
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
             cn.Dispose()
             cn.Disconnect()
         End Try

@@ -434,7 +434,7 @@ Partial Public Class JMENU1_K732
         Catch ex As Exception
 
         Finally
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
             dbj.Dispose()
             dbj.Disconnect()
         End Try

@@ -524,7 +524,7 @@ Partial Public Class JMENU1_K741
 
         Finally
 
-            odr.Dispose()
+            If odr IsNot Nothing Then odr.Dispose()
             db.Dispose()
             db.Disconnect()
 

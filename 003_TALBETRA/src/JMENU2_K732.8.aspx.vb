@@ -288,7 +288,7 @@ Partial Public Class JMENU2_K732
 
         Catch ex As Exception
         Finally
-            obdr.Dispose()
+            If obdr IsNot Nothing Then obdr.Dispose()
             ODBC.Dispose()
             ODBC.Disconnect()
         End Try

@@ -55,7 +55,7 @@ Partial Public Class JMENU3
 
         Catch ex As Exception
         Finally
-            dr.Dispose()
+            If dr IsNot Nothing Then dr.Dispose()
             cn.Dispose()
             cn.Disconnect()
         End Try

@@ -67,7 +67,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J060124更ST " & ex.Message, ex)
         Finally
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
     End Function
 #End Region
@@ -161,7 +161,7 @@ Partial Public Class ClsKousin
         Catch ex As Exception
             Throw New Exception("J06001Z更21 " & ex.Message, ex)
         Finally
-            rs.Dispose()
+            If rs IsNot Nothing Then rs.Dispose()
         End Try
     End Function
 

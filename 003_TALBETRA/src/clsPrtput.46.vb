@@ -386,7 +386,7 @@ Partial Public Class ClsPrtput
 
             ' Runs on success and on failure, so the reader is released even when an insert throws
             ' midway through the loop.
-            ds.Dispose()
+            If ds IsNot Nothing Then ds.Dispose()
 
         End Try
 
@@ -760,7 +760,7 @@ Exit_Renamed:
         Finally
 
             ' Releases the reader on both paths, as in J07023FS3.
-            ds.Dispose()
+            If ds IsNot Nothing Then ds.Dispose()
 
         End Try
 

@@ -287,7 +287,7 @@ Partial Public Class ClsSumm
             Throw New Exception("JB4集3 " & ex.Message, ex)
         Finally
             ' The outer reader is released whether the loop finished or failed.
-            od1.Dispose()
+            If od1 IsNot Nothing Then od1.Dispose()
         End Try
 
         Return RR
