@@ -201,7 +201,7 @@ Public MustInherit Class HT022画
             If tbx.ReadOnly Then Continue For
             tbx.Text = StrConv(tbx.Text, vbNarrow)
             If IsNumeric(tbx.Text) Then
-                tbx.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(tbx.Text))
+                tbx.Text = String.Format("{0:###,###,###,##0}", CDec(tbx.Text))
             Else
                 tbx.Text = 0
                 If focusTx Is Nothing Then focusTx = tbx

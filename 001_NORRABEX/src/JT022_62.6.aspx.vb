@@ -39,7 +39,7 @@ Partial Public Class JT022画62
             ' 1234.5 becomes 1,235, 1234567 becomes 1,234,567, and -1500 becomes -1,500. Zero
             ' shows as 0 because the last placeholder is 0. Values with more digits than the
             ' pattern still keep all their digits.
-            J091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J091.Text))
+            J091.Text = String.Format("{0:###,###,###,##0}", CDec(J091.Text))
         End If
 
 
@@ -51,7 +51,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J092
             End If
         Else
-            J092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J092.Text))
+            J092.Text = String.Format("{0:###,###,###,##0}", CDec(J092.Text))
         End If
 
 
@@ -63,7 +63,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J094
             End If
         Else
-            J094.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J094.Text))
+            J094.Text = String.Format("{0:###,###,###,##0}", CDec(J094.Text))
         End If
 
 
@@ -75,7 +75,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J095
             End If
         Else
-            J095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J095.Text))
+            J095.Text = String.Format("{0:###,###,###,##0}", CDec(J095.Text))
         End If
 
 
@@ -87,7 +87,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4061
             End If
         Else
-            J4061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4061.Text))
+            J4061.Text = String.Format("{0:###,###,###,##0}", CDec(J4061.Text))
         End If
 
 
@@ -99,7 +99,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J096
             End If
         Else
-            J096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J096.Text))
+            J096.Text = String.Format("{0:###,###,###,##0}", CDec(J096.Text))
         End If
 
 
@@ -111,7 +111,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4062
             End If
         Else
-            J4062.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4062.Text))
+            J4062.Text = String.Format("{0:###,###,###,##0}", CDec(J4062.Text))
         End If
 
 
@@ -123,7 +123,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4063
             End If
         Else
-            J4063.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4063.Text))
+            J4063.Text = String.Format("{0:###,###,###,##0}", CDec(J4063.Text))
         End If
 
 
@@ -138,7 +138,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J111
             End If
         Else
-            J111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J111.Text))
+            J111.Text = String.Format("{0:###,###,###,##0}", CDec(J111.Text))
         End If
 
 
@@ -150,7 +150,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J112
             End If
         Else
-            J112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J112.Text))
+            J112.Text = String.Format("{0:###,###,###,##0}", CDec(J112.Text))
         End If
 
 
@@ -162,7 +162,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J114
             End If
         Else
-            J114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J114.Text))
+            J114.Text = String.Format("{0:###,###,###,##0}", CDec(J114.Text))
         End If
 
 
@@ -174,7 +174,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J115
             End If
         Else
-            J115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J115.Text))
+            J115.Text = String.Format("{0:###,###,###,##0}", CDec(J115.Text))
         End If
 
 
@@ -186,7 +186,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4071
             End If
         Else
-            J4071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4071.Text))
+            J4071.Text = String.Format("{0:###,###,###,##0}", CDec(J4071.Text))
         End If
 
 
@@ -198,7 +198,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J116
             End If
         Else
-            J116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J116.Text))
+            J116.Text = String.Format("{0:###,###,###,##0}", CDec(J116.Text))
         End If
 
 
@@ -210,7 +210,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4072
             End If
         Else
-            J4072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4072.Text))
+            J4072.Text = String.Format("{0:###,###,###,##0}", CDec(J4072.Text))
         End If
 
 
@@ -222,7 +222,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4073
             End If
         Else
-            J4073.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4073.Text))
+            J4073.Text = String.Format("{0:###,###,###,##0}", CDec(J4073.Text))
         End If
 
 
@@ -236,7 +236,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4081
             End If
         Else
-            J4081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4081.Text))
+            J4081.Text = String.Format("{0:###,###,###,##0}", CDec(J4081.Text))
         End If
 
 
@@ -248,7 +248,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4082
             End If
         Else
-            J4082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4082.Text))
+            J4082.Text = String.Format("{0:###,###,###,##0}", CDec(J4082.Text))
         End If
 
 
@@ -260,7 +260,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4083
             End If
         Else
-            J4083.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4083.Text))
+            J4083.Text = String.Format("{0:###,###,###,##0}", CDec(J4083.Text))
         End If
 
 
@@ -272,7 +272,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4084
             End If
         Else
-            J4084.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4084.Text))
+            J4084.Text = String.Format("{0:###,###,###,##0}", CDec(J4084.Text))
         End If
 
 
@@ -284,7 +284,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4085
             End If
         Else
-            J4085.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4085.Text))
+            J4085.Text = String.Format("{0:###,###,###,##0}", CDec(J4085.Text))
         End If
 
 
@@ -296,7 +296,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4086
             End If
         Else
-            J4086.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4086.Text))
+            J4086.Text = String.Format("{0:###,###,###,##0}", CDec(J4086.Text))
         End If
 
 
@@ -308,7 +308,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4087
             End If
         Else
-            J4087.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4087.Text))
+            J4087.Text = String.Format("{0:###,###,###,##0}", CDec(J4087.Text))
         End If
 
 
@@ -321,7 +321,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4091
             End If
         Else
-            J4091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4091.Text))
+            J4091.Text = String.Format("{0:###,###,###,##0}", CDec(J4091.Text))
         End If
 
 
@@ -333,7 +333,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4092
             End If
         Else
-            J4092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4092.Text))
+            J4092.Text = String.Format("{0:###,###,###,##0}", CDec(J4092.Text))
         End If
 
 
@@ -345,7 +345,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4093
             End If
         Else
-            J4093.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4093.Text))
+            J4093.Text = String.Format("{0:###,###,###,##0}", CDec(J4093.Text))
         End If
 
 
@@ -357,7 +357,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4094
             End If
         Else
-            J4094.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4094.Text))
+            J4094.Text = String.Format("{0:###,###,###,##0}", CDec(J4094.Text))
         End If
 
 
@@ -369,7 +369,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4095
             End If
         Else
-            J4095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4095.Text))
+            J4095.Text = String.Format("{0:###,###,###,##0}", CDec(J4095.Text))
         End If
 
 
@@ -381,7 +381,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4096
             End If
         Else
-            J4096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4096.Text))
+            J4096.Text = String.Format("{0:###,###,###,##0}", CDec(J4096.Text))
         End If
 
 
@@ -393,7 +393,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4097
             End If
         Else
-            J4097.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4097.Text))
+            J4097.Text = String.Format("{0:###,###,###,##0}", CDec(J4097.Text))
         End If
 
 
@@ -406,7 +406,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J674
             End If
         Else
-            J674.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J674.Text))
+            J674.Text = String.Format("{0:###,###,###,##0}", CDec(J674.Text))
         End If
 
 
@@ -418,7 +418,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J675
             End If
         Else
-            J675.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J675.Text))
+            J675.Text = String.Format("{0:###,###,###,##0}", CDec(J675.Text))
         End If
 
 
@@ -430,7 +430,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J676
             End If
         Else
-            J676.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J676.Text))
+            J676.Text = String.Format("{0:###,###,###,##0}", CDec(J676.Text))
         End If
 
 
@@ -442,7 +442,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J677
             End If
         Else
-            J677.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J677.Text))
+            J677.Text = String.Format("{0:###,###,###,##0}", CDec(J677.Text))
         End If
 
 
@@ -454,7 +454,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4101
             End If
         Else
-            J4101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4101.Text))
+            J4101.Text = String.Format("{0:###,###,###,##0}", CDec(J4101.Text))
         End If
 
 
@@ -466,7 +466,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J678
             End If
         Else
-            J678.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J678.Text))
+            J678.Text = String.Format("{0:###,###,###,##0}", CDec(J678.Text))
         End If
 
 
@@ -478,7 +478,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4102
             End If
         Else
-            J4102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4102.Text))
+            J4102.Text = String.Format("{0:###,###,###,##0}", CDec(J4102.Text))
         End If
 
 
@@ -491,7 +491,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J694
             End If
         Else
-            J694.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J694.Text))
+            J694.Text = String.Format("{0:###,###,###,##0}", CDec(J694.Text))
         End If
 
 
@@ -503,7 +503,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J695
             End If
         Else
-            J695.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J695.Text))
+            J695.Text = String.Format("{0:###,###,###,##0}", CDec(J695.Text))
         End If
 
 
@@ -515,7 +515,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J696
             End If
         Else
-            J696.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J696.Text))
+            J696.Text = String.Format("{0:###,###,###,##0}", CDec(J696.Text))
         End If
 
 
@@ -527,7 +527,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J697
             End If
         Else
-            J697.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J697.Text))
+            J697.Text = String.Format("{0:###,###,###,##0}", CDec(J697.Text))
         End If
 
 
@@ -539,7 +539,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4111
             End If
         Else
-            J4111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4111.Text))
+            J4111.Text = String.Format("{0:###,###,###,##0}", CDec(J4111.Text))
         End If
 
 
@@ -551,7 +551,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J698
             End If
         Else
-            J698.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J698.Text))
+            J698.Text = String.Format("{0:###,###,###,##0}", CDec(J698.Text))
         End If
 
 
@@ -563,7 +563,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4112
             End If
         Else
-            J4112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4112.Text))
+            J4112.Text = String.Format("{0:###,###,###,##0}", CDec(J4112.Text))
         End If
 
 
@@ -576,7 +576,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J704
             End If
         Else
-            J704.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J704.Text))
+            J704.Text = String.Format("{0:###,###,###,##0}", CDec(J704.Text))
         End If
 
 
@@ -588,7 +588,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J705
             End If
         Else
-            J705.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J705.Text))
+            J705.Text = String.Format("{0:###,###,###,##0}", CDec(J705.Text))
         End If
 
 
@@ -600,7 +600,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J706
             End If
         Else
-            J706.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J706.Text))
+            J706.Text = String.Format("{0:###,###,###,##0}", CDec(J706.Text))
         End If
 
 
@@ -612,7 +612,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J707
             End If
         Else
-            J707.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J707.Text))
+            J707.Text = String.Format("{0:###,###,###,##0}", CDec(J707.Text))
         End If
 
 
@@ -624,7 +624,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4121
             End If
         Else
-            J4121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4121.Text))
+            J4121.Text = String.Format("{0:###,###,###,##0}", CDec(J4121.Text))
         End If
 
 
@@ -636,7 +636,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J708
             End If
         Else
-            J708.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J708.Text))
+            J708.Text = String.Format("{0:###,###,###,##0}", CDec(J708.Text))
         End If
 
 
@@ -648,7 +648,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4122
             End If
         Else
-            J4122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4122.Text))
+            J4122.Text = String.Format("{0:###,###,###,##0}", CDec(J4122.Text))
         End If
 
 
@@ -661,7 +661,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J724
             End If
         Else
-            J724.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J724.Text))
+            J724.Text = String.Format("{0:###,###,###,##0}", CDec(J724.Text))
         End If
 
 
@@ -673,7 +673,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J725
             End If
         Else
-            J725.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J725.Text))
+            J725.Text = String.Format("{0:###,###,###,##0}", CDec(J725.Text))
         End If
 
 
@@ -685,7 +685,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J726
             End If
         Else
-            J726.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J726.Text))
+            J726.Text = String.Format("{0:###,###,###,##0}", CDec(J726.Text))
         End If
 
 
@@ -697,7 +697,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J727
             End If
         Else
-            J727.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J727.Text))
+            J727.Text = String.Format("{0:###,###,###,##0}", CDec(J727.Text))
         End If
 
 
@@ -709,7 +709,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4131
             End If
         Else
-            J4131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4131.Text))
+            J4131.Text = String.Format("{0:###,###,###,##0}", CDec(J4131.Text))
         End If
 
 
@@ -721,7 +721,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J728
             End If
         Else
-            J728.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J728.Text))
+            J728.Text = String.Format("{0:###,###,###,##0}", CDec(J728.Text))
         End If
 
 
@@ -733,7 +733,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4132
             End If
         Else
-            J4132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4132.Text))
+            J4132.Text = String.Format("{0:###,###,###,##0}", CDec(J4132.Text))
         End If
 
 
@@ -746,7 +746,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J734
             End If
         Else
-            J734.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J734.Text))
+            J734.Text = String.Format("{0:###,###,###,##0}", CDec(J734.Text))
         End If
 
 
@@ -758,7 +758,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J735
             End If
         Else
-            J735.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J735.Text))
+            J735.Text = String.Format("{0:###,###,###,##0}", CDec(J735.Text))
         End If
 
 
@@ -770,7 +770,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J736
             End If
         Else
-            J736.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J736.Text))
+            J736.Text = String.Format("{0:###,###,###,##0}", CDec(J736.Text))
         End If
 
 
@@ -782,7 +782,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J737
             End If
         Else
-            J737.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J737.Text))
+            J737.Text = String.Format("{0:###,###,###,##0}", CDec(J737.Text))
         End If
 
 
@@ -794,7 +794,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4141
             End If
         Else
-            J4141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4141.Text))
+            J4141.Text = String.Format("{0:###,###,###,##0}", CDec(J4141.Text))
         End If
 
 
@@ -806,7 +806,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J738
             End If
         Else
-            J738.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J738.Text))
+            J738.Text = String.Format("{0:###,###,###,##0}", CDec(J738.Text))
         End If
 
 
@@ -818,7 +818,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4142
             End If
         Else
-            J4142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4142.Text))
+            J4142.Text = String.Format("{0:###,###,###,##0}", CDec(J4142.Text))
         End If
 
 
@@ -831,7 +831,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J754
             End If
         Else
-            J754.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J754.Text))
+            J754.Text = String.Format("{0:###,###,###,##0}", CDec(J754.Text))
         End If
 
 
@@ -843,7 +843,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J755
             End If
         Else
-            J755.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J755.Text))
+            J755.Text = String.Format("{0:###,###,###,##0}", CDec(J755.Text))
         End If
 
 
@@ -855,7 +855,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J756
             End If
         Else
-            J756.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J756.Text))
+            J756.Text = String.Format("{0:###,###,###,##0}", CDec(J756.Text))
         End If
 
 
@@ -867,7 +867,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J757
             End If
         Else
-            J757.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J757.Text))
+            J757.Text = String.Format("{0:###,###,###,##0}", CDec(J757.Text))
         End If
 
 
@@ -879,7 +879,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4151
             End If
         Else
-            J4151.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4151.Text))
+            J4151.Text = String.Format("{0:###,###,###,##0}", CDec(J4151.Text))
         End If
 
 
@@ -891,7 +891,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J758
             End If
         Else
-            J758.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J758.Text))
+            J758.Text = String.Format("{0:###,###,###,##0}", CDec(J758.Text))
         End If
 
 
@@ -903,7 +903,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4152
             End If
         Else
-            J4152.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4152.Text))
+            J4152.Text = String.Format("{0:###,###,###,##0}", CDec(J4152.Text))
         End If
 
 
@@ -917,7 +917,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4161
             End If
         Else
-            J4161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4161.Text))
+            J4161.Text = String.Format("{0:###,###,###,##0}", CDec(J4161.Text))
         End If
 
 
@@ -929,7 +929,7 @@ Partial Public Class JT022画62
                 strErrOBJ = J4171
             End If
         Else
-            J4171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4171.Text))
+            J4171.Text = String.Format("{0:###,###,###,##0}", CDec(J4171.Text))
         End If
 
 

@@ -49,7 +49,7 @@ Partial Public Class JT022画61
             ' The pattern has no decimal point, so a fraction is rounded to a whole number:
             ' "1234.6" becomes "1,235". The totals below parse this formatted text again, so they
             ' add the rounded values, not the typed ones.
-            J011.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J011.Text))
+            J011.Text = String.Format("{0:###,###,##0}", CDec(J011.Text))
         End If
 
         J012.Text = StrConv(J012.Text, vbNarrow)
@@ -64,7 +64,7 @@ Partial Public Class JT022画61
             ' placeholders do not cap the digit count, and grouping follows the culture's group
             ' sizes, not where the commas sit, so both patterns give "12,345,678,901" for
             ' 12345678901. The trailing 0 placeholder makes zero show as "0" rather than blank.
-            J012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J012.Text))
+            J012.Text = String.Format("{0:###,###,###,##0}", CDec(J012.Text))
         End If
 
         J013.Text = StrConv(J013.Text, vbNarrow)
@@ -75,7 +75,7 @@ Partial Public Class JT022画61
                 focusTx = J013
             End If
         Else
-            J013.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J013.Text))
+            J013.Text = String.Format("{0:###,###,###,##0}", CDec(J013.Text))
         End If
 
         J017.Text = StrConv(J017.Text, vbNarrow)
@@ -86,7 +86,7 @@ Partial Public Class JT022画61
                 focusTx = J017
             End If
         Else
-            J017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J017.Text))
+            J017.Text = String.Format("{0:###,###,###,##0}", CDec(J017.Text))
         End If
 
         ' This row feeds only the balance J304 at 1706.
@@ -98,7 +98,7 @@ Partial Public Class JT022画61
                 focusTx = J301
             End If
         Else
-            J301.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J301.Text))
+            J301.Text = String.Format("{0:###,###,##0}", CDec(J301.Text))
         End If
 
         J302.Text = StrConv(J302.Text, vbNarrow)
@@ -109,7 +109,7 @@ Partial Public Class JT022画61
                 focusTx = J302
             End If
         Else
-            J302.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J302.Text))
+            J302.Text = String.Format("{0:###,###,###,##0}", CDec(J302.Text))
         End If
 
         J303.Text = StrConv(J303.Text, vbNarrow)
@@ -120,7 +120,7 @@ Partial Public Class JT022画61
                 focusTx = J303
             End If
         Else
-            J303.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J303.Text))
+            J303.Text = String.Format("{0:###,###,###,##0}", CDec(J303.Text))
         End If
 
         J307.Text = StrConv(J307.Text, vbNarrow)
@@ -131,7 +131,7 @@ Partial Public Class JT022画61
                 focusTx = J307
             End If
         Else
-            J307.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J307.Text))
+            J307.Text = String.Format("{0:###,###,###,##0}", CDec(J307.Text))
         End If
 
         ' Row J02x has columns 1, 3 and 7 but no column 2, which is why its balance at 1707 starts
@@ -144,7 +144,7 @@ Partial Public Class JT022画61
                 focusTx = J021
             End If
         Else
-            J021.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J021.Text))
+            J021.Text = String.Format("{0:###,###,##0}", CDec(J021.Text))
         End If
 
         J023.Text = StrConv(J023.Text, vbNarrow)
@@ -155,7 +155,7 @@ Partial Public Class JT022画61
                 focusTx = J023
             End If
         Else
-            J023.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J023.Text))
+            J023.Text = String.Format("{0:###,###,###,##0}", CDec(J023.Text))
         End If
 
         J027.Text = StrConv(J027.Text, vbNarrow)
@@ -166,7 +166,7 @@ Partial Public Class JT022画61
                 focusTx = J027
             End If
         Else
-            J027.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J027.Text))
+            J027.Text = String.Format("{0:###,###,###,##0}", CDec(J027.Text))
         End If
 
         ' J031 opens the six rows, with J1261, J1271, J1281, J1291 and J041, that 1714–1718 sum
@@ -179,7 +179,7 @@ Partial Public Class JT022画61
                 focusTx = J031
             End If
         Else
-            J031.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J031.Text))
+            J031.Text = String.Format("{0:###,###,##0}", CDec(J031.Text))
         End If
 
         J032.Text = StrConv(J032.Text, vbNarrow)
@@ -190,7 +190,7 @@ Partial Public Class JT022画61
                 focusTx = J032
             End If
         Else
-            J032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J032.Text))
+            J032.Text = String.Format("{0:###,###,###,##0}", CDec(J032.Text))
         End If
 
         J033.Text = StrConv(J033.Text, vbNarrow)
@@ -201,7 +201,7 @@ Partial Public Class JT022画61
                 focusTx = J033
             End If
         Else
-            J033.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J033.Text))
+            J033.Text = String.Format("{0:###,###,###,##0}", CDec(J033.Text))
         End If
 
         J037.Text = StrConv(J037.Text, vbNarrow)
@@ -212,7 +212,7 @@ Partial Public Class JT022画61
                 focusTx = J037
             End If
         Else
-            J037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J037.Text))
+            J037.Text = String.Format("{0:###,###,###,##0}", CDec(J037.Text))
         End If
 
         J1261.Text = StrConv(J1261.Text, vbNarrow)
@@ -223,7 +223,7 @@ Partial Public Class JT022画61
                 focusTx = J1261
             End If
         Else
-            J1261.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J1261.Text))
+            J1261.Text = String.Format("{0:###,###,##0}", CDec(J1261.Text))
         End If
 
         J1262.Text = StrConv(J1262.Text, vbNarrow)
@@ -234,7 +234,7 @@ Partial Public Class JT022画61
                 focusTx = J1262
             End If
         Else
-            J1262.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1262.Text))
+            J1262.Text = String.Format("{0:###,###,###,##0}", CDec(J1262.Text))
         End If
 
         J1263.Text = StrConv(J1263.Text, vbNarrow)
@@ -245,7 +245,7 @@ Partial Public Class JT022画61
                 focusTx = J1263
             End If
         Else
-            J1263.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1263.Text))
+            J1263.Text = String.Format("{0:###,###,###,##0}", CDec(J1263.Text))
         End If
 
         J1267.Text = StrConv(J1267.Text, vbNarrow)
@@ -256,7 +256,7 @@ Partial Public Class JT022画61
                 focusTx = J1267
             End If
         Else
-            J1267.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1267.Text))
+            J1267.Text = String.Format("{0:###,###,###,##0}", CDec(J1267.Text))
         End If
 
         J1271.Text = StrConv(J1271.Text, vbNarrow)
@@ -267,7 +267,7 @@ Partial Public Class JT022画61
                 focusTx = J1271
             End If
         Else
-            J1271.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J1271.Text))
+            J1271.Text = String.Format("{0:###,###,##0}", CDec(J1271.Text))
         End If
 
         J1272.Text = StrConv(J1272.Text, vbNarrow)
@@ -278,7 +278,7 @@ Partial Public Class JT022画61
                 focusTx = J1272
             End If
         Else
-            J1272.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1272.Text))
+            J1272.Text = String.Format("{0:###,###,###,##0}", CDec(J1272.Text))
         End If
 
         J1273.Text = StrConv(J1273.Text, vbNarrow)
@@ -289,7 +289,7 @@ Partial Public Class JT022画61
                 focusTx = J1273
             End If
         Else
-            J1273.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1273.Text))
+            J1273.Text = String.Format("{0:###,###,###,##0}", CDec(J1273.Text))
         End If
 
         J1277.Text = StrConv(J1277.Text, vbNarrow)
@@ -300,7 +300,7 @@ Partial Public Class JT022画61
                 focusTx = J1277
             End If
         Else
-            J1277.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1277.Text))
+            J1277.Text = String.Format("{0:###,###,###,##0}", CDec(J1277.Text))
         End If
 
         J1281.Text = StrConv(J1281.Text, vbNarrow)
@@ -311,7 +311,7 @@ Partial Public Class JT022画61
                 focusTx = J1281
             End If
         Else
-            J1281.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J1281.Text))
+            J1281.Text = String.Format("{0:###,###,##0}", CDec(J1281.Text))
         End If
 
         J1282.Text = StrConv(J1282.Text, vbNarrow)
@@ -322,7 +322,7 @@ Partial Public Class JT022画61
                 focusTx = J1282
             End If
         Else
-            J1282.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1282.Text))
+            J1282.Text = String.Format("{0:###,###,###,##0}", CDec(J1282.Text))
         End If
 
         J1283.Text = StrConv(J1283.Text, vbNarrow)
@@ -333,7 +333,7 @@ Partial Public Class JT022画61
                 focusTx = J1283
             End If
         Else
-            J1283.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1283.Text))
+            J1283.Text = String.Format("{0:###,###,###,##0}", CDec(J1283.Text))
         End If
 
         J1287.Text = StrConv(J1287.Text, vbNarrow)
@@ -344,7 +344,7 @@ Partial Public Class JT022画61
                 focusTx = J1287
             End If
         Else
-            J1287.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1287.Text))
+            J1287.Text = String.Format("{0:###,###,###,##0}", CDec(J1287.Text))
         End If
 
         J1291.Text = StrConv(J1291.Text, vbNarrow)
@@ -355,7 +355,7 @@ Partial Public Class JT022画61
                 focusTx = J1291
             End If
         Else
-            J1291.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J1291.Text))
+            J1291.Text = String.Format("{0:###,###,##0}", CDec(J1291.Text))
         End If
 
         J1292.Text = StrConv(J1292.Text, vbNarrow)
@@ -366,7 +366,7 @@ Partial Public Class JT022画61
                 focusTx = J1292
             End If
         Else
-            J1292.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1292.Text))
+            J1292.Text = String.Format("{0:###,###,###,##0}", CDec(J1292.Text))
         End If
 
         J1293.Text = StrConv(J1293.Text, vbNarrow)
@@ -377,7 +377,7 @@ Partial Public Class JT022画61
                 focusTx = J1293
             End If
         Else
-            J1293.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1293.Text))
+            J1293.Text = String.Format("{0:###,###,###,##0}", CDec(J1293.Text))
         End If
 
         J1297.Text = StrConv(J1297.Text, vbNarrow)
@@ -388,7 +388,7 @@ Partial Public Class JT022画61
                 focusTx = J1297
             End If
         Else
-            J1297.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1297.Text))
+            J1297.Text = String.Format("{0:###,###,###,##0}", CDec(J1297.Text))
         End If
 
         ' Last of the six rows summed into J051–J057. A row added to that group needs its own
@@ -401,7 +401,7 @@ Partial Public Class JT022画61
                 focusTx = J041
             End If
         Else
-            J041.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J041.Text))
+            J041.Text = String.Format("{0:###,###,##0}", CDec(J041.Text))
         End If
 
         J042.Text = StrConv(J042.Text, vbNarrow)
@@ -412,7 +412,7 @@ Partial Public Class JT022画61
                 focusTx = J042
             End If
         Else
-            J042.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J042.Text))
+            J042.Text = String.Format("{0:###,###,###,##0}", CDec(J042.Text))
         End If
 
         J043.Text = StrConv(J043.Text, vbNarrow)
@@ -423,7 +423,7 @@ Partial Public Class JT022画61
                 focusTx = J043
             End If
         Else
-            J043.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J043.Text))
+            J043.Text = String.Format("{0:###,###,###,##0}", CDec(J043.Text))
         End If
 
         J047.Text = StrConv(J047.Text, vbNarrow)
@@ -434,7 +434,7 @@ Partial Public Class JT022画61
                 focusTx = J047
             End If
         Else
-            J047.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J047.Text))
+            J047.Text = String.Format("{0:###,###,###,##0}", CDec(J047.Text))
         End If
 
         J071.Text = StrConv(J071.Text, vbNarrow)
@@ -445,7 +445,7 @@ Partial Public Class JT022画61
                 focusTx = J071
             End If
         Else
-            J071.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J071.Text))
+            J071.Text = String.Format("{0:###,###,##0}", CDec(J071.Text))
         End If
 
         J072.Text = StrConv(J072.Text, vbNarrow)
@@ -456,7 +456,7 @@ Partial Public Class JT022画61
                 focusTx = J072
             End If
         Else
-            J072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J072.Text))
+            J072.Text = String.Format("{0:###,###,###,##0}", CDec(J072.Text))
         End If
 
         J073.Text = StrConv(J073.Text, vbNarrow)
@@ -467,7 +467,7 @@ Partial Public Class JT022画61
                 focusTx = J073
             End If
         Else
-            J073.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J073.Text))
+            J073.Text = String.Format("{0:###,###,###,##0}", CDec(J073.Text))
         End If
 
         J077.Text = StrConv(J077.Text, vbNarrow)
@@ -478,7 +478,7 @@ Partial Public Class JT022画61
                 focusTx = J077
             End If
         Else
-            J077.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J077.Text))
+            J077.Text = String.Format("{0:###,###,###,##0}", CDec(J077.Text))
         End If
 
         ' Start of the second block of rows, totalled into J2081–J2087 at 1730–1734 with the same
@@ -491,7 +491,7 @@ Partial Public Class JT022画61
                 focusTx = J2001
             End If
         Else
-            J2001.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J2001.Text))
+            J2001.Text = String.Format("{0:###,###,##0}", CDec(J2001.Text))
         End If
 
         J2002.Text = StrConv(J2002.Text, vbNarrow)
@@ -502,7 +502,7 @@ Partial Public Class JT022画61
                 focusTx = J2002
             End If
         Else
-            J2002.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2002.Text))
+            J2002.Text = String.Format("{0:###,###,###,##0}", CDec(J2002.Text))
         End If
 
         J2003.Text = StrConv(J2003.Text, vbNarrow)
@@ -513,7 +513,7 @@ Partial Public Class JT022画61
                 focusTx = J2003
             End If
         Else
-            J2003.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2003.Text))
+            J2003.Text = String.Format("{0:###,###,###,##0}", CDec(J2003.Text))
         End If
 
         J2007.Text = StrConv(J2007.Text, vbNarrow)
@@ -524,7 +524,7 @@ Partial Public Class JT022画61
                 focusTx = J2007
             End If
         Else
-            J2007.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2007.Text))
+            J2007.Text = String.Format("{0:###,###,###,##0}", CDec(J2007.Text))
         End If
 
         J2011.Text = StrConv(J2011.Text, vbNarrow)
@@ -535,7 +535,7 @@ Partial Public Class JT022画61
                 focusTx = J2011
             End If
         Else
-            J2011.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J2011.Text))
+            J2011.Text = String.Format("{0:###,###,##0}", CDec(J2011.Text))
         End If
 
         J2012.Text = StrConv(J2012.Text, vbNarrow)
@@ -546,7 +546,7 @@ Partial Public Class JT022画61
                 focusTx = J2012
             End If
         Else
-            J2012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2012.Text))
+            J2012.Text = String.Format("{0:###,###,###,##0}", CDec(J2012.Text))
         End If
 
         J2013.Text = StrConv(J2013.Text, vbNarrow)
@@ -557,7 +557,7 @@ Partial Public Class JT022画61
                 focusTx = J2013
             End If
         Else
-            J2013.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2013.Text))
+            J2013.Text = String.Format("{0:###,###,###,##0}", CDec(J2013.Text))
         End If
 
         J2017.Text = StrConv(J2017.Text, vbNarrow)
@@ -568,7 +568,7 @@ Partial Public Class JT022画61
                 focusTx = J2017
             End If
         Else
-            J2017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2017.Text))
+            J2017.Text = String.Format("{0:###,###,###,##0}", CDec(J2017.Text))
         End If
 
         ' Like J021, this row has no column-2 input, and its balance J2024 starts from zero at
@@ -581,7 +581,7 @@ Partial Public Class JT022画61
                 focusTx = J2021
             End If
         Else
-            J2021.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J2021.Text))
+            J2021.Text = String.Format("{0:###,###,##0}", CDec(J2021.Text))
         End If
 
         J2023.Text = StrConv(J2023.Text, vbNarrow)
@@ -592,7 +592,7 @@ Partial Public Class JT022画61
                 focusTx = J2023
             End If
         Else
-            J2023.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2023.Text))
+            J2023.Text = String.Format("{0:###,###,###,##0}", CDec(J2023.Text))
         End If
 
         J2027.Text = StrConv(J2027.Text, vbNarrow)
@@ -603,7 +603,7 @@ Partial Public Class JT022画61
                 focusTx = J2027
             End If
         Else
-            J2027.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2027.Text))
+            J2027.Text = String.Format("{0:###,###,###,##0}", CDec(J2027.Text))
         End If
 
         J2051.Text = StrConv(J2051.Text, vbNarrow)
@@ -614,7 +614,7 @@ Partial Public Class JT022画61
                 focusTx = J2051
             End If
         Else
-            J2051.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J2051.Text))
+            J2051.Text = String.Format("{0:###,###,##0}", CDec(J2051.Text))
         End If
 
         J2052.Text = StrConv(J2052.Text, vbNarrow)
@@ -625,7 +625,7 @@ Partial Public Class JT022画61
                 focusTx = J2052
             End If
         Else
-            J2052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2052.Text))
+            J2052.Text = String.Format("{0:###,###,###,##0}", CDec(J2052.Text))
         End If
 
         J2053.Text = StrConv(J2053.Text, vbNarrow)
@@ -636,7 +636,7 @@ Partial Public Class JT022画61
                 focusTx = J2053
             End If
         Else
-            J2053.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2053.Text))
+            J2053.Text = String.Format("{0:###,###,###,##0}", CDec(J2053.Text))
         End If
 
         J2057.Text = StrConv(J2057.Text, vbNarrow)
@@ -647,7 +647,7 @@ Partial Public Class JT022画61
                 focusTx = J2057
             End If
         Else
-            J2057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2057.Text))
+            J2057.Text = String.Format("{0:###,###,###,##0}", CDec(J2057.Text))
         End If
 
         J2071.Text = StrConv(J2071.Text, vbNarrow)
@@ -658,7 +658,7 @@ Partial Public Class JT022画61
                 focusTx = J2071
             End If
         Else
-            J2071.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J2071.Text))
+            J2071.Text = String.Format("{0:###,###,##0}", CDec(J2071.Text))
         End If
 
         J2072.Text = StrConv(J2072.Text, vbNarrow)
@@ -669,7 +669,7 @@ Partial Public Class JT022画61
                 focusTx = J2072
             End If
         Else
-            J2072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2072.Text))
+            J2072.Text = String.Format("{0:###,###,###,##0}", CDec(J2072.Text))
         End If
 
         J2073.Text = StrConv(J2073.Text, vbNarrow)
@@ -680,7 +680,7 @@ Partial Public Class JT022画61
                 focusTx = J2073
             End If
         Else
-            J2073.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2073.Text))
+            J2073.Text = String.Format("{0:###,###,###,##0}", CDec(J2073.Text))
         End If
 
         J2077.Text = StrConv(J2077.Text, vbNarrow)
@@ -691,7 +691,7 @@ Partial Public Class JT022画61
                 focusTx = J2077
             End If
         Else
-            J2077.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2077.Text))
+            J2077.Text = String.Format("{0:###,###,###,##0}", CDec(J2077.Text))
         End If
 
         ' Start of the block totalled into J391–J397. Its zero-start row is J33x, not J32x.
@@ -703,7 +703,7 @@ Partial Public Class JT022画61
                 focusTx = J311
             End If
         Else
-            J311.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J311.Text))
+            J311.Text = String.Format("{0:###,###,##0}", CDec(J311.Text))
         End If
 
         J312.Text = StrConv(J312.Text, vbNarrow)
@@ -714,7 +714,7 @@ Partial Public Class JT022画61
                 focusTx = J312
             End If
         Else
-            J312.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J312.Text))
+            J312.Text = String.Format("{0:###,###,###,##0}", CDec(J312.Text))
         End If
 
         J313.Text = StrConv(J313.Text, vbNarrow)
@@ -725,7 +725,7 @@ Partial Public Class JT022画61
                 focusTx = J313
             End If
         Else
-            J313.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J313.Text))
+            J313.Text = String.Format("{0:###,###,###,##0}", CDec(J313.Text))
         End If
 
         J317.Text = StrConv(J317.Text, vbNarrow)
@@ -736,7 +736,7 @@ Partial Public Class JT022画61
                 focusTx = J317
             End If
         Else
-            J317.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J317.Text))
+            J317.Text = String.Format("{0:###,###,###,##0}", CDec(J317.Text))
         End If
 
         J321.Text = StrConv(J321.Text, vbNarrow)
@@ -747,7 +747,7 @@ Partial Public Class JT022画61
                 focusTx = J321
             End If
         Else
-            J321.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J321.Text))
+            J321.Text = String.Format("{0:###,###,##0}", CDec(J321.Text))
         End If
 
         J322.Text = StrConv(J322.Text, vbNarrow)
@@ -758,7 +758,7 @@ Partial Public Class JT022画61
                 focusTx = J322
             End If
         Else
-            J322.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J322.Text))
+            J322.Text = String.Format("{0:###,###,###,##0}", CDec(J322.Text))
         End If
 
         J323.Text = StrConv(J323.Text, vbNarrow)
@@ -769,7 +769,7 @@ Partial Public Class JT022画61
                 focusTx = J323
             End If
         Else
-            J323.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J323.Text))
+            J323.Text = String.Format("{0:###,###,###,##0}", CDec(J323.Text))
         End If
 
         J327.Text = StrConv(J327.Text, vbNarrow)
@@ -780,7 +780,7 @@ Partial Public Class JT022画61
                 focusTx = J327
             End If
         Else
-            J327.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J327.Text))
+            J327.Text = String.Format("{0:###,###,###,##0}", CDec(J327.Text))
         End If
 
         ' This row has columns 1, 3 and 7 only, and J334 at 1737 starts its balance from zero.
@@ -792,7 +792,7 @@ Partial Public Class JT022画61
                 focusTx = J331
             End If
         Else
-            J331.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J331.Text))
+            J331.Text = String.Format("{0:###,###,##0}", CDec(J331.Text))
         End If
 
         J333.Text = StrConv(J333.Text, vbNarrow)
@@ -803,7 +803,7 @@ Partial Public Class JT022画61
                 focusTx = J333
             End If
         Else
-            J333.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J333.Text))
+            J333.Text = String.Format("{0:###,###,###,##0}", CDec(J333.Text))
         End If
 
         J337.Text = StrConv(J337.Text, vbNarrow)
@@ -814,7 +814,7 @@ Partial Public Class JT022画61
                 focusTx = J337
             End If
         Else
-            J337.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J337.Text))
+            J337.Text = String.Format("{0:###,###,###,##0}", CDec(J337.Text))
         End If
 
         J361.Text = StrConv(J361.Text, vbNarrow)
@@ -825,7 +825,7 @@ Partial Public Class JT022画61
                 focusTx = J361
             End If
         Else
-            J361.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J361.Text))
+            J361.Text = String.Format("{0:###,###,##0}", CDec(J361.Text))
         End If
 
         J362.Text = StrConv(J362.Text, vbNarrow)
@@ -836,7 +836,7 @@ Partial Public Class JT022画61
                 focusTx = J362
             End If
         Else
-            J362.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J362.Text))
+            J362.Text = String.Format("{0:###,###,###,##0}", CDec(J362.Text))
         End If
 
         J363.Text = StrConv(J363.Text, vbNarrow)
@@ -847,7 +847,7 @@ Partial Public Class JT022画61
                 focusTx = J363
             End If
         Else
-            J363.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J363.Text))
+            J363.Text = String.Format("{0:###,###,###,##0}", CDec(J363.Text))
         End If
 
         J367.Text = StrConv(J367.Text, vbNarrow)
@@ -858,7 +858,7 @@ Partial Public Class JT022画61
                 focusTx = J367
             End If
         Else
-            J367.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J367.Text))
+            J367.Text = String.Format("{0:###,###,###,##0}", CDec(J367.Text))
         End If
 
         J381.Text = StrConv(J381.Text, vbNarrow)
@@ -869,7 +869,7 @@ Partial Public Class JT022画61
                 focusTx = J381
             End If
         Else
-            J381.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J381.Text))
+            J381.Text = String.Format("{0:###,###,##0}", CDec(J381.Text))
         End If
 
         J382.Text = StrConv(J382.Text, vbNarrow)
@@ -880,7 +880,7 @@ Partial Public Class JT022画61
                 focusTx = J382
             End If
         Else
-            J382.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J382.Text))
+            J382.Text = String.Format("{0:###,###,###,##0}", CDec(J382.Text))
         End If
 
         J383.Text = StrConv(J383.Text, vbNarrow)
@@ -891,7 +891,7 @@ Partial Public Class JT022画61
                 focusTx = J383
             End If
         Else
-            J383.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J383.Text))
+            J383.Text = String.Format("{0:###,###,###,##0}", CDec(J383.Text))
         End If
 
         J387.Text = StrConv(J387.Text, vbNarrow)
@@ -902,7 +902,7 @@ Partial Public Class JT022画61
                 focusTx = J387
             End If
         Else
-            J387.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J387.Text))
+            J387.Text = String.Format("{0:###,###,###,##0}", CDec(J387.Text))
         End If
 
         ' Start of the block totalled into J3081–J3087, with the same layout as the J20xx block.
@@ -914,7 +914,7 @@ Partial Public Class JT022画61
                 focusTx = J3001
             End If
         Else
-            J3001.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J3001.Text))
+            J3001.Text = String.Format("{0:###,###,##0}", CDec(J3001.Text))
         End If
 
         J3002.Text = StrConv(J3002.Text, vbNarrow)
@@ -925,7 +925,7 @@ Partial Public Class JT022画61
                 focusTx = J3002
             End If
         Else
-            J3002.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3002.Text))
+            J3002.Text = String.Format("{0:###,###,###,##0}", CDec(J3002.Text))
         End If
 
         J3003.Text = StrConv(J3003.Text, vbNarrow)
@@ -936,7 +936,7 @@ Partial Public Class JT022画61
                 focusTx = J3003
             End If
         Else
-            J3003.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3003.Text))
+            J3003.Text = String.Format("{0:###,###,###,##0}", CDec(J3003.Text))
         End If
 
         J3007.Text = StrConv(J3007.Text, vbNarrow)
@@ -947,7 +947,7 @@ Partial Public Class JT022画61
                 focusTx = J3007
             End If
         Else
-            J3007.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3007.Text))
+            J3007.Text = String.Format("{0:###,###,###,##0}", CDec(J3007.Text))
         End If
 
         J3011.Text = StrConv(J3011.Text, vbNarrow)
@@ -958,7 +958,7 @@ Partial Public Class JT022画61
                 focusTx = J3011
             End If
         Else
-            J3011.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J3011.Text))
+            J3011.Text = String.Format("{0:###,###,##0}", CDec(J3011.Text))
         End If
 
         J3012.Text = StrConv(J3012.Text, vbNarrow)
@@ -969,7 +969,7 @@ Partial Public Class JT022画61
                 focusTx = J3012
             End If
         Else
-            J3012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3012.Text))
+            J3012.Text = String.Format("{0:###,###,###,##0}", CDec(J3012.Text))
         End If
 
         J3013.Text = StrConv(J3013.Text, vbNarrow)
@@ -980,7 +980,7 @@ Partial Public Class JT022画61
                 focusTx = J3013
             End If
         Else
-            J3013.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3013.Text))
+            J3013.Text = String.Format("{0:###,###,###,##0}", CDec(J3013.Text))
         End If
 
         J3017.Text = StrConv(J3017.Text, vbNarrow)
@@ -991,7 +991,7 @@ Partial Public Class JT022画61
                 focusTx = J3017
             End If
         Else
-            J3017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3017.Text))
+            J3017.Text = String.Format("{0:###,###,###,##0}", CDec(J3017.Text))
         End If
 
         J3021.Text = StrConv(J3021.Text, vbNarrow)
@@ -1002,7 +1002,7 @@ Partial Public Class JT022画61
                 focusTx = J3021
             End If
         Else
-            J3021.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J3021.Text))
+            J3021.Text = String.Format("{0:###,###,##0}", CDec(J3021.Text))
         End If
 
         J3023.Text = StrConv(J3023.Text, vbNarrow)
@@ -1013,7 +1013,7 @@ Partial Public Class JT022画61
                 focusTx = J3023
             End If
         Else
-            J3023.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3023.Text))
+            J3023.Text = String.Format("{0:###,###,###,##0}", CDec(J3023.Text))
         End If
 
         J3027.Text = StrConv(J3027.Text, vbNarrow)
@@ -1024,7 +1024,7 @@ Partial Public Class JT022画61
                 focusTx = J3027
             End If
         Else
-            J3027.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3027.Text))
+            J3027.Text = String.Format("{0:###,###,###,##0}", CDec(J3027.Text))
         End If
 
         J3051.Text = StrConv(J3051.Text, vbNarrow)
@@ -1035,7 +1035,7 @@ Partial Public Class JT022画61
                 focusTx = J3051
             End If
         Else
-            J3051.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J3051.Text))
+            J3051.Text = String.Format("{0:###,###,##0}", CDec(J3051.Text))
         End If
 
         J3052.Text = StrConv(J3052.Text, vbNarrow)
@@ -1046,7 +1046,7 @@ Partial Public Class JT022画61
                 focusTx = J3052
             End If
         Else
-            J3052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3052.Text))
+            J3052.Text = String.Format("{0:###,###,###,##0}", CDec(J3052.Text))
         End If
 
         J3053.Text = StrConv(J3053.Text, vbNarrow)
@@ -1057,7 +1057,7 @@ Partial Public Class JT022画61
                 focusTx = J3053
             End If
         Else
-            J3053.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3053.Text))
+            J3053.Text = String.Format("{0:###,###,###,##0}", CDec(J3053.Text))
         End If
 
         J3057.Text = StrConv(J3057.Text, vbNarrow)
@@ -1068,7 +1068,7 @@ Partial Public Class JT022画61
                 focusTx = J3057
             End If
         Else
-            J3057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3057.Text))
+            J3057.Text = String.Format("{0:###,###,###,##0}", CDec(J3057.Text))
         End If
 
         J3071.Text = StrConv(J3071.Text, vbNarrow)
@@ -1079,7 +1079,7 @@ Partial Public Class JT022画61
                 focusTx = J3071
             End If
         Else
-            J3071.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J3071.Text))
+            J3071.Text = String.Format("{0:###,###,##0}", CDec(J3071.Text))
         End If
 
         J3072.Text = StrConv(J3072.Text, vbNarrow)
@@ -1090,7 +1090,7 @@ Partial Public Class JT022画61
                 focusTx = J3072
             End If
         Else
-            J3072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3072.Text))
+            J3072.Text = String.Format("{0:###,###,###,##0}", CDec(J3072.Text))
         End If
 
         J3073.Text = StrConv(J3073.Text, vbNarrow)
@@ -1101,7 +1101,7 @@ Partial Public Class JT022画61
                 focusTx = J3073
             End If
         Else
-            J3073.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3073.Text))
+            J3073.Text = String.Format("{0:###,###,###,##0}", CDec(J3073.Text))
         End If
 
         J3077.Text = StrConv(J3077.Text, vbNarrow)
@@ -1112,7 +1112,7 @@ Partial Public Class JT022画61
                 focusTx = J3077
             End If
         Else
-            J3077.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3077.Text))
+            J3077.Text = String.Format("{0:###,###,###,##0}", CDec(J3077.Text))
         End If
 
         ' Start of the block totalled into J481–J487, with J42x as the row that has no column 2.
@@ -1124,7 +1124,7 @@ Partial Public Class JT022画61
                 focusTx = J401
             End If
         Else
-            J401.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J401.Text))
+            J401.Text = String.Format("{0:###,###,##0}", CDec(J401.Text))
         End If
 
         J402.Text = StrConv(J402.Text, vbNarrow)
@@ -1135,7 +1135,7 @@ Partial Public Class JT022画61
                 focusTx = J402
             End If
         Else
-            J402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J402.Text))
+            J402.Text = String.Format("{0:###,###,###,##0}", CDec(J402.Text))
         End If
 
         J403.Text = StrConv(J403.Text, vbNarrow)
@@ -1146,7 +1146,7 @@ Partial Public Class JT022画61
                 focusTx = J403
             End If
         Else
-            J403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J403.Text))
+            J403.Text = String.Format("{0:###,###,###,##0}", CDec(J403.Text))
         End If
 
         J407.Text = StrConv(J407.Text, vbNarrow)
@@ -1157,7 +1157,7 @@ Partial Public Class JT022画61
                 focusTx = J407
             End If
         Else
-            J407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J407.Text))
+            J407.Text = String.Format("{0:###,###,###,##0}", CDec(J407.Text))
         End If
 
         J411.Text = StrConv(J411.Text, vbNarrow)
@@ -1168,7 +1168,7 @@ Partial Public Class JT022画61
                 focusTx = J411
             End If
         Else
-            J411.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J411.Text))
+            J411.Text = String.Format("{0:###,###,##0}", CDec(J411.Text))
         End If
 
         J412.Text = StrConv(J412.Text, vbNarrow)
@@ -1179,7 +1179,7 @@ Partial Public Class JT022画61
                 focusTx = J412
             End If
         Else
-            J412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J412.Text))
+            J412.Text = String.Format("{0:###,###,###,##0}", CDec(J412.Text))
         End If
 
         J413.Text = StrConv(J413.Text, vbNarrow)
@@ -1190,7 +1190,7 @@ Partial Public Class JT022画61
                 focusTx = J413
             End If
         Else
-            J413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J413.Text))
+            J413.Text = String.Format("{0:###,###,###,##0}", CDec(J413.Text))
         End If
 
         J417.Text = StrConv(J417.Text, vbNarrow)
@@ -1201,7 +1201,7 @@ Partial Public Class JT022画61
                 focusTx = J417
             End If
         Else
-            J417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J417.Text))
+            J417.Text = String.Format("{0:###,###,###,##0}", CDec(J417.Text))
         End If
 
         ' This row has no column-2 input, and its balance J424 starts from zero at 1757.
@@ -1213,7 +1213,7 @@ Partial Public Class JT022画61
                 focusTx = J421
             End If
         Else
-            J421.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J421.Text))
+            J421.Text = String.Format("{0:###,###,##0}", CDec(J421.Text))
         End If
 
         J423.Text = StrConv(J423.Text, vbNarrow)
@@ -1224,7 +1224,7 @@ Partial Public Class JT022画61
                 focusTx = J423
             End If
         Else
-            J423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J423.Text))
+            J423.Text = String.Format("{0:###,###,###,##0}", CDec(J423.Text))
         End If
 
         J427.Text = StrConv(J427.Text, vbNarrow)
@@ -1235,7 +1235,7 @@ Partial Public Class JT022画61
                 focusTx = J427
             End If
         Else
-            J427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J427.Text))
+            J427.Text = String.Format("{0:###,###,###,##0}", CDec(J427.Text))
         End If
 
         J451.Text = StrConv(J451.Text, vbNarrow)
@@ -1246,7 +1246,7 @@ Partial Public Class JT022画61
                 focusTx = J451
             End If
         Else
-            J451.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J451.Text))
+            J451.Text = String.Format("{0:###,###,##0}", CDec(J451.Text))
         End If
 
         J452.Text = StrConv(J452.Text, vbNarrow)
@@ -1257,7 +1257,7 @@ Partial Public Class JT022画61
                 focusTx = J452
             End If
         Else
-            J452.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J452.Text))
+            J452.Text = String.Format("{0:###,###,###,##0}", CDec(J452.Text))
         End If
 
         J453.Text = StrConv(J453.Text, vbNarrow)
@@ -1268,7 +1268,7 @@ Partial Public Class JT022画61
                 focusTx = J453
             End If
         Else
-            J453.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J453.Text))
+            J453.Text = String.Format("{0:###,###,###,##0}", CDec(J453.Text))
         End If
 
         J457.Text = StrConv(J457.Text, vbNarrow)
@@ -1279,7 +1279,7 @@ Partial Public Class JT022画61
                 focusTx = J457
             End If
         Else
-            J457.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J457.Text))
+            J457.Text = String.Format("{0:###,###,###,##0}", CDec(J457.Text))
         End If
 
         J471.Text = StrConv(J471.Text, vbNarrow)
@@ -1290,7 +1290,7 @@ Partial Public Class JT022画61
                 focusTx = J471
             End If
         Else
-            J471.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J471.Text))
+            J471.Text = String.Format("{0:###,###,##0}", CDec(J471.Text))
         End If
 
         J472.Text = StrConv(J472.Text, vbNarrow)
@@ -1301,7 +1301,7 @@ Partial Public Class JT022画61
                 focusTx = J472
             End If
         Else
-            J472.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J472.Text))
+            J472.Text = String.Format("{0:###,###,###,##0}", CDec(J472.Text))
         End If
 
         J473.Text = StrConv(J473.Text, vbNarrow)
@@ -1312,7 +1312,7 @@ Partial Public Class JT022画61
                 focusTx = J473
             End If
         Else
-            J473.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J473.Text))
+            J473.Text = String.Format("{0:###,###,###,##0}", CDec(J473.Text))
         End If
 
         J477.Text = StrConv(J477.Text, vbNarrow)
@@ -1323,7 +1323,7 @@ Partial Public Class JT022画61
                 focusTx = J477
             End If
         Else
-            J477.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J477.Text))
+            J477.Text = String.Format("{0:###,###,###,##0}", CDec(J477.Text))
         End If
 
         ' Start of the block totalled into J1081–J1087, with J102x as the row that has no column
@@ -1336,7 +1336,7 @@ Partial Public Class JT022画61
                 focusTx = J1001
             End If
         Else
-            J1001.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J1001.Text))
+            J1001.Text = String.Format("{0:###,###,##0}", CDec(J1001.Text))
         End If
 
         J1002.Text = StrConv(J1002.Text, vbNarrow)
@@ -1347,7 +1347,7 @@ Partial Public Class JT022画61
                 focusTx = J1002
             End If
         Else
-            J1002.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1002.Text))
+            J1002.Text = String.Format("{0:###,###,###,##0}", CDec(J1002.Text))
         End If
 
         J1003.Text = StrConv(J1003.Text, vbNarrow)
@@ -1358,7 +1358,7 @@ Partial Public Class JT022画61
                 focusTx = J1003
             End If
         Else
-            J1003.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1003.Text))
+            J1003.Text = String.Format("{0:###,###,###,##0}", CDec(J1003.Text))
         End If
 
         J1007.Text = StrConv(J1007.Text, vbNarrow)
@@ -1369,7 +1369,7 @@ Partial Public Class JT022画61
                 focusTx = J1007
             End If
         Else
-            J1007.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1007.Text))
+            J1007.Text = String.Format("{0:###,###,###,##0}", CDec(J1007.Text))
         End If
 
         J1011.Text = StrConv(J1011.Text, vbNarrow)
@@ -1380,7 +1380,7 @@ Partial Public Class JT022画61
                 focusTx = J1011
             End If
         Else
-            J1011.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J1011.Text))
+            J1011.Text = String.Format("{0:###,###,##0}", CDec(J1011.Text))
         End If
 
         J1012.Text = StrConv(J1012.Text, vbNarrow)
@@ -1391,7 +1391,7 @@ Partial Public Class JT022画61
                 focusTx = J1012
             End If
         Else
-            J1012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1012.Text))
+            J1012.Text = String.Format("{0:###,###,###,##0}", CDec(J1012.Text))
         End If
 
         J1013.Text = StrConv(J1013.Text, vbNarrow)
@@ -1402,7 +1402,7 @@ Partial Public Class JT022画61
                 focusTx = J1013
             End If
         Else
-            J1013.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1013.Text))
+            J1013.Text = String.Format("{0:###,###,###,##0}", CDec(J1013.Text))
         End If
 
         J1017.Text = StrConv(J1017.Text, vbNarrow)
@@ -1413,7 +1413,7 @@ Partial Public Class JT022画61
                 focusTx = J1017
             End If
         Else
-            J1017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1017.Text))
+            J1017.Text = String.Format("{0:###,###,###,##0}", CDec(J1017.Text))
         End If
 
         J1021.Text = StrConv(J1021.Text, vbNarrow)
@@ -1424,7 +1424,7 @@ Partial Public Class JT022画61
                 focusTx = J1021
             End If
         Else
-            J1021.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J1021.Text))
+            J1021.Text = String.Format("{0:###,###,##0}", CDec(J1021.Text))
         End If
 
         J1023.Text = StrConv(J1023.Text, vbNarrow)
@@ -1435,7 +1435,7 @@ Partial Public Class JT022画61
                 focusTx = J1023
             End If
         Else
-            J1023.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1023.Text))
+            J1023.Text = String.Format("{0:###,###,###,##0}", CDec(J1023.Text))
         End If
 
         J1027.Text = StrConv(J1027.Text, vbNarrow)
@@ -1446,7 +1446,7 @@ Partial Public Class JT022画61
                 focusTx = J1027
             End If
         Else
-            J1027.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1027.Text))
+            J1027.Text = String.Format("{0:###,###,###,##0}", CDec(J1027.Text))
         End If
 
         J1051.Text = StrConv(J1051.Text, vbNarrow)
@@ -1457,7 +1457,7 @@ Partial Public Class JT022画61
                 focusTx = J1051
             End If
         Else
-            J1051.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J1051.Text))
+            J1051.Text = String.Format("{0:###,###,##0}", CDec(J1051.Text))
         End If
 
         J1052.Text = StrConv(J1052.Text, vbNarrow)
@@ -1468,7 +1468,7 @@ Partial Public Class JT022画61
                 focusTx = J1052
             End If
         Else
-            J1052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1052.Text))
+            J1052.Text = String.Format("{0:###,###,###,##0}", CDec(J1052.Text))
         End If
 
         J1053.Text = StrConv(J1053.Text, vbNarrow)
@@ -1479,7 +1479,7 @@ Partial Public Class JT022画61
                 focusTx = J1053
             End If
         Else
-            J1053.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1053.Text))
+            J1053.Text = String.Format("{0:###,###,###,##0}", CDec(J1053.Text))
         End If
 
         J1057.Text = StrConv(J1057.Text, vbNarrow)
@@ -1490,7 +1490,7 @@ Partial Public Class JT022画61
                 focusTx = J1057
             End If
         Else
-            J1057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1057.Text))
+            J1057.Text = String.Format("{0:###,###,###,##0}", CDec(J1057.Text))
         End If
 
         J1071.Text = StrConv(J1071.Text, vbNarrow)
@@ -1501,7 +1501,7 @@ Partial Public Class JT022画61
                 focusTx = J1071
             End If
         Else
-            J1071.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J1071.Text))
+            J1071.Text = String.Format("{0:###,###,##0}", CDec(J1071.Text))
         End If
 
         J1072.Text = StrConv(J1072.Text, vbNarrow)
@@ -1512,7 +1512,7 @@ Partial Public Class JT022画61
                 focusTx = J1072
             End If
         Else
-            J1072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1072.Text))
+            J1072.Text = String.Format("{0:###,###,###,##0}", CDec(J1072.Text))
         End If
 
         J1073.Text = StrConv(J1073.Text, vbNarrow)
@@ -1523,7 +1523,7 @@ Partial Public Class JT022画61
                 focusTx = J1073
             End If
         Else
-            J1073.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1073.Text))
+            J1073.Text = String.Format("{0:###,###,###,##0}", CDec(J1073.Text))
         End If
 
         J1077.Text = StrConv(J1077.Text, vbNarrow)
@@ -1534,7 +1534,7 @@ Partial Public Class JT022画61
                 focusTx = J1077
             End If
         Else
-            J1077.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1077.Text))
+            J1077.Text = String.Format("{0:###,###,###,##0}", CDec(J1077.Text))
         End If
 
         ' Start of the last block, totalled into J571–J577, with J51x as the row that has no
@@ -1547,7 +1547,7 @@ Partial Public Class JT022画61
                 focusTx = J491
             End If
         Else
-            J491.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J491.Text))
+            J491.Text = String.Format("{0:###,###,##0}", CDec(J491.Text))
         End If
 
         J492.Text = StrConv(J492.Text, vbNarrow)
@@ -1558,7 +1558,7 @@ Partial Public Class JT022画61
                 focusTx = J492
             End If
         Else
-            J492.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J492.Text))
+            J492.Text = String.Format("{0:###,###,###,##0}", CDec(J492.Text))
         End If
 
         J493.Text = StrConv(J493.Text, vbNarrow)
@@ -1569,7 +1569,7 @@ Partial Public Class JT022画61
                 focusTx = J493
             End If
         Else
-            J493.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J493.Text))
+            J493.Text = String.Format("{0:###,###,###,##0}", CDec(J493.Text))
         End If
 
         J497.Text = StrConv(J497.Text, vbNarrow)
@@ -1580,7 +1580,7 @@ Partial Public Class JT022画61
                 focusTx = J497
             End If
         Else
-            J497.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J497.Text))
+            J497.Text = String.Format("{0:###,###,###,##0}", CDec(J497.Text))
         End If
 
         J501.Text = StrConv(J501.Text, vbNarrow)
@@ -1591,7 +1591,7 @@ Partial Public Class JT022画61
                 focusTx = J501
             End If
         Else
-            J501.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J501.Text))
+            J501.Text = String.Format("{0:###,###,##0}", CDec(J501.Text))
         End If
 
         J502.Text = StrConv(J502.Text, vbNarrow)
@@ -1602,7 +1602,7 @@ Partial Public Class JT022画61
                 focusTx = J502
             End If
         Else
-            J502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J502.Text))
+            J502.Text = String.Format("{0:###,###,###,##0}", CDec(J502.Text))
         End If
 
         J503.Text = StrConv(J503.Text, vbNarrow)
@@ -1613,7 +1613,7 @@ Partial Public Class JT022画61
                 focusTx = J503
             End If
         Else
-            J503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J503.Text))
+            J503.Text = String.Format("{0:###,###,###,##0}", CDec(J503.Text))
         End If
 
         J507.Text = StrConv(J507.Text, vbNarrow)
@@ -1624,7 +1624,7 @@ Partial Public Class JT022画61
                 focusTx = J507
             End If
         Else
-            J507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J507.Text))
+            J507.Text = String.Format("{0:###,###,###,##0}", CDec(J507.Text))
         End If
 
         ' This row has columns 1, 3 and 7 only, and its balance J514 starts from zero at 1777.
@@ -1636,7 +1636,7 @@ Partial Public Class JT022画61
                 focusTx = J511
             End If
         Else
-            J511.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J511.Text))
+            J511.Text = String.Format("{0:###,###,##0}", CDec(J511.Text))
         End If
 
         J513.Text = StrConv(J513.Text, vbNarrow)
@@ -1647,7 +1647,7 @@ Partial Public Class JT022画61
                 focusTx = J513
             End If
         Else
-            J513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J513.Text))
+            J513.Text = String.Format("{0:###,###,###,##0}", CDec(J513.Text))
         End If
 
         J517.Text = StrConv(J517.Text, vbNarrow)
@@ -1658,7 +1658,7 @@ Partial Public Class JT022画61
                 focusTx = J517
             End If
         Else
-            J517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J517.Text))
+            J517.Text = String.Format("{0:###,###,###,##0}", CDec(J517.Text))
         End If
 
         J541.Text = StrConv(J541.Text, vbNarrow)
@@ -1669,7 +1669,7 @@ Partial Public Class JT022画61
                 focusTx = J541
             End If
         Else
-            J541.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J541.Text))
+            J541.Text = String.Format("{0:###,###,##0}", CDec(J541.Text))
         End If
 
         J542.Text = StrConv(J542.Text, vbNarrow)
@@ -1680,7 +1680,7 @@ Partial Public Class JT022画61
                 focusTx = J542
             End If
         Else
-            J542.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J542.Text))
+            J542.Text = String.Format("{0:###,###,###,##0}", CDec(J542.Text))
         End If
 
         J543.Text = StrConv(J543.Text, vbNarrow)
@@ -1691,7 +1691,7 @@ Partial Public Class JT022画61
                 focusTx = J543
             End If
         Else
-            J543.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J543.Text))
+            J543.Text = String.Format("{0:###,###,###,##0}", CDec(J543.Text))
         End If
 
         J547.Text = StrConv(J547.Text, vbNarrow)
@@ -1702,7 +1702,7 @@ Partial Public Class JT022画61
                 focusTx = J547
             End If
         Else
-            J547.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J547.Text))
+            J547.Text = String.Format("{0:###,###,###,##0}", CDec(J547.Text))
         End If
 
         J561.Text = StrConv(J561.Text, vbNarrow)
@@ -1713,7 +1713,7 @@ Partial Public Class JT022画61
                 focusTx = J561
             End If
         Else
-            J561.Text = String.Format("{0:###,###,##0}", Decimal.Parse(J561.Text))
+            J561.Text = String.Format("{0:###,###,##0}", CDec(J561.Text))
         End If
 
         J562.Text = StrConv(J562.Text, vbNarrow)
@@ -1724,7 +1724,7 @@ Partial Public Class JT022画61
                 focusTx = J562
             End If
         Else
-            J562.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J562.Text))
+            J562.Text = String.Format("{0:###,###,###,##0}", CDec(J562.Text))
         End If
 
         J563.Text = StrConv(J563.Text, vbNarrow)
@@ -1735,7 +1735,7 @@ Partial Public Class JT022画61
                 focusTx = J563
             End If
         Else
-            J563.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J563.Text))
+            J563.Text = String.Format("{0:###,###,###,##0}", CDec(J563.Text))
         End If
 
         J567.Text = StrConv(J567.Text, vbNarrow)
@@ -1746,7 +1746,7 @@ Partial Public Class JT022画61
                 focusTx = J567
             End If
         Else
-            J567.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J567.Text))
+            J567.Text = String.Format("{0:###,###,###,##0}", CDec(J567.Text))
         End If
 
         ' Row balance: column 4 = column 2 − column 3 − column 7. For example, J012 1,000, J013
