@@ -39,7 +39,7 @@ Partial Public Class GC0画53
             ' text is what the totals below add up. "12.6" is shown and summed as 13, and "12.4"
             ' as 12. The final 0 placeholder makes zero show as "0" rather than an empty box.
             ' Negative values keep their sign: "-1234" becomes "-1,234".
-            C075.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C075.Text))
+            C075.Text = String.Format("{0:###,###,##0}", CDec(C075.Text))
         End If
         ' Every block below follows the same rules as the one above, and they run in this order.
         ' The shorter pattern is used for the first field of each set of three, and the longer
@@ -56,7 +56,7 @@ Partial Public Class GC0画53
             ' The number of # placeholders does not limit the digits. This pattern and the shorter
             ' one produce the same text, for example 1234567890 becomes "1,234,567,890" under
             ' both.
-            C076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C076.Text))
+            C076.Text = String.Format("{0:###,###,###,##0}", CDec(C076.Text))
         End If
         C077.Text = StrConv(C077.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C077.Text) = False Then
@@ -67,7 +67,7 @@ Partial Public Class GC0画53
                 ErrFcs = C077
             End If
         Else
-            C077.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C077.Text))
+            C077.Text = String.Format("{0:###,###,###,##0}", CDec(C077.Text))
         End If
         C078.Text = StrConv(C078.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C078.Text) = False Then
@@ -78,7 +78,7 @@ Partial Public Class GC0画53
                 ErrFcs = C078
             End If
         Else
-            C078.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C078.Text))
+            C078.Text = String.Format("{0:###,###,##0}", CDec(C078.Text))
         End If
         C079.Text = StrConv(C079.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C079.Text) = False Then
@@ -89,7 +89,7 @@ Partial Public Class GC0画53
                 ErrFcs = C079
             End If
         Else
-            C079.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C079.Text))
+            C079.Text = String.Format("{0:###,###,###,##0}", CDec(C079.Text))
         End If
         C080.Text = StrConv(C080.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C080.Text) = False Then
@@ -100,7 +100,7 @@ Partial Public Class GC0画53
                 ErrFcs = C080
             End If
         Else
-            C080.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C080.Text))
+            C080.Text = String.Format("{0:###,###,###,##0}", CDec(C080.Text))
         End If
         C081.Text = StrConv(C081.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C081.Text) = False Then
@@ -111,7 +111,7 @@ Partial Public Class GC0画53
                 ErrFcs = C081
             End If
         Else
-            C081.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C081.Text))
+            C081.Text = String.Format("{0:###,###,##0}", CDec(C081.Text))
         End If
         C082.Text = StrConv(C082.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C082.Text) = False Then
@@ -122,7 +122,7 @@ Partial Public Class GC0画53
                 ErrFcs = C082
             End If
         Else
-            C082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C082.Text))
+            C082.Text = String.Format("{0:###,###,###,##0}", CDec(C082.Text))
         End If
         C083.Text = StrConv(C083.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C083.Text) = False Then
@@ -133,7 +133,7 @@ Partial Public Class GC0画53
                 ErrFcs = C083
             End If
         Else
-            C083.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C083.Text))
+            C083.Text = String.Format("{0:###,###,###,##0}", CDec(C083.Text))
         End If
         C087.Text = StrConv(C087.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C087.Text) = False Then
@@ -144,7 +144,7 @@ Partial Public Class GC0画53
                 ErrFcs = C087
             End If
         Else
-            C087.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C087.Text))
+            C087.Text = String.Format("{0:###,###,##0}", CDec(C087.Text))
         End If
         C088.Text = StrConv(C088.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C088.Text) = False Then
@@ -155,7 +155,7 @@ Partial Public Class GC0画53
                 ErrFcs = C088
             End If
         Else
-            C088.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C088.Text))
+            C088.Text = String.Format("{0:###,###,###,##0}", CDec(C088.Text))
         End If
         C089.Text = StrConv(C089.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C089.Text) = False Then
@@ -166,7 +166,7 @@ Partial Public Class GC0画53
                 ErrFcs = C089
             End If
         Else
-            C089.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C089.Text))
+            C089.Text = String.Format("{0:###,###,###,##0}", CDec(C089.Text))
         End If
         C107.Text = StrConv(C107.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C107.Text) = False Then
@@ -177,7 +177,7 @@ Partial Public Class GC0画53
                 ErrFcs = C107
             End If
         Else
-            C107.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C107.Text))
+            C107.Text = String.Format("{0:###,###,##0}", CDec(C107.Text))
         End If
         C108.Text = StrConv(C108.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C108.Text) = False Then
@@ -188,7 +188,7 @@ Partial Public Class GC0画53
                 ErrFcs = C108
             End If
         Else
-            C108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C108.Text))
+            C108.Text = String.Format("{0:###,###,###,##0}", CDec(C108.Text))
         End If
         C109.Text = StrConv(C109.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C109.Text) = False Then
@@ -199,7 +199,7 @@ Partial Public Class GC0画53
                 ErrFcs = C109
             End If
         Else
-            C109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C109.Text))
+            C109.Text = String.Format("{0:###,###,###,##0}", CDec(C109.Text))
         End If
         C110.Text = StrConv(C110.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C110.Text) = False Then
@@ -210,7 +210,7 @@ Partial Public Class GC0画53
                 ErrFcs = C110
             End If
         Else
-            C110.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C110.Text))
+            C110.Text = String.Format("{0:###,###,##0}", CDec(C110.Text))
         End If
         C111.Text = StrConv(C111.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C111.Text) = False Then
@@ -221,7 +221,7 @@ Partial Public Class GC0画53
                 ErrFcs = C111
             End If
         Else
-            C111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C111.Text))
+            C111.Text = String.Format("{0:###,###,###,##0}", CDec(C111.Text))
         End If
         C112.Text = StrConv(C112.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C112.Text) = False Then
@@ -232,7 +232,7 @@ Partial Public Class GC0画53
                 ErrFcs = C112
             End If
         Else
-            C112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C112.Text))
+            C112.Text = String.Format("{0:###,###,###,##0}", CDec(C112.Text))
         End If
         C603.Text = StrConv(C603.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C603.Text) = False Then
@@ -243,7 +243,7 @@ Partial Public Class GC0画53
                 ErrFcs = C603
             End If
         Else
-            C603.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C603.Text))
+            C603.Text = String.Format("{0:###,###,##0}", CDec(C603.Text))
         End If
         C604.Text = StrConv(C604.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C604.Text) = False Then
@@ -254,7 +254,7 @@ Partial Public Class GC0画53
                 ErrFcs = C604
             End If
         Else
-            C604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C604.Text))
+            C604.Text = String.Format("{0:###,###,###,##0}", CDec(C604.Text))
         End If
         C605.Text = StrConv(C605.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C605.Text) = False Then
@@ -265,7 +265,7 @@ Partial Public Class GC0画53
                 ErrFcs = C605
             End If
         Else
-            C605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C605.Text))
+            C605.Text = String.Format("{0:###,###,###,##0}", CDec(C605.Text))
         End If
         C606.Text = StrConv(C606.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C606.Text) = False Then
@@ -276,7 +276,7 @@ Partial Public Class GC0画53
                 ErrFcs = C606
             End If
         Else
-            C606.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C606.Text))
+            C606.Text = String.Format("{0:###,###,##0}", CDec(C606.Text))
         End If
         C607.Text = StrConv(C607.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C607.Text) = False Then
@@ -287,7 +287,7 @@ Partial Public Class GC0画53
                 ErrFcs = C607
             End If
         Else
-            C607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C607.Text))
+            C607.Text = String.Format("{0:###,###,###,##0}", CDec(C607.Text))
         End If
         C608.Text = StrConv(C608.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C608.Text) = False Then
@@ -298,7 +298,7 @@ Partial Public Class GC0画53
                 ErrFcs = C608
             End If
         Else
-            C608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C608.Text))
+            C608.Text = String.Format("{0:###,###,###,##0}", CDec(C608.Text))
         End If
         C609.Text = StrConv(C609.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C609.Text) = False Then
@@ -309,7 +309,7 @@ Partial Public Class GC0画53
                 ErrFcs = C609
             End If
         Else
-            C609.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C609.Text))
+            C609.Text = String.Format("{0:###,###,##0}", CDec(C609.Text))
         End If
         C610.Text = StrConv(C610.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C610.Text) = False Then
@@ -320,7 +320,7 @@ Partial Public Class GC0画53
                 ErrFcs = C610
             End If
         Else
-            C610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C610.Text))
+            C610.Text = String.Format("{0:###,###,###,##0}", CDec(C610.Text))
         End If
         C611.Text = StrConv(C611.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C611.Text) = False Then
@@ -331,7 +331,7 @@ Partial Public Class GC0画53
                 ErrFcs = C611
             End If
         Else
-            C611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C611.Text))
+            C611.Text = String.Format("{0:###,###,###,##0}", CDec(C611.Text))
         End If
         C615.Text = StrConv(C615.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C615.Text) = False Then
@@ -342,7 +342,7 @@ Partial Public Class GC0画53
                 ErrFcs = C615
             End If
         Else
-            C615.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C615.Text))
+            C615.Text = String.Format("{0:###,###,##0}", CDec(C615.Text))
         End If
         C616.Text = StrConv(C616.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C616.Text) = False Then
@@ -353,7 +353,7 @@ Partial Public Class GC0画53
                 ErrFcs = C616
             End If
         Else
-            C616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C616.Text))
+            C616.Text = String.Format("{0:###,###,###,##0}", CDec(C616.Text))
         End If
         C617.Text = StrConv(C617.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C617.Text) = False Then
@@ -364,7 +364,7 @@ Partial Public Class GC0画53
                 ErrFcs = C617
             End If
         Else
-            C617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C617.Text))
+            C617.Text = String.Format("{0:###,###,###,##0}", CDec(C617.Text))
         End If
         C618.Text = StrConv(C618.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C618.Text) = False Then
@@ -375,7 +375,7 @@ Partial Public Class GC0画53
                 ErrFcs = C618
             End If
         Else
-            C618.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C618.Text))
+            C618.Text = String.Format("{0:###,###,##0}", CDec(C618.Text))
         End If
         C619.Text = StrConv(C619.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C619.Text) = False Then
@@ -386,7 +386,7 @@ Partial Public Class GC0画53
                 ErrFcs = C619
             End If
         Else
-            C619.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C619.Text))
+            C619.Text = String.Format("{0:###,###,###,##0}", CDec(C619.Text))
         End If
         C620.Text = StrConv(C620.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C620.Text) = False Then
@@ -397,7 +397,7 @@ Partial Public Class GC0画53
                 ErrFcs = C620
             End If
         Else
-            C620.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C620.Text))
+            C620.Text = String.Format("{0:###,###,###,##0}", CDec(C620.Text))
         End If
         C621.Text = StrConv(C621.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C621.Text) = False Then
@@ -408,7 +408,7 @@ Partial Public Class GC0画53
                 ErrFcs = C621
             End If
         Else
-            C621.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C621.Text))
+            C621.Text = String.Format("{0:###,###,##0}", CDec(C621.Text))
         End If
         C622.Text = StrConv(C622.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C622.Text) = False Then
@@ -419,7 +419,7 @@ Partial Public Class GC0画53
                 ErrFcs = C622
             End If
         Else
-            C622.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C622.Text))
+            C622.Text = String.Format("{0:###,###,###,##0}", CDec(C622.Text))
         End If
         C623.Text = StrConv(C623.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C623.Text) = False Then
@@ -430,7 +430,7 @@ Partial Public Class GC0画53
                 ErrFcs = C623
             End If
         Else
-            C623.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C623.Text))
+            C623.Text = String.Format("{0:###,###,###,##0}", CDec(C623.Text))
         End If
         C438.Text = StrConv(C438.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C438.Text) = False Then
@@ -441,7 +441,7 @@ Partial Public Class GC0画53
                 ErrFcs = C438
             End If
         Else
-            C438.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C438.Text))
+            C438.Text = String.Format("{0:###,###,##0}", CDec(C438.Text))
         End If
         C439.Text = StrConv(C439.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C439.Text) = False Then
@@ -452,7 +452,7 @@ Partial Public Class GC0画53
                 ErrFcs = C439
             End If
         Else
-            C439.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C439.Text))
+            C439.Text = String.Format("{0:###,###,###,##0}", CDec(C439.Text))
         End If
         C440.Text = StrConv(C440.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C440.Text) = False Then
@@ -463,7 +463,7 @@ Partial Public Class GC0画53
                 ErrFcs = C440
             End If
         Else
-            C440.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C440.Text))
+            C440.Text = String.Format("{0:###,###,###,##0}", CDec(C440.Text))
         End If
         C441.Text = StrConv(C441.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C441.Text) = False Then
@@ -474,7 +474,7 @@ Partial Public Class GC0画53
                 ErrFcs = C441
             End If
         Else
-            C441.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C441.Text))
+            C441.Text = String.Format("{0:###,###,##0}", CDec(C441.Text))
         End If
         C442.Text = StrConv(C442.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C442.Text) = False Then
@@ -485,7 +485,7 @@ Partial Public Class GC0画53
                 ErrFcs = C442
             End If
         Else
-            C442.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C442.Text))
+            C442.Text = String.Format("{0:###,###,###,##0}", CDec(C442.Text))
         End If
         C443.Text = StrConv(C443.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C443.Text) = False Then
@@ -496,7 +496,7 @@ Partial Public Class GC0画53
                 ErrFcs = C443
             End If
         Else
-            C443.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C443.Text))
+            C443.Text = String.Format("{0:###,###,###,##0}", CDec(C443.Text))
         End If
         C444.Text = StrConv(C444.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C444.Text) = False Then
@@ -507,7 +507,7 @@ Partial Public Class GC0画53
                 ErrFcs = C444
             End If
         Else
-            C444.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C444.Text))
+            C444.Text = String.Format("{0:###,###,##0}", CDec(C444.Text))
         End If
         C445.Text = StrConv(C445.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C445.Text) = False Then
@@ -518,7 +518,7 @@ Partial Public Class GC0画53
                 ErrFcs = C445
             End If
         Else
-            C445.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C445.Text))
+            C445.Text = String.Format("{0:###,###,###,##0}", CDec(C445.Text))
         End If
         C446.Text = StrConv(C446.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C446.Text) = False Then
@@ -529,7 +529,7 @@ Partial Public Class GC0画53
                 ErrFcs = C446
             End If
         Else
-            C446.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C446.Text))
+            C446.Text = String.Format("{0:###,###,###,##0}", CDec(C446.Text))
         End If
         C450.Text = StrConv(C450.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C450.Text) = False Then
@@ -540,7 +540,7 @@ Partial Public Class GC0画53
                 ErrFcs = C450
             End If
         Else
-            C450.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C450.Text))
+            C450.Text = String.Format("{0:###,###,##0}", CDec(C450.Text))
         End If
         C451.Text = StrConv(C451.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C451.Text) = False Then
@@ -551,7 +551,7 @@ Partial Public Class GC0画53
                 ErrFcs = C451
             End If
         Else
-            C451.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C451.Text))
+            C451.Text = String.Format("{0:###,###,###,##0}", CDec(C451.Text))
         End If
         C452.Text = StrConv(C452.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C452.Text) = False Then
@@ -562,7 +562,7 @@ Partial Public Class GC0画53
                 ErrFcs = C452
             End If
         Else
-            C452.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C452.Text))
+            C452.Text = String.Format("{0:###,###,###,##0}", CDec(C452.Text))
         End If
         C453.Text = StrConv(C453.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C453.Text) = False Then
@@ -573,7 +573,7 @@ Partial Public Class GC0画53
                 ErrFcs = C453
             End If
         Else
-            C453.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C453.Text))
+            C453.Text = String.Format("{0:###,###,##0}", CDec(C453.Text))
         End If
         C454.Text = StrConv(C454.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C454.Text) = False Then
@@ -584,7 +584,7 @@ Partial Public Class GC0画53
                 ErrFcs = C454
             End If
         Else
-            C454.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C454.Text))
+            C454.Text = String.Format("{0:###,###,###,##0}", CDec(C454.Text))
         End If
         C455.Text = StrConv(C455.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C455.Text) = False Then
@@ -595,7 +595,7 @@ Partial Public Class GC0画53
                 ErrFcs = C455
             End If
         Else
-            C455.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C455.Text))
+            C455.Text = String.Format("{0:###,###,###,##0}", CDec(C455.Text))
         End If
         C456.Text = StrConv(C456.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C456.Text) = False Then
@@ -606,7 +606,7 @@ Partial Public Class GC0画53
                 ErrFcs = C456
             End If
         Else
-            C456.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C456.Text))
+            C456.Text = String.Format("{0:###,###,##0}", CDec(C456.Text))
         End If
         C457.Text = StrConv(C457.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C457.Text) = False Then
@@ -617,7 +617,7 @@ Partial Public Class GC0画53
                 ErrFcs = C457
             End If
         Else
-            C457.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C457.Text))
+            C457.Text = String.Format("{0:###,###,###,##0}", CDec(C457.Text))
         End If
         C458.Text = StrConv(C458.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C458.Text) = False Then
@@ -628,7 +628,7 @@ Partial Public Class GC0画53
                 ErrFcs = C458
             End If
         Else
-            C458.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C458.Text))
+            C458.Text = String.Format("{0:###,###,###,##0}", CDec(C458.Text))
         End If
         C462.Text = StrConv(C462.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C462.Text) = False Then
@@ -639,7 +639,7 @@ Partial Public Class GC0画53
                 ErrFcs = C462
             End If
         Else
-            C462.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C462.Text))
+            C462.Text = String.Format("{0:###,###,##0}", CDec(C462.Text))
         End If
         C463.Text = StrConv(C463.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C463.Text) = False Then
@@ -650,7 +650,7 @@ Partial Public Class GC0画53
                 ErrFcs = C463
             End If
         Else
-            C463.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C463.Text))
+            C463.Text = String.Format("{0:###,###,###,##0}", CDec(C463.Text))
         End If
         C464.Text = StrConv(C464.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C464.Text) = False Then
@@ -661,7 +661,7 @@ Partial Public Class GC0画53
                 ErrFcs = C464
             End If
         Else
-            C464.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C464.Text))
+            C464.Text = String.Format("{0:###,###,###,##0}", CDec(C464.Text))
         End If
         C465.Text = StrConv(C465.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C465.Text) = False Then
@@ -672,7 +672,7 @@ Partial Public Class GC0画53
                 ErrFcs = C465
             End If
         Else
-            C465.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C465.Text))
+            C465.Text = String.Format("{0:###,###,##0}", CDec(C465.Text))
         End If
         C466.Text = StrConv(C466.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C466.Text) = False Then
@@ -683,7 +683,7 @@ Partial Public Class GC0画53
                 ErrFcs = C466
             End If
         Else
-            C466.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C466.Text))
+            C466.Text = String.Format("{0:###,###,###,##0}", CDec(C466.Text))
         End If
         C467.Text = StrConv(C467.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C467.Text) = False Then
@@ -694,7 +694,7 @@ Partial Public Class GC0画53
                 ErrFcs = C467
             End If
         Else
-            C467.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C467.Text))
+            C467.Text = String.Format("{0:###,###,###,##0}", CDec(C467.Text))
         End If
         C468.Text = StrConv(C468.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C468.Text) = False Then
@@ -705,7 +705,7 @@ Partial Public Class GC0画53
                 ErrFcs = C468
             End If
         Else
-            C468.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C468.Text))
+            C468.Text = String.Format("{0:###,###,##0}", CDec(C468.Text))
         End If
         C469.Text = StrConv(C469.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C469.Text) = False Then
@@ -716,7 +716,7 @@ Partial Public Class GC0画53
                 ErrFcs = C469
             End If
         Else
-            C469.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C469.Text))
+            C469.Text = String.Format("{0:###,###,###,##0}", CDec(C469.Text))
         End If
         C470.Text = StrConv(C470.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C470.Text) = False Then
@@ -727,7 +727,7 @@ Partial Public Class GC0画53
                 ErrFcs = C470
             End If
         Else
-            C470.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C470.Text))
+            C470.Text = String.Format("{0:###,###,###,##0}", CDec(C470.Text))
         End If
         C474.Text = StrConv(C474.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C474.Text) = False Then
@@ -738,7 +738,7 @@ Partial Public Class GC0画53
                 ErrFcs = C474
             End If
         Else
-            C474.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C474.Text))
+            C474.Text = String.Format("{0:###,###,##0}", CDec(C474.Text))
         End If
         C475.Text = StrConv(C475.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C475.Text) = False Then
@@ -749,7 +749,7 @@ Partial Public Class GC0画53
                 ErrFcs = C475
             End If
         Else
-            C475.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C475.Text))
+            C475.Text = String.Format("{0:###,###,###,##0}", CDec(C475.Text))
         End If
         C476.Text = StrConv(C476.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C476.Text) = False Then
@@ -760,7 +760,7 @@ Partial Public Class GC0画53
                 ErrFcs = C476
             End If
         Else
-            C476.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C476.Text))
+            C476.Text = String.Format("{0:###,###,###,##0}", CDec(C476.Text))
         End If
         C477.Text = StrConv(C477.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C477.Text) = False Then
@@ -771,7 +771,7 @@ Partial Public Class GC0画53
                 ErrFcs = C477
             End If
         Else
-            C477.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C477.Text))
+            C477.Text = String.Format("{0:###,###,##0}", CDec(C477.Text))
         End If
         C478.Text = StrConv(C478.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C478.Text) = False Then
@@ -782,7 +782,7 @@ Partial Public Class GC0画53
                 ErrFcs = C478
             End If
         Else
-            C478.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C478.Text))
+            C478.Text = String.Format("{0:###,###,###,##0}", CDec(C478.Text))
         End If
         C479.Text = StrConv(C479.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C479.Text) = False Then
@@ -793,7 +793,7 @@ Partial Public Class GC0画53
                 ErrFcs = C479
             End If
         Else
-            C479.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C479.Text))
+            C479.Text = String.Format("{0:###,###,###,##0}", CDec(C479.Text))
         End If
         C480.Text = StrConv(C480.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C480.Text) = False Then
@@ -804,7 +804,7 @@ Partial Public Class GC0画53
                 ErrFcs = C480
             End If
         Else
-            C480.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C480.Text))
+            C480.Text = String.Format("{0:###,###,##0}", CDec(C480.Text))
         End If
         C481.Text = StrConv(C481.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C481.Text) = False Then
@@ -815,7 +815,7 @@ Partial Public Class GC0画53
                 ErrFcs = C481
             End If
         Else
-            C481.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C481.Text))
+            C481.Text = String.Format("{0:###,###,###,##0}", CDec(C481.Text))
         End If
         C482.Text = StrConv(C482.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C482.Text) = False Then
@@ -826,7 +826,7 @@ Partial Public Class GC0画53
                 ErrFcs = C482
             End If
         Else
-            C482.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C482.Text))
+            C482.Text = String.Format("{0:###,###,###,##0}", CDec(C482.Text))
         End If
         C486.Text = StrConv(C486.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C486.Text) = False Then
@@ -837,7 +837,7 @@ Partial Public Class GC0画53
                 ErrFcs = C486
             End If
         Else
-            C486.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C486.Text))
+            C486.Text = String.Format("{0:###,###,##0}", CDec(C486.Text))
         End If
         C487.Text = StrConv(C487.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C487.Text) = False Then
@@ -848,7 +848,7 @@ Partial Public Class GC0画53
                 ErrFcs = C487
             End If
         Else
-            C487.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C487.Text))
+            C487.Text = String.Format("{0:###,###,###,##0}", CDec(C487.Text))
         End If
         C488.Text = StrConv(C488.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C488.Text) = False Then
@@ -859,7 +859,7 @@ Partial Public Class GC0画53
                 ErrFcs = C488
             End If
         Else
-            C488.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C488.Text))
+            C488.Text = String.Format("{0:###,###,###,##0}", CDec(C488.Text))
         End If
         C489.Text = StrConv(C489.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C489.Text) = False Then
@@ -870,7 +870,7 @@ Partial Public Class GC0画53
                 ErrFcs = C489
             End If
         Else
-            C489.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C489.Text))
+            C489.Text = String.Format("{0:###,###,##0}", CDec(C489.Text))
         End If
         C490.Text = StrConv(C490.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C490.Text) = False Then
@@ -881,7 +881,7 @@ Partial Public Class GC0画53
                 ErrFcs = C490
             End If
         Else
-            C490.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C490.Text))
+            C490.Text = String.Format("{0:###,###,###,##0}", CDec(C490.Text))
         End If
         C491.Text = StrConv(C491.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C491.Text) = False Then
@@ -892,7 +892,7 @@ Partial Public Class GC0画53
                 ErrFcs = C491
             End If
         Else
-            C491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C491.Text))
+            C491.Text = String.Format("{0:###,###,###,##0}", CDec(C491.Text))
         End If
         C492.Text = StrConv(C492.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C492.Text) = False Then
@@ -903,7 +903,7 @@ Partial Public Class GC0画53
                 ErrFcs = C492
             End If
         Else
-            C492.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C492.Text))
+            C492.Text = String.Format("{0:###,###,##0}", CDec(C492.Text))
         End If
         C493.Text = StrConv(C493.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C493.Text) = False Then
@@ -914,7 +914,7 @@ Partial Public Class GC0画53
                 ErrFcs = C493
             End If
         Else
-            C493.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C493.Text))
+            C493.Text = String.Format("{0:###,###,###,##0}", CDec(C493.Text))
         End If
         C494.Text = StrConv(C494.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C494.Text) = False Then
@@ -925,7 +925,7 @@ Partial Public Class GC0画53
                 ErrFcs = C494
             End If
         Else
-            C494.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C494.Text))
+            C494.Text = String.Format("{0:###,###,###,##0}", CDec(C494.Text))
         End If
         C498.Text = StrConv(C498.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C498.Text) = False Then
@@ -936,7 +936,7 @@ Partial Public Class GC0画53
                 ErrFcs = C498
             End If
         Else
-            C498.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C498.Text))
+            C498.Text = String.Format("{0:###,###,##0}", CDec(C498.Text))
         End If
         C499.Text = StrConv(C499.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C499.Text) = False Then
@@ -947,7 +947,7 @@ Partial Public Class GC0画53
                 ErrFcs = C499
             End If
         Else
-            C499.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C499.Text))
+            C499.Text = String.Format("{0:###,###,###,##0}", CDec(C499.Text))
         End If
         C500.Text = StrConv(C500.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C500.Text) = False Then
@@ -958,7 +958,7 @@ Partial Public Class GC0画53
                 ErrFcs = C500
             End If
         Else
-            C500.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C500.Text))
+            C500.Text = String.Format("{0:###,###,###,##0}", CDec(C500.Text))
         End If
         C501.Text = StrConv(C501.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C501.Text) = False Then
@@ -969,7 +969,7 @@ Partial Public Class GC0画53
                 ErrFcs = C501
             End If
         Else
-            C501.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C501.Text))
+            C501.Text = String.Format("{0:###,###,##0}", CDec(C501.Text))
         End If
         C502.Text = StrConv(C502.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C502.Text) = False Then
@@ -980,7 +980,7 @@ Partial Public Class GC0画53
                 ErrFcs = C502
             End If
         Else
-            C502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C502.Text))
+            C502.Text = String.Format("{0:###,###,###,##0}", CDec(C502.Text))
         End If
         C503.Text = StrConv(C503.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C503.Text) = False Then
@@ -991,7 +991,7 @@ Partial Public Class GC0画53
                 ErrFcs = C503
             End If
         Else
-            C503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C503.Text))
+            C503.Text = String.Format("{0:###,###,###,##0}", CDec(C503.Text))
         End If
         C504.Text = StrConv(C504.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C504.Text) = False Then
@@ -1002,7 +1002,7 @@ Partial Public Class GC0画53
                 ErrFcs = C504
             End If
         Else
-            C504.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C504.Text))
+            C504.Text = String.Format("{0:###,###,##0}", CDec(C504.Text))
         End If
         C505.Text = StrConv(C505.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C505.Text) = False Then
@@ -1013,7 +1013,7 @@ Partial Public Class GC0画53
                 ErrFcs = C505
             End If
         Else
-            C505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C505.Text))
+            C505.Text = String.Format("{0:###,###,###,##0}", CDec(C505.Text))
         End If
         C506.Text = StrConv(C506.Text, VbStrConv.Narrow) + ""
         If IsNumeric(C506.Text) = False Then
@@ -1024,7 +1024,7 @@ Partial Public Class GC0画53
                 ErrFcs = C506
             End If
         Else
-            C506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C506.Text))
+            C506.Text = String.Format("{0:###,###,###,##0}", CDec(C506.Text))
         End If
 
         '---入力項目計 --------------------------------------------------

@@ -150,7 +150,7 @@ Public Class GA0画5
             Dim t As TextBox = 欄(n)
             t.Text = StrConv(t.Text, VbStrConv.Narrow)
             If IsNumeric(t.Text) Then
-                t.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(t.Text))
+                t.Text = String.Format("{0:###,###,###,##0}", CDec(t.Text))
             Else
                 t.Text = "0"
                 If err Is Nothing Then err = t

@@ -44,7 +44,7 @@ Partial Public Class GB0画111
             ' e.g. "1234567.6" becomes "1,234,568". The totals below read this grouped text back
             ' with Decimal.Parse. Both calls use the current culture, so the text parses back to
             ' the same value.
-            B174.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B174.Text))
+            B174.Text = String.Format("{0:###,###,###,##0}", CDec(B174.Text))
         End If
         ' B71 has no subtotal of its own. It is added directly into B256, so a rejected entry here
         ' lowers that grand total by its whole amount.
@@ -56,7 +56,7 @@ Partial Public Class GB0画111
                 objFocusObj = B71
             End If
         Else
-            B71.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B71.Text))
+            B71.Text = String.Format("{0:###,###,###,##0}", CDec(B71.Text))
         End If
         B220.Text = StrConv(B220.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B220.Text) = False Then
@@ -66,7 +66,7 @@ Partial Public Class GB0画111
                 objFocusObj = B220
             End If
         Else
-            B220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B220.Text))
+            B220.Text = String.Format("{0:###,###,###,##0}", CDec(B220.Text))
         End If
         B231.Text = StrConv(B231.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B231.Text) = False Then
@@ -76,7 +76,7 @@ Partial Public Class GB0画111
                 objFocusObj = B231
             End If
         Else
-            B231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B231.Text))
+            B231.Text = String.Format("{0:###,###,###,##0}", CDec(B231.Text))
         End If
         ' B72 here and B73 below make up B74, which is the first term of B80.
         B72.Text = StrConv(B72.Text, VbStrConv.Narrow, 0)
@@ -87,7 +87,7 @@ Partial Public Class GB0画111
                 objFocusObj = B72
             End If
         Else
-            B72.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B72.Text))
+            B72.Text = String.Format("{0:###,###,###,##0}", CDec(B72.Text))
         End If
         B175.Text = StrConv(B175.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B175.Text) = False Then
@@ -97,7 +97,7 @@ Partial Public Class GB0画111
                 objFocusObj = B175
             End If
         Else
-            B175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B175.Text))
+            B175.Text = String.Format("{0:###,###,###,##0}", CDec(B175.Text))
         End If
         B186.Text = StrConv(B186.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B186.Text) = False Then
@@ -107,7 +107,7 @@ Partial Public Class GB0画111
                 objFocusObj = B186
             End If
         Else
-            B186.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B186.Text))
+            B186.Text = String.Format("{0:###,###,###,##0}", CDec(B186.Text))
         End If
         B73.Text = StrConv(B73.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B73.Text) = False Then
@@ -117,7 +117,7 @@ Partial Public Class GB0画111
                 objFocusObj = B73
             End If
         Else
-            B73.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B73.Text))
+            B73.Text = String.Format("{0:###,###,###,##0}", CDec(B73.Text))
         End If
         B479.Text = StrConv(B479.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B479.Text) = False Then
@@ -127,7 +127,7 @@ Partial Public Class GB0画111
                 objFocusObj = B479
             End If
         Else
-            B479.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B479.Text))
+            B479.Text = String.Format("{0:###,###,###,##0}", CDec(B479.Text))
         End If
         B480.Text = StrConv(B480.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B480.Text) = False Then
@@ -137,7 +137,7 @@ Partial Public Class GB0画111
                 objFocusObj = B480
             End If
         Else
-            B480.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B480.Text))
+            B480.Text = String.Format("{0:###,###,###,##0}", CDec(B480.Text))
         End If
         B75.Text = StrConv(B75.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B75.Text) = False Then
@@ -147,7 +147,7 @@ Partial Public Class GB0画111
                 objFocusObj = B75
             End If
         Else
-            B75.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B75.Text))
+            B75.Text = String.Format("{0:###,###,###,##0}", CDec(B75.Text))
         End If
         B30.Text = StrConv(B30.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B30.Text) = False Then
@@ -157,7 +157,7 @@ Partial Public Class GB0画111
                 objFocusObj = B30
             End If
         Else
-            B30.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B30.Text))
+            B30.Text = String.Format("{0:###,###,###,##0}", CDec(B30.Text))
         End If
         B246.Text = StrConv(B246.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B246.Text) = False Then
@@ -167,7 +167,7 @@ Partial Public Class GB0画111
                 objFocusObj = B246
             End If
         Else
-            B246.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B246.Text))
+            B246.Text = String.Format("{0:###,###,###,##0}", CDec(B246.Text))
         End If
         B293.Text = StrConv(B293.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B293.Text) = False Then
@@ -177,7 +177,7 @@ Partial Public Class GB0画111
                 objFocusObj = B293
             End If
         Else
-            B293.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B293.Text))
+            B293.Text = String.Format("{0:###,###,###,##0}", CDec(B293.Text))
         End If
         B152.Text = StrConv(B152.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B152.Text) = False Then
@@ -187,7 +187,7 @@ Partial Public Class GB0画111
                 objFocusObj = B152
             End If
         Else
-            B152.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B152.Text))
+            B152.Text = String.Format("{0:###,###,###,##0}", CDec(B152.Text))
         End If
         B294.Text = StrConv(B294.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B294.Text) = False Then
@@ -197,7 +197,7 @@ Partial Public Class GB0画111
                 objFocusObj = B294
             End If
         Else
-            B294.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B294.Text))
+            B294.Text = String.Format("{0:###,###,###,##0}", CDec(B294.Text))
         End If
         B154.Text = StrConv(B154.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B154.Text) = False Then
@@ -207,7 +207,7 @@ Partial Public Class GB0画111
                 objFocusObj = B154
             End If
         Else
-            B154.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B154.Text))
+            B154.Text = String.Format("{0:###,###,###,##0}", CDec(B154.Text))
         End If
         B295.Text = StrConv(B295.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B295.Text) = False Then
@@ -217,7 +217,7 @@ Partial Public Class GB0画111
                 objFocusObj = B295
             End If
         Else
-            B295.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B295.Text))
+            B295.Text = String.Format("{0:###,###,###,##0}", CDec(B295.Text))
         End If
         B77.Text = StrConv(B77.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B77.Text) = False Then
@@ -227,7 +227,7 @@ Partial Public Class GB0画111
                 objFocusObj = B77
             End If
         Else
-            B77.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B77.Text))
+            B77.Text = String.Format("{0:###,###,###,##0}", CDec(B77.Text))
         End If
         B296.Text = StrConv(B296.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B296.Text) = False Then
@@ -237,7 +237,7 @@ Partial Public Class GB0画111
                 objFocusObj = B296
             End If
         Else
-            B296.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B296.Text))
+            B296.Text = String.Format("{0:###,###,###,##0}", CDec(B296.Text))
         End If
         B78.Text = StrConv(B78.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B78.Text) = False Then
@@ -247,7 +247,7 @@ Partial Public Class GB0画111
                 objFocusObj = B78
             End If
         Else
-            B78.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B78.Text))
+            B78.Text = String.Format("{0:###,###,###,##0}", CDec(B78.Text))
         End If
         B473.Text = StrConv(B473.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B473.Text) = False Then
@@ -257,7 +257,7 @@ Partial Public Class GB0画111
                 objFocusObj = B473
             End If
         Else
-            B473.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B473.Text))
+            B473.Text = String.Format("{0:###,###,###,##0}", CDec(B473.Text))
         End If
         B79.Text = StrConv(B79.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B79.Text) = False Then
@@ -267,7 +267,7 @@ Partial Public Class GB0画111
                 objFocusObj = B79
             End If
         Else
-            B79.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B79.Text))
+            B79.Text = String.Format("{0:###,###,###,##0}", CDec(B79.Text))
         End If
         B298.Text = StrConv(B298.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B298.Text) = False Then
@@ -277,7 +277,7 @@ Partial Public Class GB0画111
                 objFocusObj = B298
             End If
         Else
-            B298.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B298.Text))
+            B298.Text = String.Format("{0:###,###,###,##0}", CDec(B298.Text))
         End If
         B84.Text = StrConv(B84.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B84.Text) = False Then
@@ -287,7 +287,7 @@ Partial Public Class GB0画111
                 objFocusObj = B84
             End If
         Else
-            B84.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B84.Text))
+            B84.Text = String.Format("{0:###,###,###,##0}", CDec(B84.Text))
         End If
         B207.Text = StrConv(B207.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B207.Text) = False Then
@@ -297,7 +297,7 @@ Partial Public Class GB0画111
                 objFocusObj = B207
             End If
         Else
-            B207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B207.Text))
+            B207.Text = String.Format("{0:###,###,###,##0}", CDec(B207.Text))
         End If
         B309.Text = StrConv(B309.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B309.Text) = False Then
@@ -307,7 +307,7 @@ Partial Public Class GB0画111
                 objFocusObj = B309
             End If
         Else
-            B309.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B309.Text))
+            B309.Text = String.Format("{0:###,###,###,##0}", CDec(B309.Text))
         End If
         B33.Text = StrConv(B33.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B33.Text) = False Then
@@ -317,7 +317,7 @@ Partial Public Class GB0画111
                 objFocusObj = B33
             End If
         Else
-            B33.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B33.Text))
+            B33.Text = String.Format("{0:###,###,###,##0}", CDec(B33.Text))
         End If
         B312.Text = StrConv(B312.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B312.Text) = False Then
@@ -327,7 +327,7 @@ Partial Public Class GB0画111
                 objFocusObj = B312
             End If
         Else
-            B312.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B312.Text))
+            B312.Text = String.Format("{0:###,###,###,##0}", CDec(B312.Text))
         End If
         B320.Text = StrConv(B320.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B320.Text) = False Then
@@ -337,7 +337,7 @@ Partial Public Class GB0画111
                 objFocusObj = B320
             End If
         Else
-            B320.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B320.Text))
+            B320.Text = String.Format("{0:###,###,###,##0}", CDec(B320.Text))
         End If
         B208.Text = StrConv(B208.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B208.Text) = False Then
@@ -347,7 +347,7 @@ Partial Public Class GB0画111
                 objFocusObj = B208
             End If
         Else
-            B208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B208.Text))
+            B208.Text = String.Format("{0:###,###,###,##0}", CDec(B208.Text))
         End If
         B301.Text = StrConv(B301.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B301.Text) = False Then
@@ -357,7 +357,7 @@ Partial Public Class GB0画111
                 objFocusObj = B301
             End If
         Else
-            B301.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B301.Text))
+            B301.Text = String.Format("{0:###,###,###,##0}", CDec(B301.Text))
         End If
         B210.Text = StrConv(B210.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B210.Text) = False Then
@@ -367,7 +367,7 @@ Partial Public Class GB0画111
                 objFocusObj = B210
             End If
         Else
-            B210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B210.Text))
+            B210.Text = String.Format("{0:###,###,###,##0}", CDec(B210.Text))
         End If
         B482.Text = StrConv(B482.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B482.Text) = False Then
@@ -377,7 +377,7 @@ Partial Public Class GB0画111
                 objFocusObj = B482
             End If
         Else
-            B482.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B482.Text))
+            B482.Text = String.Format("{0:###,###,###,##0}", CDec(B482.Text))
         End If
         B313.Text = StrConv(B313.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B313.Text) = False Then
@@ -387,7 +387,7 @@ Partial Public Class GB0画111
                 objFocusObj = B313
             End If
         Else
-            B313.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B313.Text))
+            B313.Text = String.Format("{0:###,###,###,##0}", CDec(B313.Text))
         End If
         B322.Text = StrConv(B322.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B322.Text) = False Then
@@ -397,7 +397,7 @@ Partial Public Class GB0画111
                 objFocusObj = B322
             End If
         Else
-            B322.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B322.Text))
+            B322.Text = String.Format("{0:###,###,###,##0}", CDec(B322.Text))
         End If
         B209.Text = StrConv(B209.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B209.Text) = False Then
@@ -407,7 +407,7 @@ Partial Public Class GB0画111
                 objFocusObj = B209
             End If
         Else
-            B209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B209.Text))
+            B209.Text = String.Format("{0:###,###,###,##0}", CDec(B209.Text))
         End If
         B302.Text = StrConv(B302.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B302.Text) = False Then
@@ -417,7 +417,7 @@ Partial Public Class GB0画111
                 objFocusObj = B302
             End If
         Else
-            B302.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B302.Text))
+            B302.Text = String.Format("{0:###,###,###,##0}", CDec(B302.Text))
         End If
         B211.Text = StrConv(B211.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B211.Text) = False Then
@@ -427,7 +427,7 @@ Partial Public Class GB0画111
                 objFocusObj = B211
             End If
         Else
-            B211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B211.Text))
+            B211.Text = String.Format("{0:###,###,###,##0}", CDec(B211.Text))
         End If
         B483.Text = StrConv(B483.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B483.Text) = False Then
@@ -437,7 +437,7 @@ Partial Public Class GB0画111
                 objFocusObj = B483
             End If
         Else
-            B483.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B483.Text))
+            B483.Text = String.Format("{0:###,###,###,##0}", CDec(B483.Text))
         End If
         B488.Text = StrConv(B488.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B488.Text) = False Then
@@ -447,7 +447,7 @@ Partial Public Class GB0画111
                 objFocusObj = B488
             End If
         Else
-            B488.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B488.Text))
+            B488.Text = String.Format("{0:###,###,###,##0}", CDec(B488.Text))
         End If
         B489.Text = StrConv(B489.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B489.Text) = False Then
@@ -457,7 +457,7 @@ Partial Public Class GB0画111
                 objFocusObj = B489
             End If
         Else
-            B489.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B489.Text))
+            B489.Text = String.Format("{0:###,###,###,##0}", CDec(B489.Text))
         End If
         B474.Text = StrConv(B474.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B474.Text) = False Then
@@ -467,7 +467,7 @@ Partial Public Class GB0画111
                 objFocusObj = B474
             End If
         Else
-            B474.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B474.Text))
+            B474.Text = String.Format("{0:###,###,###,##0}", CDec(B474.Text))
         End If
         B475.Text = StrConv(B475.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B475.Text) = False Then
@@ -477,7 +477,7 @@ Partial Public Class GB0画111
                 objFocusObj = B475
             End If
         Else
-            B475.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B475.Text))
+            B475.Text = String.Format("{0:###,###,###,##0}", CDec(B475.Text))
         End If
         B484.Text = StrConv(B484.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B484.Text) = False Then
@@ -487,7 +487,7 @@ Partial Public Class GB0画111
                 objFocusObj = B484
             End If
         Else
-            B484.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B484.Text))
+            B484.Text = String.Format("{0:###,###,###,##0}", CDec(B484.Text))
         End If
         ' YB4_2 follows the same rule as the B fields and is one of the eight terms of B300.
         YB4_2.Text = StrConv(YB4_2.Text, VbStrConv.Narrow, 0)
@@ -498,7 +498,7 @@ Partial Public Class GB0画111
                 objFocusObj = YB4_2
             End If
         Else
-            YB4_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB4_2.Text))
+            YB4_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB4_2.Text))
         End If
         B315.Text = StrConv(B315.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B315.Text) = False Then
@@ -508,7 +508,7 @@ Partial Public Class GB0画111
                 objFocusObj = B315
             End If
         Else
-            B315.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B315.Text))
+            B315.Text = String.Format("{0:###,###,###,##0}", CDec(B315.Text))
         End If
         B476.Text = StrConv(B476.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B476.Text) = False Then
@@ -518,7 +518,7 @@ Partial Public Class GB0画111
                 objFocusObj = B476
             End If
         Else
-            B476.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B476.Text))
+            B476.Text = String.Format("{0:###,###,###,##0}", CDec(B476.Text))
         End If
         B477.Text = StrConv(B477.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B477.Text) = False Then
@@ -528,7 +528,7 @@ Partial Public Class GB0画111
                 objFocusObj = B477
             End If
         Else
-            B477.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B477.Text))
+            B477.Text = String.Format("{0:###,###,###,##0}", CDec(B477.Text))
         End If
         B478.Text = StrConv(B478.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B478.Text) = False Then
@@ -538,7 +538,7 @@ Partial Public Class GB0画111
                 objFocusObj = B478
             End If
         Else
-            B478.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B478.Text))
+            B478.Text = String.Format("{0:###,###,###,##0}", CDec(B478.Text))
         End If
         B485.Text = StrConv(B485.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B485.Text) = False Then
@@ -548,7 +548,7 @@ Partial Public Class GB0画111
                 objFocusObj = B485
             End If
         Else
-            B485.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B485.Text))
+            B485.Text = String.Format("{0:###,###,###,##0}", CDec(B485.Text))
         End If
         B90.Text = StrConv(B90.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B90.Text) = False Then
@@ -558,7 +558,7 @@ Partial Public Class GB0画111
                 objFocusObj = B90
             End If
         Else
-            B90.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B90.Text))
+            B90.Text = String.Format("{0:###,###,###,##0}", CDec(B90.Text))
         End If
         YB5_2.Text = StrConv(YB5_2.Text, VbStrConv.Narrow, 0)
         If IsNumeric(YB5_2.Text) = False Then
@@ -568,7 +568,7 @@ Partial Public Class GB0画111
                 objFocusObj = YB5_2
             End If
         Else
-            YB5_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB5_2.Text))
+            YB5_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB5_2.Text))
         End If
         B254.Text = StrConv(B254.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B254.Text) = False Then
@@ -578,7 +578,7 @@ Partial Public Class GB0画111
                 objFocusObj = B254
             End If
         Else
-            B254.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B254.Text))
+            B254.Text = String.Format("{0:###,###,###,##0}", CDec(B254.Text))
         End If
         YB6_2.Text = StrConv(YB6_2.Text, VbStrConv.Narrow, 0)
         If IsNumeric(YB6_2.Text) = False Then
@@ -588,7 +588,7 @@ Partial Public Class GB0画111
                 objFocusObj = YB6_2
             End If
         Else
-            YB6_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB6_2.Text))
+            YB6_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB6_2.Text))
         End If
         B255.Text = StrConv(B255.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B255.Text) = False Then
@@ -598,7 +598,7 @@ Partial Public Class GB0画111
                 objFocusObj = B255
             End If
         Else
-            B255.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B255.Text))
+            B255.Text = String.Format("{0:###,###,###,##0}", CDec(B255.Text))
         End If
         B35.Text = StrConv(B35.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B35.Text) = False Then
@@ -608,7 +608,7 @@ Partial Public Class GB0画111
                 objFocusObj = B35
             End If
         Else
-            B35.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B35.Text))
+            B35.Text = String.Format("{0:###,###,###,##0}", CDec(B35.Text))
         End If
         B317.Text = StrConv(B317.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B317.Text) = False Then
@@ -618,7 +618,7 @@ Partial Public Class GB0画111
                 objFocusObj = B317
             End If
         Else
-            B317.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B317.Text))
+            B317.Text = String.Format("{0:###,###,###,##0}", CDec(B317.Text))
         End If
         B91.Text = StrConv(B91.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B91.Text) = False Then
@@ -628,7 +628,7 @@ Partial Public Class GB0画111
                 objFocusObj = B91
             End If
         Else
-            B91.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B91.Text))
+            B91.Text = String.Format("{0:###,###,###,##0}", CDec(B91.Text))
         End If
         B37.Text = StrConv(B37.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B37.Text) = False Then
@@ -638,7 +638,7 @@ Partial Public Class GB0画111
                 objFocusObj = B37
             End If
         Else
-            B37.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B37.Text))
+            B37.Text = String.Format("{0:###,###,###,##0}", CDec(B37.Text))
         End If
         B93.Text = StrConv(B93.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B93.Text) = False Then
@@ -648,7 +648,7 @@ Partial Public Class GB0画111
                 objFocusObj = B93
             End If
         Else
-            B93.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B93.Text))
+            B93.Text = String.Format("{0:###,###,###,##0}", CDec(B93.Text))
         End If
         B259.Text = StrConv(B259.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B259.Text) = False Then
@@ -658,7 +658,7 @@ Partial Public Class GB0画111
                 objFocusObj = B259
             End If
         Else
-            B259.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B259.Text))
+            B259.Text = String.Format("{0:###,###,###,##0}", CDec(B259.Text))
         End If
         B201.Text = StrConv(B201.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B201.Text) = False Then
@@ -668,7 +668,7 @@ Partial Public Class GB0画111
                 objFocusObj = B201
             End If
         Else
-            B201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B201.Text))
+            B201.Text = String.Format("{0:###,###,###,##0}", CDec(B201.Text))
         End If
         B491.Text = StrConv(B491.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B491.Text) = False Then
@@ -678,7 +678,7 @@ Partial Public Class GB0画111
                 objFocusObj = B491
             End If
         Else
-            B491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B491.Text))
+            B491.Text = String.Format("{0:###,###,###,##0}", CDec(B491.Text))
         End If
         B39.Text = StrConv(B39.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B39.Text) = False Then
@@ -688,7 +688,7 @@ Partial Public Class GB0画111
                 objFocusObj = B39
             End If
         Else
-            B39.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B39.Text))
+            B39.Text = String.Format("{0:###,###,###,##0}", CDec(B39.Text))
         End If
         B36.Text = StrConv(B36.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B36.Text) = False Then
@@ -698,7 +698,7 @@ Partial Public Class GB0画111
                 objFocusObj = B36
             End If
         Else
-            B36.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B36.Text))
+            B36.Text = String.Format("{0:###,###,###,##0}", CDec(B36.Text))
         End If
         B185.Text = StrConv(B185.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B185.Text) = False Then
@@ -708,7 +708,7 @@ Partial Public Class GB0画111
                 objFocusObj = B185
             End If
         Else
-            B185.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B185.Text))
+            B185.Text = String.Format("{0:###,###,###,##0}", CDec(B185.Text))
         End If
         B38.Text = StrConv(B38.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B38.Text) = False Then
@@ -718,7 +718,7 @@ Partial Public Class GB0画111
                 objFocusObj = B38
             End If
         Else
-            B38.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B38.Text))
+            B38.Text = String.Format("{0:###,###,###,##0}", CDec(B38.Text))
         End If
         B94.Text = StrConv(B94.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B94.Text) = False Then
@@ -728,7 +728,7 @@ Partial Public Class GB0画111
                 objFocusObj = B94
             End If
         Else
-            B94.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B94.Text))
+            B94.Text = String.Format("{0:###,###,###,##0}", CDec(B94.Text))
         End If
         B92.Text = StrConv(B92.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B92.Text) = False Then
@@ -738,7 +738,7 @@ Partial Public Class GB0画111
                 objFocusObj = B92
             End If
         Else
-            B92.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B92.Text))
+            B92.Text = String.Format("{0:###,###,###,##0}", CDec(B92.Text))
         End If
         B325.Text = StrConv(B325.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B325.Text) = False Then
@@ -748,7 +748,7 @@ Partial Public Class GB0画111
                 objFocusObj = B325
             End If
         Else
-            B325.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B325.Text))
+            B325.Text = String.Format("{0:###,###,###,##0}", CDec(B325.Text))
         End If
         ' B44 is the base of B42, which adds a stored figure looked up with 前月. A rejected entry
         ' here still lets that lookup run, with B44 counted as 0.
@@ -760,7 +760,7 @@ Partial Public Class GB0画111
                 objFocusObj = B44
             End If
         Else
-            B44.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B44.Text))
+            B44.Text = String.Format("{0:###,###,###,##0}", CDec(B44.Text))
         End If
         ' B96 feeds B100, B108 and the B率1 denominator. A rejected entry becomes 0, which can make
         ' B96 - B101 zero and so force B率1 to 0.00.
@@ -772,7 +772,7 @@ Partial Public Class GB0画111
                 objFocusObj = B96
             End If
         Else
-            B96.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B96.Text))
+            B96.Text = String.Format("{0:###,###,###,##0}", CDec(B96.Text))
         End If
         B97.Text = StrConv(B97.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B97.Text) = False Then
@@ -782,7 +782,7 @@ Partial Public Class GB0画111
                 objFocusObj = B97
             End If
         Else
-            B97.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B97.Text))
+            B97.Text = String.Format("{0:###,###,###,##0}", CDec(B97.Text))
         End If
         B98.Text = StrConv(B98.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B98.Text) = False Then
@@ -792,7 +792,7 @@ Partial Public Class GB0画111
                 objFocusObj = B98
             End If
         Else
-            B98.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B98.Text))
+            B98.Text = String.Format("{0:###,###,###,##0}", CDec(B98.Text))
         End If
         B99.Text = StrConv(B99.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B99.Text) = False Then
@@ -802,7 +802,7 @@ Partial Public Class GB0画111
                 objFocusObj = B99
             End If
         Else
-            B99.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B99.Text))
+            B99.Text = String.Format("{0:###,###,###,##0}", CDec(B99.Text))
         End If
         ' B101 is subtracted in the B率1 denominator and added into B113, which is subtracted in
         ' the B率3 denominator.
@@ -814,7 +814,7 @@ Partial Public Class GB0画111
                 objFocusObj = B101
             End If
         Else
-            B101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B101.Text))
+            B101.Text = String.Format("{0:###,###,###,##0}", CDec(B101.Text))
         End If
         ' B102 feeds B106, B108 and the B率2 denominator. A zero here together with a zero B107
         ' gives a B率2 of 0.00.
@@ -826,7 +826,7 @@ Partial Public Class GB0画111
                 objFocusObj = B102
             End If
         Else
-            B102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B102.Text))
+            B102.Text = String.Format("{0:###,###,###,##0}", CDec(B102.Text))
         End If
         B103.Text = StrConv(B103.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B103.Text) = False Then
@@ -836,7 +836,7 @@ Partial Public Class GB0画111
                 objFocusObj = B103
             End If
         Else
-            B103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B103.Text))
+            B103.Text = String.Format("{0:###,###,###,##0}", CDec(B103.Text))
         End If
         B104.Text = StrConv(B104.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B104.Text) = False Then
@@ -846,7 +846,7 @@ Partial Public Class GB0画111
                 objFocusObj = B104
             End If
         Else
-            B104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B104.Text))
+            B104.Text = String.Format("{0:###,###,###,##0}", CDec(B104.Text))
         End If
         B105.Text = StrConv(B105.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B105.Text) = False Then
@@ -856,7 +856,7 @@ Partial Public Class GB0画111
                 objFocusObj = B105
             End If
         Else
-            B105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B105.Text))
+            B105.Text = String.Format("{0:###,###,###,##0}", CDec(B105.Text))
         End If
         B107.Text = StrConv(B107.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B107.Text) = False Then
@@ -866,7 +866,7 @@ Partial Public Class GB0画111
                 objFocusObj = B107
             End If
         Else
-            B107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B107.Text))
+            B107.Text = String.Format("{0:###,###,###,##0}", CDec(B107.Text))
         End If
         B114.Text = StrConv(B114.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B114.Text) = False Then
@@ -876,7 +876,7 @@ Partial Public Class GB0画111
                 objFocusObj = B114
             End If
         Else
-            B114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B114.Text))
+            B114.Text = String.Format("{0:###,###,###,##0}", CDec(B114.Text))
         End If
         B115.Text = StrConv(B115.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B115.Text) = False Then
@@ -886,7 +886,7 @@ Partial Public Class GB0画111
                 objFocusObj = B115
             End If
         Else
-            B115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B115.Text))
+            B115.Text = String.Format("{0:###,###,###,##0}", CDec(B115.Text))
         End If
         B116.Text = StrConv(B116.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B116.Text) = False Then
@@ -896,7 +896,7 @@ Partial Public Class GB0画111
                 objFocusObj = B116
             End If
         Else
-            B116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B116.Text))
+            B116.Text = String.Format("{0:###,###,###,##0}", CDec(B116.Text))
         End If
         B117.Text = StrConv(B117.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B117.Text) = False Then
@@ -906,7 +906,7 @@ Partial Public Class GB0画111
                 objFocusObj = B117
             End If
         Else
-            B117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B117.Text))
+            B117.Text = String.Format("{0:###,###,###,##0}", CDec(B117.Text))
         End If
         B119.Text = StrConv(B119.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B119.Text) = False Then
@@ -916,7 +916,7 @@ Partial Public Class GB0画111
                 objFocusObj = B119
             End If
         Else
-            B119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B119.Text))
+            B119.Text = String.Format("{0:###,###,###,##0}", CDec(B119.Text))
         End If
         B120.Text = StrConv(B120.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B120.Text) = False Then
@@ -926,7 +926,7 @@ Partial Public Class GB0画111
                 objFocusObj = B120
             End If
         Else
-            B120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B120.Text))
+            B120.Text = String.Format("{0:###,###,###,##0}", CDec(B120.Text))
         End If
         B121.Text = StrConv(B121.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B121.Text) = False Then
@@ -936,7 +936,7 @@ Partial Public Class GB0画111
                 objFocusObj = B121
             End If
         Else
-            B121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B121.Text))
+            B121.Text = String.Format("{0:###,###,###,##0}", CDec(B121.Text))
         End If
         B122.Text = StrConv(B122.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B122.Text) = False Then
@@ -946,7 +946,7 @@ Partial Public Class GB0画111
                 objFocusObj = B122
             End If
         Else
-            B122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B122.Text))
+            B122.Text = String.Format("{0:###,###,###,##0}", CDec(B122.Text))
         End If
         B124.Text = StrConv(B124.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B124.Text) = False Then
@@ -956,7 +956,7 @@ Partial Public Class GB0画111
                 objFocusObj = B124
             End If
         Else
-            B124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B124.Text))
+            B124.Text = String.Format("{0:###,###,###,##0}", CDec(B124.Text))
         End If
         B125.Text = StrConv(B125.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B125.Text) = False Then
@@ -966,7 +966,7 @@ Partial Public Class GB0画111
                 objFocusObj = B125
             End If
         Else
-            B125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B125.Text))
+            B125.Text = String.Format("{0:###,###,###,##0}", CDec(B125.Text))
         End If
         B126.Text = StrConv(B126.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B126.Text) = False Then
@@ -976,7 +976,7 @@ Partial Public Class GB0画111
                 objFocusObj = B126
             End If
         Else
-            B126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B126.Text))
+            B126.Text = String.Format("{0:###,###,###,##0}", CDec(B126.Text))
         End If
         B127.Text = StrConv(B127.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B127.Text) = False Then
@@ -986,7 +986,7 @@ Partial Public Class GB0画111
                 objFocusObj = B127
             End If
         Else
-            B127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B127.Text))
+            B127.Text = String.Format("{0:###,###,###,##0}", CDec(B127.Text))
         End If
         B129.Text = StrConv(B129.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B129.Text) = False Then
@@ -996,7 +996,7 @@ Partial Public Class GB0画111
                 objFocusObj = B129
             End If
         Else
-            B129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B129.Text))
+            B129.Text = String.Format("{0:###,###,###,##0}", CDec(B129.Text))
         End If
         B130.Text = StrConv(B130.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B130.Text) = False Then
@@ -1006,7 +1006,7 @@ Partial Public Class GB0画111
                 objFocusObj = B130
             End If
         Else
-            B130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B130.Text))
+            B130.Text = String.Format("{0:###,###,###,##0}", CDec(B130.Text))
         End If
         B131.Text = StrConv(B131.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B131.Text) = False Then
@@ -1016,7 +1016,7 @@ Partial Public Class GB0画111
                 objFocusObj = B131
             End If
         Else
-            B131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B131.Text))
+            B131.Text = String.Format("{0:###,###,###,##0}", CDec(B131.Text))
         End If
         B132.Text = StrConv(B132.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B132.Text) = False Then
@@ -1026,7 +1026,7 @@ Partial Public Class GB0画111
                 objFocusObj = B132
             End If
         Else
-            B132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B132.Text))
+            B132.Text = String.Format("{0:###,###,###,##0}", CDec(B132.Text))
         End If
         B134.Text = StrConv(B134.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B134.Text) = False Then
@@ -1036,7 +1036,7 @@ Partial Public Class GB0画111
                 objFocusObj = B134
             End If
         Else
-            B134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B134.Text))
+            B134.Text = String.Format("{0:###,###,###,##0}", CDec(B134.Text))
         End If
         B135.Text = StrConv(B135.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B135.Text) = False Then
@@ -1046,7 +1046,7 @@ Partial Public Class GB0画111
                 objFocusObj = B135
             End If
         Else
-            B135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B135.Text))
+            B135.Text = String.Format("{0:###,###,###,##0}", CDec(B135.Text))
         End If
         B136.Text = StrConv(B136.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B136.Text) = False Then
@@ -1056,7 +1056,7 @@ Partial Public Class GB0画111
                 objFocusObj = B136
             End If
         Else
-            B136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B136.Text))
+            B136.Text = String.Format("{0:###,###,###,##0}", CDec(B136.Text))
         End If
         B137.Text = StrConv(B137.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B137.Text) = False Then
@@ -1066,7 +1066,7 @@ Partial Public Class GB0画111
                 objFocusObj = B137
             End If
         Else
-            B137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B137.Text))
+            B137.Text = String.Format("{0:###,###,###,##0}", CDec(B137.Text))
         End If
         B278.Text = StrConv(B278.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B278.Text) = False Then
@@ -1076,7 +1076,7 @@ Partial Public Class GB0画111
                 objFocusObj = B278
             End If
         Else
-            B278.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B278.Text))
+            B278.Text = String.Format("{0:###,###,###,##0}", CDec(B278.Text))
         End If
         B279.Text = StrConv(B279.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B279.Text) = False Then
@@ -1086,7 +1086,7 @@ Partial Public Class GB0画111
                 objFocusObj = B279
             End If
         Else
-            B279.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B279.Text))
+            B279.Text = String.Format("{0:###,###,###,##0}", CDec(B279.Text))
         End If
         B280.Text = StrConv(B280.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B280.Text) = False Then
@@ -1096,7 +1096,7 @@ Partial Public Class GB0画111
                 objFocusObj = B280
             End If
         Else
-            B280.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B280.Text))
+            B280.Text = String.Format("{0:###,###,###,##0}", CDec(B280.Text))
         End If
         B281.Text = StrConv(B281.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B281.Text) = False Then
@@ -1106,7 +1106,7 @@ Partial Public Class GB0画111
                 objFocusObj = B281
             End If
         Else
-            B281.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B281.Text))
+            B281.Text = String.Format("{0:###,###,###,##0}", CDec(B281.Text))
         End If
         B159.Text = StrConv(B159.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B159.Text) = False Then
@@ -1116,7 +1116,7 @@ Partial Public Class GB0画111
                 objFocusObj = B159
             End If
         Else
-            B159.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B159.Text))
+            B159.Text = String.Format("{0:###,###,###,##0}", CDec(B159.Text))
         End If
         B160.Text = StrConv(B160.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B160.Text) = False Then
@@ -1126,7 +1126,7 @@ Partial Public Class GB0画111
                 objFocusObj = B160
             End If
         Else
-            B160.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B160.Text))
+            B160.Text = String.Format("{0:###,###,###,##0}", CDec(B160.Text))
         End If
         B161.Text = StrConv(B161.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B161.Text) = False Then
@@ -1136,7 +1136,7 @@ Partial Public Class GB0画111
                 objFocusObj = B161
             End If
         Else
-            B161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B161.Text))
+            B161.Text = String.Format("{0:###,###,###,##0}", CDec(B161.Text))
         End If
         B162.Text = StrConv(B162.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B162.Text) = False Then
@@ -1146,7 +1146,7 @@ Partial Public Class GB0画111
                 objFocusObj = B162
             End If
         Else
-            B162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B162.Text))
+            B162.Text = String.Format("{0:###,###,###,##0}", CDec(B162.Text))
         End If
         B139.Text = StrConv(B139.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B139.Text) = False Then
@@ -1156,7 +1156,7 @@ Partial Public Class GB0画111
                 objFocusObj = B139
             End If
         Else
-            B139.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B139.Text))
+            B139.Text = String.Format("{0:###,###,###,##0}", CDec(B139.Text))
         End If
         B140.Text = StrConv(B140.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B140.Text) = False Then
@@ -1166,7 +1166,7 @@ Partial Public Class GB0画111
                 objFocusObj = B140
             End If
         Else
-            B140.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B140.Text))
+            B140.Text = String.Format("{0:###,###,###,##0}", CDec(B140.Text))
         End If
         B141.Text = StrConv(B141.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B141.Text) = False Then
@@ -1176,7 +1176,7 @@ Partial Public Class GB0画111
                 objFocusObj = B141
             End If
         Else
-            B141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B141.Text))
+            B141.Text = String.Format("{0:###,###,###,##0}", CDec(B141.Text))
         End If
         B142.Text = StrConv(B142.Text, VbStrConv.Narrow, 0)
         If IsNumeric(B142.Text) = False Then
@@ -1186,7 +1186,7 @@ Partial Public Class GB0画111
                 objFocusObj = B142
             End If
         Else
-            B142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B142.Text))
+            B142.Text = String.Format("{0:###,###,###,##0}", CDec(B142.Text))
         End If
         YB7_1.Text = StrConv(YB7_1.Text, VbStrConv.Narrow, 0)
         If IsNumeric(YB7_1.Text) = False Then
@@ -1196,7 +1196,7 @@ Partial Public Class GB0画111
                 objFocusObj = YB7_1
             End If
         Else
-            YB7_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB7_1.Text))
+            YB7_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB7_1.Text))
         End If
         YB7_2.Text = StrConv(YB7_2.Text, VbStrConv.Narrow, 0)
         If IsNumeric(YB7_2.Text) = False Then
@@ -1206,7 +1206,7 @@ Partial Public Class GB0画111
                 objFocusObj = YB7_2
             End If
         Else
-            YB7_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB7_2.Text))
+            YB7_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB7_2.Text))
         End If
         YB8_1.Text = StrConv(YB8_1.Text, VbStrConv.Narrow, 0)
         If IsNumeric(YB8_1.Text) = False Then
@@ -1216,7 +1216,7 @@ Partial Public Class GB0画111
                 objFocusObj = YB8_1
             End If
         Else
-            YB8_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB8_1.Text))
+            YB8_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB8_1.Text))
         End If
         YB8_2.Text = StrConv(YB8_2.Text, VbStrConv.Narrow, 0)
         If IsNumeric(YB8_2.Text) = False Then
@@ -1226,7 +1226,7 @@ Partial Public Class GB0画111
                 objFocusObj = YB8_2
             End If
         Else
-            YB8_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB8_2.Text))
+            YB8_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB8_2.Text))
         End If
         YB9_1.Text = StrConv(YB9_1.Text, VbStrConv.Narrow, 0)
         If IsNumeric(YB9_1.Text) = False Then
@@ -1236,7 +1236,7 @@ Partial Public Class GB0画111
                 objFocusObj = YB9_1
             End If
         Else
-            YB9_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB9_1.Text))
+            YB9_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB9_1.Text))
         End If
         '絶対サイズでカット
         '備考01

@@ -41,7 +41,7 @@ Partial Public Class GB0画81
             ' "1,234,568". The totals later re-parse this rounded text, so a fraction never
             ' reaches any sum. The trailing 0 placeholder makes a zero show as "0" instead of an
             ' empty string.
-            B174.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B174.Text))
+            B174.Text = String.Format("{0:###,###,###,##0}", CDec(B174.Text))
         End If
 
         ' Each block repeats the same four steps. A new input field needs its own block placed
@@ -55,7 +55,7 @@ Partial Public Class GB0画81
                 SetFocus = B71
             End If
         Else
-            B71.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B71.Text))
+            B71.Text = String.Format("{0:###,###,###,##0}", CDec(B71.Text))
         End If
 
         B220.Text = StrConv(B220.Text, VbStrConv.Narrow)
@@ -66,7 +66,7 @@ Partial Public Class GB0画81
                 SetFocus = B220
             End If
         Else
-            B220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B220.Text))
+            B220.Text = String.Format("{0:###,###,###,##0}", CDec(B220.Text))
         End If
 
         B231.Text = StrConv(B231.Text, VbStrConv.Narrow)
@@ -77,7 +77,7 @@ Partial Public Class GB0画81
                 SetFocus = B231
             End If
         Else
-            B231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B231.Text))
+            B231.Text = String.Format("{0:###,###,###,##0}", CDec(B231.Text))
         End If
 
         B72.Text = StrConv(B72.Text, VbStrConv.Narrow)
@@ -88,7 +88,7 @@ Partial Public Class GB0画81
                 SetFocus = B72
             End If
         Else
-            B72.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B72.Text))
+            B72.Text = String.Format("{0:###,###,###,##0}", CDec(B72.Text))
         End If
 
         B175.Text = StrConv(B175.Text, VbStrConv.Narrow)
@@ -99,7 +99,7 @@ Partial Public Class GB0画81
                 SetFocus = B175
             End If
         Else
-            B175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B175.Text))
+            B175.Text = String.Format("{0:###,###,###,##0}", CDec(B175.Text))
         End If
 
         B186.Text = StrConv(B186.Text, VbStrConv.Narrow)
@@ -110,7 +110,7 @@ Partial Public Class GB0画81
                 SetFocus = B186
             End If
         Else
-            B186.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B186.Text))
+            B186.Text = String.Format("{0:###,###,###,##0}", CDec(B186.Text))
         End If
 
         B73.Text = StrConv(B73.Text, VbStrConv.Narrow)
@@ -121,7 +121,7 @@ Partial Public Class GB0画81
                 SetFocus = B73
             End If
         Else
-            B73.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B73.Text))
+            B73.Text = String.Format("{0:###,###,###,##0}", CDec(B73.Text))
         End If
 
         B176.Text = StrConv(B176.Text, VbStrConv.Narrow)
@@ -132,7 +132,7 @@ Partial Public Class GB0画81
                 SetFocus = B176
             End If
         Else
-            B176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B176.Text))
+            B176.Text = String.Format("{0:###,###,###,##0}", CDec(B176.Text))
         End If
 
         B75.Text = StrConv(B75.Text, VbStrConv.Narrow)
@@ -143,7 +143,7 @@ Partial Public Class GB0画81
                 SetFocus = B75
             End If
         Else
-            B75.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B75.Text))
+            B75.Text = String.Format("{0:###,###,###,##0}", CDec(B75.Text))
         End If
 
         B221.Text = StrConv(B221.Text, VbStrConv.Narrow)
@@ -154,7 +154,7 @@ Partial Public Class GB0画81
                 SetFocus = B221
             End If
         Else
-            B221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B221.Text))
+            B221.Text = String.Format("{0:###,###,###,##0}", CDec(B221.Text))
         End If
 
         B233.Text = StrConv(B233.Text, VbStrConv.Narrow)
@@ -165,7 +165,7 @@ Partial Public Class GB0画81
                 SetFocus = B233
             End If
         Else
-            B233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B233.Text))
+            B233.Text = String.Format("{0:###,###,###,##0}", CDec(B233.Text))
         End If
 
         B246.Text = StrConv(B246.Text, VbStrConv.Narrow)
@@ -176,7 +176,7 @@ Partial Public Class GB0画81
                 SetFocus = B246
             End If
         Else
-            B246.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B246.Text))
+            B246.Text = String.Format("{0:###,###,###,##0}", CDec(B246.Text))
         End If
 
         B177.Text = StrConv(B177.Text, VbStrConv.Narrow)
@@ -187,7 +187,7 @@ Partial Public Class GB0画81
                 SetFocus = B177
             End If
         Else
-            B177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B177.Text))
+            B177.Text = String.Format("{0:###,###,###,##0}", CDec(B177.Text))
         End If
 
         B188.Text = StrConv(B188.Text, VbStrConv.Narrow)
@@ -198,7 +198,7 @@ Partial Public Class GB0画81
                 SetFocus = B188
             End If
         Else
-            B188.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B188.Text))
+            B188.Text = String.Format("{0:###,###,###,##0}", CDec(B188.Text))
         End If
 
         B152.Text = StrConv(B152.Text, VbStrConv.Narrow)
@@ -209,7 +209,7 @@ Partial Public Class GB0画81
                 SetFocus = B152
             End If
         Else
-            B152.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B152.Text))
+            B152.Text = String.Format("{0:###,###,###,##0}", CDec(B152.Text))
         End If
 
         B154.Text = StrConv(B154.Text, VbStrConv.Narrow)
@@ -220,7 +220,7 @@ Partial Public Class GB0画81
                 SetFocus = B154
             End If
         Else
-            B154.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B154.Text))
+            B154.Text = String.Format("{0:###,###,###,##0}", CDec(B154.Text))
         End If
 
         B77.Text = StrConv(B77.Text, VbStrConv.Narrow)
@@ -231,7 +231,7 @@ Partial Public Class GB0画81
                 SetFocus = B77
             End If
         Else
-            B77.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B77.Text))
+            B77.Text = String.Format("{0:###,###,###,##0}", CDec(B77.Text))
         End If
 
         B30.Text = StrConv(B30.Text, VbStrConv.Narrow)
@@ -242,7 +242,7 @@ Partial Public Class GB0画81
                 SetFocus = B30
             End If
         Else
-            B30.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B30.Text))
+            B30.Text = String.Format("{0:###,###,###,##0}", CDec(B30.Text))
         End If
 
         B78.Text = StrConv(B78.Text, VbStrConv.Narrow)
@@ -253,7 +253,7 @@ Partial Public Class GB0画81
                 SetFocus = B78
             End If
         Else
-            B78.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B78.Text))
+            B78.Text = String.Format("{0:###,###,###,##0}", CDec(B78.Text))
         End If
 
         B293.Text = StrConv(B293.Text, VbStrConv.Narrow)
@@ -264,7 +264,7 @@ Partial Public Class GB0画81
                 SetFocus = B293
             End If
         Else
-            B293.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B293.Text))
+            B293.Text = String.Format("{0:###,###,###,##0}", CDec(B293.Text))
         End If
 
         B79.Text = StrConv(B79.Text, VbStrConv.Narrow)
@@ -275,7 +275,7 @@ Partial Public Class GB0画81
                 SetFocus = B79
             End If
         Else
-            B79.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B79.Text))
+            B79.Text = String.Format("{0:###,###,###,##0}", CDec(B79.Text))
         End If
 
         B294.Text = StrConv(B294.Text, VbStrConv.Narrow)
@@ -286,7 +286,7 @@ Partial Public Class GB0画81
                 SetFocus = B294
             End If
         Else
-            B294.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B294.Text))
+            B294.Text = String.Format("{0:###,###,###,##0}", CDec(B294.Text))
         End If
 
         B295.Text = StrConv(B295.Text, VbStrConv.Narrow)
@@ -297,7 +297,7 @@ Partial Public Class GB0画81
                 SetFocus = B295
             End If
         Else
-            B295.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B295.Text))
+            B295.Text = String.Format("{0:###,###,###,##0}", CDec(B295.Text))
         End If
 
         B305.Text = StrConv(B305.Text, VbStrConv.Narrow)
@@ -308,7 +308,7 @@ Partial Public Class GB0画81
                 SetFocus = B305
             End If
         Else
-            B305.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B305.Text))
+            B305.Text = String.Format("{0:###,###,###,##0}", CDec(B305.Text))
         End If
 
         B296.Text = StrConv(B296.Text, VbStrConv.Narrow)
@@ -319,7 +319,7 @@ Partial Public Class GB0画81
                 SetFocus = B296
             End If
         Else
-            B296.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B296.Text))
+            B296.Text = String.Format("{0:###,###,###,##0}", CDec(B296.Text))
         End If
 
         B306.Text = StrConv(B306.Text, VbStrConv.Narrow)
@@ -330,7 +330,7 @@ Partial Public Class GB0画81
                 SetFocus = B306
             End If
         Else
-            B306.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B306.Text))
+            B306.Text = String.Format("{0:###,###,###,##0}", CDec(B306.Text))
         End If
 
         B473.Text = StrConv(B473.Text, VbStrConv.Narrow)
@@ -341,7 +341,7 @@ Partial Public Class GB0画81
                 SetFocus = B473
             End If
         Else
-            B473.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B473.Text))
+            B473.Text = String.Format("{0:###,###,###,##0}", CDec(B473.Text))
         End If
 
         B82.Text = StrConv(B82.Text, VbStrConv.Narrow)
@@ -352,7 +352,7 @@ Partial Public Class GB0画81
                 SetFocus = B82
             End If
         Else
-            B82.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B82.Text))
+            B82.Text = String.Format("{0:###,###,###,##0}", CDec(B82.Text))
         End If
 
         B298.Text = StrConv(B298.Text, VbStrConv.Narrow)
@@ -363,7 +363,7 @@ Partial Public Class GB0画81
                 SetFocus = B298
             End If
         Else
-            B298.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B298.Text))
+            B298.Text = String.Format("{0:###,###,###,##0}", CDec(B298.Text))
         End If
 
         B247.Text = StrConv(B247.Text, VbStrConv.Narrow)
@@ -374,7 +374,7 @@ Partial Public Class GB0画81
                 SetFocus = B247
             End If
         Else
-            B247.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B247.Text))
+            B247.Text = String.Format("{0:###,###,###,##0}", CDec(B247.Text))
         End If
 
         B207.Text = StrConv(B207.Text, VbStrConv.Narrow)
@@ -385,7 +385,7 @@ Partial Public Class GB0画81
                 SetFocus = B207
             End If
         Else
-            B207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B207.Text))
+            B207.Text = String.Format("{0:###,###,###,##0}", CDec(B207.Text))
         End If
 
         B156.Text = StrConv(B156.Text, VbStrConv.Narrow)
@@ -396,7 +396,7 @@ Partial Public Class GB0画81
                 SetFocus = B156
             End If
         Else
-            B156.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B156.Text))
+            B156.Text = String.Format("{0:###,###,###,##0}", CDec(B156.Text))
         End If
 
         B33.Text = StrConv(B33.Text, VbStrConv.Narrow)
@@ -407,7 +407,7 @@ Partial Public Class GB0画81
                 SetFocus = B33
             End If
         Else
-            B33.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B33.Text))
+            B33.Text = String.Format("{0:###,###,###,##0}", CDec(B33.Text))
         End If
 
         B84.Text = StrConv(B84.Text, VbStrConv.Narrow)
@@ -418,7 +418,7 @@ Partial Public Class GB0画81
                 SetFocus = B84
             End If
         Else
-            B84.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B84.Text))
+            B84.Text = String.Format("{0:###,###,###,##0}", CDec(B84.Text))
         End If
 
         B208.Text = StrConv(B208.Text, VbStrConv.Narrow)
@@ -429,7 +429,7 @@ Partial Public Class GB0画81
                 SetFocus = B208
             End If
         Else
-            B208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B208.Text))
+            B208.Text = String.Format("{0:###,###,###,##0}", CDec(B208.Text))
         End If
 
         B301.Text = StrConv(B301.Text, VbStrConv.Narrow)
@@ -440,7 +440,7 @@ Partial Public Class GB0画81
                 SetFocus = B301
             End If
         Else
-            B301.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B301.Text))
+            B301.Text = String.Format("{0:###,###,###,##0}", CDec(B301.Text))
         End If
 
         B210.Text = StrConv(B210.Text, VbStrConv.Narrow)
@@ -451,7 +451,7 @@ Partial Public Class GB0画81
                 SetFocus = B210
             End If
         Else
-            B210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B210.Text))
+            B210.Text = String.Format("{0:###,###,###,##0}", CDec(B210.Text))
         End If
 
         B209.Text = StrConv(B209.Text, VbStrConv.Narrow)
@@ -462,7 +462,7 @@ Partial Public Class GB0画81
                 SetFocus = B209
             End If
         Else
-            B209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B209.Text))
+            B209.Text = String.Format("{0:###,###,###,##0}", CDec(B209.Text))
         End If
 
         B302.Text = StrConv(B302.Text, VbStrConv.Narrow)
@@ -473,7 +473,7 @@ Partial Public Class GB0画81
                 SetFocus = B302
             End If
         Else
-            B302.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B302.Text))
+            B302.Text = String.Format("{0:###,###,###,##0}", CDec(B302.Text))
         End If
 
         B211.Text = StrConv(B211.Text, VbStrConv.Narrow)
@@ -484,7 +484,7 @@ Partial Public Class GB0画81
                 SetFocus = B211
             End If
         Else
-            B211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B211.Text))
+            B211.Text = String.Format("{0:###,###,###,##0}", CDec(B211.Text))
         End If
 
         B307.Text = StrConv(B307.Text, VbStrConv.Narrow)
@@ -495,7 +495,7 @@ Partial Public Class GB0画81
                 SetFocus = B307
             End If
         Else
-            B307.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B307.Text))
+            B307.Text = String.Format("{0:###,###,###,##0}", CDec(B307.Text))
         End If
 
         YB4_2.Text = StrConv(YB4_2.Text, VbStrConv.Narrow)
@@ -506,7 +506,7 @@ Partial Public Class GB0画81
                 SetFocus = YB4_2
             End If
         Else
-            YB4_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB4_2.Text))
+            YB4_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB4_2.Text))
         End If
 
         B308.Text = StrConv(B308.Text, VbStrConv.Narrow)
@@ -517,7 +517,7 @@ Partial Public Class GB0画81
                 SetFocus = B308
             End If
         Else
-            B308.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B308.Text))
+            B308.Text = String.Format("{0:###,###,###,##0}", CDec(B308.Text))
         End If
 
         YB5_2.Text = StrConv(YB5_2.Text, VbStrConv.Narrow)
@@ -528,7 +528,7 @@ Partial Public Class GB0画81
                 SetFocus = YB5_2
             End If
         Else
-            YB5_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB5_2.Text))
+            YB5_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB5_2.Text))
         End If
 
         YB6_2.Text = StrConv(YB6_2.Text, VbStrConv.Narrow)
@@ -539,7 +539,7 @@ Partial Public Class GB0画81
                 SetFocus = YB6_2
             End If
         Else
-            YB6_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB6_2.Text))
+            YB6_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB6_2.Text))
         End If
 
         B310.Text = StrConv(B310.Text, VbStrConv.Narrow)
@@ -550,7 +550,7 @@ Partial Public Class GB0画81
                 SetFocus = B310
             End If
         Else
-            B310.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B310.Text))
+            B310.Text = String.Format("{0:###,###,###,##0}", CDec(B310.Text))
         End If
 
         B318.Text = StrConv(B318.Text, VbStrConv.Narrow)
@@ -561,7 +561,7 @@ Partial Public Class GB0画81
                 SetFocus = B318
             End If
         Else
-            B318.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B318.Text))
+            B318.Text = String.Format("{0:###,###,###,##0}", CDec(B318.Text))
         End If
 
         B35.Text = StrConv(B35.Text, VbStrConv.Narrow)
@@ -572,7 +572,7 @@ Partial Public Class GB0画81
                 SetFocus = B35
             End If
         Else
-            B35.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B35.Text))
+            B35.Text = String.Format("{0:###,###,###,##0}", CDec(B35.Text))
         End If
 
         B311.Text = StrConv(B311.Text, VbStrConv.Narrow)
@@ -583,7 +583,7 @@ Partial Public Class GB0画81
                 SetFocus = B311
             End If
         Else
-            B311.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B311.Text))
+            B311.Text = String.Format("{0:###,###,###,##0}", CDec(B311.Text))
         End If
 
         B319.Text = StrConv(B319.Text, VbStrConv.Narrow)
@@ -594,7 +594,7 @@ Partial Public Class GB0画81
                 SetFocus = B319
             End If
         Else
-            B319.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B319.Text))
+            B319.Text = String.Format("{0:###,###,###,##0}", CDec(B319.Text))
         End If
 
         B37.Text = StrConv(B37.Text, VbStrConv.Narrow)
@@ -605,7 +605,7 @@ Partial Public Class GB0画81
                 SetFocus = B37
             End If
         Else
-            B37.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B37.Text))
+            B37.Text = String.Format("{0:###,###,###,##0}", CDec(B37.Text))
         End If
 
         B313.Text = StrConv(B313.Text, VbStrConv.Narrow)
@@ -616,7 +616,7 @@ Partial Public Class GB0画81
                 SetFocus = B313
             End If
         Else
-            B313.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B313.Text))
+            B313.Text = String.Format("{0:###,###,###,##0}", CDec(B313.Text))
         End If
 
         B322.Text = StrConv(B322.Text, VbStrConv.Narrow)
@@ -627,7 +627,7 @@ Partial Public Class GB0画81
                 SetFocus = B322
             End If
         Else
-            B322.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B322.Text))
+            B322.Text = String.Format("{0:###,###,###,##0}", CDec(B322.Text))
         End If
 
         B39.Text = StrConv(B39.Text, VbStrConv.Narrow)
@@ -638,7 +638,7 @@ Partial Public Class GB0画81
                 SetFocus = B39
             End If
         Else
-            B39.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B39.Text))
+            B39.Text = String.Format("{0:###,###,###,##0}", CDec(B39.Text))
         End If
 
         B315.Text = StrConv(B315.Text, VbStrConv.Narrow)
@@ -649,7 +649,7 @@ Partial Public Class GB0画81
                 SetFocus = B315
             End If
         Else
-            B315.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B315.Text))
+            B315.Text = String.Format("{0:###,###,###,##0}", CDec(B315.Text))
         End If
 
         B90.Text = StrConv(B90.Text, VbStrConv.Narrow)
@@ -660,7 +660,7 @@ Partial Public Class GB0画81
                 SetFocus = B90
             End If
         Else
-            B90.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B90.Text))
+            B90.Text = String.Format("{0:###,###,###,##0}", CDec(B90.Text))
         End If
 
         B254.Text = StrConv(B254.Text, VbStrConv.Narrow)
@@ -671,7 +671,7 @@ Partial Public Class GB0画81
                 SetFocus = B254
             End If
         Else
-            B254.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B254.Text))
+            B254.Text = String.Format("{0:###,###,###,##0}", CDec(B254.Text))
         End If
 
         B255.Text = StrConv(B255.Text, VbStrConv.Narrow)
@@ -682,7 +682,7 @@ Partial Public Class GB0画81
                 SetFocus = B255
             End If
         Else
-            B255.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B255.Text))
+            B255.Text = String.Format("{0:###,###,###,##0}", CDec(B255.Text))
         End If
 
         B317.Text = StrConv(B317.Text, VbStrConv.Narrow)
@@ -693,7 +693,7 @@ Partial Public Class GB0画81
                 SetFocus = B317
             End If
         Else
-            B317.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B317.Text))
+            B317.Text = String.Format("{0:###,###,###,##0}", CDec(B317.Text))
         End If
 
         B91.Text = StrConv(B91.Text, VbStrConv.Narrow)
@@ -704,7 +704,7 @@ Partial Public Class GB0画81
                 SetFocus = B91
             End If
         Else
-            B91.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B91.Text))
+            B91.Text = String.Format("{0:###,###,###,##0}", CDec(B91.Text))
         End If
 
         B93.Text = StrConv(B93.Text, VbStrConv.Narrow)
@@ -715,7 +715,7 @@ Partial Public Class GB0画81
                 SetFocus = B93
             End If
         Else
-            B93.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B93.Text))
+            B93.Text = String.Format("{0:###,###,###,##0}", CDec(B93.Text))
         End If
 
         B259.Text = StrConv(B259.Text, VbStrConv.Narrow)
@@ -726,7 +726,7 @@ Partial Public Class GB0画81
                 SetFocus = B259
             End If
         Else
-            B259.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B259.Text))
+            B259.Text = String.Format("{0:###,###,###,##0}", CDec(B259.Text))
         End If
 
         B201.Text = StrConv(B201.Text, VbStrConv.Narrow)
@@ -737,7 +737,7 @@ Partial Public Class GB0画81
                 SetFocus = B201
             End If
         Else
-            B201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B201.Text))
+            B201.Text = String.Format("{0:###,###,###,##0}", CDec(B201.Text))
         End If
 
         B36.Text = StrConv(B36.Text, VbStrConv.Narrow)
@@ -748,7 +748,7 @@ Partial Public Class GB0画81
                 SetFocus = B36
             End If
         Else
-            B36.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B36.Text))
+            B36.Text = String.Format("{0:###,###,###,##0}", CDec(B36.Text))
         End If
 
         B185.Text = StrConv(B185.Text, VbStrConv.Narrow)
@@ -759,7 +759,7 @@ Partial Public Class GB0画81
                 SetFocus = B185
             End If
         Else
-            B185.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B185.Text))
+            B185.Text = String.Format("{0:###,###,###,##0}", CDec(B185.Text))
         End If
 
         B38.Text = StrConv(B38.Text, VbStrConv.Narrow)
@@ -770,7 +770,7 @@ Partial Public Class GB0画81
                 SetFocus = B38
             End If
         Else
-            B38.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B38.Text))
+            B38.Text = String.Format("{0:###,###,###,##0}", CDec(B38.Text))
         End If
 
         B94.Text = StrConv(B94.Text, VbStrConv.Narrow)
@@ -781,7 +781,7 @@ Partial Public Class GB0画81
                 SetFocus = B94
             End If
         Else
-            B94.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B94.Text))
+            B94.Text = String.Format("{0:###,###,###,##0}", CDec(B94.Text))
         End If
 
         B92.Text = StrConv(B92.Text, VbStrConv.Narrow)
@@ -792,7 +792,7 @@ Partial Public Class GB0画81
                 SetFocus = B92
             End If
         Else
-            B92.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B92.Text))
+            B92.Text = String.Format("{0:###,###,###,##0}", CDec(B92.Text))
         End If
 
         B325.Text = StrConv(B325.Text, VbStrConv.Narrow)
@@ -803,7 +803,7 @@ Partial Public Class GB0画81
                 SetFocus = B325
             End If
         Else
-            B325.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B325.Text))
+            B325.Text = String.Format("{0:###,###,###,##0}", CDec(B325.Text))
         End If
 
         B44.Text = StrConv(B44.Text, VbStrConv.Narrow)
@@ -814,7 +814,7 @@ Partial Public Class GB0画81
                 SetFocus = B44
             End If
         Else
-            B44.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B44.Text))
+            B44.Text = String.Format("{0:###,###,###,##0}", CDec(B44.Text))
         End If
 
         B96.Text = StrConv(B96.Text, VbStrConv.Narrow)
@@ -825,7 +825,7 @@ Partial Public Class GB0画81
                 SetFocus = B96
             End If
         Else
-            B96.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B96.Text))
+            B96.Text = String.Format("{0:###,###,###,##0}", CDec(B96.Text))
         End If
 
         B97.Text = StrConv(B97.Text, VbStrConv.Narrow)
@@ -836,7 +836,7 @@ Partial Public Class GB0画81
                 SetFocus = B97
             End If
         Else
-            B97.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B97.Text))
+            B97.Text = String.Format("{0:###,###,###,##0}", CDec(B97.Text))
         End If
 
         B98.Text = StrConv(B98.Text, VbStrConv.Narrow)
@@ -847,7 +847,7 @@ Partial Public Class GB0画81
                 SetFocus = B98
             End If
         Else
-            B98.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B98.Text))
+            B98.Text = String.Format("{0:###,###,###,##0}", CDec(B98.Text))
         End If
 
         B99.Text = StrConv(B99.Text, VbStrConv.Narrow)
@@ -858,7 +858,7 @@ Partial Public Class GB0画81
                 SetFocus = B99
             End If
         Else
-            B99.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B99.Text))
+            B99.Text = String.Format("{0:###,###,###,##0}", CDec(B99.Text))
         End If
 
         B101.Text = StrConv(B101.Text, VbStrConv.Narrow)
@@ -869,7 +869,7 @@ Partial Public Class GB0画81
                 SetFocus = B101
             End If
         Else
-            B101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B101.Text))
+            B101.Text = String.Format("{0:###,###,###,##0}", CDec(B101.Text))
         End If
 
         B102.Text = StrConv(B102.Text, VbStrConv.Narrow)
@@ -880,7 +880,7 @@ Partial Public Class GB0画81
                 SetFocus = B102
             End If
         Else
-            B102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B102.Text))
+            B102.Text = String.Format("{0:###,###,###,##0}", CDec(B102.Text))
         End If
 
         B103.Text = StrConv(B103.Text, VbStrConv.Narrow)
@@ -891,7 +891,7 @@ Partial Public Class GB0画81
                 SetFocus = B103
             End If
         Else
-            B103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B103.Text))
+            B103.Text = String.Format("{0:###,###,###,##0}", CDec(B103.Text))
         End If
 
         B104.Text = StrConv(B104.Text, VbStrConv.Narrow)
@@ -902,7 +902,7 @@ Partial Public Class GB0画81
                 SetFocus = B104
             End If
         Else
-            B104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B104.Text))
+            B104.Text = String.Format("{0:###,###,###,##0}", CDec(B104.Text))
         End If
 
         B105.Text = StrConv(B105.Text, VbStrConv.Narrow)
@@ -913,7 +913,7 @@ Partial Public Class GB0画81
                 SetFocus = B105
             End If
         Else
-            B105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B105.Text))
+            B105.Text = String.Format("{0:###,###,###,##0}", CDec(B105.Text))
         End If
 
         B107.Text = StrConv(B107.Text, VbStrConv.Narrow)
@@ -924,7 +924,7 @@ Partial Public Class GB0画81
                 SetFocus = B107
             End If
         Else
-            B107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B107.Text))
+            B107.Text = String.Format("{0:###,###,###,##0}", CDec(B107.Text))
         End If
 
         B114.Text = StrConv(B114.Text, VbStrConv.Narrow)
@@ -935,7 +935,7 @@ Partial Public Class GB0画81
                 SetFocus = B114
             End If
         Else
-            B114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B114.Text))
+            B114.Text = String.Format("{0:###,###,###,##0}", CDec(B114.Text))
         End If
 
         B115.Text = StrConv(B115.Text, VbStrConv.Narrow)
@@ -946,7 +946,7 @@ Partial Public Class GB0画81
                 SetFocus = B115
             End If
         Else
-            B115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B115.Text))
+            B115.Text = String.Format("{0:###,###,###,##0}", CDec(B115.Text))
         End If
 
         B116.Text = StrConv(B116.Text, VbStrConv.Narrow)
@@ -957,7 +957,7 @@ Partial Public Class GB0画81
                 SetFocus = B116
             End If
         Else
-            B116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B116.Text))
+            B116.Text = String.Format("{0:###,###,###,##0}", CDec(B116.Text))
         End If
 
         B117.Text = StrConv(B117.Text, VbStrConv.Narrow)
@@ -968,7 +968,7 @@ Partial Public Class GB0画81
                 SetFocus = B117
             End If
         Else
-            B117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B117.Text))
+            B117.Text = String.Format("{0:###,###,###,##0}", CDec(B117.Text))
         End If
 
         B119.Text = StrConv(B119.Text, VbStrConv.Narrow)
@@ -979,7 +979,7 @@ Partial Public Class GB0画81
                 SetFocus = B119
             End If
         Else
-            B119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B119.Text))
+            B119.Text = String.Format("{0:###,###,###,##0}", CDec(B119.Text))
         End If
 
         B120.Text = StrConv(B120.Text, VbStrConv.Narrow)
@@ -990,7 +990,7 @@ Partial Public Class GB0画81
                 SetFocus = B120
             End If
         Else
-            B120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B120.Text))
+            B120.Text = String.Format("{0:###,###,###,##0}", CDec(B120.Text))
         End If
 
         B121.Text = StrConv(B121.Text, VbStrConv.Narrow)
@@ -1001,7 +1001,7 @@ Partial Public Class GB0画81
                 SetFocus = B121
             End If
         Else
-            B121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B121.Text))
+            B121.Text = String.Format("{0:###,###,###,##0}", CDec(B121.Text))
         End If
 
         B122.Text = StrConv(B122.Text, VbStrConv.Narrow)
@@ -1012,7 +1012,7 @@ Partial Public Class GB0画81
                 SetFocus = B122
             End If
         Else
-            B122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B122.Text))
+            B122.Text = String.Format("{0:###,###,###,##0}", CDec(B122.Text))
         End If
 
         B124.Text = StrConv(B124.Text, VbStrConv.Narrow)
@@ -1023,7 +1023,7 @@ Partial Public Class GB0画81
                 SetFocus = B124
             End If
         Else
-            B124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B124.Text))
+            B124.Text = String.Format("{0:###,###,###,##0}", CDec(B124.Text))
         End If
 
         B125.Text = StrConv(B125.Text, VbStrConv.Narrow)
@@ -1034,7 +1034,7 @@ Partial Public Class GB0画81
                 SetFocus = B125
             End If
         Else
-            B125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B125.Text))
+            B125.Text = String.Format("{0:###,###,###,##0}", CDec(B125.Text))
         End If
 
         B126.Text = StrConv(B126.Text, VbStrConv.Narrow)
@@ -1045,7 +1045,7 @@ Partial Public Class GB0画81
                 SetFocus = B126
             End If
         Else
-            B126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B126.Text))
+            B126.Text = String.Format("{0:###,###,###,##0}", CDec(B126.Text))
         End If
 
         B127.Text = StrConv(B127.Text, VbStrConv.Narrow)
@@ -1056,7 +1056,7 @@ Partial Public Class GB0画81
                 SetFocus = B127
             End If
         Else
-            B127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B127.Text))
+            B127.Text = String.Format("{0:###,###,###,##0}", CDec(B127.Text))
         End If
 
         B129.Text = StrConv(B129.Text, VbStrConv.Narrow)
@@ -1067,7 +1067,7 @@ Partial Public Class GB0画81
                 SetFocus = B129
             End If
         Else
-            B129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B129.Text))
+            B129.Text = String.Format("{0:###,###,###,##0}", CDec(B129.Text))
         End If
 
         B130.Text = StrConv(B130.Text, VbStrConv.Narrow)
@@ -1078,7 +1078,7 @@ Partial Public Class GB0画81
                 SetFocus = B130
             End If
         Else
-            B130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B130.Text))
+            B130.Text = String.Format("{0:###,###,###,##0}", CDec(B130.Text))
         End If
 
         B131.Text = StrConv(B131.Text, VbStrConv.Narrow)
@@ -1089,7 +1089,7 @@ Partial Public Class GB0画81
                 SetFocus = B131
             End If
         Else
-            B131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B131.Text))
+            B131.Text = String.Format("{0:###,###,###,##0}", CDec(B131.Text))
         End If
 
         B132.Text = StrConv(B132.Text, VbStrConv.Narrow)
@@ -1100,7 +1100,7 @@ Partial Public Class GB0画81
                 SetFocus = B132
             End If
         Else
-            B132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B132.Text))
+            B132.Text = String.Format("{0:###,###,###,##0}", CDec(B132.Text))
         End If
 
         B134.Text = StrConv(B134.Text, VbStrConv.Narrow)
@@ -1111,7 +1111,7 @@ Partial Public Class GB0画81
                 SetFocus = B134
             End If
         Else
-            B134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B134.Text))
+            B134.Text = String.Format("{0:###,###,###,##0}", CDec(B134.Text))
         End If
 
         B135.Text = StrConv(B135.Text, VbStrConv.Narrow)
@@ -1122,7 +1122,7 @@ Partial Public Class GB0画81
                 SetFocus = B135
             End If
         Else
-            B135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B135.Text))
+            B135.Text = String.Format("{0:###,###,###,##0}", CDec(B135.Text))
         End If
 
         B136.Text = StrConv(B136.Text, VbStrConv.Narrow)
@@ -1133,7 +1133,7 @@ Partial Public Class GB0画81
                 SetFocus = B136
             End If
         Else
-            B136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B136.Text))
+            B136.Text = String.Format("{0:###,###,###,##0}", CDec(B136.Text))
         End If
 
         B137.Text = StrConv(B137.Text, VbStrConv.Narrow)
@@ -1144,7 +1144,7 @@ Partial Public Class GB0画81
                 SetFocus = B137
             End If
         Else
-            B137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B137.Text))
+            B137.Text = String.Format("{0:###,###,###,##0}", CDec(B137.Text))
         End If
 
         B278.Text = StrConv(B278.Text, VbStrConv.Narrow)
@@ -1155,7 +1155,7 @@ Partial Public Class GB0画81
                 SetFocus = B278
             End If
         Else
-            B278.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B278.Text))
+            B278.Text = String.Format("{0:###,###,###,##0}", CDec(B278.Text))
         End If
 
         B279.Text = StrConv(B279.Text, VbStrConv.Narrow)
@@ -1166,7 +1166,7 @@ Partial Public Class GB0画81
                 SetFocus = B279
             End If
         Else
-            B279.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B279.Text))
+            B279.Text = String.Format("{0:###,###,###,##0}", CDec(B279.Text))
         End If
 
         B280.Text = StrConv(B280.Text, VbStrConv.Narrow)
@@ -1177,7 +1177,7 @@ Partial Public Class GB0画81
                 SetFocus = B280
             End If
         Else
-            B280.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B280.Text))
+            B280.Text = String.Format("{0:###,###,###,##0}", CDec(B280.Text))
         End If
 
         B281.Text = StrConv(B281.Text, VbStrConv.Narrow)
@@ -1188,7 +1188,7 @@ Partial Public Class GB0画81
                 SetFocus = B281
             End If
         Else
-            B281.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B281.Text))
+            B281.Text = String.Format("{0:###,###,###,##0}", CDec(B281.Text))
         End If
 
         B159.Text = StrConv(B159.Text, VbStrConv.Narrow)
@@ -1199,7 +1199,7 @@ Partial Public Class GB0画81
                 SetFocus = B159
             End If
         Else
-            B159.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B159.Text))
+            B159.Text = String.Format("{0:###,###,###,##0}", CDec(B159.Text))
         End If
 
         B160.Text = StrConv(B160.Text, VbStrConv.Narrow)
@@ -1210,7 +1210,7 @@ Partial Public Class GB0画81
                 SetFocus = B160
             End If
         Else
-            B160.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B160.Text))
+            B160.Text = String.Format("{0:###,###,###,##0}", CDec(B160.Text))
         End If
 
         B161.Text = StrConv(B161.Text, VbStrConv.Narrow)
@@ -1221,7 +1221,7 @@ Partial Public Class GB0画81
                 SetFocus = B161
             End If
         Else
-            B161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B161.Text))
+            B161.Text = String.Format("{0:###,###,###,##0}", CDec(B161.Text))
         End If
 
         B162.Text = StrConv(B162.Text, VbStrConv.Narrow)
@@ -1232,7 +1232,7 @@ Partial Public Class GB0画81
                 SetFocus = B162
             End If
         Else
-            B162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B162.Text))
+            B162.Text = String.Format("{0:###,###,###,##0}", CDec(B162.Text))
         End If
 
         B139.Text = StrConv(B139.Text, VbStrConv.Narrow)
@@ -1243,7 +1243,7 @@ Partial Public Class GB0画81
                 SetFocus = B139
             End If
         Else
-            B139.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B139.Text))
+            B139.Text = String.Format("{0:###,###,###,##0}", CDec(B139.Text))
         End If
 
         B140.Text = StrConv(B140.Text, VbStrConv.Narrow)
@@ -1254,7 +1254,7 @@ Partial Public Class GB0画81
                 SetFocus = B140
             End If
         Else
-            B140.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B140.Text))
+            B140.Text = String.Format("{0:###,###,###,##0}", CDec(B140.Text))
         End If
 
         B141.Text = StrConv(B141.Text, VbStrConv.Narrow)
@@ -1265,7 +1265,7 @@ Partial Public Class GB0画81
                 SetFocus = B141
             End If
         Else
-            B141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B141.Text))
+            B141.Text = String.Format("{0:###,###,###,##0}", CDec(B141.Text))
         End If
 
         B142.Text = StrConv(B142.Text, VbStrConv.Narrow)
@@ -1276,7 +1276,7 @@ Partial Public Class GB0画81
                 SetFocus = B142
             End If
         Else
-            B142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B142.Text))
+            B142.Text = String.Format("{0:###,###,###,##0}", CDec(B142.Text))
         End If
 
         YB7_1.Text = StrConv(YB7_1.Text, VbStrConv.Narrow)
@@ -1287,7 +1287,7 @@ Partial Public Class GB0画81
                 SetFocus = YB7_1
             End If
         Else
-            YB7_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB7_1.Text))
+            YB7_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB7_1.Text))
         End If
 
         YB7_2.Text = StrConv(YB7_2.Text, VbStrConv.Narrow)
@@ -1298,7 +1298,7 @@ Partial Public Class GB0画81
                 SetFocus = YB7_2
             End If
         Else
-            YB7_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB7_2.Text))
+            YB7_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB7_2.Text))
         End If
 
         YB8_1.Text = StrConv(YB8_1.Text, VbStrConv.Narrow)
@@ -1309,7 +1309,7 @@ Partial Public Class GB0画81
                 SetFocus = YB8_1
             End If
         Else
-            YB8_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB8_1.Text))
+            YB8_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB8_1.Text))
         End If
 
         YB8_2.Text = StrConv(YB8_2.Text, VbStrConv.Narrow)
@@ -1320,7 +1320,7 @@ Partial Public Class GB0画81
                 SetFocus = YB8_2
             End If
         Else
-            YB8_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB8_2.Text))
+            YB8_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB8_2.Text))
         End If
 
         YB9_1.Text = StrConv(YB9_1.Text, VbStrConv.Narrow)
@@ -1331,7 +1331,7 @@ Partial Public Class GB0画81
                 SetFocus = YB9_1
             End If
         Else
-            YB9_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB9_1.Text))
+            YB9_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB9_1.Text))
         End If
 
         備考01.Text = cm.StrCut(備考01.Text, 備考01.MaxLength)

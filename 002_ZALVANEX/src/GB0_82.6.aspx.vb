@@ -37,7 +37,7 @@ Partial Public Class GB0画82
             ' below uses the rounded figure. IsNumeric and Decimal.Parse both accept the
             ' separators, so a field already showing "1,235" passes again unchanged on the next
             ' check.
-            B174.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B174.Text))
+            B174.Text = String.Format("{0:###,###,###,##0}", CDec(B174.Text))
         End If
 
         B71.Text = StrConv(B71.Text, VbStrConv.Narrow)
@@ -48,7 +48,7 @@ Partial Public Class GB0画82
                 Err_Obj = B71
             End If
         Else
-            B71.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B71.Text))
+            B71.Text = String.Format("{0:###,###,###,##0}", CDec(B71.Text))
         End If
 
         B220.Text = StrConv(B220.Text, VbStrConv.Narrow)
@@ -59,7 +59,7 @@ Partial Public Class GB0画82
                 Err_Obj = B220
             End If
         Else
-            B220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B220.Text))
+            B220.Text = String.Format("{0:###,###,###,##0}", CDec(B220.Text))
         End If
 
         B231.Text = StrConv(B231.Text, VbStrConv.Narrow)
@@ -70,7 +70,7 @@ Partial Public Class GB0画82
                 Err_Obj = B231
             End If
         Else
-            B231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B231.Text))
+            B231.Text = String.Format("{0:###,###,###,##0}", CDec(B231.Text))
         End If
 
         B72.Text = StrConv(B72.Text, VbStrConv.Narrow)
@@ -81,7 +81,7 @@ Partial Public Class GB0画82
                 Err_Obj = B72
             End If
         Else
-            B72.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B72.Text))
+            B72.Text = String.Format("{0:###,###,###,##0}", CDec(B72.Text))
         End If
 
         B175.Text = StrConv(B175.Text, VbStrConv.Narrow)
@@ -92,7 +92,7 @@ Partial Public Class GB0画82
                 Err_Obj = B175
             End If
         Else
-            B175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B175.Text))
+            B175.Text = String.Format("{0:###,###,###,##0}", CDec(B175.Text))
         End If
 
         B186.Text = StrConv(B186.Text, VbStrConv.Narrow)
@@ -103,7 +103,7 @@ Partial Public Class GB0画82
                 Err_Obj = B186
             End If
         Else
-            B186.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B186.Text))
+            B186.Text = String.Format("{0:###,###,###,##0}", CDec(B186.Text))
         End If
 
         B73.Text = StrConv(B73.Text, VbStrConv.Narrow)
@@ -114,7 +114,7 @@ Partial Public Class GB0画82
                 Err_Obj = B73
             End If
         Else
-            B73.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B73.Text))
+            B73.Text = String.Format("{0:###,###,###,##0}", CDec(B73.Text))
         End If
 
         B24.Text = StrConv(B24.Text, VbStrConv.Narrow)
@@ -125,7 +125,7 @@ Partial Public Class GB0画82
                 Err_Obj = B24
             End If
         Else
-            B24.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B24.Text))
+            B24.Text = String.Format("{0:###,###,###,##0}", CDec(B24.Text))
         End If
 
         B236.Text = StrConv(B236.Text, VbStrConv.Narrow)
@@ -136,7 +136,7 @@ Partial Public Class GB0画82
                 Err_Obj = B236
             End If
         Else
-            B236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B236.Text))
+            B236.Text = String.Format("{0:###,###,###,##0}", CDec(B236.Text))
         End If
 
         B191.Text = StrConv(B191.Text, VbStrConv.Narrow)
@@ -147,7 +147,7 @@ Partial Public Class GB0画82
                 Err_Obj = B191
             End If
         Else
-            B191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B191.Text))
+            B191.Text = String.Format("{0:###,###,###,##0}", CDec(B191.Text))
         End If
 
         B75.Text = StrConv(B75.Text, VbStrConv.Narrow)
@@ -158,7 +158,7 @@ Partial Public Class GB0画82
                 Err_Obj = B75
             End If
         Else
-            B75.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B75.Text))
+            B75.Text = String.Format("{0:###,###,###,##0}", CDec(B75.Text))
         End If
 
         B25.Text = StrConv(B25.Text, VbStrConv.Narrow)
@@ -169,7 +169,7 @@ Partial Public Class GB0画82
                 Err_Obj = B25
             End If
         Else
-            B25.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B25.Text))
+            B25.Text = String.Format("{0:###,###,###,##0}", CDec(B25.Text))
         End If
 
         B237.Text = StrConv(B237.Text, VbStrConv.Narrow)
@@ -180,7 +180,7 @@ Partial Public Class GB0画82
                 Err_Obj = B237
             End If
         Else
-            B237.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B237.Text))
+            B237.Text = String.Format("{0:###,###,###,##0}", CDec(B237.Text))
         End If
 
         B192.Text = StrConv(B192.Text, VbStrConv.Narrow)
@@ -191,7 +191,7 @@ Partial Public Class GB0画82
                 Err_Obj = B192
             End If
         Else
-            B192.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B192.Text))
+            B192.Text = String.Format("{0:###,###,###,##0}", CDec(B192.Text))
         End If
 
         B246.Text = StrConv(B246.Text, VbStrConv.Narrow)
@@ -202,7 +202,7 @@ Partial Public Class GB0画82
                 Err_Obj = B246
             End If
         Else
-            B246.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B246.Text))
+            B246.Text = String.Format("{0:###,###,###,##0}", CDec(B246.Text))
         End If
 
         B205.Text = StrConv(B205.Text, VbStrConv.Narrow)
@@ -213,7 +213,7 @@ Partial Public Class GB0画82
                 Err_Obj = B205
             End If
         Else
-            B205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B205.Text))
+            B205.Text = String.Format("{0:###,###,###,##0}", CDec(B205.Text))
         End If
 
         B152.Text = StrConv(B152.Text, VbStrConv.Narrow)
@@ -224,7 +224,7 @@ Partial Public Class GB0画82
                 Err_Obj = B152
             End If
         Else
-            B152.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B152.Text))
+            B152.Text = String.Format("{0:###,###,###,##0}", CDec(B152.Text))
         End If
 
         B222.Text = StrConv(B222.Text, VbStrConv.Narrow)
@@ -235,7 +235,7 @@ Partial Public Class GB0画82
                 Err_Obj = B222
             End If
         Else
-            B222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B222.Text))
+            B222.Text = String.Format("{0:###,###,###,##0}", CDec(B222.Text))
         End If
 
         B154.Text = StrConv(B154.Text, VbStrConv.Narrow)
@@ -246,7 +246,7 @@ Partial Public Class GB0画82
                 Err_Obj = B154
             End If
         Else
-            B154.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B154.Text))
+            B154.Text = String.Format("{0:###,###,###,##0}", CDec(B154.Text))
         End If
 
         B28.Text = StrConv(B28.Text, VbStrConv.Narrow)
@@ -257,7 +257,7 @@ Partial Public Class GB0画82
                 Err_Obj = B28
             End If
         Else
-            B28.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B28.Text))
+            B28.Text = String.Format("{0:###,###,###,##0}", CDec(B28.Text))
         End If
 
         B77.Text = StrConv(B77.Text, VbStrConv.Narrow)
@@ -268,7 +268,7 @@ Partial Public Class GB0画82
                 Err_Obj = B77
             End If
         Else
-            B77.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B77.Text))
+            B77.Text = String.Format("{0:###,###,###,##0}", CDec(B77.Text))
         End If
 
         B328.Text = StrConv(B328.Text, VbStrConv.Narrow)
@@ -279,7 +279,7 @@ Partial Public Class GB0画82
                 Err_Obj = B328
             End If
         Else
-            B328.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B328.Text))
+            B328.Text = String.Format("{0:###,###,###,##0}", CDec(B328.Text))
         End If
 
         B329.Text = StrConv(B329.Text, VbStrConv.Narrow)
@@ -290,7 +290,7 @@ Partial Public Class GB0画82
                 Err_Obj = B329
             End If
         Else
-            B329.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B329.Text))
+            B329.Text = String.Format("{0:###,###,###,##0}", CDec(B329.Text))
         End If
 
         B331.Text = StrConv(B331.Text, VbStrConv.Narrow)
@@ -301,7 +301,7 @@ Partial Public Class GB0画82
                 Err_Obj = B331
             End If
         Else
-            B331.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B331.Text))
+            B331.Text = String.Format("{0:###,###,###,##0}", CDec(B331.Text))
         End If
 
         B78.Text = StrConv(B78.Text, VbStrConv.Narrow)
@@ -312,7 +312,7 @@ Partial Public Class GB0画82
                 Err_Obj = B78
             End If
         Else
-            B78.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B78.Text))
+            B78.Text = String.Format("{0:###,###,###,##0}", CDec(B78.Text))
         End If
 
         B79.Text = StrConv(B79.Text, VbStrConv.Narrow)
@@ -323,7 +323,7 @@ Partial Public Class GB0画82
                 Err_Obj = B79
             End If
         Else
-            B79.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B79.Text))
+            B79.Text = String.Format("{0:###,###,###,##0}", CDec(B79.Text))
         End If
 
         B223.Text = StrConv(B223.Text, VbStrConv.Narrow)
@@ -334,7 +334,7 @@ Partial Public Class GB0画82
                 Err_Obj = B223
             End If
         Else
-            B223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B223.Text))
+            B223.Text = String.Format("{0:###,###,###,##0}", CDec(B223.Text))
         End If
 
         B224.Text = StrConv(B224.Text, VbStrConv.Narrow)
@@ -345,7 +345,7 @@ Partial Public Class GB0画82
                 Err_Obj = B224
             End If
         Else
-            B224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B224.Text))
+            B224.Text = String.Format("{0:###,###,###,##0}", CDec(B224.Text))
         End If
 
         B84.Text = StrConv(B84.Text, VbStrConv.Narrow)
@@ -356,7 +356,7 @@ Partial Public Class GB0画82
                 Err_Obj = B84
             End If
         Else
-            B84.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B84.Text))
+            B84.Text = String.Format("{0:###,###,###,##0}", CDec(B84.Text))
         End If
 
         B207.Text = StrConv(B207.Text, VbStrConv.Narrow)
@@ -367,7 +367,7 @@ Partial Public Class GB0画82
                 Err_Obj = B207
             End If
         Else
-            B207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B207.Text))
+            B207.Text = String.Format("{0:###,###,###,##0}", CDec(B207.Text))
         End If
 
         B243.Text = StrConv(B243.Text, VbStrConv.Narrow)
@@ -378,7 +378,7 @@ Partial Public Class GB0画82
                 Err_Obj = B243
             End If
         Else
-            B243.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B243.Text))
+            B243.Text = String.Format("{0:###,###,###,##0}", CDec(B243.Text))
         End If
 
         B228.Text = StrConv(B228.Text, VbStrConv.Narrow)
@@ -389,7 +389,7 @@ Partial Public Class GB0画82
                 Err_Obj = B228
             End If
         Else
-            B228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B228.Text))
+            B228.Text = String.Format("{0:###,###,###,##0}", CDec(B228.Text))
         End If
 
         B248.Text = StrConv(B248.Text, VbStrConv.Narrow)
@@ -400,7 +400,7 @@ Partial Public Class GB0画82
                 Err_Obj = B248
             End If
         Else
-            B248.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B248.Text))
+            B248.Text = String.Format("{0:###,###,###,##0}", CDec(B248.Text))
         End If
 
         B333.Text = StrConv(B333.Text, VbStrConv.Narrow)
@@ -411,7 +411,7 @@ Partial Public Class GB0画82
                 Err_Obj = B333
             End If
         Else
-            B333.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B333.Text))
+            B333.Text = String.Format("{0:###,###,###,##0}", CDec(B333.Text))
         End If
 
         B215.Text = StrConv(B215.Text, VbStrConv.Narrow)
@@ -422,7 +422,7 @@ Partial Public Class GB0画82
                 Err_Obj = B215
             End If
         Else
-            B215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B215.Text))
+            B215.Text = String.Format("{0:###,###,###,##0}", CDec(B215.Text))
         End If
 
         B249.Text = StrConv(B249.Text, VbStrConv.Narrow)
@@ -433,7 +433,7 @@ Partial Public Class GB0画82
                 Err_Obj = B249
             End If
         Else
-            B249.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B249.Text))
+            B249.Text = String.Format("{0:###,###,###,##0}", CDec(B249.Text))
         End If
 
         B334.Text = StrConv(B334.Text, VbStrConv.Narrow)
@@ -444,7 +444,7 @@ Partial Public Class GB0画82
                 Err_Obj = B334
             End If
         Else
-            B334.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B334.Text))
+            B334.Text = String.Format("{0:###,###,###,##0}", CDec(B334.Text))
         End If
 
         B37.Text = StrConv(B37.Text, VbStrConv.Narrow)
@@ -455,7 +455,7 @@ Partial Public Class GB0画82
                 Err_Obj = B37
             End If
         Else
-            B37.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B37.Text))
+            B37.Text = String.Format("{0:###,###,###,##0}", CDec(B37.Text))
         End If
 
         B39.Text = StrConv(B39.Text, VbStrConv.Narrow)
@@ -466,7 +466,7 @@ Partial Public Class GB0画82
                 Err_Obj = B39
             End If
         Else
-            B39.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B39.Text))
+            B39.Text = String.Format("{0:###,###,###,##0}", CDec(B39.Text))
         End If
 
         B251.Text = StrConv(B251.Text, VbStrConv.Narrow)
@@ -477,7 +477,7 @@ Partial Public Class GB0画82
                 Err_Obj = B251
             End If
         Else
-            B251.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B251.Text))
+            B251.Text = String.Format("{0:###,###,###,##0}", CDec(B251.Text))
         End If
 
         B252.Text = StrConv(B252.Text, VbStrConv.Narrow)
@@ -488,7 +488,7 @@ Partial Public Class GB0画82
                 Err_Obj = B252
             End If
         Else
-            B252.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B252.Text))
+            B252.Text = String.Format("{0:###,###,###,##0}", CDec(B252.Text))
         End If
 
         B179.Text = StrConv(B179.Text, VbStrConv.Narrow)
@@ -499,7 +499,7 @@ Partial Public Class GB0画82
                 Err_Obj = B179
             End If
         Else
-            B179.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B179.Text))
+            B179.Text = String.Format("{0:###,###,###,##0}", CDec(B179.Text))
         End If
 
         B200.Text = StrConv(B200.Text, VbStrConv.Narrow)
@@ -510,7 +510,7 @@ Partial Public Class GB0画82
                 Err_Obj = B200
             End If
         Else
-            B200.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B200.Text))
+            B200.Text = String.Format("{0:###,###,###,##0}", CDec(B200.Text))
         End If
 
         B217.Text = StrConv(B217.Text, VbStrConv.Narrow)
@@ -521,7 +521,7 @@ Partial Public Class GB0画82
                 Err_Obj = B217
             End If
         Else
-            B217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B217.Text))
+            B217.Text = String.Format("{0:###,###,###,##0}", CDec(B217.Text))
         End If
 
         B90.Text = StrConv(B90.Text, VbStrConv.Narrow)
@@ -532,7 +532,7 @@ Partial Public Class GB0画82
                 Err_Obj = B90
             End If
         Else
-            B90.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B90.Text))
+            B90.Text = String.Format("{0:###,###,###,##0}", CDec(B90.Text))
         End If
 
         B254.Text = StrConv(B254.Text, VbStrConv.Narrow)
@@ -543,7 +543,7 @@ Partial Public Class GB0画82
                 Err_Obj = B254
             End If
         Else
-            B254.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B254.Text))
+            B254.Text = String.Format("{0:###,###,###,##0}", CDec(B254.Text))
         End If
 
         B255.Text = StrConv(B255.Text, VbStrConv.Narrow)
@@ -554,7 +554,7 @@ Partial Public Class GB0画82
                 Err_Obj = B255
             End If
         Else
-            B255.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B255.Text))
+            B255.Text = String.Format("{0:###,###,###,##0}", CDec(B255.Text))
         End If
 
         B91.Text = StrConv(B91.Text, VbStrConv.Narrow)
@@ -565,7 +565,7 @@ Partial Public Class GB0画82
                 Err_Obj = B91
             End If
         Else
-            B91.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B91.Text))
+            B91.Text = String.Format("{0:###,###,###,##0}", CDec(B91.Text))
         End If
 
         B93.Text = StrConv(B93.Text, VbStrConv.Narrow)
@@ -576,7 +576,7 @@ Partial Public Class GB0画82
                 Err_Obj = B93
             End If
         Else
-            B93.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B93.Text))
+            B93.Text = String.Format("{0:###,###,###,##0}", CDec(B93.Text))
         End If
 
         B259.Text = StrConv(B259.Text, VbStrConv.Narrow)
@@ -587,7 +587,7 @@ Partial Public Class GB0画82
                 Err_Obj = B259
             End If
         Else
-            B259.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B259.Text))
+            B259.Text = String.Format("{0:###,###,###,##0}", CDec(B259.Text))
         End If
 
         B201.Text = StrConv(B201.Text, VbStrConv.Narrow)
@@ -598,7 +598,7 @@ Partial Public Class GB0画82
                 Err_Obj = B201
             End If
         Else
-            B201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B201.Text))
+            B201.Text = String.Format("{0:###,###,###,##0}", CDec(B201.Text))
         End If
 
         B36.Text = StrConv(B36.Text, VbStrConv.Narrow)
@@ -609,7 +609,7 @@ Partial Public Class GB0画82
                 Err_Obj = B36
             End If
         Else
-            B36.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B36.Text))
+            B36.Text = String.Format("{0:###,###,###,##0}", CDec(B36.Text))
         End If
 
         B185.Text = StrConv(B185.Text, VbStrConv.Narrow)
@@ -620,7 +620,7 @@ Partial Public Class GB0画82
                 Err_Obj = B185
             End If
         Else
-            B185.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B185.Text))
+            B185.Text = String.Format("{0:###,###,###,##0}", CDec(B185.Text))
         End If
 
         B38.Text = StrConv(B38.Text, VbStrConv.Narrow)
@@ -631,7 +631,7 @@ Partial Public Class GB0画82
                 Err_Obj = B38
             End If
         Else
-            B38.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B38.Text))
+            B38.Text = String.Format("{0:###,###,###,##0}", CDec(B38.Text))
         End If
 
         B94.Text = StrConv(B94.Text, VbStrConv.Narrow)
@@ -642,7 +642,7 @@ Partial Public Class GB0画82
                 Err_Obj = B94
             End If
         Else
-            B94.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B94.Text))
+            B94.Text = String.Format("{0:###,###,###,##0}", CDec(B94.Text))
         End If
 
         B92.Text = StrConv(B92.Text, VbStrConv.Narrow)
@@ -653,7 +653,7 @@ Partial Public Class GB0画82
                 Err_Obj = B92
             End If
         Else
-            B92.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B92.Text))
+            B92.Text = String.Format("{0:###,###,###,##0}", CDec(B92.Text))
         End If
 
         B44.Text = StrConv(B44.Text, VbStrConv.Narrow)
@@ -664,7 +664,7 @@ Partial Public Class GB0画82
                 Err_Obj = B44
             End If
         Else
-            B44.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B44.Text))
+            B44.Text = String.Format("{0:###,###,###,##0}", CDec(B44.Text))
         End If
 
         B96.Text = StrConv(B96.Text, VbStrConv.Narrow)
@@ -675,7 +675,7 @@ Partial Public Class GB0画82
                 Err_Obj = B96
             End If
         Else
-            B96.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B96.Text))
+            B96.Text = String.Format("{0:###,###,###,##0}", CDec(B96.Text))
         End If
 
         B97.Text = StrConv(B97.Text, VbStrConv.Narrow)
@@ -686,7 +686,7 @@ Partial Public Class GB0画82
                 Err_Obj = B97
             End If
         Else
-            B97.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B97.Text))
+            B97.Text = String.Format("{0:###,###,###,##0}", CDec(B97.Text))
         End If
 
         B98.Text = StrConv(B98.Text, VbStrConv.Narrow)
@@ -697,7 +697,7 @@ Partial Public Class GB0画82
                 Err_Obj = B98
             End If
         Else
-            B98.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B98.Text))
+            B98.Text = String.Format("{0:###,###,###,##0}", CDec(B98.Text))
         End If
 
         B99.Text = StrConv(B99.Text, VbStrConv.Narrow)
@@ -708,7 +708,7 @@ Partial Public Class GB0画82
                 Err_Obj = B99
             End If
         Else
-            B99.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B99.Text))
+            B99.Text = String.Format("{0:###,###,###,##0}", CDec(B99.Text))
         End If
 
         B101.Text = StrConv(B101.Text, VbStrConv.Narrow)
@@ -719,7 +719,7 @@ Partial Public Class GB0画82
                 Err_Obj = B101
             End If
         Else
-            B101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B101.Text))
+            B101.Text = String.Format("{0:###,###,###,##0}", CDec(B101.Text))
         End If
 
         B102.Text = StrConv(B102.Text, VbStrConv.Narrow)
@@ -730,7 +730,7 @@ Partial Public Class GB0画82
                 Err_Obj = B102
             End If
         Else
-            B102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B102.Text))
+            B102.Text = String.Format("{0:###,###,###,##0}", CDec(B102.Text))
         End If
 
         B103.Text = StrConv(B103.Text, VbStrConv.Narrow)
@@ -741,7 +741,7 @@ Partial Public Class GB0画82
                 Err_Obj = B103
             End If
         Else
-            B103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B103.Text))
+            B103.Text = String.Format("{0:###,###,###,##0}", CDec(B103.Text))
         End If
 
         B104.Text = StrConv(B104.Text, VbStrConv.Narrow)
@@ -752,7 +752,7 @@ Partial Public Class GB0画82
                 Err_Obj = B104
             End If
         Else
-            B104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B104.Text))
+            B104.Text = String.Format("{0:###,###,###,##0}", CDec(B104.Text))
         End If
 
         B105.Text = StrConv(B105.Text, VbStrConv.Narrow)
@@ -763,7 +763,7 @@ Partial Public Class GB0画82
                 Err_Obj = B105
             End If
         Else
-            B105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B105.Text))
+            B105.Text = String.Format("{0:###,###,###,##0}", CDec(B105.Text))
         End If
 
         B107.Text = StrConv(B107.Text, VbStrConv.Narrow)
@@ -774,7 +774,7 @@ Partial Public Class GB0画82
                 Err_Obj = B107
             End If
         Else
-            B107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B107.Text))
+            B107.Text = String.Format("{0:###,###,###,##0}", CDec(B107.Text))
         End If
 
         B114.Text = StrConv(B114.Text, VbStrConv.Narrow)
@@ -785,7 +785,7 @@ Partial Public Class GB0画82
                 Err_Obj = B114
             End If
         Else
-            B114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B114.Text))
+            B114.Text = String.Format("{0:###,###,###,##0}", CDec(B114.Text))
         End If
 
         B115.Text = StrConv(B115.Text, VbStrConv.Narrow)
@@ -796,7 +796,7 @@ Partial Public Class GB0画82
                 Err_Obj = B115
             End If
         Else
-            B115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B115.Text))
+            B115.Text = String.Format("{0:###,###,###,##0}", CDec(B115.Text))
         End If
 
         B116.Text = StrConv(B116.Text, VbStrConv.Narrow)
@@ -807,7 +807,7 @@ Partial Public Class GB0画82
                 Err_Obj = B116
             End If
         Else
-            B116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B116.Text))
+            B116.Text = String.Format("{0:###,###,###,##0}", CDec(B116.Text))
         End If
 
         B117.Text = StrConv(B117.Text, VbStrConv.Narrow)
@@ -818,7 +818,7 @@ Partial Public Class GB0画82
                 Err_Obj = B117
             End If
         Else
-            B117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B117.Text))
+            B117.Text = String.Format("{0:###,###,###,##0}", CDec(B117.Text))
         End If
 
         B119.Text = StrConv(B119.Text, VbStrConv.Narrow)
@@ -829,7 +829,7 @@ Partial Public Class GB0画82
                 Err_Obj = B119
             End If
         Else
-            B119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B119.Text))
+            B119.Text = String.Format("{0:###,###,###,##0}", CDec(B119.Text))
         End If
 
         B120.Text = StrConv(B120.Text, VbStrConv.Narrow)
@@ -840,7 +840,7 @@ Partial Public Class GB0画82
                 Err_Obj = B120
             End If
         Else
-            B120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B120.Text))
+            B120.Text = String.Format("{0:###,###,###,##0}", CDec(B120.Text))
         End If
 
         B121.Text = StrConv(B121.Text, VbStrConv.Narrow)
@@ -851,7 +851,7 @@ Partial Public Class GB0画82
                 Err_Obj = B121
             End If
         Else
-            B121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B121.Text))
+            B121.Text = String.Format("{0:###,###,###,##0}", CDec(B121.Text))
         End If
 
         B122.Text = StrConv(B122.Text, VbStrConv.Narrow)
@@ -862,7 +862,7 @@ Partial Public Class GB0画82
                 Err_Obj = B122
             End If
         Else
-            B122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B122.Text))
+            B122.Text = String.Format("{0:###,###,###,##0}", CDec(B122.Text))
         End If
 
         B124.Text = StrConv(B124.Text, VbStrConv.Narrow)
@@ -873,7 +873,7 @@ Partial Public Class GB0画82
                 Err_Obj = B124
             End If
         Else
-            B124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B124.Text))
+            B124.Text = String.Format("{0:###,###,###,##0}", CDec(B124.Text))
         End If
 
         B125.Text = StrConv(B125.Text, VbStrConv.Narrow)
@@ -884,7 +884,7 @@ Partial Public Class GB0画82
                 Err_Obj = B125
             End If
         Else
-            B125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B125.Text))
+            B125.Text = String.Format("{0:###,###,###,##0}", CDec(B125.Text))
         End If
 
         B126.Text = StrConv(B126.Text, VbStrConv.Narrow)
@@ -895,7 +895,7 @@ Partial Public Class GB0画82
                 Err_Obj = B126
             End If
         Else
-            B126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B126.Text))
+            B126.Text = String.Format("{0:###,###,###,##0}", CDec(B126.Text))
         End If
 
         B127.Text = StrConv(B127.Text, VbStrConv.Narrow)
@@ -906,7 +906,7 @@ Partial Public Class GB0画82
                 Err_Obj = B127
             End If
         Else
-            B127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B127.Text))
+            B127.Text = String.Format("{0:###,###,###,##0}", CDec(B127.Text))
         End If
 
         B129.Text = StrConv(B129.Text, VbStrConv.Narrow)
@@ -917,7 +917,7 @@ Partial Public Class GB0画82
                 Err_Obj = B129
             End If
         Else
-            B129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B129.Text))
+            B129.Text = String.Format("{0:###,###,###,##0}", CDec(B129.Text))
         End If
 
         B130.Text = StrConv(B130.Text, VbStrConv.Narrow)
@@ -928,7 +928,7 @@ Partial Public Class GB0画82
                 Err_Obj = B130
             End If
         Else
-            B130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B130.Text))
+            B130.Text = String.Format("{0:###,###,###,##0}", CDec(B130.Text))
         End If
 
         B131.Text = StrConv(B131.Text, VbStrConv.Narrow)
@@ -939,7 +939,7 @@ Partial Public Class GB0画82
                 Err_Obj = B131
             End If
         Else
-            B131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B131.Text))
+            B131.Text = String.Format("{0:###,###,###,##0}", CDec(B131.Text))
         End If
 
         B132.Text = StrConv(B132.Text, VbStrConv.Narrow)
@@ -950,7 +950,7 @@ Partial Public Class GB0画82
                 Err_Obj = B132
             End If
         Else
-            B132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B132.Text))
+            B132.Text = String.Format("{0:###,###,###,##0}", CDec(B132.Text))
         End If
 
         B134.Text = StrConv(B134.Text, VbStrConv.Narrow)
@@ -961,7 +961,7 @@ Partial Public Class GB0画82
                 Err_Obj = B134
             End If
         Else
-            B134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B134.Text))
+            B134.Text = String.Format("{0:###,###,###,##0}", CDec(B134.Text))
         End If
 
         B135.Text = StrConv(B135.Text, VbStrConv.Narrow)
@@ -972,7 +972,7 @@ Partial Public Class GB0画82
                 Err_Obj = B135
             End If
         Else
-            B135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B135.Text))
+            B135.Text = String.Format("{0:###,###,###,##0}", CDec(B135.Text))
         End If
 
         B136.Text = StrConv(B136.Text, VbStrConv.Narrow)
@@ -983,7 +983,7 @@ Partial Public Class GB0画82
                 Err_Obj = B136
             End If
         Else
-            B136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B136.Text))
+            B136.Text = String.Format("{0:###,###,###,##0}", CDec(B136.Text))
         End If
 
         B137.Text = StrConv(B137.Text, VbStrConv.Narrow)
@@ -994,7 +994,7 @@ Partial Public Class GB0画82
                 Err_Obj = B137
             End If
         Else
-            B137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B137.Text))
+            B137.Text = String.Format("{0:###,###,###,##0}", CDec(B137.Text))
         End If
 
         B278.Text = StrConv(B278.Text, VbStrConv.Narrow)
@@ -1005,7 +1005,7 @@ Partial Public Class GB0画82
                 Err_Obj = B278
             End If
         Else
-            B278.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B278.Text))
+            B278.Text = String.Format("{0:###,###,###,##0}", CDec(B278.Text))
         End If
 
         B279.Text = StrConv(B279.Text, VbStrConv.Narrow)
@@ -1016,7 +1016,7 @@ Partial Public Class GB0画82
                 Err_Obj = B279
             End If
         Else
-            B279.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B279.Text))
+            B279.Text = String.Format("{0:###,###,###,##0}", CDec(B279.Text))
         End If
 
         B280.Text = StrConv(B280.Text, VbStrConv.Narrow)
@@ -1027,7 +1027,7 @@ Partial Public Class GB0画82
                 Err_Obj = B280
             End If
         Else
-            B280.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B280.Text))
+            B280.Text = String.Format("{0:###,###,###,##0}", CDec(B280.Text))
         End If
 
         B281.Text = StrConv(B281.Text, VbStrConv.Narrow)
@@ -1038,7 +1038,7 @@ Partial Public Class GB0画82
                 Err_Obj = B281
             End If
         Else
-            B281.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B281.Text))
+            B281.Text = String.Format("{0:###,###,###,##0}", CDec(B281.Text))
         End If
 
         B159.Text = StrConv(B159.Text, VbStrConv.Narrow)
@@ -1049,7 +1049,7 @@ Partial Public Class GB0画82
                 Err_Obj = B159
             End If
         Else
-            B159.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B159.Text))
+            B159.Text = String.Format("{0:###,###,###,##0}", CDec(B159.Text))
         End If
 
         B160.Text = StrConv(B160.Text, VbStrConv.Narrow)
@@ -1060,7 +1060,7 @@ Partial Public Class GB0画82
                 Err_Obj = B160
             End If
         Else
-            B160.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B160.Text))
+            B160.Text = String.Format("{0:###,###,###,##0}", CDec(B160.Text))
         End If
 
         B161.Text = StrConv(B161.Text, VbStrConv.Narrow)
@@ -1071,7 +1071,7 @@ Partial Public Class GB0画82
                 Err_Obj = B161
             End If
         Else
-            B161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B161.Text))
+            B161.Text = String.Format("{0:###,###,###,##0}", CDec(B161.Text))
         End If
 
         B162.Text = StrConv(B162.Text, VbStrConv.Narrow)
@@ -1082,7 +1082,7 @@ Partial Public Class GB0画82
                 Err_Obj = B162
             End If
         Else
-            B162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B162.Text))
+            B162.Text = String.Format("{0:###,###,###,##0}", CDec(B162.Text))
         End If
 
         B139.Text = StrConv(B139.Text, VbStrConv.Narrow)
@@ -1093,7 +1093,7 @@ Partial Public Class GB0画82
                 Err_Obj = B139
             End If
         Else
-            B139.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B139.Text))
+            B139.Text = String.Format("{0:###,###,###,##0}", CDec(B139.Text))
         End If
 
         B140.Text = StrConv(B140.Text, VbStrConv.Narrow)
@@ -1104,7 +1104,7 @@ Partial Public Class GB0画82
                 Err_Obj = B140
             End If
         Else
-            B140.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B140.Text))
+            B140.Text = String.Format("{0:###,###,###,##0}", CDec(B140.Text))
         End If
 
         B141.Text = StrConv(B141.Text, VbStrConv.Narrow)
@@ -1115,7 +1115,7 @@ Partial Public Class GB0画82
                 Err_Obj = B141
             End If
         Else
-            B141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B141.Text))
+            B141.Text = String.Format("{0:###,###,###,##0}", CDec(B141.Text))
         End If
 
         B142.Text = StrConv(B142.Text, VbStrConv.Narrow)
@@ -1126,7 +1126,7 @@ Partial Public Class GB0画82
                 Err_Obj = B142
             End If
         Else
-            B142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B142.Text))
+            B142.Text = String.Format("{0:###,###,###,##0}", CDec(B142.Text))
         End If
 
         B283.Text = StrConv(B283.Text, VbStrConv.Narrow)
@@ -1137,7 +1137,7 @@ Partial Public Class GB0画82
                 Err_Obj = B283
             End If
         Else
-            B283.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B283.Text))
+            B283.Text = String.Format("{0:###,###,###,##0}", CDec(B283.Text))
         End If
 
         B284.Text = StrConv(B284.Text, VbStrConv.Narrow)
@@ -1148,7 +1148,7 @@ Partial Public Class GB0画82
                 Err_Obj = B284
             End If
         Else
-            B284.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B284.Text))
+            B284.Text = String.Format("{0:###,###,###,##0}", CDec(B284.Text))
         End If
 
         B286.Text = StrConv(B286.Text, VbStrConv.Narrow)
@@ -1159,7 +1159,7 @@ Partial Public Class GB0画82
                 Err_Obj = B286
             End If
         Else
-            B286.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B286.Text))
+            B286.Text = String.Format("{0:###,###,###,##0}", CDec(B286.Text))
         End If
 
         B287.Text = StrConv(B287.Text, VbStrConv.Narrow)
@@ -1170,7 +1170,7 @@ Partial Public Class GB0画82
                 Err_Obj = B287
             End If
         Else
-            B287.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B287.Text))
+            B287.Text = String.Format("{0:###,###,###,##0}", CDec(B287.Text))
         End If
 
         B180.Text = StrConv(B180.Text, VbStrConv.Narrow)
@@ -1181,7 +1181,7 @@ Partial Public Class GB0画82
                 Err_Obj = B180
             End If
         Else
-            B180.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B180.Text))
+            B180.Text = String.Format("{0:###,###,###,##0}", CDec(B180.Text))
         End If
 
         B181.Text = StrConv(B181.Text, VbStrConv.Narrow)
@@ -1192,7 +1192,7 @@ Partial Public Class GB0画82
                 Err_Obj = B181
             End If
         Else
-            B181.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B181.Text))
+            B181.Text = String.Format("{0:###,###,###,##0}", CDec(B181.Text))
         End If
 
         YB7_1.Text = StrConv(YB7_1.Text, VbStrConv.Narrow)
@@ -1203,7 +1203,7 @@ Partial Public Class GB0画82
                 Err_Obj = YB7_1
             End If
         Else
-            YB7_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB7_1.Text))
+            YB7_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB7_1.Text))
         End If
 
         YB7_2.Text = StrConv(YB7_2.Text, VbStrConv.Narrow)
@@ -1214,7 +1214,7 @@ Partial Public Class GB0画82
                 Err_Obj = YB7_2
             End If
         Else
-            YB7_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB7_2.Text))
+            YB7_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB7_2.Text))
         End If
 
         YB8_1.Text = StrConv(YB8_1.Text, VbStrConv.Narrow)
@@ -1225,7 +1225,7 @@ Partial Public Class GB0画82
                 Err_Obj = YB8_1
             End If
         Else
-            YB8_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB8_1.Text))
+            YB8_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB8_1.Text))
         End If
 
         YB8_2.Text = StrConv(YB8_2.Text, VbStrConv.Narrow)
@@ -1236,7 +1236,7 @@ Partial Public Class GB0画82
                 Err_Obj = YB8_2
             End If
         Else
-            YB8_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB8_2.Text))
+            YB8_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB8_2.Text))
         End If
 
         YB9_1.Text = StrConv(YB9_1.Text, VbStrConv.Narrow)
@@ -1247,7 +1247,7 @@ Partial Public Class GB0画82
                 Err_Obj = YB9_1
             End If
         Else
-            YB9_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB9_1.Text))
+            YB9_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB9_1.Text))
         End If
 
         備考01.Text = cm.StrCut(備考01.Text, 備考01.MaxLength)

@@ -34,7 +34,7 @@ Partial Public Class GB0画91
             ' becomes "1,234,567" and "1234.6" becomes "1,235". Decimal.Parse accepts group
             ' separators, a sign and a decimal point, so an already formatted value passes through
             ' unchanged on the next check. Zero shows as "0" because of the final 0 placeholder.
-            B174.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B174.Text))
+            B174.Text = String.Format("{0:###,###,###,##0}", CDec(B174.Text))
         End If
         B71.Text = StrConv(B71.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B71.Text) Then
@@ -44,7 +44,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B71
             End If
         Else
-            B71.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B71.Text))
+            B71.Text = String.Format("{0:###,###,###,##0}", CDec(B71.Text))
         End If
         B220.Text = StrConv(B220.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B220.Text) Then
@@ -54,7 +54,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B220
             End If
         Else
-            B220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B220.Text))
+            B220.Text = String.Format("{0:###,###,###,##0}", CDec(B220.Text))
         End If
         B231.Text = StrConv(B231.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B231.Text) Then
@@ -64,7 +64,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B231
             End If
         Else
-            B231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B231.Text))
+            B231.Text = String.Format("{0:###,###,###,##0}", CDec(B231.Text))
         End If
         B72.Text = StrConv(B72.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B72.Text) Then
@@ -74,7 +74,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B72
             End If
         Else
-            B72.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B72.Text))
+            B72.Text = String.Format("{0:###,###,###,##0}", CDec(B72.Text))
         End If
         B175.Text = StrConv(B175.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B175.Text) Then
@@ -84,7 +84,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B175
             End If
         Else
-            B175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B175.Text))
+            B175.Text = String.Format("{0:###,###,###,##0}", CDec(B175.Text))
         End If
         B186.Text = StrConv(B186.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B186.Text) Then
@@ -94,7 +94,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B186
             End If
         Else
-            B186.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B186.Text))
+            B186.Text = String.Format("{0:###,###,###,##0}", CDec(B186.Text))
         End If
         B73.Text = StrConv(B73.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B73.Text) Then
@@ -104,7 +104,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B73
             End If
         Else
-            B73.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B73.Text))
+            B73.Text = String.Format("{0:###,###,###,##0}", CDec(B73.Text))
         End If
         B176.Text = StrConv(B176.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B176.Text) Then
@@ -114,7 +114,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B176
             End If
         Else
-            B176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B176.Text))
+            B176.Text = String.Format("{0:###,###,###,##0}", CDec(B176.Text))
         End If
         B75.Text = StrConv(B75.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B75.Text) Then
@@ -124,7 +124,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B75
             End If
         Else
-            B75.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B75.Text))
+            B75.Text = String.Format("{0:###,###,###,##0}", CDec(B75.Text))
         End If
         B221.Text = StrConv(B221.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B221.Text) Then
@@ -134,7 +134,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B221
             End If
         Else
-            B221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B221.Text))
+            B221.Text = String.Format("{0:###,###,###,##0}", CDec(B221.Text))
         End If
         B233.Text = StrConv(B233.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B233.Text) Then
@@ -144,7 +144,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B233
             End If
         Else
-            B233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B233.Text))
+            B233.Text = String.Format("{0:###,###,###,##0}", CDec(B233.Text))
         End If
         B246.Text = StrConv(B246.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B246.Text) Then
@@ -154,7 +154,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B246
             End If
         Else
-            B246.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B246.Text))
+            B246.Text = String.Format("{0:###,###,###,##0}", CDec(B246.Text))
         End If
         B177.Text = StrConv(B177.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B177.Text) Then
@@ -164,7 +164,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B177
             End If
         Else
-            B177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B177.Text))
+            B177.Text = String.Format("{0:###,###,###,##0}", CDec(B177.Text))
         End If
         B188.Text = StrConv(B188.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B188.Text) Then
@@ -174,7 +174,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B188
             End If
         Else
-            B188.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B188.Text))
+            B188.Text = String.Format("{0:###,###,###,##0}", CDec(B188.Text))
         End If
         B152.Text = StrConv(B152.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B152.Text) Then
@@ -184,7 +184,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B152
             End If
         Else
-            B152.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B152.Text))
+            B152.Text = String.Format("{0:###,###,###,##0}", CDec(B152.Text))
         End If
         B154.Text = StrConv(B154.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B154.Text) Then
@@ -194,7 +194,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B154
             End If
         Else
-            B154.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B154.Text))
+            B154.Text = String.Format("{0:###,###,###,##0}", CDec(B154.Text))
         End If
         B77.Text = StrConv(B77.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B77.Text) Then
@@ -204,7 +204,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B77
             End If
         Else
-            B77.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B77.Text))
+            B77.Text = String.Format("{0:###,###,###,##0}", CDec(B77.Text))
         End If
         B30.Text = StrConv(B30.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B30.Text) Then
@@ -214,7 +214,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B30
             End If
         Else
-            B30.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B30.Text))
+            B30.Text = String.Format("{0:###,###,###,##0}", CDec(B30.Text))
         End If
         B78.Text = StrConv(B78.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B78.Text) Then
@@ -224,7 +224,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B78
             End If
         Else
-            B78.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B78.Text))
+            B78.Text = String.Format("{0:###,###,###,##0}", CDec(B78.Text))
         End If
         B293.Text = StrConv(B293.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B293.Text) Then
@@ -234,7 +234,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B293
             End If
         Else
-            B293.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B293.Text))
+            B293.Text = String.Format("{0:###,###,###,##0}", CDec(B293.Text))
         End If
         B79.Text = StrConv(B79.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B79.Text) Then
@@ -244,7 +244,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B79
             End If
         Else
-            B79.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B79.Text))
+            B79.Text = String.Format("{0:###,###,###,##0}", CDec(B79.Text))
         End If
         B294.Text = StrConv(B294.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B294.Text) Then
@@ -254,7 +254,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B294
             End If
         Else
-            B294.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B294.Text))
+            B294.Text = String.Format("{0:###,###,###,##0}", CDec(B294.Text))
         End If
         B295.Text = StrConv(B295.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B295.Text) Then
@@ -264,7 +264,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B295
             End If
         Else
-            B295.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B295.Text))
+            B295.Text = String.Format("{0:###,###,###,##0}", CDec(B295.Text))
         End If
         B305.Text = StrConv(B305.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B305.Text) Then
@@ -274,7 +274,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B305
             End If
         Else
-            B305.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B305.Text))
+            B305.Text = String.Format("{0:###,###,###,##0}", CDec(B305.Text))
         End If
         B296.Text = StrConv(B296.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B296.Text) Then
@@ -284,7 +284,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B296
             End If
         Else
-            B296.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B296.Text))
+            B296.Text = String.Format("{0:###,###,###,##0}", CDec(B296.Text))
         End If
         B306.Text = StrConv(B306.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B306.Text) Then
@@ -294,7 +294,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B306
             End If
         Else
-            B306.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B306.Text))
+            B306.Text = String.Format("{0:###,###,###,##0}", CDec(B306.Text))
         End If
         B473.Text = StrConv(B473.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B473.Text) Then
@@ -304,7 +304,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B473
             End If
         Else
-            B473.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B473.Text))
+            B473.Text = String.Format("{0:###,###,###,##0}", CDec(B473.Text))
         End If
         B474.Text = StrConv(B474.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B474.Text) Then
@@ -314,7 +314,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B474
             End If
         Else
-            B474.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B474.Text))
+            B474.Text = String.Format("{0:###,###,###,##0}", CDec(B474.Text))
         End If
         B475.Text = StrConv(B475.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B475.Text) Then
@@ -324,7 +324,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B475
             End If
         Else
-            B475.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B475.Text))
+            B475.Text = String.Format("{0:###,###,###,##0}", CDec(B475.Text))
         End If
         B82.Text = StrConv(B82.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B82.Text) Then
@@ -334,7 +334,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B82
             End If
         Else
-            B82.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B82.Text))
+            B82.Text = String.Format("{0:###,###,###,##0}", CDec(B82.Text))
         End If
         B298.Text = StrConv(B298.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B298.Text) Then
@@ -344,7 +344,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B298
             End If
         Else
-            B298.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B298.Text))
+            B298.Text = String.Format("{0:###,###,###,##0}", CDec(B298.Text))
         End If
         B247.Text = StrConv(B247.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B247.Text) Then
@@ -354,7 +354,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B247
             End If
         Else
-            B247.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B247.Text))
+            B247.Text = String.Format("{0:###,###,###,##0}", CDec(B247.Text))
         End If
         B207.Text = StrConv(B207.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B207.Text) Then
@@ -364,7 +364,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B207
             End If
         Else
-            B207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B207.Text))
+            B207.Text = String.Format("{0:###,###,###,##0}", CDec(B207.Text))
         End If
         B156.Text = StrConv(B156.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B156.Text) Then
@@ -374,7 +374,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B156
             End If
         Else
-            B156.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B156.Text))
+            B156.Text = String.Format("{0:###,###,###,##0}", CDec(B156.Text))
         End If
         B33.Text = StrConv(B33.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B33.Text) Then
@@ -384,7 +384,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B33
             End If
         Else
-            B33.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B33.Text))
+            B33.Text = String.Format("{0:###,###,###,##0}", CDec(B33.Text))
         End If
         B84.Text = StrConv(B84.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B84.Text) Then
@@ -394,7 +394,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B84
             End If
         Else
-            B84.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B84.Text))
+            B84.Text = String.Format("{0:###,###,###,##0}", CDec(B84.Text))
         End If
         B208.Text = StrConv(B208.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B208.Text) Then
@@ -404,7 +404,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B208
             End If
         Else
-            B208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B208.Text))
+            B208.Text = String.Format("{0:###,###,###,##0}", CDec(B208.Text))
         End If
         B301.Text = StrConv(B301.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B301.Text) Then
@@ -414,7 +414,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B301
             End If
         Else
-            B301.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B301.Text))
+            B301.Text = String.Format("{0:###,###,###,##0}", CDec(B301.Text))
         End If
         B210.Text = StrConv(B210.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B210.Text) Then
@@ -424,7 +424,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B210
             End If
         Else
-            B210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B210.Text))
+            B210.Text = String.Format("{0:###,###,###,##0}", CDec(B210.Text))
         End If
         B209.Text = StrConv(B209.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B209.Text) Then
@@ -434,7 +434,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B209
             End If
         Else
-            B209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B209.Text))
+            B209.Text = String.Format("{0:###,###,###,##0}", CDec(B209.Text))
         End If
         B302.Text = StrConv(B302.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B302.Text) Then
@@ -444,7 +444,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B302
             End If
         Else
-            B302.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B302.Text))
+            B302.Text = String.Format("{0:###,###,###,##0}", CDec(B302.Text))
         End If
         B211.Text = StrConv(B211.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B211.Text) Then
@@ -454,7 +454,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B211
             End If
         Else
-            B211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B211.Text))
+            B211.Text = String.Format("{0:###,###,###,##0}", CDec(B211.Text))
         End If
         B307.Text = StrConv(B307.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B307.Text) Then
@@ -464,7 +464,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B307
             End If
         Else
-            B307.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B307.Text))
+            B307.Text = String.Format("{0:###,###,###,##0}", CDec(B307.Text))
         End If
         YB4_2.Text = StrConv(YB4_2.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(YB4_2.Text) Then
@@ -474,7 +474,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = YB4_2
             End If
         Else
-            YB4_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB4_2.Text))
+            YB4_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB4_2.Text))
         End If
         B308.Text = StrConv(B308.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B308.Text) Then
@@ -484,7 +484,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B308
             End If
         Else
-            B308.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B308.Text))
+            B308.Text = String.Format("{0:###,###,###,##0}", CDec(B308.Text))
         End If
         YB5_2.Text = StrConv(YB5_2.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(YB5_2.Text) Then
@@ -494,7 +494,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = YB5_2
             End If
         Else
-            YB5_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB5_2.Text))
+            YB5_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB5_2.Text))
         End If
         YB6_2.Text = StrConv(YB6_2.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(YB6_2.Text) Then
@@ -504,7 +504,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = YB6_2
             End If
         Else
-            YB6_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB6_2.Text))
+            YB6_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB6_2.Text))
         End If
         B310.Text = StrConv(B310.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B310.Text) Then
@@ -514,7 +514,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B310
             End If
         Else
-            B310.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B310.Text))
+            B310.Text = String.Format("{0:###,###,###,##0}", CDec(B310.Text))
         End If
         B318.Text = StrConv(B318.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B318.Text) Then
@@ -524,7 +524,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B318
             End If
         Else
-            B318.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B318.Text))
+            B318.Text = String.Format("{0:###,###,###,##0}", CDec(B318.Text))
         End If
         B35.Text = StrConv(B35.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B35.Text) Then
@@ -534,7 +534,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B35
             End If
         Else
-            B35.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B35.Text))
+            B35.Text = String.Format("{0:###,###,###,##0}", CDec(B35.Text))
         End If
         B311.Text = StrConv(B311.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B311.Text) Then
@@ -544,7 +544,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B311
             End If
         Else
-            B311.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B311.Text))
+            B311.Text = String.Format("{0:###,###,###,##0}", CDec(B311.Text))
         End If
         B319.Text = StrConv(B319.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B319.Text) Then
@@ -554,7 +554,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B319
             End If
         Else
-            B319.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B319.Text))
+            B319.Text = String.Format("{0:###,###,###,##0}", CDec(B319.Text))
         End If
         B37.Text = StrConv(B37.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B37.Text) Then
@@ -564,7 +564,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B37
             End If
         Else
-            B37.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B37.Text))
+            B37.Text = String.Format("{0:###,###,###,##0}", CDec(B37.Text))
         End If
         B313.Text = StrConv(B313.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B313.Text) Then
@@ -574,7 +574,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B313
             End If
         Else
-            B313.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B313.Text))
+            B313.Text = String.Format("{0:###,###,###,##0}", CDec(B313.Text))
         End If
         B322.Text = StrConv(B322.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B322.Text) Then
@@ -584,7 +584,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B322
             End If
         Else
-            B322.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B322.Text))
+            B322.Text = String.Format("{0:###,###,###,##0}", CDec(B322.Text))
         End If
         B39.Text = StrConv(B39.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B39.Text) Then
@@ -594,7 +594,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B39
             End If
         Else
-            B39.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B39.Text))
+            B39.Text = String.Format("{0:###,###,###,##0}", CDec(B39.Text))
         End If
         B315.Text = StrConv(B315.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B315.Text) Then
@@ -604,7 +604,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B315
             End If
         Else
-            B315.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B315.Text))
+            B315.Text = String.Format("{0:###,###,###,##0}", CDec(B315.Text))
         End If
         B90.Text = StrConv(B90.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B90.Text) Then
@@ -614,7 +614,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B90
             End If
         Else
-            B90.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B90.Text))
+            B90.Text = String.Format("{0:###,###,###,##0}", CDec(B90.Text))
         End If
         B254.Text = StrConv(B254.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B254.Text) Then
@@ -624,7 +624,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B254
             End If
         Else
-            B254.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B254.Text))
+            B254.Text = String.Format("{0:###,###,###,##0}", CDec(B254.Text))
         End If
         B255.Text = StrConv(B255.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B255.Text) Then
@@ -634,7 +634,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B255
             End If
         Else
-            B255.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B255.Text))
+            B255.Text = String.Format("{0:###,###,###,##0}", CDec(B255.Text))
         End If
         B317.Text = StrConv(B317.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B317.Text) Then
@@ -644,7 +644,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B317
             End If
         Else
-            B317.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B317.Text))
+            B317.Text = String.Format("{0:###,###,###,##0}", CDec(B317.Text))
         End If
         B91.Text = StrConv(B91.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B91.Text) Then
@@ -654,7 +654,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B91
             End If
         Else
-            B91.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B91.Text))
+            B91.Text = String.Format("{0:###,###,###,##0}", CDec(B91.Text))
         End If
         B93.Text = StrConv(B93.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B93.Text) Then
@@ -664,7 +664,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B93
             End If
         Else
-            B93.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B93.Text))
+            B93.Text = String.Format("{0:###,###,###,##0}", CDec(B93.Text))
         End If
         B259.Text = StrConv(B259.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B259.Text) Then
@@ -674,7 +674,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B259
             End If
         Else
-            B259.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B259.Text))
+            B259.Text = String.Format("{0:###,###,###,##0}", CDec(B259.Text))
         End If
         B201.Text = StrConv(B201.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B201.Text) Then
@@ -684,7 +684,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B201
             End If
         Else
-            B201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B201.Text))
+            B201.Text = String.Format("{0:###,###,###,##0}", CDec(B201.Text))
         End If
         B36.Text = StrConv(B36.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B36.Text) Then
@@ -694,7 +694,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B36
             End If
         Else
-            B36.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B36.Text))
+            B36.Text = String.Format("{0:###,###,###,##0}", CDec(B36.Text))
         End If
         B185.Text = StrConv(B185.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B185.Text) Then
@@ -704,7 +704,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B185
             End If
         Else
-            B185.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B185.Text))
+            B185.Text = String.Format("{0:###,###,###,##0}", CDec(B185.Text))
         End If
         B38.Text = StrConv(B38.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B38.Text) Then
@@ -714,7 +714,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B38
             End If
         Else
-            B38.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B38.Text))
+            B38.Text = String.Format("{0:###,###,###,##0}", CDec(B38.Text))
         End If
         B94.Text = StrConv(B94.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B94.Text) Then
@@ -724,7 +724,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B94
             End If
         Else
-            B94.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B94.Text))
+            B94.Text = String.Format("{0:###,###,###,##0}", CDec(B94.Text))
         End If
         B92.Text = StrConv(B92.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B92.Text) Then
@@ -734,7 +734,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B92
             End If
         Else
-            B92.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B92.Text))
+            B92.Text = String.Format("{0:###,###,###,##0}", CDec(B92.Text))
         End If
         B325.Text = StrConv(B325.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B325.Text) Then
@@ -744,7 +744,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B325
             End If
         Else
-            B325.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B325.Text))
+            B325.Text = String.Format("{0:###,###,###,##0}", CDec(B325.Text))
         End If
         B44.Text = StrConv(B44.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B44.Text) Then
@@ -754,7 +754,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B44
             End If
         Else
-            B44.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B44.Text))
+            B44.Text = String.Format("{0:###,###,###,##0}", CDec(B44.Text))
         End If
         B96.Text = StrConv(B96.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B96.Text) Then
@@ -764,7 +764,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B96
             End If
         Else
-            B96.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B96.Text))
+            B96.Text = String.Format("{0:###,###,###,##0}", CDec(B96.Text))
         End If
         B97.Text = StrConv(B97.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B97.Text) Then
@@ -774,7 +774,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B97
             End If
         Else
-            B97.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B97.Text))
+            B97.Text = String.Format("{0:###,###,###,##0}", CDec(B97.Text))
         End If
         B98.Text = StrConv(B98.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B98.Text) Then
@@ -784,7 +784,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B98
             End If
         Else
-            B98.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B98.Text))
+            B98.Text = String.Format("{0:###,###,###,##0}", CDec(B98.Text))
         End If
         B99.Text = StrConv(B99.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B99.Text) Then
@@ -794,7 +794,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B99
             End If
         Else
-            B99.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B99.Text))
+            B99.Text = String.Format("{0:###,###,###,##0}", CDec(B99.Text))
         End If
         B101.Text = StrConv(B101.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B101.Text) Then
@@ -804,7 +804,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B101
             End If
         Else
-            B101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B101.Text))
+            B101.Text = String.Format("{0:###,###,###,##0}", CDec(B101.Text))
         End If
         B102.Text = StrConv(B102.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B102.Text) Then
@@ -814,7 +814,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B102
             End If
         Else
-            B102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B102.Text))
+            B102.Text = String.Format("{0:###,###,###,##0}", CDec(B102.Text))
         End If
         B103.Text = StrConv(B103.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B103.Text) Then
@@ -824,7 +824,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B103
             End If
         Else
-            B103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B103.Text))
+            B103.Text = String.Format("{0:###,###,###,##0}", CDec(B103.Text))
         End If
         B104.Text = StrConv(B104.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B104.Text) Then
@@ -834,7 +834,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B104
             End If
         Else
-            B104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B104.Text))
+            B104.Text = String.Format("{0:###,###,###,##0}", CDec(B104.Text))
         End If
         B105.Text = StrConv(B105.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B105.Text) Then
@@ -844,7 +844,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B105
             End If
         Else
-            B105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B105.Text))
+            B105.Text = String.Format("{0:###,###,###,##0}", CDec(B105.Text))
         End If
         B107.Text = StrConv(B107.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B107.Text) Then
@@ -854,7 +854,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B107
             End If
         Else
-            B107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B107.Text))
+            B107.Text = String.Format("{0:###,###,###,##0}", CDec(B107.Text))
         End If
         B114.Text = StrConv(B114.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B114.Text) Then
@@ -864,7 +864,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B114
             End If
         Else
-            B114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B114.Text))
+            B114.Text = String.Format("{0:###,###,###,##0}", CDec(B114.Text))
         End If
         B115.Text = StrConv(B115.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B115.Text) Then
@@ -874,7 +874,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B115
             End If
         Else
-            B115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B115.Text))
+            B115.Text = String.Format("{0:###,###,###,##0}", CDec(B115.Text))
         End If
         B116.Text = StrConv(B116.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B116.Text) Then
@@ -884,7 +884,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B116
             End If
         Else
-            B116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B116.Text))
+            B116.Text = String.Format("{0:###,###,###,##0}", CDec(B116.Text))
         End If
         B117.Text = StrConv(B117.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B117.Text) Then
@@ -894,7 +894,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B117
             End If
         Else
-            B117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B117.Text))
+            B117.Text = String.Format("{0:###,###,###,##0}", CDec(B117.Text))
         End If
         B119.Text = StrConv(B119.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B119.Text) Then
@@ -904,7 +904,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B119
             End If
         Else
-            B119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B119.Text))
+            B119.Text = String.Format("{0:###,###,###,##0}", CDec(B119.Text))
         End If
         B120.Text = StrConv(B120.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B120.Text) Then
@@ -914,7 +914,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B120
             End If
         Else
-            B120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B120.Text))
+            B120.Text = String.Format("{0:###,###,###,##0}", CDec(B120.Text))
         End If
         B121.Text = StrConv(B121.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B121.Text) Then
@@ -924,7 +924,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B121
             End If
         Else
-            B121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B121.Text))
+            B121.Text = String.Format("{0:###,###,###,##0}", CDec(B121.Text))
         End If
         B122.Text = StrConv(B122.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B122.Text) Then
@@ -934,7 +934,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B122
             End If
         Else
-            B122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B122.Text))
+            B122.Text = String.Format("{0:###,###,###,##0}", CDec(B122.Text))
         End If
         B124.Text = StrConv(B124.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B124.Text) Then
@@ -944,7 +944,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B124
             End If
         Else
-            B124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B124.Text))
+            B124.Text = String.Format("{0:###,###,###,##0}", CDec(B124.Text))
         End If
         B125.Text = StrConv(B125.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B125.Text) Then
@@ -954,7 +954,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B125
             End If
         Else
-            B125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B125.Text))
+            B125.Text = String.Format("{0:###,###,###,##0}", CDec(B125.Text))
         End If
         B126.Text = StrConv(B126.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B126.Text) Then
@@ -964,7 +964,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B126
             End If
         Else
-            B126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B126.Text))
+            B126.Text = String.Format("{0:###,###,###,##0}", CDec(B126.Text))
         End If
         B127.Text = StrConv(B127.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B127.Text) Then
@@ -974,7 +974,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B127
             End If
         Else
-            B127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B127.Text))
+            B127.Text = String.Format("{0:###,###,###,##0}", CDec(B127.Text))
         End If
         B129.Text = StrConv(B129.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B129.Text) Then
@@ -984,7 +984,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B129
             End If
         Else
-            B129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B129.Text))
+            B129.Text = String.Format("{0:###,###,###,##0}", CDec(B129.Text))
         End If
         B130.Text = StrConv(B130.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B130.Text) Then
@@ -994,7 +994,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B130
             End If
         Else
-            B130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B130.Text))
+            B130.Text = String.Format("{0:###,###,###,##0}", CDec(B130.Text))
         End If
         B131.Text = StrConv(B131.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B131.Text) Then
@@ -1004,7 +1004,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B131
             End If
         Else
-            B131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B131.Text))
+            B131.Text = String.Format("{0:###,###,###,##0}", CDec(B131.Text))
         End If
         B132.Text = StrConv(B132.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B132.Text) Then
@@ -1014,7 +1014,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B132
             End If
         Else
-            B132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B132.Text))
+            B132.Text = String.Format("{0:###,###,###,##0}", CDec(B132.Text))
         End If
         B134.Text = StrConv(B134.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B134.Text) Then
@@ -1024,7 +1024,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B134
             End If
         Else
-            B134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B134.Text))
+            B134.Text = String.Format("{0:###,###,###,##0}", CDec(B134.Text))
         End If
         B135.Text = StrConv(B135.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B135.Text) Then
@@ -1034,7 +1034,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B135
             End If
         Else
-            B135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B135.Text))
+            B135.Text = String.Format("{0:###,###,###,##0}", CDec(B135.Text))
         End If
         B136.Text = StrConv(B136.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B136.Text) Then
@@ -1044,7 +1044,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B136
             End If
         Else
-            B136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B136.Text))
+            B136.Text = String.Format("{0:###,###,###,##0}", CDec(B136.Text))
         End If
         B137.Text = StrConv(B137.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B137.Text) Then
@@ -1054,7 +1054,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B137
             End If
         Else
-            B137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B137.Text))
+            B137.Text = String.Format("{0:###,###,###,##0}", CDec(B137.Text))
         End If
         B278.Text = StrConv(B278.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B278.Text) Then
@@ -1064,7 +1064,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B278
             End If
         Else
-            B278.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B278.Text))
+            B278.Text = String.Format("{0:###,###,###,##0}", CDec(B278.Text))
         End If
         B279.Text = StrConv(B279.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B279.Text) Then
@@ -1074,7 +1074,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B279
             End If
         Else
-            B279.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B279.Text))
+            B279.Text = String.Format("{0:###,###,###,##0}", CDec(B279.Text))
         End If
         B280.Text = StrConv(B280.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B280.Text) Then
@@ -1084,7 +1084,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B280
             End If
         Else
-            B280.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B280.Text))
+            B280.Text = String.Format("{0:###,###,###,##0}", CDec(B280.Text))
         End If
         B281.Text = StrConv(B281.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B281.Text) Then
@@ -1094,7 +1094,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B281
             End If
         Else
-            B281.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B281.Text))
+            B281.Text = String.Format("{0:###,###,###,##0}", CDec(B281.Text))
         End If
         B159.Text = StrConv(B159.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B159.Text) Then
@@ -1104,7 +1104,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B159
             End If
         Else
-            B159.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B159.Text))
+            B159.Text = String.Format("{0:###,###,###,##0}", CDec(B159.Text))
         End If
         B160.Text = StrConv(B160.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B160.Text) Then
@@ -1114,7 +1114,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B160
             End If
         Else
-            B160.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B160.Text))
+            B160.Text = String.Format("{0:###,###,###,##0}", CDec(B160.Text))
         End If
         B161.Text = StrConv(B161.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B161.Text) Then
@@ -1124,7 +1124,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B161
             End If
         Else
-            B161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B161.Text))
+            B161.Text = String.Format("{0:###,###,###,##0}", CDec(B161.Text))
         End If
         B162.Text = StrConv(B162.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B162.Text) Then
@@ -1134,7 +1134,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B162
             End If
         Else
-            B162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B162.Text))
+            B162.Text = String.Format("{0:###,###,###,##0}", CDec(B162.Text))
         End If
         B139.Text = StrConv(B139.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B139.Text) Then
@@ -1144,7 +1144,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B139
             End If
         Else
-            B139.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B139.Text))
+            B139.Text = String.Format("{0:###,###,###,##0}", CDec(B139.Text))
         End If
         B140.Text = StrConv(B140.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B140.Text) Then
@@ -1154,7 +1154,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B140
             End If
         Else
-            B140.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B140.Text))
+            B140.Text = String.Format("{0:###,###,###,##0}", CDec(B140.Text))
         End If
         B141.Text = StrConv(B141.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B141.Text) Then
@@ -1164,7 +1164,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B141
             End If
         Else
-            B141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B141.Text))
+            B141.Text = String.Format("{0:###,###,###,##0}", CDec(B141.Text))
         End If
         B142.Text = StrConv(B142.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(B142.Text) Then
@@ -1174,7 +1174,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = B142
             End If
         Else
-            B142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B142.Text))
+            B142.Text = String.Format("{0:###,###,###,##0}", CDec(B142.Text))
         End If
         YB7_1.Text = StrConv(YB7_1.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(YB7_1.Text) Then
@@ -1184,7 +1184,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = YB7_1
             End If
         Else
-            YB7_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB7_1.Text))
+            YB7_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB7_1.Text))
         End If
         YB7_2.Text = StrConv(YB7_2.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(YB7_2.Text) Then
@@ -1194,7 +1194,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = YB7_2
             End If
         Else
-            YB7_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB7_2.Text))
+            YB7_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB7_2.Text))
         End If
         YB8_1.Text = StrConv(YB8_1.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(YB8_1.Text) Then
@@ -1204,7 +1204,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = YB8_1
             End If
         Else
-            YB8_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB8_1.Text))
+            YB8_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB8_1.Text))
         End If
         YB8_2.Text = StrConv(YB8_2.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(YB8_2.Text) Then
@@ -1214,7 +1214,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = YB8_2
             End If
         Else
-            YB8_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB8_2.Text))
+            YB8_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB8_2.Text))
         End If
         YB9_1.Text = StrConv(YB9_1.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(YB9_1.Text) Then
@@ -1224,7 +1224,7 @@ Partial Public Class GB0画91
                 objOtherErrorControl = YB9_1
             End If
         Else
-            YB9_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB9_1.Text))
+            YB9_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB9_1.Text))
         End If
         '備考
         備考01.Text = cm.StrCut(備考01.Text, 備考01.MaxLength)

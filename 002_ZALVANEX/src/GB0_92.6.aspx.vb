@@ -39,7 +39,7 @@ Partial Public Class GB0画92
             ' below parse this text again, so the separator written here must be one Decimal.Parse
             ' accepts under the same culture. Values with more digits than the pattern are still
             ' written in full.
-            B174.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B174.Text))
+            B174.Text = String.Format("{0:###,###,###,##0}", CDec(B174.Text))
         End If
         B71.Text = StrConv(B71.Text, vbNarrow)
         If Not IsNumeric(B71.Text) Then
@@ -49,7 +49,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B71
             End If
         Else
-            B71.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B71.Text))
+            B71.Text = String.Format("{0:###,###,###,##0}", CDec(B71.Text))
         End If
         B220.Text = StrConv(B220.Text, vbNarrow)
         If Not IsNumeric(B220.Text) Then
@@ -59,7 +59,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B220
             End If
         Else
-            B220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B220.Text))
+            B220.Text = String.Format("{0:###,###,###,##0}", CDec(B220.Text))
         End If
         B231.Text = StrConv(B231.Text, vbNarrow)
         If Not IsNumeric(B231.Text) Then
@@ -69,7 +69,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B231
             End If
         Else
-            B231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B231.Text))
+            B231.Text = String.Format("{0:###,###,###,##0}", CDec(B231.Text))
         End If
         B72.Text = StrConv(B72.Text, vbNarrow)
         If Not IsNumeric(B72.Text) Then
@@ -79,7 +79,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B72
             End If
         Else
-            B72.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B72.Text))
+            B72.Text = String.Format("{0:###,###,###,##0}", CDec(B72.Text))
         End If
         B175.Text = StrConv(B175.Text, vbNarrow)
         If Not IsNumeric(B175.Text) Then
@@ -89,7 +89,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B175
             End If
         Else
-            B175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B175.Text))
+            B175.Text = String.Format("{0:###,###,###,##0}", CDec(B175.Text))
         End If
         B186.Text = StrConv(B186.Text, vbNarrow)
         If Not IsNumeric(B186.Text) Then
@@ -99,7 +99,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B186
             End If
         Else
-            B186.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B186.Text))
+            B186.Text = String.Format("{0:###,###,###,##0}", CDec(B186.Text))
         End If
         B73.Text = StrConv(B73.Text, vbNarrow)
         If Not IsNumeric(B73.Text) Then
@@ -109,7 +109,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B73
             End If
         Else
-            B73.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B73.Text))
+            B73.Text = String.Format("{0:###,###,###,##0}", CDec(B73.Text))
         End If
         B479.Text = StrConv(B479.Text, vbNarrow)
         If Not IsNumeric(B479.Text) Then
@@ -119,7 +119,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B479
             End If
         Else
-            B479.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B479.Text))
+            B479.Text = String.Format("{0:###,###,###,##0}", CDec(B479.Text))
         End If
         B480.Text = StrConv(B480.Text, vbNarrow)
         If Not IsNumeric(B480.Text) Then
@@ -129,7 +129,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B480
             End If
         Else
-            B480.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B480.Text))
+            B480.Text = String.Format("{0:###,###,###,##0}", CDec(B480.Text))
         End If
         B75.Text = StrConv(B75.Text, vbNarrow)
         If Not IsNumeric(B75.Text) Then
@@ -139,7 +139,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B75
             End If
         Else
-            B75.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B75.Text))
+            B75.Text = String.Format("{0:###,###,###,##0}", CDec(B75.Text))
         End If
         B24.Text = StrConv(B24.Text, vbNarrow)
         If Not IsNumeric(B24.Text) Then
@@ -149,7 +149,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B24
             End If
         Else
-            B24.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B24.Text))
+            B24.Text = String.Format("{0:###,###,###,##0}", CDec(B24.Text))
         End If
         B236.Text = StrConv(B236.Text, vbNarrow)
         If Not IsNumeric(B236.Text) Then
@@ -159,7 +159,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B236
             End If
         Else
-            B236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B236.Text))
+            B236.Text = String.Format("{0:###,###,###,##0}", CDec(B236.Text))
         End If
         B191.Text = StrConv(B191.Text, vbNarrow)
         If Not IsNumeric(B191.Text) Then
@@ -169,7 +169,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B191
             End If
         Else
-            B191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B191.Text))
+            B191.Text = String.Format("{0:###,###,###,##0}", CDec(B191.Text))
         End If
         B495.Text = StrConv(B495.Text, vbNarrow)
         If Not IsNumeric(B495.Text) Then
@@ -179,7 +179,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B495
             End If
         Else
-            B495.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B495.Text))
+            B495.Text = String.Format("{0:###,###,###,##0}", CDec(B495.Text))
         End If
         B246.Text = StrConv(B246.Text, vbNarrow)
         If Not IsNumeric(B246.Text) Then
@@ -189,7 +189,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B246
             End If
         Else
-            B246.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B246.Text))
+            B246.Text = String.Format("{0:###,###,###,##0}", CDec(B246.Text))
         End If
         B25.Text = StrConv(B25.Text, vbNarrow)
         If Not IsNumeric(B25.Text) Then
@@ -199,7 +199,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B25
             End If
         Else
-            B25.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B25.Text))
+            B25.Text = String.Format("{0:###,###,###,##0}", CDec(B25.Text))
         End If
         B237.Text = StrConv(B237.Text, vbNarrow)
         If Not IsNumeric(B237.Text) Then
@@ -209,7 +209,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B237
             End If
         Else
-            B237.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B237.Text))
+            B237.Text = String.Format("{0:###,###,###,##0}", CDec(B237.Text))
         End If
         B192.Text = StrConv(B192.Text, vbNarrow)
         If Not IsNumeric(B192.Text) Then
@@ -219,7 +219,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B192
             End If
         Else
-            B192.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B192.Text))
+            B192.Text = String.Format("{0:###,###,###,##0}", CDec(B192.Text))
         End If
         B496.Text = StrConv(B496.Text, vbNarrow)
         If Not IsNumeric(B496.Text) Then
@@ -229,7 +229,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B496
             End If
         Else
-            B496.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B496.Text))
+            B496.Text = String.Format("{0:###,###,###,##0}", CDec(B496.Text))
         End If
         B152.Text = StrConv(B152.Text, vbNarrow)
         If Not IsNumeric(B152.Text) Then
@@ -239,7 +239,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B152
             End If
         Else
-            B152.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B152.Text))
+            B152.Text = String.Format("{0:###,###,###,##0}", CDec(B152.Text))
         End If
         B205.Text = StrConv(B205.Text, vbNarrow)
         If Not IsNumeric(B205.Text) Then
@@ -249,7 +249,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B205
             End If
         Else
-            B205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B205.Text))
+            B205.Text = String.Format("{0:###,###,###,##0}", CDec(B205.Text))
         End If
         B154.Text = StrConv(B154.Text, vbNarrow)
         If Not IsNumeric(B154.Text) Then
@@ -259,7 +259,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B154
             End If
         Else
-            B154.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B154.Text))
+            B154.Text = String.Format("{0:###,###,###,##0}", CDec(B154.Text))
         End If
         B222.Text = StrConv(B222.Text, vbNarrow)
         If Not IsNumeric(B222.Text) Then
@@ -269,7 +269,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B222
             End If
         Else
-            B222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B222.Text))
+            B222.Text = String.Format("{0:###,###,###,##0}", CDec(B222.Text))
         End If
         B77.Text = StrConv(B77.Text, vbNarrow)
         If Not IsNumeric(B77.Text) Then
@@ -279,7 +279,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B77
             End If
         Else
-            B77.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B77.Text))
+            B77.Text = String.Format("{0:###,###,###,##0}", CDec(B77.Text))
         End If
         B28.Text = StrConv(B28.Text, vbNarrow)
         If Not IsNumeric(B28.Text) Then
@@ -289,7 +289,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B28
             End If
         Else
-            B28.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B28.Text))
+            B28.Text = String.Format("{0:###,###,###,##0}", CDec(B28.Text))
         End If
         B78.Text = StrConv(B78.Text, vbNarrow)
         If Not IsNumeric(B78.Text) Then
@@ -299,7 +299,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B78
             End If
         Else
-            B78.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B78.Text))
+            B78.Text = String.Format("{0:###,###,###,##0}", CDec(B78.Text))
         End If
         B328.Text = StrConv(B328.Text, vbNarrow)
         If Not IsNumeric(B328.Text) Then
@@ -309,7 +309,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B328
             End If
         Else
-            B328.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B328.Text))
+            B328.Text = String.Format("{0:###,###,###,##0}", CDec(B328.Text))
         End If
         B329.Text = StrConv(B329.Text, vbNarrow)
         If Not IsNumeric(B329.Text) Then
@@ -319,7 +319,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B329
             End If
         Else
-            B329.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B329.Text))
+            B329.Text = String.Format("{0:###,###,###,##0}", CDec(B329.Text))
         End If
         B331.Text = StrConv(B331.Text, vbNarrow)
         If Not IsNumeric(B331.Text) Then
@@ -329,7 +329,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B331
             End If
         Else
-            B331.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B331.Text))
+            B331.Text = String.Format("{0:###,###,###,##0}", CDec(B331.Text))
         End If
         B497.Text = StrConv(B497.Text, vbNarrow)
         If Not IsNumeric(B497.Text) Then
@@ -339,7 +339,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B497
             End If
         Else
-            B497.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B497.Text))
+            B497.Text = String.Format("{0:###,###,###,##0}", CDec(B497.Text))
         End If
         B79.Text = StrConv(B79.Text, vbNarrow)
         If Not IsNumeric(B79.Text) Then
@@ -349,7 +349,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B79
             End If
         Else
-            B79.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B79.Text))
+            B79.Text = String.Format("{0:###,###,###,##0}", CDec(B79.Text))
         End If
         B223.Text = StrConv(B223.Text, vbNarrow)
         If Not IsNumeric(B223.Text) Then
@@ -359,7 +359,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B223
             End If
         Else
-            B223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B223.Text))
+            B223.Text = String.Format("{0:###,###,###,##0}", CDec(B223.Text))
         End If
         B84.Text = StrConv(B84.Text, vbNarrow)
         If Not IsNumeric(B84.Text) Then
@@ -369,7 +369,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B84
             End If
         Else
-            B84.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B84.Text))
+            B84.Text = String.Format("{0:###,###,###,##0}", CDec(B84.Text))
         End If
         B494.Text = StrConv(B494.Text, vbNarrow)
         If Not IsNumeric(B494.Text) Then
@@ -379,7 +379,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B494
             End If
         Else
-            B494.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B494.Text))
+            B494.Text = String.Format("{0:###,###,###,##0}", CDec(B494.Text))
         End If
         B224.Text = StrConv(B224.Text, vbNarrow)
         If Not IsNumeric(B224.Text) Then
@@ -389,7 +389,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B224
             End If
         Else
-            B224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B224.Text))
+            B224.Text = String.Format("{0:###,###,###,##0}", CDec(B224.Text))
         End If
         B248.Text = StrConv(B248.Text, vbNarrow)
         If Not IsNumeric(B248.Text) Then
@@ -399,7 +399,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B248
             End If
         Else
-            B248.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B248.Text))
+            B248.Text = String.Format("{0:###,###,###,##0}", CDec(B248.Text))
         End If
         B333.Text = StrConv(B333.Text, vbNarrow)
         If Not IsNumeric(B333.Text) Then
@@ -409,7 +409,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B333
             End If
         Else
-            B333.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B333.Text))
+            B333.Text = String.Format("{0:###,###,###,##0}", CDec(B333.Text))
         End If
         B207.Text = StrConv(B207.Text, vbNarrow)
         If Not IsNumeric(B207.Text) Then
@@ -419,7 +419,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B207
             End If
         Else
-            B207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B207.Text))
+            B207.Text = String.Format("{0:###,###,###,##0}", CDec(B207.Text))
         End If
         B243.Text = StrConv(B243.Text, vbNarrow)
         If Not IsNumeric(B243.Text) Then
@@ -429,7 +429,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B243
             End If
         Else
-            B243.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B243.Text))
+            B243.Text = String.Format("{0:###,###,###,##0}", CDec(B243.Text))
         End If
         B228.Text = StrConv(B228.Text, vbNarrow)
         If Not IsNumeric(B228.Text) Then
@@ -439,7 +439,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B228
             End If
         Else
-            B228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B228.Text))
+            B228.Text = String.Format("{0:###,###,###,##0}", CDec(B228.Text))
         End If
         B499.Text = StrConv(B499.Text, vbNarrow)
         If Not IsNumeric(B499.Text) Then
@@ -449,7 +449,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B499
             End If
         Else
-            B499.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B499.Text))
+            B499.Text = String.Format("{0:###,###,###,##0}", CDec(B499.Text))
         End If
         B249.Text = StrConv(B249.Text, vbNarrow)
         If Not IsNumeric(B249.Text) Then
@@ -459,7 +459,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B249
             End If
         Else
-            B249.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B249.Text))
+            B249.Text = String.Format("{0:###,###,###,##0}", CDec(B249.Text))
         End If
         B334.Text = StrConv(B334.Text, vbNarrow)
         If Not IsNumeric(B334.Text) Then
@@ -469,7 +469,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B334
             End If
         Else
-            B334.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B334.Text))
+            B334.Text = String.Format("{0:###,###,###,##0}", CDec(B334.Text))
         End If
         B501.Text = StrConv(B501.Text, vbNarrow)
         If Not IsNumeric(B501.Text) Then
@@ -479,7 +479,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B501
             End If
         Else
-            B501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B501.Text))
+            B501.Text = String.Format("{0:###,###,###,##0}", CDec(B501.Text))
         End If
         B506.Text = StrConv(B506.Text, vbNarrow)
         If Not IsNumeric(B506.Text) Then
@@ -489,7 +489,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B506
             End If
         Else
-            B506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B506.Text))
+            B506.Text = String.Format("{0:###,###,###,##0}", CDec(B506.Text))
         End If
         B215.Text = StrConv(B215.Text, vbNarrow)
         If Not IsNumeric(B215.Text) Then
@@ -499,7 +499,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B215
             End If
         Else
-            B215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B215.Text))
+            B215.Text = String.Format("{0:###,###,###,##0}", CDec(B215.Text))
         End If
         B37.Text = StrConv(B37.Text, vbNarrow)
         If Not IsNumeric(B37.Text) Then
@@ -509,7 +509,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B37
             End If
         Else
-            B37.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B37.Text))
+            B37.Text = String.Format("{0:###,###,###,##0}", CDec(B37.Text))
         End If
         B251.Text = StrConv(B251.Text, vbNarrow)
         If Not IsNumeric(B251.Text) Then
@@ -519,7 +519,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B251
             End If
         Else
-            B251.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B251.Text))
+            B251.Text = String.Format("{0:###,###,###,##0}", CDec(B251.Text))
         End If
         B39.Text = StrConv(B39.Text, vbNarrow)
         If Not IsNumeric(B39.Text) Then
@@ -529,7 +529,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B39
             End If
         Else
-            B39.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B39.Text))
+            B39.Text = String.Format("{0:###,###,###,##0}", CDec(B39.Text))
         End If
         B252.Text = StrConv(B252.Text, vbNarrow)
         If Not IsNumeric(B252.Text) Then
@@ -539,7 +539,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B252
             End If
         Else
-            B252.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B252.Text))
+            B252.Text = String.Format("{0:###,###,###,##0}", CDec(B252.Text))
         End If
         B179.Text = StrConv(B179.Text, vbNarrow)
         If Not IsNumeric(B179.Text) Then
@@ -549,7 +549,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B179
             End If
         Else
-            B179.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B179.Text))
+            B179.Text = String.Format("{0:###,###,###,##0}", CDec(B179.Text))
         End If
         B200.Text = StrConv(B200.Text, vbNarrow)
         If Not IsNumeric(B200.Text) Then
@@ -559,7 +559,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B200
             End If
         Else
-            B200.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B200.Text))
+            B200.Text = String.Format("{0:###,###,###,##0}", CDec(B200.Text))
         End If
         B502.Text = StrConv(B502.Text, vbNarrow)
         If Not IsNumeric(B502.Text) Then
@@ -569,7 +569,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B502
             End If
         Else
-            B502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B502.Text))
+            B502.Text = String.Format("{0:###,###,###,##0}", CDec(B502.Text))
         End If
         B507.Text = StrConv(B507.Text, vbNarrow)
         If Not IsNumeric(B507.Text) Then
@@ -579,7 +579,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B507
             End If
         Else
-            B507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B507.Text))
+            B507.Text = String.Format("{0:###,###,###,##0}", CDec(B507.Text))
         End If
         B503.Text = StrConv(B503.Text, vbNarrow)
         If Not IsNumeric(B503.Text) Then
@@ -589,7 +589,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B503
             End If
         Else
-            B503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B503.Text))
+            B503.Text = String.Format("{0:###,###,###,##0}", CDec(B503.Text))
         End If
         B504.Text = StrConv(B504.Text, vbNarrow)
         If Not IsNumeric(B504.Text) Then
@@ -599,7 +599,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B504
             End If
         Else
-            B504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B504.Text))
+            B504.Text = String.Format("{0:###,###,###,##0}", CDec(B504.Text))
         End If
         B217.Text = StrConv(B217.Text, vbNarrow)
         If Not IsNumeric(B217.Text) Then
@@ -609,7 +609,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B217
             End If
         Else
-            B217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B217.Text))
+            B217.Text = String.Format("{0:###,###,###,##0}", CDec(B217.Text))
         End If
         B90.Text = StrConv(B90.Text, vbNarrow)
         If Not IsNumeric(B90.Text) Then
@@ -619,7 +619,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B90
             End If
         Else
-            B90.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B90.Text))
+            B90.Text = String.Format("{0:###,###,###,##0}", CDec(B90.Text))
         End If
         B254.Text = StrConv(B254.Text, vbNarrow)
         If Not IsNumeric(B254.Text) Then
@@ -629,7 +629,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B254
             End If
         Else
-            B254.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B254.Text))
+            B254.Text = String.Format("{0:###,###,###,##0}", CDec(B254.Text))
         End If
         B255.Text = StrConv(B255.Text, vbNarrow)
         If Not IsNumeric(B255.Text) Then
@@ -639,7 +639,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B255
             End If
         Else
-            B255.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B255.Text))
+            B255.Text = String.Format("{0:###,###,###,##0}", CDec(B255.Text))
         End If
         B91.Text = StrConv(B91.Text, vbNarrow)
         If Not IsNumeric(B91.Text) Then
@@ -649,7 +649,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B91
             End If
         Else
-            B91.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B91.Text))
+            B91.Text = String.Format("{0:###,###,###,##0}", CDec(B91.Text))
         End If
         B93.Text = StrConv(B93.Text, vbNarrow)
         If Not IsNumeric(B93.Text) Then
@@ -659,7 +659,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B93
             End If
         Else
-            B93.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B93.Text))
+            B93.Text = String.Format("{0:###,###,###,##0}", CDec(B93.Text))
         End If
         B259.Text = StrConv(B259.Text, vbNarrow)
         If Not IsNumeric(B259.Text) Then
@@ -669,7 +669,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B259
             End If
         Else
-            B259.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B259.Text))
+            B259.Text = String.Format("{0:###,###,###,##0}", CDec(B259.Text))
         End If
         B201.Text = StrConv(B201.Text, vbNarrow)
         If Not IsNumeric(B201.Text) Then
@@ -679,7 +679,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B201
             End If
         Else
-            B201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B201.Text))
+            B201.Text = String.Format("{0:###,###,###,##0}", CDec(B201.Text))
         End If
         B491.Text = StrConv(B491.Text, vbNarrow)
         If Not IsNumeric(B491.Text) Then
@@ -689,7 +689,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B491
             End If
         Else
-            B491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B491.Text))
+            B491.Text = String.Format("{0:###,###,###,##0}", CDec(B491.Text))
         End If
         B36.Text = StrConv(B36.Text, vbNarrow)
         If Not IsNumeric(B36.Text) Then
@@ -699,7 +699,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B36
             End If
         Else
-            B36.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B36.Text))
+            B36.Text = String.Format("{0:###,###,###,##0}", CDec(B36.Text))
         End If
         B185.Text = StrConv(B185.Text, vbNarrow)
         If Not IsNumeric(B185.Text) Then
@@ -709,7 +709,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B185
             End If
         Else
-            B185.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B185.Text))
+            B185.Text = String.Format("{0:###,###,###,##0}", CDec(B185.Text))
         End If
         B38.Text = StrConv(B38.Text, vbNarrow)
         If Not IsNumeric(B38.Text) Then
@@ -719,7 +719,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B38
             End If
         Else
-            B38.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B38.Text))
+            B38.Text = String.Format("{0:###,###,###,##0}", CDec(B38.Text))
         End If
         B94.Text = StrConv(B94.Text, vbNarrow)
         If Not IsNumeric(B94.Text) Then
@@ -729,7 +729,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B94
             End If
         Else
-            B94.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B94.Text))
+            B94.Text = String.Format("{0:###,###,###,##0}", CDec(B94.Text))
         End If
         B92.Text = StrConv(B92.Text, vbNarrow)
         If Not IsNumeric(B92.Text) Then
@@ -739,7 +739,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B92
             End If
         Else
-            B92.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B92.Text))
+            B92.Text = String.Format("{0:###,###,###,##0}", CDec(B92.Text))
         End If
         B44.Text = StrConv(B44.Text, vbNarrow)
         If Not IsNumeric(B44.Text) Then
@@ -749,7 +749,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B44
             End If
         Else
-            B44.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B44.Text))
+            B44.Text = String.Format("{0:###,###,###,##0}", CDec(B44.Text))
         End If
         B96.Text = StrConv(B96.Text, vbNarrow)
         If Not IsNumeric(B96.Text) Then
@@ -759,7 +759,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B96
             End If
         Else
-            B96.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B96.Text))
+            B96.Text = String.Format("{0:###,###,###,##0}", CDec(B96.Text))
         End If
         B97.Text = StrConv(B97.Text, vbNarrow)
         If Not IsNumeric(B97.Text) Then
@@ -769,7 +769,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B97
             End If
         Else
-            B97.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B97.Text))
+            B97.Text = String.Format("{0:###,###,###,##0}", CDec(B97.Text))
         End If
         B98.Text = StrConv(B98.Text, vbNarrow)
         If Not IsNumeric(B98.Text) Then
@@ -779,7 +779,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B98
             End If
         Else
-            B98.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B98.Text))
+            B98.Text = String.Format("{0:###,###,###,##0}", CDec(B98.Text))
         End If
         B99.Text = StrConv(B99.Text, vbNarrow)
         If Not IsNumeric(B99.Text) Then
@@ -789,7 +789,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B99
             End If
         Else
-            B99.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B99.Text))
+            B99.Text = String.Format("{0:###,###,###,##0}", CDec(B99.Text))
         End If
         B101.Text = StrConv(B101.Text, vbNarrow)
         If Not IsNumeric(B101.Text) Then
@@ -799,7 +799,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B101
             End If
         Else
-            B101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B101.Text))
+            B101.Text = String.Format("{0:###,###,###,##0}", CDec(B101.Text))
         End If
         B102.Text = StrConv(B102.Text, vbNarrow)
         If Not IsNumeric(B102.Text) Then
@@ -809,7 +809,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B102
             End If
         Else
-            B102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B102.Text))
+            B102.Text = String.Format("{0:###,###,###,##0}", CDec(B102.Text))
         End If
         B103.Text = StrConv(B103.Text, vbNarrow)
         If Not IsNumeric(B103.Text) Then
@@ -819,7 +819,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B103
             End If
         Else
-            B103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B103.Text))
+            B103.Text = String.Format("{0:###,###,###,##0}", CDec(B103.Text))
         End If
         B104.Text = StrConv(B104.Text, vbNarrow)
         If Not IsNumeric(B104.Text) Then
@@ -829,7 +829,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B104
             End If
         Else
-            B104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B104.Text))
+            B104.Text = String.Format("{0:###,###,###,##0}", CDec(B104.Text))
         End If
         B105.Text = StrConv(B105.Text, vbNarrow)
         If Not IsNumeric(B105.Text) Then
@@ -839,7 +839,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B105
             End If
         Else
-            B105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B105.Text))
+            B105.Text = String.Format("{0:###,###,###,##0}", CDec(B105.Text))
         End If
         B107.Text = StrConv(B107.Text, vbNarrow)
         If Not IsNumeric(B107.Text) Then
@@ -849,7 +849,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B107
             End If
         Else
-            B107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B107.Text))
+            B107.Text = String.Format("{0:###,###,###,##0}", CDec(B107.Text))
         End If
         B114.Text = StrConv(B114.Text, vbNarrow)
         If Not IsNumeric(B114.Text) Then
@@ -859,7 +859,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B114
             End If
         Else
-            B114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B114.Text))
+            B114.Text = String.Format("{0:###,###,###,##0}", CDec(B114.Text))
         End If
         B115.Text = StrConv(B115.Text, vbNarrow)
         If Not IsNumeric(B115.Text) Then
@@ -869,7 +869,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B115
             End If
         Else
-            B115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B115.Text))
+            B115.Text = String.Format("{0:###,###,###,##0}", CDec(B115.Text))
         End If
         B116.Text = StrConv(B116.Text, vbNarrow)
         If Not IsNumeric(B116.Text) Then
@@ -879,7 +879,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B116
             End If
         Else
-            B116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B116.Text))
+            B116.Text = String.Format("{0:###,###,###,##0}", CDec(B116.Text))
         End If
         B117.Text = StrConv(B117.Text, vbNarrow)
         If Not IsNumeric(B117.Text) Then
@@ -889,7 +889,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B117
             End If
         Else
-            B117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B117.Text))
+            B117.Text = String.Format("{0:###,###,###,##0}", CDec(B117.Text))
         End If
         B119.Text = StrConv(B119.Text, vbNarrow)
         If Not IsNumeric(B119.Text) Then
@@ -899,7 +899,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B119
             End If
         Else
-            B119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B119.Text))
+            B119.Text = String.Format("{0:###,###,###,##0}", CDec(B119.Text))
         End If
         B120.Text = StrConv(B120.Text, vbNarrow)
         If Not IsNumeric(B120.Text) Then
@@ -909,7 +909,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B120
             End If
         Else
-            B120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B120.Text))
+            B120.Text = String.Format("{0:###,###,###,##0}", CDec(B120.Text))
         End If
         B121.Text = StrConv(B121.Text, vbNarrow)
         If Not IsNumeric(B121.Text) Then
@@ -919,7 +919,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B121
             End If
         Else
-            B121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B121.Text))
+            B121.Text = String.Format("{0:###,###,###,##0}", CDec(B121.Text))
         End If
         B122.Text = StrConv(B122.Text, vbNarrow)
         If Not IsNumeric(B122.Text) Then
@@ -929,7 +929,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B122
             End If
         Else
-            B122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B122.Text))
+            B122.Text = String.Format("{0:###,###,###,##0}", CDec(B122.Text))
         End If
         B124.Text = StrConv(B124.Text, vbNarrow)
         If Not IsNumeric(B124.Text) Then
@@ -939,7 +939,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B124
             End If
         Else
-            B124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B124.Text))
+            B124.Text = String.Format("{0:###,###,###,##0}", CDec(B124.Text))
         End If
         B125.Text = StrConv(B125.Text, vbNarrow)
         If Not IsNumeric(B125.Text) Then
@@ -949,7 +949,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B125
             End If
         Else
-            B125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B125.Text))
+            B125.Text = String.Format("{0:###,###,###,##0}", CDec(B125.Text))
         End If
         B126.Text = StrConv(B126.Text, vbNarrow)
         If Not IsNumeric(B126.Text) Then
@@ -959,7 +959,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B126
             End If
         Else
-            B126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B126.Text))
+            B126.Text = String.Format("{0:###,###,###,##0}", CDec(B126.Text))
         End If
         B127.Text = StrConv(B127.Text, vbNarrow)
         If Not IsNumeric(B127.Text) Then
@@ -969,7 +969,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B127
             End If
         Else
-            B127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B127.Text))
+            B127.Text = String.Format("{0:###,###,###,##0}", CDec(B127.Text))
         End If
         B129.Text = StrConv(B129.Text, vbNarrow)
         If Not IsNumeric(B129.Text) Then
@@ -979,7 +979,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B129
             End If
         Else
-            B129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B129.Text))
+            B129.Text = String.Format("{0:###,###,###,##0}", CDec(B129.Text))
         End If
         B130.Text = StrConv(B130.Text, vbNarrow)
         If Not IsNumeric(B130.Text) Then
@@ -989,7 +989,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B130
             End If
         Else
-            B130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B130.Text))
+            B130.Text = String.Format("{0:###,###,###,##0}", CDec(B130.Text))
         End If
         B131.Text = StrConv(B131.Text, vbNarrow)
         If Not IsNumeric(B131.Text) Then
@@ -999,7 +999,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B131
             End If
         Else
-            B131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B131.Text))
+            B131.Text = String.Format("{0:###,###,###,##0}", CDec(B131.Text))
         End If
         B132.Text = StrConv(B132.Text, vbNarrow)
         If Not IsNumeric(B132.Text) Then
@@ -1009,7 +1009,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B132
             End If
         Else
-            B132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B132.Text))
+            B132.Text = String.Format("{0:###,###,###,##0}", CDec(B132.Text))
         End If
         B134.Text = StrConv(B134.Text, vbNarrow)
         If Not IsNumeric(B134.Text) Then
@@ -1019,7 +1019,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B134
             End If
         Else
-            B134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B134.Text))
+            B134.Text = String.Format("{0:###,###,###,##0}", CDec(B134.Text))
         End If
         B135.Text = StrConv(B135.Text, vbNarrow)
         If Not IsNumeric(B135.Text) Then
@@ -1029,7 +1029,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B135
             End If
         Else
-            B135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B135.Text))
+            B135.Text = String.Format("{0:###,###,###,##0}", CDec(B135.Text))
         End If
         B136.Text = StrConv(B136.Text, vbNarrow)
         If Not IsNumeric(B136.Text) Then
@@ -1039,7 +1039,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B136
             End If
         Else
-            B136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B136.Text))
+            B136.Text = String.Format("{0:###,###,###,##0}", CDec(B136.Text))
         End If
         B137.Text = StrConv(B137.Text, vbNarrow)
         If Not IsNumeric(B137.Text) Then
@@ -1049,7 +1049,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B137
             End If
         Else
-            B137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B137.Text))
+            B137.Text = String.Format("{0:###,###,###,##0}", CDec(B137.Text))
         End If
         B278.Text = StrConv(B278.Text, vbNarrow)
         If Not IsNumeric(B278.Text) Then
@@ -1059,7 +1059,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B278
             End If
         Else
-            B278.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B278.Text))
+            B278.Text = String.Format("{0:###,###,###,##0}", CDec(B278.Text))
         End If
         B279.Text = StrConv(B279.Text, vbNarrow)
         If Not IsNumeric(B279.Text) Then
@@ -1069,7 +1069,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B279
             End If
         Else
-            B279.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B279.Text))
+            B279.Text = String.Format("{0:###,###,###,##0}", CDec(B279.Text))
         End If
         B280.Text = StrConv(B280.Text, vbNarrow)
         If Not IsNumeric(B280.Text) Then
@@ -1079,7 +1079,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B280
             End If
         Else
-            B280.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B280.Text))
+            B280.Text = String.Format("{0:###,###,###,##0}", CDec(B280.Text))
         End If
         B281.Text = StrConv(B281.Text, vbNarrow)
         If Not IsNumeric(B281.Text) Then
@@ -1089,7 +1089,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B281
             End If
         Else
-            B281.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B281.Text))
+            B281.Text = String.Format("{0:###,###,###,##0}", CDec(B281.Text))
         End If
         B159.Text = StrConv(B159.Text, vbNarrow)
         If Not IsNumeric(B159.Text) Then
@@ -1099,7 +1099,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B159
             End If
         Else
-            B159.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B159.Text))
+            B159.Text = String.Format("{0:###,###,###,##0}", CDec(B159.Text))
         End If
         B160.Text = StrConv(B160.Text, vbNarrow)
         If Not IsNumeric(B160.Text) Then
@@ -1109,7 +1109,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B160
             End If
         Else
-            B160.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B160.Text))
+            B160.Text = String.Format("{0:###,###,###,##0}", CDec(B160.Text))
         End If
         B161.Text = StrConv(B161.Text, vbNarrow)
         If Not IsNumeric(B161.Text) Then
@@ -1119,7 +1119,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B161
             End If
         Else
-            B161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B161.Text))
+            B161.Text = String.Format("{0:###,###,###,##0}", CDec(B161.Text))
         End If
         B162.Text = StrConv(B162.Text, vbNarrow)
         If Not IsNumeric(B162.Text) Then
@@ -1129,7 +1129,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B162
             End If
         Else
-            B162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B162.Text))
+            B162.Text = String.Format("{0:###,###,###,##0}", CDec(B162.Text))
         End If
         B139.Text = StrConv(B139.Text, vbNarrow)
         If Not IsNumeric(B139.Text) Then
@@ -1139,7 +1139,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B139
             End If
         Else
-            B139.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B139.Text))
+            B139.Text = String.Format("{0:###,###,###,##0}", CDec(B139.Text))
         End If
         B140.Text = StrConv(B140.Text, vbNarrow)
         If Not IsNumeric(B140.Text) Then
@@ -1149,7 +1149,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B140
             End If
         Else
-            B140.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B140.Text))
+            B140.Text = String.Format("{0:###,###,###,##0}", CDec(B140.Text))
         End If
         B141.Text = StrConv(B141.Text, vbNarrow)
         If Not IsNumeric(B141.Text) Then
@@ -1159,7 +1159,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B141
             End If
         Else
-            B141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B141.Text))
+            B141.Text = String.Format("{0:###,###,###,##0}", CDec(B141.Text))
         End If
         B142.Text = StrConv(B142.Text, vbNarrow)
         If Not IsNumeric(B142.Text) Then
@@ -1169,7 +1169,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B142
             End If
         Else
-            B142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B142.Text))
+            B142.Text = String.Format("{0:###,###,###,##0}", CDec(B142.Text))
         End If
         B283.Text = StrConv(B283.Text, vbNarrow)
         If Not IsNumeric(B283.Text) Then
@@ -1179,7 +1179,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B283
             End If
         Else
-            B283.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B283.Text))
+            B283.Text = String.Format("{0:###,###,###,##0}", CDec(B283.Text))
         End If
         B284.Text = StrConv(B284.Text, vbNarrow)
         If Not IsNumeric(B284.Text) Then
@@ -1189,7 +1189,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B284
             End If
         Else
-            B284.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B284.Text))
+            B284.Text = String.Format("{0:###,###,###,##0}", CDec(B284.Text))
         End If
         B286.Text = StrConv(B286.Text, vbNarrow)
         If Not IsNumeric(B286.Text) Then
@@ -1199,7 +1199,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B286
             End If
         Else
-            B286.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B286.Text))
+            B286.Text = String.Format("{0:###,###,###,##0}", CDec(B286.Text))
         End If
         B287.Text = StrConv(B287.Text, vbNarrow)
         If Not IsNumeric(B287.Text) Then
@@ -1209,7 +1209,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B287
             End If
         Else
-            B287.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B287.Text))
+            B287.Text = String.Format("{0:###,###,###,##0}", CDec(B287.Text))
         End If
         B180.Text = StrConv(B180.Text, vbNarrow)
         If Not IsNumeric(B180.Text) Then
@@ -1219,7 +1219,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B180
             End If
         Else
-            B180.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B180.Text))
+            B180.Text = String.Format("{0:###,###,###,##0}", CDec(B180.Text))
         End If
         B181.Text = StrConv(B181.Text, vbNarrow)
         If Not IsNumeric(B181.Text) Then
@@ -1229,7 +1229,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B181
             End If
         Else
-            B181.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B181.Text))
+            B181.Text = String.Format("{0:###,###,###,##0}", CDec(B181.Text))
         End If
         B534.Text = StrConv(B534.Text, vbNarrow)
         If Not IsNumeric(B534.Text) Then
@@ -1239,7 +1239,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B534
             End If
         Else
-            B534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B534.Text))
+            B534.Text = String.Format("{0:###,###,###,##0}", CDec(B534.Text))
         End If
         B535.Text = StrConv(B535.Text, vbNarrow)
         If Not IsNumeric(B535.Text) Then
@@ -1249,7 +1249,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B535
             End If
         Else
-            B535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B535.Text))
+            B535.Text = String.Format("{0:###,###,###,##0}", CDec(B535.Text))
         End If
         B537.Text = StrConv(B537.Text, vbNarrow)
         If Not IsNumeric(B537.Text) Then
@@ -1259,7 +1259,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B537
             End If
         Else
-            B537.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B537.Text))
+            B537.Text = String.Format("{0:###,###,###,##0}", CDec(B537.Text))
         End If
         B538.Text = StrConv(B538.Text, vbNarrow)
         If Not IsNumeric(B538.Text) Then
@@ -1269,7 +1269,7 @@ Partial Public Class GB0画92
                 pfFirstObject = B538
             End If
         Else
-            B538.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(B538.Text))
+            B538.Text = String.Format("{0:###,###,###,##0}", CDec(B538.Text))
         End If
         YB7_1.Text = StrConv(YB7_1.Text, vbNarrow)
         If Not IsNumeric(YB7_1.Text) Then
@@ -1279,7 +1279,7 @@ Partial Public Class GB0画92
                 pfFirstObject = YB7_1
             End If
         Else
-            YB7_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB7_1.Text))
+            YB7_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB7_1.Text))
         End If
         YB7_2.Text = StrConv(YB7_2.Text, vbNarrow)
         If Not IsNumeric(YB7_2.Text) Then
@@ -1289,7 +1289,7 @@ Partial Public Class GB0画92
                 pfFirstObject = YB7_2
             End If
         Else
-            YB7_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB7_2.Text))
+            YB7_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB7_2.Text))
         End If
         YB8_1.Text = StrConv(YB8_1.Text, vbNarrow)
         If Not IsNumeric(YB8_1.Text) Then
@@ -1299,7 +1299,7 @@ Partial Public Class GB0画92
                 pfFirstObject = YB8_1
             End If
         Else
-            YB8_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB8_1.Text))
+            YB8_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB8_1.Text))
         End If
         YB8_2.Text = StrConv(YB8_2.Text, vbNarrow)
         If Not IsNumeric(YB8_2.Text) Then
@@ -1309,7 +1309,7 @@ Partial Public Class GB0画92
                 pfFirstObject = YB8_2
             End If
         Else
-            YB8_2.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB8_2.Text))
+            YB8_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB8_2.Text))
         End If
         YB9_1.Text = StrConv(YB9_1.Text, vbNarrow)
         If Not IsNumeric(YB9_1.Text) Then
@@ -1319,7 +1319,7 @@ Partial Public Class GB0画92
                 pfFirstObject = YB9_1
             End If
         Else
-            YB9_1.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(YB9_1.Text))
+            YB9_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB9_1.Text))
         End If
 
         '備考関係の文字数を確認して、超えていたらカットする

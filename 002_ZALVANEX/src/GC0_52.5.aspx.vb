@@ -47,7 +47,7 @@ Partial Public Class GC0画52
             ' "-1,500". Because Decimal.Parse and IsNumeric both accept group separators, a value
             ' that was already formatted on an earlier postback, such as "1,234", passes again and
             ' comes out unchanged.
-            C031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C031.Text))
+            C031.Text = String.Format("{0:###,###,###,##0}", CDec(C031.Text))
         End If
         ' Each amount field repeats the same three steps as C031: narrow the text, test it, then
         ' either zero it and record the first failure or reformat it. A change to one block's rule
@@ -60,7 +60,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C032
             End If
         Else
-            C032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C032.Text))
+            C032.Text = String.Format("{0:###,###,###,##0}", CDec(C032.Text))
         End If
         C033.Text = StrConv(C033.Text, VbStrConv.Narrow)
         If (IsNumeric(C033.Text) = False) Then
@@ -70,7 +70,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C033
             End If
         Else
-            C033.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C033.Text))
+            C033.Text = String.Format("{0:###,###,###,##0}", CDec(C033.Text))
         End If
         C034.Text = StrConv(C034.Text, VbStrConv.Narrow)
         If (IsNumeric(C034.Text) = False) Then
@@ -80,7 +80,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C034
             End If
         Else
-            C034.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C034.Text))
+            C034.Text = String.Format("{0:###,###,###,##0}", CDec(C034.Text))
         End If
         C559.Text = StrConv(C559.Text, VbStrConv.Narrow)
         If (IsNumeric(C559.Text) = False) Then
@@ -90,7 +90,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C559
             End If
         Else
-            C559.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C559.Text))
+            C559.Text = String.Format("{0:###,###,###,##0}", CDec(C559.Text))
         End If
         C035.Text = StrConv(C035.Text, VbStrConv.Narrow)
         If (IsNumeric(C035.Text) = False) Then
@@ -100,7 +100,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C035
             End If
         Else
-            C035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C035.Text))
+            C035.Text = String.Format("{0:###,###,###,##0}", CDec(C035.Text))
         End If
         C560.Text = StrConv(C560.Text, VbStrConv.Narrow)
         If (IsNumeric(C560.Text) = False) Then
@@ -110,7 +110,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C560
             End If
         Else
-            C560.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C560.Text))
+            C560.Text = String.Format("{0:###,###,###,##0}", CDec(C560.Text))
         End If
         C561.Text = StrConv(C561.Text, VbStrConv.Narrow)
         If (IsNumeric(C561.Text) = False) Then
@@ -120,7 +120,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C561
             End If
         Else
-            C561.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C561.Text))
+            C561.Text = String.Format("{0:###,###,###,##0}", CDec(C561.Text))
         End If
         C043.Text = StrConv(C043.Text, VbStrConv.Narrow)
         If (IsNumeric(C043.Text) = False) Then
@@ -130,7 +130,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C043
             End If
         Else
-            C043.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C043.Text))
+            C043.Text = String.Format("{0:###,###,###,##0}", CDec(C043.Text))
         End If
         C044.Text = StrConv(C044.Text, VbStrConv.Narrow)
         If (IsNumeric(C044.Text) = False) Then
@@ -140,7 +140,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C044
             End If
         Else
-            C044.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C044.Text))
+            C044.Text = String.Format("{0:###,###,###,##0}", CDec(C044.Text))
         End If
         C045.Text = StrConv(C045.Text, VbStrConv.Narrow)
         If (IsNumeric(C045.Text) = False) Then
@@ -150,7 +150,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C045
             End If
         Else
-            C045.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C045.Text))
+            C045.Text = String.Format("{0:###,###,###,##0}", CDec(C045.Text))
         End If
         C046.Text = StrConv(C046.Text, VbStrConv.Narrow)
         If (IsNumeric(C046.Text) = False) Then
@@ -160,7 +160,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C046
             End If
         Else
-            C046.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C046.Text))
+            C046.Text = String.Format("{0:###,###,###,##0}", CDec(C046.Text))
         End If
         C562.Text = StrConv(C562.Text, VbStrConv.Narrow)
         If (IsNumeric(C562.Text) = False) Then
@@ -170,7 +170,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C562
             End If
         Else
-            C562.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C562.Text))
+            C562.Text = String.Format("{0:###,###,###,##0}", CDec(C562.Text))
         End If
         C047.Text = StrConv(C047.Text, VbStrConv.Narrow)
         If (IsNumeric(C047.Text) = False) Then
@@ -180,7 +180,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C047
             End If
         Else
-            C047.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C047.Text))
+            C047.Text = String.Format("{0:###,###,###,##0}", CDec(C047.Text))
         End If
         C563.Text = StrConv(C563.Text, VbStrConv.Narrow)
         If (IsNumeric(C563.Text) = False) Then
@@ -190,7 +190,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C563
             End If
         Else
-            C563.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C563.Text))
+            C563.Text = String.Format("{0:###,###,###,##0}", CDec(C563.Text))
         End If
         C564.Text = StrConv(C564.Text, VbStrConv.Narrow)
         If (IsNumeric(C564.Text) = False) Then
@@ -200,7 +200,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C564
             End If
         Else
-            C564.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C564.Text))
+            C564.Text = String.Format("{0:###,###,###,##0}", CDec(C564.Text))
         End If
         C565.Text = StrConv(C565.Text, VbStrConv.Narrow)
         If (IsNumeric(C565.Text) = False) Then
@@ -210,7 +210,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C565
             End If
         Else
-            C565.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C565.Text))
+            C565.Text = String.Format("{0:###,###,###,##0}", CDec(C565.Text))
         End If
         C566.Text = StrConv(C566.Text, VbStrConv.Narrow)
         If (IsNumeric(C566.Text) = False) Then
@@ -220,7 +220,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C566
             End If
         Else
-            C566.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C566.Text))
+            C566.Text = String.Format("{0:###,###,###,##0}", CDec(C566.Text))
         End If
         C567.Text = StrConv(C567.Text, VbStrConv.Narrow)
         If (IsNumeric(C567.Text) = False) Then
@@ -230,7 +230,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C567
             End If
         Else
-            C567.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C567.Text))
+            C567.Text = String.Format("{0:###,###,###,##0}", CDec(C567.Text))
         End If
         C568.Text = StrConv(C568.Text, VbStrConv.Narrow)
         If (IsNumeric(C568.Text) = False) Then
@@ -240,7 +240,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C568
             End If
         Else
-            C568.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C568.Text))
+            C568.Text = String.Format("{0:###,###,###,##0}", CDec(C568.Text))
         End If
         C569.Text = StrConv(C569.Text, VbStrConv.Narrow)
         If (IsNumeric(C569.Text) = False) Then
@@ -250,7 +250,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C569
             End If
         Else
-            C569.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C569.Text))
+            C569.Text = String.Format("{0:###,###,###,##0}", CDec(C569.Text))
         End If
         C570.Text = StrConv(C570.Text, VbStrConv.Narrow)
         If (IsNumeric(C570.Text) = False) Then
@@ -260,7 +260,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C570
             End If
         Else
-            C570.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C570.Text))
+            C570.Text = String.Format("{0:###,###,###,##0}", CDec(C570.Text))
         End If
         C571.Text = StrConv(C571.Text, VbStrConv.Narrow)
         If (IsNumeric(C571.Text) = False) Then
@@ -270,7 +270,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C571
             End If
         Else
-            C571.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C571.Text))
+            C571.Text = String.Format("{0:###,###,###,##0}", CDec(C571.Text))
         End If
         C573.Text = StrConv(C573.Text, VbStrConv.Narrow)
         If (IsNumeric(C573.Text) = False) Then
@@ -280,7 +280,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C573
             End If
         Else
-            C573.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C573.Text))
+            C573.Text = String.Format("{0:###,###,###,##0}", CDec(C573.Text))
         End If
         C574.Text = StrConv(C574.Text, VbStrConv.Narrow)
         If (IsNumeric(C574.Text) = False) Then
@@ -290,7 +290,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C574
             End If
         Else
-            C574.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C574.Text))
+            C574.Text = String.Format("{0:###,###,###,##0}", CDec(C574.Text))
         End If
         C575.Text = StrConv(C575.Text, VbStrConv.Narrow)
         If (IsNumeric(C575.Text) = False) Then
@@ -300,7 +300,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C575
             End If
         Else
-            C575.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C575.Text))
+            C575.Text = String.Format("{0:###,###,###,##0}", CDec(C575.Text))
         End If
         C576.Text = StrConv(C576.Text, VbStrConv.Narrow)
         If (IsNumeric(C576.Text) = False) Then
@@ -310,7 +310,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C576
             End If
         Else
-            C576.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C576.Text))
+            C576.Text = String.Format("{0:###,###,###,##0}", CDec(C576.Text))
         End If
         C577.Text = StrConv(C577.Text, VbStrConv.Narrow)
         If (IsNumeric(C577.Text) = False) Then
@@ -320,7 +320,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C577
             End If
         Else
-            C577.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C577.Text))
+            C577.Text = String.Format("{0:###,###,###,##0}", CDec(C577.Text))
         End If
         C578.Text = StrConv(C578.Text, VbStrConv.Narrow)
         If (IsNumeric(C578.Text) = False) Then
@@ -330,7 +330,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C578
             End If
         Else
-            C578.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C578.Text))
+            C578.Text = String.Format("{0:###,###,###,##0}", CDec(C578.Text))
         End If
         C579.Text = StrConv(C579.Text, VbStrConv.Narrow)
         If (IsNumeric(C579.Text) = False) Then
@@ -340,7 +340,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C579
             End If
         Else
-            C579.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C579.Text))
+            C579.Text = String.Format("{0:###,###,###,##0}", CDec(C579.Text))
         End If
         C375.Text = StrConv(C375.Text, VbStrConv.Narrow)
         If (IsNumeric(C375.Text) = False) Then
@@ -350,7 +350,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C375
             End If
         Else
-            C375.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C375.Text))
+            C375.Text = String.Format("{0:###,###,###,##0}", CDec(C375.Text))
         End If
         C376.Text = StrConv(C376.Text, VbStrConv.Narrow)
         If (IsNumeric(C376.Text) = False) Then
@@ -360,7 +360,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C376
             End If
         Else
-            C376.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C376.Text))
+            C376.Text = String.Format("{0:###,###,###,##0}", CDec(C376.Text))
         End If
         C581.Text = StrConv(C581.Text, VbStrConv.Narrow)
         If (IsNumeric(C581.Text) = False) Then
@@ -370,7 +370,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C581
             End If
         Else
-            C581.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C581.Text))
+            C581.Text = String.Format("{0:###,###,###,##0}", CDec(C581.Text))
         End If
         C377.Text = StrConv(C377.Text, VbStrConv.Narrow)
         If (IsNumeric(C377.Text) = False) Then
@@ -380,7 +380,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C377
             End If
         Else
-            C377.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C377.Text))
+            C377.Text = String.Format("{0:###,###,###,##0}", CDec(C377.Text))
         End If
         C582.Text = StrConv(C582.Text, VbStrConv.Narrow)
         If (IsNumeric(C582.Text) = False) Then
@@ -390,7 +390,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C582
             End If
         Else
-            C582.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C582.Text))
+            C582.Text = String.Format("{0:###,###,###,##0}", CDec(C582.Text))
         End If
         C378.Text = StrConv(C378.Text, VbStrConv.Narrow)
         If (IsNumeric(C378.Text) = False) Then
@@ -400,7 +400,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C378
             End If
         Else
-            C378.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C378.Text))
+            C378.Text = String.Format("{0:###,###,###,##0}", CDec(C378.Text))
         End If
         C583.Text = StrConv(C583.Text, VbStrConv.Narrow)
         If (IsNumeric(C583.Text) = False) Then
@@ -410,7 +410,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C583
             End If
         Else
-            C583.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C583.Text))
+            C583.Text = String.Format("{0:###,###,###,##0}", CDec(C583.Text))
         End If
         C391.Text = StrConv(C391.Text, VbStrConv.Narrow)
         If (IsNumeric(C391.Text) = False) Then
@@ -420,7 +420,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C391
             End If
         Else
-            C391.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C391.Text))
+            C391.Text = String.Format("{0:###,###,###,##0}", CDec(C391.Text))
         End If
         C392.Text = StrConv(C392.Text, VbStrConv.Narrow)
         If (IsNumeric(C392.Text) = False) Then
@@ -430,7 +430,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C392
             End If
         Else
-            C392.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C392.Text))
+            C392.Text = String.Format("{0:###,###,###,##0}", CDec(C392.Text))
         End If
         C584.Text = StrConv(C584.Text, VbStrConv.Narrow)
         If (IsNumeric(C584.Text) = False) Then
@@ -440,7 +440,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C584
             End If
         Else
-            C584.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C584.Text))
+            C584.Text = String.Format("{0:###,###,###,##0}", CDec(C584.Text))
         End If
         C393.Text = StrConv(C393.Text, VbStrConv.Narrow)
         If (IsNumeric(C393.Text) = False) Then
@@ -450,7 +450,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C393
             End If
         Else
-            C393.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C393.Text))
+            C393.Text = String.Format("{0:###,###,###,##0}", CDec(C393.Text))
         End If
         C585.Text = StrConv(C585.Text, VbStrConv.Narrow)
         If (IsNumeric(C585.Text) = False) Then
@@ -460,7 +460,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C585
             End If
         Else
-            C585.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C585.Text))
+            C585.Text = String.Format("{0:###,###,###,##0}", CDec(C585.Text))
         End If
         C394.Text = StrConv(C394.Text, VbStrConv.Narrow)
         If (IsNumeric(C394.Text) = False) Then
@@ -470,7 +470,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C394
             End If
         Else
-            C394.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C394.Text))
+            C394.Text = String.Format("{0:###,###,###,##0}", CDec(C394.Text))
         End If
         C586.Text = StrConv(C586.Text, VbStrConv.Narrow)
         If (IsNumeric(C586.Text) = False) Then
@@ -480,7 +480,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C586
             End If
         Else
-            C586.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C586.Text))
+            C586.Text = String.Format("{0:###,###,###,##0}", CDec(C586.Text))
         End If
         C399.Text = StrConv(C399.Text, VbStrConv.Narrow)
         If (IsNumeric(C399.Text) = False) Then
@@ -490,7 +490,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C399
             End If
         Else
-            C399.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C399.Text))
+            C399.Text = String.Format("{0:###,###,###,##0}", CDec(C399.Text))
         End If
         C400.Text = StrConv(C400.Text, VbStrConv.Narrow)
         If (IsNumeric(C400.Text) = False) Then
@@ -500,7 +500,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C400
             End If
         Else
-            C400.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C400.Text))
+            C400.Text = String.Format("{0:###,###,###,##0}", CDec(C400.Text))
         End If
         C587.Text = StrConv(C587.Text, VbStrConv.Narrow)
         If (IsNumeric(C587.Text) = False) Then
@@ -510,7 +510,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C587
             End If
         Else
-            C587.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C587.Text))
+            C587.Text = String.Format("{0:###,###,###,##0}", CDec(C587.Text))
         End If
         C401.Text = StrConv(C401.Text, VbStrConv.Narrow)
         If (IsNumeric(C401.Text) = False) Then
@@ -520,7 +520,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C401
             End If
         Else
-            C401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C401.Text))
+            C401.Text = String.Format("{0:###,###,###,##0}", CDec(C401.Text))
         End If
         C588.Text = StrConv(C588.Text, VbStrConv.Narrow)
         If (IsNumeric(C588.Text) = False) Then
@@ -530,7 +530,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C588
             End If
         Else
-            C588.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C588.Text))
+            C588.Text = String.Format("{0:###,###,###,##0}", CDec(C588.Text))
         End If
         C402.Text = StrConv(C402.Text, VbStrConv.Narrow)
         If (IsNumeric(C402.Text) = False) Then
@@ -540,7 +540,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C402
             End If
         Else
-            C402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C402.Text))
+            C402.Text = String.Format("{0:###,###,###,##0}", CDec(C402.Text))
         End If
         C589.Text = StrConv(C589.Text, VbStrConv.Narrow)
         If (IsNumeric(C589.Text) = False) Then
@@ -550,7 +550,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C589
             End If
         Else
-            C589.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C589.Text))
+            C589.Text = String.Format("{0:###,###,###,##0}", CDec(C589.Text))
         End If
         C415.Text = StrConv(C415.Text, VbStrConv.Narrow)
         If (IsNumeric(C415.Text) = False) Then
@@ -560,7 +560,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C415
             End If
         Else
-            C415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C415.Text))
+            C415.Text = String.Format("{0:###,###,###,##0}", CDec(C415.Text))
         End If
         C416.Text = StrConv(C416.Text, VbStrConv.Narrow)
         If (IsNumeric(C416.Text) = False) Then
@@ -570,7 +570,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C416
             End If
         Else
-            C416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C416.Text))
+            C416.Text = String.Format("{0:###,###,###,##0}", CDec(C416.Text))
         End If
         C590.Text = StrConv(C590.Text, VbStrConv.Narrow)
         If (IsNumeric(C590.Text) = False) Then
@@ -580,7 +580,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C590
             End If
         Else
-            C590.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C590.Text))
+            C590.Text = String.Format("{0:###,###,###,##0}", CDec(C590.Text))
         End If
         C417.Text = StrConv(C417.Text, VbStrConv.Narrow)
         If (IsNumeric(C417.Text) = False) Then
@@ -590,7 +590,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C417
             End If
         Else
-            C417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C417.Text))
+            C417.Text = String.Format("{0:###,###,###,##0}", CDec(C417.Text))
         End If
         C591.Text = StrConv(C591.Text, VbStrConv.Narrow)
         If (IsNumeric(C591.Text) = False) Then
@@ -600,7 +600,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C591
             End If
         Else
-            C591.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C591.Text))
+            C591.Text = String.Format("{0:###,###,###,##0}", CDec(C591.Text))
         End If
         C418.Text = StrConv(C418.Text, VbStrConv.Narrow)
         If (IsNumeric(C418.Text) = False) Then
@@ -610,7 +610,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C418
             End If
         Else
-            C418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C418.Text))
+            C418.Text = String.Format("{0:###,###,###,##0}", CDec(C418.Text))
         End If
         C592.Text = StrConv(C592.Text, VbStrConv.Narrow)
         If (IsNumeric(C592.Text) = False) Then
@@ -620,7 +620,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C592
             End If
         Else
-            C592.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C592.Text))
+            C592.Text = String.Format("{0:###,###,###,##0}", CDec(C592.Text))
         End If
         C420.Text = StrConv(C420.Text, VbStrConv.Narrow)
         If (IsNumeric(C420.Text) = False) Then
@@ -630,7 +630,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C420
             End If
         Else
-            C420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C420.Text))
+            C420.Text = String.Format("{0:###,###,###,##0}", CDec(C420.Text))
         End If
         C421.Text = StrConv(C421.Text, VbStrConv.Narrow)
         If (IsNumeric(C421.Text) = False) Then
@@ -640,7 +640,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C421
             End If
         Else
-            C421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C421.Text))
+            C421.Text = String.Format("{0:###,###,###,##0}", CDec(C421.Text))
         End If
         C422.Text = StrConv(C422.Text, VbStrConv.Narrow)
         If (IsNumeric(C422.Text) = False) Then
@@ -650,7 +650,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C422
             End If
         Else
-            C422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C422.Text))
+            C422.Text = String.Format("{0:###,###,###,##0}", CDec(C422.Text))
         End If
         C423.Text = StrConv(C423.Text, VbStrConv.Narrow)
         If (IsNumeric(C423.Text) = False) Then
@@ -660,7 +660,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C423
             End If
         Else
-            C423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C423.Text))
+            C423.Text = String.Format("{0:###,###,###,##0}", CDec(C423.Text))
         End If
         C593.Text = StrConv(C593.Text, VbStrConv.Narrow)
         If (IsNumeric(C593.Text) = False) Then
@@ -670,7 +670,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C593
             End If
         Else
-            C593.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C593.Text))
+            C593.Text = String.Format("{0:###,###,###,##0}", CDec(C593.Text))
         End If
         C424.Text = StrConv(C424.Text, VbStrConv.Narrow)
         If (IsNumeric(C424.Text) = False) Then
@@ -680,7 +680,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C424
             End If
         Else
-            C424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C424.Text))
+            C424.Text = String.Format("{0:###,###,###,##0}", CDec(C424.Text))
         End If
         C594.Text = StrConv(C594.Text, VbStrConv.Narrow)
         If (IsNumeric(C594.Text) = False) Then
@@ -690,7 +690,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C594
             End If
         Else
-            C594.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C594.Text))
+            C594.Text = String.Format("{0:###,###,###,##0}", CDec(C594.Text))
         End If
         C432.Text = StrConv(C432.Text, VbStrConv.Narrow)
         If (IsNumeric(C432.Text) = False) Then
@@ -700,7 +700,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C432
             End If
         Else
-            C432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C432.Text))
+            C432.Text = String.Format("{0:###,###,###,##0}", CDec(C432.Text))
         End If
         C433.Text = StrConv(C433.Text, VbStrConv.Narrow)
         If (IsNumeric(C433.Text) = False) Then
@@ -710,7 +710,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C433
             End If
         Else
-            C433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C433.Text))
+            C433.Text = String.Format("{0:###,###,###,##0}", CDec(C433.Text))
         End If
         C434.Text = StrConv(C434.Text, VbStrConv.Narrow)
         If (IsNumeric(C434.Text) = False) Then
@@ -720,7 +720,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C434
             End If
         Else
-            C434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C434.Text))
+            C434.Text = String.Format("{0:###,###,###,##0}", CDec(C434.Text))
         End If
         C435.Text = StrConv(C435.Text, VbStrConv.Narrow)
         If (IsNumeric(C435.Text) = False) Then
@@ -730,7 +730,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C435
             End If
         Else
-            C435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C435.Text))
+            C435.Text = String.Format("{0:###,###,###,##0}", CDec(C435.Text))
         End If
         C595.Text = StrConv(C595.Text, VbStrConv.Narrow)
         If (IsNumeric(C595.Text) = False) Then
@@ -740,7 +740,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C595
             End If
         Else
-            C595.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C595.Text))
+            C595.Text = String.Format("{0:###,###,###,##0}", CDec(C595.Text))
         End If
         C436.Text = StrConv(C436.Text, VbStrConv.Narrow)
         If (IsNumeric(C436.Text) = False) Then
@@ -750,7 +750,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C436
             End If
         Else
-            C436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C436.Text))
+            C436.Text = String.Format("{0:###,###,###,##0}", CDec(C436.Text))
         End If
         C596.Text = StrConv(C596.Text, VbStrConv.Narrow)
         If (IsNumeric(C596.Text) = False) Then
@@ -760,7 +760,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C596
             End If
         Else
-            C596.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C596.Text))
+            C596.Text = String.Format("{0:###,###,###,##0}", CDec(C596.Text))
         End If
         C064.Text = StrConv(C064.Text, VbStrConv.Narrow)
         If (IsNumeric(C064.Text) = False) Then
@@ -770,7 +770,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C064
             End If
         Else
-            C064.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C064.Text))
+            C064.Text = String.Format("{0:###,###,###,##0}", CDec(C064.Text))
         End If
         C597.Text = StrConv(C597.Text, VbStrConv.Narrow)
         If (IsNumeric(C597.Text) = False) Then
@@ -780,7 +780,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C597
             End If
         Else
-            C597.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C597.Text))
+            C597.Text = String.Format("{0:###,###,###,##0}", CDec(C597.Text))
         End If
         C598.Text = StrConv(C598.Text, VbStrConv.Narrow)
         If (IsNumeric(C598.Text) = False) Then
@@ -790,7 +790,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C598
             End If
         Else
-            C598.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C598.Text))
+            C598.Text = String.Format("{0:###,###,###,##0}", CDec(C598.Text))
         End If
         C105.Text = StrConv(C105.Text, VbStrConv.Narrow)
         If (IsNumeric(C105.Text) = False) Then
@@ -800,7 +800,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C105
             End If
         Else
-            C105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C105.Text))
+            C105.Text = String.Format("{0:###,###,###,##0}", CDec(C105.Text))
         End If
         C066.Text = StrConv(C066.Text, VbStrConv.Narrow)
         If (IsNumeric(C066.Text) = False) Then
@@ -810,7 +810,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C066
             End If
         Else
-            C066.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C066.Text))
+            C066.Text = String.Format("{0:###,###,###,##0}", CDec(C066.Text))
         End If
         C599.Text = StrConv(C599.Text, VbStrConv.Narrow)
         If (IsNumeric(C599.Text) = False) Then
@@ -820,7 +820,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C599
             End If
         Else
-            C599.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C599.Text))
+            C599.Text = String.Format("{0:###,###,###,##0}", CDec(C599.Text))
         End If
         C600.Text = StrConv(C600.Text, VbStrConv.Narrow)
         If (IsNumeric(C600.Text) = False) Then
@@ -830,7 +830,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C600
             End If
         Else
-            C600.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C600.Text))
+            C600.Text = String.Format("{0:###,###,###,##0}", CDec(C600.Text))
         End If
         C068.Text = StrConv(C068.Text, VbStrConv.Narrow)
         If (IsNumeric(C068.Text) = False) Then
@@ -840,7 +840,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C068
             End If
         Else
-            C068.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C068.Text))
+            C068.Text = String.Format("{0:###,###,###,##0}", CDec(C068.Text))
         End If
         C106.Text = StrConv(C106.Text, VbStrConv.Narrow)
         If (IsNumeric(C106.Text) = False) Then
@@ -850,7 +850,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C106
             End If
         Else
-            C106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C106.Text))
+            C106.Text = String.Format("{0:###,###,###,##0}", CDec(C106.Text))
         End If
         C071.Text = StrConv(C071.Text, VbStrConv.Narrow)
         If (IsNumeric(C071.Text) = False) Then
@@ -860,7 +860,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C071
             End If
         Else
-            C071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C071.Text))
+            C071.Text = String.Format("{0:###,###,###,##0}", CDec(C071.Text))
         End If
         C601.Text = StrConv(C601.Text, VbStrConv.Narrow)
         If (IsNumeric(C601.Text) = False) Then
@@ -870,7 +870,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C601
             End If
         Else
-            C601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C601.Text))
+            C601.Text = String.Format("{0:###,###,###,##0}", CDec(C601.Text))
         End If
         C602.Text = StrConv(C602.Text, VbStrConv.Narrow)
         If (IsNumeric(C602.Text) = False) Then
@@ -880,7 +880,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C602
             End If
         Else
-            C602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C602.Text))
+            C602.Text = String.Format("{0:###,###,###,##0}", CDec(C602.Text))
         End If
         C073.Text = StrConv(C073.Text, VbStrConv.Narrow)
         If (IsNumeric(C073.Text) = False) Then
@@ -890,7 +890,7 @@ Partial Public Class GC0画52
                 objErrTextBox = C073
             End If
         Else
-            C073.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C073.Text))
+            C073.Text = String.Format("{0:###,###,###,##0}", CDec(C073.Text))
         End If
 
         '合計部散布

@@ -601,7 +601,7 @@ Partial Public Class GE0画6
                 tb.Text = "0"
                 If FocusItem Is Nothing Then FocusItem = tb
             Else
-                tb.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(tb.Text))
+                tb.Text = String.Format("{0:###,###,###,##0}", CDec(tb.Text))
             End If
         Next
         '計算で求める項目（様式５・１１：ClsKousing.GE0更6 と同じ式）

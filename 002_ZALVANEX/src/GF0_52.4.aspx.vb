@@ -41,7 +41,7 @@ Partial Public Class GF0画52
             ' There is no decimal placeholder, so fractions are rounded to a whole number:
             ' 1234567.8 becomes "1,234,568". The final 0 makes zero show as "0" rather than an
             ' empty string.
-            F65.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F65.Text))
+            F65.Text = String.Format("{0:###,###,##0}", CDec(F65.Text))
         End If
         F71.Text = StrConv(F71.Text, VbStrConv.Narrow)
         If (IsNumeric(F71.Text) = False) Then
@@ -54,7 +54,7 @@ Partial Public Class GF0画52
             ' This wider pattern gives the same text as "###,###,##0" for any value. Extra integer
             ' digits are never dropped, and grouping repeats every three digits, so 123456789012
             ' shows as "123,456,789,012" under either pattern.
-            F71.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F71.Text))
+            F71.Text = String.Format("{0:###,###,###,##0}", CDec(F71.Text))
         End If
 
         F77.Text = StrConv(F77.Text, VbStrConv.Narrow)
@@ -65,7 +65,7 @@ Partial Public Class GF0画52
                 txtH = F77
             End If
         Else
-            F77.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F77.Text))
+            F77.Text = String.Format("{0:###,###,###,##0}", CDec(F77.Text))
         End If
         F83.Text = StrConv(F83.Text, VbStrConv.Narrow)
         If (IsNumeric(F83.Text) = False) Then
@@ -75,7 +75,7 @@ Partial Public Class GF0画52
                 txtH = F83
             End If
         Else
-            F83.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F83.Text))
+            F83.Text = String.Format("{0:###,###,##0}", CDec(F83.Text))
         End If
         F90.Text = StrConv(F90.Text, VbStrConv.Narrow)
         If (IsNumeric(F90.Text) = False) Then
@@ -85,7 +85,7 @@ Partial Public Class GF0画52
                 txtH = F90
             End If
         Else
-            F90.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F90.Text))
+            F90.Text = String.Format("{0:###,###,###,##0}", CDec(F90.Text))
         End If
         F97.Text = StrConv(F97.Text, VbStrConv.Narrow)
         If (IsNumeric(F97.Text) = False) Then
@@ -95,7 +95,7 @@ Partial Public Class GF0画52
                 txtH = F97
             End If
         Else
-            F97.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F97.Text))
+            F97.Text = String.Format("{0:###,###,###,##0}", CDec(F97.Text))
         End If
         F66.Text = StrConv(F66.Text, VbStrConv.Narrow)
         If (IsNumeric(F66.Text) = False) Then
@@ -105,7 +105,7 @@ Partial Public Class GF0画52
                 txtH = F66
             End If
         Else
-            F66.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F66.Text))
+            F66.Text = String.Format("{0:###,###,##0}", CDec(F66.Text))
         End If
         F72.Text = StrConv(F72.Text, VbStrConv.Narrow)
         If (IsNumeric(F72.Text) = False) Then
@@ -115,7 +115,7 @@ Partial Public Class GF0画52
                 txtH = F72
             End If
         Else
-            F72.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F72.Text))
+            F72.Text = String.Format("{0:###,###,###,##0}", CDec(F72.Text))
         End If
 
         F78.Text = StrConv(F78.Text, VbStrConv.Narrow)
@@ -126,7 +126,7 @@ Partial Public Class GF0画52
                 txtH = F78
             End If
         Else
-            F78.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F78.Text))
+            F78.Text = String.Format("{0:###,###,###,##0}", CDec(F78.Text))
         End If
         F84.Text = StrConv(F84.Text, VbStrConv.Narrow)
         If (IsNumeric(F84.Text) = False) Then
@@ -136,7 +136,7 @@ Partial Public Class GF0画52
                 txtH = F84
             End If
         Else
-            F84.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F84.Text))
+            F84.Text = String.Format("{0:###,###,##0}", CDec(F84.Text))
         End If
         F91.Text = StrConv(F91.Text, VbStrConv.Narrow)
         If (IsNumeric(F91.Text) = False) Then
@@ -146,7 +146,7 @@ Partial Public Class GF0画52
                 txtH = F91
             End If
         Else
-            F91.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F91.Text))
+            F91.Text = String.Format("{0:###,###,###,##0}", CDec(F91.Text))
         End If
         F98.Text = StrConv(F98.Text, VbStrConv.Narrow)
         If (IsNumeric(F98.Text) = False) Then
@@ -156,7 +156,7 @@ Partial Public Class GF0画52
                 txtH = F98
             End If
         Else
-            F98.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F98.Text))
+            F98.Text = String.Format("{0:###,###,###,##0}", CDec(F98.Text))
         End If
         F67.Text = StrConv(F67.Text, VbStrConv.Narrow)
         If (IsNumeric(F67.Text) = False) Then
@@ -166,7 +166,7 @@ Partial Public Class GF0画52
                 txtH = F67
             End If
         Else
-            F67.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F67.Text))
+            F67.Text = String.Format("{0:###,###,##0}", CDec(F67.Text))
         End If
         F73.Text = StrConv(F73.Text, VbStrConv.Narrow)
         If (IsNumeric(F73.Text) = False) Then
@@ -176,7 +176,7 @@ Partial Public Class GF0画52
                 txtH = F73
             End If
         Else
-            F73.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F73.Text))
+            F73.Text = String.Format("{0:###,###,###,##0}", CDec(F73.Text))
         End If
 
         F79.Text = StrConv(F79.Text, VbStrConv.Narrow)
@@ -187,7 +187,7 @@ Partial Public Class GF0画52
                 txtH = F79
             End If
         Else
-            F79.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F79.Text))
+            F79.Text = String.Format("{0:###,###,###,##0}", CDec(F79.Text))
         End If
         F85.Text = StrConv(F85.Text, VbStrConv.Narrow)
         If (IsNumeric(F85.Text) = False) Then
@@ -197,7 +197,7 @@ Partial Public Class GF0画52
                 txtH = F85
             End If
         Else
-            F85.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F85.Text))
+            F85.Text = String.Format("{0:###,###,##0}", CDec(F85.Text))
         End If
         F92.Text = StrConv(F92.Text, VbStrConv.Narrow)
         If (IsNumeric(F92.Text) = False) Then
@@ -207,7 +207,7 @@ Partial Public Class GF0画52
                 txtH = F92
             End If
         Else
-            F92.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F92.Text))
+            F92.Text = String.Format("{0:###,###,###,##0}", CDec(F92.Text))
         End If
         F99.Text = StrConv(F99.Text, VbStrConv.Narrow)
         If (IsNumeric(F99.Text) = False) Then
@@ -217,7 +217,7 @@ Partial Public Class GF0画52
                 txtH = F99
             End If
         Else
-            F99.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F99.Text))
+            F99.Text = String.Format("{0:###,###,###,##0}", CDec(F99.Text))
         End If
 
         F69.Text = StrConv(F69.Text, VbStrConv.Narrow)
@@ -228,7 +228,7 @@ Partial Public Class GF0画52
                 txtH = F69
             End If
         Else
-            F69.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F69.Text))
+            F69.Text = String.Format("{0:###,###,##0}", CDec(F69.Text))
         End If
         F75.Text = StrConv(F75.Text, VbStrConv.Narrow)
         If (IsNumeric(F75.Text) = False) Then
@@ -238,7 +238,7 @@ Partial Public Class GF0画52
                 txtH = F75
             End If
         Else
-            F75.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F75.Text))
+            F75.Text = String.Format("{0:###,###,###,##0}", CDec(F75.Text))
         End If
 
         F81.Text = StrConv(F81.Text, VbStrConv.Narrow)
@@ -249,7 +249,7 @@ Partial Public Class GF0画52
                 txtH = F81
             End If
         Else
-            F81.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F81.Text))
+            F81.Text = String.Format("{0:###,###,###,##0}", CDec(F81.Text))
         End If
         F87.Text = StrConv(F87.Text, VbStrConv.Narrow)
         If (IsNumeric(F87.Text) = False) Then
@@ -259,7 +259,7 @@ Partial Public Class GF0画52
                 txtH = F87
             End If
         Else
-            F87.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F87.Text))
+            F87.Text = String.Format("{0:###,###,##0}", CDec(F87.Text))
         End If
         F94.Text = StrConv(F94.Text, VbStrConv.Narrow)
         If (IsNumeric(F94.Text) = False) Then
@@ -269,7 +269,7 @@ Partial Public Class GF0画52
                 txtH = F94
             End If
         Else
-            F94.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F94.Text))
+            F94.Text = String.Format("{0:###,###,###,##0}", CDec(F94.Text))
         End If
         F101.Text = StrConv(F101.Text, VbStrConv.Narrow)
         If (IsNumeric(F101.Text) = False) Then
@@ -279,7 +279,7 @@ Partial Public Class GF0画52
                 txtH = F101
             End If
         Else
-            F101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F101.Text))
+            F101.Text = String.Format("{0:###,###,###,##0}", CDec(F101.Text))
         End If
 
         F120.Text = StrConv(F120.Text, VbStrConv.Narrow)
@@ -290,7 +290,7 @@ Partial Public Class GF0画52
                 txtH = F120
             End If
         Else
-            F120.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F120.Text))
+            F120.Text = String.Format("{0:###,###,##0}", CDec(F120.Text))
         End If
         F121.Text = StrConv(F121.Text, VbStrConv.Narrow)
         If (IsNumeric(F121.Text) = False) Then
@@ -300,7 +300,7 @@ Partial Public Class GF0画52
                 txtH = F121
             End If
         Else
-            F121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F121.Text))
+            F121.Text = String.Format("{0:###,###,###,##0}", CDec(F121.Text))
         End If
         F122.Text = StrConv(F122.Text, VbStrConv.Narrow)
         If (IsNumeric(F122.Text) = False) Then
@@ -310,7 +310,7 @@ Partial Public Class GF0画52
                 txtH = F122
             End If
         Else
-            F122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F122.Text))
+            F122.Text = String.Format("{0:###,###,###,##0}", CDec(F122.Text))
         End If
 
         F123.Text = StrConv(F123.Text, VbStrConv.Narrow)
@@ -321,7 +321,7 @@ Partial Public Class GF0画52
                 txtH = F123
             End If
         Else
-            F123.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F123.Text))
+            F123.Text = String.Format("{0:###,###,##0}", CDec(F123.Text))
         End If
         F124.Text = StrConv(F124.Text, VbStrConv.Narrow)
         If (IsNumeric(F124.Text) = False) Then
@@ -331,7 +331,7 @@ Partial Public Class GF0画52
                 txtH = F124
             End If
         Else
-            F124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F124.Text))
+            F124.Text = String.Format("{0:###,###,###,##0}", CDec(F124.Text))
         End If
         F125.Text = StrConv(F125.Text, VbStrConv.Narrow)
         If (IsNumeric(F125.Text) = False) Then
@@ -341,7 +341,7 @@ Partial Public Class GF0画52
                 txtH = F125
             End If
         Else
-            F125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F125.Text))
+            F125.Text = String.Format("{0:###,###,###,##0}", CDec(F125.Text))
         End If
 
         F126.Text = StrConv(F126.Text, VbStrConv.Narrow)
@@ -352,7 +352,7 @@ Partial Public Class GF0画52
                 txtH = F126
             End If
         Else
-            F126.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F126.Text))
+            F126.Text = String.Format("{0:###,###,##0}", CDec(F126.Text))
         End If
         F127.Text = StrConv(F127.Text, VbStrConv.Narrow)
         If (IsNumeric(F127.Text) = False) Then
@@ -362,7 +362,7 @@ Partial Public Class GF0画52
                 txtH = F127
             End If
         Else
-            F127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F127.Text))
+            F127.Text = String.Format("{0:###,###,###,##0}", CDec(F127.Text))
         End If
         F128.Text = StrConv(F128.Text, VbStrConv.Narrow)
         If (IsNumeric(F128.Text) = False) Then
@@ -372,7 +372,7 @@ Partial Public Class GF0画52
                 txtH = F128
             End If
         Else
-            F128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F128.Text))
+            F128.Text = String.Format("{0:###,###,###,##0}", CDec(F128.Text))
         End If
 
 
@@ -384,7 +384,7 @@ Partial Public Class GF0画52
                 txtH = F129
             End If
         Else
-            F129.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F129.Text))
+            F129.Text = String.Format("{0:###,###,##0}", CDec(F129.Text))
         End If
         F130.Text = StrConv(F130.Text, VbStrConv.Narrow)
         If (IsNumeric(F130.Text) = False) Then
@@ -394,7 +394,7 @@ Partial Public Class GF0画52
                 txtH = F130
             End If
         Else
-            F130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F130.Text))
+            F130.Text = String.Format("{0:###,###,###,##0}", CDec(F130.Text))
         End If
         F131.Text = StrConv(F131.Text, VbStrConv.Narrow)
         If (IsNumeric(F131.Text) = False) Then
@@ -404,7 +404,7 @@ Partial Public Class GF0画52
                 txtH = F131
             End If
         Else
-            F131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F131.Text))
+            F131.Text = String.Format("{0:###,###,###,##0}", CDec(F131.Text))
         End If
 
 
@@ -418,7 +418,7 @@ Partial Public Class GF0画52
                 txtH = F516
             End If
         Else
-            F516.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F516.Text))
+            F516.Text = String.Format("{0:###,###,##0}", CDec(F516.Text))
         End If
         F524.Text = StrConv(F524.Text, VbStrConv.Narrow)
         If (IsNumeric(F524.Text) = False) Then
@@ -428,7 +428,7 @@ Partial Public Class GF0画52
                 txtH = F524
             End If
         Else
-            F524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F524.Text))
+            F524.Text = String.Format("{0:###,###,###,##0}", CDec(F524.Text))
         End If
         F532.Text = StrConv(F532.Text, VbStrConv.Narrow)
         If (IsNumeric(F532.Text) = False) Then
@@ -438,7 +438,7 @@ Partial Public Class GF0画52
                 txtH = F532
             End If
         Else
-            F532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F532.Text))
+            F532.Text = String.Format("{0:###,###,###,##0}", CDec(F532.Text))
         End If
 
         F517.Text = StrConv(F517.Text, VbStrConv.Narrow)
@@ -449,7 +449,7 @@ Partial Public Class GF0画52
                 txtH = F517
             End If
         Else
-            F517.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F517.Text))
+            F517.Text = String.Format("{0:###,###,##0}", CDec(F517.Text))
         End If
         F525.Text = StrConv(F525.Text, VbStrConv.Narrow)
         If (IsNumeric(F525.Text) = False) Then
@@ -459,7 +459,7 @@ Partial Public Class GF0画52
                 txtH = F525
             End If
         Else
-            F525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F525.Text))
+            F525.Text = String.Format("{0:###,###,###,##0}", CDec(F525.Text))
         End If
         F533.Text = StrConv(F533.Text, VbStrConv.Narrow)
         If (IsNumeric(F533.Text) = False) Then
@@ -469,7 +469,7 @@ Partial Public Class GF0画52
                 txtH = F533
             End If
         Else
-            F533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F533.Text))
+            F533.Text = String.Format("{0:###,###,###,##0}", CDec(F533.Text))
         End If
 
         F518.Text = StrConv(F518.Text, VbStrConv.Narrow)
@@ -480,7 +480,7 @@ Partial Public Class GF0画52
                 txtH = F518
             End If
         Else
-            F518.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F518.Text))
+            F518.Text = String.Format("{0:###,###,##0}", CDec(F518.Text))
         End If
         F526.Text = StrConv(F526.Text, VbStrConv.Narrow)
         If (IsNumeric(F526.Text) = False) Then
@@ -490,7 +490,7 @@ Partial Public Class GF0画52
                 txtH = F526
             End If
         Else
-            F526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F526.Text))
+            F526.Text = String.Format("{0:###,###,###,##0}", CDec(F526.Text))
         End If
         F534.Text = StrConv(F534.Text, VbStrConv.Narrow)
         If (IsNumeric(F534.Text) = False) Then
@@ -500,7 +500,7 @@ Partial Public Class GF0画52
                 txtH = F534
             End If
         Else
-            F534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F534.Text))
+            F534.Text = String.Format("{0:###,###,###,##0}", CDec(F534.Text))
         End If
 
         F520.Text = StrConv(F520.Text, VbStrConv.Narrow)
@@ -511,7 +511,7 @@ Partial Public Class GF0画52
                 txtH = F520
             End If
         Else
-            F520.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F520.Text))
+            F520.Text = String.Format("{0:###,###,##0}", CDec(F520.Text))
         End If
         F528.Text = StrConv(F528.Text, VbStrConv.Narrow)
         If (IsNumeric(F528.Text) = False) Then
@@ -521,7 +521,7 @@ Partial Public Class GF0画52
                 txtH = F528
             End If
         Else
-            F528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F528.Text))
+            F528.Text = String.Format("{0:###,###,###,##0}", CDec(F528.Text))
         End If
         F536.Text = StrConv(F536.Text, VbStrConv.Narrow)
         If (IsNumeric(F536.Text) = False) Then
@@ -531,7 +531,7 @@ Partial Public Class GF0画52
                 txtH = F536
             End If
         Else
-            F536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F536.Text))
+            F536.Text = String.Format("{0:###,###,###,##0}", CDec(F536.Text))
         End If
 
         F521.Text = StrConv(F521.Text, VbStrConv.Narrow)
@@ -542,7 +542,7 @@ Partial Public Class GF0画52
                 txtH = F521
             End If
         Else
-            F521.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F521.Text))
+            F521.Text = String.Format("{0:###,###,##0}", CDec(F521.Text))
         End If
         F529.Text = StrConv(F529.Text, VbStrConv.Narrow)
         If (IsNumeric(F529.Text) = False) Then
@@ -552,7 +552,7 @@ Partial Public Class GF0画52
                 txtH = F529
             End If
         Else
-            F529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F529.Text))
+            F529.Text = String.Format("{0:###,###,###,##0}", CDec(F529.Text))
         End If
         F537.Text = StrConv(F537.Text, VbStrConv.Narrow)
         If (IsNumeric(F537.Text) = False) Then
@@ -562,7 +562,7 @@ Partial Public Class GF0画52
                 txtH = F537
             End If
         Else
-            F537.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F537.Text))
+            F537.Text = String.Format("{0:###,###,###,##0}", CDec(F537.Text))
         End If
 
         F522.Text = StrConv(F522.Text, VbStrConv.Narrow)
@@ -573,7 +573,7 @@ Partial Public Class GF0画52
                 txtH = F522
             End If
         Else
-            F522.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F522.Text))
+            F522.Text = String.Format("{0:###,###,##0}", CDec(F522.Text))
         End If
         F530.Text = StrConv(F530.Text, VbStrConv.Narrow)
         If (IsNumeric(F530.Text) = False) Then
@@ -583,7 +583,7 @@ Partial Public Class GF0画52
                 txtH = F530
             End If
         Else
-            F530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F530.Text))
+            F530.Text = String.Format("{0:###,###,###,##0}", CDec(F530.Text))
         End If
         F538.Text = StrConv(F538.Text, VbStrConv.Narrow)
         If (IsNumeric(F538.Text) = False) Then
@@ -593,7 +593,7 @@ Partial Public Class GF0画52
                 txtH = F538
             End If
         Else
-            F538.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F538.Text))
+            F538.Text = String.Format("{0:###,###,###,##0}", CDec(F538.Text))
         End If
 
 

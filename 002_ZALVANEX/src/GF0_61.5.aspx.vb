@@ -53,7 +53,7 @@ Partial Public Class GF0画61
             ' 1234567.6 gives "1,234,568". The number of # groups does not limit the width. Extra
             ' digits still print and are grouped by the culture's group size, so this 合計 pattern
             ' and the longer pattern below produce the same text.
-            F01.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F01.Text))
+            F01.Text = String.Format("{0:###,###,##0}", CDec(F01.Text))
         End If
         '賦課金調定額　　　一般
         F02.Text = StrConv(F02.Text, vbNarrow)
@@ -66,7 +66,7 @@ Partial Public Class GF0画61
         Else
             ' This wider pattern gives the same text as the 合計 pattern, because the integer digits
             ' are never truncated. 12345678901 prints as "12,345,678,901".
-            F02.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F02.Text))
+            F02.Text = String.Format("{0:###,###,###,##0}", CDec(F02.Text))
         End If
         '賦課金調定額　　　退職
         F03.Text = StrConv(F03.Text, vbNarrow)
@@ -77,7 +77,7 @@ Partial Public Class GF0画61
                 Is_Focus = F03
             End If
         Else
-            F03.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F03.Text))
+            F03.Text = String.Format("{0:###,###,###,##0}", CDec(F03.Text))
         End If
         '賦課金調定額　　　介護
         F06.Text = StrConv(F06.Text, vbNarrow)
@@ -88,7 +88,7 @@ Partial Public Class GF0画61
                 Is_Focus = F06
             End If
         Else
-            F06.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F06.Text))
+            F06.Text = String.Format("{0:###,###,###,##0}", CDec(F06.Text))
         End If
         '賦課金調定額　（へき地療養費を除く）　　　合計
         F211.Text = StrConv(F211.Text, vbNarrow)
@@ -99,7 +99,7 @@ Partial Public Class GF0画61
                 Is_Focus = F211
             End If
         Else
-            F211.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F211.Text))
+            F211.Text = String.Format("{0:###,###,##0}", CDec(F211.Text))
         End If
         '賦課金調定額　（へき地療養費を除く）　　　一般
         F212.Text = StrConv(F212.Text, vbNarrow)
@@ -110,7 +110,7 @@ Partial Public Class GF0画61
                 Is_Focus = F212
             End If
         Else
-            F212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F212.Text))
+            F212.Text = String.Format("{0:###,###,###,##0}", CDec(F212.Text))
         End If
         '賦課金調定額　（へき地療養費を除く）　　　退職
         F213.Text = StrConv(F213.Text, vbNarrow)
@@ -121,7 +121,7 @@ Partial Public Class GF0画61
                 Is_Focus = F213
             End If
         Else
-            F213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F213.Text))
+            F213.Text = String.Format("{0:###,###,###,##0}", CDec(F213.Text))
         End If
         '賦課金調定額　（へき地療養費を除く）　　　介護
         F216.Text = StrConv(F216.Text, vbNarrow)
@@ -132,7 +132,7 @@ Partial Public Class GF0画61
                 Is_Focus = F216
             End If
         Else
-            F216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F216.Text))
+            F216.Text = String.Format("{0:###,###,###,##0}", CDec(F216.Text))
         End If
         '還付充当金額　　　合計
         F109.Text = StrConv(F109.Text, vbNarrow)
@@ -143,7 +143,7 @@ Partial Public Class GF0画61
                 Is_Focus = F109
             End If
         Else
-            F109.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F109.Text))
+            F109.Text = String.Format("{0:###,###,##0}", CDec(F109.Text))
         End If
         '還付充当金額　　　退職
         F110.Text = StrConv(F110.Text, vbNarrow)
@@ -154,7 +154,7 @@ Partial Public Class GF0画61
                 Is_Focus = F110
             End If
         Else
-            F110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F110.Text))
+            F110.Text = String.Format("{0:###,###,###,##0}", CDec(F110.Text))
         End If
         '還付充当金額　　　介護
         F113.Text = StrConv(F113.Text, vbNarrow)
@@ -165,7 +165,7 @@ Partial Public Class GF0画61
                 Is_Focus = F113
             End If
         Else
-            F113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F113.Text))
+            F113.Text = String.Format("{0:###,###,###,##0}", CDec(F113.Text))
         End If
         '賦課・賦課調定額　Ａ　　　合計
         F07.Text = StrConv(F07.Text, vbNarrow)
@@ -176,7 +176,7 @@ Partial Public Class GF0画61
                 Is_Focus = F07
             End If
         Else
-            F07.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F07.Text))
+            F07.Text = String.Format("{0:###,###,##0}", CDec(F07.Text))
         End If
         '賦課・賦課調定額　Ａ　　　一般
         F08.Text = StrConv(F08.Text, vbNarrow)
@@ -187,7 +187,7 @@ Partial Public Class GF0画61
                 Is_Focus = F08
             End If
         Else
-            F08.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F08.Text))
+            F08.Text = String.Format("{0:###,###,###,##0}", CDec(F08.Text))
         End If
         '賦課・賦課調定額　Ａ　　　退職
         F09.Text = StrConv(F09.Text, vbNarrow)
@@ -198,7 +198,7 @@ Partial Public Class GF0画61
                 Is_Focus = F09
             End If
         Else
-            F09.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F09.Text))
+            F09.Text = String.Format("{0:###,###,###,##0}", CDec(F09.Text))
         End If
         '賦課・賦課調定額　Ａ　　　介護
         F12.Text = StrConv(F12.Text, vbNarrow)
@@ -209,7 +209,7 @@ Partial Public Class GF0画61
                 Is_Focus = F12
             End If
         Else
-            F12.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F12.Text))
+            F12.Text = String.Format("{0:###,###,###,##0}", CDec(F12.Text))
         End If
         '賦課・賦課調定額　Ｂ　　　合計
         F540.Text = StrConv(F540.Text, vbNarrow)
@@ -220,7 +220,7 @@ Partial Public Class GF0画61
                 Is_Focus = F540
             End If
         Else
-            F540.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F540.Text))
+            F540.Text = String.Format("{0:###,###,##0}", CDec(F540.Text))
         End If
         '賦課・賦課調定額　Ｂ　　　一般
         F541.Text = StrConv(F541.Text, vbNarrow)
@@ -231,7 +231,7 @@ Partial Public Class GF0画61
                 Is_Focus = F541
             End If
         Else
-            F541.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F541.Text))
+            F541.Text = String.Format("{0:###,###,###,##0}", CDec(F541.Text))
         End If
         '賦課・賦課調定額　Ｂ　　　退職
         F542.Text = StrConv(F542.Text, vbNarrow)
@@ -242,7 +242,7 @@ Partial Public Class GF0画61
                 Is_Focus = F542
             End If
         Else
-            F542.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F542.Text))
+            F542.Text = String.Format("{0:###,###,###,##0}", CDec(F542.Text))
         End If
         '賦課・賦課調定額　Ｂ　　　介護
         F544.Text = StrConv(F544.Text, vbNarrow)
@@ -253,7 +253,7 @@ Partial Public Class GF0画61
                 Is_Focus = F544
             End If
         Else
-            F544.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F544.Text))
+            F544.Text = String.Format("{0:###,###,###,##0}", CDec(F544.Text))
         End If
         '賦課・賦課調定額　Ｃ　　　合計
         F545.Text = StrConv(F545.Text, vbNarrow)
@@ -264,7 +264,7 @@ Partial Public Class GF0画61
                 Is_Focus = F545
             End If
         Else
-            F545.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F545.Text))
+            F545.Text = String.Format("{0:###,###,##0}", CDec(F545.Text))
         End If
         '賦課・賦課調定額　Ｃ　　　一般
         F546.Text = StrConv(F546.Text, vbNarrow)
@@ -275,7 +275,7 @@ Partial Public Class GF0画61
                 Is_Focus = F546
             End If
         Else
-            F546.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F546.Text))
+            F546.Text = String.Format("{0:###,###,###,##0}", CDec(F546.Text))
         End If
         '賦課・賦課調定額　Ｃ　　　退職
         F547.Text = StrConv(F547.Text, vbNarrow)
@@ -286,7 +286,7 @@ Partial Public Class GF0画61
                 Is_Focus = F547
             End If
         Else
-            F547.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F547.Text))
+            F547.Text = String.Format("{0:###,###,###,##0}", CDec(F547.Text))
         End If
         '賦課・賦課調定額　Ｃ　　　介護
         F549.Text = StrConv(F549.Text, vbNarrow)
@@ -297,7 +297,7 @@ Partial Public Class GF0画61
                 Is_Focus = F549
             End If
         Else
-            F549.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F549.Text))
+            F549.Text = String.Format("{0:###,###,###,##0}", CDec(F549.Text))
         End If
         '賦課・賦課調定額　Ｄ　　　合計
         F550.Text = StrConv(F550.Text, vbNarrow)
@@ -308,7 +308,7 @@ Partial Public Class GF0画61
                 Is_Focus = F550
             End If
         Else
-            F550.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F550.Text))
+            F550.Text = String.Format("{0:###,###,##0}", CDec(F550.Text))
         End If
         '賦課・賦課調定額　Ｄ　　　一般
         F551.Text = StrConv(F551.Text, vbNarrow)
@@ -319,7 +319,7 @@ Partial Public Class GF0画61
                 Is_Focus = F551
             End If
         Else
-            F551.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F551.Text))
+            F551.Text = String.Format("{0:###,###,###,##0}", CDec(F551.Text))
         End If
         '賦課・賦課調定額　Ｄ　　　退職
         F552.Text = StrConv(F552.Text, vbNarrow)
@@ -330,7 +330,7 @@ Partial Public Class GF0画61
                 Is_Focus = F552
             End If
         Else
-            F552.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F552.Text))
+            F552.Text = String.Format("{0:###,###,###,##0}", CDec(F552.Text))
         End If
         '賦課・賦課調定額　Ｄ　　　介護
         F554.Text = StrConv(F554.Text, vbNarrow)
@@ -341,7 +341,7 @@ Partial Public Class GF0画61
                 Is_Focus = F554
             End If
         Else
-            F554.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F554.Text))
+            F554.Text = String.Format("{0:###,###,###,##0}", CDec(F554.Text))
         End If
         '賦課・賦課調定額　Ｅ　　　合計
         F555.Text = StrConv(F555.Text, vbNarrow)
@@ -352,7 +352,7 @@ Partial Public Class GF0画61
                 Is_Focus = F555
             End If
         Else
-            F555.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F555.Text))
+            F555.Text = String.Format("{0:###,###,##0}", CDec(F555.Text))
         End If
         '賦課・賦課調定額　Ｅ　　　一般
         F556.Text = StrConv(F556.Text, vbNarrow)
@@ -363,7 +363,7 @@ Partial Public Class GF0画61
                 Is_Focus = F556
             End If
         Else
-            F556.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F556.Text))
+            F556.Text = String.Format("{0:###,###,###,##0}", CDec(F556.Text))
         End If
         '賦課・賦課調定額　Ｅ　　　退職
         F557.Text = StrConv(F557.Text, vbNarrow)
@@ -374,7 +374,7 @@ Partial Public Class GF0画61
                 Is_Focus = F557
             End If
         Else
-            F557.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F557.Text))
+            F557.Text = String.Format("{0:###,###,###,##0}", CDec(F557.Text))
         End If
         '賦課・賦課調定額　Ｅ　　　介護
         F559.Text = StrConv(F559.Text, vbNarrow)
@@ -385,7 +385,7 @@ Partial Public Class GF0画61
                 Is_Focus = F559
             End If
         Else
-            F559.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F559.Text))
+            F559.Text = String.Format("{0:###,###,###,##0}", CDec(F559.Text))
         End If
         '退職被保険者等に係る所得割額　　　合計
         F13.Text = StrConv(F13.Text, vbNarrow)
@@ -396,7 +396,7 @@ Partial Public Class GF0画61
                 Is_Focus = F13
             End If
         Else
-            F13.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F13.Text))
+            F13.Text = String.Format("{0:###,###,##0}", CDec(F13.Text))
         End If
         '退職被保険者等に係る所得割額　　　一般
         F14.Text = StrConv(F14.Text, vbNarrow)
@@ -407,7 +407,7 @@ Partial Public Class GF0画61
                 Is_Focus = F14
             End If
         Else
-            F14.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F14.Text))
+            F14.Text = String.Format("{0:###,###,###,##0}", CDec(F14.Text))
         End If
         '退職被保険者等に係る所得割額　　　退職
         F15.Text = StrConv(F15.Text, vbNarrow)
@@ -418,7 +418,7 @@ Partial Public Class GF0画61
                 Is_Focus = F15
             End If
         Else
-            F15.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F15.Text))
+            F15.Text = String.Format("{0:###,###,###,##0}", CDec(F15.Text))
         End If
         '退職被保険者等に係る所得割額　　　介護
         F18.Text = StrConv(F18.Text, vbNarrow)
@@ -429,7 +429,7 @@ Partial Public Class GF0画61
                 Is_Focus = F18
             End If
         Else
-            F18.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F18.Text))
+            F18.Text = String.Format("{0:###,###,###,##0}", CDec(F18.Text))
         End If
         '法定軽減額に係る所得割額（全体）　　　合計
         F176.Text = StrConv(F176.Text, vbNarrow)
@@ -440,7 +440,7 @@ Partial Public Class GF0画61
                 Is_Focus = F176
             End If
         Else
-            F176.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F176.Text))
+            F176.Text = String.Format("{0:###,###,##0}", CDec(F176.Text))
         End If
         '法定軽減額に係る所得割額（全体）　　　一般
         F177.Text = StrConv(F177.Text, vbNarrow)
@@ -451,7 +451,7 @@ Partial Public Class GF0画61
                 Is_Focus = F177
             End If
         Else
-            F177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F177.Text))
+            F177.Text = String.Format("{0:###,###,###,##0}", CDec(F177.Text))
         End If
         '法定軽減額に係る所得割額（全体）　　　退職
         F178.Text = StrConv(F178.Text, vbNarrow)
@@ -462,7 +462,7 @@ Partial Public Class GF0画61
                 Is_Focus = F178
             End If
         Else
-            F178.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F178.Text))
+            F178.Text = String.Format("{0:###,###,###,##0}", CDec(F178.Text))
         End If
         '法定軽減額に係る所得割額（全体）　　　介護
         F182.Text = StrConv(F182.Text, vbNarrow)
@@ -473,7 +473,7 @@ Partial Public Class GF0画61
                 Is_Focus = F182
             End If
         Else
-            F182.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F182.Text))
+            F182.Text = String.Format("{0:###,###,###,##0}", CDec(F182.Text))
         End If
         '賦課・賦課調定額（へき地療養費分）　　　合計
         F114.Text = StrConv(F114.Text, vbNarrow)
@@ -484,7 +484,7 @@ Partial Public Class GF0画61
                 Is_Focus = F114
             End If
         Else
-            F114.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F114.Text))
+            F114.Text = String.Format("{0:###,###,##0}", CDec(F114.Text))
         End If
         '賦課・賦課調定額（へき地療養費分）　　　一般
         F115.Text = StrConv(F115.Text, vbNarrow)
@@ -495,7 +495,7 @@ Partial Public Class GF0画61
                 Is_Focus = F115
             End If
         Else
-            F115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F115.Text))
+            F115.Text = String.Format("{0:###,###,###,##0}", CDec(F115.Text))
         End If
         '賦課・賦課調定額（へき地療養費分）　　　退職
         F116.Text = StrConv(F116.Text, vbNarrow)
@@ -506,7 +506,7 @@ Partial Public Class GF0画61
                 Is_Focus = F116
             End If
         Else
-            F116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F116.Text))
+            F116.Text = String.Format("{0:###,###,###,##0}", CDec(F116.Text))
         End If
         '賦課・賦課調定額（へき地療養費分）　　　介護
         F119.Text = StrConv(F119.Text, vbNarrow)
@@ -517,7 +517,7 @@ Partial Public Class GF0画61
                 Is_Focus = F119
             End If
         Else
-            F119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F119.Text))
+            F119.Text = String.Format("{0:###,###,###,##0}", CDec(F119.Text))
         End If
         '軽減額　Ａ　　　合計
         F325.Text = StrConv(F325.Text, vbNarrow)
@@ -528,7 +528,7 @@ Partial Public Class GF0画61
                 Is_Focus = F325
             End If
         Else
-            F325.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F325.Text))
+            F325.Text = String.Format("{0:###,###,##0}", CDec(F325.Text))
         End If
         '軽減額　Ａ　　　一般
         F326.Text = StrConv(F326.Text, vbNarrow)
@@ -539,7 +539,7 @@ Partial Public Class GF0画61
                 Is_Focus = F326
             End If
         Else
-            F326.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F326.Text))
+            F326.Text = String.Format("{0:###,###,###,##0}", CDec(F326.Text))
         End If
         '軽減額　Ａ　　　退職
         F327.Text = StrConv(F327.Text, vbNarrow)
@@ -550,7 +550,7 @@ Partial Public Class GF0画61
                 Is_Focus = F327
             End If
         Else
-            F327.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F327.Text))
+            F327.Text = String.Format("{0:###,###,###,##0}", CDec(F327.Text))
         End If
         '軽減額　Ａ　　　介護
         F330.Text = StrConv(F330.Text, vbNarrow)
@@ -561,7 +561,7 @@ Partial Public Class GF0画61
                 Is_Focus = F330
             End If
         Else
-            F330.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F330.Text))
+            F330.Text = String.Format("{0:###,###,###,##0}", CDec(F330.Text))
         End If
         '軽減額　Ｂ　　　合計
         F331.Text = StrConv(F331.Text, vbNarrow)
@@ -572,7 +572,7 @@ Partial Public Class GF0画61
                 Is_Focus = F331
             End If
         Else
-            F331.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F331.Text))
+            F331.Text = String.Format("{0:###,###,##0}", CDec(F331.Text))
         End If
         '軽減額　Ｂ　　　一般
         F332.Text = StrConv(F332.Text, vbNarrow)
@@ -583,7 +583,7 @@ Partial Public Class GF0画61
                 Is_Focus = F332
             End If
         Else
-            F332.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F332.Text))
+            F332.Text = String.Format("{0:###,###,###,##0}", CDec(F332.Text))
         End If
         '軽減額　Ｂ　　　退職
         F333.Text = StrConv(F333.Text, vbNarrow)
@@ -594,7 +594,7 @@ Partial Public Class GF0画61
                 Is_Focus = F333
             End If
         Else
-            F333.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F333.Text))
+            F333.Text = String.Format("{0:###,###,###,##0}", CDec(F333.Text))
         End If
         '軽減額　Ｂ　　　介護
         F336.Text = StrConv(F336.Text, vbNarrow)
@@ -605,7 +605,7 @@ Partial Public Class GF0画61
                 Is_Focus = F336
             End If
         Else
-            F336.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F336.Text))
+            F336.Text = String.Format("{0:###,###,###,##0}", CDec(F336.Text))
         End If
         '軽減額　Ｃ　　　合計
         F337.Text = StrConv(F337.Text, vbNarrow)
@@ -616,7 +616,7 @@ Partial Public Class GF0画61
                 Is_Focus = F337
             End If
         Else
-            F337.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F337.Text))
+            F337.Text = String.Format("{0:###,###,##0}", CDec(F337.Text))
         End If
         '軽減額　Ｃ　　　退職
         F338.Text = StrConv(F338.Text, vbNarrow)
@@ -627,7 +627,7 @@ Partial Public Class GF0画61
                 Is_Focus = F338
             End If
         Else
-            F338.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F338.Text))
+            F338.Text = String.Format("{0:###,###,###,##0}", CDec(F338.Text))
         End If
         '軽減額　Ｃ　　　介護
         F341.Text = StrConv(F341.Text, vbNarrow)
@@ -638,7 +638,7 @@ Partial Public Class GF0画61
                 Is_Focus = F341
             End If
         Else
-            F341.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F341.Text))
+            F341.Text = String.Format("{0:###,###,###,##0}", CDec(F341.Text))
         End If
         '軽減額　Ｄ　　　合計
         F354.Text = StrConv(F354.Text, vbNarrow)
@@ -649,7 +649,7 @@ Partial Public Class GF0画61
                 Is_Focus = F354
             End If
         Else
-            F354.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F354.Text))
+            F354.Text = String.Format("{0:###,###,##0}", CDec(F354.Text))
         End If
         '軽減額　Ｄ　　　一般
         F355.Text = StrConv(F355.Text, vbNarrow)
@@ -660,7 +660,7 @@ Partial Public Class GF0画61
                 Is_Focus = F355
             End If
         Else
-            F355.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F355.Text))
+            F355.Text = String.Format("{0:###,###,###,##0}", CDec(F355.Text))
         End If
         '軽減額　Ｄ　　　退職
         F356.Text = StrConv(F356.Text, vbNarrow)
@@ -671,7 +671,7 @@ Partial Public Class GF0画61
                 Is_Focus = F356
             End If
         Else
-            F356.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F356.Text))
+            F356.Text = String.Format("{0:###,###,###,##0}", CDec(F356.Text))
         End If
         '軽減額　Ｄ　　　介護
         F359.Text = StrConv(F359.Text, vbNarrow)
@@ -682,7 +682,7 @@ Partial Public Class GF0画61
                 Is_Focus = F359
             End If
         Else
-            F359.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F359.Text))
+            F359.Text = String.Format("{0:###,###,###,##0}", CDec(F359.Text))
         End If
         '軽減額　Ｅ　　　合計
         F360.Text = StrConv(F360.Text, vbNarrow)
@@ -693,7 +693,7 @@ Partial Public Class GF0画61
                 Is_Focus = F360
             End If
         Else
-            F360.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F360.Text))
+            F360.Text = String.Format("{0:###,###,##0}", CDec(F360.Text))
         End If
         '軽減額　Ｅ　　　一般
         F361.Text = StrConv(F361.Text, vbNarrow)
@@ -704,7 +704,7 @@ Partial Public Class GF0画61
                 Is_Focus = F361
             End If
         Else
-            F361.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F361.Text))
+            F361.Text = String.Format("{0:###,###,###,##0}", CDec(F361.Text))
         End If
         '軽減額　Ｅ　　　退職
         F362.Text = StrConv(F362.Text, vbNarrow)
@@ -715,7 +715,7 @@ Partial Public Class GF0画61
                 Is_Focus = F362
             End If
         Else
-            F362.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F362.Text))
+            F362.Text = String.Format("{0:###,###,###,##0}", CDec(F362.Text))
         End If
         '軽減額　Ｅ　　　介護
         F365.Text = StrConv(F365.Text, vbNarrow)
@@ -726,7 +726,7 @@ Partial Public Class GF0画61
                 Is_Focus = F365
             End If
         Else
-            F365.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F365.Text))
+            F365.Text = String.Format("{0:###,###,###,##0}", CDec(F365.Text))
         End If
         '軽減額　Ｆ　　　合計
         F366.Text = StrConv(F366.Text, vbNarrow)
@@ -737,7 +737,7 @@ Partial Public Class GF0画61
                 Is_Focus = F366
             End If
         Else
-            F366.Text = String.Format("{0:###,###,##0}", Decimal.Parse(F366.Text))
+            F366.Text = String.Format("{0:###,###,##0}", CDec(F366.Text))
         End If
         '軽減額　Ｆ　　　一般
         F367.Text = StrConv(F367.Text, vbNarrow)
@@ -748,7 +748,7 @@ Partial Public Class GF0画61
                 Is_Focus = F367
             End If
         Else
-            F367.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F367.Text))
+            F367.Text = String.Format("{0:###,###,###,##0}", CDec(F367.Text))
         End If
         '軽減額　Ｆ　　　退職
         F368.Text = StrConv(F368.Text, vbNarrow)
@@ -759,7 +759,7 @@ Partial Public Class GF0画61
                 Is_Focus = F368
             End If
         Else
-            F368.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F368.Text))
+            F368.Text = String.Format("{0:###,###,###,##0}", CDec(F368.Text))
         End If
         '軽減額　Ｆ　　　介護
         F371.Text = StrConv(F371.Text, vbNarrow)
@@ -770,7 +770,7 @@ Partial Public Class GF0画61
                 Is_Focus = F371
             End If
         Else
-            F371.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F371.Text))
+            F371.Text = String.Format("{0:###,###,###,##0}", CDec(F371.Text))
         End If
         '軽減額既判定分　　　一般被保険者でない者等　　　一般
         F31.Text = StrConv(F31.Text, vbNarrow)
@@ -781,7 +781,7 @@ Partial Public Class GF0画61
                 Is_Focus = F31
             End If
         Else
-            F31.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F31.Text))
+            F31.Text = String.Format("{0:###,###,###,##0}", CDec(F31.Text))
         End If
         '軽減額既判定分　　　一般被保険者でない者等　　　退職
         F32.Text = StrConv(F32.Text, vbNarrow)
@@ -792,7 +792,7 @@ Partial Public Class GF0画61
                 Is_Focus = F32
             End If
         Else
-            F32.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F32.Text))
+            F32.Text = String.Format("{0:###,###,###,##0}", CDec(F32.Text))
         End If
         '軽減額既判定分　　　一般被保険者でない者等　　　介護
         F33.Text = StrConv(F33.Text, vbNarrow)
@@ -803,7 +803,7 @@ Partial Public Class GF0画61
                 Is_Focus = F33
             End If
         Else
-            F33.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F33.Text))
+            F33.Text = String.Format("{0:###,###,###,##0}", CDec(F33.Text))
         End If
         '軽減額既判定分　　　一般被保険者でない者等　　　子ども
         F34.Text = StrConv(F34.Text, vbNarrow)
@@ -814,7 +814,7 @@ Partial Public Class GF0画61
                 Is_Focus = F34
             End If
         Else
-            F34.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F34.Text))
+            F34.Text = String.Format("{0:###,###,###,##0}", CDec(F34.Text))
         End If
         '軽減額既判定分　　　一般被保険者でない者等　　　一般（一般被保険者でない者等以外）
         F560.Text = StrConv(F560.Text, vbNarrow)
@@ -825,7 +825,7 @@ Partial Public Class GF0画61
                 Is_Focus = F560
             End If
         Else
-            F560.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F560.Text))
+            F560.Text = String.Format("{0:###,###,###,##0}", CDec(F560.Text))
         End If
         '軽減額既判定分　　　一般被保険者でない者等　　　一般（一般被保険者でない者等以外）
         F35.Text = StrConv(F35.Text, vbNarrow)
@@ -836,7 +836,7 @@ Partial Public Class GF0画61
                 Is_Focus = F35
             End If
         Else
-            F35.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F35.Text))
+            F35.Text = String.Format("{0:###,###,###,##0}", CDec(F35.Text))
         End If
         '軽減額既判定分　　　一般被保険者でない者等　　　2割
         F561.Text = StrConv(F561.Text, vbNarrow)
@@ -847,7 +847,7 @@ Partial Public Class GF0画61
                 Is_Focus = F561
             End If
         Else
-            F561.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F561.Text))
+            F561.Text = String.Format("{0:###,###,###,##0}", CDec(F561.Text))
         End If
         '軽減額既判定分　　　一般被保険者でない者等　　　5割
         F562.Text = StrConv(F562.Text, vbNarrow)
@@ -858,7 +858,7 @@ Partial Public Class GF0画61
                 Is_Focus = F562
             End If
         Else
-            F562.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F562.Text))
+            F562.Text = String.Format("{0:###,###,###,##0}", CDec(F562.Text))
         End If
         '軽減額既判定分　　　出産被保険者でない者等　　　一般
         F43.Text = StrConv(F43.Text, vbNarrow)
@@ -869,7 +869,7 @@ Partial Public Class GF0画61
                 Is_Focus = F43
             End If
         Else
-            F43.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F43.Text))
+            F43.Text = String.Format("{0:###,###,###,##0}", CDec(F43.Text))
         End If
         '軽減額既判定分　　　出産被保険者でない者等　　　退職
         F44.Text = StrConv(F44.Text, vbNarrow)
@@ -880,7 +880,7 @@ Partial Public Class GF0画61
                 Is_Focus = F44
             End If
         Else
-            F44.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F44.Text))
+            F44.Text = String.Format("{0:###,###,###,##0}", CDec(F44.Text))
         End If
         '軽減額既判定分　　　出産被保険者でない者等　　　介護
         F45.Text = StrConv(F45.Text, vbNarrow)
@@ -891,7 +891,7 @@ Partial Public Class GF0画61
                 Is_Focus = F45
             End If
         Else
-            F45.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F45.Text))
+            F45.Text = String.Format("{0:###,###,###,##0}", CDec(F45.Text))
         End If
         '軽減額既判定分　　　出産被保険者でない者等　　　子ども
         F46.Text = StrConv(F46.Text, vbNarrow)
@@ -902,7 +902,7 @@ Partial Public Class GF0画61
                 Is_Focus = F46
             End If
         Else
-            F46.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F46.Text))
+            F46.Text = String.Format("{0:###,###,###,##0}", CDec(F46.Text))
         End If
         '軽減額既判定分　　　出産被保険者でない者等　　　一般（一般被保険者でない者等以外）
         F563.Text = StrConv(F563.Text, vbNarrow)
@@ -913,7 +913,7 @@ Partial Public Class GF0画61
                 Is_Focus = F563
             End If
         Else
-            F563.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F563.Text))
+            F563.Text = String.Format("{0:###,###,###,##0}", CDec(F563.Text))
         End If
         '軽減額既判定分　　　出産被保険者でない者等　　　一般（一般被保険者でない者等以外）
         F47.Text = StrConv(F47.Text, vbNarrow)
@@ -924,7 +924,7 @@ Partial Public Class GF0画61
                 Is_Focus = F47
             End If
         Else
-            F47.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F47.Text))
+            F47.Text = String.Format("{0:###,###,###,##0}", CDec(F47.Text))
         End If
         '軽減額既判定分　　　出産被保険者でない者等　　　2割
         F564.Text = StrConv(F564.Text, vbNarrow)
@@ -935,7 +935,7 @@ Partial Public Class GF0画61
                 Is_Focus = F564
             End If
         Else
-            F564.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F564.Text))
+            F564.Text = String.Format("{0:###,###,###,##0}", CDec(F564.Text))
         End If
         '軽減額既判定分　　　出産被保険者でない者等　　　5割
         F565.Text = StrConv(F565.Text, vbNarrow)
@@ -946,7 +946,7 @@ Partial Public Class GF0画61
                 Is_Focus = F565
             End If
         Else
-            F565.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F565.Text))
+            F565.Text = String.Format("{0:###,###,###,##0}", CDec(F565.Text))
         End If
         '軽減額既判定分　　　一般被保険者　　　一般
         F450.Text = StrConv(F450.Text, vbNarrow)
@@ -957,7 +957,7 @@ Partial Public Class GF0画61
                 Is_Focus = F450
             End If
         Else
-            F450.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F450.Text))
+            F450.Text = String.Format("{0:###,###,###,##0}", CDec(F450.Text))
         End If
         '軽減額既判定分　　　一般被保険者　　　退職
         F451.Text = StrConv(F451.Text, vbNarrow)
@@ -968,7 +968,7 @@ Partial Public Class GF0画61
                 Is_Focus = F451
             End If
         Else
-            F451.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F451.Text))
+            F451.Text = String.Format("{0:###,###,###,##0}", CDec(F451.Text))
         End If
         '軽減額既判定分　　　一般被保険者　　　介護
         F452.Text = StrConv(F452.Text, vbNarrow)
@@ -979,7 +979,7 @@ Partial Public Class GF0画61
                 Is_Focus = F452
             End If
         Else
-            F452.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F452.Text))
+            F452.Text = String.Format("{0:###,###,###,##0}", CDec(F452.Text))
         End If
         '軽減額既判定分　　　一般被保険者　　　子ども
         F453.Text = StrConv(F453.Text, vbNarrow)
@@ -990,7 +990,7 @@ Partial Public Class GF0画61
                 Is_Focus = F453
             End If
         Else
-            F453.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F453.Text))
+            F453.Text = String.Format("{0:###,###,###,##0}", CDec(F453.Text))
         End If
         '軽減額既判定分　　　一般被保険者　　　一般（一般被保険者でない者等以外）
         F566.Text = StrConv(F566.Text, vbNarrow)
@@ -1001,7 +1001,7 @@ Partial Public Class GF0画61
                 Is_Focus = F566
             End If
         Else
-            F566.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F566.Text))
+            F566.Text = String.Format("{0:###,###,###,##0}", CDec(F566.Text))
         End If
         '軽減額既判定分　　　一般被保険者　　　一般（一般被保険者でない者等以外）
         F454.Text = StrConv(F454.Text, vbNarrow)
@@ -1012,7 +1012,7 @@ Partial Public Class GF0画61
                 Is_Focus = F454
             End If
         Else
-            F454.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F454.Text))
+            F454.Text = String.Format("{0:###,###,###,##0}", CDec(F454.Text))
         End If
         '軽減額既判定分　　　一般被保険者　　　2割
         F567.Text = StrConv(F567.Text, vbNarrow)
@@ -1023,7 +1023,7 @@ Partial Public Class GF0画61
                 Is_Focus = F567
             End If
         Else
-            F567.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F567.Text))
+            F567.Text = String.Format("{0:###,###,###,##0}", CDec(F567.Text))
         End If
         '軽減額既判定分　　　一般被保険者　　　5割
         F462.Text = StrConv(F462.Text, vbNarrow)
@@ -1034,7 +1034,7 @@ Partial Public Class GF0画61
                 Is_Focus = F462
             End If
         Else
-            F462.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F462.Text))
+            F462.Text = String.Format("{0:###,###,###,##0}", CDec(F462.Text))
         End If
         '軽減額既判定分　　　退職被保険者　　　一般
         F463.Text = StrConv(F463.Text, vbNarrow)
@@ -1045,7 +1045,7 @@ Partial Public Class GF0画61
                 Is_Focus = F463
             End If
         Else
-            F463.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F463.Text))
+            F463.Text = String.Format("{0:###,###,###,##0}", CDec(F463.Text))
         End If
         '軽減額既判定分　　　退職被保険者　　　退職
         F464.Text = StrConv(F464.Text, vbNarrow)
@@ -1056,7 +1056,7 @@ Partial Public Class GF0画61
                 Is_Focus = F464
             End If
         Else
-            F464.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F464.Text))
+            F464.Text = String.Format("{0:###,###,###,##0}", CDec(F464.Text))
         End If
         '軽減額既判定分　　　退職被保険者　　　介護
         F465.Text = StrConv(F465.Text, vbNarrow)
@@ -1067,7 +1067,7 @@ Partial Public Class GF0画61
                 Is_Focus = F465
             End If
         Else
-            F465.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F465.Text))
+            F465.Text = String.Format("{0:###,###,###,##0}", CDec(F465.Text))
         End If
         '軽減額既判定分　　　退職被保険者　　　一般（一般被保険者でない者等以外）
         F568.Text = StrConv(F568.Text, vbNarrow)
@@ -1078,7 +1078,7 @@ Partial Public Class GF0画61
                 Is_Focus = F568
             End If
         Else
-            F568.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F568.Text))
+            F568.Text = String.Format("{0:###,###,###,##0}", CDec(F568.Text))
         End If
         '軽減額既判定分　　　退職被保険者　　　一般（一般被保険者でない者等以外）
         F466.Text = StrConv(F466.Text, vbNarrow)
@@ -1089,7 +1089,7 @@ Partial Public Class GF0画61
                 Is_Focus = F466
             End If
         Else
-            F466.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F466.Text))
+            F466.Text = String.Format("{0:###,###,###,##0}", CDec(F466.Text))
         End If
         '軽減額既判定分　　　退職被保険者　　　2割
         F569.Text = StrConv(F569.Text, vbNarrow)
@@ -1100,7 +1100,7 @@ Partial Public Class GF0画61
                 Is_Focus = F569
             End If
         Else
-            F569.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F569.Text))
+            F569.Text = String.Format("{0:###,###,###,##0}", CDec(F569.Text))
         End If
         '軽減額既判定分　　　退職被保険者　　　5割
         F64.Text = StrConv(F64.Text, vbNarrow)
@@ -1111,7 +1111,7 @@ Partial Public Class GF0画61
                 Is_Focus = F64
             End If
         Else
-            F64.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F64.Text))
+            F64.Text = String.Format("{0:###,###,###,##0}", CDec(F64.Text))
         End If
         '軽減額既判定分　　　特定同一労働者派遣の派遣労働者　　　一般
         F570.Text = StrConv(F570.Text, vbNarrow)
@@ -1122,7 +1122,7 @@ Partial Public Class GF0画61
                 Is_Focus = F570
             End If
         Else
-            F570.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F570.Text))
+            F570.Text = String.Format("{0:###,###,###,##0}", CDec(F570.Text))
         End If
         '軽減額既判定分　　　特定同一労働者派遣の派遣労働者　　　介護
         F571.Text = StrConv(F571.Text, vbNarrow)
@@ -1133,7 +1133,7 @@ Partial Public Class GF0画61
                 Is_Focus = F571
             End If
         Else
-            F571.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(F571.Text))
+            F571.Text = String.Format("{0:###,###,###,##0}", CDec(F571.Text))
         End If
 
 #End Region

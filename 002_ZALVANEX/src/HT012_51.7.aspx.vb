@@ -35,7 +35,7 @@ Partial Public Class HT012画51
             ' The format has no decimal places, so a fraction is rounded away and 12.4 is shown as
             ' 12. All remainders and totals below are computed from this rounded text, not from
             ' what was typed.
-            H011.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H011.Text))
+            H011.Text = String.Format("{0:###,###,##0}", CDec(H011.Text))
         End If
         H012.Text = StrConv(H012.Text, vbNarrow)
         If Not IsNumeric(H012.Text) Then
@@ -48,7 +48,7 @@ Partial Public Class HT012画51
             ' This longer pattern prints the same as the shorter one used for the first field of
             ' each row. Under either pattern, leading digits beyond the placeholders are still
             ' printed and grouped, so 1234567890 shows as "1,234,567,890".
-            H012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H012.Text))
+            H012.Text = String.Format("{0:###,###,###,##0}", CDec(H012.Text))
         End If
         H013.Text = StrConv(H013.Text, vbNarrow)
         If Not IsNumeric(H013.Text) Then
@@ -58,7 +58,7 @@ Partial Public Class HT012画51
                 wObj = H013
             End If
         Else
-            H013.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H013.Text))
+            H013.Text = String.Format("{0:###,###,###,##0}", CDec(H013.Text))
         End If
         H017.Text = StrConv(H017.Text, vbNarrow)
         If Not IsNumeric(H017.Text) Then
@@ -68,7 +68,7 @@ Partial Public Class HT012画51
                 wObj = H017
             End If
         Else
-            H017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H017.Text))
+            H017.Text = String.Format("{0:###,###,###,##0}", CDec(H017.Text))
         End If
         H301.Text = StrConv(H301.Text, vbNarrow)
         If Not IsNumeric(H301.Text) Then
@@ -78,7 +78,7 @@ Partial Public Class HT012画51
                 wObj = H301
             End If
         Else
-            H301.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H301.Text))
+            H301.Text = String.Format("{0:###,###,##0}", CDec(H301.Text))
         End If
         H302.Text = StrConv(H302.Text, vbNarrow)
         If Not IsNumeric(H302.Text) Then
@@ -88,7 +88,7 @@ Partial Public Class HT012画51
                 wObj = H302
             End If
         Else
-            H302.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H302.Text))
+            H302.Text = String.Format("{0:###,###,###,##0}", CDec(H302.Text))
         End If
         H303.Text = StrConv(H303.Text, vbNarrow)
         If Not IsNumeric(H303.Text) Then
@@ -98,7 +98,7 @@ Partial Public Class HT012画51
                 wObj = H303
             End If
         Else
-            H303.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H303.Text))
+            H303.Text = String.Format("{0:###,###,###,##0}", CDec(H303.Text))
         End If
         H307.Text = StrConv(H307.Text, vbNarrow)
         If Not IsNumeric(H307.Text) Then
@@ -108,7 +108,7 @@ Partial Public Class HT012画51
                 wObj = H307
             End If
         Else
-            H307.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H307.Text))
+            H307.Text = String.Format("{0:###,###,###,##0}", CDec(H307.Text))
         End If
         H021.Text = StrConv(H021.Text, vbNarrow)
         If Not IsNumeric(H021.Text) Then
@@ -118,7 +118,7 @@ Partial Public Class HT012画51
                 wObj = H021
             End If
         Else
-            H021.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H021.Text))
+            H021.Text = String.Format("{0:###,###,##0}", CDec(H021.Text))
         End If
         H023.Text = StrConv(H023.Text, vbNarrow)
         If Not IsNumeric(H023.Text) Then
@@ -128,7 +128,7 @@ Partial Public Class HT012画51
                 wObj = H023
             End If
         Else
-            H023.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H023.Text))
+            H023.Text = String.Format("{0:###,###,###,##0}", CDec(H023.Text))
         End If
         H027.Text = StrConv(H027.Text, vbNarrow)
         If Not IsNumeric(H027.Text) Then
@@ -138,7 +138,7 @@ Partial Public Class HT012画51
                 wObj = H027
             End If
         Else
-            H027.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H027.Text))
+            H027.Text = String.Format("{0:###,###,###,##0}", CDec(H027.Text))
         End If
         H031.Text = StrConv(H031.Text, vbNarrow)
         If Not IsNumeric(H031.Text) Then
@@ -148,7 +148,7 @@ Partial Public Class HT012画51
                 wObj = H031
             End If
         Else
-            H031.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H031.Text))
+            H031.Text = String.Format("{0:###,###,##0}", CDec(H031.Text))
         End If
         H032.Text = StrConv(H032.Text, vbNarrow)
         If Not IsNumeric(H032.Text) Then
@@ -158,7 +158,7 @@ Partial Public Class HT012画51
                 wObj = H032
             End If
         Else
-            H032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H032.Text))
+            H032.Text = String.Format("{0:###,###,###,##0}", CDec(H032.Text))
         End If
         H033.Text = StrConv(H033.Text, vbNarrow)
         If Not IsNumeric(H033.Text) Then
@@ -168,7 +168,7 @@ Partial Public Class HT012画51
                 wObj = H033
             End If
         Else
-            H033.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H033.Text))
+            H033.Text = String.Format("{0:###,###,###,##0}", CDec(H033.Text))
         End If
         H037.Text = StrConv(H037.Text, vbNarrow)
         If Not IsNumeric(H037.Text) Then
@@ -178,7 +178,7 @@ Partial Public Class HT012画51
                 wObj = H037
             End If
         Else
-            H037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H037.Text))
+            H037.Text = String.Format("{0:###,###,###,##0}", CDec(H037.Text))
         End If
         H1261.Text = StrConv(H1261.Text, vbNarrow)
         If Not IsNumeric(H1261.Text) Then
@@ -188,7 +188,7 @@ Partial Public Class HT012画51
                 wObj = H1261
             End If
         Else
-            H1261.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H1261.Text))
+            H1261.Text = String.Format("{0:###,###,##0}", CDec(H1261.Text))
         End If
         H1262.Text = StrConv(H1262.Text, vbNarrow)
         If Not IsNumeric(H1262.Text) Then
@@ -198,7 +198,7 @@ Partial Public Class HT012画51
                 wObj = H1262
             End If
         Else
-            H1262.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1262.Text))
+            H1262.Text = String.Format("{0:###,###,###,##0}", CDec(H1262.Text))
         End If
         H1263.Text = StrConv(H1263.Text, vbNarrow)
         If Not IsNumeric(H1263.Text) Then
@@ -208,7 +208,7 @@ Partial Public Class HT012画51
                 wObj = H1263
             End If
         Else
-            H1263.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1263.Text))
+            H1263.Text = String.Format("{0:###,###,###,##0}", CDec(H1263.Text))
         End If
         H1267.Text = StrConv(H1267.Text, vbNarrow)
         If Not IsNumeric(H1267.Text) Then
@@ -218,7 +218,7 @@ Partial Public Class HT012画51
                 wObj = H1267
             End If
         Else
-            H1267.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1267.Text))
+            H1267.Text = String.Format("{0:###,###,###,##0}", CDec(H1267.Text))
         End If
         H1271.Text = StrConv(H1271.Text, vbNarrow)
         If Not IsNumeric(H1271.Text) Then
@@ -228,7 +228,7 @@ Partial Public Class HT012画51
                 wObj = H1271
             End If
         Else
-            H1271.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H1271.Text))
+            H1271.Text = String.Format("{0:###,###,##0}", CDec(H1271.Text))
         End If
         H1272.Text = StrConv(H1272.Text, vbNarrow)
         If Not IsNumeric(H1272.Text) Then
@@ -238,7 +238,7 @@ Partial Public Class HT012画51
                 wObj = H1272
             End If
         Else
-            H1272.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1272.Text))
+            H1272.Text = String.Format("{0:###,###,###,##0}", CDec(H1272.Text))
         End If
         H1273.Text = StrConv(H1273.Text, vbNarrow)
         If Not IsNumeric(H1273.Text) Then
@@ -248,7 +248,7 @@ Partial Public Class HT012画51
                 wObj = H1273
             End If
         Else
-            H1273.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1273.Text))
+            H1273.Text = String.Format("{0:###,###,###,##0}", CDec(H1273.Text))
         End If
         H1277.Text = StrConv(H1277.Text, vbNarrow)
         If Not IsNumeric(H1277.Text) Then
@@ -258,7 +258,7 @@ Partial Public Class HT012画51
                 wObj = H1277
             End If
         Else
-            H1277.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1277.Text))
+            H1277.Text = String.Format("{0:###,###,###,##0}", CDec(H1277.Text))
         End If
         H1281.Text = StrConv(H1281.Text, vbNarrow)
         If Not IsNumeric(H1281.Text) Then
@@ -268,7 +268,7 @@ Partial Public Class HT012画51
                 wObj = H1281
             End If
         Else
-            H1281.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H1281.Text))
+            H1281.Text = String.Format("{0:###,###,##0}", CDec(H1281.Text))
         End If
         H1282.Text = StrConv(H1282.Text, vbNarrow)
         If Not IsNumeric(H1282.Text) Then
@@ -278,7 +278,7 @@ Partial Public Class HT012画51
                 wObj = H1282
             End If
         Else
-            H1282.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1282.Text))
+            H1282.Text = String.Format("{0:###,###,###,##0}", CDec(H1282.Text))
         End If
         H1283.Text = StrConv(H1283.Text, vbNarrow)
         If Not IsNumeric(H1283.Text) Then
@@ -288,7 +288,7 @@ Partial Public Class HT012画51
                 wObj = H1283
             End If
         Else
-            H1283.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1283.Text))
+            H1283.Text = String.Format("{0:###,###,###,##0}", CDec(H1283.Text))
         End If
         H1287.Text = StrConv(H1287.Text, vbNarrow)
         If Not IsNumeric(H1287.Text) Then
@@ -298,7 +298,7 @@ Partial Public Class HT012画51
                 wObj = H1287
             End If
         Else
-            H1287.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1287.Text))
+            H1287.Text = String.Format("{0:###,###,###,##0}", CDec(H1287.Text))
         End If
         H1291.Text = StrConv(H1291.Text, vbNarrow)
         If Not IsNumeric(H1291.Text) Then
@@ -308,7 +308,7 @@ Partial Public Class HT012画51
                 wObj = H1291
             End If
         Else
-            H1291.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H1291.Text))
+            H1291.Text = String.Format("{0:###,###,##0}", CDec(H1291.Text))
         End If
         H1292.Text = StrConv(H1292.Text, vbNarrow)
         If Not IsNumeric(H1292.Text) Then
@@ -318,7 +318,7 @@ Partial Public Class HT012画51
                 wObj = H1292
             End If
         Else
-            H1292.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1292.Text))
+            H1292.Text = String.Format("{0:###,###,###,##0}", CDec(H1292.Text))
         End If
         H1293.Text = StrConv(H1293.Text, vbNarrow)
         If Not IsNumeric(H1293.Text) Then
@@ -328,7 +328,7 @@ Partial Public Class HT012画51
                 wObj = H1293
             End If
         Else
-            H1293.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1293.Text))
+            H1293.Text = String.Format("{0:###,###,###,##0}", CDec(H1293.Text))
         End If
         H1297.Text = StrConv(H1297.Text, vbNarrow)
         If Not IsNumeric(H1297.Text) Then
@@ -338,7 +338,7 @@ Partial Public Class HT012画51
                 wObj = H1297
             End If
         Else
-            H1297.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1297.Text))
+            H1297.Text = String.Format("{0:###,###,###,##0}", CDec(H1297.Text))
         End If
         H041.Text = StrConv(H041.Text, vbNarrow)
         If Not IsNumeric(H041.Text) Then
@@ -348,7 +348,7 @@ Partial Public Class HT012画51
                 wObj = H041
             End If
         Else
-            H041.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H041.Text))
+            H041.Text = String.Format("{0:###,###,##0}", CDec(H041.Text))
         End If
         H042.Text = StrConv(H042.Text, vbNarrow)
         If Not IsNumeric(H042.Text) Then
@@ -358,7 +358,7 @@ Partial Public Class HT012画51
                 wObj = H042
             End If
         Else
-            H042.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H042.Text))
+            H042.Text = String.Format("{0:###,###,###,##0}", CDec(H042.Text))
         End If
         H043.Text = StrConv(H043.Text, vbNarrow)
         If Not IsNumeric(H043.Text) Then
@@ -368,7 +368,7 @@ Partial Public Class HT012画51
                 wObj = H043
             End If
         Else
-            H043.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H043.Text))
+            H043.Text = String.Format("{0:###,###,###,##0}", CDec(H043.Text))
         End If
         H047.Text = StrConv(H047.Text, vbNarrow)
         If Not IsNumeric(H047.Text) Then
@@ -378,7 +378,7 @@ Partial Public Class HT012画51
                 wObj = H047
             End If
         Else
-            H047.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H047.Text))
+            H047.Text = String.Format("{0:###,###,###,##0}", CDec(H047.Text))
         End If
         H071.Text = StrConv(H071.Text, vbNarrow)
         If Not IsNumeric(H071.Text) Then
@@ -388,7 +388,7 @@ Partial Public Class HT012画51
                 wObj = H071
             End If
         Else
-            H071.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H071.Text))
+            H071.Text = String.Format("{0:###,###,##0}", CDec(H071.Text))
         End If
         H072.Text = StrConv(H072.Text, vbNarrow)
         If Not IsNumeric(H072.Text) Then
@@ -398,7 +398,7 @@ Partial Public Class HT012画51
                 wObj = H072
             End If
         Else
-            H072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H072.Text))
+            H072.Text = String.Format("{0:###,###,###,##0}", CDec(H072.Text))
         End If
         H073.Text = StrConv(H073.Text, vbNarrow)
         If Not IsNumeric(H073.Text) Then
@@ -408,7 +408,7 @@ Partial Public Class HT012画51
                 wObj = H073
             End If
         Else
-            H073.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H073.Text))
+            H073.Text = String.Format("{0:###,###,###,##0}", CDec(H073.Text))
         End If
         H077.Text = StrConv(H077.Text, vbNarrow)
         If Not IsNumeric(H077.Text) Then
@@ -418,7 +418,7 @@ Partial Public Class HT012画51
                 wObj = H077
             End If
         Else
-            H077.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H077.Text))
+            H077.Text = String.Format("{0:###,###,###,##0}", CDec(H077.Text))
         End If
         H1001.Text = StrConv(H1001.Text, vbNarrow)
         If Not IsNumeric(H1001.Text) Then
@@ -428,7 +428,7 @@ Partial Public Class HT012画51
                 wObj = H1001
             End If
         Else
-            H1001.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H1001.Text))
+            H1001.Text = String.Format("{0:###,###,##0}", CDec(H1001.Text))
         End If
         H1002.Text = StrConv(H1002.Text, vbNarrow)
         If Not IsNumeric(H1002.Text) Then
@@ -438,7 +438,7 @@ Partial Public Class HT012画51
                 wObj = H1002
             End If
         Else
-            H1002.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1002.Text))
+            H1002.Text = String.Format("{0:###,###,###,##0}", CDec(H1002.Text))
         End If
         H1003.Text = StrConv(H1003.Text, vbNarrow)
         If Not IsNumeric(H1003.Text) Then
@@ -448,7 +448,7 @@ Partial Public Class HT012画51
                 wObj = H1003
             End If
         Else
-            H1003.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1003.Text))
+            H1003.Text = String.Format("{0:###,###,###,##0}", CDec(H1003.Text))
         End If
         H1007.Text = StrConv(H1007.Text, vbNarrow)
         If Not IsNumeric(H1007.Text) Then
@@ -458,7 +458,7 @@ Partial Public Class HT012画51
                 wObj = H1007
             End If
         Else
-            H1007.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1007.Text))
+            H1007.Text = String.Format("{0:###,###,###,##0}", CDec(H1007.Text))
         End If
         H1011.Text = StrConv(H1011.Text, vbNarrow)
         If Not IsNumeric(H1011.Text) Then
@@ -468,7 +468,7 @@ Partial Public Class HT012画51
                 wObj = H1011
             End If
         Else
-            H1011.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H1011.Text))
+            H1011.Text = String.Format("{0:###,###,##0}", CDec(H1011.Text))
         End If
         H1012.Text = StrConv(H1012.Text, vbNarrow)
         If Not IsNumeric(H1012.Text) Then
@@ -478,7 +478,7 @@ Partial Public Class HT012画51
                 wObj = H1012
             End If
         Else
-            H1012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1012.Text))
+            H1012.Text = String.Format("{0:###,###,###,##0}", CDec(H1012.Text))
         End If
         H1013.Text = StrConv(H1013.Text, vbNarrow)
         If Not IsNumeric(H1013.Text) Then
@@ -488,7 +488,7 @@ Partial Public Class HT012画51
                 wObj = H1013
             End If
         Else
-            H1013.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1013.Text))
+            H1013.Text = String.Format("{0:###,###,###,##0}", CDec(H1013.Text))
         End If
         H1017.Text = StrConv(H1017.Text, vbNarrow)
         If Not IsNumeric(H1017.Text) Then
@@ -498,7 +498,7 @@ Partial Public Class HT012画51
                 wObj = H1017
             End If
         Else
-            H1017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1017.Text))
+            H1017.Text = String.Format("{0:###,###,###,##0}", CDec(H1017.Text))
         End If
         H1021.Text = StrConv(H1021.Text, vbNarrow)
         If Not IsNumeric(H1021.Text) Then
@@ -508,7 +508,7 @@ Partial Public Class HT012画51
                 wObj = H1021
             End If
         Else
-            H1021.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H1021.Text))
+            H1021.Text = String.Format("{0:###,###,##0}", CDec(H1021.Text))
         End If
         H1023.Text = StrConv(H1023.Text, vbNarrow)
         If Not IsNumeric(H1023.Text) Then
@@ -518,7 +518,7 @@ Partial Public Class HT012画51
                 wObj = H1023
             End If
         Else
-            H1023.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1023.Text))
+            H1023.Text = String.Format("{0:###,###,###,##0}", CDec(H1023.Text))
         End If
         H1027.Text = StrConv(H1027.Text, vbNarrow)
         If Not IsNumeric(H1027.Text) Then
@@ -528,7 +528,7 @@ Partial Public Class HT012画51
                 wObj = H1027
             End If
         Else
-            H1027.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1027.Text))
+            H1027.Text = String.Format("{0:###,###,###,##0}", CDec(H1027.Text))
         End If
         H1031.Text = StrConv(H1031.Text, vbNarrow)
         If Not IsNumeric(H1031.Text) Then
@@ -538,7 +538,7 @@ Partial Public Class HT012画51
                 wObj = H1031
             End If
         Else
-            H1031.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H1031.Text))
+            H1031.Text = String.Format("{0:###,###,##0}", CDec(H1031.Text))
         End If
         H1032.Text = StrConv(H1032.Text, vbNarrow)
         If Not IsNumeric(H1032.Text) Then
@@ -548,7 +548,7 @@ Partial Public Class HT012画51
                 wObj = H1032
             End If
         Else
-            H1032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1032.Text))
+            H1032.Text = String.Format("{0:###,###,###,##0}", CDec(H1032.Text))
         End If
         H1033.Text = StrConv(H1033.Text, vbNarrow)
         If Not IsNumeric(H1033.Text) Then
@@ -558,7 +558,7 @@ Partial Public Class HT012画51
                 wObj = H1033
             End If
         Else
-            H1033.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1033.Text))
+            H1033.Text = String.Format("{0:###,###,###,##0}", CDec(H1033.Text))
         End If
         H1037.Text = StrConv(H1037.Text, vbNarrow)
         If Not IsNumeric(H1037.Text) Then
@@ -568,7 +568,7 @@ Partial Public Class HT012画51
                 wObj = H1037
             End If
         Else
-            H1037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1037.Text))
+            H1037.Text = String.Format("{0:###,###,###,##0}", CDec(H1037.Text))
         End If
         H1041.Text = StrConv(H1041.Text, vbNarrow)
         If Not IsNumeric(H1041.Text) Then
@@ -578,7 +578,7 @@ Partial Public Class HT012画51
                 wObj = H1041
             End If
         Else
-            H1041.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H1041.Text))
+            H1041.Text = String.Format("{0:###,###,##0}", CDec(H1041.Text))
         End If
         H1042.Text = StrConv(H1042.Text, vbNarrow)
         If Not IsNumeric(H1042.Text) Then
@@ -588,7 +588,7 @@ Partial Public Class HT012画51
                 wObj = H1042
             End If
         Else
-            H1042.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1042.Text))
+            H1042.Text = String.Format("{0:###,###,###,##0}", CDec(H1042.Text))
         End If
         H1043.Text = StrConv(H1043.Text, vbNarrow)
         If Not IsNumeric(H1043.Text) Then
@@ -598,7 +598,7 @@ Partial Public Class HT012画51
                 wObj = H1043
             End If
         Else
-            H1043.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1043.Text))
+            H1043.Text = String.Format("{0:###,###,###,##0}", CDec(H1043.Text))
         End If
         H1047.Text = StrConv(H1047.Text, vbNarrow)
         If Not IsNumeric(H1047.Text) Then
@@ -608,7 +608,7 @@ Partial Public Class HT012画51
                 wObj = H1047
             End If
         Else
-            H1047.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1047.Text))
+            H1047.Text = String.Format("{0:###,###,###,##0}", CDec(H1047.Text))
         End If
         H311.Text = StrConv(H311.Text, vbNarrow)
         If Not IsNumeric(H311.Text) Then
@@ -618,7 +618,7 @@ Partial Public Class HT012画51
                 wObj = H311
             End If
         Else
-            H311.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H311.Text))
+            H311.Text = String.Format("{0:###,###,##0}", CDec(H311.Text))
         End If
         H312.Text = StrConv(H312.Text, vbNarrow)
         If Not IsNumeric(H312.Text) Then
@@ -628,7 +628,7 @@ Partial Public Class HT012画51
                 wObj = H312
             End If
         Else
-            H312.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H312.Text))
+            H312.Text = String.Format("{0:###,###,###,##0}", CDec(H312.Text))
         End If
         H313.Text = StrConv(H313.Text, vbNarrow)
         If Not IsNumeric(H313.Text) Then
@@ -638,7 +638,7 @@ Partial Public Class HT012画51
                 wObj = H313
             End If
         Else
-            H313.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H313.Text))
+            H313.Text = String.Format("{0:###,###,###,##0}", CDec(H313.Text))
         End If
         H317.Text = StrConv(H317.Text, vbNarrow)
         If Not IsNumeric(H317.Text) Then
@@ -648,7 +648,7 @@ Partial Public Class HT012画51
                 wObj = H317
             End If
         Else
-            H317.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H317.Text))
+            H317.Text = String.Format("{0:###,###,###,##0}", CDec(H317.Text))
         End If
         H321.Text = StrConv(H321.Text, vbNarrow)
         If Not IsNumeric(H321.Text) Then
@@ -658,7 +658,7 @@ Partial Public Class HT012画51
                 wObj = H321
             End If
         Else
-            H321.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H321.Text))
+            H321.Text = String.Format("{0:###,###,##0}", CDec(H321.Text))
         End If
         H322.Text = StrConv(H322.Text, vbNarrow)
         If Not IsNumeric(H322.Text) Then
@@ -668,7 +668,7 @@ Partial Public Class HT012画51
                 wObj = H322
             End If
         Else
-            H322.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H322.Text))
+            H322.Text = String.Format("{0:###,###,###,##0}", CDec(H322.Text))
         End If
         H323.Text = StrConv(H323.Text, vbNarrow)
         If Not IsNumeric(H323.Text) Then
@@ -678,7 +678,7 @@ Partial Public Class HT012画51
                 wObj = H323
             End If
         Else
-            H323.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H323.Text))
+            H323.Text = String.Format("{0:###,###,###,##0}", CDec(H323.Text))
         End If
         H327.Text = StrConv(H327.Text, vbNarrow)
         If Not IsNumeric(H327.Text) Then
@@ -688,7 +688,7 @@ Partial Public Class HT012画51
                 wObj = H327
             End If
         Else
-            H327.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H327.Text))
+            H327.Text = String.Format("{0:###,###,###,##0}", CDec(H327.Text))
         End If
         H331.Text = StrConv(H331.Text, vbNarrow)
         If Not IsNumeric(H331.Text) Then
@@ -698,7 +698,7 @@ Partial Public Class HT012画51
                 wObj = H331
             End If
         Else
-            H331.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H331.Text))
+            H331.Text = String.Format("{0:###,###,##0}", CDec(H331.Text))
         End If
         H333.Text = StrConv(H333.Text, vbNarrow)
         If Not IsNumeric(H333.Text) Then
@@ -708,7 +708,7 @@ Partial Public Class HT012画51
                 wObj = H333
             End If
         Else
-            H333.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H333.Text))
+            H333.Text = String.Format("{0:###,###,###,##0}", CDec(H333.Text))
         End If
         H337.Text = StrConv(H337.Text, vbNarrow)
         If Not IsNumeric(H337.Text) Then
@@ -718,7 +718,7 @@ Partial Public Class HT012画51
                 wObj = H337
             End If
         Else
-            H337.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H337.Text))
+            H337.Text = String.Format("{0:###,###,###,##0}", CDec(H337.Text))
         End If
         H361.Text = StrConv(H361.Text, vbNarrow)
         If Not IsNumeric(H361.Text) Then
@@ -728,7 +728,7 @@ Partial Public Class HT012画51
                 wObj = H361
             End If
         Else
-            H361.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H361.Text))
+            H361.Text = String.Format("{0:###,###,##0}", CDec(H361.Text))
         End If
         H362.Text = StrConv(H362.Text, vbNarrow)
         If Not IsNumeric(H362.Text) Then
@@ -738,7 +738,7 @@ Partial Public Class HT012画51
                 wObj = H362
             End If
         Else
-            H362.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H362.Text))
+            H362.Text = String.Format("{0:###,###,###,##0}", CDec(H362.Text))
         End If
         H363.Text = StrConv(H363.Text, vbNarrow)
         If Not IsNumeric(H363.Text) Then
@@ -748,7 +748,7 @@ Partial Public Class HT012画51
                 wObj = H363
             End If
         Else
-            H363.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H363.Text))
+            H363.Text = String.Format("{0:###,###,###,##0}", CDec(H363.Text))
         End If
         H367.Text = StrConv(H367.Text, vbNarrow)
         If Not IsNumeric(H367.Text) Then
@@ -758,7 +758,7 @@ Partial Public Class HT012画51
                 wObj = H367
             End If
         Else
-            H367.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H367.Text))
+            H367.Text = String.Format("{0:###,###,###,##0}", CDec(H367.Text))
         End If
         H381.Text = StrConv(H381.Text, vbNarrow)
         If Not IsNumeric(H381.Text) Then
@@ -768,7 +768,7 @@ Partial Public Class HT012画51
                 wObj = H381
             End If
         Else
-            H381.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H381.Text))
+            H381.Text = String.Format("{0:###,###,##0}", CDec(H381.Text))
         End If
         H382.Text = StrConv(H382.Text, vbNarrow)
         If Not IsNumeric(H382.Text) Then
@@ -778,7 +778,7 @@ Partial Public Class HT012画51
                 wObj = H382
             End If
         Else
-            H382.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H382.Text))
+            H382.Text = String.Format("{0:###,###,###,##0}", CDec(H382.Text))
         End If
         H383.Text = StrConv(H383.Text, vbNarrow)
         If Not IsNumeric(H383.Text) Then
@@ -788,7 +788,7 @@ Partial Public Class HT012画51
                 wObj = H383
             End If
         Else
-            H383.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H383.Text))
+            H383.Text = String.Format("{0:###,###,###,##0}", CDec(H383.Text))
         End If
         H387.Text = StrConv(H387.Text, vbNarrow)
         If Not IsNumeric(H387.Text) Then
@@ -798,7 +798,7 @@ Partial Public Class HT012画51
                 wObj = H387
             End If
         Else
-            H387.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H387.Text))
+            H387.Text = String.Format("{0:###,###,###,##0}", CDec(H387.Text))
         End If
         H401.Text = StrConv(H401.Text, vbNarrow)
         If Not IsNumeric(H401.Text) Then
@@ -808,7 +808,7 @@ Partial Public Class HT012画51
                 wObj = H401
             End If
         Else
-            H401.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H401.Text))
+            H401.Text = String.Format("{0:###,###,##0}", CDec(H401.Text))
         End If
         H402.Text = StrConv(H402.Text, vbNarrow)
         If Not IsNumeric(H402.Text) Then
@@ -818,7 +818,7 @@ Partial Public Class HT012画51
                 wObj = H402
             End If
         Else
-            H402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H402.Text))
+            H402.Text = String.Format("{0:###,###,###,##0}", CDec(H402.Text))
         End If
         H403.Text = StrConv(H403.Text, vbNarrow)
         If Not IsNumeric(H403.Text) Then
@@ -828,7 +828,7 @@ Partial Public Class HT012画51
                 wObj = H403
             End If
         Else
-            H403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H403.Text))
+            H403.Text = String.Format("{0:###,###,###,##0}", CDec(H403.Text))
         End If
         H407.Text = StrConv(H407.Text, vbNarrow)
         If Not IsNumeric(H407.Text) Then
@@ -838,7 +838,7 @@ Partial Public Class HT012画51
                 wObj = H407
             End If
         Else
-            H407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H407.Text))
+            H407.Text = String.Format("{0:###,###,###,##0}", CDec(H407.Text))
         End If
         H411.Text = StrConv(H411.Text, vbNarrow)
         If Not IsNumeric(H411.Text) Then
@@ -848,7 +848,7 @@ Partial Public Class HT012画51
                 wObj = H411
             End If
         Else
-            H411.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H411.Text))
+            H411.Text = String.Format("{0:###,###,##0}", CDec(H411.Text))
         End If
         H412.Text = StrConv(H412.Text, vbNarrow)
         If Not IsNumeric(H412.Text) Then
@@ -858,7 +858,7 @@ Partial Public Class HT012画51
                 wObj = H412
             End If
         Else
-            H412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H412.Text))
+            H412.Text = String.Format("{0:###,###,###,##0}", CDec(H412.Text))
         End If
         H413.Text = StrConv(H413.Text, vbNarrow)
         If Not IsNumeric(H413.Text) Then
@@ -868,7 +868,7 @@ Partial Public Class HT012画51
                 wObj = H413
             End If
         Else
-            H413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H413.Text))
+            H413.Text = String.Format("{0:###,###,###,##0}", CDec(H413.Text))
         End If
         H417.Text = StrConv(H417.Text, vbNarrow)
         If Not IsNumeric(H417.Text) Then
@@ -878,7 +878,7 @@ Partial Public Class HT012画51
                 wObj = H417
             End If
         Else
-            H417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H417.Text))
+            H417.Text = String.Format("{0:###,###,###,##0}", CDec(H417.Text))
         End If
         H421.Text = StrConv(H421.Text, vbNarrow)
         If Not IsNumeric(H421.Text) Then
@@ -888,7 +888,7 @@ Partial Public Class HT012画51
                 wObj = H421
             End If
         Else
-            H421.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H421.Text))
+            H421.Text = String.Format("{0:###,###,##0}", CDec(H421.Text))
         End If
         H423.Text = StrConv(H423.Text, vbNarrow)
         If Not IsNumeric(H423.Text) Then
@@ -898,7 +898,7 @@ Partial Public Class HT012画51
                 wObj = H423
             End If
         Else
-            H423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H423.Text))
+            H423.Text = String.Format("{0:###,###,###,##0}", CDec(H423.Text))
         End If
         H427.Text = StrConv(H427.Text, vbNarrow)
         If Not IsNumeric(H427.Text) Then
@@ -908,7 +908,7 @@ Partial Public Class HT012画51
                 wObj = H427
             End If
         Else
-            H427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H427.Text))
+            H427.Text = String.Format("{0:###,###,###,##0}", CDec(H427.Text))
         End If
         H451.Text = StrConv(H451.Text, vbNarrow)
         If Not IsNumeric(H451.Text) Then
@@ -918,7 +918,7 @@ Partial Public Class HT012画51
                 wObj = H451
             End If
         Else
-            H451.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H451.Text))
+            H451.Text = String.Format("{0:###,###,##0}", CDec(H451.Text))
         End If
         H452.Text = StrConv(H452.Text, vbNarrow)
         If Not IsNumeric(H452.Text) Then
@@ -928,7 +928,7 @@ Partial Public Class HT012画51
                 wObj = H452
             End If
         Else
-            H452.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H452.Text))
+            H452.Text = String.Format("{0:###,###,###,##0}", CDec(H452.Text))
         End If
         H453.Text = StrConv(H453.Text, vbNarrow)
         If Not IsNumeric(H453.Text) Then
@@ -938,7 +938,7 @@ Partial Public Class HT012画51
                 wObj = H453
             End If
         Else
-            H453.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H453.Text))
+            H453.Text = String.Format("{0:###,###,###,##0}", CDec(H453.Text))
         End If
         H457.Text = StrConv(H457.Text, vbNarrow)
         If Not IsNumeric(H457.Text) Then
@@ -948,7 +948,7 @@ Partial Public Class HT012画51
                 wObj = H457
             End If
         Else
-            H457.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H457.Text))
+            H457.Text = String.Format("{0:###,###,###,##0}", CDec(H457.Text))
         End If
         H471.Text = StrConv(H471.Text, vbNarrow)
         If Not IsNumeric(H471.Text) Then
@@ -958,7 +958,7 @@ Partial Public Class HT012画51
                 wObj = H471
             End If
         Else
-            H471.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H471.Text))
+            H471.Text = String.Format("{0:###,###,##0}", CDec(H471.Text))
         End If
         H472.Text = StrConv(H472.Text, vbNarrow)
         If Not IsNumeric(H472.Text) Then
@@ -968,7 +968,7 @@ Partial Public Class HT012画51
                 wObj = H472
             End If
         Else
-            H472.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H472.Text))
+            H472.Text = String.Format("{0:###,###,###,##0}", CDec(H472.Text))
         End If
         H473.Text = StrConv(H473.Text, vbNarrow)
         If Not IsNumeric(H473.Text) Then
@@ -978,7 +978,7 @@ Partial Public Class HT012画51
                 wObj = H473
             End If
         Else
-            H473.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H473.Text))
+            H473.Text = String.Format("{0:###,###,###,##0}", CDec(H473.Text))
         End If
         H477.Text = StrConv(H477.Text, vbNarrow)
         If Not IsNumeric(H477.Text) Then
@@ -988,7 +988,7 @@ Partial Public Class HT012画51
                 wObj = H477
             End If
         Else
-            H477.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H477.Text))
+            H477.Text = String.Format("{0:###,###,###,##0}", CDec(H477.Text))
         End If
         H491.Text = StrConv(H491.Text, vbNarrow)
         If Not IsNumeric(H491.Text) Then
@@ -998,7 +998,7 @@ Partial Public Class HT012画51
                 wObj = H491
             End If
         Else
-            H491.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H491.Text))
+            H491.Text = String.Format("{0:###,###,##0}", CDec(H491.Text))
         End If
         H492.Text = StrConv(H492.Text, vbNarrow)
         If Not IsNumeric(H492.Text) Then
@@ -1008,7 +1008,7 @@ Partial Public Class HT012画51
                 wObj = H492
             End If
         Else
-            H492.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H492.Text))
+            H492.Text = String.Format("{0:###,###,###,##0}", CDec(H492.Text))
         End If
         H493.Text = StrConv(H493.Text, vbNarrow)
         If Not IsNumeric(H493.Text) Then
@@ -1018,7 +1018,7 @@ Partial Public Class HT012画51
                 wObj = H493
             End If
         Else
-            H493.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H493.Text))
+            H493.Text = String.Format("{0:###,###,###,##0}", CDec(H493.Text))
         End If
         H497.Text = StrConv(H497.Text, vbNarrow)
         If Not IsNumeric(H497.Text) Then
@@ -1028,7 +1028,7 @@ Partial Public Class HT012画51
                 wObj = H497
             End If
         Else
-            H497.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H497.Text))
+            H497.Text = String.Format("{0:###,###,###,##0}", CDec(H497.Text))
         End If
         H501.Text = StrConv(H501.Text, vbNarrow)
         If Not IsNumeric(H501.Text) Then
@@ -1038,7 +1038,7 @@ Partial Public Class HT012画51
                 wObj = H501
             End If
         Else
-            H501.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H501.Text))
+            H501.Text = String.Format("{0:###,###,##0}", CDec(H501.Text))
         End If
         H502.Text = StrConv(H502.Text, vbNarrow)
         If Not IsNumeric(H502.Text) Then
@@ -1048,7 +1048,7 @@ Partial Public Class HT012画51
                 wObj = H502
             End If
         Else
-            H502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H502.Text))
+            H502.Text = String.Format("{0:###,###,###,##0}", CDec(H502.Text))
         End If
         H503.Text = StrConv(H503.Text, vbNarrow)
         If Not IsNumeric(H503.Text) Then
@@ -1058,7 +1058,7 @@ Partial Public Class HT012画51
                 wObj = H503
             End If
         Else
-            H503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H503.Text))
+            H503.Text = String.Format("{0:###,###,###,##0}", CDec(H503.Text))
         End If
         H507.Text = StrConv(H507.Text, vbNarrow)
         If Not IsNumeric(H507.Text) Then
@@ -1068,7 +1068,7 @@ Partial Public Class HT012画51
                 wObj = H507
             End If
         Else
-            H507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H507.Text))
+            H507.Text = String.Format("{0:###,###,###,##0}", CDec(H507.Text))
         End If
         H511.Text = StrConv(H511.Text, vbNarrow)
         If Not IsNumeric(H511.Text) Then
@@ -1078,7 +1078,7 @@ Partial Public Class HT012画51
                 wObj = H511
             End If
         Else
-            H511.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H511.Text))
+            H511.Text = String.Format("{0:###,###,##0}", CDec(H511.Text))
         End If
         H513.Text = StrConv(H513.Text, vbNarrow)
         If Not IsNumeric(H513.Text) Then
@@ -1088,7 +1088,7 @@ Partial Public Class HT012画51
                 wObj = H513
             End If
         Else
-            H513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H513.Text))
+            H513.Text = String.Format("{0:###,###,###,##0}", CDec(H513.Text))
         End If
         H517.Text = StrConv(H517.Text, vbNarrow)
         If Not IsNumeric(H517.Text) Then
@@ -1098,7 +1098,7 @@ Partial Public Class HT012画51
                 wObj = H517
             End If
         Else
-            H517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H517.Text))
+            H517.Text = String.Format("{0:###,###,###,##0}", CDec(H517.Text))
         End If
         H541.Text = StrConv(H541.Text, vbNarrow)
         If Not IsNumeric(H541.Text) Then
@@ -1108,7 +1108,7 @@ Partial Public Class HT012画51
                 wObj = H541
             End If
         Else
-            H541.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H541.Text))
+            H541.Text = String.Format("{0:###,###,##0}", CDec(H541.Text))
         End If
         H542.Text = StrConv(H542.Text, vbNarrow)
         If Not IsNumeric(H542.Text) Then
@@ -1118,7 +1118,7 @@ Partial Public Class HT012画51
                 wObj = H542
             End If
         Else
-            H542.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H542.Text))
+            H542.Text = String.Format("{0:###,###,###,##0}", CDec(H542.Text))
         End If
         H543.Text = StrConv(H543.Text, vbNarrow)
         If Not IsNumeric(H543.Text) Then
@@ -1128,7 +1128,7 @@ Partial Public Class HT012画51
                 wObj = H543
             End If
         Else
-            H543.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H543.Text))
+            H543.Text = String.Format("{0:###,###,###,##0}", CDec(H543.Text))
         End If
         H547.Text = StrConv(H547.Text, vbNarrow)
         If Not IsNumeric(H547.Text) Then
@@ -1138,7 +1138,7 @@ Partial Public Class HT012画51
                 wObj = H547
             End If
         Else
-            H547.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H547.Text))
+            H547.Text = String.Format("{0:###,###,###,##0}", CDec(H547.Text))
         End If
         H561.Text = StrConv(H561.Text, vbNarrow)
         If Not IsNumeric(H561.Text) Then
@@ -1148,7 +1148,7 @@ Partial Public Class HT012画51
                 wObj = H561
             End If
         Else
-            H561.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H561.Text))
+            H561.Text = String.Format("{0:###,###,##0}", CDec(H561.Text))
         End If
         H562.Text = StrConv(H562.Text, vbNarrow)
         If Not IsNumeric(H562.Text) Then
@@ -1158,7 +1158,7 @@ Partial Public Class HT012画51
                 wObj = H562
             End If
         Else
-            H562.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H562.Text))
+            H562.Text = String.Format("{0:###,###,###,##0}", CDec(H562.Text))
         End If
         H563.Text = StrConv(H563.Text, vbNarrow)
         If Not IsNumeric(H563.Text) Then
@@ -1168,7 +1168,7 @@ Partial Public Class HT012画51
                 wObj = H563
             End If
         Else
-            H563.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H563.Text))
+            H563.Text = String.Format("{0:###,###,###,##0}", CDec(H563.Text))
         End If
         H567.Text = StrConv(H567.Text, vbNarrow)
         If Not IsNumeric(H567.Text) Then
@@ -1178,7 +1178,7 @@ Partial Public Class HT012画51
                 wObj = H567
             End If
         Else
-            H567.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H567.Text))
+            H567.Text = String.Format("{0:###,###,###,##0}", CDec(H567.Text))
         End If
         ' Every input block above must run before this point. From here on, fields are read back
         ' with Decimal.Parse, which accepts the commas just inserted, and a failed field now reads

@@ -45,7 +45,7 @@ Partial Public Class HT012画53
             ' totals below. The pattern has no decimal places, so any fraction is rounded to a
             ' whole number. For example, 1234567 gives "1,234,567", -5000 gives "-5,000", and 0
             ' gives "0" because the last placeholder is a 0.
-            H181.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H181.Text))
+            H181.Text = String.Format("{0:###,###,##0}", CDec(H181.Text))
         End If
         H182.Text = StrConv(H182.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H182.Text) Then
@@ -58,7 +58,7 @@ Partial Public Class HT012画53
             ' The longer pattern produces the same text as the shorter one for every value. Extra
             ' # groups do not cap the number of digits, and separators appear every three digits
             ' either way. For example, 12345678901 gives "12,345,678,901" under both patterns.
-            H182.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H182.Text))
+            H182.Text = String.Format("{0:###,###,###,##0}", CDec(H182.Text))
         End If
         H183.Text = StrConv(H183.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H183.Text) Then
@@ -68,7 +68,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H183
             End If
         Else
-            H183.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H183.Text))
+            H183.Text = String.Format("{0:###,###,###,##0}", CDec(H183.Text))
         End If
 
         '②金額部分チェック
@@ -80,7 +80,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H191
             End If
         Else
-            H191.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H191.Text))
+            H191.Text = String.Format("{0:###,###,##0}", CDec(H191.Text))
         End If
         H192.Text = StrConv(H192.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H192.Text) Then
@@ -90,7 +90,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H192
             End If
         Else
-            H192.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H192.Text))
+            H192.Text = String.Format("{0:###,###,###,##0}", CDec(H192.Text))
         End If
         H193.Text = StrConv(H193.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H193.Text) Then
@@ -100,7 +100,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H193
             End If
         Else
-            H193.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H193.Text))
+            H193.Text = String.Format("{0:###,###,###,##0}", CDec(H193.Text))
         End If
 
         '③金額部分チェック
@@ -112,7 +112,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H201
             End If
         Else
-            H201.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H201.Text))
+            H201.Text = String.Format("{0:###,###,##0}", CDec(H201.Text))
         End If
         H202.Text = StrConv(H202.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H202.Text) Then
@@ -122,7 +122,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H202
             End If
         Else
-            H202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H202.Text))
+            H202.Text = String.Format("{0:###,###,###,##0}", CDec(H202.Text))
         End If
         H203.Text = StrConv(H203.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H203.Text) Then
@@ -132,7 +132,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H203
             End If
         Else
-            H203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H203.Text))
+            H203.Text = String.Format("{0:###,###,###,##0}", CDec(H203.Text))
         End If
 
         '④金額部分チェック
@@ -144,7 +144,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H221
             End If
         Else
-            H221.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H221.Text))
+            H221.Text = String.Format("{0:###,###,##0}", CDec(H221.Text))
         End If
         H222.Text = StrConv(H222.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H222.Text) Then
@@ -154,7 +154,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H222
             End If
         Else
-            H222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H222.Text))
+            H222.Text = String.Format("{0:###,###,###,##0}", CDec(H222.Text))
         End If
         H223.Text = StrConv(H223.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H223.Text) Then
@@ -164,7 +164,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H223
             End If
         Else
-            H223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H223.Text))
+            H223.Text = String.Format("{0:###,###,###,##0}", CDec(H223.Text))
         End If
 
         '⑥金額部分チェック
@@ -176,7 +176,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H231
             End If
         Else
-            H231.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H231.Text))
+            H231.Text = String.Format("{0:###,###,##0}", CDec(H231.Text))
         End If
         H232.Text = StrConv(H232.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H232.Text) Then
@@ -186,7 +186,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H232
             End If
         Else
-            H232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H232.Text))
+            H232.Text = String.Format("{0:###,###,###,##0}", CDec(H232.Text))
         End If
         H233.Text = StrConv(H233.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H233.Text) Then
@@ -196,7 +196,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H233
             End If
         Else
-            H233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H233.Text))
+            H233.Text = String.Format("{0:###,###,###,##0}", CDec(H233.Text))
         End If
 
         '⑦金額部分チェック
@@ -208,7 +208,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H241
             End If
         Else
-            H241.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H241.Text))
+            H241.Text = String.Format("{0:###,###,##0}", CDec(H241.Text))
         End If
         H242.Text = StrConv(H242.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H242.Text) Then
@@ -218,7 +218,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H242
             End If
         Else
-            H242.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H242.Text))
+            H242.Text = String.Format("{0:###,###,###,##0}", CDec(H242.Text))
         End If
         H243.Text = StrConv(H243.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H243.Text) Then
@@ -228,7 +228,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H243
             End If
         Else
-            H243.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H243.Text))
+            H243.Text = String.Format("{0:###,###,###,##0}", CDec(H243.Text))
         End If
 
         '①金額部分チェック
@@ -243,7 +243,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1181
             End If
         Else
-            H1181.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H1181.Text))
+            H1181.Text = String.Format("{0:###,###,##0}", CDec(H1181.Text))
         End If
         H1182.Text = StrConv(H1182.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H1182.Text) Then
@@ -253,7 +253,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1182
             End If
         Else
-            H1182.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1182.Text))
+            H1182.Text = String.Format("{0:###,###,###,##0}", CDec(H1182.Text))
         End If
         H1183.Text = StrConv(H1183.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H1183.Text) Then
@@ -263,7 +263,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1183
             End If
         Else
-            H1183.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1183.Text))
+            H1183.Text = String.Format("{0:###,###,###,##0}", CDec(H1183.Text))
         End If
 
         '②金額部分チェック
@@ -275,7 +275,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1191
             End If
         Else
-            H1191.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H1191.Text))
+            H1191.Text = String.Format("{0:###,###,##0}", CDec(H1191.Text))
         End If
         H1192.Text = StrConv(H1192.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H1192.Text) Then
@@ -285,7 +285,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1192
             End If
         Else
-            H1192.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1192.Text))
+            H1192.Text = String.Format("{0:###,###,###,##0}", CDec(H1192.Text))
         End If
         H1193.Text = StrConv(H1193.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H1193.Text) Then
@@ -295,7 +295,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1193
             End If
         Else
-            H1193.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1193.Text))
+            H1193.Text = String.Format("{0:###,###,###,##0}", CDec(H1193.Text))
         End If
 
         '③金額部分チェック
@@ -307,7 +307,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1201
             End If
         Else
-            H1201.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H1201.Text))
+            H1201.Text = String.Format("{0:###,###,##0}", CDec(H1201.Text))
         End If
         H1202.Text = StrConv(H1202.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H1202.Text) Then
@@ -317,7 +317,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1202
             End If
         Else
-            H1202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1202.Text))
+            H1202.Text = String.Format("{0:###,###,###,##0}", CDec(H1202.Text))
         End If
         H1203.Text = StrConv(H1203.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H1203.Text) Then
@@ -327,7 +327,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1203
             End If
         Else
-            H1203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1203.Text))
+            H1203.Text = String.Format("{0:###,###,###,##0}", CDec(H1203.Text))
         End If
 
         '④金額部分チェック
@@ -339,7 +339,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1221
             End If
         Else
-            H1221.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H1221.Text))
+            H1221.Text = String.Format("{0:###,###,##0}", CDec(H1221.Text))
         End If
         H1222.Text = StrConv(H1222.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H1222.Text) Then
@@ -349,7 +349,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1222
             End If
         Else
-            H1222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1222.Text))
+            H1222.Text = String.Format("{0:###,###,###,##0}", CDec(H1222.Text))
         End If
         H1223.Text = StrConv(H1223.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H1223.Text) Then
@@ -359,7 +359,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1223
             End If
         Else
-            H1223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1223.Text))
+            H1223.Text = String.Format("{0:###,###,###,##0}", CDec(H1223.Text))
         End If
 
         '⑥金額部分チェック
@@ -371,7 +371,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1231
             End If
         Else
-            H1231.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H1231.Text))
+            H1231.Text = String.Format("{0:###,###,##0}", CDec(H1231.Text))
         End If
         H1232.Text = StrConv(H1232.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H1232.Text) Then
@@ -381,7 +381,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1232
             End If
         Else
-            H1232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1232.Text))
+            H1232.Text = String.Format("{0:###,###,###,##0}", CDec(H1232.Text))
         End If
         H1233.Text = StrConv(H1233.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H1233.Text) Then
@@ -391,7 +391,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1233
             End If
         Else
-            H1233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1233.Text))
+            H1233.Text = String.Format("{0:###,###,###,##0}", CDec(H1233.Text))
         End If
 
         '⑦金額部分チェック
@@ -403,7 +403,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1241
             End If
         Else
-            H1241.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H1241.Text))
+            H1241.Text = String.Format("{0:###,###,##0}", CDec(H1241.Text))
         End If
         H1242.Text = StrConv(H1242.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H1242.Text) Then
@@ -413,7 +413,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1242
             End If
         Else
-            H1242.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1242.Text))
+            H1242.Text = String.Format("{0:###,###,###,##0}", CDec(H1242.Text))
         End If
         H1243.Text = StrConv(H1243.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H1243.Text) Then
@@ -423,7 +423,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H1243
             End If
         Else
-            H1243.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1243.Text))
+            H1243.Text = String.Format("{0:###,###,###,##0}", CDec(H1243.Text))
         End If
 
         '①金額部分チェック
@@ -437,7 +437,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H761
             End If
         Else
-            H761.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H761.Text))
+            H761.Text = String.Format("{0:###,###,##0}", CDec(H761.Text))
         End If
         H762.Text = StrConv(H762.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H762.Text) Then
@@ -447,7 +447,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H762
             End If
         Else
-            H762.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H762.Text))
+            H762.Text = String.Format("{0:###,###,###,##0}", CDec(H762.Text))
         End If
         H763.Text = StrConv(H763.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H763.Text) Then
@@ -457,7 +457,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H763
             End If
         Else
-            H763.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H763.Text))
+            H763.Text = String.Format("{0:###,###,###,##0}", CDec(H763.Text))
         End If
 
         '②金額部分チェック
@@ -469,7 +469,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H771
             End If
         Else
-            H771.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H771.Text))
+            H771.Text = String.Format("{0:###,###,##0}", CDec(H771.Text))
         End If
         H772.Text = StrConv(H772.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H772.Text) Then
@@ -479,7 +479,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H772
             End If
         Else
-            H772.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H772.Text))
+            H772.Text = String.Format("{0:###,###,###,##0}", CDec(H772.Text))
         End If
         H773.Text = StrConv(H773.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H773.Text) Then
@@ -489,7 +489,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H773
             End If
         Else
-            H773.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H773.Text))
+            H773.Text = String.Format("{0:###,###,###,##0}", CDec(H773.Text))
         End If
 
         '③金額部分チェック
@@ -501,7 +501,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H781
             End If
         Else
-            H781.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H781.Text))
+            H781.Text = String.Format("{0:###,###,##0}", CDec(H781.Text))
         End If
         H782.Text = StrConv(H782.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H782.Text) Then
@@ -511,7 +511,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H782
             End If
         Else
-            H782.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H782.Text))
+            H782.Text = String.Format("{0:###,###,###,##0}", CDec(H782.Text))
         End If
         H783.Text = StrConv(H783.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H783.Text) Then
@@ -521,7 +521,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H783
             End If
         Else
-            H783.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H783.Text))
+            H783.Text = String.Format("{0:###,###,###,##0}", CDec(H783.Text))
         End If
 
         '①金額部分チェック
@@ -533,7 +533,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H801
             End If
         Else
-            H801.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H801.Text))
+            H801.Text = String.Format("{0:###,###,##0}", CDec(H801.Text))
         End If
         H802.Text = StrConv(H802.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H802.Text) Then
@@ -543,7 +543,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H802
             End If
         Else
-            H802.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H802.Text))
+            H802.Text = String.Format("{0:###,###,###,##0}", CDec(H802.Text))
         End If
         H803.Text = StrConv(H803.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H803.Text) Then
@@ -553,7 +553,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H803
             End If
         Else
-            H803.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H803.Text))
+            H803.Text = String.Format("{0:###,###,###,##0}", CDec(H803.Text))
         End If
 
         '②金額部分チェック
@@ -565,7 +565,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H811
             End If
         Else
-            H811.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H811.Text))
+            H811.Text = String.Format("{0:###,###,##0}", CDec(H811.Text))
         End If
         H812.Text = StrConv(H812.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H812.Text) Then
@@ -575,7 +575,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H812
             End If
         Else
-            H812.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H812.Text))
+            H812.Text = String.Format("{0:###,###,###,##0}", CDec(H812.Text))
         End If
         H813.Text = StrConv(H813.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H813.Text) Then
@@ -585,7 +585,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H813
             End If
         Else
-            H813.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H813.Text))
+            H813.Text = String.Format("{0:###,###,###,##0}", CDec(H813.Text))
         End If
 
         '③金額部分チェック
@@ -597,7 +597,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H821
             End If
         Else
-            H821.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H821.Text))
+            H821.Text = String.Format("{0:###,###,##0}", CDec(H821.Text))
         End If
         H822.Text = StrConv(H822.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H822.Text) Then
@@ -607,7 +607,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H822
             End If
         Else
-            H822.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H822.Text))
+            H822.Text = String.Format("{0:###,###,###,##0}", CDec(H822.Text))
         End If
         H823.Text = StrConv(H823.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H823.Text) Then
@@ -617,7 +617,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H823
             End If
         Else
-            H823.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H823.Text))
+            H823.Text = String.Format("{0:###,###,###,##0}", CDec(H823.Text))
         End If
 
         '①金額部分チェック
@@ -629,7 +629,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H841
             End If
         Else
-            H841.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H841.Text))
+            H841.Text = String.Format("{0:###,###,##0}", CDec(H841.Text))
         End If
         H842.Text = StrConv(H842.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H842.Text) Then
@@ -639,7 +639,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H842
             End If
         Else
-            H842.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H842.Text))
+            H842.Text = String.Format("{0:###,###,###,##0}", CDec(H842.Text))
         End If
         H843.Text = StrConv(H843.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H843.Text) Then
@@ -649,7 +649,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H843
             End If
         Else
-            H843.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H843.Text))
+            H843.Text = String.Format("{0:###,###,###,##0}", CDec(H843.Text))
         End If
 
         '②金額部分チェック
@@ -661,7 +661,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H851
             End If
         Else
-            H851.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H851.Text))
+            H851.Text = String.Format("{0:###,###,##0}", CDec(H851.Text))
         End If
         H852.Text = StrConv(H852.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H852.Text) Then
@@ -671,7 +671,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H852
             End If
         Else
-            H852.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H852.Text))
+            H852.Text = String.Format("{0:###,###,###,##0}", CDec(H852.Text))
         End If
         H853.Text = StrConv(H853.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H853.Text) Then
@@ -681,7 +681,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H853
             End If
         Else
-            H853.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H853.Text))
+            H853.Text = String.Format("{0:###,###,###,##0}", CDec(H853.Text))
         End If
 
         '③金額部分チェック
@@ -693,7 +693,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H861
             End If
         Else
-            H861.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H861.Text))
+            H861.Text = String.Format("{0:###,###,##0}", CDec(H861.Text))
         End If
         H862.Text = StrConv(H862.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H862.Text) Then
@@ -703,7 +703,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H862
             End If
         Else
-            H862.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H862.Text))
+            H862.Text = String.Format("{0:###,###,###,##0}", CDec(H862.Text))
         End If
         H863.Text = StrConv(H863.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H863.Text) Then
@@ -713,7 +713,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H863
             End If
         Else
-            H863.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H863.Text))
+            H863.Text = String.Format("{0:###,###,###,##0}", CDec(H863.Text))
         End If
 
         '①金額部分チェック
@@ -725,7 +725,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H881
             End If
         Else
-            H881.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H881.Text))
+            H881.Text = String.Format("{0:###,###,##0}", CDec(H881.Text))
         End If
         H882.Text = StrConv(H882.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H882.Text) Then
@@ -735,7 +735,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H882
             End If
         Else
-            H882.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H882.Text))
+            H882.Text = String.Format("{0:###,###,###,##0}", CDec(H882.Text))
         End If
         H883.Text = StrConv(H883.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H883.Text) Then
@@ -745,7 +745,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H883
             End If
         Else
-            H883.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H883.Text))
+            H883.Text = String.Format("{0:###,###,###,##0}", CDec(H883.Text))
         End If
 
         '②金額部分チェック
@@ -757,7 +757,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H891
             End If
         Else
-            H891.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H891.Text))
+            H891.Text = String.Format("{0:###,###,##0}", CDec(H891.Text))
         End If
         H892.Text = StrConv(H892.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H892.Text) Then
@@ -767,7 +767,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H892
             End If
         Else
-            H892.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H892.Text))
+            H892.Text = String.Format("{0:###,###,###,##0}", CDec(H892.Text))
         End If
         H893.Text = StrConv(H893.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H893.Text) Then
@@ -777,7 +777,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H893
             End If
         Else
-            H893.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H893.Text))
+            H893.Text = String.Format("{0:###,###,###,##0}", CDec(H893.Text))
         End If
 
         '③金額部分チェック
@@ -789,7 +789,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H901
             End If
         Else
-            H901.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H901.Text))
+            H901.Text = String.Format("{0:###,###,##0}", CDec(H901.Text))
         End If
         H902.Text = StrConv(H902.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H902.Text) Then
@@ -799,7 +799,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H902
             End If
         Else
-            H902.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H902.Text))
+            H902.Text = String.Format("{0:###,###,###,##0}", CDec(H902.Text))
         End If
         H903.Text = StrConv(H903.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H903.Text) Then
@@ -809,7 +809,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H903
             End If
         Else
-            H903.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H903.Text))
+            H903.Text = String.Format("{0:###,###,###,##0}", CDec(H903.Text))
         End If
 
         '①金額部分チェック
@@ -821,7 +821,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H921
             End If
         Else
-            H921.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H921.Text))
+            H921.Text = String.Format("{0:###,###,##0}", CDec(H921.Text))
         End If
         H922.Text = StrConv(H922.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H922.Text) Then
@@ -831,7 +831,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H922
             End If
         Else
-            H922.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H922.Text))
+            H922.Text = String.Format("{0:###,###,###,##0}", CDec(H922.Text))
         End If
         H923.Text = StrConv(H923.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H923.Text) Then
@@ -841,7 +841,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H923
             End If
         Else
-            H923.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H923.Text))
+            H923.Text = String.Format("{0:###,###,###,##0}", CDec(H923.Text))
         End If
 
         '③金額部分チェック
@@ -853,7 +853,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H931
             End If
         Else
-            H931.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H931.Text))
+            H931.Text = String.Format("{0:###,###,##0}", CDec(H931.Text))
         End If
         H932.Text = StrConv(H932.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H932.Text) Then
@@ -863,7 +863,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H932
             End If
         Else
-            H932.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H932.Text))
+            H932.Text = String.Format("{0:###,###,###,##0}", CDec(H932.Text))
         End If
         H933.Text = StrConv(H933.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H933.Text) Then
@@ -873,7 +873,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H933
             End If
         Else
-            H933.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H933.Text))
+            H933.Text = String.Format("{0:###,###,###,##0}", CDec(H933.Text))
         End If
 
         '④金額部分チェック
@@ -885,7 +885,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H941
             End If
         Else
-            H941.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H941.Text))
+            H941.Text = String.Format("{0:###,###,##0}", CDec(H941.Text))
         End If
         H942.Text = StrConv(H942.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H942.Text) Then
@@ -895,7 +895,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H942
             End If
         Else
-            H942.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H942.Text))
+            H942.Text = String.Format("{0:###,###,###,##0}", CDec(H942.Text))
         End If
         H943.Text = StrConv(H943.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H943.Text) Then
@@ -905,7 +905,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H943
             End If
         Else
-            H943.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H943.Text))
+            H943.Text = String.Format("{0:###,###,###,##0}", CDec(H943.Text))
         End If
 
         '⑥金額部分チェック
@@ -917,7 +917,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H961
             End If
         Else
-            H961.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H961.Text))
+            H961.Text = String.Format("{0:###,###,##0}", CDec(H961.Text))
         End If
         H962.Text = StrConv(H962.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H962.Text) Then
@@ -927,7 +927,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H962
             End If
         Else
-            H962.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H962.Text))
+            H962.Text = String.Format("{0:###,###,###,##0}", CDec(H962.Text))
         End If
         H963.Text = StrConv(H963.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H963.Text) Then
@@ -937,7 +937,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H963
             End If
         Else
-            H963.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H963.Text))
+            H963.Text = String.Format("{0:###,###,###,##0}", CDec(H963.Text))
         End If
 
         '①金額部分チェック
@@ -949,7 +949,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H971
             End If
         Else
-            H971.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H971.Text))
+            H971.Text = String.Format("{0:###,###,##0}", CDec(H971.Text))
         End If
         H972.Text = StrConv(H972.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H972.Text) Then
@@ -959,7 +959,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H972
             End If
         Else
-            H972.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H972.Text))
+            H972.Text = String.Format("{0:###,###,###,##0}", CDec(H972.Text))
         End If
         H973.Text = StrConv(H973.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H973.Text) Then
@@ -969,7 +969,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H973
             End If
         Else
-            H973.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H973.Text))
+            H973.Text = String.Format("{0:###,###,###,##0}", CDec(H973.Text))
         End If
 
         '③金額部分チェック
@@ -981,7 +981,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H981
             End If
         Else
-            H981.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H981.Text))
+            H981.Text = String.Format("{0:###,###,##0}", CDec(H981.Text))
         End If
         H982.Text = StrConv(H982.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H982.Text) Then
@@ -991,7 +991,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H982
             End If
         Else
-            H982.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H982.Text))
+            H982.Text = String.Format("{0:###,###,###,##0}", CDec(H982.Text))
         End If
         H983.Text = StrConv(H983.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H983.Text) Then
@@ -1001,7 +1001,7 @@ Partial Public Class HT012画53
                 objFocusCtl = H983
             End If
         Else
-            H983.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H983.Text))
+            H983.Text = String.Format("{0:###,###,###,##0}", CDec(H983.Text))
         End If
 
         '計算

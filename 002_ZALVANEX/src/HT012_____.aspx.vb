@@ -48,7 +48,7 @@ Partial Public Class HT012画52
             ' The pattern rounds to a whole number and adds group separators, e.g. "1234567.6"
             ' becomes "1,234,568". The final 0 placeholder keeps zero as "0". Negative input keeps
             ' its sign, e.g. -1234 becomes "-1,234", and no range is enforced.
-            H091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H091.Text))
+            H091.Text = String.Format("{0:###,###,###,##0}", CDec(H091.Text))
         End If
 
         'H092　備品購入 概数
@@ -66,7 +66,7 @@ Partial Public Class HT012画52
             ' The totals re-parse this formatted text, so they add rounded values. Two entries of
             ' 1.4 each show as 1 and total 2, not 3. Format and parse both use the current
             ' culture, so Decimal.Parse reads back the separators written here.
-            H092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H092.Text))
+            H092.Text = String.Format("{0:###,###,###,##0}", CDec(H092.Text))
         End If
 
         'H094　備品購入 単価
@@ -78,7 +78,7 @@ Partial Public Class HT012画52
                 WObj = H094
             End If
         Else
-            H094.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H094.Text))
+            H094.Text = String.Format("{0:###,###,###,##0}", CDec(H094.Text))
         End If
 
         'H095　備品購入 消費税
@@ -90,7 +90,7 @@ Partial Public Class HT012画52
                 WObj = H095
             End If
         Else
-            H095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H095.Text))
+            H095.Text = String.Format("{0:###,###,###,##0}", CDec(H095.Text))
         End If
 
         'H1061　借上 概数 
@@ -102,7 +102,7 @@ Partial Public Class HT012画52
                 WObj = H1061
             End If
         Else
-            H1061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1061.Text))
+            H1061.Text = String.Format("{0:###,###,###,##0}", CDec(H1061.Text))
         End If
 
         'H096　借上 １ヵ月の賃借料
@@ -114,7 +114,7 @@ Partial Public Class HT012画52
                 WObj = H096
             End If
         Else
-            H096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H096.Text))
+            H096.Text = String.Format("{0:###,###,###,##0}", CDec(H096.Text))
         End If
 
         'H1062　借上 単数
@@ -126,7 +126,7 @@ Partial Public Class HT012画52
                 WObj = H1062
             End If
         Else
-            H1062.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1062.Text))
+            H1062.Text = String.Format("{0:###,###,###,##0}", CDec(H1062.Text))
         End If
 
         'H1063　借上 契約月数
@@ -140,7 +140,7 @@ Partial Public Class HT012画52
                 WObj = H1063
             End If
         Else
-            H1063.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1063.Text))
+            H1063.Text = String.Format("{0:###,###,###,##0}", CDec(H1063.Text))
         End If
 
         'H111　設置 台数
@@ -152,7 +152,7 @@ Partial Public Class HT012画52
                 WObj = H111
             End If
         Else
-            H111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H111.Text))
+            H111.Text = String.Format("{0:###,###,###,##0}", CDec(H111.Text))
         End If
 
         'H112　設置 概数
@@ -164,7 +164,7 @@ Partial Public Class HT012画52
                 WObj = H112
             End If
         Else
-            H112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H112.Text))
+            H112.Text = String.Format("{0:###,###,###,##0}", CDec(H112.Text))
         End If
 
         'H114　設置 単価
@@ -176,7 +176,7 @@ Partial Public Class HT012画52
                 WObj = H114
             End If
         Else
-            H114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H114.Text))
+            H114.Text = String.Format("{0:###,###,###,##0}", CDec(H114.Text))
         End If
 
         'H115　設置 消費税
@@ -188,7 +188,7 @@ Partial Public Class HT012画52
                 WObj = H115
             End If
         Else
-            H115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H115.Text))
+            H115.Text = String.Format("{0:###,###,###,##0}", CDec(H115.Text))
         End If
 
         'H1071　移設 概数 
@@ -200,7 +200,7 @@ Partial Public Class HT012画52
                 WObj = H1071
             End If
         Else
-            H1071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1071.Text))
+            H1071.Text = String.Format("{0:###,###,###,##0}", CDec(H1071.Text))
         End If
 
         'H116　移設 単数
@@ -212,7 +212,7 @@ Partial Public Class HT012画52
                 WObj = H116
             End If
         Else
-            H116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H116.Text))
+            H116.Text = String.Format("{0:###,###,###,##0}", CDec(H116.Text))
         End If
 
         'H1072　移設 契約月数
@@ -224,7 +224,7 @@ Partial Public Class HT012画52
                 WObj = H1072
             End If
         Else
-            H1072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1072.Text))
+            H1072.Text = String.Format("{0:###,###,###,##0}", CDec(H1072.Text))
         End If
 
         'H1073　移設 移設後月数（複数月）
@@ -237,7 +237,7 @@ Partial Public Class HT012画52
                 WObj = H1073
             End If
         Else
-            H1073.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1073.Text))
+            H1073.Text = String.Format("{0:###,###,###,##0}", CDec(H1073.Text))
         End If
 
         'H1081　撤去 概数 
@@ -249,7 +249,7 @@ Partial Public Class HT012画52
                 WObj = H1081
             End If
         Else
-            H1081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1081.Text))
+            H1081.Text = String.Format("{0:###,###,###,##0}", CDec(H1081.Text))
         End If
 
         'H1082　撤去 単価
@@ -261,7 +261,7 @@ Partial Public Class HT012画52
                 WObj = H1082
             End If
         Else
-            H1082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1082.Text))
+            H1082.Text = String.Format("{0:###,###,###,##0}", CDec(H1082.Text))
         End If
 
         'H1083　撤去　消費税
@@ -273,7 +273,7 @@ Partial Public Class HT012画52
                 WObj = H1083
             End If
         Else
-            H1083.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1083.Text))
+            H1083.Text = String.Format("{0:###,###,###,##0}", CDec(H1083.Text))
         End If
 
         'H1084　交換 台数
@@ -286,7 +286,7 @@ Partial Public Class HT012画52
                 WObj = H1084
             End If
         Else
-            H1084.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1084.Text))
+            H1084.Text = String.Format("{0:###,###,###,##0}", CDec(H1084.Text))
         End If
 
         'H1085　交換 概数
@@ -298,7 +298,7 @@ Partial Public Class HT012画52
                 WObj = H1085
             End If
         Else
-            H1085.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1085.Text))
+            H1085.Text = String.Format("{0:###,###,###,##0}", CDec(H1085.Text))
         End If
 
 
@@ -311,7 +311,7 @@ Partial Public Class HT012画52
                 WObj = H1086
             End If
         Else
-            H1086.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1086.Text))
+            H1086.Text = String.Format("{0:###,###,###,##0}", CDec(H1086.Text))
         End If
 
         'H1087　交換　消費税
@@ -323,7 +323,7 @@ Partial Public Class HT012画52
                 WObj = H1087
             End If
         Else
-            H1087.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1087.Text))
+            H1087.Text = String.Format("{0:###,###,###,##0}", CDec(H1087.Text))
         End If
 
         'H1091　【参考】サーバ等 台数
@@ -335,7 +335,7 @@ Partial Public Class HT012画52
                 WObj = H1091
             End If
         Else
-            H1091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1091.Text))
+            H1091.Text = String.Format("{0:###,###,###,##0}", CDec(H1091.Text))
         End If
 
         'H1092　【参考】サーバ等 概数
@@ -347,7 +347,7 @@ Partial Public Class HT012画52
                 WObj = H1092
             End If
         Else
-            H1092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1092.Text))
+            H1092.Text = String.Format("{0:###,###,###,##0}", CDec(H1092.Text))
         End If
 
         'H1093　【参考】サーバ等 単価
@@ -359,7 +359,7 @@ Partial Public Class HT012画52
                 WObj = H1093
             End If
         Else
-            H1093.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1093.Text))
+            H1093.Text = String.Format("{0:###,###,###,##0}", CDec(H1093.Text))
         End If
 
         'H1094　【参考】 消費税
@@ -371,7 +371,7 @@ Partial Public Class HT012画52
                 WObj = H1094
             End If
         Else
-            H1094.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1094.Text))
+            H1094.Text = String.Format("{0:###,###,###,##0}", CDec(H1094.Text))
         End If
 
         'H1095　【参考】ストレージ 概数
@@ -383,7 +383,7 @@ Partial Public Class HT012画52
                 WObj = H1095
             End If
         Else
-            H1095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1095.Text))
+            H1095.Text = String.Format("{0:###,###,###,##0}", CDec(H1095.Text))
         End If
 
         'H1096　【参考】ストレージ 単数
@@ -395,7 +395,7 @@ Partial Public Class HT012画52
                 WObj = H1096
             End If
         Else
-            H1096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1096.Text))
+            H1096.Text = String.Format("{0:###,###,###,##0}", CDec(H1096.Text))
         End If
 
         'H1097　【参考】ストレージ 単価
@@ -407,7 +407,7 @@ Partial Public Class HT012画52
                 WObj = H1097
             End If
         Else
-            H1097.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1097.Text))
+            H1097.Text = String.Format("{0:###,###,###,##0}", CDec(H1097.Text))
         End If
 
 
@@ -420,7 +420,7 @@ Partial Public Class HT012画52
                 WObj = H674
             End If
         Else
-            H674.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H674.Text))
+            H674.Text = String.Format("{0:###,###,###,##0}", CDec(H674.Text))
         End If
 
         'H675 系統⑧ 民　新
@@ -432,7 +432,7 @@ Partial Public Class HT012画52
                 WObj = H675
             End If
         Else
-            H675.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H675.Text))
+            H675.Text = String.Format("{0:###,###,###,##0}", CDec(H675.Text))
         End If
 
         'H676 系統⑧ 民　差引
@@ -446,7 +446,7 @@ Partial Public Class HT012画52
                 WObj = H676
             End If
         Else
-            H676.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H676.Text))
+            H676.Text = String.Format("{0:###,###,###,##0}", CDec(H676.Text))
         End If
 
         'H677 系統⑧ 住居　既
@@ -458,7 +458,7 @@ Partial Public Class HT012画52
                 WObj = H677
             End If
         Else
-            H677.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H677.Text))
+            H677.Text = String.Format("{0:###,###,###,##0}", CDec(H677.Text))
         End If
 
         'H1101 系統⑧ 住居　新 
@@ -470,7 +470,7 @@ Partial Public Class HT012画52
                 WObj = H1101
             End If
         Else
-            H1101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1101.Text))
+            H1101.Text = String.Format("{0:###,###,###,##0}", CDec(H1101.Text))
         End If
 
         'H678 系統⑧ 住居　差引
@@ -482,7 +482,7 @@ Partial Public Class HT012画52
                 WObj = H678
             End If
         Else
-            H678.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H678.Text))
+            H678.Text = String.Format("{0:###,###,###,##0}", CDec(H678.Text))
         End If
 
         'H1102 系統⑧ 人員
@@ -494,7 +494,7 @@ Partial Public Class HT012画52
                 WObj = H1102
             End If
         Else
-            H1102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1102.Text))
+            H1102.Text = String.Format("{0:###,###,###,##0}", CDec(H1102.Text))
         End If
 
         'H694 系統⑨　民 既
@@ -506,7 +506,7 @@ Partial Public Class HT012画52
                 WObj = H694
             End If
         Else
-            H694.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H694.Text))
+            H694.Text = String.Format("{0:###,###,###,##0}", CDec(H694.Text))
         End If
 
         'H695　系統⑨　民 新 
@@ -518,7 +518,7 @@ Partial Public Class HT012画52
                 WObj = H695
             End If
         Else
-            H695.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H695.Text))
+            H695.Text = String.Format("{0:###,###,###,##0}", CDec(H695.Text))
         End If
 
         'H696　系統⑨　民 差引
@@ -530,7 +530,7 @@ Partial Public Class HT012画52
                 WObj = H696
             End If
         Else
-            H696.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H696.Text))
+            H696.Text = String.Format("{0:###,###,###,##0}", CDec(H696.Text))
         End If
 
         'H697　系統⑨　住居 既
@@ -542,7 +542,7 @@ Partial Public Class HT012画52
                 WObj = H697
             End If
         Else
-            H697.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H697.Text))
+            H697.Text = String.Format("{0:###,###,###,##0}", CDec(H697.Text))
         End If
 
         'H1111 系統⑨　住居 新 
@@ -554,7 +554,7 @@ Partial Public Class HT012画52
                 WObj = H1111
             End If
         Else
-            H1111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1111.Text))
+            H1111.Text = String.Format("{0:###,###,###,##0}", CDec(H1111.Text))
         End If
 
         'H698　系統⑨　住居 差引
@@ -566,7 +566,7 @@ Partial Public Class HT012画52
                 WObj = H698
             End If
         Else
-            H698.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H698.Text))
+            H698.Text = String.Format("{0:###,###,###,##0}", CDec(H698.Text))
         End If
 
         'H1112　系統⑨　人員
@@ -578,7 +578,7 @@ Partial Public Class HT012画52
                 WObj = H1112
             End If
         Else
-            H1112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1112.Text))
+            H1112.Text = String.Format("{0:###,###,###,##0}", CDec(H1112.Text))
         End If
 
         'H704 系統10　民 既
@@ -590,7 +590,7 @@ Partial Public Class HT012画52
                 WObj = H704
             End If
         Else
-            H704.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H704.Text))
+            H704.Text = String.Format("{0:###,###,###,##0}", CDec(H704.Text))
         End If
 
         'H705　系統10　民 新 
@@ -602,7 +602,7 @@ Partial Public Class HT012画52
                 WObj = H705
             End If
         Else
-            H705.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H705.Text))
+            H705.Text = String.Format("{0:###,###,###,##0}", CDec(H705.Text))
         End If
 
         'H706　系統10　民 差引
@@ -614,7 +614,7 @@ Partial Public Class HT012画52
                 WObj = H706
             End If
         Else
-            H706.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H706.Text))
+            H706.Text = String.Format("{0:###,###,###,##0}", CDec(H706.Text))
         End If
 
         'H707　系統10　住居 既
@@ -626,7 +626,7 @@ Partial Public Class HT012画52
                 WObj = H707
             End If
         Else
-            H707.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H707.Text))
+            H707.Text = String.Format("{0:###,###,###,##0}", CDec(H707.Text))
         End If
 
         'H1121 系統10　住居 新 
@@ -638,7 +638,7 @@ Partial Public Class HT012画52
                 WObj = H1121
             End If
         Else
-            H1121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1121.Text))
+            H1121.Text = String.Format("{0:###,###,###,##0}", CDec(H1121.Text))
         End If
 
         'H708　系統10　住居 差引
@@ -650,7 +650,7 @@ Partial Public Class HT012画52
                 WObj = H708
             End If
         Else
-            H708.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H708.Text))
+            H708.Text = String.Format("{0:###,###,###,##0}", CDec(H708.Text))
         End If
 
         'H1122　系統10　人員
@@ -662,7 +662,7 @@ Partial Public Class HT012画52
                 WObj = H1122
             End If
         Else
-            H1122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1122.Text))
+            H1122.Text = String.Format("{0:###,###,###,##0}", CDec(H1122.Text))
         End If
 
         'H724 系統11　民 既
@@ -674,7 +674,7 @@ Partial Public Class HT012画52
                 WObj = H724
             End If
         Else
-            H724.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H724.Text))
+            H724.Text = String.Format("{0:###,###,###,##0}", CDec(H724.Text))
         End If
 
         'H725　系統11　民 新 
@@ -686,7 +686,7 @@ Partial Public Class HT012画52
                 WObj = H725
             End If
         Else
-            H725.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H725.Text))
+            H725.Text = String.Format("{0:###,###,###,##0}", CDec(H725.Text))
         End If
 
         'H726　系統11　民 差引
@@ -698,7 +698,7 @@ Partial Public Class HT012画52
                 WObj = H726
             End If
         Else
-            H726.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H726.Text))
+            H726.Text = String.Format("{0:###,###,###,##0}", CDec(H726.Text))
         End If
 
         'H727　系統11　住居 既
@@ -710,7 +710,7 @@ Partial Public Class HT012画52
                 WObj = H727
             End If
         Else
-            H727.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H727.Text))
+            H727.Text = String.Format("{0:###,###,###,##0}", CDec(H727.Text))
         End If
 
 
@@ -723,7 +723,7 @@ Partial Public Class HT012画52
                 WObj = H1131
             End If
         Else
-            H1131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1131.Text))
+            H1131.Text = String.Format("{0:###,###,###,##0}", CDec(H1131.Text))
         End If
 
         'H728　系統11　住居 差引
@@ -735,7 +735,7 @@ Partial Public Class HT012画52
                 WObj = H728
             End If
         Else
-            H728.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H728.Text))
+            H728.Text = String.Format("{0:###,###,###,##0}", CDec(H728.Text))
         End If
 
         'H1132　系統11　人員
@@ -747,7 +747,7 @@ Partial Public Class HT012画52
                 WObj = H1132
             End If
         Else
-            H1132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1132.Text))
+            H1132.Text = String.Format("{0:###,###,###,##0}", CDec(H1132.Text))
         End If
 
         'H734 系統12　民 既
@@ -759,7 +759,7 @@ Partial Public Class HT012画52
                 WObj = H734
             End If
         Else
-            H734.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H734.Text))
+            H734.Text = String.Format("{0:###,###,###,##0}", CDec(H734.Text))
         End If
 
 
@@ -772,7 +772,7 @@ Partial Public Class HT012画52
                 WObj = H735
             End If
         Else
-            H735.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H735.Text))
+            H735.Text = String.Format("{0:###,###,###,##0}", CDec(H735.Text))
         End If
 
         'H736　系統12　民 差引
@@ -784,7 +784,7 @@ Partial Public Class HT012画52
                 WObj = H736
             End If
         Else
-            H736.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H736.Text))
+            H736.Text = String.Format("{0:###,###,###,##0}", CDec(H736.Text))
         End If
 
         'H737　系統12　住居 既
@@ -796,7 +796,7 @@ Partial Public Class HT012画52
                 WObj = H737
             End If
         Else
-            H737.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H737.Text))
+            H737.Text = String.Format("{0:###,###,###,##0}", CDec(H737.Text))
         End If
 
 
@@ -809,7 +809,7 @@ Partial Public Class HT012画52
                 WObj = H1141
             End If
         Else
-            H1141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1141.Text))
+            H1141.Text = String.Format("{0:###,###,###,##0}", CDec(H1141.Text))
         End If
 
         'H738　系統12　住居 差引
@@ -821,7 +821,7 @@ Partial Public Class HT012画52
                 WObj = H738
             End If
         Else
-            H738.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H738.Text))
+            H738.Text = String.Format("{0:###,###,###,##0}", CDec(H738.Text))
         End If
 
 
@@ -834,7 +834,7 @@ Partial Public Class HT012画52
                 WObj = H1142
             End If
         Else
-            H1142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1142.Text))
+            H1142.Text = String.Format("{0:###,###,###,##0}", CDec(H1142.Text))
         End If
 
         'H754 系統13　民 既
@@ -846,7 +846,7 @@ Partial Public Class HT012画52
                 WObj = H754
             End If
         Else
-            H754.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H754.Text))
+            H754.Text = String.Format("{0:###,###,###,##0}", CDec(H754.Text))
         End If
 
         'H755　系統13　民 新 
@@ -858,7 +858,7 @@ Partial Public Class HT012画52
                 WObj = H755
             End If
         Else
-            H755.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H755.Text))
+            H755.Text = String.Format("{0:###,###,###,##0}", CDec(H755.Text))
         End If
 
         'H756　系統13　民 差引
@@ -870,7 +870,7 @@ Partial Public Class HT012画52
                 WObj = H756
             End If
         Else
-            H756.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H756.Text))
+            H756.Text = String.Format("{0:###,###,###,##0}", CDec(H756.Text))
         End If
 
         'H757　系統13　住居 既
@@ -882,7 +882,7 @@ Partial Public Class HT012画52
                 WObj = H757
             End If
         Else
-            H757.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H757.Text))
+            H757.Text = String.Format("{0:###,###,###,##0}", CDec(H757.Text))
         End If
 
         'H1151 系統13　住居 新
@@ -894,7 +894,7 @@ Partial Public Class HT012画52
                 WObj = H1151
             End If
         Else
-            H1151.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1151.Text))
+            H1151.Text = String.Format("{0:###,###,###,##0}", CDec(H1151.Text))
         End If
 
         'H758　系統13　住居 差引
@@ -906,7 +906,7 @@ Partial Public Class HT012画52
                 WObj = H758
             End If
         Else
-            H758.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H758.Text))
+            H758.Text = String.Format("{0:###,###,###,##0}", CDec(H758.Text))
         End If
 
         'H1152　系統13　人員
@@ -918,7 +918,7 @@ Partial Public Class HT012画52
                 WObj = H1152
             End If
         Else
-            H1152.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1152.Text))
+            H1152.Text = String.Format("{0:###,###,###,##0}", CDec(H1152.Text))
         End If
 
         'H1161 支払調書　対象センサス件数　民
@@ -931,7 +931,7 @@ Partial Public Class HT012画52
                 WObj = H1161
             End If
         Else
-            H1161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1161.Text))
+            H1161.Text = String.Format("{0:###,###,###,##0}", CDec(H1161.Text))
         End If
 
         'H1171 支払調書　対象センサス件数　住居
@@ -943,7 +943,7 @@ Partial Public Class HT012画52
                 WObj = H1171
             End If
         Else
-            H1171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H1171.Text))
+            H1171.Text = String.Format("{0:###,###,###,##0}", CDec(H1171.Text))
         End If
 
         'H098備品購入費（最下段の件数の計 追加)

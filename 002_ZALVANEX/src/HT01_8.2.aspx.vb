@@ -524,7 +524,7 @@ Partial Public Class HT01画8
             ' The "##0" pattern rounds to a whole number, so 12.4 is saved as 12 and 12.6 as 13.
             ' Decimal.Parse accepts the thousands separators this writes back, so the text
             ' round-trips into the totals and the UPDATE.
-            H002.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H002.Text))
+            H002.Text = String.Format("{0:###,###,##0}", CDec(H002.Text))
         End If
 
         H003.Text = StrConv(H003.Text, VbStrConv.Narrow, 0)
@@ -535,7 +535,7 @@ Partial Public Class HT01画8
                 F = H003
             End If
         Else
-            H003.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H003.Text))
+            H003.Text = String.Format("{0:###,###,##0}", CDec(H003.Text))
         End If
 
         H012.Text = StrConv(H012.Text, VbStrConv.Narrow, 0)
@@ -546,7 +546,7 @@ Partial Public Class HT01画8
                 F = H012
             End If
         Else
-            H012.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H012.Text))
+            H012.Text = String.Format("{0:###,###,##0}", CDec(H012.Text))
         End If
 
         H013.Text = StrConv(H013.Text, VbStrConv.Narrow, 0)
@@ -557,7 +557,7 @@ Partial Public Class HT01画8
                 F = H013
             End If
         Else
-            H013.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H013.Text))
+            H013.Text = String.Format("{0:###,###,##0}", CDec(H013.Text))
         End If
 
         H101.Text = StrConv(H101.Text, VbStrConv.Narrow, 0)
@@ -568,7 +568,7 @@ Partial Public Class HT01画8
                 F = H101
             End If
         Else
-            H101.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H101.Text))
+            H101.Text = String.Format("{0:###,###,##0}", CDec(H101.Text))
         End If
 
         H105.Text = StrConv(H105.Text, VbStrConv.Narrow, 0)
@@ -579,7 +579,7 @@ Partial Public Class HT01画8
                 F = H105
             End If
         Else
-            H105.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H105.Text))
+            H105.Text = String.Format("{0:###,###,##0}", CDec(H105.Text))
         End If
 
         H102.Text = StrConv(H102.Text, VbStrConv.Narrow, 0)
@@ -590,7 +590,7 @@ Partial Public Class HT01画8
                 F = H102
             End If
         Else
-            H102.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H102.Text))
+            H102.Text = String.Format("{0:###,###,##0}", CDec(H102.Text))
         End If
         H103.Text = StrConv(H103.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H103.Text) Then
@@ -600,7 +600,7 @@ Partial Public Class HT01画8
                 F = H103
             End If
         Else
-            H103.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H103.Text))
+            H103.Text = String.Format("{0:###,###,##0}", CDec(H103.Text))
         End If
 
         H292.Text = StrConv(H292.Text, VbStrConv.Narrow, 0)
@@ -611,7 +611,7 @@ Partial Public Class HT01画8
                 F = H292
             End If
         Else
-            H292.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H292.Text))
+            H292.Text = String.Format("{0:###,###,##0}", CDec(H292.Text))
         End If
         H293.Text = StrConv(H293.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H293.Text) Then
@@ -621,7 +621,7 @@ Partial Public Class HT01画8
                 F = H293
             End If
         Else
-            H293.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H293.Text))
+            H293.Text = String.Format("{0:###,###,##0}", CDec(H293.Text))
         End If
 
         H061.Text = StrConv(H061.Text, VbStrConv.Narrow, 0)
@@ -632,7 +632,7 @@ Partial Public Class HT01画8
                 F = H061
             End If
         Else
-            H061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H061.Text))
+            H061.Text = String.Format("{0:###,###,###,##0}", CDec(H061.Text))
         End If
         H062.Text = StrConv(H062.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H062.Text) Then
@@ -642,7 +642,7 @@ Partial Public Class HT01画8
                 F = H062
             End If
         Else
-            H062.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H062.Text))
+            H062.Text = String.Format("{0:###,###,###,##0}", CDec(H062.Text))
         End If
         H063.Text = StrConv(H063.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H063.Text) Then
@@ -652,7 +652,7 @@ Partial Public Class HT01画8
                 F = H063
             End If
         Else
-            H063.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H063.Text))
+            H063.Text = String.Format("{0:###,###,###,##0}", CDec(H063.Text))
         End If
         H064.Text = StrConv(H064.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H064.Text) Then
@@ -662,7 +662,7 @@ Partial Public Class HT01画8
                 F = H064
             End If
         Else
-            H064.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H064.Text))
+            H064.Text = String.Format("{0:###,###,###,##0}", CDec(H064.Text))
         End If
 
         H071.Text = StrConv(H071.Text, VbStrConv.Narrow, 0)
@@ -673,7 +673,7 @@ Partial Public Class HT01画8
                 F = H071
             End If
         Else
-            H071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H071.Text))
+            H071.Text = String.Format("{0:###,###,###,##0}", CDec(H071.Text))
         End If
         H072.Text = StrConv(H072.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H072.Text) Then
@@ -683,7 +683,7 @@ Partial Public Class HT01画8
                 F = H072
             End If
         Else
-            H072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H072.Text))
+            H072.Text = String.Format("{0:###,###,###,##0}", CDec(H072.Text))
         End If
         H073.Text = StrConv(H073.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H073.Text) Then
@@ -693,7 +693,7 @@ Partial Public Class HT01画8
                 F = H073
             End If
         Else
-            H073.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H073.Text))
+            H073.Text = String.Format("{0:###,###,###,##0}", CDec(H073.Text))
         End If
         H074.Text = StrConv(H074.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H074.Text) Then
@@ -703,7 +703,7 @@ Partial Public Class HT01画8
                 F = H074
             End If
         Else
-            H074.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H074.Text))
+            H074.Text = String.Format("{0:###,###,###,##0}", CDec(H074.Text))
         End If
 
         H081.Text = StrConv(H081.Text, VbStrConv.Narrow, 0)
@@ -714,7 +714,7 @@ Partial Public Class HT01画8
                 F = H081
             End If
         Else
-            H081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H081.Text))
+            H081.Text = String.Format("{0:###,###,###,##0}", CDec(H081.Text))
         End If
         H082.Text = StrConv(H082.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H082.Text) Then
@@ -724,7 +724,7 @@ Partial Public Class HT01画8
                 F = H082
             End If
         Else
-            H082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H082.Text))
+            H082.Text = String.Format("{0:###,###,###,##0}", CDec(H082.Text))
         End If
         H083.Text = StrConv(H083.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H083.Text) Then
@@ -734,7 +734,7 @@ Partial Public Class HT01画8
                 F = H083
             End If
         Else
-            H083.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H083.Text))
+            H083.Text = String.Format("{0:###,###,###,##0}", CDec(H083.Text))
         End If
         H084.Text = StrConv(H084.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H084.Text) Then
@@ -744,7 +744,7 @@ Partial Public Class HT01画8
                 F = H084
             End If
         Else
-            H084.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H084.Text))
+            H084.Text = String.Format("{0:###,###,###,##0}", CDec(H084.Text))
         End If
 
         H141.Text = StrConv(H141.Text, VbStrConv.Narrow, 0)
@@ -755,7 +755,7 @@ Partial Public Class HT01画8
                 F = H141
             End If
         Else
-            H141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H141.Text))
+            H141.Text = String.Format("{0:###,###,###,##0}", CDec(H141.Text))
         End If
         H142.Text = StrConv(H142.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H142.Text) Then
@@ -765,7 +765,7 @@ Partial Public Class HT01画8
                 F = H142
             End If
         Else
-            H142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H142.Text))
+            H142.Text = String.Format("{0:###,###,###,##0}", CDec(H142.Text))
         End If
         H143.Text = StrConv(H143.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H143.Text) Then
@@ -775,7 +775,7 @@ Partial Public Class HT01画8
                 F = H143
             End If
         Else
-            H143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H143.Text))
+            H143.Text = String.Format("{0:###,###,###,##0}", CDec(H143.Text))
         End If
         H144.Text = StrConv(H144.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H144.Text) Then
@@ -785,7 +785,7 @@ Partial Public Class HT01画8
                 F = H144
             End If
         Else
-            H144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H144.Text))
+            H144.Text = String.Format("{0:###,###,###,##0}", CDec(H144.Text))
         End If
 
 
@@ -797,7 +797,7 @@ Partial Public Class HT01画8
                 F = H091
             End If
         Else
-            H091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H091.Text))
+            H091.Text = String.Format("{0:###,###,###,##0}", CDec(H091.Text))
         End If
         H092.Text = StrConv(H092.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H092.Text) Then
@@ -807,7 +807,7 @@ Partial Public Class HT01画8
                 F = H092
             End If
         Else
-            H092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H092.Text))
+            H092.Text = String.Format("{0:###,###,###,##0}", CDec(H092.Text))
         End If
         H093.Text = StrConv(H093.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H093.Text) Then
@@ -817,7 +817,7 @@ Partial Public Class HT01画8
                 F = H093
             End If
         Else
-            H093.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H093.Text))
+            H093.Text = String.Format("{0:###,###,###,##0}", CDec(H093.Text))
         End If
         H094.Text = StrConv(H094.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(H094.Text) Then
@@ -827,7 +827,7 @@ Partial Public Class HT01画8
                 F = H094
             End If
         Else
-            H094.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H094.Text))
+            H094.Text = String.Format("{0:###,###,###,##0}", CDec(H094.Text))
         End If
 
         ' Each closing balance is opening plus increase minus decrease. For example, 1,200 + 300 −

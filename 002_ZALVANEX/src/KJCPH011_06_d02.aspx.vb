@@ -56,7 +56,7 @@ Partial Public Class GC0画61
             ' typed, so totals add rounded figures: 10.4 and 10.4 give 10 + 10 = 20, not 21.
             ' Decimal.Parse accepts the group commas it writes, so the value passes the same check
             ' on the next postback.
-            C001.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C001.Text))
+            C001.Text = String.Format("{0:###,###,##0}", CDec(C001.Text))
         End If
 
         '========項目「C002」========
@@ -75,7 +75,7 @@ Partial Public Class GC0画61
             ' C002, C003 and C006 make C004 = C002 - C003 - C006, so "1,000", "300" and "200" give
             ' "500". Each of them also goes into one column total: C002 into C026, C003 into C027
             ' and C006 into C030.
-            C002.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C002.Text))
+            C002.Text = String.Format("{0:###,###,###,##0}", CDec(C002.Text))
         End If
 
         '========項目「C003」========
@@ -87,7 +87,7 @@ Partial Public Class GC0画61
                 Errbox = C003
             End If
         Else
-            C003.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C003.Text))
+            C003.Text = String.Format("{0:###,###,###,##0}", CDec(C003.Text))
         End If
 
         '========項目「C006」========
@@ -99,7 +99,7 @@ Partial Public Class GC0画61
                 Errbox = C006
             End If
         Else
-            C006.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C006.Text))
+            C006.Text = String.Format("{0:###,###,###,##0}", CDec(C006.Text))
         End If
 
         '========項目「C181」========
@@ -111,7 +111,7 @@ Partial Public Class GC0画61
                 Errbox = C181
             End If
         Else
-            C181.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C181.Text))
+            C181.Text = String.Format("{0:###,###,##0}", CDec(C181.Text))
         End If
 
         '========項目「C182」========
@@ -125,7 +125,7 @@ Partial Public Class GC0画61
         Else
             ' C182, C183 and C186 are read by no derived field in this function except C184 = C182
             ' - C183 - C186.
-            C182.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C182.Text))
+            C182.Text = String.Format("{0:###,###,###,##0}", CDec(C182.Text))
         End If
 
         '========項目「C183」========
@@ -137,7 +137,7 @@ Partial Public Class GC0画61
                 Errbox = C183
             End If
         Else
-            C183.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C183.Text))
+            C183.Text = String.Format("{0:###,###,###,##0}", CDec(C183.Text))
         End If
 
         '========項目「C186」========
@@ -149,7 +149,7 @@ Partial Public Class GC0画61
                 Errbox = C186
             End If
         Else
-            C186.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C186.Text))
+            C186.Text = String.Format("{0:###,###,###,##0}", CDec(C186.Text))
         End If
 
         '========項目「C094」========
@@ -162,7 +162,7 @@ Partial Public Class GC0画61
             End If
         Else
             ' C094 is added with C001, C019 and C099 to give C025.
-            C094.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C094.Text))
+            C094.Text = String.Format("{0:###,###,##0}", CDec(C094.Text))
         End If
 
         '========項目「C095」========
@@ -177,7 +177,7 @@ Partial Public Class GC0画61
             ' C095 and C098 make C096 = 0 - C095 - C098, so this difference has no first operand.
             ' For example, 150 and 50 give "-200". C095 is also added into C027 and C098 into
             ' C030, and C096 goes into C028.
-            C095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C095.Text))
+            C095.Text = String.Format("{0:###,###,###,##0}", CDec(C095.Text))
         End If
 
         '========項目「C098」========
@@ -189,7 +189,7 @@ Partial Public Class GC0画61
                 Errbox = C098
             End If
         Else
-            C098.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C098.Text))
+            C098.Text = String.Format("{0:###,###,###,##0}", CDec(C098.Text))
         End If
 
         '========項目「C007」========
@@ -203,7 +203,7 @@ Partial Public Class GC0画61
         Else
             ' C007, C013, C510, C515, C520 and C525 are added to give C019, which is then added
             ' into C025. C019 must therefore be written before C025 reads it.
-            C007.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C007.Text))
+            C007.Text = String.Format("{0:###,###,##0}", CDec(C007.Text))
         End If
 
         '========項目「C008」========
@@ -221,7 +221,7 @@ Partial Public Class GC0画61
             ' and third columns of those six rows, and C022 adds the six differences. With C008 =
             ' 500, C009 = 100, C012 = 50 and the rest 0, the results are C010 = 450, C020 = 500,
             ' C021 = 100, C024 = 50 and C022 = 450.
-            C008.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C008.Text))
+            C008.Text = String.Format("{0:###,###,###,##0}", CDec(C008.Text))
         End If
 
         '========項目「C009」========
@@ -233,7 +233,7 @@ Partial Public Class GC0画61
                 Errbox = C009
             End If
         Else
-            C009.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C009.Text))
+            C009.Text = String.Format("{0:###,###,###,##0}", CDec(C009.Text))
         End If
 
         '========項目「C012」========
@@ -245,7 +245,7 @@ Partial Public Class GC0画61
                 Errbox = C012
             End If
         Else
-            C012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C012.Text))
+            C012.Text = String.Format("{0:###,###,###,##0}", CDec(C012.Text))
         End If
 
         '========項目「C510」========
@@ -257,7 +257,7 @@ Partial Public Class GC0画61
                 Errbox = C510
             End If
         Else
-            C510.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C510.Text))
+            C510.Text = String.Format("{0:###,###,##0}", CDec(C510.Text))
         End If
 
         '========項目「C511」========
@@ -269,7 +269,7 @@ Partial Public Class GC0画61
                 Errbox = C511
             End If
         Else
-            C511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C511.Text))
+            C511.Text = String.Format("{0:###,###,###,##0}", CDec(C511.Text))
         End If
 
         '========項目「C512」========
@@ -281,7 +281,7 @@ Partial Public Class GC0画61
                 Errbox = C512
             End If
         Else
-            C512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C512.Text))
+            C512.Text = String.Format("{0:###,###,###,##0}", CDec(C512.Text))
         End If
 
         '========項目「C514」========
@@ -293,7 +293,7 @@ Partial Public Class GC0画61
                 Errbox = C514
             End If
         Else
-            C514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C514.Text))
+            C514.Text = String.Format("{0:###,###,###,##0}", CDec(C514.Text))
         End If
 
         '========項目「C515」========
@@ -305,7 +305,7 @@ Partial Public Class GC0画61
                 Errbox = C515
             End If
         Else
-            C515.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C515.Text))
+            C515.Text = String.Format("{0:###,###,##0}", CDec(C515.Text))
         End If
 
         '========項目「C516」========
@@ -317,7 +317,7 @@ Partial Public Class GC0画61
                 Errbox = C516
             End If
         Else
-            C516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C516.Text))
+            C516.Text = String.Format("{0:###,###,###,##0}", CDec(C516.Text))
         End If
 
         '========項目「C517」========
@@ -329,7 +329,7 @@ Partial Public Class GC0画61
                 Errbox = C517
             End If
         Else
-            C517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C517.Text))
+            C517.Text = String.Format("{0:###,###,###,##0}", CDec(C517.Text))
         End If
 
         '========項目「C519」========
@@ -341,7 +341,7 @@ Partial Public Class GC0画61
                 Errbox = C519
             End If
         Else
-            C519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C519.Text))
+            C519.Text = String.Format("{0:###,###,###,##0}", CDec(C519.Text))
         End If
 
         '========項目「C520」========
@@ -353,7 +353,7 @@ Partial Public Class GC0画61
                 Errbox = C520
             End If
         Else
-            C520.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C520.Text))
+            C520.Text = String.Format("{0:###,###,##0}", CDec(C520.Text))
         End If
 
         '========項目「C521」========
@@ -365,7 +365,7 @@ Partial Public Class GC0画61
                 Errbox = C521
             End If
         Else
-            C521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C521.Text))
+            C521.Text = String.Format("{0:###,###,###,##0}", CDec(C521.Text))
         End If
 
         '========項目「C522」========
@@ -377,7 +377,7 @@ Partial Public Class GC0画61
                 Errbox = C522
             End If
         Else
-            C522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C522.Text))
+            C522.Text = String.Format("{0:###,###,###,##0}", CDec(C522.Text))
         End If
 
         '========項目「C524」========
@@ -389,7 +389,7 @@ Partial Public Class GC0画61
                 Errbox = C524
             End If
         Else
-            C524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C524.Text))
+            C524.Text = String.Format("{0:###,###,###,##0}", CDec(C524.Text))
         End If
 
         '========項目「C525」========
@@ -401,7 +401,7 @@ Partial Public Class GC0画61
                 Errbox = C525
             End If
         Else
-            C525.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C525.Text))
+            C525.Text = String.Format("{0:###,###,##0}", CDec(C525.Text))
         End If
 
         '========項目「C526」========
@@ -413,7 +413,7 @@ Partial Public Class GC0画61
                 Errbox = C526
             End If
         Else
-            C526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C526.Text))
+            C526.Text = String.Format("{0:###,###,###,##0}", CDec(C526.Text))
         End If
 
         '========項目「C527」========
@@ -425,7 +425,7 @@ Partial Public Class GC0画61
                 Errbox = C527
             End If
         Else
-            C527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C527.Text))
+            C527.Text = String.Format("{0:###,###,###,##0}", CDec(C527.Text))
         End If
 
         '========項目「C529」========
@@ -437,7 +437,7 @@ Partial Public Class GC0画61
                 Errbox = C529
             End If
         Else
-            C529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C529.Text))
+            C529.Text = String.Format("{0:###,###,###,##0}", CDec(C529.Text))
         End If
 
         '========項目「C013」========
@@ -449,7 +449,7 @@ Partial Public Class GC0画61
                 Errbox = C013
             End If
         Else
-            C013.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C013.Text))
+            C013.Text = String.Format("{0:###,###,##0}", CDec(C013.Text))
         End If
 
         '========項目「C014」========
@@ -461,7 +461,7 @@ Partial Public Class GC0画61
                 Errbox = C014
             End If
         Else
-            C014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C014.Text))
+            C014.Text = String.Format("{0:###,###,###,##0}", CDec(C014.Text))
         End If
 
         '========項目「C015」========
@@ -473,7 +473,7 @@ Partial Public Class GC0画61
                 Errbox = C015
             End If
         Else
-            C015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C015.Text))
+            C015.Text = String.Format("{0:###,###,###,##0}", CDec(C015.Text))
         End If
 
         '========項目「C018」========
@@ -485,7 +485,7 @@ Partial Public Class GC0画61
                 Errbox = C018
             End If
         Else
-            C018.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C018.Text))
+            C018.Text = String.Format("{0:###,###,###,##0}", CDec(C018.Text))
         End If
 
         '========項目「C144」========
@@ -497,7 +497,7 @@ Partial Public Class GC0画61
                 Errbox = C144
             End If
         Else
-            C144.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C144.Text))
+            C144.Text = String.Format("{0:###,###,##0}", CDec(C144.Text))
         End If
 
         '========項目「C145」========
@@ -511,7 +511,7 @@ Partial Public Class GC0画61
         Else
             ' C145, C146 and C150 are read by no derived field in this function except C147 = C145
             ' - C146 - C150.
-            C145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C145.Text))
+            C145.Text = String.Format("{0:###,###,###,##0}", CDec(C145.Text))
         End If
 
         '========項目「C146」========
@@ -523,7 +523,7 @@ Partial Public Class GC0画61
                 Errbox = C146
             End If
         Else
-            C146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C146.Text))
+            C146.Text = String.Format("{0:###,###,###,##0}", CDec(C146.Text))
         End If
 
         '========項目「C150」========
@@ -535,7 +535,7 @@ Partial Public Class GC0画61
                 Errbox = C150
             End If
         Else
-            C150.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C150.Text))
+            C150.Text = String.Format("{0:###,###,###,##0}", CDec(C150.Text))
         End If
 
         '========項目「C099」========
@@ -548,7 +548,7 @@ Partial Public Class GC0画61
             End If
         Else
             ' C099 is added with C001, C094 and C019 to give C025.
-            C099.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C099.Text))
+            C099.Text = String.Format("{0:###,###,##0}", CDec(C099.Text))
         End If
 
         '========項目「C100」========
@@ -563,7 +563,7 @@ Partial Public Class GC0画61
             ' C100, C101 and C104 make C102 = C100 - C101 - C104. They also go into C026, C027 and
             ' C030, and C102 goes into C028. C028 adds C004, C096, C022 and C102, so all four must
             ' be computed before it.
-            C100.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C100.Text))
+            C100.Text = String.Format("{0:###,###,###,##0}", CDec(C100.Text))
         End If
 
         '========項目「C101」========
@@ -575,7 +575,7 @@ Partial Public Class GC0画61
                 Errbox = C101
             End If
         Else
-            C101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C101.Text))
+            C101.Text = String.Format("{0:###,###,###,##0}", CDec(C101.Text))
         End If
 
         '========項目「C104」========
@@ -587,7 +587,7 @@ Partial Public Class GC0画61
                 Errbox = C104
             End If
         Else
-            C104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C104.Text))
+            C104.Text = String.Format("{0:###,###,###,##0}", CDec(C104.Text))
         End If
 
         '========項目「C530」========
@@ -600,7 +600,7 @@ Partial Public Class GC0画61
             End If
         Else
             ' C530, C540, C544 and C549 are added to give C554.
-            C530.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C530.Text))
+            C530.Text = String.Format("{0:###,###,##0}", CDec(C530.Text))
         End If
 
         '========項目「C531」========
@@ -616,7 +616,7 @@ Partial Public Class GC0画61
             ' C550/C551/C553 make C547 and C552 the same way. C555 adds C531, C545 and C550. C556
             ' adds C532, C541, C546 and C551. C558 adds C534, C543, C548 and C553. C557 adds the
             ' four differences C533, C542, C547 and C552.
-            C531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C531.Text))
+            C531.Text = String.Format("{0:###,###,###,##0}", CDec(C531.Text))
         End If
 
         '========項目「C532」========
@@ -628,7 +628,7 @@ Partial Public Class GC0画61
                 Errbox = C532
             End If
         Else
-            C532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C532.Text))
+            C532.Text = String.Format("{0:###,###,###,##0}", CDec(C532.Text))
         End If
 
         '========項目「C534」========
@@ -640,7 +640,7 @@ Partial Public Class GC0画61
                 Errbox = C534
             End If
         Else
-            C534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C534.Text))
+            C534.Text = String.Format("{0:###,###,###,##0}", CDec(C534.Text))
         End If
 
         '========項目「C535」========
@@ -652,7 +652,7 @@ Partial Public Class GC0画61
                 Errbox = C535
             End If
         Else
-            C535.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C535.Text))
+            C535.Text = String.Format("{0:###,###,##0}", CDec(C535.Text))
         End If
 
         '========項目「C536」========
@@ -665,7 +665,7 @@ Partial Public Class GC0画61
             End If
         Else
             ' C536, C537 and C539 are read by no derived field in this function except C538.
-            C536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C536.Text))
+            C536.Text = String.Format("{0:###,###,###,##0}", CDec(C536.Text))
         End If
 
         '========項目「C537」========
@@ -677,7 +677,7 @@ Partial Public Class GC0画61
                 Errbox = C537
             End If
         Else
-            C537.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C537.Text))
+            C537.Text = String.Format("{0:###,###,###,##0}", CDec(C537.Text))
         End If
 
         '========項目「C539」========
@@ -689,7 +689,7 @@ Partial Public Class GC0画61
                 Errbox = C539
             End If
         Else
-            C539.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C539.Text))
+            C539.Text = String.Format("{0:###,###,###,##0}", CDec(C539.Text))
         End If
 
         '========項目「C540」========
@@ -701,7 +701,7 @@ Partial Public Class GC0画61
                 Errbox = C540
             End If
         Else
-            C540.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C540.Text))
+            C540.Text = String.Format("{0:###,###,##0}", CDec(C540.Text))
         End If
 
         '========項目「C541」========
@@ -715,7 +715,7 @@ Partial Public Class GC0画61
         Else
             ' C541 and C543 make C542 = 0 - C541 - C543. C541 is also added into C556 and C543
             ' into C558.
-            C541.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C541.Text))
+            C541.Text = String.Format("{0:###,###,###,##0}", CDec(C541.Text))
         End If
 
         '========項目「C543」========
@@ -727,7 +727,7 @@ Partial Public Class GC0画61
                 Errbox = C543
             End If
         Else
-            C543.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C543.Text))
+            C543.Text = String.Format("{0:###,###,###,##0}", CDec(C543.Text))
         End If
 
         '========項目「C544」========
@@ -739,7 +739,7 @@ Partial Public Class GC0画61
                 Errbox = C544
             End If
         Else
-            C544.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C544.Text))
+            C544.Text = String.Format("{0:###,###,##0}", CDec(C544.Text))
         End If
 
         '========項目「C545」========
@@ -751,7 +751,7 @@ Partial Public Class GC0画61
                 Errbox = C545
             End If
         Else
-            C545.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C545.Text))
+            C545.Text = String.Format("{0:###,###,###,##0}", CDec(C545.Text))
         End If
 
         '========項目「C546」========
@@ -763,7 +763,7 @@ Partial Public Class GC0画61
                 Errbox = C546
             End If
         Else
-            C546.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C546.Text))
+            C546.Text = String.Format("{0:###,###,###,##0}", CDec(C546.Text))
         End If
 
         '========項目「C548」========
@@ -775,7 +775,7 @@ Partial Public Class GC0画61
                 Errbox = C548
             End If
         Else
-            C548.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C548.Text))
+            C548.Text = String.Format("{0:###,###,###,##0}", CDec(C548.Text))
         End If
 
         '========項目「C627」========
@@ -787,7 +787,7 @@ Partial Public Class GC0画61
                 Errbox = C627
             End If
         Else
-            C627.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C627.Text))
+            C627.Text = String.Format("{0:###,###,##0}", CDec(C627.Text))
         End If
 
         '========項目「C628」========
@@ -800,7 +800,7 @@ Partial Public Class GC0画61
             End If
         Else
             ' C628, C629 and C631 are read by no derived field in this function except C630.
-            C628.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C628.Text))
+            C628.Text = String.Format("{0:###,###,###,##0}", CDec(C628.Text))
         End If
 
         '========項目「C629」========
@@ -812,7 +812,7 @@ Partial Public Class GC0画61
                 Errbox = C629
             End If
         Else
-            C629.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C629.Text))
+            C629.Text = String.Format("{0:###,###,###,##0}", CDec(C629.Text))
         End If
 
         '========項目「C631」========
@@ -824,7 +824,7 @@ Partial Public Class GC0画61
                 Errbox = C631
             End If
         Else
-            C631.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C631.Text))
+            C631.Text = String.Format("{0:###,###,###,##0}", CDec(C631.Text))
         End If
 
         '========項目「C549」========
@@ -836,7 +836,7 @@ Partial Public Class GC0画61
                 Errbox = C549
             End If
         Else
-            C549.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C549.Text))
+            C549.Text = String.Format("{0:###,###,##0}", CDec(C549.Text))
         End If
 
         '========項目「C550」========
@@ -848,7 +848,7 @@ Partial Public Class GC0画61
                 Errbox = C550
             End If
         Else
-            C550.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C550.Text))
+            C550.Text = String.Format("{0:###,###,###,##0}", CDec(C550.Text))
         End If
 
         '========項目「C551」========
@@ -860,7 +860,7 @@ Partial Public Class GC0画61
                 Errbox = C551
             End If
         Else
-            C551.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C551.Text))
+            C551.Text = String.Format("{0:###,###,###,##0}", CDec(C551.Text))
         End If
 
         '========項目「C553」========
@@ -872,7 +872,7 @@ Partial Public Class GC0画61
                 Errbox = C553
             End If
         Else
-            C553.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C553.Text))
+            C553.Text = String.Format("{0:###,###,###,##0}", CDec(C553.Text))
         End If
 
         '========項目「C187」========
@@ -885,7 +885,7 @@ Partial Public Class GC0画61
             End If
         Else
             ' C187, C199, C216 and C228 are added to give C234.
-            C187.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C187.Text))
+            C187.Text = String.Format("{0:###,###,##0}", CDec(C187.Text))
         End If
 
         '========項目「C188」========
@@ -901,7 +901,7 @@ Partial Public Class GC0画61
             ' (C231) follow the same shape. C235 adds C188, C217 and C229. C236 adds C189, C200,
             ' C218 and C230. C239 adds C192, C203, C221 and C233. C237 adds C190, C201, C219 and
             ' C231.
-            C188.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C188.Text))
+            C188.Text = String.Format("{0:###,###,###,##0}", CDec(C188.Text))
         End If
 
         '========項目「C189」========
@@ -913,7 +913,7 @@ Partial Public Class GC0画61
                 Errbox = C189
             End If
         Else
-            C189.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C189.Text))
+            C189.Text = String.Format("{0:###,###,###,##0}", CDec(C189.Text))
         End If
 
         '========項目「C192」========
@@ -925,7 +925,7 @@ Partial Public Class GC0画61
                 Errbox = C192
             End If
         Else
-            C192.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C192.Text))
+            C192.Text = String.Format("{0:###,###,###,##0}", CDec(C192.Text))
         End If
 
         '========項目「C193」========
@@ -937,7 +937,7 @@ Partial Public Class GC0画61
                 Errbox = C193
             End If
         Else
-            C193.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C193.Text))
+            C193.Text = String.Format("{0:###,###,##0}", CDec(C193.Text))
         End If
 
         '========項目「C194」========
@@ -950,7 +950,7 @@ Partial Public Class GC0画61
             End If
         Else
             ' C194, C195 and C198 are read by no derived field in this function except C196.
-            C194.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C194.Text))
+            C194.Text = String.Format("{0:###,###,###,##0}", CDec(C194.Text))
         End If
 
         '========項目「C195」========
@@ -962,7 +962,7 @@ Partial Public Class GC0画61
                 Errbox = C195
             End If
         Else
-            C195.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C195.Text))
+            C195.Text = String.Format("{0:###,###,###,##0}", CDec(C195.Text))
         End If
 
         '========項目「C198」========
@@ -974,7 +974,7 @@ Partial Public Class GC0画61
                 Errbox = C198
             End If
         Else
-            C198.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C198.Text))
+            C198.Text = String.Format("{0:###,###,###,##0}", CDec(C198.Text))
         End If
 
         '========項目「C199」========
@@ -986,7 +986,7 @@ Partial Public Class GC0画61
                 Errbox = C199
             End If
         Else
-            C199.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C199.Text))
+            C199.Text = String.Format("{0:###,###,##0}", CDec(C199.Text))
         End If
 
         '========項目「C200」========
@@ -1000,7 +1000,7 @@ Partial Public Class GC0画61
         Else
             ' C200 and C203 make C201 = 0 - C200 - C203. C200 is also added into C236 and C203
             ' into C239.
-            C200.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C200.Text))
+            C200.Text = String.Format("{0:###,###,###,##0}", CDec(C200.Text))
         End If
 
         '========項目「C203」========
@@ -1012,7 +1012,7 @@ Partial Public Class GC0画61
                 Errbox = C203
             End If
         Else
-            C203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C203.Text))
+            C203.Text = String.Format("{0:###,###,###,##0}", CDec(C203.Text))
         End If
 
         '========項目「C216」========
@@ -1024,7 +1024,7 @@ Partial Public Class GC0画61
                 Errbox = C216
             End If
         Else
-            C216.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C216.Text))
+            C216.Text = String.Format("{0:###,###,##0}", CDec(C216.Text))
         End If
 
         '========項目「C217」========
@@ -1036,7 +1036,7 @@ Partial Public Class GC0画61
                 Errbox = C217
             End If
         Else
-            C217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C217.Text))
+            C217.Text = String.Format("{0:###,###,###,##0}", CDec(C217.Text))
         End If
 
         '========項目「C218」========
@@ -1048,7 +1048,7 @@ Partial Public Class GC0画61
                 Errbox = C218
             End If
         Else
-            C218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C218.Text))
+            C218.Text = String.Format("{0:###,###,###,##0}", CDec(C218.Text))
         End If
 
         '========項目「C221」========
@@ -1060,7 +1060,7 @@ Partial Public Class GC0画61
                 Errbox = C221
             End If
         Else
-            C221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C221.Text))
+            C221.Text = String.Format("{0:###,###,###,##0}", CDec(C221.Text))
         End If
 
         '========項目「C222」========
@@ -1072,7 +1072,7 @@ Partial Public Class GC0画61
                 Errbox = C222
             End If
         Else
-            C222.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C222.Text))
+            C222.Text = String.Format("{0:###,###,##0}", CDec(C222.Text))
         End If
 
         '========項目「C223」========
@@ -1085,7 +1085,7 @@ Partial Public Class GC0画61
             End If
         Else
             ' C223, C224 and C227 are read by no derived field in this function except C225.
-            C223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C223.Text))
+            C223.Text = String.Format("{0:###,###,###,##0}", CDec(C223.Text))
         End If
 
         '========項目「C224」========
@@ -1097,7 +1097,7 @@ Partial Public Class GC0画61
                 Errbox = C224
             End If
         Else
-            C224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C224.Text))
+            C224.Text = String.Format("{0:###,###,###,##0}", CDec(C224.Text))
         End If
 
         '========項目「C227」========
@@ -1109,7 +1109,7 @@ Partial Public Class GC0画61
                 Errbox = C227
             End If
         Else
-            C227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C227.Text))
+            C227.Text = String.Format("{0:###,###,###,##0}", CDec(C227.Text))
         End If
 
         '========項目「C228」========
@@ -1121,7 +1121,7 @@ Partial Public Class GC0画61
                 Errbox = C228
             End If
         Else
-            C228.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C228.Text))
+            C228.Text = String.Format("{0:###,###,##0}", CDec(C228.Text))
         End If
 
         '========項目「C229」========
@@ -1133,7 +1133,7 @@ Partial Public Class GC0画61
                 Errbox = C229
             End If
         Else
-            C229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C229.Text))
+            C229.Text = String.Format("{0:###,###,###,##0}", CDec(C229.Text))
         End If
 
         '========項目「C230」========
@@ -1145,7 +1145,7 @@ Partial Public Class GC0画61
                 Errbox = C230
             End If
         Else
-            C230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C230.Text))
+            C230.Text = String.Format("{0:###,###,###,##0}", CDec(C230.Text))
         End If
 
         '========項目「C233」========
@@ -1157,7 +1157,7 @@ Partial Public Class GC0画61
                 Errbox = C233
             End If
         Else
-            C233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C233.Text))
+            C233.Text = String.Format("{0:###,###,###,##0}", CDec(C233.Text))
         End If
 
         '========項目「C241」========
@@ -1170,7 +1170,7 @@ Partial Public Class GC0画61
             End If
         Else
             ' C241, C253, C270 and C282 are added to give C288.
-            C241.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C241.Text))
+            C241.Text = String.Format("{0:###,###,##0}", CDec(C241.Text))
         End If
 
         '========項目「C242」========
@@ -1186,7 +1186,7 @@ Partial Public Class GC0画61
             ' (C285) follow the same shape. C289 adds C242, C271 and C283. C290 adds C243, C254,
             ' C272 and C284. C293 adds C246, C257, C275 and C287. C291 adds C244, C255, C273 and
             ' C285.
-            C242.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C242.Text))
+            C242.Text = String.Format("{0:###,###,###,##0}", CDec(C242.Text))
         End If
 
         '========項目「C243」========
@@ -1198,7 +1198,7 @@ Partial Public Class GC0画61
                 Errbox = C243
             End If
         Else
-            C243.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C243.Text))
+            C243.Text = String.Format("{0:###,###,###,##0}", CDec(C243.Text))
         End If
 
         '========項目「C246」========
@@ -1210,7 +1210,7 @@ Partial Public Class GC0画61
                 Errbox = C246
             End If
         Else
-            C246.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C246.Text))
+            C246.Text = String.Format("{0:###,###,###,##0}", CDec(C246.Text))
         End If
 
         '========項目「C247」========
@@ -1222,7 +1222,7 @@ Partial Public Class GC0画61
                 Errbox = C247
             End If
         Else
-            C247.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C247.Text))
+            C247.Text = String.Format("{0:###,###,##0}", CDec(C247.Text))
         End If
 
         '========項目「C248」========
@@ -1235,7 +1235,7 @@ Partial Public Class GC0画61
             End If
         Else
             ' C248, C249 and C252 are read by no derived field in this function except C250.
-            C248.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C248.Text))
+            C248.Text = String.Format("{0:###,###,###,##0}", CDec(C248.Text))
         End If
 
         '========項目「C249」========
@@ -1247,7 +1247,7 @@ Partial Public Class GC0画61
                 Errbox = C249
             End If
         Else
-            C249.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C249.Text))
+            C249.Text = String.Format("{0:###,###,###,##0}", CDec(C249.Text))
         End If
 
         '========項目「C252」========
@@ -1259,7 +1259,7 @@ Partial Public Class GC0画61
                 Errbox = C252
             End If
         Else
-            C252.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C252.Text))
+            C252.Text = String.Format("{0:###,###,###,##0}", CDec(C252.Text))
         End If
 
         '========項目「C253」========
@@ -1271,7 +1271,7 @@ Partial Public Class GC0画61
                 Errbox = C253
             End If
         Else
-            C253.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C253.Text))
+            C253.Text = String.Format("{0:###,###,##0}", CDec(C253.Text))
         End If
 
         '========項目「C254」========
@@ -1285,7 +1285,7 @@ Partial Public Class GC0画61
         Else
             ' C254 and C257 make C255 = 0 - C254 - C257. C254 is also added into C290 and C257
             ' into C293.
-            C254.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C254.Text))
+            C254.Text = String.Format("{0:###,###,###,##0}", CDec(C254.Text))
         End If
 
         '========項目「C257」========
@@ -1297,7 +1297,7 @@ Partial Public Class GC0画61
                 Errbox = C257
             End If
         Else
-            C257.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C257.Text))
+            C257.Text = String.Format("{0:###,###,###,##0}", CDec(C257.Text))
         End If
 
         '========項目「C270」========
@@ -1309,7 +1309,7 @@ Partial Public Class GC0画61
                 Errbox = C270
             End If
         Else
-            C270.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C270.Text))
+            C270.Text = String.Format("{0:###,###,##0}", CDec(C270.Text))
         End If
 
         '========項目「C271」========
@@ -1321,7 +1321,7 @@ Partial Public Class GC0画61
                 Errbox = C271
             End If
         Else
-            C271.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C271.Text))
+            C271.Text = String.Format("{0:###,###,###,##0}", CDec(C271.Text))
         End If
 
         '========項目「C272」========
@@ -1333,7 +1333,7 @@ Partial Public Class GC0画61
                 Errbox = C272
             End If
         Else
-            C272.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C272.Text))
+            C272.Text = String.Format("{0:###,###,###,##0}", CDec(C272.Text))
         End If
 
         '========項目「C275」========
@@ -1345,7 +1345,7 @@ Partial Public Class GC0画61
                 Errbox = C275
             End If
         Else
-            C275.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C275.Text))
+            C275.Text = String.Format("{0:###,###,###,##0}", CDec(C275.Text))
         End If
 
         '========項目「C276」========
@@ -1357,7 +1357,7 @@ Partial Public Class GC0画61
                 Errbox = C276
             End If
         Else
-            C276.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C276.Text))
+            C276.Text = String.Format("{0:###,###,##0}", CDec(C276.Text))
         End If
 
         '========項目「C277」========
@@ -1370,7 +1370,7 @@ Partial Public Class GC0画61
             End If
         Else
             ' C277, C278 and C281 are read by no derived field in this function except C279.
-            C277.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C277.Text))
+            C277.Text = String.Format("{0:###,###,###,##0}", CDec(C277.Text))
         End If
 
         '========項目「C278」========
@@ -1382,7 +1382,7 @@ Partial Public Class GC0画61
                 Errbox = C278
             End If
         Else
-            C278.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C278.Text))
+            C278.Text = String.Format("{0:###,###,###,##0}", CDec(C278.Text))
         End If
 
         '========項目「C281」========
@@ -1394,7 +1394,7 @@ Partial Public Class GC0画61
                 Errbox = C281
             End If
         Else
-            C281.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C281.Text))
+            C281.Text = String.Format("{0:###,###,###,##0}", CDec(C281.Text))
         End If
 
         '========項目「C282」========
@@ -1406,7 +1406,7 @@ Partial Public Class GC0画61
                 Errbox = C282
             End If
         Else
-            C282.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C282.Text))
+            C282.Text = String.Format("{0:###,###,##0}", CDec(C282.Text))
         End If
 
         '========項目「C283」========
@@ -1418,7 +1418,7 @@ Partial Public Class GC0画61
                 Errbox = C283
             End If
         Else
-            C283.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C283.Text))
+            C283.Text = String.Format("{0:###,###,###,##0}", CDec(C283.Text))
         End If
 
         '========項目「C284」========
@@ -1430,7 +1430,7 @@ Partial Public Class GC0画61
                 Errbox = C284
             End If
         Else
-            C284.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C284.Text))
+            C284.Text = String.Format("{0:###,###,###,##0}", CDec(C284.Text))
         End If
 
         '========項目「C287」========
@@ -1442,7 +1442,7 @@ Partial Public Class GC0画61
                 Errbox = C287
             End If
         Else
-            C287.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C287.Text))
+            C287.Text = String.Format("{0:###,###,###,##0}", CDec(C287.Text))
         End If
 
         '========項目「C295」========
@@ -1455,7 +1455,7 @@ Partial Public Class GC0画61
             End If
         Else
             ' C295, C307, C324 and C336 are added to give C342.
-            C295.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C295.Text))
+            C295.Text = String.Format("{0:###,###,##0}", CDec(C295.Text))
         End If
 
         '========項目「C296」========
@@ -1471,7 +1471,7 @@ Partial Public Class GC0画61
             ' (C339) follow the same shape. C343 adds C296, C325 and C337. C344 adds C297, C308,
             ' C326 and C338. C347 adds C300, C311, C329 and C341. C345 adds C298, C309, C327 and
             ' C339.
-            C296.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C296.Text))
+            C296.Text = String.Format("{0:###,###,###,##0}", CDec(C296.Text))
         End If
 
         '========項目「C297」========
@@ -1483,7 +1483,7 @@ Partial Public Class GC0画61
                 Errbox = C297
             End If
         Else
-            C297.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C297.Text))
+            C297.Text = String.Format("{0:###,###,###,##0}", CDec(C297.Text))
         End If
 
         '========項目「C300」========
@@ -1495,7 +1495,7 @@ Partial Public Class GC0画61
                 Errbox = C300
             End If
         Else
-            C300.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C300.Text))
+            C300.Text = String.Format("{0:###,###,###,##0}", CDec(C300.Text))
         End If
 
         '========項目「C301」========
@@ -1507,7 +1507,7 @@ Partial Public Class GC0画61
                 Errbox = C301
             End If
         Else
-            C301.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C301.Text))
+            C301.Text = String.Format("{0:###,###,##0}", CDec(C301.Text))
         End If
 
         '========項目「C302」========
@@ -1520,7 +1520,7 @@ Partial Public Class GC0画61
             End If
         Else
             ' C302, C303 and C306 are read by no derived field in this function except C304.
-            C302.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C302.Text))
+            C302.Text = String.Format("{0:###,###,###,##0}", CDec(C302.Text))
         End If
 
         '========項目「C303」========
@@ -1532,7 +1532,7 @@ Partial Public Class GC0画61
                 Errbox = C303
             End If
         Else
-            C303.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C303.Text))
+            C303.Text = String.Format("{0:###,###,###,##0}", CDec(C303.Text))
         End If
 
         '========項目「C306」========
@@ -1544,7 +1544,7 @@ Partial Public Class GC0画61
                 Errbox = C306
             End If
         Else
-            C306.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C306.Text))
+            C306.Text = String.Format("{0:###,###,###,##0}", CDec(C306.Text))
         End If
 
         '========項目「C307」========
@@ -1556,7 +1556,7 @@ Partial Public Class GC0画61
                 Errbox = C307
             End If
         Else
-            C307.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C307.Text))
+            C307.Text = String.Format("{0:###,###,##0}", CDec(C307.Text))
         End If
 
         '========項目「C308」========
@@ -1570,7 +1570,7 @@ Partial Public Class GC0画61
         Else
             ' C308 and C311 make C309 = 0 - C308 - C311. C308 is also added into C344 and C311
             ' into C347.
-            C308.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C308.Text))
+            C308.Text = String.Format("{0:###,###,###,##0}", CDec(C308.Text))
         End If
 
         '========項目「C311」========
@@ -1582,7 +1582,7 @@ Partial Public Class GC0画61
                 Errbox = C311
             End If
         Else
-            C311.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C311.Text))
+            C311.Text = String.Format("{0:###,###,###,##0}", CDec(C311.Text))
         End If
 
         '========項目「C324」========
@@ -1594,7 +1594,7 @@ Partial Public Class GC0画61
                 Errbox = C324
             End If
         Else
-            C324.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C324.Text))
+            C324.Text = String.Format("{0:###,###,##0}", CDec(C324.Text))
         End If
 
         '========項目「C325」========
@@ -1606,7 +1606,7 @@ Partial Public Class GC0画61
                 Errbox = C325
             End If
         Else
-            C325.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C325.Text))
+            C325.Text = String.Format("{0:###,###,###,##0}", CDec(C325.Text))
         End If
 
         '========項目「C326」========
@@ -1618,7 +1618,7 @@ Partial Public Class GC0画61
                 Errbox = C326
             End If
         Else
-            C326.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C326.Text))
+            C326.Text = String.Format("{0:###,###,###,##0}", CDec(C326.Text))
         End If
 
         '========項目「C329」========
@@ -1630,7 +1630,7 @@ Partial Public Class GC0画61
                 Errbox = C329
             End If
         Else
-            C329.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C329.Text))
+            C329.Text = String.Format("{0:###,###,###,##0}", CDec(C329.Text))
         End If
 
         '========項目「C330」========
@@ -1642,7 +1642,7 @@ Partial Public Class GC0画61
                 Errbox = C330
             End If
         Else
-            C330.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C330.Text))
+            C330.Text = String.Format("{0:###,###,##0}", CDec(C330.Text))
         End If
 
         '========項目「C331」========
@@ -1655,7 +1655,7 @@ Partial Public Class GC0画61
             End If
         Else
             ' C331, C332 and C335 are read by no derived field in this function except C333.
-            C331.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C331.Text))
+            C331.Text = String.Format("{0:###,###,###,##0}", CDec(C331.Text))
         End If
 
         '========項目「C332」========
@@ -1667,7 +1667,7 @@ Partial Public Class GC0画61
                 Errbox = C332
             End If
         Else
-            C332.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C332.Text))
+            C332.Text = String.Format("{0:###,###,###,##0}", CDec(C332.Text))
         End If
 
         '========項目「C335」========
@@ -1679,7 +1679,7 @@ Partial Public Class GC0画61
                 Errbox = C335
             End If
         Else
-            C335.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C335.Text))
+            C335.Text = String.Format("{0:###,###,###,##0}", CDec(C335.Text))
         End If
 
         '========項目「C336」========
@@ -1691,7 +1691,7 @@ Partial Public Class GC0画61
                 Errbox = C336
             End If
         Else
-            C336.Text = String.Format("{0:###,###,##0}", Decimal.Parse(C336.Text))
+            C336.Text = String.Format("{0:###,###,##0}", CDec(C336.Text))
         End If
 
         '========項目「C337」========
@@ -1703,7 +1703,7 @@ Partial Public Class GC0画61
                 Errbox = C337
             End If
         Else
-            C337.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C337.Text))
+            C337.Text = String.Format("{0:###,###,###,##0}", CDec(C337.Text))
         End If
 
         '========項目「C338」========
@@ -1715,7 +1715,7 @@ Partial Public Class GC0画61
                 Errbox = C338
             End If
         Else
-            C338.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C338.Text))
+            C338.Text = String.Format("{0:###,###,###,##0}", CDec(C338.Text))
         End If
 
         '========項目「C341」========
@@ -1733,7 +1733,7 @@ Partial Public Class GC0画61
             ' always replaced. Some totals parse derived text written just before them, such as
             ' C019 into C025 and C022 into C028. A derived field must stay ahead of every total
             ' that reads it, or the total uses the previous call's figure.
-            C341.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(C341.Text))
+            C341.Text = String.Format("{0:###,###,###,##0}", CDec(C341.Text))
         End If
 
         '-----------------------------------

@@ -548,7 +548,7 @@ Public Class HT01画9
         Else
             ' Reformatting with no decimal places rounds, so 1234.5 shows as "1,235". The rounded
             ' value is the one saved, because the update parses this text.
-            H002.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H002.Text))
+            H002.Text = String.Format("{0:###,###,##0}", CDec(H002.Text))
         End If
 
         H003.Text = StrConv(H003.Text, VbStrConv.Narrow, 0)
@@ -559,7 +559,7 @@ Public Class HT01画9
                 objFocus = H003
             End If
         Else
-            H003.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H003.Text))
+            H003.Text = String.Format("{0:###,###,##0}", CDec(H003.Text))
         End If
 
         H012.Text = StrConv(H012.Text, VbStrConv.Narrow, 0)
@@ -570,7 +570,7 @@ Public Class HT01画9
                 objFocus = H012
             End If
         Else
-            H012.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H012.Text))
+            H012.Text = String.Format("{0:###,###,##0}", CDec(H012.Text))
         End If
 
         H013.Text = StrConv(H013.Text, VbStrConv.Narrow, 0)
@@ -581,7 +581,7 @@ Public Class HT01画9
                 objFocus = H013
             End If
         Else
-            H013.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H013.Text))
+            H013.Text = String.Format("{0:###,###,##0}", CDec(H013.Text))
         End If
 
         H101.Text = StrConv(H101.Text, VbStrConv.Narrow, 0)
@@ -592,7 +592,7 @@ Public Class HT01画9
                 objFocus = H101
             End If
         Else
-            H101.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H101.Text))
+            H101.Text = String.Format("{0:###,###,##0}", CDec(H101.Text))
         End If
 
         H105.Text = StrConv(H105.Text, VbStrConv.Narrow, 0)
@@ -603,7 +603,7 @@ Public Class HT01画9
                 objFocus = H105
             End If
         Else
-            H105.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H105.Text))
+            H105.Text = String.Format("{0:###,###,##0}", CDec(H105.Text))
         End If
 
         H102.Text = StrConv(H102.Text, VbStrConv.Narrow, 0)
@@ -614,7 +614,7 @@ Public Class HT01画9
                 objFocus = H102
             End If
         Else
-            H102.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H102.Text))
+            H102.Text = String.Format("{0:###,###,##0}", CDec(H102.Text))
         End If
 
         H103.Text = StrConv(H103.Text, VbStrConv.Narrow, 0)
@@ -625,7 +625,7 @@ Public Class HT01画9
                 objFocus = H103
             End If
         Else
-            H103.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H103.Text))
+            H103.Text = String.Format("{0:###,###,##0}", CDec(H103.Text))
         End If
 
         '基金
@@ -637,7 +637,7 @@ Public Class HT01画9
                 objFocus = H292
             End If
         Else
-            H292.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H292.Text))
+            H292.Text = String.Format("{0:###,###,##0}", CDec(H292.Text))
         End If
 
         H293.Text = StrConv(H293.Text, VbStrConv.Narrow, 0)
@@ -648,7 +648,7 @@ Public Class HT01画9
                 objFocus = H293
             End If
         Else
-            H293.Text = String.Format("{0:###,###,##0}", Decimal.Parse(H293.Text))
+            H293.Text = String.Format("{0:###,###,##0}", CDec(H293.Text))
         End If
 
         H061.Text = StrConv(H061.Text, VbStrConv.Narrow, 0)
@@ -659,7 +659,7 @@ Public Class HT01画9
                 objFocus = H061
             End If
         Else
-            H061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H061.Text))
+            H061.Text = String.Format("{0:###,###,###,##0}", CDec(H061.Text))
         End If
 
         H062.Text = StrConv(H062.Text, VbStrConv.Narrow, 0)
@@ -670,7 +670,7 @@ Public Class HT01画9
                 objFocus = H062
             End If
         Else
-            H062.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H062.Text))
+            H062.Text = String.Format("{0:###,###,###,##0}", CDec(H062.Text))
         End If
 
         H063.Text = StrConv(H063.Text, VbStrConv.Narrow, 0)
@@ -681,7 +681,7 @@ Public Class HT01画9
                 objFocus = H063
             End If
         Else
-            H063.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H063.Text))
+            H063.Text = String.Format("{0:###,###,###,##0}", CDec(H063.Text))
         End If
 
         H064.Text = StrConv(H064.Text, VbStrConv.Narrow, 0)
@@ -692,7 +692,7 @@ Public Class HT01画9
                 objFocus = H064
             End If
         Else
-            H064.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H064.Text))
+            H064.Text = String.Format("{0:###,###,###,##0}", CDec(H064.Text))
         End If
 
         H071.Text = StrConv(H071.Text, VbStrConv.Narrow, 0)
@@ -703,7 +703,7 @@ Public Class HT01画9
                 objFocus = H071
             End If
         Else
-            H071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H071.Text))
+            H071.Text = String.Format("{0:###,###,###,##0}", CDec(H071.Text))
         End If
 
         H072.Text = StrConv(H072.Text, VbStrConv.Narrow, 0)
@@ -714,7 +714,7 @@ Public Class HT01画9
                 objFocus = H072
             End If
         Else
-            H072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H072.Text))
+            H072.Text = String.Format("{0:###,###,###,##0}", CDec(H072.Text))
         End If
 
         H073.Text = StrConv(H073.Text, VbStrConv.Narrow, 0)
@@ -725,7 +725,7 @@ Public Class HT01画9
                 objFocus = H073
             End If
         Else
-            H073.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H073.Text))
+            H073.Text = String.Format("{0:###,###,###,##0}", CDec(H073.Text))
         End If
 
         H074.Text = StrConv(H074.Text, VbStrConv.Narrow, 0)
@@ -736,7 +736,7 @@ Public Class HT01画9
                 objFocus = H074
             End If
         Else
-            H074.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H074.Text))
+            H074.Text = String.Format("{0:###,###,###,##0}", CDec(H074.Text))
         End If
 
         H081.Text = StrConv(H081.Text, VbStrConv.Narrow, 0)
@@ -747,7 +747,7 @@ Public Class HT01画9
                 objFocus = H081
             End If
         Else
-            H081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H081.Text))
+            H081.Text = String.Format("{0:###,###,###,##0}", CDec(H081.Text))
         End If
 
         H082.Text = StrConv(H082.Text, VbStrConv.Narrow, 0)
@@ -758,7 +758,7 @@ Public Class HT01画9
                 objFocus = H082
             End If
         Else
-            H082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H082.Text))
+            H082.Text = String.Format("{0:###,###,###,##0}", CDec(H082.Text))
         End If
 
         H083.Text = StrConv(H083.Text, VbStrConv.Narrow, 0)
@@ -769,7 +769,7 @@ Public Class HT01画9
                 objFocus = H083
             End If
         Else
-            H083.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H083.Text))
+            H083.Text = String.Format("{0:###,###,###,##0}", CDec(H083.Text))
         End If
 
         H084.Text = StrConv(H084.Text, VbStrConv.Narrow, 0)
@@ -780,7 +780,7 @@ Public Class HT01画9
                 objFocus = H084
             End If
         Else
-            H084.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H084.Text))
+            H084.Text = String.Format("{0:###,###,###,##0}", CDec(H084.Text))
         End If
 
         H141.Text = StrConv(H141.Text, VbStrConv.Narrow, 0)
@@ -791,7 +791,7 @@ Public Class HT01画9
                 objFocus = H141
             End If
         Else
-            H141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H141.Text))
+            H141.Text = String.Format("{0:###,###,###,##0}", CDec(H141.Text))
         End If
 
         H142.Text = StrConv(H142.Text, VbStrConv.Narrow, 0)
@@ -802,7 +802,7 @@ Public Class HT01画9
                 objFocus = H142
             End If
         Else
-            H142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H142.Text))
+            H142.Text = String.Format("{0:###,###,###,##0}", CDec(H142.Text))
         End If
 
         H143.Text = StrConv(H143.Text, VbStrConv.Narrow, 0)
@@ -813,7 +813,7 @@ Public Class HT01画9
                 objFocus = H143
             End If
         Else
-            H143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H143.Text))
+            H143.Text = String.Format("{0:###,###,###,##0}", CDec(H143.Text))
         End If
 
         H144.Text = StrConv(H144.Text, VbStrConv.Narrow, 0)
@@ -824,7 +824,7 @@ Public Class HT01画9
                 objFocus = H144
             End If
         Else
-            H144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H144.Text))
+            H144.Text = String.Format("{0:###,###,###,##0}", CDec(H144.Text))
         End If
 
         H091.Text = StrConv(H091.Text, VbStrConv.Narrow, 0)
@@ -835,7 +835,7 @@ Public Class HT01画9
                 objFocus = H091
             End If
         Else
-            H091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H091.Text))
+            H091.Text = String.Format("{0:###,###,###,##0}", CDec(H091.Text))
         End If
 
         H092.Text = StrConv(H092.Text, VbStrConv.Narrow, 0)
@@ -846,7 +846,7 @@ Public Class HT01画9
                 objFocus = H092
             End If
         Else
-            H092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H092.Text))
+            H092.Text = String.Format("{0:###,###,###,##0}", CDec(H092.Text))
         End If
 
         H093.Text = StrConv(H093.Text, VbStrConv.Narrow, 0)
@@ -857,7 +857,7 @@ Public Class HT01画9
                 objFocus = H093
             End If
         Else
-            H093.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H093.Text))
+            H093.Text = String.Format("{0:###,###,###,##0}", CDec(H093.Text))
         End If
 
         H094.Text = StrConv(H094.Text, VbStrConv.Narrow, 0)
@@ -868,7 +868,7 @@ Public Class HT01画9
                 objFocus = H094
             End If
         Else
-            H094.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(H094.Text))
+            H094.Text = String.Format("{0:###,###,###,##0}", CDec(H094.Text))
         End If
 
         ' H004 = H001 + H002 - H003; for example, 1,000 + 500 - 200 = 1,300. The thousands
