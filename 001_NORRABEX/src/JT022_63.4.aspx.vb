@@ -222,7 +222,11 @@ Partial Public Class JT022画63
         NENDO.Visible = False
 
         '会計年月
-        年月範囲1.Text = "（" & cm.GetWareki(DateTime.Parse(STUKI.Text).ToString("yyyyMMdd")) & Date.Parse(STUKI.Text).ToString("年MM月分") & "　～　" & cm.GetWareki(DateTime.Parse(ETUKI.Text).ToString("yyyyMMdd")) & Date.Parse(ETUKI.Text).ToString("年MM月分") & "）"
+        If STUKI.Text <> "" AndAlso ETUKI.Text <> "" Then
+            年月範囲1.Text = "（" & cm.GetWareki(DateTime.Parse(STUKI.Text).ToString("yyyyMMdd")) & Date.Parse(STUKI.Text).ToString("年MM月分") & "　～　" & cm.GetWareki(DateTime.Parse(ETUKI.Text).ToString("yyyyMMdd")) & Date.Parse(ETUKI.Text).ToString("年MM月分") & "）"
+        Else
+            年月範囲1.Text = ""
+        End If
         NENDO.Text = cm.GetWareki(gﾈﾝﾄﾞ.ToString("yyyyMMdd")) & "年度"
 
         '都道府県,保険者
