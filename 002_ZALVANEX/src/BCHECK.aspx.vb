@@ -53,11 +53,11 @@ Public Class BCHECK
         If Timer1.Interval = 1000 Then
             Timer1.Interval = 10000 '処理後の間隔
             Dim para As String()
-            ' The name is the user id plus a millisecond timestamp. It is kept in Session so that
-            ' every later tick reads the same status file.
+            ' The name is the user id plus a millisecond timestamp. It is kept in the page's view
+            ' state so that every later tick of this page reads the same status file.
             Dim resultfile2 As String = ConfigurationManager.AppSettings("WorkPath") + "\" +
                                         guserid + Date.Now.ToString("yyyyMMddhhmmssfff") + ".tmp"
-            Session("ResultFile") = resultfile2
+            ViewState("ResultFile") = resultfile2
 
             Dim dsn As String = "kokuho"
             If Not Session("DSN") Is Nothing Then
@@ -89,7 +89,7 @@ Public Class BCHECK
             End If
         End If
 
-        resultfile = CStr(Session("ResultFile"))
+        resultfile = CStr(ViewState("ResultFile"))
         'kekka = 処理状態,エラーID,エラー文，リクエストFORMの生成 , SEQ＋1
         result = cm2.TaskRead(resultfile)
         ' An empty result means no status has been written yet, so wait for the next tick.

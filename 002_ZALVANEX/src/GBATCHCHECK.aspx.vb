@@ -68,7 +68,7 @@ Public Class GCHECK
             ' The file name is built from the user id plus a millisecond timestamp, so each run by
             ' a user gets its own result file under the WorkPath setting.
             pResultFile = System.Configuration.ConfigurationManager.AppSettings("WorkPath") & "\" & guserid & DateTime.Now.ToString("yyyyMMddhhmmssfff") & ".tmp"
-            Session("ResultFile") = pResultFile
+            ViewState("ResultFile") = pResultFile
 
             Dim dsn = "kokuho"
             If Session("DSN") IsNot Nothing Then
@@ -109,8 +109,8 @@ Public Class GCHECK
             End If
         End If
         ' Page fields are rebuilt on every postback, so the result file path has to come back from
-        ' Session. Only the tick that started the batch set it.
-        pResultFile = Session("ResultFile")
+        ' the page's view state. Only the tick that started the batch set it.
+        pResultFile = ViewState("ResultFile")
         Dim res As String = cm2.TaskRead(pResultFile)
         If res <> "" Then
             Dim pSpl As String()

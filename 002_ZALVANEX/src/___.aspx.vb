@@ -67,7 +67,7 @@ Public Class 実行中
         If Timer1.Interval = 1000 Then
             Timer1.Interval = 10000
             Dim ResultFile As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath") & "\" & guserid & System.DateTime.Now.ToString("yyyyMMddhhmmssfff") & ".tmp"
-            Session("ResultFile") = ResultFile
+            ViewState("ResultFile") = ResultFile
             '接続先の取得
             Dim DB_DSN = "kokuho"
             If Not Session("DSN") Is Nothing Then
@@ -85,7 +85,7 @@ Public Class 実行中
             PPara(9) = ResultFile
             Task.Run(Sub() Me.Task_Run(PPara))
         End If
-        Dim ResultFile2 As String = Session("ResultFile")      'function4で作成された月報の一時ファイル2018/8/3編集
+        Dim ResultFile2 As String = ViewState("ResultFile")      'function4で作成された月報の一時ファイル2018/8/3編集
         retstr = cm2.TaskRead(ResultFile2)
         If retstr <> "" Then
             Dim arRes As String() = retstr.Split(",")

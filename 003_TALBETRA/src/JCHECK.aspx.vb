@@ -80,8 +80,8 @@ Partial Public Class JCHECK
             ' ﾜｰｸﾌｧｲﾙを作成
             Dim rFile As String = ConfigurationManager.AppSettings("WorkPath") & "\" & guserid & DateTime.Now.ToString("yyyyMMddhhmmssfff") & ".tmp"
             ' Each postback gets a new page instance, so later ticks read the result file path
-            ' back from the session.
-            Session("ResultFile") = rFile
+            ' back from the page's view state.
+            ViewState("ResultFile") = rFile
 
             ' ﾀｽｸを起動し、チェック処理を行う
             Dim DSN As String = "kokuho"
@@ -113,7 +113,7 @@ Partial Public Class JCHECK
 
         End If
 
-        Dim ResultFile As String = CStr(Session("ResultFile"))
+        Dim ResultFile As String = CStr(ViewState("ResultFile"))
 
         Dim TaskRes As String = cm2.TaskRead(ResultFile)  '共通モジュールのTaskReadをコール
 

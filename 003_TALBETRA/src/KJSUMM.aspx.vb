@@ -71,9 +71,9 @@ Public Class JSUMM
             ' The file name is the user id plus a timestamp down to milliseconds. "hh" is the
             ' 12-hour clock, so the name does not tell morning from afternoon.
             gResultFile = xxpath & "\" & guserid & DateTime.Now.ToString("yyyyMMddhhmmssfff") & ".tmp"
-            ' Each tick runs on a new page instance, so the path has to live in the session to be
-            ' found again on the next poll.
-            Session("ResultFile") = gResultFile
+            ' Each tick runs on a new page instance, so the path has to live in the page's view
+            ' state to be found again on the next poll.
+            ViewState("ResultFile") = gResultFile
 
             Dim gDSN As String = "kokuho"
             If Session("DSN") IsNot Nothing Then gDSN = Session("DSN")
@@ -111,7 +111,7 @@ Public Class JSUMM
 
         '' 一時ファイルを読込
         Dim rfile As String
-        rfile = CType(Session("ResultFile"), String)
+        rfile = CType(ViewState("ResultFile"), String)
         '' 一時ファイルを読込
         Dim mParam As String = cm2.TaskRead(rfile)
         ''一時ファイル読込が0以外（処理中）

@@ -66,8 +66,8 @@ Partial Public Class 実行中
             '2019/07/29 タスク一覧対応 結果ファイル名設定 START
             '読込処理結果ファイル
             Dim savetbl As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath") & "\" & guserid & DateTime.Now.ToString("yyyyMMddhhmmssfff") & ".tmp"
-            ' Later ticks read this same path from the session.
-            Session("ResultFile") = savetbl
+            ' Later ticks of this page read this same path from its view state.
+            ViewState("ResultFile") = savetbl
             '2019/07/29 タスク一覧対応 結果ファイル名設定 E N D
 
             Dim f1 As String = "kokuho"
@@ -97,7 +97,7 @@ Partial Public Class 実行中
             Task.Run(Sub() Task_Run(pPara))
         End If
 
-        File = CType(Session("ResultFile"), String)
+        File = CType(ViewState("ResultFile"), String)
 
 
         '読込データがあるか確認
