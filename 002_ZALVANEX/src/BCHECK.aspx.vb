@@ -251,10 +251,9 @@ Public Class BCHECK
     End Sub
 
     Private Sub JMsgBox2(pMsg1 As String, pMsg2 As String)
-        ' Line breaks and quotes are removed so the message cannot break the JavaScript string
+        ' Both parts are JavaScript-encoded so the message cannot break the JavaScript string
         ' literal.
-        pMsg2 = pMsg2.Replace(vbCr, "").Replace(vbLf, "").Replace("'", "").Replace(Chr(34), "")
-        Dim msg As String = "alert('" + pMsg1 + "\n" + pMsg2 + "');window.close();"
+        Dim msg As String = "alert('" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) + "\n" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) + "');window.close();"
 
         ClientScript.RegisterClientScriptBlock(Me.GetType(), "Error", msg, True)
 
