@@ -2247,7 +2247,7 @@ Public Class GMENU31
         If NenGetsuY.Items(NenGetsuY.SelectedIndex).Value.Substring(0, 4) = "2019" Then
             If NenGetsuM.Items(NenGetsuM.SelectedIndex).Value > 4 Then
                 If NenGetsuY.Items(NenGetsuY.SelectedIndex).Text.IndexOf("平成") >= 0 Then
-                    NenGetsuY.SelectedIndex = NenGetsuY.SelectedIndex + 1
+                    NenGetsuY.SelectedIndex = NenGetsuY.SelectedIndex - 1
                 End If
             Else
                 If NenGetsuY.Items(NenGetsuY.SelectedIndex).Text.IndexOf("令和") >= 0 Then
