@@ -340,6 +340,9 @@ Partial Public Class GFDMENU1
                 SysLock_Get = 0 ' 情報がない。
             End If
         Catch ex As Exception
+            SysLock_Get = 1
+            MSG_STR.Value = ex.Message
+            MSG_KBN.Value = "1"
         Finally
             If DR IsNot Nothing Then DR.Dispose()
             db.Dispose()

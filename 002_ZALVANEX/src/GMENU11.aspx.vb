@@ -1987,6 +1987,10 @@ Public Class GMENU11
             Session("Param") = pm
 
         Catch ex As Exception
+            rValue = 1
+            pm.gLock = 1
+            Session("Param") = pm
+            Call JMsgBox("SysLock_Get", ex.Message)
         Finally
             If oDR IsNot Nothing Then oDR.Dispose()
             sDB.Dispose()

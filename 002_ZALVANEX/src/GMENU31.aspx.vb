@@ -2390,6 +2390,10 @@ Public Class GMENU31
             End If
             Session("Param") = pm
         Catch ex As Exception
+            wloc = 1
+            pm.gLock = 1
+            Session("Param") = pm
+            Call JMsgBox("SysLock_Get", ex.Message)
         Finally
             If dbDR IsNot Nothing Then dbDR.Dispose()
             odbc.Dispose()
