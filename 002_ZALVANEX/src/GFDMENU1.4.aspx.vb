@@ -65,15 +65,15 @@ Partial Public Class GFDMENU1
         ' HCD must be filled in before the table rules below, because they all test Val(HCD.Text).
         ' A blank HCD means no single insurer and counts as inside every range.
         If 保険者1.Checked = True Then
-            ' Val turns a blank or non-numeric saved code into 0, so HCD becomes "000". For
-            ' example "7" gives "007". "000" is neither blank nor in 1..887, so the table defaults
+            ' The session's insurer number is shown in three digits, for example 7 gives "007". A
+            ' number 0 gives "000", which is neither blank nor in 1..887, so the table defaults
             ' below all end up unchecked.
-            HCD.Text = Val(HCD_SV.Value).ToString("000")
+            HCD.Text = CType(Session("Param"), ClsCommon.Param_Struct).gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
         Else
             HCD.Text = ""
         End If
         If 保険者1.Checked = True Then
-            HNAME.Text = cm.Refer("保険者マスタ", "HNM", "TCD=" & Val(TCD_SV.Value) & " AND HCD=" & Val(HCD_SV.Value), "")
+            HNAME.Text = cm.Refer("保険者マスタ", "HNM", "TCD=" & CType(Session("Param"), ClsCommon.Param_Struct).gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " AND HCD=" & CType(Session("Param"), ClsCommon.Param_Struct).gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "")
         Else
             HNAME.Text = ""
         End If

@@ -53,8 +53,8 @@ Partial Public Class GFDMENU1
 
             Dim w_TCD99 As String
 
-            ws_TCD = Val(TCD_SV.Value).ToString("00")
-            ws_HCD = Val(HCD_SV.Value).ToString("000")
+            ws_TCD = CType(Session("Param"), ClsCommon.Param_Struct).gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString("00")
+            ws_HCD = CType(Session("Param"), ClsCommon.Param_Struct).gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString("000")
             ws_TUKI = 開始年月.Text & "/01"
             ws_ETUKI = 終了年月.Text & "/01"
 

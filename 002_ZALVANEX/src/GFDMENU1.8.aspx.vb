@@ -76,9 +76,9 @@ Partial Public Class GFDMENU1
         Dim E_Date As String = ""
         Dim WK_CSV As String = ""
         Dim pCNT As Long = 0
-        ' These parse before the Try, so a bad value throws without the "訂正報作成" prefix.
-        Dim WK_TCD As Integer = Integer.Parse(TCD_SV.Value)
-        Dim WK_HCD As Integer = Integer.Parse(HCD_SV.Value)
+        ' The prefecture and insurer are the session's, not the posted hidden fields.
+        Dim WK_TCD As Integer = CType(Session("Param"), ClsCommon.Param_Struct).gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+        Dim WK_HCD As Integer = CType(Session("Param"), ClsCommon.Param_Struct).gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         Dim DQ As String = """"
 
         TEISEI_OUT = ""
@@ -317,7 +317,7 @@ Partial Public Class GFDMENU1
             wSQL = wSQL & " ZALVANEX_YM"
             wSQL = wSQL & " from KLSYSLOCK"
             wSQL = wSQL & " where ZALVANEX = 1"
-            wSQL = wSQL & "   and TCD = " & ToSqlNumber(TCD_SV.Value)
+            wSQL = wSQL & "   and TCD = " & CType(Session("Param"), ClsCommon.Param_Struct).gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
             wSQL = wSQL & "   and HCD = (select HCD from KLUSER where ID = '" & ToSqlText(guserid) & "')"
             wSQL = wSQL & ";"
             DR = db.ExecuteSql2(wSQL, -1)

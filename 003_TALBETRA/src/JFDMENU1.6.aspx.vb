@@ -49,9 +49,9 @@ Partial Public Class JFDMENU1
             FileUp市.PostedFile.SaveAs(strPath & strFileName)
 
             Dim cf As New ClsJan
-            Dim strNENDO As String = 年度_SV.Value
-            Dim iPrefCode As Integer = CInt(Val(TCD_SV.Value))
-            Dim iFlatCode As Integer = CInt(Val(HCD_SV.Value))
+            Dim strNENDO As String = CType(Session("Param"), ClsCommon.Param_Struct).gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+            Dim iPrefCode As Integer = CType(Session("Param"), ClsCommon.Param_Struct).gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
+            Dim iFlatCode As Integer = CType(Session("Param"), ClsCommon.Param_Struct).gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
             If 提出1.Checked = True Then
                 cf.JS画(CDate(strNENDO), iPrefCode, iFlatCode, 0, 0, iFlatCode, iFlatCode)
                 cf.JSFD1事前(CDate(strNENDO), iPrefCode, iFlatCode)
@@ -93,7 +93,7 @@ Partial Public Class JFDMENU1
             strSQL = strSQL & " TALBETRA_YM"
             strSQL = strSQL & " from KLSYSLOCK"
             strSQL = strSQL & " where TALBETRA = 1"
-            strSQL = strSQL & "   and TCD = " & CLng(Val(TCD_SV.Value))
+            strSQL = strSQL & "   and TCD = " & CType(Session("Param"), ClsCommon.Param_Struct).gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
             strSQL = strSQL & "   and HCD = (select HCD from KLUSER where ID = '" & Replace(guserid, "'", "''") & "')"
             strSQL = strSQL & ";"
             odbReader = odbSQL.ExecuteSql2(strSQL, -1)

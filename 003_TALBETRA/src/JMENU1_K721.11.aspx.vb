@@ -30,11 +30,10 @@ Partial Public Class JMENU1_K721
 
         CSV出力処理 = False
 
-        wNEN = 年度_SV.Value
-        ' Val returns a number that is then stored as text, so leading zeros are dropped: "07"
-        ' becomes "7", and text that does not start with a number becomes "0".
-        wTCD = Val(TCD_SV.Value)
-        wHCD = Val(HCD_SV.Value)
+        wNEN = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+        ' The session's numbers are stored as text without leading zeros: 7 becomes "7".
+        wTCD = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        wHCD = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
 
         Dim wDir As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath")
         ' The work folder name is unique per call down to the millisecond, in the form

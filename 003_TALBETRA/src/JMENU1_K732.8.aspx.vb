@@ -167,9 +167,9 @@ Partial Public Class JMENU1_K732
         Dim TransactionFlg As Boolean = False
 
         '年度、都道府県、保険者設定
-        年度 = 年度_SV.Value
-        都道府県 = Val(TCD_SV.Value)
-        保険者 = Val(HCD_SV.Value)
+        年度 = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+        都道府県 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        保険者 = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
 
         CSVDir = System.Configuration.ConfigurationManager.AppSettings("WorkPath")
         CSVFile = "OUT_" & 都道府県 & 保険者 & "_" & Date.Now.ToString("yyyyMMdd") & "_" & Date.Now.ToString("HHmmss") & Date.Now.Millisecond.ToString("000")

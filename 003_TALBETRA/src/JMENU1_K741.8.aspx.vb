@@ -102,8 +102,8 @@ Partial Public Class JMENU1_K741
         menu.Value = gmenu
         '検索用data
         年度_SV.Value = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
-        ' These hidden fields carry the search keys to the later CSV出力処理 postback, which reads
-        ' them instead of the page fields.
+        ' These hidden fields carry the search keys to the client; the later CSV出力処理 postback
+        ' takes them from the session instead.
         TCD_SV.Value = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
         HCD_SV.Value = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ
         '保険者名取得
@@ -194,9 +194,9 @@ Partial Public Class JMENU1_K741
         Dim sTraceWrite As Boolean = False
         Dim sTransaction As Boolean = False
         CSV出力処理 = False
-        年度 = 年度_SV.Value
-        都道府県番号 = Val(TCD_SV.Value)
-        保険者番号 = Val(HCD_SV.Value)
+        年度 = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+        都道府県番号 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        保険者番号 = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
         'エラーのときにファイル名が必要なためファイル作成の最初に作成する
         Dim sWorkPath As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath")
         ' Each export gets its own folder. For example, prefecture 13 and insurer 130001 at

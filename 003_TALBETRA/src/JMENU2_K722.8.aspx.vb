@@ -33,13 +33,13 @@ Partial Public Class JMENU2_K722
 
         CSV出力処理 = False
 
-        年度 = 年度_SV.Value
-        処理年月 = Val(TCD_SV.Value)
-        保険者 = Val(HCD_SV.Value)
+        年度 = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+        処理年月 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        保険者 = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
 
         'ワークパス（CSV作成ワーク）
         Dim WorkPath As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath")
-        ' Val drops leading zeros, so HCD_SV "0012" contributes "12". The folder name becomes
+        ' The numbers are integers, so insurer 12 contributes "12". The folder name becomes
         ' "OUT_" + period + insurer + "_yyyyMMdd_HHmmssfff", and the milliseconds keep repeated
         ' exports in separate folders.
         Dim WorkSubDir As String = "OUT_" & 処理年月 & 保険者 & "_" & _

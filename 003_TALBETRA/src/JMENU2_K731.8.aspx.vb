@@ -29,9 +29,9 @@ Partial Public Class JMENU2_K731
 
         CSV出力処理 = False
 
-        受領年度 = 年度_SV.Value
-        都道府県番号 = Val(TCD_SV.Value)
-        保険者番号 = Val(HCD_SV.Value)
+        受領年度 = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+        都道府県番号 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        保険者番号 = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
 
         Dim WorkPath As String = System.Configuration.ConfigurationManager.AppSettings("WorkPath")
 

@@ -28,9 +28,9 @@ Partial Public Class JMENU2_K741
 
         CSV出力処理 = False
 
-        年度 = 年度_SV.Value
-        都道府県 = CStr(Val(TCD_SV.Value))
-        保険者 = CStr(Val(HCD_SV.Value))
+        年度 = gﾈﾝﾄﾞ.ToString("yyyy/MM/dd")
+        都道府県 = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString()
+        保険者 = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString()
         Dim WW_WorkPath As String = ConfigurationManager.AppSettings("WorkPath") 'Work
         ' The folder name holds the time down to milliseconds, so exports started within the same
         ' second still get separate folders.
