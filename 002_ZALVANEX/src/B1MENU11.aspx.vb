@@ -1034,7 +1034,7 @@ Public Class B1MENU11
             Try
                 DWNAME.Value = ""
                 DWPATH.Value = ""
-                If Not IsUnderWorkPath(wDPath) Then
+                If Not String.Equals(wDPath, CType(Session.Item("B1MENU11_DWPATH"), String)) OrElse Not IsUnderWorkPath(wDPath) Then
                     Exit Try
                 End If
                 With System.Web.HttpContext.Current.Response
@@ -1132,6 +1132,7 @@ Public Class B1MENU11
             'ダウンロード対象のファイル名、およびファイルパスをセット
             DWNAME.Value = CSV.Value
             DWPATH.Value = wZIPフォルダ & "\" & wPath & "\" & CSV.Value
+            Session.Item("B1MENU11_DWPATH") = DWPATH.Value
             処理.Value = "ダウンロード"
             cm.Log_Put(userid.Value, wTUKI1, wTUKI2, HNM.Text, "組合特定", "ＣＳＶ出力処理　" & 様式名 & "（正常終了）", "")
             CSV出力処理 = True

@@ -172,6 +172,7 @@ Public Class CSV選択画面
             Try
                 DWNAME.Value = ""
                 DWPATH.Value = ""
+                If Not String.Equals(RDOWNPATH, CType(Session.Item("CSV選択画面_DWPATH"), String)) Then Exit Try
 
                 'ファイルの存在確認
                 If (File.Exists(RDOWNPATH) = False) Then

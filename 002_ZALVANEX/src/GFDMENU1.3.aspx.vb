@@ -348,6 +348,7 @@ Partial Public Class GFDMENU1
 
                     Dim up_path As String = System.Configuration.ConfigurationManager.AppSettings("UpPath")
 
+                    If Not String.Equals(DWPATH.Value, CType(Session.Item("GFDMENU1_DWPATH"), String)) Then Exit Try
                     System.IO.File.Copy(DWPATH.Value, up_path & "\" & DWNAME.Value, True)
 
                     gclass1.GS完(CInt(wk_tcd), CInt(wk_hcd), CDate(First月), CDate(Last月))
@@ -388,6 +389,7 @@ Partial Public Class GFDMENU1
                     Dim WK_PATH As String = DWPATH.Value
                     DWNAME.Value = ""
                     DWPATH.Value = ""
+                    If Not String.Equals(WK_PATH, CType(Session.Item("GFDMENU1_DWPATH"), String)) Then Exit Try
 
                     Dim fpath As String
                     fpath = WK_PATH

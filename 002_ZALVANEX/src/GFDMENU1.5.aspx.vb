@@ -500,6 +500,7 @@ Partial Public Class GFDMENU1
             ' are set only on success.
             DWNAME.Value = strFileName
             DWPATH.Value = WorkDir & "\" & DownFileName & SkipFileName
+            Session.Item("GFDMENU1_DWPATH") = DWPATH.Value
 
             If dbConnect = True Then
                 dbConnect = False

@@ -473,6 +473,7 @@ Public Class GFDMENU2
                 Dim res = System.Web.HttpContext.Current.Response
                 DWNAME.Value = ""
                 DWPATH.Value = ""
+                If Not String.Equals(sPath & "\" & sFileName, CType(Session.Item("GFDMENU2_DWPATH"), String)) Then Exit Try
                 res.Clear()
                 res.Buffer = True
                 res.ContentType = "application/octet-stream"
@@ -1406,6 +1407,7 @@ Public Class GFDMENU2
 
                 DWPATH.Value = workPath
                 DWNAME.Value = OutputFileName
+                Session.Item("GFDMENU2_DWPATH") = workPath & "\" & Path.GetFileName(OutputFileName)
                 処理.Value = "ダウンロード"
             End If
 

@@ -127,10 +127,10 @@ Partial Public Class JMENU1_K722
                 DWNAME.Value = ""
                 DWPATH.Value = ""
 
-                '帳票出力用の展開先パス配下のファイルのみ送信
+                '帳票出力用の展開先パス配下の、このセッションで作成したファイルのみ送信
                 Dim wBase As String = System.IO.Path.GetFullPath(ConfigurationManager.AppSettings("WorkPath") & "\")
                 Dim wFull As String = System.IO.Path.GetFullPath(fpath)
-                If Not wFull.StartsWith(wBase, StringComparison.OrdinalIgnoreCase) Then
+                If Not String.Equals(fpath, CType(Session.Item("JMENU1_K722_DWPATH"), String)) OrElse Not wFull.StartsWith(wBase, StringComparison.OrdinalIgnoreCase) Then
                     Throw New System.IO.FileNotFoundException()
                 End If
 
@@ -233,6 +233,7 @@ Partial Public Class JMENU1_K722
             End If
             Me.DWNAME.Value = CSV.Value
             Me.DWPATH.Value = wPath & "\" & wDire & "\" & CSV.Value
+            Session.Item("JMENU1_K722_DWPATH") = Me.DWPATH.Value
             Me.処理.Value = "ダウンロード"
 
             cm.Log_Put(Me.userid.Value, wF1, wF1, Me.HNM.Text, "実績報告", "ＣＳＶ出力処理　" & 様式名 & "（正常終了）", "")

@@ -119,7 +119,7 @@ Partial Public Class JMENU1_K732
             Try
                 DWNAME.Value = ""
                 DWPATH.Value = ""
-                If IsInWorkPath(ffn) Then
+                If String.Equals(ffn, CType(Session.Item("JMENU1_K732_DWPATH"), String)) AndAlso IsInWorkPath(ffn) Then
                     With System.Web.HttpContext.Current.Response
                         .Clear()
                         .Buffer = True
@@ -245,6 +245,7 @@ Partial Public Class JMENU1_K732
 
             DWNAME.Value = CSV.Value
             DWPATH.Value = CSVDir & "\" & CSVFile & "\" & CSV.Value
+            Session.Item("JMENU1_K732_DWPATH") = DWPATH.Value
             処理.Value = "ダウンロード"
 
             cm.Log_Put(userid.Value, 年度, 年度, HNM.Text, "実績報告", "ＣＳＶ出力処理　" & 様式名 & "（正常終了）", "")

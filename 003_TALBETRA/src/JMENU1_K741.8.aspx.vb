@@ -149,9 +149,9 @@ Partial Public Class JMENU1_K741
                 ' same file again.
                 Me.DWNAME.Value = ""
                 Me.DWPATH.Value = ""
-                ' DWPATH comes back from the browser and must resolve inside WorkPath, otherwise
-                ' nothing is sent.
-                If Not IsInWorkPath(dwpath) Then Exit Try
+                ' DWPATH comes back from the browser and must be the path this session's export
+                ' set and resolve inside WorkPath, otherwise nothing is sent.
+                If Not String.Equals(dwpath, CType(Session.Item("JMENU1_K741_DWPATH"), String)) OrElse Not IsInWorkPath(dwpath) Then Exit Try
                 Dim res As System.Web.HttpResponse = System.Web.HttpContext.Current.Response
                 res.Clear()
                 res.Buffer = True
@@ -272,6 +272,7 @@ Partial Public Class JMENU1_K741
             Else
                 DWNAME.Value = CSV.Value
                 DWPATH.Value = sWorkPath & "\" & OutFolder & "\" & CSV.Value
+                Session.Item("JMENU1_K741_DWPATH") = DWPATH.Value
                 処理.Value = "ダウンロード"
                 cm.Log_Put(userid.Value, 年度, 年度, HNM.Text, "実績報告", "ＣＳＶ出力処理　" & 様式名 & "（正常終了）", "")
                 CSV出力処理 = True

@@ -300,6 +300,7 @@ Partial Public Class JMENU2
             Try
                 DWNAME.Value = ""
                 DWPATH.Value = ""
+                If Not String.Equals(sPath, CType(Session.Item("JMENU2_DWPATH"), String)) Then Exit Try
                 'ダウンロードファイルをレスポンスに書き込む
                 With System.Web.HttpContext.Current.Response
                     .Clear()

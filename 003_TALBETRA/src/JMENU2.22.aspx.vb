@@ -468,6 +468,7 @@ Partial Public Class JMENU2
                 ' export method wrote to, so it is built from the same three parts.
                 DWNAME.Value = CSV.Value
                 DWPATH.Value = CSVPath & "\" & ZIP圧縮フォルダ & "\" & CSV.Value
+                Session.Item("JMENU2_DWPATH") = DWPATH.Value
                 処理.Value = "ダウンロード"
                 ' Success is logged only after rows were found, so a no-data export leaves no
                 ' success entry.

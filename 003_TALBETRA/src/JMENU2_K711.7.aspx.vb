@@ -390,6 +390,7 @@ Partial Public Class JMENU2_K711
             Try
                 DWNAME.Value = ""
                 DWPATH.Value = ""
+                If Not String.Equals(filePath, CType(Session.Item("JMENU2_K711_DWPATH"), String)) Then Exit Try
                 Dim res As System.Web.HttpResponse = System.Web.HttpContext.Current.Response
                 res.Clear()
                 res.Buffer = True

@@ -87,6 +87,7 @@ Partial Public Class JMENU2_K711
             Else
                 DWNAME.Value = CSVNAME
                 DWPATH.Value = KOSHIDIR & "\" & OUTDIR & "\" & CSVNAME
+                Session.Item("JMENU2_K711_DWPATH") = DWPATH.Value
                 処理.Value = "ダウンロード"
                 Call cm.Log_Put(userid.Value, Nendo, Nendo, HNM.Text, "実績報告", "ＣＳＶ出力処理　" & 様式名 & "（正常終了）", "")
                 CSV出力処理 = True
