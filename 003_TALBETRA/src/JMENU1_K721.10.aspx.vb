@@ -455,6 +455,7 @@ Partial Public Class JMENU1_K721
             pDWPATH = DWPATH.Value
             Try
                 DWNAME.Value = "" : DWPATH.Value = ""
+                If Not String.Equals(pDWPATH, CType(Session.Item("JMENU1_K721_DWPATH"), String)) Then Exit Try
                 With System.Web.HttpContext.Current.Response
                     .Clear()                                                                            '// クリア
                     .Buffer = True                                                                      '// バッファ有効

@@ -138,6 +138,7 @@ Partial Public Class JMENU1_K721
             ' The download fields and 処理 are set only when at least one row was written.
             Me.DWNAME.Value = wCsvName
             Me.DWPATH.Value = wDir & "\" & wWorkDirName & "\" & wCsvName
+            Session.Item("JMENU1_K721_DWPATH") = Me.DWPATH.Value
             Me.処理.Value = "ダウンロード"
 
             cm.Log_Put(Me.userid.Value, wNEN, wNEN, Me.HNM.Text, "実績報告", "ＣＳＶ出力処理　" & 様式名 & "（正常終了）", "")

@@ -30,6 +30,7 @@ Partial Public Class JMENU2_K721
                 ' file again.
                 DWNAME.Value = ""
                 DWPATH.Value = ""
+                If Not String.Equals(strPath, CType(Session.Item("JMENU2_K721_DWPATH"), String)) Then Exit Try
                 ' DWPATH comes back from the browser in a hidden field, so a file is sent only
                 ' when its full path lies inside the WorkPath folder; any other path ends the Try
                 ' with nothing written to the response.
@@ -196,6 +197,7 @@ Partial Public Class JMENU2_K721
             End If
             DWNAME.Value = CSV.Value
             DWPATH.Value = OutPath & "\" & OutDir & "\" & CSV.Value
+            Session.Item("JMENU2_K721_DWPATH") = DWPATH.Value
             処理.Value = "ダウンロード"
 
             ' Logged only after the download fields are filled.

@@ -459,6 +459,7 @@ Partial Public Class JMENU2_K722
             Try
                 DWNAME.Value = ""
                 DWPATH.Value = ""
+                If Not String.Equals(fpath, CType(Session.Item("JMENU2_K722_DWPATH"), String)) Then Exit Try
                 Dim Response As HttpResponse = HttpContext.Current.Response
                 Response.Clear()
                 Response.Buffer = True

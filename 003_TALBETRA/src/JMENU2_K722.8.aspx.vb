@@ -128,6 +128,7 @@ Partial Public Class JMENU2_K722
 
             'ファイルダウンロード処理
             DWPATH.Value = OutFile
+            Session.Item("JMENU2_K722_DWPATH") = DWPATH.Value
             処理.Value = "ダウンロード"
 
             cm.Log_Put(userid.Value, 年度, 年度, HNM.Text, "実績報告", "ＣＳＶ出力処理　" & 様式名 & "（正常終了）", "")

@@ -407,6 +407,7 @@ Partial Public Class JMENU2_K731
             Try
                 DWNAME.Value = ""
                 DWPATH.Value = ""
+                If Not String.Equals(DPath, CType(Session.Item("JMENU2_K731_DWPATH"), String)) Then Exit Try
                 With HttpContext.Current.Response
                     .Clear()            'クリア
                     .Buffer = True      'バッファーする

@@ -112,6 +112,7 @@ Partial Public Class JMENU2_K731
                 'ダウンロード表記
                 DWNAME.Value = CSV.Value
                 DWPATH.Value = WorkPath & "\" & WorkDir & "\" & CSV.Value
+                Session.Item("JMENU2_K731_DWPATH") = DWPATH.Value
                 処理.Value = "ダウンロード"
 
                 'ログ書き込み

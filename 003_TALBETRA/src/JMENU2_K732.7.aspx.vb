@@ -492,6 +492,7 @@ Partial Public Class JMENU2_K732
             Try
                 DWNAME.Value = ""
                 DWPATH.Value = ""
+                If Not String.Equals(dwp, CType(Session.Item("JMENU2_K732_DWPATH"), String)) Then Exit Try
                 Dim res As HttpResponse = HttpContext.Current.Response
                 res.Clear()
                 res.Buffer = True

@@ -123,6 +123,7 @@ Partial Public Class JMENU2_K732
             ' triggered by 処理 = "ダウンロード".
             DWNAME.Value = strCsvName
             DWPATH.Value = strCsvPath
+            Session.Item("JMENU2_K732_DWPATH") = DWPATH.Value
             処理.Value = "ダウンロード"
 
             cm.Log_Put(userid.Value, 年度s, 年度s, HNM.Text, "実績報告", "ＣＳＶ出力処理　" & 様式名 & "（正常終了）", "")

@@ -493,6 +493,7 @@ Partial Public Class JMENU2_K741
             Try
                 DWNAME.Value = ""
                 DWPATH.Value = ""
+                If Not String.Equals(strFilePath, CType(Session.Item("JMENU2_K741_DWPATH"), String)) Then Exit Try
 
                 Dim objResponse As Web.HttpResponse = Web.HttpContext.Current.Response
 

@@ -111,6 +111,7 @@ Partial Public Class JMENU2_K741
             'ダウンロードパラメータセット
             DWNAME.Value = CSV.Value
             DWPATH.Value = WW_WorkPath & "\" & IO_PATH & "\" & CSV.Value
+            Session.Item("JMENU2_K741_DWPATH") = DWPATH.Value
             処理.Value = "ダウンロード"
 
             cm.Log_Put(userid.Value, 年度, 年度, HNM.Text, "実績報告", "ＣＳＶ出力処理　" & 様式名 & "（正常終了）", "")
