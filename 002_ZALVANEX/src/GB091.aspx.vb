@@ -338,11 +338,15 @@ Partial Public Class GB0画91
                 B140.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000") ' 課税売上高
             End If
 
-            ' This rule sets four mark labels but adds only 1 to the count. It colours no field
-            ' and does not touch the first-flagged box.
+            ' This rule sets four mark labels, colours their fields and adds only 1 to the count.
             If cm.Exist(1, "EGBC035", "GNERR", "ERRCD", "正誤 = '×'") = True Then
                 ' ｸﾚｼﾞｯﾄｶｰﾄﾞ等を使用している場合の書類保存に係る例外規定　「相手先、取引日付、金額（算用数字のみ） 」
                 B108MK.Text = "ERR" : B109MK.Text = "ERR" : B111MK.Text = "ERR" : B112MK.Text = "ERR"
+                If ｷｬｯｼｭﾌｫｰｶｽ Is Nothing Then ｷｬｯｼｭﾌｫｰｶｽ = B108
+                B108.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                B109.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                B111.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                B112.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
                 エラー件数 += 1
             End If
             エラー表示.Visible = True

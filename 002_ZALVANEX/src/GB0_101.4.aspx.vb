@@ -743,6 +743,11 @@ Partial Public Class GB0画101
                 B111MK.Text = "ERR"
 
                 B112MK.Text = "ERR"
+                If FT Is Nothing Then FT = B108
+                B108.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                B109.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                B111.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                B112.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
 
                 intErr = intErr + 1
 

@@ -179,13 +179,17 @@ Partial Public Class GB0画111
                 B140.BackColor = ColorTranslator.FromHtml("0xFF0000")
             End If
 
-            ' This code sets four markers, but it colours no field and leaves first_obj alone,
-            ' because B108 to B112 exist only as marker labels on this page.
+            ' This code sets four markers and colours their fields.
             If cm.Exist(1, "EGBC035", "GNERR", "ERRCD", "正誤 = '×'") = True Then
                 B108MK.Text = "ERR"
                 B109MK.Text = "ERR"
                 B111MK.Text = "ERR"
                 B112MK.Text = "ERR"
+                If first_obj Is Nothing Then first_obj = B108
+                B108.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                B109.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                B111.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                B112.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
 
                 ' This counts one error for the whole group of four markers.
                 Err数 += 1

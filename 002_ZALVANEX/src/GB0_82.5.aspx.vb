@@ -229,13 +229,18 @@ Partial Public Class GB0画82
                 B133.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
             End If
 
-            ' This code sets only the B108MK, B109MK, B111MK and B112MK labels. No text box turns
-            ' red, ErrC still rises by one, and ctrl is left as it is.
+            ' This code sets the B108MK, B109MK, B111MK and B112MK labels and colours their boxes;
+            ' ErrC rises by one.
             If cm.Exist(1, "EGBC214", "GNERR", "ERRCD", "正誤 = '×'") Then
                 B108MK.Text = "ERR"
                 B109MK.Text = "ERR"
                 B111MK.Text = "ERR"
                 B112MK.Text = "ERR"
+                If ctrl Is Nothing Then ctrl = B108
+                B108.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                B109.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                B111.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                B112.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
                 ErrC = ErrC + 1
             End If
 

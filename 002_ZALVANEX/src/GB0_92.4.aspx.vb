@@ -247,14 +247,17 @@ Partial Public Class GB0画92
                 End If
                 Me.B133.BackColor = ColorTranslator.FromHtml("0xFF0000")
             End If
-            ' The page declares no B108, B109, B111 or B112 text box. This code therefore sets
-            ' only the four markers, paints no background and leaves objPos unchanged, yet still
-            ' adds one to the count.
+            ' This code sets the four markers and colours their boxes, and adds one to the count.
             If (cm.Exist(1, "EGBC214", "GNERR", "ERRCD", "正誤 = '×'")) Then
                 Me.B108MK.Text = "ERR"
                 Me.B109MK.Text = "ERR"
                 Me.B111MK.Text = "ERR"
                 Me.B112MK.Text = "ERR"
+                If objPos Is Nothing Then objPos = Me.B108
+                Me.B108.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                Me.B109.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                Me.B111.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
+                Me.B112.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")
                 iCHK = iCHK + 1
             End If
             If (cm.Exist(1, "EGBC220", "GNERR", "ERRCD", "正誤 = '×'")) Then
