@@ -28,7 +28,6 @@ Public Class 進行状況BH
         Try
             mdb.Connect("kokuho", "kokuho", "kokuho", -1)
             Dim dt As DataTable = mdb.ExecuteParam(Sql_Select_Set(), gDIV, pm.gﾈﾝﾄﾞ, pm.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ)
-            mdb.Disconnect()
 
             ReportViewer1.Reset()
             ReportViewer1.LocalReport.ReportPath = MapPath(Request.ApplicationPath & "/") & gReport & ".rdlc"
@@ -43,6 +42,8 @@ Public Class 進行状況BH
         Catch exThred As System.Threading.ThreadAbortException
         Catch ex As Exception
             Response.Write("<script type='text/javascript'>alert('Page_Load\n" & HttpUtility.JavaScriptStringEncode(ex.Message) & "');</script>")
+        Finally
+            mdb.Disconnect()
         End Try
     End Sub
 
