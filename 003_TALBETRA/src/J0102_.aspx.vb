@@ -265,7 +265,7 @@ Public Class J0102印
         'メッセージボックス表示
         Dim msg As String
         msg = "<script language=javascript>"
-        msg = msg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg = msg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg = msg & "<" & "/script>"
 
         Response.Write(msg)

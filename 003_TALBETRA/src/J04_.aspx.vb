@@ -408,7 +408,7 @@ Public Class J04印
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim j As String
         j = "<script language=javascript>"
-        j = j & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        j = j & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         j = j & "<" & "/script>"
         Response.Write(j)
     End Sub

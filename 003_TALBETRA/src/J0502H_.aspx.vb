@@ -243,7 +243,7 @@ Public Class J0502H印
 
         '{ｱﾗｰﾄ表示}
         msg = "<script language=javascript>"
-        msg &= "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg &= "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg &= "<" & "/script>"
         Response.Write(msg)
     End Sub

@@ -283,7 +283,7 @@ Public Class J0502印
         Dim strScript As String = "<script language=javascript>"
         ' The \n inside the script string puts the title and the message on separate lines of the
         ' alert.
-        strScript = strScript + "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strScript = strScript + "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strScript = strScript + "<" & "/script>"
 
         Response.Write(strScript)

@@ -257,7 +257,7 @@ Public Class J05H印
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim JscriptS As String
         JscriptS = "<script language=javascript>"
-        JscriptS &= "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        JscriptS &= "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         JscriptS &= "<" & "/script>"
 
         Response.Write(JscriptS)

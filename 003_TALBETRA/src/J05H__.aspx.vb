@@ -269,7 +269,7 @@ Public Class J05H公印
 
         Dim vbs As String
         vbs = "<script language=javascript>"
-        vbs = vbs & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        vbs = vbs & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         vbs = vbs & "</script>"
 
         Response.Write(vbs)

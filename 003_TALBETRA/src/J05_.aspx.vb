@@ -266,7 +266,7 @@ Public Class J05印
         Dim msg As String = "<script language=javascript>"
         ' The VB text contains a literal backslash-n, which JavaScript reads as a line break
         ' between the two messages.
-        msg &= "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg &= "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg &= "</script>"
 
         Response.Write(msg)

@@ -266,12 +266,12 @@ Partial Public Class J05公印
         Return wrkSql
     End Function
     ''' <summary>
-    ''' Both texts go into a single-quoted JavaScript string unchanged, so they must not contain a
-    ''' quote or line break.
+    ''' Both texts are JavaScript-encoded into a single-quoted JavaScript string, so a quote or line
+    ''' break in them cannot end it.
     ''' </summary>
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim WORK As String = "<script language=javascript>"
-        WORK &= "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        WORK &= "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         WORK &= "</script>"
         Response.Write(WORK)
     End Sub

@@ -465,7 +465,7 @@ Partial Public Class J06001Z印
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim strMsg As String
         strMsg = "<script language=javascript>"
-        strMsg = strMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strMsg = strMsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strMsg = strMsg & "</script>"
         'インターフェイスマスタから取得したメッセージを表示します。
         Response.Write(strMsg)

@@ -654,7 +654,7 @@ Public Class J06001印
     ''' </summary>
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim strScript As String = "<script language=javascript>"
-        strScript += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strScript += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strScript += "</script>"
 
         Response.Write(strScript)

@@ -432,7 +432,7 @@ Public Class J06002印
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
 
         Dim MsgboxWindowString As String = "<script language=javascript>"
-        MsgboxWindowString = MsgboxWindowString & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        MsgboxWindowString = MsgboxWindowString & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         MsgboxWindowString = MsgboxWindowString + "</script>"
         Response.Write(MsgboxWindowString)
 

@@ -402,7 +402,7 @@ Public Class J06003印
         Dim wMsg As String
         ' Both texts are placed inside a single-quoted JavaScript string, and \n becomes a line
         ' break in the alert.
-        wMsg = "<script language=javascript>" & "alert('" & pMsg1 & "\n" & pMsg2 & "');" & "</script>"
+        wMsg = "<script language=javascript>" & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');" & "</script>"
         Response.Write(wMsg)
     End Sub
 

@@ -267,7 +267,7 @@ Public Class J06004印
     Private Sub JMsgBox(pMsg1 As String, pMsg2 As String)
         Dim strWrite As String
         strWrite = "<script language=javascript>"
-        strWrite = strWrite & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strWrite = strWrite & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strWrite = strWrite & "</script>"
         Response.Write(strWrite)
     End Sub

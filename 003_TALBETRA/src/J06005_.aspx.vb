@@ -430,7 +430,7 @@ Public Class J06005印
         sMsg = "<script language=javascript>"
         ' \n is written literally so that JavaScript shows the method name and the message on
         ' separate lines.
-        sMsg = sMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        sMsg = sMsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         sMsg = sMsg & "</script>"
 
         Response.Write(sMsg)

@@ -402,7 +402,7 @@ Public Class J06006印
     ''' </summary>
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim xscript As String = "<script language=javascript>"
-        xscript &= "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        xscript &= "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         xscript &= "</script>"
 
         Response.Write(xscript)

@@ -278,7 +278,7 @@ Public Class J060111Z印
         msg = "<script language=javascript>"
         ' In VB this "\n" is a backslash and n, which JavaScript reads as a line break in the
         ' alert.
-        msg = msg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg = msg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg = msg & "<" & "/script>"
         Response.Write(msg)
     End Sub

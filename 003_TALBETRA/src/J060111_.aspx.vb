@@ -597,11 +597,11 @@ Public Class J060111印
 
     ''' <summary>
     ''' In VB "\n" stays a backslash followed by n, and the browser's JavaScript reads it as a line
-    ''' break between the two parts. Both texts are placed between single quotes exactly as given.
+    ''' break between the two parts. Both texts are JavaScript-encoded between single quotes.
     ''' </summary>
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim sMsg As String = "<script language=javascript>"
-        sMsg &= "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        sMsg &= "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         sMsg &= "</script>"
         Response.Write(sMsg)
     End Sub

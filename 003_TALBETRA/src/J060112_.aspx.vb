@@ -644,7 +644,7 @@ Partial Public Class J060112印
 
         Dim strScript As String
         strScript = "<script language=javascript>"
-        strScript = strScript + "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strScript = strScript + "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strScript = strScript + "<" & "/script>"
 
         Response.Write(strScript)

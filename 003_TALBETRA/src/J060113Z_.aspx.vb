@@ -330,7 +330,7 @@ Public Class J060113Z印
         Script = "<script language=javascript>"
         ' The script is written straight into the response body, not registered with the
         ' ScriptManager.
-        Script += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        Script += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         Script += "<" & "/script>"
 
         '' スクリプトの実行

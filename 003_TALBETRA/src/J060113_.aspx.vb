@@ -577,7 +577,7 @@ Public Class J060113印
     ' pMsg1 and pMsg2 are placed inside a single-quoted script string, with a line break between
     ' them.
     Dim jscript As String = "<script language=javascript>"
-    jscript &= "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+    jscript &= "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
     jscript &= "</script>"
 
     'メッセージをポップアップ表示するコードをレスポンスストリームに書き込む

@@ -301,7 +301,7 @@ Public Class J060114Z印
 
         Dim sScript As String
         sScript = "<script language=javascript>"
-        sScript += "alert('" & pMsg1 + "\n" + pMsg2 & "');"
+        sScript += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) + "\n" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         sScript += "<" & "/script>"
 
         Response.Write(sScript)

@@ -588,7 +588,7 @@ Partial Public Class J060114印
         Dim wMes As String
 
         wMes = "<script language=javascript>"
-        wMes = wMes & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        wMes = wMes & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         wMes = wMes & "</script>"
         Response.Write(wMes)
 

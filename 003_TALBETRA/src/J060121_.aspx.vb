@@ -406,7 +406,7 @@ Public Class J060121印
         Dim JSstr As String
         JSstr = "<script language=javascript>"
         ' \n inside the JavaScript string puts the method name and the message on separate lines.
-        JSstr = JSstr & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        JSstr = JSstr & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         JSstr = JSstr & "</script>"
         Response.Write(JSstr)
     End Sub

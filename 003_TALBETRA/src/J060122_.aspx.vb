@@ -409,7 +409,7 @@ Public Class J060122印
         ' Writes a script that shows pMsg1 and pMsg2 on two lines in a browser alert.
         Dim msg As String
         msg = "<script language=javascript>"
-        msg = msg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg = msg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg = msg & "<" & "/script>"
         Response.Write(msg)
 

@@ -411,7 +411,7 @@ Public Class J060123印
         ''//javascriptでｱﾗｰﾄ表示
         Dim ﾒｯｾｰｼﾞ As String
         ﾒｯｾｰｼﾞ = "<script language=javascript>"
-        ﾒｯｾｰｼﾞ += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        ﾒｯｾｰｼﾞ += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         ﾒｯｾｰｼﾞ += "<" & "/script>"
 
         ' The alert goes into the page response, so it appears only when no PDF has been written.

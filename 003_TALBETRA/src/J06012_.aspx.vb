@@ -308,7 +308,7 @@ Public Class J06012印
         Dim RetStr As String = ""
 
         RetStr = "<script language=javascript>"
-        RetStr = RetStr + "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        RetStr = RetStr + "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         RetStr = RetStr + "</script>"
         Response.Write(RetStr)
     End Sub

@@ -298,7 +298,7 @@ Public Class J06031Z印
         ' single-quoted JavaScript string, separated by a \n line break.
         Dim vMsg As String
         vMsg = "<script language=javascript>"
-        vMsg = vMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        vMsg = vMsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         vMsg = vMsg & "<" & "/script>"
         Response.Write(vMsg)
 

@@ -519,7 +519,7 @@ Public Class J06031印
         '***************************************************************
         Dim WholeMsg As String
         WholeMsg = "<script language=javascript>"
-        WholeMsg = WholeMsg + "alert('" + pMsg1 + "\n" + pMsg2 + "');"
+        WholeMsg = WholeMsg + "alert('" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) + "\n" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) + "');"
         WholeMsg = WholeMsg + "<" & "/script>"
         Response.Write(WholeMsg)                    '個別のメッセージボックスを表示
     End Sub

@@ -369,7 +369,7 @@ Public Class J06032印
     ''' </summary>
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim s As String = "<script language=javascript>"
-        s = s & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        s = s & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         s = s & "</" & "script>"
         Response.Write(s)
     End Sub

@@ -909,7 +909,7 @@ Partial Public Class J070111F印
         Dim vbs1 As String
 
         vbs1 = "<script language=javascript>"
-        vbs1 = vbs1 & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        vbs1 = vbs1 & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         vbs1 = vbs1 & "</" & "script>"
 
         Response.Write(vbs1)

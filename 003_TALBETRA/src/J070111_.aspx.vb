@@ -413,7 +413,7 @@ Public Class J070111印
         ' Writes an alert script into the response. The two messages appear on separate lines.
         Dim s As String
         s = "<script language=javascript>"
-        s = s & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        s = s & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         s = s & "</script>"
         Response.Write(s)
     End Sub

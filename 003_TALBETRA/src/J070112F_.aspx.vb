@@ -858,7 +858,7 @@ Public Class J070112F印
         ' two lines. Because it is written during Load, it lands ahead of the page markup.
         Dim s As String
         s = "<script language=javascript>"
-        s = s + "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        s = s + "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         s = s + "</script>"
         Response.Write(s)
 

@@ -390,7 +390,7 @@ Public Class J070112印
         Dim msgerr As String
 
         buf = "<script language=javascript>"
-        msgerr = pMsg1 + "\n" + pMsg2
+        msgerr = System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) + "\n" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg2)
         buf &= "alert('" + msgerr + "');"
         buf &= "</script>"
 

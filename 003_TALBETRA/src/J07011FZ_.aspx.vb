@@ -926,7 +926,7 @@ Public Class J07011FZ印
         buf = "<script language=javascript>"
 
         'JavaScript部分（アラート表示）
-        buf += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        buf += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
 
         buf += "</script>"
         'JavaScriptをレスポンスに書き込む

@@ -950,7 +950,7 @@ Public Class J07013F印
         msg = "<script language=javascript>"
         ' In VB "\n" is two plain characters; JavaScript reads them as the line break between the
         ' two messages.
-        msg = msg + "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg = msg + "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg = msg + "</script>"
 
         ' The script is written straight into the response ahead of any page output, so the alert

@@ -976,7 +976,7 @@ Public Class J07015F印
         Dim buf As String
 
         buf = "<script language=javascript>"
-        buf = buf & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        buf = buf & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         ' The closing tag is split into two literals and joined, so the complete closing-tag text
         ' never appears as a single literal in the source.
         buf = buf & "<" & "/script>"

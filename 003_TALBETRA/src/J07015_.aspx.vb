@@ -328,7 +328,7 @@ Public Class J07015印
         msg = "<script language=javascript>"
         ' The \n is a JavaScript escape, so the alert shows the method name and the message on
         ' separate lines.
-        msg = msg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg = msg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg = msg & "<" & "/script>"
 
         Response.Write(msg)

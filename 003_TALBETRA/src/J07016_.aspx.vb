@@ -305,7 +305,7 @@ Public Class J07016印
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim stMsg As String
         stMsg = "<script language=javascript>"
-        stMsg = stMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        stMsg = stMsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         stMsg = stMsg & "</script>"
         Response.Write(stMsg)
     End Sub

@@ -44,7 +44,7 @@ Public Class J07023公印
         ' Response.Write puts the script ahead of the page markup instead of registering it with
         ' the page.
         Dim wMsg As String = "<script language=javascript>"
-        wMsg = wMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        wMsg = wMsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         wMsg = wMsg & "</script>"
         Response.Write(wMsg)
     End Sub

@@ -856,7 +856,7 @@ Public Class J070211F印
         Dim vMessage As String
         vMessage = "<script language=javascript>"
 
-        vMessage = vMessage & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        vMessage = vMessage & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
 
         vMessage = vMessage & "</script>"
         Response.Write(vMessage)

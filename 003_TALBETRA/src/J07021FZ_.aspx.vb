@@ -892,15 +892,15 @@ Public Class J07021FZ印
     End Function
 
     ''' <summary>
-    ''' pMsg1 and pMsg2 are placed as-is inside a single-quoted JavaScript string, with \n between
-    ''' them as the line break in the alert. Response.Write puts the script at the current point of
-    ''' the response.
+    ''' pMsg1 and pMsg2 are JavaScript-encoded inside a single-quoted JavaScript string, with \n
+    ''' between them as the line break in the alert. Response.Write puts the script at the current
+    ''' point of the response.
     ''' </summary>
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim lMsg As String
 
         lMsg = "<script language=javascript>"
-        lMsg += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        lMsg += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         lMsg += "</sc" & "ript>"
 
         Response.Write(lMsg)

@@ -927,7 +927,7 @@ Partial Public Class J07021F印
     ''' </summary>
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Response.Write("<script language=javascript>")
-        Response.Write("alert('" & pMsg1 & "\n" & pMsg2 & "');")
+        Response.Write("alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');")
         Response.Write("<" & "/script>")
     End Sub
 

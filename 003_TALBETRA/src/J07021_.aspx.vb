@@ -319,9 +319,9 @@ Public Class J07021印
 
         'メッセージ作成
         strMsg = "<script language=javascript>"
-        ' Both texts go as they are into a single-quoted JavaScript string, separated by an
+        ' Both texts go JavaScript-encoded into a single-quoted JavaScript string, separated by an
         ' escaped newline.
-        strMsg = strMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strMsg = strMsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strMsg = strMsg & "</script>"
 
         'クライアントにスクリプト送信

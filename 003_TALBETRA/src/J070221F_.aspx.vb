@@ -908,7 +908,7 @@ Public Class J070221F印
         Dim lMsg As String
 
         lMsg = "<script language=javascript>"
-        lMsg = lMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        lMsg = lMsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         lMsg = lMsg & "<" & "/script>"
         Response.Write(lMsg)
     End Sub

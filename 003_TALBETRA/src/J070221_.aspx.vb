@@ -430,7 +430,7 @@ Public Class J070221印
         Dim wstrScript As String
 
         wstrScript = "<script language=javascript>"
-        wstrScript = wstrScript & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        wstrScript = wstrScript & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         wstrScript = wstrScript & "<" & "/script>"
 
         Response.Write(wstrScript)

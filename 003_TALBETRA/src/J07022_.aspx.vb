@@ -323,7 +323,7 @@ Public Class J07022印
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         ' The alert script is written straight into the response output.
         Dim strSctipt As String = "<script language=javascript>"
-        strSctipt = strSctipt & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strSctipt = strSctipt & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strSctipt = strSctipt & "<" & "/script>"
         Response.Write(strSctipt)
     End Sub

@@ -515,7 +515,7 @@ Partial Public Class J07023F印
         Dim Msg As String
 
         Msg = "<script language=javascript>"
-        Msg = Msg + "alert('" + pMsg1 + "\n" + pMsg2 + "');"
+        Msg = Msg + "alert('" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) + "\n" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) + "');"
         Msg = Msg + "<" + "/script>"
         Response.Write(Msg)
 

@@ -710,7 +710,7 @@ Public Class J07024F印
         Buf = "<script language=javascript>"
         ' "\n" is a JavaScript escape inside the literal, so the alert shows the method name and
         ' the message on two lines.
-        Buf += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        Buf += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         Buf += "</script>"
 
         ' This is written into the response before the page markup, so the alert runs when the

@@ -326,7 +326,7 @@ Public Class J07024印
         sb = "<script language=javascript>"
         ' "\n" reaches the script as a backslash and n, which JavaScript reads as a line break
         ' inside the alert.
-        sb = sb + "alert('" + pMsg1 + "\n" + pMsg2 + "');"
+        sb = sb + "alert('" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) + "\n" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) + "');"
         sb = sb + "</script>"
 
         Response.Write(sb)

@@ -304,9 +304,9 @@ Public Class J07024公印
     ''' <param name="pMsg2">二行目メッセージ</param>
     Private Sub JMsgBox(pMsg1 As String, pMsg2 As String)
         ' The script is written straight into the response, ahead of the page markup. pMsg1 and
-        ' pMsg2 go in unchanged.
+        ' pMsg2 go in JavaScript-encoded.
         Dim messtbl As String = "<script language=javascript>"
-        messtbl &= "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        messtbl &= "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         messtbl &= "</script>"
         Response.Write(messtbl)
     End Sub

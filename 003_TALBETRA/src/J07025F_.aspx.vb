@@ -599,7 +599,7 @@ Public Class J07025F印
         Dim sc As String = "<script language=javascript>"
         ' The VB literal keeps "\n" as backslash and n, which the JavaScript string reads as a
         ' line break between the two messages.
-        sc &= "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        sc &= "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         sc &= "</script>"
         Response.Write(sc)
     End Sub

@@ -300,7 +300,7 @@ Partial Public Class J07025印
         Dim strScript As String = "<script language=javascript>"
         ' \n is the JavaScript escape, so the alert shows the function name and the message on
         ' separate lines.
-        strScript = strScript & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strScript = strScript & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strScript = strScript & "</script>"
         Response.Write(strScript)
     End Sub

@@ -274,11 +274,11 @@ Partial Public Class J07025公印
     End Function
     ''' <summary>
     ''' Unlike the entry page, the script is written directly into the response where it is called,
-    ''' with no escaping of the message text.
+    ''' with the message text JavaScript-encoded.
     ''' </summary>
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim cMsg1 As String = "<script language=javascript>"
-        cMsg1 &= "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        cMsg1 &= "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         cMsg1 &= "</script>"
         Response.Write(cMsg1)
     End Sub

@@ -320,7 +320,7 @@ Partial Public Class J07026印
 
         ' The alert script goes straight into the response, ahead of the page markup.
         strmsg = "<script language=javascript>"
-        strmsg = strmsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strmsg = strmsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strmsg = strmsg & "<" & "/script>"
         Response.Write(strmsg)
 

@@ -314,7 +314,7 @@ Public Class J07026公印
         ' ahead of the page markup.
         pMsg = "<script language=javascript>"
 
-        pMsg = pMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        pMsg = pMsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         pMsg = pMsg & "<" & "/script>"
 
         Response.Write(pMsg)

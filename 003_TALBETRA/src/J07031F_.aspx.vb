@@ -587,13 +587,13 @@ Public Class J07031F印
 
     ''' <summary>
     ''' Writes an inline script that shows pMsg1 and pMsg2 on two lines of one alert. The \n is a
-    ''' JavaScript escape inside the single-quoted string, so neither argument may hold a single
-    ''' quote or a line break.
+    ''' JavaScript escape inside the single-quoted string; both arguments are JavaScript-encoded, so
+    ''' a quote or line break in them cannot end it.
     ''' </summary>
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim strMsg As String
         strMsg = "<script language=javascript>"
-        strMsg = strMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strMsg = strMsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strMsg = strMsg & "</script>"
 
         Response.Write(strMsg)

@@ -295,7 +295,7 @@ Public Class J07031印
         Dim strMsg As String
 
         strMsg = "<script language=javascript>"
-        strMsg = strMsg + "alert('" + pMsg1 + "\n" + pMsg2 + "');"
+        strMsg = strMsg + "alert('" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) + "\n" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) + "');"
         strMsg = strMsg + "</script>"
 
         Response.Write(strMsg)

@@ -617,7 +617,7 @@ Partial Public Class J07032F印
         javascript = "<script language=javascript>"
         ' "\n" stays a literal backslash-n in VB, and JavaScript turns it into a line break
         ' between the title and the message.
-        javascript = javascript & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        javascript = javascript & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         javascript = javascript & "</script>"
         ' Written straight into the response, so the script comes ahead of the page's own HTML.
         Response.Write(javascript)

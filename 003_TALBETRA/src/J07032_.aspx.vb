@@ -310,7 +310,7 @@ Partial Public Class J07032印
     ''' </summary>
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim strMSG As String = "<script language=javascript>"
-        strMSG += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strMSG += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strMSG += "<" & "/script>"
         Response.Write(strMSG)
     End Sub

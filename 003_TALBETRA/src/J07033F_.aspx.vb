@@ -792,7 +792,7 @@ Public Class J07033F印
         ' Text written here during Page_Load is sent ahead of the page's own markup. The \n inside
         ' the script string becomes a line break in the alert.
         msg = "<script language=javascript>"
-        msg = msg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg = msg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg = msg & "<" & "/script>"
 
         Response.Write(msg)

@@ -333,7 +333,7 @@ Public Class J07033印
         Dim sStartupScript As String
 
         sStartupScript = "<script language=javascript>"
-        sStartupScript = sStartupScript & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        sStartupScript = sStartupScript & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         sStartupScript = sStartupScript & "<" & "/script>"
         Response.Write(sStartupScript)
 

@@ -348,10 +348,10 @@ Partial Public Class J07033公印
         Dim msg As String
 
         ' Response.Write puts the alert straight into the output, so when called from Page_Load it
-        ' comes before the page markup. Both messages go into a single-quoted JavaScript string as
-        ' they are.
+        ' comes before the page markup. Both messages go JavaScript-encoded into a single-quoted
+        ' JavaScript string.
         msg = "<script language=javascript>"
-        msg = msg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg = msg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg = msg & "</script>"
         Response.Write(msg)
     End Sub

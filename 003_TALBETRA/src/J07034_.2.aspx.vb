@@ -300,7 +300,7 @@ Public Class J07034印
         MSG = "<script language=javascript>"
         ' "\n" is passed through as a JavaScript escape, so the alert shows the two texts on
         ' separate lines.
-        MSG = MSG & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        MSG = MSG & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         MSG = MSG & "</script>"
         Response.Write(MSG)
     End Sub

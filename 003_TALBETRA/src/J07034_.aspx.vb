@@ -256,7 +256,7 @@ Partial Public Class J07034公印
 
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)     '今回作成
         Dim strMsg As String = "<script language=javascript>"
-        strMsg = strMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strMsg = strMsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strMsg = strMsg & "</script>"
         Response.Write(strMsg)
     End Sub

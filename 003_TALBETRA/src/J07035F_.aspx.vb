@@ -797,12 +797,12 @@ Public Class J07035F印
     End Function
     ''' <summary>
     ''' Both texts are placed inside a single-quoted JavaScript string, separated by a \n escape
-    ''' that the browser shows as a line break. They must not contain a single quote or a raw line
-    ''' break, or the script will not run.
+    ''' that the browser shows as a line break. Both are JavaScript-encoded, so a quote or raw line
+    ''' break in them cannot stop the script.
     ''' </summary>
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim wMsg As String = "<script language=javascript>"
-        wMsg += "alert('" + pMsg1 + "\n" + pMsg2 + "');"
+        wMsg += "alert('" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) + "\n" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) + "');"
         wMsg += "<" + "/script>"
         Response.Write(wMsg)
     End Sub

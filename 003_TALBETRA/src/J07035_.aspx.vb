@@ -348,7 +348,7 @@ Public Class J07035印
         msg = "<script language=javascript>"
         ' "\n" is a JavaScript escape, so the alert shows the title and the message on separate
         ' lines.
-        msg = msg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg = msg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg = msg & "</" & "script>"
 
         Response.Write(msg)

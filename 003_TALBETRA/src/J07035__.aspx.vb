@@ -318,7 +318,7 @@ Partial Public Class J07035公印
     ''' </summary>
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim sb As String = "<script language=javascript>"
-        sb = sb + "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        sb = sb + "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         sb = sb + "</script>"
         Response.Write(sb)
     End Sub

@@ -689,7 +689,7 @@ Public Class J07036F印
     ''' </summary>
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim strMsg As String = "<script language=javascript>"
-        strMsg += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strMsg += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strMsg += "</script>"
         Response.Write(strMsg)
     End Sub

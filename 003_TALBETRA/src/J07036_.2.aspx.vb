@@ -310,7 +310,7 @@ Public Class J07036印
     ''********************************************************************************************/
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim rtnstr As String = "<script language=javascript>"
-        rtnstr &= "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        rtnstr &= "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         rtnstr &= "</script>"
         Response.Write(rtnstr)
     End Sub

@@ -298,7 +298,7 @@ Public Class J07036公印
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim s As String
         s = "<script language=javascript>"
-        s += "alert('" + pMsg1 + "\n" + pMsg2 + "');"
+        s += "alert('" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) + "\n" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) + "');"
         s += "<" & "/script>"
 
         Response.Write(s)

@@ -640,7 +640,7 @@ Public Class J070411F印
         script = "<script language=javascript>"
         ' The VB string holds a literal backslash-n, which JavaScript reads as a line break
         ' between the two messages.
-        script = script & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        script = script & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         script = script & "</script>"
 
         Response.Write(script)

@@ -342,7 +342,7 @@ Public Class J07041印
         Dim p_Title_Msg As String
 
         p_Title_Msg = "<script language=javascript>"
-        p_Title_Msg += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        p_Title_Msg += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         p_Title_Msg += "</script>"
 
         Response.Write(p_Title_Msg)

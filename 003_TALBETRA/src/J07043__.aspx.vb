@@ -314,15 +314,15 @@ Partial Public Class J07043公印
     End Function
 
     ''' <summary>
-    ''' Written straight into the output inside a single-quoted literal, with nothing stripped. Text
-    ''' passed in must hold no quote or line break.
+    ''' Written straight into the output inside a single-quoted literal. Both texts are
+    ''' JavaScript-encoded, so a quote or line break in them cannot end it.
     ''' </summary>
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
 
         Dim msgtext As String
 
         msgtext = "<script language=javascript>"
-        msgtext = msgtext & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msgtext = msgtext & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msgtext = msgtext & "<" & "/script>"
 
         Response.Write(msgtext)

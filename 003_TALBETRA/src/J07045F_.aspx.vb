@@ -856,7 +856,7 @@ Public Class J07045F印
         ' pMsg1 and pMsg2 are placed inside a single-quoted JavaScript string. The \n is written
         ' as backslash-n, which JavaScript reads as a line break.
         Dim script As String = "<script language=javascript>"
-        script &= "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        script &= "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         script &= "</script>"
         Response.Write(script)
     End Sub

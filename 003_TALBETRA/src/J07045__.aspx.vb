@@ -307,7 +307,7 @@ Public Class J07045公印
         Dim wMsg As String
 
         wMsg = "<script language=javascript>"
-        wMsg &= "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        wMsg &= "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         wMsg &= "</script>"
         ' The script is written directly into the response stream rather than registered with the
         ' page.

@@ -595,7 +595,7 @@ Partial Public Class J07046公印
         Dim JavaScript As String
 
         JavaScript = "<script language=javascript>"
-        JavaScript = JavaScript & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        JavaScript = JavaScript & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         JavaScript = JavaScript & "</script>"
 
         ' The script is written straight into the response rather than registered, so it appears

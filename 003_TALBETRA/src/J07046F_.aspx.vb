@@ -752,7 +752,7 @@ Public Class J07046F印
 
         ' Java Scriptメッセージ
         wMsg = "<script language=javascript>"
-        wMsg = wMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        wMsg = wMsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         wMsg = wMsg & "</script>"
 
         Response.Write(wMsg)

@@ -340,7 +340,7 @@ Partial Public Class J0801印
         Dim msg As String
 
         msg = "<script language=javascript>"
-        msg &= "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg &= "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg &= "</script>"
 
         Response.Write(msg)

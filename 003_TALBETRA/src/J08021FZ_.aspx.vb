@@ -777,7 +777,7 @@ Partial Public Class J08021FZ印
         sMsg = "<script language=javascript>"
         ' VB does not process escape sequences, so "\n" reaches the browser as two characters.
         ' JavaScript then turns it into a line break between the two messages.
-        sMsg = sMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        sMsg = sMsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         sMsg = sMsg + "<" & "/script>"
         Response.Write(sMsg)
 

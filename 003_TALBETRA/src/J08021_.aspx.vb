@@ -752,7 +752,7 @@ Public Class J08021F印
         ' In VB "\n" is a literal backslash and n, which JavaScript reads inside the alert string
         ' as a line break.
         Msg = "<script language=javascript>"
-        Msg &= "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        Msg &= "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         Msg &= "</script>"
 
         Response.Write(Msg)

@@ -325,7 +325,7 @@ Public Class J08022印
         strMsg = "<script language=javascript>"
 
         ' The \n is a JavaScript escape that puts the two parts on separate lines in the alert.
-        strMsg += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strMsg += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
 
         strMsg += "<" & "/script>"
         Response.Write(strMsg)

@@ -564,10 +564,10 @@ Public Class J08031F印
         Dim msg As String = ""
         msg = "<script language=javascript>"
         ' The VB string is not escape-processed, so "\n" reaches the browser as backslash-n, and
-        ' JavaScript turns it into a line break between the two parts. Both parts sit unchanged
-        ' inside a single-quoted JavaScript string, so they display as intended only when they
-        ' contain no quote, backslash or line break.
-        msg = msg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        ' JavaScript turns it into a line break between the two parts. Both parts are
+        ' JavaScript-encoded inside a single-quoted JavaScript string, so a quote, backslash or
+        ' line break in them cannot end it.
+        msg = msg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg = msg & "</script>"
         'ページ(コントロール)に出力
         Response.Write(msg)

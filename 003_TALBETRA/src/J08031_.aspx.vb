@@ -328,7 +328,7 @@ Public Class J08031印
     ''' </summary>
     Private Sub JMsgBox(pMsg1 As String, pMsg2 As String)
         Dim wMsg As String = "<script language=javascript>"
-        wMsg = wMsg + "alert('" + pMsg1 + "\n" + pMsg2 + "');"
+        wMsg = wMsg + "alert('" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) + "\n" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) + "');"
         wMsg = wMsg + "</" + "script>"
         Response.Write(wMsg)
     End Sub

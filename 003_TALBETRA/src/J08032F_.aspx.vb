@@ -556,7 +556,7 @@ Public Class J08032F印
 
         Dim s As String
         s = "<script language=javascript>"
-        s = s & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        s = s & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         s = s & "</" & "script>"
         Response.Write(s)
 

@@ -660,7 +660,7 @@ Public Class J0804F印
         msg = "<script language=javascript>"
         ' In VB, "\n" is a plain backslash followed by n. JavaScript reads it as a line break
         ' between the two messages.
-        msg += "alert('" + pMsg1 + "\n" + pMsg2 + "');"
+        msg += "alert('" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) + "\n" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) + "');"
         msg += "<" & "/script>"
         Response.Write(msg)
 

@@ -339,7 +339,7 @@ Public Class J0804印
         msg = "<script language=javascript>"
         ' The \n is written into the script as is, and JavaScript reads it as a line break in the
         ' alert.
-        msg += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg += "<" & "/script>"
         Response.Write(msg)
 

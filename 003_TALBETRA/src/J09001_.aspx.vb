@@ -233,7 +233,7 @@ Public Class J09001印
         'メッセージボックス作成用文字列
         Dim strScript As String
         strScript = "<script language=javascript>"
-        strScript = strScript & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strScript = strScript & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strScript = strScript & "</script>"
 
         Response.Write(strScript)

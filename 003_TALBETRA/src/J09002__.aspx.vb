@@ -209,7 +209,7 @@ Public Class J09002公印
 
         Dim msg As String
         msg = "<script language=javascript>"
-        msg += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg += "<" & "/script>"
 
         Response.Write(msg)

@@ -197,7 +197,7 @@ Public Class J09004公印
     Private Sub JMsgBox(pMsg1 As String, pMsg2 As String)
         'スクリプト文の初期化
         Dim s As String = "<script language=javascript>"
-        s = s & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        s = s & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         s = s & "</script>"
         Response.Write(s)
     End Sub

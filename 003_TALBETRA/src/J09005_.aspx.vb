@@ -213,8 +213,8 @@ Public Class J09005印
 
         mstr = "<script language=javascript>"
         ' "\n" reaches the browser unchanged, and JavaScript splits the two messages onto two
-        ' lines. A single quote or line break in a message ends the string literal early.
-        mstr = mstr + "alert('" + pMsg1 + "\n" + pMsg2 + "');"
+        ' lines. Both messages are JavaScript-encoded, so a quote or line break cannot end it.
+        mstr = mstr + "alert('" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) + "\n" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) + "');"
         mstr = mstr + "</script>"
         Response.Write(mstr)
     End Sub

@@ -222,9 +222,9 @@ Public Class J09005公印
 
         mstr = "<script language=javascript>"
         ' VB does not interpret "\n", so the two characters reach the browser and JavaScript turns
-        ' them into a line break. A message containing a single quote or a line break would end
-        ' the string literal early.
-        mstr = mstr + "alert('" + pMsg1 + "\n" + pMsg2 + "');"
+        ' them into a line break. The messages are JavaScript-encoded, so a single quote or a
+        ' line break in them cannot end the string literal.
+        mstr = mstr + "alert('" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) + "\n" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) + "');"
         mstr = mstr + "</script>"
         Response.Write(mstr)
     End Sub

@@ -387,7 +387,7 @@ Public Class J090111印
 
         Dim Msga As String
         Msga = "<script language=javascript>"
-        Msga = Msga & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        Msga = Msga & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         Msga = Msga & "<" & "/script>"
         Response.Write(Msga)
 

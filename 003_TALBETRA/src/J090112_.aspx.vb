@@ -350,9 +350,9 @@ Partial Public Class J090112印
     '********************************************************************
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim strScript As String = "<script language=javascript>"
-        ' pMsg1 and pMsg2 go unchanged into a single-quoted script string, so they must hold no
-        ' quote or line break.
-        strScript += "alert('" + pMsg1 + "\n" + pMsg2 + "');"
+        ' pMsg1 and pMsg2 go JavaScript-encoded into a single-quoted script string, so a quote or
+        ' line break in them cannot end it.
+        strScript += "alert('" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) + "\n" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) + "');"
         strScript += "<" & "/script>"
         Response.Write(strScript)
     End Sub

@@ -333,7 +333,7 @@ Public Class J090122印
         Dim strScript As String = "<script language=javascript>"
         ' The \n is passed through to JavaScript, so the alert shows the two parts on separate
         ' lines.
-        strScript += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strScript += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strScript += "<" & "/script>"
         Response.Write(strScript)
     End Sub

@@ -257,7 +257,7 @@ Public Class J112印
     ''' <remarks></remarks>
     Private Sub JMsgBox(ByVal pMsg1 As String, pMsg2 As String)
         Dim script As String = "<script language=javascript>"
-        script += "alert('" + pMsg1 + "\n" + pMsg2 + "');"
+        script += "alert('" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) + "\n" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) + "');"
         script += "</script>"
         ' The script is written straight into the output, ahead of any page content.
         Response.Write(script)

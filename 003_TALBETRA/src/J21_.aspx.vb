@@ -199,7 +199,7 @@ Public Class J21印
 
         Dim JScript As String = "<script language=javascript>"
         ' The alert shows the method name, then the error text on a second line.
-        JScript &= "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        JScript &= "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         JScript &= "</script>"
         Response.Write(JScript)
 

@@ -158,7 +158,7 @@ Public Class JB405印
     End Function
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim jscript As String = "<script language=javascript>"
-        jscript &= "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        jscript &= "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         jscript &= "</script>"
         Response.Write(jscript)
     End Sub

@@ -355,7 +355,7 @@ Public Class JB522印
     ''' </summary>
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim tMsg As String = "<script language=javascript>"
-        tMsg += "alert('" + pMsg1 + "\n" + pMsg2 + "');"
+        tMsg += "alert('" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) + "\n" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) + "');"
         tMsg += "</script>"
         Response.Write(tMsg)
     End Sub

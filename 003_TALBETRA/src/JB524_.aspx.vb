@@ -373,7 +373,7 @@ Public Class JB524印
 
         msg = "<script language=javascript>"
         ' The "\n" stays inside the JavaScript string and becomes a line break in the alert.
-        msg += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg += "<" & "/script>"
         Response.Write(msg)
 

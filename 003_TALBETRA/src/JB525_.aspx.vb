@@ -304,10 +304,10 @@ Public Class JB525印
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
 
         ' Writes an alert script straight into the response. pMsg1 and pMsg2 go inside a
-        ' single-quoted JavaScript string without escaping.
+        ' single-quoted JavaScript string, JavaScript-encoded.
         Dim msg As String
         msg = "<script language=javascript>"
-        msg = msg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg = msg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg = msg & "<" & "/script>"
         Response.Write(msg)
 

@@ -319,7 +319,7 @@ Partial Public Class JB526印
         Dim strScript As String = "<script language=javascript>"
         ' The two parts are joined with a JavaScript newline escape, so the alert shows them on
         ' separate lines.
-        strScript += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strScript += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strScript += "</script>"
         Response.Write(strScript)
     End Sub

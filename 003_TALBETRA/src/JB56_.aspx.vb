@@ -194,7 +194,7 @@ Public Class JB56印
         Dim vMsg As String
         vMsg = "<script language=javascript>"
         ' The \n is a JavaScript escape that puts the two parts on separate lines.
-        vMsg += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        vMsg += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         vMsg += "</script>"
         Response.Write(vMsg)
     End Sub

@@ -187,7 +187,7 @@ Public Class JB57印
         Dim vMsg As String
         vMsg = "<script language=javascript>"
         ' \n becomes a line break inside the JavaScript alert.
-        vMsg += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        vMsg += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         vMsg += "</script>"
         Response.Write(vMsg)
     End Sub

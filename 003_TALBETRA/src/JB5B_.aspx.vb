@@ -194,7 +194,7 @@ Public Class JB5B印
     Private Sub JMsgBox(pMsg1 As String, pMsg2 As String)
         Dim sMsgBoxText As String
         sMsgBoxText = "<script language=javascript>"
-        sMsgBoxText += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        sMsgBoxText += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         sMsgBoxText += "<" & "/script>"
         Response.Write(sMsgBoxText)
     End Sub

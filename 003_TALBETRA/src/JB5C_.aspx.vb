@@ -225,7 +225,7 @@ Public Class JB5C印
 
         wMsg = "<script language=javascript>"
         ' \n is a JavaScript escape that puts title and message on separate lines of the alert.
-        wMsg = wMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        wMsg = wMsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         wMsg = wMsg & "</script>"
 
         Response.Write(wMsg)

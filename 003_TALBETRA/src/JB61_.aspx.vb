@@ -227,7 +227,7 @@ Public Class JB61印
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
 
         Dim m As String = "<script language=javascript>"
-        m = m + "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        m = m + "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         m = m + "</script>"
         Response.Write(m)
 

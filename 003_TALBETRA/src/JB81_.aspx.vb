@@ -222,7 +222,7 @@ Public Class JB81印
         ' the \n escape inside the script string.
         Dim o_show As String
         o_show = "<script language=javascript>"
-        o_show += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        o_show += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         o_show += "</script>"
         Response.Write(o_show)
     End Sub

@@ -202,7 +202,7 @@ Public Class JB82印
         Dim o_show As String
         o_show = "<script language=javascript>"
         ' The function name goes on the first alert line and the message on the second.
-        o_show += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        o_show += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         o_show += "</script>"
         Response.Write(o_show)
     End Sub

@@ -217,7 +217,7 @@ Partial Public Class JBB0印1
         Dim strMsg As String = "<script language=javascript>"
         ' VB keeps "\n" as two characters, which JavaScript reads as a line break. Title and
         ' message both sit inside one single-quoted string.
-        strMsg = strMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strMsg = strMsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strMsg = strMsg & "<" & "/script>"
         Response.Write(strMsg)
 

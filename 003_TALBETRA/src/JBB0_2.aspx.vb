@@ -243,7 +243,7 @@ Partial Public Class JBB0印2
         Dim strMsg As String = "<script language=javascript>"
         ' The two characters \n become a line break only in JavaScript. Title and message are
         ' placed together in one single-quoted string.
-        strMsg = strMsg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        strMsg = strMsg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strMsg = strMsg & "<" & "/script>"
         Response.Write(strMsg)
 

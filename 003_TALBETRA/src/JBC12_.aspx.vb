@@ -237,7 +237,7 @@ Public Class JBC12印
         '---------------------------------------------------------------------------------------
         msg = "<script language=javascript>"
         ' \n is a JavaScript escape, so the alert shows the two texts on separate lines.
-        msg += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg += "<" & "/script>"
 
         Response.Write(msg)

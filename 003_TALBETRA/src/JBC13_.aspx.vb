@@ -364,7 +364,7 @@ Public Class JBC13印
         ' string becomes a line break in the alert.
         Dim sb As String = "<script language=javascript>"
 
-        sb = sb & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        sb = sb & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         sb &= "</script>"
         Response.Write(sb)
     End Sub

@@ -230,7 +230,7 @@ Partial Public Class JBG公印
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim Msg As String
         Msg = "<script language=javascript>"
-        Msg += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        Msg += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         Msg += "<" & "/script>"
         Response.Write(Msg)
     End Sub

@@ -174,7 +174,7 @@ Partial Public Class JK41B公印
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
 
         Dim buf As String = "<script language=javascript>"
-        buf += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        buf += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         buf += "</script>"
 
         Response.Write(buf)

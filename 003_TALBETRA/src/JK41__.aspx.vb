@@ -216,7 +216,7 @@ Public Class JK41公印
     Private Sub JMsgBox(pMsg1 As String, pMsg2 As String)
         Dim strMBox As String
         strMBox = "<script language=javascript>" &
-            "alert('" & pMsg1 & "\n" & pMsg2 & "');" &
+            "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');" &
             "</script>"
         Response.Write(strMBox)
     End Sub

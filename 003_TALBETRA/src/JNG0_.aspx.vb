@@ -277,7 +277,7 @@ Public Class JNG0印
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         'メッセージボックス
         Dim msg As String = "<script language=javascript>"
-        msg = msg & "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        msg = msg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg = msg & "</script>"
         Response.Write(msg)
     End Sub

@@ -383,7 +383,7 @@ Public Class TALRORA11印
         Dim s As String
 
         s = "<script language=javascript>"
-        s += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        s += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         s += "</script>"
         Response.Write(s)
     End Sub

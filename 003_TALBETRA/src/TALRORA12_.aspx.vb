@@ -185,7 +185,7 @@ Public Class TALRORA12印
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim wMsg As String
         wMsg = "<script language=javascript>"
-        wMsg += "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        wMsg += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         wMsg += "</script>"
         Response.Write(wMsg)
     End Sub

@@ -228,7 +228,7 @@ Public Class TALRORA2印
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim s As String
         s = "<script language=javascript>"
-        s = s + "alert('" & pMsg1 & "\n" & pMsg2 & "');"
+        s = s + "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         s = s + "<" & "/script>"
         Response.Write(s)
     End Sub
