@@ -43,7 +43,7 @@ Partial Public Class J07025画
             ' becomes "0" because the last placeholder is a 0. Under a culture whose group
             ' separator is a comma, the grouped result passes IsNumeric and Decimal.Parse again,
             ' so running the check twice leaves a valid field unchanged.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         J0012.Text = StrConv(J0012.Text, vbNarrow, 0)
         If Not IsNumeric(J0012.Text) Then
@@ -52,7 +52,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0012
             End If
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0015.Text = StrConv(J0015.Text, vbNarrow, 0)
         If Not IsNumeric(J0015.Text) Then
@@ -61,7 +61,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0016.Text = StrConv(J0016.Text, vbNarrow, 0)
         If Not IsNumeric(J0016.Text) Then
@@ -70,7 +70,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0016
             End If
         Else
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         J0017.Text = StrConv(J0017.Text, vbNarrow, 0)
         If Not IsNumeric(J0017.Text) Then
@@ -79,7 +79,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0017
             End If
         Else
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
         J0031.Text = StrConv(J0031.Text, vbNarrow, 0)
         If Not IsNumeric(J0031.Text) Then
@@ -88,7 +88,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, vbNarrow, 0)
         If Not IsNumeric(J0032.Text) Then
@@ -97,7 +97,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0035.Text = StrConv(J0035.Text, vbNarrow, 0)
         If Not IsNumeric(J0035.Text) Then
@@ -106,7 +106,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         J0036.Text = StrConv(J0036.Text, vbNarrow, 0)
         If Not IsNumeric(J0036.Text) Then
@@ -115,7 +115,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0036
             End If
         Else
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         J0037.Text = StrConv(J0037.Text, vbNarrow, 0)
         If Not IsNumeric(J0037.Text) Then
@@ -124,7 +124,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0037
             End If
         Else
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
         J0051.Text = StrConv(J0051.Text, vbNarrow, 0)
         If Not IsNumeric(J0051.Text) Then
@@ -133,7 +133,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0051
             End If
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, vbNarrow, 0)
         If Not IsNumeric(J0052.Text) Then
@@ -142,7 +142,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0052
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0055.Text = StrConv(J0055.Text, vbNarrow, 0)
         If Not IsNumeric(J0055.Text) Then
@@ -151,7 +151,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0055
             End If
         Else
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         J0056.Text = StrConv(J0056.Text, vbNarrow, 0)
         If Not IsNumeric(J0056.Text) Then
@@ -160,7 +160,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0056
             End If
         Else
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         J0057.Text = StrConv(J0057.Text, vbNarrow, 0)
         If Not IsNumeric(J0057.Text) Then
@@ -169,7 +169,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0057
             End If
         Else
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
         J0071.Text = StrConv(J0071.Text, vbNarrow, 0)
         If Not IsNumeric(J0071.Text) Then
@@ -178,7 +178,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, vbNarrow, 0)
         If Not IsNumeric(J0072.Text) Then
@@ -187,7 +187,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, vbNarrow, 0)
         If Not IsNumeric(J0075.Text) Then
@@ -196,7 +196,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0075
             End If
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0076.Text = StrConv(J0076.Text, vbNarrow, 0)
         If Not IsNumeric(J0076.Text) Then
@@ -205,7 +205,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         J0091.Text = StrConv(J0091.Text, vbNarrow, 0)
         If Not IsNumeric(J0091.Text) Then
@@ -214,7 +214,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, vbNarrow, 0)
         If Not IsNumeric(J0092.Text) Then
@@ -223,7 +223,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, vbNarrow, 0)
         If Not IsNumeric(J0095.Text) Then
@@ -232,7 +232,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0096.Text = StrConv(J0096.Text, vbNarrow, 0)
         If Not IsNumeric(J0096.Text) Then
@@ -241,7 +241,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         J0111.Text = StrConv(J0111.Text, vbNarrow, 0)
         If Not IsNumeric(J0111.Text) Then
@@ -250,7 +250,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0111
             End If
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, vbNarrow, 0)
         If Not IsNumeric(J0112.Text) Then
@@ -259,7 +259,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0112
             End If
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, vbNarrow, 0)
         If Not IsNumeric(J0115.Text) Then
@@ -268,7 +268,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0115
             End If
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0116.Text = StrConv(J0116.Text, vbNarrow, 0)
         If Not IsNumeric(J0116.Text) Then
@@ -277,7 +277,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0116
             End If
         Else
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
         J0131.Text = StrConv(J0131.Text, vbNarrow, 0)
         If Not IsNumeric(J0131.Text) Then
@@ -286,7 +286,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0131
             End If
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, vbNarrow, 0)
         If Not IsNumeric(J0132.Text) Then
@@ -295,7 +295,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0132
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, vbNarrow, 0)
         If Not IsNumeric(J0135.Text) Then
@@ -304,7 +304,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0135
             End If
         Else
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0136.Text = StrConv(J0136.Text, vbNarrow, 0)
         If Not IsNumeric(J0136.Text) Then
@@ -313,7 +313,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0136
             End If
         Else
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         J0137.Text = StrConv(J0137.Text, vbNarrow, 0)
         If Not IsNumeric(J0137.Text) Then
@@ -322,7 +322,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0137
             End If
         Else
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         J0141.Text = StrConv(J0141.Text, vbNarrow, 0)
         If Not IsNumeric(J0141.Text) Then
@@ -331,7 +331,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0141
             End If
         Else
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         J0142.Text = StrConv(J0142.Text, vbNarrow, 0)
         If Not IsNumeric(J0142.Text) Then
@@ -340,7 +340,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0145.Text = StrConv(J0145.Text, vbNarrow, 0)
         If Not IsNumeric(J0145.Text) Then
@@ -349,7 +349,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0145
             End If
         Else
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         J0146.Text = StrConv(J0146.Text, vbNarrow, 0)
         If Not IsNumeric(J0146.Text) Then
@@ -358,7 +358,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0146
             End If
         Else
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         J0147.Text = StrConv(J0147.Text, vbNarrow, 0)
         If Not IsNumeric(J0147.Text) Then
@@ -367,7 +367,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0147
             End If
         Else
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         J0161.Text = StrConv(J0161.Text, vbNarrow, 0)
         If Not IsNumeric(J0161.Text) Then
@@ -376,7 +376,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0161
             End If
         Else
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         J0162.Text = StrConv(J0162.Text, vbNarrow, 0)
         If Not IsNumeric(J0162.Text) Then
@@ -385,7 +385,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0162
             End If
         Else
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         J0165.Text = StrConv(J0165.Text, vbNarrow, 0)
         If Not IsNumeric(J0165.Text) Then
@@ -394,7 +394,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0165
             End If
         Else
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         J0166.Text = StrConv(J0166.Text, vbNarrow, 0)
         If Not IsNumeric(J0166.Text) Then
@@ -403,7 +403,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0166
             End If
         Else
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         J0167.Text = StrConv(J0167.Text, vbNarrow, 0)
         If Not IsNumeric(J0167.Text) Then
@@ -412,7 +412,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0167
             End If
         Else
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         J0171.Text = StrConv(J0171.Text, vbNarrow, 0)
         If Not IsNumeric(J0171.Text) Then
@@ -421,7 +421,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, vbNarrow, 0)
         If Not IsNumeric(J0172.Text) Then
@@ -430,7 +430,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0175.Text = StrConv(J0175.Text, vbNarrow, 0)
         If Not IsNumeric(J0175.Text) Then
@@ -439,7 +439,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0176.Text = StrConv(J0176.Text, vbNarrow, 0)
         If Not IsNumeric(J0176.Text) Then
@@ -448,7 +448,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0176
             End If
         Else
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         J0177.Text = StrConv(J0177.Text, vbNarrow, 0)
         If Not IsNumeric(J0177.Text) Then
@@ -457,7 +457,7 @@ Partial Public Class J07025画
                 bRtn = True : siFocus = J0177
             End If
         Else
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text))
         End If
         ' All fields have been normalised before this point, so the user sees every invalid entry
         ' already replaced by 0, not just the first one.

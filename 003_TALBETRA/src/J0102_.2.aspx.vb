@@ -662,7 +662,7 @@ Public Class J0102画
         Else
             ' Reformats with thousands separators, so 1234567 becomes "1,234,567" and 0 stays "0".
             ' Decimal.Parse in the UPDATE accepts these separators.
-            J0082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0082.Text))
+            J0082.Text = String.Format("{0:###,###,###,##0}", CDec(J0082.Text))
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)
@@ -673,7 +673,7 @@ Public Class J0102画
                 objBox = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow, 0)
@@ -684,7 +684,7 @@ Public Class J0102画
                 objBox = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
 
         J0122.Text = StrConv(J0122.Text, VbStrConv.Narrow, 0)
@@ -695,7 +695,7 @@ Public Class J0102画
                 objBox = J0122
             End If
         Else
-            J0122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0122.Text))
+            J0122.Text = String.Format("{0:###,###,###,##0}", CDec(J0122.Text))
         End If
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow, 0)
@@ -706,7 +706,7 @@ Public Class J0102画
                 objBox = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
 
         ' Returns False so 登録ボタン_Click exits before opening a connection. Nothing is written when

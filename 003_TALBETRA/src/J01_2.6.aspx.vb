@@ -29,7 +29,7 @@ Partial Public Class J01画2
         Else
             ' The value is rounded to a whole number and regrouped, e.g. "1234567.6" becomes
             ' "1,235,568". Decimal.Parse in Sql_Update_Set_01 accepts the group separators.
-            J0021.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0021.Text))
+            J0021.Text = String.Format("{0:###,###,###,##0}", CDec(J0021.Text))
         End If
 
         J0022.Text = StrConv(J0022.Text, VbStrConv.Narrow, 0)
@@ -40,7 +40,7 @@ Partial Public Class J01画2
                 wFocus = CType(J0022, System.Web.UI.WebControls.TextBox)
             End If
         Else
-            J0022.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0022.Text))
+            J0022.Text = String.Format("{0:###,###,###,##0}", CDec(J0022.Text))
         End If
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow, 0)
@@ -51,7 +51,7 @@ Partial Public Class J01画2
                 wFocus = CType(J0032, System.Web.UI.WebControls.TextBox)
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
 
         '--- 20141210 集計上側(平成25年度)は文字を10文字(半角20文字)にカットする start
@@ -66,7 +66,7 @@ Partial Public Class J01画2
                 wFocus = CType(J0024, System.Web.UI.WebControls.TextBox)
             End If
         Else
-            J0024.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0024.Text))
+            J0024.Text = String.Format("{0:###,###,###,##0}", CDec(J0024.Text))
         End If
 
         J0034.Text = StrConv(J0034.Text, VbStrConv.Narrow, 0)
@@ -78,7 +78,7 @@ Partial Public Class J01画2
             End If
         Else
             ' This field is shown without group separators, e.g. 12345 stays "12345".
-            J0034.Text = String.Format("{0:0}", Decimal.Parse(J0034.Text))
+            J0034.Text = String.Format("{0:0}", CDec(J0034.Text))
         End If
 
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow, 0)
@@ -89,7 +89,7 @@ Partial Public Class J01画2
                 wFocus = CType(J0035, System.Web.UI.WebControls.TextBox)
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
 
         J0101.Text = StrConv(J0101.Text, VbStrConv.Narrow, 0)
@@ -100,7 +100,7 @@ Partial Public Class J01画2
                 wFocus = CType(J0101, System.Web.UI.WebControls.TextBox)
             End If
         Else
-            J0101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0101.Text))
+            J0101.Text = String.Format("{0:###,###,###,##0}", CDec(J0101.Text))
         End If
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow, 0)
@@ -111,7 +111,7 @@ Partial Public Class J01画2
                 wFocus = CType(J0131, System.Web.UI.WebControls.TextBox)
             End If
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
 
         J0134.Text = StrConv(J0134.Text, VbStrConv.Narrow, 0)
@@ -122,7 +122,7 @@ Partial Public Class J01画2
                 wFocus = CType(J0134, System.Web.UI.WebControls.TextBox)
             End If
         Else
-            J0134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0134.Text))
+            J0134.Text = String.Format("{0:###,###,###,##0}", CDec(J0134.Text))
         End If
 
         '--- 20141210 集計上側(平成25年度)は文字を10文字(半角20文字)にカットする start
@@ -137,7 +137,7 @@ Partial Public Class J01画2
                 wFocus = CType(J0133, System.Web.UI.WebControls.TextBox)
             End If
         Else
-            J0133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0133.Text))
+            J0133.Text = String.Format("{0:###,###,###,##0}", CDec(J0133.Text))
         End If
 
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow, 0)
@@ -148,7 +148,7 @@ Partial Public Class J01画2
                 wFocus = CType(J0136, System.Web.UI.WebControls.TextBox)
             End If
         Else
-            J0136.Text = String.Format("{0:0}", Decimal.Parse(J0136.Text))
+            J0136.Text = String.Format("{0:0}", CDec(J0136.Text))
         End If
 
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow, 0)
@@ -159,7 +159,7 @@ Partial Public Class J01画2
                 wFocus = CType(J0137, System.Web.UI.WebControls.TextBox)
             End If
         Else
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
 
         J0160.Text = StrConv(J0160.Text, VbStrConv.Narrow, 0)
@@ -171,7 +171,7 @@ Partial Public Class J01画2
             End If
         Else
             ' This field is also shown ungrouped as a whole number, e.g. 7.4 becomes "7".
-            J0160.Text = String.Format("{0:##0}", Decimal.Parse(J0160.Text))
+            J0160.Text = String.Format("{0:##0}", CDec(J0160.Text))
         End If
 
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow, 0)
@@ -182,7 +182,7 @@ Partial Public Class J01画2
                 wFocus = CType(J0052, System.Web.UI.WebControls.TextBox)
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
 
         J0082.Text = StrConv(J0082.Text, VbStrConv.Narrow, 0)
@@ -193,7 +193,7 @@ Partial Public Class J01画2
                 wFocus = CType(J0082, System.Web.UI.WebControls.TextBox)
             End If
         Else
-            J0082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0082.Text))
+            J0082.Text = String.Format("{0:###,###,###,##0}", CDec(J0082.Text))
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)
@@ -204,7 +204,7 @@ Partial Public Class J01画2
                 wFocus = CType(J0092, System.Web.UI.WebControls.TextBox)
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow, 0)
@@ -215,7 +215,7 @@ Partial Public Class J01画2
                 wFocus = CType(J0142, System.Web.UI.WebControls.TextBox)
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
 
         J0122.Text = StrConv(J0122.Text, VbStrConv.Narrow, 0)
@@ -226,7 +226,7 @@ Partial Public Class J01画2
                 wFocus = CType(J0122, System.Web.UI.WebControls.TextBox)
             End If
         Else
-            J0122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0122.Text))
+            J0122.Text = String.Format("{0:###,###,###,##0}", CDec(J0122.Text))
         End If
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow, 0)
@@ -237,7 +237,7 @@ Partial Public Class J01画2
                 wFocus = CType(J0172, System.Web.UI.WebControls.TextBox)
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
 
         If wErr = True Then

@@ -422,7 +422,7 @@ Public Class J01公画
                 pControl = J0082
             End If
         Else
-            J0082.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(J0082.Text))
+            J0082.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0082.Text))
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)
@@ -433,7 +433,7 @@ Public Class J01公画
                 pControl = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0092.Text))
         End If
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow, 0)
@@ -444,7 +444,7 @@ Public Class J01公画
                 pControl = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0142.Text))
         End If
 
         J0122.Text = StrConv(J0122.Text, VbStrConv.Narrow, 0)
@@ -455,7 +455,7 @@ Public Class J01公画
                 pControl = J0122
             End If
         Else
-            J0122.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(J0122.Text))
+            J0122.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0122.Text))
         End If
 
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow, 0)
@@ -466,7 +466,7 @@ Public Class J01公画
                 pControl = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0171.Text))
         End If
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow, 0)
@@ -477,7 +477,7 @@ Public Class J01公画
                 pControl = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0172.Text))
         End If
 
         If chk_flg = True Then

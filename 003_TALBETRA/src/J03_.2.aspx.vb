@@ -537,7 +537,7 @@ Partial Public Class J03画
         Else
             ' Valid input is reformatted, for example "1200" to "1,200". A fraction is rounded in
             ' the display, as 12.4 to "12", and that rounded text is what gets saved.
-            J0011.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text)))
+            J0011.Text = (String.Format("{0:###,###,###,##0}", CDec(J0011.Text)))
 
         End If
 
@@ -549,7 +549,7 @@ Partial Public Class J03画
                 tb = J0012
             End If
         Else
-            J0012.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text)))
+            J0012.Text = (String.Format("{0:###,###,###,##0}", CDec(J0012.Text)))
 
         End If
 
@@ -561,7 +561,7 @@ Partial Public Class J03画
                 tb = J0021
             End If
         Else
-            J0021.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0021.Text)))
+            J0021.Text = (String.Format("{0:###,###,###,##0}", CDec(J0021.Text)))
 
         End If
 
@@ -573,7 +573,7 @@ Partial Public Class J03画
                 tb = J0022
             End If
         Else
-            J0022.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0022.Text)))
+            J0022.Text = (String.Format("{0:###,###,###,##0}", CDec(J0022.Text)))
 
         End If
 
@@ -585,7 +585,7 @@ Partial Public Class J03画
                 tb = J0031
             End If
         Else
-            J0031.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text)))
+            J0031.Text = (String.Format("{0:###,###,###,##0}", CDec(J0031.Text)))
 
         End If
 
@@ -597,7 +597,7 @@ Partial Public Class J03画
                 tb = J0032
             End If
         Else
-            J0032.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text)))
+            J0032.Text = (String.Format("{0:###,###,###,##0}", CDec(J0032.Text)))
 
         End If
 
@@ -609,7 +609,7 @@ Partial Public Class J03画
                 tb = J0041
             End If
         Else
-            J0041.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0041.Text)))
+            J0041.Text = (String.Format("{0:###,###,###,##0}", CDec(J0041.Text)))
 
         End If
 
@@ -621,7 +621,7 @@ Partial Public Class J03画
                 tb = J0042
             End If
         Else
-            J0042.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0042.Text)))
+            J0042.Text = (String.Format("{0:###,###,###,##0}", CDec(J0042.Text)))
 
         End If
 
@@ -633,7 +633,7 @@ Partial Public Class J03画
                 tb = J0061
             End If
         Else
-            J0061.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0061.Text)))
+            J0061.Text = (String.Format("{0:###,###,###,##0}", CDec(J0061.Text)))
 
         End If
 
@@ -645,7 +645,7 @@ Partial Public Class J03画
                 tb = J0062
             End If
         Else
-            J0062.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0062.Text)))
+            J0062.Text = (String.Format("{0:###,###,###,##0}", CDec(J0062.Text)))
 
         End If
 
@@ -657,7 +657,7 @@ Partial Public Class J03画
                 tb = J0071
             End If
         Else
-            J0071.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text)))
+            J0071.Text = (String.Format("{0:###,###,###,##0}", CDec(J0071.Text)))
 
         End If
 
@@ -669,7 +669,7 @@ Partial Public Class J03画
                 tb = J0072
             End If
         Else
-            J0072.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text)))
+            J0072.Text = (String.Format("{0:###,###,###,##0}", CDec(J0072.Text)))
 
         End If
 
@@ -681,7 +681,7 @@ Partial Public Class J03画
                 tb = J0081
             End If
         Else
-            J0081.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0081.Text)))
+            J0081.Text = (String.Format("{0:###,###,###,##0}", CDec(J0081.Text)))
 
         End If
 
@@ -693,7 +693,7 @@ Partial Public Class J03画
                 tb = J0082
             End If
         Else
-            J0082.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0082.Text)))
+            J0082.Text = (String.Format("{0:###,###,###,##0}", CDec(J0082.Text)))
 
         End If
 
@@ -705,7 +705,7 @@ Partial Public Class J03画
                 tb = J0091
             End If
         Else
-            J0091.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text)))
+            J0091.Text = (String.Format("{0:###,###,###,##0}", CDec(J0091.Text)))
 
         End If
 
@@ -717,7 +717,7 @@ Partial Public Class J03画
                 tb = J0092
             End If
         Else
-            J0092.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text)))
+            J0092.Text = (String.Format("{0:###,###,###,##0}", CDec(J0092.Text)))
 
         End If
 
@@ -729,7 +729,7 @@ Partial Public Class J03画
                 tb = J0101
             End If
         Else
-            J0101.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0101.Text)))
+            J0101.Text = (String.Format("{0:###,###,###,##0}", CDec(J0101.Text)))
 
         End If
 
@@ -741,7 +741,7 @@ Partial Public Class J03画
                 tb = J0102
             End If
         Else
-            J0102.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0102.Text)))
+            J0102.Text = (String.Format("{0:###,###,###,##0}", CDec(J0102.Text)))
 
         End If
 
@@ -753,7 +753,7 @@ Partial Public Class J03画
                 tb = J0111
             End If
         Else
-            J0111.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text)))
+            J0111.Text = (String.Format("{0:###,###,###,##0}", CDec(J0111.Text)))
 
         End If
 
@@ -765,7 +765,7 @@ Partial Public Class J03画
                 tb = J0112
             End If
         Else
-            J0112.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text)))
+            J0112.Text = (String.Format("{0:###,###,###,##0}", CDec(J0112.Text)))
 
         End If
 
@@ -777,7 +777,7 @@ Partial Public Class J03画
                 tb = J0121
             End If
         Else
-            J0121.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0121.Text)))
+            J0121.Text = (String.Format("{0:###,###,###,##0}", CDec(J0121.Text)))
 
         End If
 
@@ -789,7 +789,7 @@ Partial Public Class J03画
                 tb = J0122
             End If
         Else
-            J0122.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0122.Text)))
+            J0122.Text = (String.Format("{0:###,###,###,##0}", CDec(J0122.Text)))
 
         End If
 
@@ -801,7 +801,7 @@ Partial Public Class J03画
                 tb = J0131
             End If
         Else
-            J0131.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text)))
+            J0131.Text = (String.Format("{0:###,###,###,##0}", CDec(J0131.Text)))
 
         End If
 
@@ -813,7 +813,7 @@ Partial Public Class J03画
                 tb = J0132
             End If
         Else
-            J0132.Text = (String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text)))
+            J0132.Text = (String.Format("{0:###,###,###,##0}", CDec(J0132.Text)))
 
         End If
 

@@ -53,7 +53,7 @@ Partial Public Class J04画
             ' "12,345", 1234.7 becomes "1,235", -5 becomes "-5". There is no range check, so
             ' negative counts pass. Separators come from the current culture, since no format
             ' provider is given.
-            J001101.Text = String.Format("{0:##,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:##,##0}", CDec(J001101.Text))
         End If
 
         ' J0012xx, J0013xx and J0015xx are only cut to their MaxLength. They are not narrowed,
@@ -73,7 +73,7 @@ Partial Public Class J04画
         Else
             ' Same output as "##,##0" on J0011xx. This field also takes whole numbers only, so a
             ' fraction such as 2.6 is shown as "3".
-            J001401.Text = String.Format("{0:#,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:#,##0}", CDec(J001401.Text))
         End If
 
         ' Only cut to length, like J001201. The field after it, J001601, is the one with the
@@ -92,7 +92,7 @@ Partial Public Class J04画
             ' One decimal place and no grouping: 3.14 becomes "3.1", 12 becomes "12.0", 1234.56
             ' becomes "1234.6". The "#0" keeps a leading zero, so 0.4 becomes "0.4" rather than
             ' ".4".
-            J001601.Text = String.Format("{0:#0.0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:#0.0}", CDec(J001601.Text))
         End If
 
         ' The numeric fields are never cut to MaxLength, and the formats add separators, so the
@@ -107,7 +107,7 @@ Partial Public Class J04画
         Else
             ' The longer pattern only repeats the group, so 1234567 becomes "1,234,567", exactly
             ' as "#,##0" would give. It sets no limit on the number of digits.
-            J001801.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001801.Text))
+            J001801.Text = String.Format("{0:###,###,###,##0}", CDec(J001801.Text))
         End If
 
         ' Row 02 repeats row 01 field for field with suffix 02. Each of the 20 rows and J0210
@@ -122,7 +122,7 @@ Partial Public Class J04画
                 ctlFocus = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:##,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:##,##0}", CDec(J001102.Text))
         End If
 
         J001202.Text = cm.StrCut(J001202.Text, J001202.MaxLength)   '女子定員
@@ -135,7 +135,7 @@ Partial Public Class J04画
                 ctlFocus = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:#,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:#,##0}", CDec(J001402.Text))
         End If
 
         J001502.Text = cm.StrCut(J001502.Text, J001502.MaxLength)   '志願倍率
@@ -147,7 +147,7 @@ Partial Public Class J04画
                 ctlFocus = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:#0.0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:#0.0}", CDec(J001602.Text))
         End If
 
         J001802.Text = StrConv(J001802.Text, VbStrConv.Narrow)
@@ -158,7 +158,7 @@ Partial Public Class J04画
                 ctlFocus = J001802
             End If
         Else
-            J001802.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001802.Text))
+            J001802.Text = String.Format("{0:###,###,###,##0}", CDec(J001802.Text))
         End If
 
 
@@ -171,7 +171,7 @@ Partial Public Class J04画
                 ctlFocus = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:##,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:##,##0}", CDec(J001103.Text))
         End If
 
         J001203.Text = cm.StrCut(J001203.Text, J001203.MaxLength)   '女子定員
@@ -184,7 +184,7 @@ Partial Public Class J04画
                 ctlFocus = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:#,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:#,##0}", CDec(J001403.Text))
         End If
 
         J001503.Text = cm.StrCut(J001503.Text, J001503.MaxLength)   '志願倍率
@@ -196,7 +196,7 @@ Partial Public Class J04画
                 ctlFocus = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:#0.0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:#0.0}", CDec(J001603.Text))
         End If
 
         J001803.Text = StrConv(J001803.Text, VbStrConv.Narrow)
@@ -207,7 +207,7 @@ Partial Public Class J04画
                 ctlFocus = J001803
             End If
         Else
-            J001803.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001803.Text))
+            J001803.Text = String.Format("{0:###,###,###,##0}", CDec(J001803.Text))
         End If
 
 
@@ -220,7 +220,7 @@ Partial Public Class J04画
                 ctlFocus = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:##,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:##,##0}", CDec(J001104.Text))
         End If
 
         J001204.Text = cm.StrCut(J001204.Text, J001204.MaxLength)   '女子定員
@@ -233,7 +233,7 @@ Partial Public Class J04画
                 ctlFocus = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:#,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:#,##0}", CDec(J001404.Text))
         End If
 
         J001504.Text = cm.StrCut(J001504.Text, J001504.MaxLength)   '志願倍率
@@ -245,7 +245,7 @@ Partial Public Class J04画
                 ctlFocus = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:#0.0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:#0.0}", CDec(J001604.Text))
         End If
 
         J001804.Text = StrConv(J001804.Text, VbStrConv.Narrow)
@@ -256,7 +256,7 @@ Partial Public Class J04画
                 ctlFocus = J001804
             End If
         Else
-            J001804.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001804.Text))
+            J001804.Text = String.Format("{0:###,###,###,##0}", CDec(J001804.Text))
         End If
 
 
@@ -269,7 +269,7 @@ Partial Public Class J04画
                 ctlFocus = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:##,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:##,##0}", CDec(J001105.Text))
         End If
 
         J001205.Text = cm.StrCut(J001205.Text, J001205.MaxLength)   '女子定員
@@ -282,7 +282,7 @@ Partial Public Class J04画
                 ctlFocus = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:#,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:#,##0}", CDec(J001405.Text))
         End If
 
         J001505.Text = cm.StrCut(J001505.Text, J001505.MaxLength)   '志願倍率
@@ -294,7 +294,7 @@ Partial Public Class J04画
                 ctlFocus = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:#0.0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:#0.0}", CDec(J001605.Text))
         End If
 
         J001805.Text = StrConv(J001805.Text, VbStrConv.Narrow)
@@ -305,7 +305,7 @@ Partial Public Class J04画
                 ctlFocus = J001805
             End If
         Else
-            J001805.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001805.Text))
+            J001805.Text = String.Format("{0:###,###,###,##0}", CDec(J001805.Text))
         End If
 
 
@@ -319,7 +319,7 @@ Partial Public Class J04画
                 ctlFocus = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:##,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:##,##0}", CDec(J001106.Text))
         End If
 
         J001206.Text = cm.StrCut(J001206.Text, J001206.MaxLength)   '女子定員
@@ -332,7 +332,7 @@ Partial Public Class J04画
                 ctlFocus = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:#,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:#,##0}", CDec(J001406.Text))
         End If
 
         J001506.Text = cm.StrCut(J001506.Text, J001506.MaxLength)   '志願倍率
@@ -344,7 +344,7 @@ Partial Public Class J04画
                 ctlFocus = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:#0.0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:#0.0}", CDec(J001606.Text))
         End If
 
         J001806.Text = StrConv(J001806.Text, VbStrConv.Narrow)
@@ -355,7 +355,7 @@ Partial Public Class J04画
                 ctlFocus = J001806
             End If
         Else
-            J001806.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001806.Text))
+            J001806.Text = String.Format("{0:###,###,###,##0}", CDec(J001806.Text))
         End If
 
 
@@ -368,7 +368,7 @@ Partial Public Class J04画
                 ctlFocus = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:##,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:##,##0}", CDec(J001107.Text))
         End If
 
         J001207.Text = cm.StrCut(J001207.Text, J001207.MaxLength)   '女子定員
@@ -381,7 +381,7 @@ Partial Public Class J04画
                 ctlFocus = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:#,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:#,##0}", CDec(J001407.Text))
         End If
 
         J001507.Text = cm.StrCut(J001507.Text, J001507.MaxLength)   '志願倍率
@@ -393,7 +393,7 @@ Partial Public Class J04画
                 ctlFocus = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:#0.0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:#0.0}", CDec(J001607.Text))
         End If
 
         J001807.Text = StrConv(J001807.Text, VbStrConv.Narrow)
@@ -404,7 +404,7 @@ Partial Public Class J04画
                 ctlFocus = J001807
             End If
         Else
-            J001807.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001807.Text))
+            J001807.Text = String.Format("{0:###,###,###,##0}", CDec(J001807.Text))
         End If
 
 
@@ -417,7 +417,7 @@ Partial Public Class J04画
                 ctlFocus = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:##,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:##,##0}", CDec(J001108.Text))
         End If
 
         J001208.Text = cm.StrCut(J001208.Text, J001208.MaxLength)   '女子定員
@@ -430,7 +430,7 @@ Partial Public Class J04画
                 ctlFocus = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:#,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:#,##0}", CDec(J001408.Text))
         End If
 
         J001508.Text = cm.StrCut(J001508.Text, J001508.MaxLength)   '志願倍率
@@ -442,7 +442,7 @@ Partial Public Class J04画
                 ctlFocus = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:#0.0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:#0.0}", CDec(J001608.Text))
         End If
 
         J001808.Text = StrConv(J001808.Text, VbStrConv.Narrow)
@@ -453,7 +453,7 @@ Partial Public Class J04画
                 ctlFocus = J001808
             End If
         Else
-            J001808.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001808.Text))
+            J001808.Text = String.Format("{0:###,###,###,##0}", CDec(J001808.Text))
         End If
 
 
@@ -466,7 +466,7 @@ Partial Public Class J04画
                 ctlFocus = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:##,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:##,##0}", CDec(J001109.Text))
         End If
 
         J001209.Text = cm.StrCut(J001209.Text, J001209.MaxLength)   '女子定員
@@ -479,7 +479,7 @@ Partial Public Class J04画
                 ctlFocus = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:#,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:#,##0}", CDec(J001409.Text))
         End If
 
         J001509.Text = cm.StrCut(J001509.Text, J001509.MaxLength)   '志願倍率
@@ -491,7 +491,7 @@ Partial Public Class J04画
                 ctlFocus = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:#0.0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:#0.0}", CDec(J001609.Text))
         End If
 
         J001809.Text = StrConv(J001809.Text, VbStrConv.Narrow)
@@ -502,7 +502,7 @@ Partial Public Class J04画
                 ctlFocus = J001809
             End If
         Else
-            J001809.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001809.Text))
+            J001809.Text = String.Format("{0:###,###,###,##0}", CDec(J001809.Text))
         End If
 
 
@@ -515,7 +515,7 @@ Partial Public Class J04画
                 ctlFocus = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:##,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:##,##0}", CDec(J001110.Text))
         End If
 
         J001210.Text = cm.StrCut(J001210.Text, J001210.MaxLength)   '女子定員
@@ -528,7 +528,7 @@ Partial Public Class J04画
                 ctlFocus = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:#,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:#,##0}", CDec(J001410.Text))
         End If
 
         J001510.Text = cm.StrCut(J001510.Text, J001510.MaxLength)   '志願倍率
@@ -540,7 +540,7 @@ Partial Public Class J04画
                 ctlFocus = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:#0.0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:#0.0}", CDec(J001610.Text))
         End If
 
         J001810.Text = StrConv(J001810.Text, VbStrConv.Narrow)
@@ -551,7 +551,7 @@ Partial Public Class J04画
                 ctlFocus = J001810
             End If
         Else
-            J001810.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001810.Text))
+            J001810.Text = String.Format("{0:###,###,###,##0}", CDec(J001810.Text))
         End If
 
 
@@ -564,7 +564,7 @@ Partial Public Class J04画
                 ctlFocus = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:##,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:##,##0}", CDec(J001111.Text))
         End If
 
         J001211.Text = cm.StrCut(J001211.Text, J001211.MaxLength)   '女子定員
@@ -577,7 +577,7 @@ Partial Public Class J04画
                 ctlFocus = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:#,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:#,##0}", CDec(J001411.Text))
         End If
 
         J001511.Text = cm.StrCut(J001511.Text, J001511.MaxLength)   '志願倍率
@@ -589,7 +589,7 @@ Partial Public Class J04画
                 ctlFocus = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:#0.0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:#0.0}", CDec(J001611.Text))
         End If
 
         J001811.Text = StrConv(J001811.Text, VbStrConv.Narrow)
@@ -600,7 +600,7 @@ Partial Public Class J04画
                 ctlFocus = J001811
             End If
         Else
-            J001811.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001811.Text))
+            J001811.Text = String.Format("{0:###,###,###,##0}", CDec(J001811.Text))
         End If
 
 
@@ -613,7 +613,7 @@ Partial Public Class J04画
                 ctlFocus = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:##,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:##,##0}", CDec(J001112.Text))
         End If
 
         J001212.Text = cm.StrCut(J001212.Text, J001212.MaxLength)   '女子定員
@@ -626,7 +626,7 @@ Partial Public Class J04画
                 ctlFocus = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:#,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:#,##0}", CDec(J001412.Text))
         End If
 
         J001512.Text = cm.StrCut(J001512.Text, J001512.MaxLength)   '志願倍率
@@ -638,7 +638,7 @@ Partial Public Class J04画
                 ctlFocus = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:#0.0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:#0.0}", CDec(J001612.Text))
         End If
 
         J001812.Text = StrConv(J001812.Text, VbStrConv.Narrow)
@@ -649,7 +649,7 @@ Partial Public Class J04画
                 ctlFocus = J001812
             End If
         Else
-            J001812.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001812.Text))
+            J001812.Text = String.Format("{0:###,###,###,##0}", CDec(J001812.Text))
         End If
 
 
@@ -662,7 +662,7 @@ Partial Public Class J04画
                 ctlFocus = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:##,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:##,##0}", CDec(J001113.Text))
         End If
 
         J001213.Text = cm.StrCut(J001213.Text, J001213.MaxLength)   '女子定員
@@ -675,7 +675,7 @@ Partial Public Class J04画
                 ctlFocus = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:#,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:#,##0}", CDec(J001413.Text))
         End If
 
         J001513.Text = cm.StrCut(J001513.Text, J001513.MaxLength)   '志願倍率
@@ -687,7 +687,7 @@ Partial Public Class J04画
                 ctlFocus = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:#0.0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:#0.0}", CDec(J001613.Text))
         End If
 
         J001813.Text = StrConv(J001813.Text, VbStrConv.Narrow)
@@ -698,7 +698,7 @@ Partial Public Class J04画
                 ctlFocus = J001813
             End If
         Else
-            J001813.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001813.Text))
+            J001813.Text = String.Format("{0:###,###,###,##0}", CDec(J001813.Text))
         End If
 
 
@@ -711,7 +711,7 @@ Partial Public Class J04画
                 ctlFocus = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:##,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:##,##0}", CDec(J001114.Text))
         End If
 
         J001214.Text = cm.StrCut(J001214.Text, J001214.MaxLength)   '女子定員
@@ -724,7 +724,7 @@ Partial Public Class J04画
                 ctlFocus = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:#,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:#,##0}", CDec(J001414.Text))
         End If
 
         J001514.Text = cm.StrCut(J001514.Text, J001514.MaxLength)   '志願倍率
@@ -736,7 +736,7 @@ Partial Public Class J04画
                 ctlFocus = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:#0.0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:#0.0}", CDec(J001614.Text))
         End If
 
         J001814.Text = StrConv(J001814.Text, VbStrConv.Narrow)
@@ -747,7 +747,7 @@ Partial Public Class J04画
                 ctlFocus = J001814
             End If
         Else
-            J001814.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001814.Text))
+            J001814.Text = String.Format("{0:###,###,###,##0}", CDec(J001814.Text))
         End If
 
         J001015.Text = cm.StrCut(J001015.Text, J001015.MaxLength)  '男子定員
@@ -759,7 +759,7 @@ Partial Public Class J04画
                 ctlFocus = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:##,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:##,##0}", CDec(J001115.Text))
         End If
 
         J001215.Text = cm.StrCut(J001215.Text, J001215.MaxLength)   '女子定員
@@ -772,7 +772,7 @@ Partial Public Class J04画
                 ctlFocus = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:#,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:#,##0}", CDec(J001415.Text))
         End If
 
         J001515.Text = cm.StrCut(J001515.Text, J001515.MaxLength)   '志願倍率
@@ -784,7 +784,7 @@ Partial Public Class J04画
                 ctlFocus = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:#0.0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:#0.0}", CDec(J001615.Text))
         End If
 
         J001815.Text = StrConv(J001815.Text, VbStrConv.Narrow)
@@ -795,7 +795,7 @@ Partial Public Class J04画
                 ctlFocus = J001815
             End If
         Else
-            J001815.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001815.Text))
+            J001815.Text = String.Format("{0:###,###,###,##0}", CDec(J001815.Text))
         End If
 
 
@@ -808,7 +808,7 @@ Partial Public Class J04画
                 ctlFocus = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:##,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:##,##0}", CDec(J001116.Text))
         End If
 
         J001216.Text = cm.StrCut(J001216.Text, J001216.MaxLength)   '女子定員
@@ -821,7 +821,7 @@ Partial Public Class J04画
                 ctlFocus = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:#,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:#,##0}", CDec(J001416.Text))
         End If
 
         J001516.Text = cm.StrCut(J001516.Text, J001516.MaxLength)   '志願倍率
@@ -833,7 +833,7 @@ Partial Public Class J04画
                 ctlFocus = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:#0.0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:#0.0}", CDec(J001616.Text))
         End If
 
         J001816.Text = StrConv(J001816.Text, VbStrConv.Narrow)
@@ -844,7 +844,7 @@ Partial Public Class J04画
                 ctlFocus = J001816
             End If
         Else
-            J001816.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001816.Text))
+            J001816.Text = String.Format("{0:###,###,###,##0}", CDec(J001816.Text))
         End If
 
 
@@ -857,7 +857,7 @@ Partial Public Class J04画
                 ctlFocus = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:##,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:##,##0}", CDec(J001117.Text))
         End If
 
         J001217.Text = cm.StrCut(J001217.Text, J001217.MaxLength)   '女子定員
@@ -870,7 +870,7 @@ Partial Public Class J04画
                 ctlFocus = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:#,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:#,##0}", CDec(J001417.Text))
         End If
 
         J001517.Text = cm.StrCut(J001517.Text, J001517.MaxLength)   '志願倍率
@@ -882,7 +882,7 @@ Partial Public Class J04画
                 ctlFocus = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:#0.0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:#0.0}", CDec(J001617.Text))
         End If
 
         J001817.Text = StrConv(J001817.Text, VbStrConv.Narrow)
@@ -893,7 +893,7 @@ Partial Public Class J04画
                 ctlFocus = J001817
             End If
         Else
-            J001817.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001817.Text))
+            J001817.Text = String.Format("{0:###,###,###,##0}", CDec(J001817.Text))
         End If
 
 
@@ -906,7 +906,7 @@ Partial Public Class J04画
                 ctlFocus = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:##,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:##,##0}", CDec(J001118.Text))
         End If
 
         J001218.Text = cm.StrCut(J001218.Text, J001218.MaxLength)   '女子定員
@@ -919,7 +919,7 @@ Partial Public Class J04画
                 ctlFocus = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:#,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:#,##0}", CDec(J001418.Text))
         End If
 
         J001518.Text = cm.StrCut(J001518.Text, J001518.MaxLength)   '志願倍率
@@ -931,7 +931,7 @@ Partial Public Class J04画
                 ctlFocus = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:#0.0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:#0.0}", CDec(J001618.Text))
         End If
 
         J001818.Text = StrConv(J001818.Text, VbStrConv.Narrow)
@@ -942,7 +942,7 @@ Partial Public Class J04画
                 ctlFocus = J001818
             End If
         Else
-            J001818.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001818.Text))
+            J001818.Text = String.Format("{0:###,###,###,##0}", CDec(J001818.Text))
         End If
 
 
@@ -955,7 +955,7 @@ Partial Public Class J04画
                 ctlFocus = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:##,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:##,##0}", CDec(J001119.Text))
         End If
 
         J001219.Text = cm.StrCut(J001219.Text, J001219.MaxLength)   '女子定員
@@ -968,7 +968,7 @@ Partial Public Class J04画
                 ctlFocus = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:#,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:#,##0}", CDec(J001419.Text))
         End If
 
         J001519.Text = cm.StrCut(J001519.Text, J001519.MaxLength)   '志願倍率
@@ -980,7 +980,7 @@ Partial Public Class J04画
                 ctlFocus = J001619
             End If
         Else
-            J001619.Text = String.Format("{0:#0.0}", Decimal.Parse(J001619.Text))
+            J001619.Text = String.Format("{0:#0.0}", CDec(J001619.Text))
         End If
 
         J001819.Text = StrConv(J001819.Text, VbStrConv.Narrow)
@@ -991,7 +991,7 @@ Partial Public Class J04画
                 ctlFocus = J001819
             End If
         Else
-            J001819.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001819.Text))
+            J001819.Text = String.Format("{0:###,###,###,##0}", CDec(J001819.Text))
         End If
 
 
@@ -1006,7 +1006,7 @@ Partial Public Class J04画
                 ctlFocus = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:##,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:##,##0}", CDec(J001120.Text))
         End If
 
         J001220.Text = cm.StrCut(J001220.Text, J001220.MaxLength)   '女子定員
@@ -1019,7 +1019,7 @@ Partial Public Class J04画
                 ctlFocus = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:#,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:#,##0}", CDec(J001420.Text))
         End If
 
         J001520.Text = cm.StrCut(J001520.Text, J001520.MaxLength)   '志願倍率
@@ -1031,7 +1031,7 @@ Partial Public Class J04画
                 ctlFocus = J001620
             End If
         Else
-            J001620.Text = String.Format("{0:#0.0}", Decimal.Parse(J001620.Text))
+            J001620.Text = String.Format("{0:#0.0}", CDec(J001620.Text))
         End If
 
         J001820.Text = StrConv(J001820.Text, VbStrConv.Narrow)
@@ -1042,7 +1042,7 @@ Partial Public Class J04画
                 ctlFocus = J001820
             End If
         Else
-            J001820.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001820.Text))
+            J001820.Text = String.Format("{0:###,###,###,##0}", CDec(J001820.Text))
         End If
 
 
@@ -1058,7 +1058,7 @@ Partial Public Class J04画
             End If
         Else
             ' Same integer grouping as the J0011xx fields: 1234 becomes "1,234".
-            J0210.Text = String.Format("{0:##,##0}", Decimal.Parse(J0210.Text))
+            J0210.Text = String.Format("{0:##,##0}", CDec(J0210.Text))
         End If
 
 

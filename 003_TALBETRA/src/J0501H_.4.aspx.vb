@@ -48,7 +48,7 @@ Partial Public Class J0501H画
             ' -1500 becomes "-1,500", and 0 stays "0" because of the final 0 placeholder. Digits
             ' beyond the placeholders still print, grouped the same way, and the separator comes
             ' from the current culture.
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         ' Same three steps as the block above, in the same order: narrow the width, test, then
         ' reset to 0 or format.
@@ -60,7 +60,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0022 '最初の誤入力部
             End If
         Else
-            J0022.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0022.Text))
+            J0022.Text = String.Format("{0:###,###,###,##0}", CDec(J0022.Text))
         End If
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
         If IsNumeric(J0032.Text) = False Then
@@ -70,7 +70,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0032 '最初の誤入力部
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0042.Text = StrConv(J0042.Text, VbStrConv.Narrow)
         If IsNumeric(J0042.Text) = False Then
@@ -80,7 +80,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0042 '最初の誤入力部
             End If
         Else
-            J0042.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0042.Text))
+            J0042.Text = String.Format("{0:###,###,###,##0}", CDec(J0042.Text))
         End If
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
         If IsNumeric(J0071.Text) = False Then
@@ -90,7 +90,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0071 '最初の誤入力部
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
         If IsNumeric(J0072.Text) = False Then
@@ -100,7 +100,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0072 '最初の誤入力部
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
         If IsNumeric(J0076.Text) = False Then
@@ -110,7 +110,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0076 '最初の誤入力部
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         J0081.Text = StrConv(J0081.Text, VbStrConv.Narrow)
         If IsNumeric(J0081.Text) = False Then
@@ -120,7 +120,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0081 '最初の誤入力部
             End If
         Else
-            J0081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0081.Text))
+            J0081.Text = String.Format("{0:###,###,###,##0}", CDec(J0081.Text))
         End If
         J0082.Text = StrConv(J0082.Text, VbStrConv.Narrow)
         If IsNumeric(J0082.Text) = False Then
@@ -130,7 +130,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0082 '最初の誤入力部
             End If
         Else
-            J0082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0082.Text))
+            J0082.Text = String.Format("{0:###,###,###,##0}", CDec(J0082.Text))
         End If
         J0086.Text = StrConv(J0086.Text, VbStrConv.Narrow)
         If IsNumeric(J0086.Text) = False Then
@@ -140,7 +140,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0086 '最初の誤入力部
             End If
         Else
-            J0086.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0086.Text))
+            J0086.Text = String.Format("{0:###,###,###,##0}", CDec(J0086.Text))
         End If
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
         If IsNumeric(J0091.Text) = False Then
@@ -150,7 +150,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0091 '最初の誤入力部
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
         If IsNumeric(J0092.Text) = False Then
@@ -160,7 +160,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0092 '最初の誤入力部
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
         If IsNumeric(J0096.Text) = False Then
@@ -170,7 +170,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0096 '最初の誤入力部
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         J0101.Text = StrConv(J0101.Text, VbStrConv.Narrow)
         If IsNumeric(J0101.Text) = False Then
@@ -180,7 +180,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0101 '最初の誤入力部
             End If
         Else
-            J0101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0101.Text))
+            J0101.Text = String.Format("{0:###,###,###,##0}", CDec(J0101.Text))
         End If
         J0102.Text = StrConv(J0102.Text, VbStrConv.Narrow)
         If IsNumeric(J0102.Text) = False Then
@@ -190,7 +190,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0102 '最初の誤入力部
             End If
         Else
-            J0102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0102.Text))
+            J0102.Text = String.Format("{0:###,###,###,##0}", CDec(J0102.Text))
         End If
         J0106.Text = StrConv(J0106.Text, VbStrConv.Narrow)
         If IsNumeric(J0106.Text) = False Then
@@ -200,7 +200,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0106 '最初の誤入力部
             End If
         Else
-            J0106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0106.Text))
+            J0106.Text = String.Format("{0:###,###,###,##0}", CDec(J0106.Text))
         End If
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
         If IsNumeric(J0111.Text) = False Then
@@ -210,7 +210,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0111 '最初の誤入力部
             End If
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
         If IsNumeric(J0112.Text) = False Then
@@ -220,7 +220,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0112 '最初の誤入力部
             End If
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0113.Text = StrConv(J0113.Text, VbStrConv.Narrow)
         If IsNumeric(J0113.Text) = False Then
@@ -230,7 +230,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0113 '最初の誤入力部
             End If
         Else
-            J0113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0113.Text))
+            J0113.Text = String.Format("{0:###,###,###,##0}", CDec(J0113.Text))
         End If
         J0114.Text = StrConv(J0114.Text, VbStrConv.Narrow)
         If IsNumeric(J0114.Text) = False Then
@@ -240,7 +240,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0114 '最初の誤入力部
             End If
         Else
-            J0114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0114.Text))
+            J0114.Text = String.Format("{0:###,###,###,##0}", CDec(J0114.Text))
         End If
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
         If IsNumeric(J0115.Text) = False Then
@@ -250,7 +250,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0115 '最初の誤入力部
             End If
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0121.Text = StrConv(J0121.Text, VbStrConv.Narrow)
         If IsNumeric(J0121.Text) = False Then
@@ -260,7 +260,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0121 '最初の誤入力部
             End If
         Else
-            J0121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0121.Text))
+            J0121.Text = String.Format("{0:###,###,###,##0}", CDec(J0121.Text))
         End If
         J0122.Text = StrConv(J0122.Text, VbStrConv.Narrow)
         If IsNumeric(J0122.Text) = False Then
@@ -270,7 +270,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0122 '最初の誤入力部
             End If
         Else
-            J0122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0122.Text))
+            J0122.Text = String.Format("{0:###,###,###,##0}", CDec(J0122.Text))
         End If
         J0123.Text = StrConv(J0123.Text, VbStrConv.Narrow)
         If IsNumeric(J0123.Text) = False Then
@@ -280,7 +280,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0123 '最初の誤入力部
             End If
         Else
-            J0123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0123.Text))
+            J0123.Text = String.Format("{0:###,###,###,##0}", CDec(J0123.Text))
         End If
         J0124.Text = StrConv(J0124.Text, VbStrConv.Narrow)
         If IsNumeric(J0124.Text) = False Then
@@ -290,7 +290,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0124 '最初の誤入力部
             End If
         Else
-            J0124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0124.Text))
+            J0124.Text = String.Format("{0:###,###,###,##0}", CDec(J0124.Text))
         End If
         J0125.Text = StrConv(J0125.Text, VbStrConv.Narrow)
         If IsNumeric(J0125.Text) = False Then
@@ -300,7 +300,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0125 '最初の誤入力部
             End If
         Else
-            J0125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0125.Text))
+            J0125.Text = String.Format("{0:###,###,###,##0}", CDec(J0125.Text))
         End If
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
         If IsNumeric(J0132.Text) = False Then
@@ -310,7 +310,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0132 '最初の誤入力部
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
         If IsNumeric(J0142.Text) = False Then
@@ -320,7 +320,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0142 '最初の誤入力部
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
         If IsNumeric(J0171.Text) = False Then
@@ -330,7 +330,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0171 '最初の誤入力部
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
         If IsNumeric(J0172.Text) = False Then
@@ -340,7 +340,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0172 '最初の誤入力部
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0174.Text = StrConv(J0174.Text, VbStrConv.Narrow)
         If IsNumeric(J0174.Text) = False Then
@@ -350,7 +350,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0174 '最初の誤入力部
             End If
         Else
-            J0174.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0174.Text))
+            J0174.Text = String.Format("{0:###,###,###,##0}", CDec(J0174.Text))
         End If
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
         If IsNumeric(J0175.Text) = False Then
@@ -360,7 +360,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0175 '最初の誤入力部
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0181.Text = StrConv(J0181.Text, VbStrConv.Narrow)
         If IsNumeric(J0181.Text) = False Then
@@ -370,7 +370,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0181 '最初の誤入力部
             End If
         Else
-            J0181.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0181.Text))
+            J0181.Text = String.Format("{0:###,###,###,##0}", CDec(J0181.Text))
         End If
         J0182.Text = StrConv(J0182.Text, VbStrConv.Narrow)
         If IsNumeric(J0182.Text) = False Then
@@ -380,7 +380,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0182 '最初の誤入力部
             End If
         Else
-            J0182.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0182.Text))
+            J0182.Text = String.Format("{0:###,###,###,##0}", CDec(J0182.Text))
         End If
         J0184.Text = StrConv(J0184.Text, VbStrConv.Narrow)
         If IsNumeric(J0184.Text) = False Then
@@ -390,7 +390,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0184 '最初の誤入力部
             End If
         Else
-            J0184.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0184.Text))
+            J0184.Text = String.Format("{0:###,###,###,##0}", CDec(J0184.Text))
         End If
         J0185.Text = StrConv(J0185.Text, VbStrConv.Narrow)
         If IsNumeric(J0185.Text) = False Then
@@ -400,7 +400,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0185 '最初の誤入力部
             End If
         Else
-            J0185.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0185.Text))
+            J0185.Text = String.Format("{0:###,###,###,##0}", CDec(J0185.Text))
         End If
         J0191.Text = StrConv(J0191.Text, VbStrConv.Narrow)
         If IsNumeric(J0191.Text) = False Then
@@ -410,7 +410,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0191 '最初の誤入力部
             End If
         Else
-            J0191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0191.Text))
+            J0191.Text = String.Format("{0:###,###,###,##0}", CDec(J0191.Text))
         End If
         J0192.Text = StrConv(J0192.Text, VbStrConv.Narrow)
         If IsNumeric(J0192.Text) = False Then
@@ -420,7 +420,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0192 '最初の誤入力部
             End If
         Else
-            J0192.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0192.Text))
+            J0192.Text = String.Format("{0:###,###,###,##0}", CDec(J0192.Text))
         End If
         J0194.Text = StrConv(J0194.Text, VbStrConv.Narrow)
         If IsNumeric(J0194.Text) = False Then
@@ -430,7 +430,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0194 '最初の誤入力部
             End If
         Else
-            J0194.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0194.Text))
+            J0194.Text = String.Format("{0:###,###,###,##0}", CDec(J0194.Text))
         End If
         J0195.Text = StrConv(J0195.Text, VbStrConv.Narrow)
         If IsNumeric(J0195.Text) = False Then
@@ -440,7 +440,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0195 '最初の誤入力部
             End If
         Else
-            J0195.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0195.Text))
+            J0195.Text = String.Format("{0:###,###,###,##0}", CDec(J0195.Text))
         End If
         J0201.Text = StrConv(J0201.Text, VbStrConv.Narrow)
         If IsNumeric(J0201.Text) = False Then
@@ -450,7 +450,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0201 '最初の誤入力部
             End If
         Else
-            J0201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0201.Text))
+            J0201.Text = String.Format("{0:###,###,###,##0}", CDec(J0201.Text))
         End If
         J0202.Text = StrConv(J0202.Text, VbStrConv.Narrow)
         If IsNumeric(J0202.Text) = False Then
@@ -460,7 +460,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0202 '最初の誤入力部
             End If
         Else
-            J0202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0202.Text))
+            J0202.Text = String.Format("{0:###,###,###,##0}", CDec(J0202.Text))
         End If
         J0204.Text = StrConv(J0204.Text, VbStrConv.Narrow)
         If IsNumeric(J0204.Text) = False Then
@@ -470,7 +470,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0204 '最初の誤入力部
             End If
         Else
-            J0204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0204.Text))
+            J0204.Text = String.Format("{0:###,###,###,##0}", CDec(J0204.Text))
         End If
         ' This is the last field checked. A field here only receives focus if every field above it
         ' is valid.
@@ -482,7 +482,7 @@ Partial Public Class J0501H画
                 FocusTXT = J0205 '最初の誤入力部
             End If
         Else
-            J0205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0205.Text))
+            J0205.Text = String.Format("{0:###,###,###,##0}", CDec(J0205.Text))
         End If
         ' FocusTXT is set in the same step that sets FC, so it is never Nothing here.
         If FC = True Then

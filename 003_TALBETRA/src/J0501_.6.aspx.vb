@@ -38,7 +38,7 @@ Partial Public Class J0501画
         Else
             ' Adds thousands separators and no decimals, e.g. 1234567 becomes "1,234,567" and 0
             ' stays "0". A fractional amount is rounded to a whole unit by this format.
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
 
         '宿泊料 外国　臨時職員_02_一般旅費4-1-1
@@ -50,7 +50,7 @@ Partial Public Class J0501画
                 errA = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
 
         '定型／区域内 外国　常勤職員_01_経理応援職員等派遣旅費3-5_（3-7）
@@ -62,7 +62,7 @@ Partial Public Class J0501画
                 errA = J0081
             End If
         Else
-            J0081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0081.Text))
+            J0081.Text = String.Format("{0:###,###,###,##0}", CDec(J0081.Text))
         End If
 
         '定型／区域内 外国　臨時職員_02_経理応援職員等派遣旅費3-5_（3-7）
@@ -74,7 +74,7 @@ Partial Public Class J0501画
                 errA = J0086
             End If
         Else
-            J0086.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0086.Text))
+            J0086.Text = String.Format("{0:###,###,###,##0}", CDec(J0086.Text))
         End If
 
         '定型／区域内 外国　常勤職員_01_指導教育活動旅費3-6_（3-8）
@@ -86,7 +86,7 @@ Partial Public Class J0501画
                 errA = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
 
         '定型／区域内 外国　臨時職員_02_指導教育活動旅費3-6_（3-8）
@@ -98,7 +98,7 @@ Partial Public Class J0501画
                 errA = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
 
         '定型／区域内 外国　常勤職員_01_合同職員研修旅費3-7_（3-9）
@@ -110,7 +110,7 @@ Partial Public Class J0501画
                 errA = J0101
             End If
         Else
-            J0101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0101.Text))
+            J0101.Text = String.Format("{0:###,###,###,##0}", CDec(J0101.Text))
         End If
 
         '定型／区域内 外国　臨時職員_02_合同職員研修旅費3-7_（3-9）
@@ -122,7 +122,7 @@ Partial Public Class J0501画
                 errA = J0106
             End If
         Else
-            J0106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0106.Text))
+            J0106.Text = String.Format("{0:###,###,###,##0}", CDec(J0106.Text))
         End If
 
 
@@ -138,7 +138,7 @@ Partial Public Class J0501画
                 errA = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
 
         '宿泊料 内国　臨時職員_11_一般旅費4-1-1
@@ -150,7 +150,7 @@ Partial Public Class J0501画
                 errA = J0174
             End If
         Else
-            J0174.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0174.Text))
+            J0174.Text = String.Format("{0:###,###,###,##0}", CDec(J0174.Text))
         End If
 
         '宿泊料 内国　臨時職員_12_一般旅費4-1-1
@@ -162,7 +162,7 @@ Partial Public Class J0501画
                 errA = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
 
         '定型／区域内 内国　常勤職員_02_経理応援職員等派遣旅費3-5_（3-7）
@@ -174,7 +174,7 @@ Partial Public Class J0501画
                 errA = J0181
             End If
         Else
-            J0181.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0181.Text))
+            J0181.Text = String.Format("{0:###,###,###,##0}", CDec(J0181.Text))
         End If
 
         '定型／区域内 内国　臨時職員_11_経理応援職員等派遣旅費3-5_（3-7）
@@ -186,7 +186,7 @@ Partial Public Class J0501画
                 errA = J0184
             End If
         Else
-            J0184.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0184.Text))
+            J0184.Text = String.Format("{0:###,###,###,##0}", CDec(J0184.Text))
         End If
 
         '定型／区域内 内国　臨時職員_12_経理応援職員等派遣旅費3-5_（3-7）
@@ -198,7 +198,7 @@ Partial Public Class J0501画
                 errA = J0185
             End If
         Else
-            J0185.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0185.Text))
+            J0185.Text = String.Format("{0:###,###,###,##0}", CDec(J0185.Text))
         End If
 
         '定型／区域内 内国　常勤職員_02_指導教育活動旅費3-6_（3-8）
@@ -210,7 +210,7 @@ Partial Public Class J0501画
                 errA = J0191
             End If
         Else
-            J0191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0191.Text))
+            J0191.Text = String.Format("{0:###,###,###,##0}", CDec(J0191.Text))
         End If
 
         '定型／区域内 内国　臨時職員_11_指導教育活動旅費3-6_（3-8）
@@ -222,7 +222,7 @@ Partial Public Class J0501画
                 errA = J0194
             End If
         Else
-            J0194.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0194.Text))
+            J0194.Text = String.Format("{0:###,###,###,##0}", CDec(J0194.Text))
         End If
 
         '定型／区域内 内国　臨時職員_12_指導教育活動旅費3-6_（3-8）
@@ -234,7 +234,7 @@ Partial Public Class J0501画
                 errA = J0195
             End If
         Else
-            J0195.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0195.Text))
+            J0195.Text = String.Format("{0:###,###,###,##0}", CDec(J0195.Text))
         End If
 
         '定型／区域内 内国　常勤職員_02_合同職員研修旅費3-7_（3-9）
@@ -246,7 +246,7 @@ Partial Public Class J0501画
                 errA = J0201
             End If
         Else
-            J0201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0201.Text))
+            J0201.Text = String.Format("{0:###,###,###,##0}", CDec(J0201.Text))
         End If
 
         '定型／区域内 内国　臨時職員_11_合同職員研修旅費3-7_（3-9）
@@ -258,7 +258,7 @@ Partial Public Class J0501画
                 errA = J0204
             End If
         Else
-            J0204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0204.Text))
+            J0204.Text = String.Format("{0:###,###,###,##0}", CDec(J0204.Text))
         End If
 
         '定型／区域内 内国　臨時職員_12_合同職員研修旅費3-7_（3-9）
@@ -270,7 +270,7 @@ Partial Public Class J0501画
                 errA = J0205
             End If
         Else
-            J0205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0205.Text))
+            J0205.Text = String.Format("{0:###,###,###,##0}", CDec(J0205.Text))
         End If
 
 

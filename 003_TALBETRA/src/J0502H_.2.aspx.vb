@@ -588,7 +588,7 @@ Public Class J0502H画
         Else
             ' Reformatted with thousands separators, so "1234567" becomes "1,234,567".
             ' Decimal.Parse in Sql_Update_Set_01 reads these separators back.
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         '-- 事業所別実施者数 
         J0022.Text = StrConv(J0022.Text, VbStrConv.Narrow, 0)                  ''--合計
@@ -599,7 +599,7 @@ Public Class J0502H画
                 fcs = J0022
             End If
         Else
-            J0022.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0022.Text))
+            J0022.Text = String.Format("{0:###,###,###,##0}", CDec(J0022.Text))
         End If
 
         '-- 事業所別実施者数 
@@ -611,7 +611,7 @@ Public Class J0502H画
                 fcs = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
 
         '-- 事業所別実施者数 
@@ -623,7 +623,7 @@ Public Class J0502H画
                 fcs = J0042
             End If
         Else
-            J0042.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0042.Text))
+            J0042.Text = String.Format("{0:###,###,###,##0}", CDec(J0042.Text))
         End If
 
 
@@ -636,7 +636,7 @@ Public Class J0502H画
                 fcs = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
 
         '-- 事業所別実施者数 
@@ -648,7 +648,7 @@ Public Class J0502H画
                 fcs = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
 
         '-- 事業所別実施者数 
@@ -660,7 +660,7 @@ Public Class J0502H画
                 fcs = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
 
 
@@ -673,7 +673,7 @@ Public Class J0502H画
                 fcs = J0081
             End If
         Else
-            J0081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0081.Text))
+            J0081.Text = String.Format("{0:###,###,###,##0}", CDec(J0081.Text))
         End If
 
         '-- 事業所別実施者数 
@@ -685,7 +685,7 @@ Public Class J0502H画
                 fcs = J0082
             End If
         Else
-            J0082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0082.Text))
+            J0082.Text = String.Format("{0:###,###,###,##0}", CDec(J0082.Text))
         End If
 
         '-- 事業所別実施者数 
@@ -697,7 +697,7 @@ Public Class J0502H画
                 fcs = J0086
             End If
         Else
-            J0086.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0086.Text))
+            J0086.Text = String.Format("{0:###,###,###,##0}", CDec(J0086.Text))
         End If
 
 
@@ -710,7 +710,7 @@ Public Class J0502H画
                 fcs = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
 
         '-- 事業所別実施者数 
@@ -722,7 +722,7 @@ Public Class J0502H画
                 fcs = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
 
         '-- 事業所別実施者数 
@@ -734,7 +734,7 @@ Public Class J0502H画
                 fcs = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
 
 
@@ -747,7 +747,7 @@ Public Class J0502H画
                 fcs = J0101
             End If
         Else
-            J0101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0101.Text))
+            J0101.Text = String.Format("{0:###,###,###,##0}", CDec(J0101.Text))
         End If
 
         '-- 事業所別実施者数 
@@ -759,7 +759,7 @@ Public Class J0502H画
                 fcs = J0102
             End If
         Else
-            J0102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0102.Text))
+            J0102.Text = String.Format("{0:###,###,###,##0}", CDec(J0102.Text))
         End If
 
         '-- 事業所別実施者数 
@@ -771,7 +771,7 @@ Public Class J0502H画
                 fcs = J0106
             End If
         Else
-            J0106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0106.Text))
+            J0106.Text = String.Format("{0:###,###,###,##0}", CDec(J0106.Text))
         End If
 
         ' Returning False stops the save button before any database work.

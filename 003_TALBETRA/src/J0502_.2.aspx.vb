@@ -549,7 +549,7 @@ Public Class J0502画
                 focusobj = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         '
         J0076.Text = StrConv(J0076.Text, vbNarrow, 0)
@@ -560,7 +560,7 @@ Public Class J0502画
                 focusobj = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         '
         J0081.Text = StrConv(J0081.Text, vbNarrow, 0)
@@ -571,7 +571,7 @@ Public Class J0502画
                 focusobj = J0081
             End If
         Else
-            J0081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0081.Text))
+            J0081.Text = String.Format("{0:###,###,###,##0}", CDec(J0081.Text))
         End If
         '
         J0086.Text = StrConv(J0086.Text, vbNarrow, 0)
@@ -582,7 +582,7 @@ Public Class J0502画
                 focusobj = J0086
             End If
         Else
-            J0086.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0086.Text))
+            J0086.Text = String.Format("{0:###,###,###,##0}", CDec(J0086.Text))
         End If
         '
         J0091.Text = StrConv(J0091.Text, vbNarrow, 0)
@@ -593,7 +593,7 @@ Public Class J0502画
                 focusobj = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         '
         J0096.Text = StrConv(J0096.Text, vbNarrow, 0)
@@ -604,7 +604,7 @@ Public Class J0502画
                 focusobj = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         '
         J0101.Text = StrConv(J0101.Text, vbNarrow, 0)
@@ -615,7 +615,7 @@ Public Class J0502画
                 focusobj = J0101
             End If
         Else
-            J0101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0101.Text))
+            J0101.Text = String.Format("{0:###,###,###,##0}", CDec(J0101.Text))
         End If
         '
         J0106.Text = StrConv(J0106.Text, vbNarrow, 0)
@@ -626,7 +626,7 @@ Public Class J0502画
                 focusobj = J0106
             End If
         Else
-            J0106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0106.Text))
+            J0106.Text = String.Format("{0:###,###,###,##0}", CDec(J0106.Text))
         End If
         '
         If ErrFLG Then

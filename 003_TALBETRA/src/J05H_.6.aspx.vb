@@ -43,7 +43,7 @@ Partial Public Class J05H画
             ' Decimal.Parse both accept group separators, so text formatted on an earlier postback
             ' passes this check again unchanged. Parsing and formatting both use the current
             ' culture, so the separator characters follow the server's culture settings.
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         '数値チェック（文字）
         J0022.Text = StrConv(J0022.Text, vbNarrow, 0)
@@ -57,7 +57,7 @@ Partial Public Class J05H画
                 Err_obj = J0022
             End If
         Else
-            J0022.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0022.Text))
+            J0022.Text = String.Format("{0:###,###,###,##0}", CDec(J0022.Text))
         End If
         '数値チェック（文字）
         J0032.Text = StrConv(J0032.Text, vbNarrow, 0)
@@ -68,7 +68,7 @@ Partial Public Class J05H画
                 Err_obj = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         '数値チェック（文字）
         J0042.Text = StrConv(J0042.Text, vbNarrow, 0)
@@ -79,7 +79,7 @@ Partial Public Class J05H画
                 Err_obj = J0042
             End If
         Else
-            J0042.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0042.Text))
+            J0042.Text = String.Format("{0:###,###,###,##0}", CDec(J0042.Text))
         End If
         '数値チェック（文字）
         J0071.Text = StrConv(J0071.Text, vbNarrow, 0)
@@ -90,7 +90,7 @@ Partial Public Class J05H画
                 Err_obj = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         '数値チェック（文字）
         J0072.Text = StrConv(J0072.Text, vbNarrow, 0)
@@ -101,7 +101,7 @@ Partial Public Class J05H画
                 Err_obj = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         '数値チェック（文字）
         J0076.Text = StrConv(J0076.Text, vbNarrow, 0)
@@ -112,7 +112,7 @@ Partial Public Class J05H画
                 Err_obj = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         '数値チェック（文字）
         J0081.Text = StrConv(J0081.Text, vbNarrow, 0)
@@ -123,7 +123,7 @@ Partial Public Class J05H画
                 Err_obj = J0081
             End If
         Else
-            J0081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0081.Text))
+            J0081.Text = String.Format("{0:###,###,###,##0}", CDec(J0081.Text))
         End If
         '数値チェック（文字）
         J0082.Text = StrConv(J0082.Text, vbNarrow, 0)
@@ -134,7 +134,7 @@ Partial Public Class J05H画
                 Err_obj = J0082
             End If
         Else
-            J0082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0082.Text))
+            J0082.Text = String.Format("{0:###,###,###,##0}", CDec(J0082.Text))
         End If
         '数値チェック（文字）
         J0086.Text = StrConv(J0086.Text, vbNarrow, 0)
@@ -145,7 +145,7 @@ Partial Public Class J05H画
                 Err_obj = J0086
             End If
         Else
-            J0086.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0086.Text))
+            J0086.Text = String.Format("{0:###,###,###,##0}", CDec(J0086.Text))
         End If
         '数値チェック（文字）
         J0091.Text = StrConv(J0091.Text, vbNarrow, 0)
@@ -156,7 +156,7 @@ Partial Public Class J05H画
                 Err_obj = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         '数値チェック（文字）
         J0092.Text = StrConv(J0092.Text, vbNarrow, 0)
@@ -167,7 +167,7 @@ Partial Public Class J05H画
                 Err_obj = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         '数値チェック（文字）
         J0096.Text = StrConv(J0096.Text, vbNarrow, 0)
@@ -178,7 +178,7 @@ Partial Public Class J05H画
                 Err_obj = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         '数値チェック（文字）
         J0101.Text = StrConv(J0101.Text, vbNarrow, 0)
@@ -189,7 +189,7 @@ Partial Public Class J05H画
                 Err_obj = J0101
             End If
         Else
-            J0101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0101.Text))
+            J0101.Text = String.Format("{0:###,###,###,##0}", CDec(J0101.Text))
         End If
         '数値チェック（文字）
         J0102.Text = StrConv(J0102.Text, vbNarrow, 0)
@@ -200,7 +200,7 @@ Partial Public Class J05H画
                 Err_obj = J0102
             End If
         Else
-            J0102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0102.Text))
+            J0102.Text = String.Format("{0:###,###,###,##0}", CDec(J0102.Text))
         End If
         '数値チェック（文字）
         J0106.Text = StrConv(J0106.Text, vbNarrow, 0)
@@ -211,7 +211,7 @@ Partial Public Class J05H画
                 Err_obj = J0106
             End If
         Else
-            J0106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0106.Text))
+            J0106.Text = String.Format("{0:###,###,###,##0}", CDec(J0106.Text))
         End If
         '数値チェック（文字）
         J0111.Text = StrConv(J0111.Text, vbNarrow, 0)
@@ -222,7 +222,7 @@ Partial Public Class J05H画
                 Err_obj = J0111
             End If
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         '数値チェック（文字）
         J0112.Text = StrConv(J0112.Text, vbNarrow, 0)
@@ -233,7 +233,7 @@ Partial Public Class J05H画
                 Err_obj = J0112
             End If
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         '数値チェック（文字）
         J0113.Text = StrConv(J0113.Text, vbNarrow, 0)
@@ -244,7 +244,7 @@ Partial Public Class J05H画
                 Err_obj = J0113
             End If
         Else
-            J0113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0113.Text))
+            J0113.Text = String.Format("{0:###,###,###,##0}", CDec(J0113.Text))
         End If
         '数値チェック（文字）
         J0114.Text = StrConv(J0114.Text, vbNarrow, 0)
@@ -255,7 +255,7 @@ Partial Public Class J05H画
                 Err_obj = J0114
             End If
         Else
-            J0114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0114.Text))
+            J0114.Text = String.Format("{0:###,###,###,##0}", CDec(J0114.Text))
         End If
         '数値チェック（文字）
         J0115.Text = StrConv(J0115.Text, vbNarrow, 0)
@@ -266,7 +266,7 @@ Partial Public Class J05H画
                 Err_obj = J0115
             End If
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         '数値チェック（文字）
         J0121.Text = StrConv(J0121.Text, vbNarrow, 0)
@@ -277,7 +277,7 @@ Partial Public Class J05H画
                 Err_obj = J0121
             End If
         Else
-            J0121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0121.Text))
+            J0121.Text = String.Format("{0:###,###,###,##0}", CDec(J0121.Text))
         End If
         '数値チェック（文字）
         J0122.Text = StrConv(J0122.Text, vbNarrow, 0)
@@ -288,7 +288,7 @@ Partial Public Class J05H画
                 Err_obj = J0122
             End If
         Else
-            J0122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0122.Text))
+            J0122.Text = String.Format("{0:###,###,###,##0}", CDec(J0122.Text))
         End If
         '数値チェック（文字）
         J0123.Text = StrConv(J0123.Text, vbNarrow, 0)
@@ -299,7 +299,7 @@ Partial Public Class J05H画
                 Err_obj = J0123
             End If
         Else
-            J0123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0123.Text))
+            J0123.Text = String.Format("{0:###,###,###,##0}", CDec(J0123.Text))
         End If
         '数値チェック（文字）
         J0124.Text = StrConv(J0124.Text, vbNarrow, 0)
@@ -310,7 +310,7 @@ Partial Public Class J05H画
                 Err_obj = J0124
             End If
         Else
-            J0124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0124.Text))
+            J0124.Text = String.Format("{0:###,###,###,##0}", CDec(J0124.Text))
         End If
         '数値チェック（文字）
         J0125.Text = StrConv(J0125.Text, vbNarrow, 0)
@@ -321,7 +321,7 @@ Partial Public Class J05H画
                 Err_obj = J0125
             End If
         Else
-            J0125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0125.Text))
+            J0125.Text = String.Format("{0:###,###,###,##0}", CDec(J0125.Text))
         End If
         '数値チェック（文字）
         J0132.Text = StrConv(J0132.Text, vbNarrow, 0)
@@ -332,7 +332,7 @@ Partial Public Class J05H画
                 Err_obj = J0132
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         '数値チェック（文字）
         J0142.Text = StrConv(J0142.Text, vbNarrow, 0)
@@ -343,7 +343,7 @@ Partial Public Class J05H画
                 Err_obj = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         '数値チェック（文字）
         J0171.Text = StrConv(J0171.Text, vbNarrow, 0)
@@ -354,7 +354,7 @@ Partial Public Class J05H画
                 Err_obj = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         '数値チェック（文字）
         J0172.Text = StrConv(J0172.Text, vbNarrow, 0)
@@ -365,7 +365,7 @@ Partial Public Class J05H画
                 Err_obj = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         '数値チェック（文字）
         J0174.Text = StrConv(J0174.Text, vbNarrow, 0)
@@ -376,7 +376,7 @@ Partial Public Class J05H画
                 Err_obj = J0174
             End If
         Else
-            J0174.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0174.Text))
+            J0174.Text = String.Format("{0:###,###,###,##0}", CDec(J0174.Text))
         End If
         '数値チェック（文字）
         J0175.Text = StrConv(J0175.Text, vbNarrow, 0)
@@ -387,7 +387,7 @@ Partial Public Class J05H画
                 Err_obj = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         '数値チェック（文字）
         J0181.Text = StrConv(J0181.Text, vbNarrow, 0)
@@ -398,7 +398,7 @@ Partial Public Class J05H画
                 Err_obj = J0181
             End If
         Else
-            J0181.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0181.Text))
+            J0181.Text = String.Format("{0:###,###,###,##0}", CDec(J0181.Text))
         End If
         '数値チェック（文字）
         J0182.Text = StrConv(J0182.Text, vbNarrow, 0)
@@ -409,7 +409,7 @@ Partial Public Class J05H画
                 Err_obj = J0182
             End If
         Else
-            J0182.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0182.Text))
+            J0182.Text = String.Format("{0:###,###,###,##0}", CDec(J0182.Text))
         End If
         '数値チェック（文字）
         J0184.Text = StrConv(J0184.Text, vbNarrow, 0)
@@ -420,7 +420,7 @@ Partial Public Class J05H画
                 Err_obj = J0184
             End If
         Else
-            J0184.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0184.Text))
+            J0184.Text = String.Format("{0:###,###,###,##0}", CDec(J0184.Text))
         End If
         '数値チェック（文字）
         J0185.Text = StrConv(J0185.Text, vbNarrow, 0)
@@ -431,7 +431,7 @@ Partial Public Class J05H画
                 Err_obj = J0185
             End If
         Else
-            J0185.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0185.Text))
+            J0185.Text = String.Format("{0:###,###,###,##0}", CDec(J0185.Text))
         End If
         '数値チェック（文字）
         J0191.Text = StrConv(J0191.Text, vbNarrow, 0)
@@ -442,7 +442,7 @@ Partial Public Class J05H画
                 Err_obj = J0191
             End If
         Else
-            J0191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0191.Text))
+            J0191.Text = String.Format("{0:###,###,###,##0}", CDec(J0191.Text))
         End If
         '数値チェック（文字）
         J0192.Text = StrConv(J0192.Text, vbNarrow, 0)
@@ -453,7 +453,7 @@ Partial Public Class J05H画
                 Err_obj = J0192
             End If
         Else
-            J0192.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0192.Text))
+            J0192.Text = String.Format("{0:###,###,###,##0}", CDec(J0192.Text))
         End If
         '数値チェック（文字）
         J0194.Text = StrConv(J0194.Text, vbNarrow, 0)
@@ -464,7 +464,7 @@ Partial Public Class J05H画
                 Err_obj = J0194
             End If
         Else
-            J0194.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0194.Text))
+            J0194.Text = String.Format("{0:###,###,###,##0}", CDec(J0194.Text))
         End If
         '数値チェック（文字）
         J0195.Text = StrConv(J0195.Text, vbNarrow, 0)
@@ -475,7 +475,7 @@ Partial Public Class J05H画
                 Err_obj = J0195
             End If
         Else
-            J0195.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0195.Text))
+            J0195.Text = String.Format("{0:###,###,###,##0}", CDec(J0195.Text))
         End If
         '数値チェック（文字）
         J0201.Text = StrConv(J0201.Text, vbNarrow, 0)
@@ -486,7 +486,7 @@ Partial Public Class J05H画
                 Err_obj = J0201
             End If
         Else
-            J0201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0201.Text))
+            J0201.Text = String.Format("{0:###,###,###,##0}", CDec(J0201.Text))
         End If
         '数値チェック（文字）
         J0202.Text = StrConv(J0202.Text, vbNarrow, 0)
@@ -497,7 +497,7 @@ Partial Public Class J05H画
                 Err_obj = J0202
             End If
         Else
-            J0202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0202.Text))
+            J0202.Text = String.Format("{0:###,###,###,##0}", CDec(J0202.Text))
         End If
         '数値チェック（文字）
         J0204.Text = StrConv(J0204.Text, vbNarrow, 0)
@@ -508,7 +508,7 @@ Partial Public Class J05H画
                 Err_obj = J0204
             End If
         Else
-            J0204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0204.Text))
+            J0204.Text = String.Format("{0:###,###,###,##0}", CDec(J0204.Text))
         End If
         '数値チェック（文字）
         J0205.Text = StrConv(J0205.Text, vbNarrow, 0)
@@ -519,7 +519,7 @@ Partial Public Class J05H画
                 Err_obj = J0205
             End If
         Else
-            J0205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0205.Text))
+            J0205.Text = String.Format("{0:###,###,###,##0}", CDec(J0205.Text))
         End If
 
         ' The message and focus happen once, after every box has been normalized, so the returned

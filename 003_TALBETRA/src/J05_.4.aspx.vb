@@ -34,7 +34,7 @@ Partial Public Class J05画
         Else
             ' Reformat with group separators and no decimals, e.g. 1234567 becomes "1,234,567".
             ' Any fraction is rounded away by the format.
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         '項番０７６
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow, 0)
@@ -45,7 +45,7 @@ Partial Public Class J05画
                 FocusTbox = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         '項番０８１
         J0081.Text = StrConv(J0081.Text, VbStrConv.Narrow, 0)
@@ -56,7 +56,7 @@ Partial Public Class J05画
                 FocusTbox = J0081
             End If
         Else
-            J0081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0081.Text))
+            J0081.Text = String.Format("{0:###,###,###,##0}", CDec(J0081.Text))
         End If
         '項番０８６
         J0086.Text = StrConv(J0086.Text, VbStrConv.Narrow, 0)
@@ -67,7 +67,7 @@ Partial Public Class J05画
                 FocusTbox = J0086
             End If
         Else
-            J0086.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0086.Text))
+            J0086.Text = String.Format("{0:###,###,###,##0}", CDec(J0086.Text))
         End If
         '項番０９１
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow, 0)
@@ -78,7 +78,7 @@ Partial Public Class J05画
                 FocusTbox = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         '項番０９６
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow, 0)
@@ -89,7 +89,7 @@ Partial Public Class J05画
                 FocusTbox = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         '項番１０１
         J0101.Text = StrConv(J0101.Text, VbStrConv.Narrow, 0)
@@ -100,7 +100,7 @@ Partial Public Class J05画
                 FocusTbox = J0101
             End If
         Else
-            J0101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0101.Text))
+            J0101.Text = String.Format("{0:###,###,###,##0}", CDec(J0101.Text))
         End If
         '項番１０６
         J0106.Text = StrConv(J0106.Text, VbStrConv.Narrow, 0)
@@ -111,7 +111,7 @@ Partial Public Class J05画
                 FocusTbox = J0106
             End If
         Else
-            J0106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0106.Text))
+            J0106.Text = String.Format("{0:###,###,###,##0}", CDec(J0106.Text))
         End If
         '項番１７１
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow, 0)
@@ -122,7 +122,7 @@ Partial Public Class J05画
                 FocusTbox = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         '項番１７４
         J0174.Text = StrConv(J0174.Text, VbStrConv.Narrow, 0)
@@ -133,7 +133,7 @@ Partial Public Class J05画
                 FocusTbox = J0174
             End If
         Else
-            J0174.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0174.Text))
+            J0174.Text = String.Format("{0:###,###,###,##0}", CDec(J0174.Text))
         End If
         '項番１７５
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow, 0)
@@ -144,7 +144,7 @@ Partial Public Class J05画
                 FocusTbox = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         '項番１８１
         J0181.Text = StrConv(J0181.Text, VbStrConv.Narrow, 0)
@@ -155,7 +155,7 @@ Partial Public Class J05画
                 FocusTbox = J0181
             End If
         Else
-            J0181.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0181.Text))
+            J0181.Text = String.Format("{0:###,###,###,##0}", CDec(J0181.Text))
         End If
         '項番１８４
         J0184.Text = StrConv(J0184.Text, VbStrConv.Narrow, 0)
@@ -166,7 +166,7 @@ Partial Public Class J05画
                 FocusTbox = J0184
             End If
         Else
-            J0184.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0184.Text))
+            J0184.Text = String.Format("{0:###,###,###,##0}", CDec(J0184.Text))
         End If
         '項番１８５
         J0185.Text = StrConv(J0185.Text, VbStrConv.Narrow, 0)
@@ -177,7 +177,7 @@ Partial Public Class J05画
                 FocusTbox = J0185
             End If
         Else
-            J0185.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0185.Text))
+            J0185.Text = String.Format("{0:###,###,###,##0}", CDec(J0185.Text))
         End If
         '項番１９１
         J0191.Text = StrConv(J0191.Text, VbStrConv.Narrow, 0)
@@ -188,7 +188,7 @@ Partial Public Class J05画
                 FocusTbox = J0191
             End If
         Else
-            J0191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0191.Text))
+            J0191.Text = String.Format("{0:###,###,###,##0}", CDec(J0191.Text))
         End If
         '項番１９４
         J0194.Text = StrConv(J0194.Text, VbStrConv.Narrow, 0)
@@ -199,7 +199,7 @@ Partial Public Class J05画
                 FocusTbox = J0194
             End If
         Else
-            J0194.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0194.Text))
+            J0194.Text = String.Format("{0:###,###,###,##0}", CDec(J0194.Text))
         End If
         '項番１９５
         J0195.Text = StrConv(J0195.Text, VbStrConv.Narrow, 0)
@@ -210,7 +210,7 @@ Partial Public Class J05画
                 FocusTbox = J0195
             End If
         Else
-            J0195.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0195.Text))
+            J0195.Text = String.Format("{0:###,###,###,##0}", CDec(J0195.Text))
         End If
         '項番２０１
         J0201.Text = StrConv(J0201.Text, VbStrConv.Narrow, 0)
@@ -221,7 +221,7 @@ Partial Public Class J05画
                 FocusTbox = J0201
             End If
         Else
-            J0201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0201.Text))
+            J0201.Text = String.Format("{0:###,###,###,##0}", CDec(J0201.Text))
         End If
         '項番２０４
         J0204.Text = StrConv(J0204.Text, VbStrConv.Narrow, 0)
@@ -232,7 +232,7 @@ Partial Public Class J05画
                 FocusTbox = J0204
             End If
         Else
-            J0204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0204.Text))
+            J0204.Text = String.Format("{0:###,###,###,##0}", CDec(J0204.Text))
         End If
         '項番２０５
         J0205.Text = StrConv(J0205.Text, VbStrConv.Narrow, 0)
@@ -243,7 +243,7 @@ Partial Public Class J05画
                 FocusTbox = J0205
             End If
         Else
-            J0205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0205.Text))
+            J0205.Text = String.Format("{0:###,###,###,##0}", CDec(J0205.Text))
         End If
 
         ' FocusTbox is always set when bRet is True, so Focus cannot be called on Nothing here.

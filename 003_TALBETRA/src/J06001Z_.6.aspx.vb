@@ -52,7 +52,7 @@ Partial Public Class J06001Z画
             ' integer digits, e.g. 1234567 becomes "1,234,567", and the separator character comes
             ' from the current culture. The final 0 keeps a zero value visible as "0" instead of
             ' an empty string, and a leading minus is kept, e.g. "-5000" becomes "-5,000".
-            J104201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104201.Text))
+            J104201.Text = String.Format("{0:###,###,###,##0}", CDec(J104201.Text))
         End If
         ' Each following block repeats the same three steps for the next field. The J1 fields are
         ' checked by suffix: 01 for the 042, 047 and 048 fields, then 02 in the same order, and so
@@ -66,7 +66,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104701
             End If
         Else
-            J104701.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104701.Text))
+            J104701.Text = String.Format("{0:###,###,###,##0}", CDec(J104701.Text))
         End If
         J104801.Text = StrConv(J104801.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104801.Text) Then
@@ -76,7 +76,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104801
             End If
         Else
-            J104801.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104801.Text))
+            J104801.Text = String.Format("{0:###,###,###,##0}", CDec(J104801.Text))
         End If
         J104202.Text = StrConv(J104202.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104202.Text) Then
@@ -86,7 +86,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104202
             End If
         Else
-            J104202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104202.Text))
+            J104202.Text = String.Format("{0:###,###,###,##0}", CDec(J104202.Text))
         End If
         J104702.Text = StrConv(J104702.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104702.Text) Then
@@ -96,7 +96,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104702
             End If
         Else
-            J104702.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104702.Text))
+            J104702.Text = String.Format("{0:###,###,###,##0}", CDec(J104702.Text))
         End If
         J104802.Text = StrConv(J104802.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104802.Text) Then
@@ -106,7 +106,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104802
             End If
         Else
-            J104802.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104802.Text))
+            J104802.Text = String.Format("{0:###,###,###,##0}", CDec(J104802.Text))
         End If
         J104203.Text = StrConv(J104203.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104203.Text) Then
@@ -116,7 +116,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104203
             End If
         Else
-            J104203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104203.Text))
+            J104203.Text = String.Format("{0:###,###,###,##0}", CDec(J104203.Text))
         End If
         J104703.Text = StrConv(J104703.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104703.Text) Then
@@ -126,7 +126,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104703
             End If
         Else
-            J104703.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104703.Text))
+            J104703.Text = String.Format("{0:###,###,###,##0}", CDec(J104703.Text))
         End If
         J104803.Text = StrConv(J104803.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104803.Text) Then
@@ -136,7 +136,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104803
             End If
         Else
-            J104803.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104803.Text))
+            J104803.Text = String.Format("{0:###,###,###,##0}", CDec(J104803.Text))
         End If
         J104204.Text = StrConv(J104204.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104204.Text) Then
@@ -146,7 +146,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104204
             End If
         Else
-            J104204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104204.Text))
+            J104204.Text = String.Format("{0:###,###,###,##0}", CDec(J104204.Text))
         End If
         J104704.Text = StrConv(J104704.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104704.Text) Then
@@ -156,7 +156,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104704
             End If
         Else
-            J104704.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104704.Text))
+            J104704.Text = String.Format("{0:###,###,###,##0}", CDec(J104704.Text))
         End If
         J104804.Text = StrConv(J104804.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104804.Text) Then
@@ -166,7 +166,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104804
             End If
         Else
-            J104804.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104804.Text))
+            J104804.Text = String.Format("{0:###,###,###,##0}", CDec(J104804.Text))
         End If
         J104205.Text = StrConv(J104205.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104205.Text) Then
@@ -176,7 +176,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104205
             End If
         Else
-            J104205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104205.Text))
+            J104205.Text = String.Format("{0:###,###,###,##0}", CDec(J104205.Text))
         End If
         J104705.Text = StrConv(J104705.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104705.Text) Then
@@ -186,7 +186,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104705
             End If
         Else
-            J104705.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104705.Text))
+            J104705.Text = String.Format("{0:###,###,###,##0}", CDec(J104705.Text))
         End If
         J104805.Text = StrConv(J104805.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104805.Text) Then
@@ -196,7 +196,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104805
             End If
         Else
-            J104805.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104805.Text))
+            J104805.Text = String.Format("{0:###,###,###,##0}", CDec(J104805.Text))
         End If
         J104206.Text = StrConv(J104206.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104206.Text) Then
@@ -206,7 +206,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104206
             End If
         Else
-            J104206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104206.Text))
+            J104206.Text = String.Format("{0:###,###,###,##0}", CDec(J104206.Text))
         End If
         J104706.Text = StrConv(J104706.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104706.Text) Then
@@ -216,7 +216,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104706
             End If
         Else
-            J104706.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104706.Text))
+            J104706.Text = String.Format("{0:###,###,###,##0}", CDec(J104706.Text))
         End If
         J104806.Text = StrConv(J104806.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104806.Text) Then
@@ -226,7 +226,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104806
             End If
         Else
-            J104806.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104806.Text))
+            J104806.Text = String.Format("{0:###,###,###,##0}", CDec(J104806.Text))
         End If
         J104207.Text = StrConv(J104207.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104207.Text) Then
@@ -236,7 +236,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104207
             End If
         Else
-            J104207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104207.Text))
+            J104207.Text = String.Format("{0:###,###,###,##0}", CDec(J104207.Text))
         End If
         J104707.Text = StrConv(J104707.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104707.Text) Then
@@ -246,7 +246,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104707
             End If
         Else
-            J104707.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104707.Text))
+            J104707.Text = String.Format("{0:###,###,###,##0}", CDec(J104707.Text))
         End If
         J104807.Text = StrConv(J104807.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104807.Text) Then
@@ -256,7 +256,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104807
             End If
         Else
-            J104807.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104807.Text))
+            J104807.Text = String.Format("{0:###,###,###,##0}", CDec(J104807.Text))
         End If
         J104208.Text = StrConv(J104208.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104208.Text) Then
@@ -266,7 +266,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104208
             End If
         Else
-            J104208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104208.Text))
+            J104208.Text = String.Format("{0:###,###,###,##0}", CDec(J104208.Text))
         End If
         J104708.Text = StrConv(J104708.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104708.Text) Then
@@ -276,7 +276,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104708
             End If
         Else
-            J104708.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104708.Text))
+            J104708.Text = String.Format("{0:###,###,###,##0}", CDec(J104708.Text))
         End If
         J104808.Text = StrConv(J104808.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104808.Text) Then
@@ -286,7 +286,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104808
             End If
         Else
-            J104808.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104808.Text))
+            J104808.Text = String.Format("{0:###,###,###,##0}", CDec(J104808.Text))
         End If
         J104209.Text = StrConv(J104209.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104209.Text) Then
@@ -296,7 +296,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104209
             End If
         Else
-            J104209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104209.Text))
+            J104209.Text = String.Format("{0:###,###,###,##0}", CDec(J104209.Text))
         End If
         J104709.Text = StrConv(J104709.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104709.Text) Then
@@ -306,7 +306,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104709
             End If
         Else
-            J104709.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104709.Text))
+            J104709.Text = String.Format("{0:###,###,###,##0}", CDec(J104709.Text))
         End If
         J104809.Text = StrConv(J104809.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104809.Text) Then
@@ -316,7 +316,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104809
             End If
         Else
-            J104809.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104809.Text))
+            J104809.Text = String.Format("{0:###,###,###,##0}", CDec(J104809.Text))
         End If
         J104210.Text = StrConv(J104210.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104210.Text) Then
@@ -326,7 +326,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104210
             End If
         Else
-            J104210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104210.Text))
+            J104210.Text = String.Format("{0:###,###,###,##0}", CDec(J104210.Text))
         End If
         J104710.Text = StrConv(J104710.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104710.Text) Then
@@ -336,7 +336,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104710
             End If
         Else
-            J104710.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104710.Text))
+            J104710.Text = String.Format("{0:###,###,###,##0}", CDec(J104710.Text))
         End If
         J104810.Text = StrConv(J104810.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104810.Text) Then
@@ -346,7 +346,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104810
             End If
         Else
-            J104810.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104810.Text))
+            J104810.Text = String.Format("{0:###,###,###,##0}", CDec(J104810.Text))
         End If
         J104211.Text = StrConv(J104211.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104211.Text) Then
@@ -356,7 +356,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104211
             End If
         Else
-            J104211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104211.Text))
+            J104211.Text = String.Format("{0:###,###,###,##0}", CDec(J104211.Text))
         End If
         J104711.Text = StrConv(J104711.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104711.Text) Then
@@ -366,7 +366,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104711
             End If
         Else
-            J104711.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104711.Text))
+            J104711.Text = String.Format("{0:###,###,###,##0}", CDec(J104711.Text))
         End If
         J104811.Text = StrConv(J104811.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104811.Text) Then
@@ -376,7 +376,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104811
             End If
         Else
-            J104811.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104811.Text))
+            J104811.Text = String.Format("{0:###,###,###,##0}", CDec(J104811.Text))
         End If
         J104212.Text = StrConv(J104212.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104212.Text) Then
@@ -386,7 +386,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104212
             End If
         Else
-            J104212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104212.Text))
+            J104212.Text = String.Format("{0:###,###,###,##0}", CDec(J104212.Text))
         End If
         J104712.Text = StrConv(J104712.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104712.Text) Then
@@ -396,7 +396,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104712
             End If
         Else
-            J104712.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104712.Text))
+            J104712.Text = String.Format("{0:###,###,###,##0}", CDec(J104712.Text))
         End If
         J104812.Text = StrConv(J104812.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104812.Text) Then
@@ -406,7 +406,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104812
             End If
         Else
-            J104812.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104812.Text))
+            J104812.Text = String.Format("{0:###,###,###,##0}", CDec(J104812.Text))
         End If
         J104213.Text = StrConv(J104213.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104213.Text) Then
@@ -416,7 +416,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104213
             End If
         Else
-            J104213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104213.Text))
+            J104213.Text = String.Format("{0:###,###,###,##0}", CDec(J104213.Text))
         End If
         J104713.Text = StrConv(J104713.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104713.Text) Then
@@ -426,7 +426,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104713
             End If
         Else
-            J104713.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104713.Text))
+            J104713.Text = String.Format("{0:###,###,###,##0}", CDec(J104713.Text))
         End If
         J104813.Text = StrConv(J104813.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104813.Text) Then
@@ -436,7 +436,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104813
             End If
         Else
-            J104813.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104813.Text))
+            J104813.Text = String.Format("{0:###,###,###,##0}", CDec(J104813.Text))
         End If
         J104214.Text = StrConv(J104214.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104214.Text) Then
@@ -446,7 +446,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104214
             End If
         Else
-            J104214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104214.Text))
+            J104214.Text = String.Format("{0:###,###,###,##0}", CDec(J104214.Text))
         End If
         J104714.Text = StrConv(J104714.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104714.Text) Then
@@ -456,7 +456,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104714
             End If
         Else
-            J104714.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104714.Text))
+            J104714.Text = String.Format("{0:###,###,###,##0}", CDec(J104714.Text))
         End If
         J104814.Text = StrConv(J104814.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104814.Text) Then
@@ -466,7 +466,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104814
             End If
         Else
-            J104814.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104814.Text))
+            J104814.Text = String.Format("{0:###,###,###,##0}", CDec(J104814.Text))
         End If
         J104215.Text = StrConv(J104215.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104215.Text) Then
@@ -476,7 +476,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104215
             End If
         Else
-            J104215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104215.Text))
+            J104215.Text = String.Format("{0:###,###,###,##0}", CDec(J104215.Text))
         End If
         J104715.Text = StrConv(J104715.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104715.Text) Then
@@ -486,7 +486,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104715
             End If
         Else
-            J104715.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104715.Text))
+            J104715.Text = String.Format("{0:###,###,###,##0}", CDec(J104715.Text))
         End If
         J104815.Text = StrConv(J104815.Text, VbStrConv.Narrow)
         If Not IsNumeric(J104815.Text) Then
@@ -496,7 +496,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J104815
             End If
         Else
-            J104815.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104815.Text))
+            J104815.Text = String.Format("{0:###,###,###,##0}", CDec(J104815.Text))
         End If
         ' The 45 J2 fields follow all 45 J1 fields in the same suffix order, so any failing J1
         ' field takes focus ahead of any failing J2 field.
@@ -508,7 +508,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204201
             End If
         Else
-            J204201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204201.Text))
+            J204201.Text = String.Format("{0:###,###,###,##0}", CDec(J204201.Text))
         End If
         J204701.Text = StrConv(J204701.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204701.Text) Then
@@ -518,7 +518,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204701
             End If
         Else
-            J204701.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204701.Text))
+            J204701.Text = String.Format("{0:###,###,###,##0}", CDec(J204701.Text))
         End If
         J204801.Text = StrConv(J204801.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204801.Text) Then
@@ -528,7 +528,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204801
             End If
         Else
-            J204801.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204801.Text))
+            J204801.Text = String.Format("{0:###,###,###,##0}", CDec(J204801.Text))
         End If
         J204202.Text = StrConv(J204202.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204202.Text) Then
@@ -538,7 +538,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204202
             End If
         Else
-            J204202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204202.Text))
+            J204202.Text = String.Format("{0:###,###,###,##0}", CDec(J204202.Text))
         End If
         J204702.Text = StrConv(J204702.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204702.Text) Then
@@ -548,7 +548,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204702
             End If
         Else
-            J204702.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204702.Text))
+            J204702.Text = String.Format("{0:###,###,###,##0}", CDec(J204702.Text))
         End If
         J204802.Text = StrConv(J204802.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204802.Text) Then
@@ -558,7 +558,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204802
             End If
         Else
-            J204802.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204802.Text))
+            J204802.Text = String.Format("{0:###,###,###,##0}", CDec(J204802.Text))
         End If
         J204203.Text = StrConv(J204203.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204203.Text) Then
@@ -568,7 +568,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204203
             End If
         Else
-            J204203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204203.Text))
+            J204203.Text = String.Format("{0:###,###,###,##0}", CDec(J204203.Text))
         End If
         J204703.Text = StrConv(J204703.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204703.Text) Then
@@ -578,7 +578,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204703
             End If
         Else
-            J204703.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204703.Text))
+            J204703.Text = String.Format("{0:###,###,###,##0}", CDec(J204703.Text))
         End If
         J204803.Text = StrConv(J204803.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204803.Text) Then
@@ -588,7 +588,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204803
             End If
         Else
-            J204803.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204803.Text))
+            J204803.Text = String.Format("{0:###,###,###,##0}", CDec(J204803.Text))
         End If
         J204204.Text = StrConv(J204204.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204204.Text) Then
@@ -598,7 +598,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204204
             End If
         Else
-            J204204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204204.Text))
+            J204204.Text = String.Format("{0:###,###,###,##0}", CDec(J204204.Text))
         End If
         J204704.Text = StrConv(J204704.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204704.Text) Then
@@ -608,7 +608,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204704
             End If
         Else
-            J204704.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204704.Text))
+            J204704.Text = String.Format("{0:###,###,###,##0}", CDec(J204704.Text))
         End If
         J204804.Text = StrConv(J204804.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204804.Text) Then
@@ -618,7 +618,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204804
             End If
         Else
-            J204804.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204804.Text))
+            J204804.Text = String.Format("{0:###,###,###,##0}", CDec(J204804.Text))
         End If
         J204205.Text = StrConv(J204205.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204205.Text) Then
@@ -628,7 +628,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204205
             End If
         Else
-            J204205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204205.Text))
+            J204205.Text = String.Format("{0:###,###,###,##0}", CDec(J204205.Text))
         End If
         J204705.Text = StrConv(J204705.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204705.Text) Then
@@ -638,7 +638,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204705
             End If
         Else
-            J204705.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204705.Text))
+            J204705.Text = String.Format("{0:###,###,###,##0}", CDec(J204705.Text))
         End If
         J204805.Text = StrConv(J204805.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204805.Text) Then
@@ -648,7 +648,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204805
             End If
         Else
-            J204805.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204805.Text))
+            J204805.Text = String.Format("{0:###,###,###,##0}", CDec(J204805.Text))
         End If
         J204206.Text = StrConv(J204206.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204206.Text) Then
@@ -658,7 +658,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204206
             End If
         Else
-            J204206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204206.Text))
+            J204206.Text = String.Format("{0:###,###,###,##0}", CDec(J204206.Text))
         End If
         J204706.Text = StrConv(J204706.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204706.Text) Then
@@ -668,7 +668,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204706
             End If
         Else
-            J204706.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204706.Text))
+            J204706.Text = String.Format("{0:###,###,###,##0}", CDec(J204706.Text))
         End If
         J204806.Text = StrConv(J204806.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204806.Text) Then
@@ -678,7 +678,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204806
             End If
         Else
-            J204806.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204806.Text))
+            J204806.Text = String.Format("{0:###,###,###,##0}", CDec(J204806.Text))
         End If
         J204207.Text = StrConv(J204207.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204207.Text) Then
@@ -688,7 +688,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204207
             End If
         Else
-            J204207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204207.Text))
+            J204207.Text = String.Format("{0:###,###,###,##0}", CDec(J204207.Text))
         End If
         J204707.Text = StrConv(J204707.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204707.Text) Then
@@ -698,7 +698,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204707
             End If
         Else
-            J204707.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204707.Text))
+            J204707.Text = String.Format("{0:###,###,###,##0}", CDec(J204707.Text))
         End If
         J204807.Text = StrConv(J204807.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204807.Text) Then
@@ -708,7 +708,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204807
             End If
         Else
-            J204807.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204807.Text))
+            J204807.Text = String.Format("{0:###,###,###,##0}", CDec(J204807.Text))
         End If
         J204208.Text = StrConv(J204208.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204208.Text) Then
@@ -718,7 +718,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204208
             End If
         Else
-            J204208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204208.Text))
+            J204208.Text = String.Format("{0:###,###,###,##0}", CDec(J204208.Text))
         End If
         J204708.Text = StrConv(J204708.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204708.Text) Then
@@ -728,7 +728,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204708
             End If
         Else
-            J204708.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204708.Text))
+            J204708.Text = String.Format("{0:###,###,###,##0}", CDec(J204708.Text))
         End If
         J204808.Text = StrConv(J204808.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204808.Text) Then
@@ -738,7 +738,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204808
             End If
         Else
-            J204808.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204808.Text))
+            J204808.Text = String.Format("{0:###,###,###,##0}", CDec(J204808.Text))
         End If
         J204209.Text = StrConv(J204209.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204209.Text) Then
@@ -748,7 +748,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204209
             End If
         Else
-            J204209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204209.Text))
+            J204209.Text = String.Format("{0:###,###,###,##0}", CDec(J204209.Text))
         End If
         J204709.Text = StrConv(J204709.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204709.Text) Then
@@ -758,7 +758,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204709
             End If
         Else
-            J204709.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204709.Text))
+            J204709.Text = String.Format("{0:###,###,###,##0}", CDec(J204709.Text))
         End If
         J204809.Text = StrConv(J204809.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204809.Text) Then
@@ -768,7 +768,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204809
             End If
         Else
-            J204809.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204809.Text))
+            J204809.Text = String.Format("{0:###,###,###,##0}", CDec(J204809.Text))
         End If
         J204210.Text = StrConv(J204210.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204210.Text) Then
@@ -778,7 +778,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204210
             End If
         Else
-            J204210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204210.Text))
+            J204210.Text = String.Format("{0:###,###,###,##0}", CDec(J204210.Text))
         End If
         J204710.Text = StrConv(J204710.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204710.Text) Then
@@ -788,7 +788,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204710
             End If
         Else
-            J204710.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204710.Text))
+            J204710.Text = String.Format("{0:###,###,###,##0}", CDec(J204710.Text))
         End If
         J204810.Text = StrConv(J204810.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204810.Text) Then
@@ -798,7 +798,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204810
             End If
         Else
-            J204810.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204810.Text))
+            J204810.Text = String.Format("{0:###,###,###,##0}", CDec(J204810.Text))
         End If
         J204211.Text = StrConv(J204211.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204211.Text) Then
@@ -808,7 +808,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204211
             End If
         Else
-            J204211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204211.Text))
+            J204211.Text = String.Format("{0:###,###,###,##0}", CDec(J204211.Text))
         End If
         J204711.Text = StrConv(J204711.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204711.Text) Then
@@ -818,7 +818,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204711
             End If
         Else
-            J204711.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204711.Text))
+            J204711.Text = String.Format("{0:###,###,###,##0}", CDec(J204711.Text))
         End If
         J204811.Text = StrConv(J204811.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204811.Text) Then
@@ -828,7 +828,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204811
             End If
         Else
-            J204811.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204811.Text))
+            J204811.Text = String.Format("{0:###,###,###,##0}", CDec(J204811.Text))
         End If
         J204212.Text = StrConv(J204212.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204212.Text) Then
@@ -838,7 +838,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204212
             End If
         Else
-            J204212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204212.Text))
+            J204212.Text = String.Format("{0:###,###,###,##0}", CDec(J204212.Text))
         End If
         J204712.Text = StrConv(J204712.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204712.Text) Then
@@ -848,7 +848,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204712
             End If
         Else
-            J204712.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204712.Text))
+            J204712.Text = String.Format("{0:###,###,###,##0}", CDec(J204712.Text))
         End If
         J204812.Text = StrConv(J204812.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204812.Text) Then
@@ -858,7 +858,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204812
             End If
         Else
-            J204812.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204812.Text))
+            J204812.Text = String.Format("{0:###,###,###,##0}", CDec(J204812.Text))
         End If
         J204213.Text = StrConv(J204213.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204213.Text) Then
@@ -868,7 +868,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204213
             End If
         Else
-            J204213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204213.Text))
+            J204213.Text = String.Format("{0:###,###,###,##0}", CDec(J204213.Text))
         End If
         J204713.Text = StrConv(J204713.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204713.Text) Then
@@ -878,7 +878,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204713
             End If
         Else
-            J204713.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204713.Text))
+            J204713.Text = String.Format("{0:###,###,###,##0}", CDec(J204713.Text))
         End If
         J204813.Text = StrConv(J204813.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204813.Text) Then
@@ -888,7 +888,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204813
             End If
         Else
-            J204813.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204813.Text))
+            J204813.Text = String.Format("{0:###,###,###,##0}", CDec(J204813.Text))
         End If
         J204214.Text = StrConv(J204214.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204214.Text) Then
@@ -898,7 +898,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204214
             End If
         Else
-            J204214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204214.Text))
+            J204214.Text = String.Format("{0:###,###,###,##0}", CDec(J204214.Text))
         End If
         J204714.Text = StrConv(J204714.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204714.Text) Then
@@ -908,7 +908,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204714
             End If
         Else
-            J204714.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204714.Text))
+            J204714.Text = String.Format("{0:###,###,###,##0}", CDec(J204714.Text))
         End If
         J204814.Text = StrConv(J204814.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204814.Text) Then
@@ -918,7 +918,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204814
             End If
         Else
-            J204814.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204814.Text))
+            J204814.Text = String.Format("{0:###,###,###,##0}", CDec(J204814.Text))
         End If
         J204215.Text = StrConv(J204215.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204215.Text) Then
@@ -928,7 +928,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204215
             End If
         Else
-            J204215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204215.Text))
+            J204215.Text = String.Format("{0:###,###,###,##0}", CDec(J204215.Text))
         End If
         J204715.Text = StrConv(J204715.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204715.Text) Then
@@ -938,7 +938,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204715
             End If
         Else
-            J204715.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204715.Text))
+            J204715.Text = String.Format("{0:###,###,###,##0}", CDec(J204715.Text))
         End If
         J204815.Text = StrConv(J204815.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204815.Text) Then
@@ -948,7 +948,7 @@ Partial Public Class J06001Z画
                 objFocusMsg = J204815
             End If
         Else
-            J204815.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204815.Text))
+            J204815.Text = String.Format("{0:###,###,###,##0}", CDec(J204815.Text))
         End If
         ' This is reached only after all ninety fields have been processed. By then every invalid
         ' box has been reset to 0 and every valid one formatted, whichever value is returned.

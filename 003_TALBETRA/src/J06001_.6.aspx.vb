@@ -45,7 +45,7 @@ Partial Public Class J06001画
             ' "12345678901234" becomes "12,345,678,901,234". The group separator and group size
             ' come from the current culture. Decimal keeps large whole amounts exact, so every
             ' digit is printed as typed.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
 
         ' Each block repeats the same four steps for one box. The box name must match in every
@@ -59,7 +59,7 @@ Partial Public Class J06001画
                 errc = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
 
         J0022.Text = StrConv(J0022.Text, VbStrConv.Narrow) '全角を半角変換
@@ -70,7 +70,7 @@ Partial Public Class J06001画
                 errc = J0022
             End If
         Else
-            J0022.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0022.Text))
+            J0022.Text = String.Format("{0:###,###,###,##0}", CDec(J0022.Text))
         End If
 
         ' Blocks run top to bottom. Moving a block changes which invalid box gets the focus when
@@ -83,7 +83,7 @@ Partial Public Class J06001画
                 errc = J104201
             End If
         Else
-            J104201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104201.Text))
+            J104201.Text = String.Format("{0:###,###,###,##0}", CDec(J104201.Text))
         End If
 
         J104701.Text = StrConv(J104701.Text, VbStrConv.Narrow) '全角を半角変換
@@ -94,7 +94,7 @@ Partial Public Class J06001画
                 errc = J104701
             End If
         Else
-            J104701.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104701.Text))
+            J104701.Text = String.Format("{0:###,###,###,##0}", CDec(J104701.Text))
         End If
 
         J104801.Text = StrConv(J104801.Text, VbStrConv.Narrow) '全角を半角変換
@@ -105,7 +105,7 @@ Partial Public Class J06001画
                 errc = J104801
             End If
         Else
-            J104801.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104801.Text))
+            J104801.Text = String.Format("{0:###,###,###,##0}", CDec(J104801.Text))
         End If
 
         J104202.Text = StrConv(J104202.Text, VbStrConv.Narrow) '全角を半角変換
@@ -116,7 +116,7 @@ Partial Public Class J06001画
                 errc = J104202
             End If
         Else
-            J104202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104202.Text))
+            J104202.Text = String.Format("{0:###,###,###,##0}", CDec(J104202.Text))
         End If
 
         J104702.Text = StrConv(J104702.Text, VbStrConv.Narrow) '全角を半角変換
@@ -127,7 +127,7 @@ Partial Public Class J06001画
                 errc = J104702
             End If
         Else
-            J104702.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104702.Text))
+            J104702.Text = String.Format("{0:###,###,###,##0}", CDec(J104702.Text))
         End If
 
         J104802.Text = StrConv(J104802.Text, VbStrConv.Narrow) '全角を半角変換
@@ -138,7 +138,7 @@ Partial Public Class J06001画
                 errc = J104802
             End If
         Else
-            J104802.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104802.Text))
+            J104802.Text = String.Format("{0:###,###,###,##0}", CDec(J104802.Text))
         End If
 
         J104203.Text = StrConv(J104203.Text, VbStrConv.Narrow) '全角を半角変換
@@ -149,7 +149,7 @@ Partial Public Class J06001画
                 errc = J104203
             End If
         Else
-            J104203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104203.Text))
+            J104203.Text = String.Format("{0:###,###,###,##0}", CDec(J104203.Text))
         End If
 
         J104703.Text = StrConv(J104703.Text, VbStrConv.Narrow) '全角を半角変換
@@ -160,7 +160,7 @@ Partial Public Class J06001画
                 errc = J104703
             End If
         Else
-            J104703.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104703.Text))
+            J104703.Text = String.Format("{0:###,###,###,##0}", CDec(J104703.Text))
         End If
 
         J104803.Text = StrConv(J104803.Text, VbStrConv.Narrow) '全角を半角変換
@@ -171,7 +171,7 @@ Partial Public Class J06001画
                 errc = J104803
             End If
         Else
-            J104803.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104803.Text))
+            J104803.Text = String.Format("{0:###,###,###,##0}", CDec(J104803.Text))
         End If
 
         J104204.Text = StrConv(J104204.Text, VbStrConv.Narrow) '全角を半角変換
@@ -182,7 +182,7 @@ Partial Public Class J06001画
                 errc = J104204
             End If
         Else
-            J104204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104204.Text))
+            J104204.Text = String.Format("{0:###,###,###,##0}", CDec(J104204.Text))
         End If
 
         J104704.Text = StrConv(J104704.Text, VbStrConv.Narrow) '全角を半角変換
@@ -193,7 +193,7 @@ Partial Public Class J06001画
                 errc = J104704
             End If
         Else
-            J104704.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104704.Text))
+            J104704.Text = String.Format("{0:###,###,###,##0}", CDec(J104704.Text))
         End If
 
         J104804.Text = StrConv(J104804.Text, VbStrConv.Narrow) '全角を半角変換
@@ -204,7 +204,7 @@ Partial Public Class J06001画
                 errc = J104804
             End If
         Else
-            J104804.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104804.Text))
+            J104804.Text = String.Format("{0:###,###,###,##0}", CDec(J104804.Text))
         End If
 
         J104205.Text = StrConv(J104205.Text, VbStrConv.Narrow) '全角を半角変換
@@ -215,7 +215,7 @@ Partial Public Class J06001画
                 errc = J104205
             End If
         Else
-            J104205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104205.Text))
+            J104205.Text = String.Format("{0:###,###,###,##0}", CDec(J104205.Text))
         End If
 
         J104705.Text = StrConv(J104705.Text, VbStrConv.Narrow) '全角を半角変換
@@ -226,7 +226,7 @@ Partial Public Class J06001画
                 errc = J104705
             End If
         Else
-            J104705.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104705.Text))
+            J104705.Text = String.Format("{0:###,###,###,##0}", CDec(J104705.Text))
         End If
 
         J104805.Text = StrConv(J104805.Text, VbStrConv.Narrow) '全角を半角変換
@@ -237,7 +237,7 @@ Partial Public Class J06001画
                 errc = J104805
             End If
         Else
-            J104805.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104805.Text))
+            J104805.Text = String.Format("{0:###,###,###,##0}", CDec(J104805.Text))
         End If
 
         J104206.Text = StrConv(J104206.Text, VbStrConv.Narrow) '全角を半角変換
@@ -248,7 +248,7 @@ Partial Public Class J06001画
                 errc = J104206
             End If
         Else
-            J104206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104206.Text))
+            J104206.Text = String.Format("{0:###,###,###,##0}", CDec(J104206.Text))
         End If
 
         J104706.Text = StrConv(J104706.Text, VbStrConv.Narrow) '全角を半角変換
@@ -259,7 +259,7 @@ Partial Public Class J06001画
                 errc = J104706
             End If
         Else
-            J104706.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104706.Text))
+            J104706.Text = String.Format("{0:###,###,###,##0}", CDec(J104706.Text))
         End If
 
         J104806.Text = StrConv(J104806.Text, VbStrConv.Narrow) '全角を半角変換
@@ -270,7 +270,7 @@ Partial Public Class J06001画
                 errc = J104806
             End If
         Else
-            J104806.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104806.Text))
+            J104806.Text = String.Format("{0:###,###,###,##0}", CDec(J104806.Text))
         End If
 
         J104207.Text = StrConv(J104207.Text, VbStrConv.Narrow) '全角を半角変換
@@ -281,7 +281,7 @@ Partial Public Class J06001画
                 errc = J104207
             End If
         Else
-            J104207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104207.Text))
+            J104207.Text = String.Format("{0:###,###,###,##0}", CDec(J104207.Text))
         End If
 
         J104707.Text = StrConv(J104707.Text, VbStrConv.Narrow) '全角を半角変換
@@ -292,7 +292,7 @@ Partial Public Class J06001画
                 errc = J104707
             End If
         Else
-            J104707.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104707.Text))
+            J104707.Text = String.Format("{0:###,###,###,##0}", CDec(J104707.Text))
         End If
 
         J104807.Text = StrConv(J104807.Text, VbStrConv.Narrow) '全角を半角変換
@@ -303,7 +303,7 @@ Partial Public Class J06001画
                 errc = J104807
             End If
         Else
-            J104807.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104807.Text))
+            J104807.Text = String.Format("{0:###,###,###,##0}", CDec(J104807.Text))
         End If
 
         J104208.Text = StrConv(J104208.Text, VbStrConv.Narrow) '全角を半角変換
@@ -314,7 +314,7 @@ Partial Public Class J06001画
                 errc = J104208
             End If
         Else
-            J104208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104208.Text))
+            J104208.Text = String.Format("{0:###,###,###,##0}", CDec(J104208.Text))
         End If
 
         J104708.Text = StrConv(J104708.Text, VbStrConv.Narrow) '全角を半角変換
@@ -325,7 +325,7 @@ Partial Public Class J06001画
                 errc = J104708
             End If
         Else
-            J104708.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104708.Text))
+            J104708.Text = String.Format("{0:###,###,###,##0}", CDec(J104708.Text))
         End If
 
         J104808.Text = StrConv(J104808.Text, VbStrConv.Narrow) '全角を半角変換
@@ -336,7 +336,7 @@ Partial Public Class J06001画
                 errc = J104808
             End If
         Else
-            J104808.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104808.Text))
+            J104808.Text = String.Format("{0:###,###,###,##0}", CDec(J104808.Text))
         End If
 
         J104209.Text = StrConv(J104209.Text, VbStrConv.Narrow) '全角を半角変換
@@ -347,7 +347,7 @@ Partial Public Class J06001画
                 errc = J104209
             End If
         Else
-            J104209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104209.Text))
+            J104209.Text = String.Format("{0:###,###,###,##0}", CDec(J104209.Text))
         End If
 
         J104709.Text = StrConv(J104709.Text, VbStrConv.Narrow) '全角を半角変換
@@ -358,7 +358,7 @@ Partial Public Class J06001画
                 errc = J104709
             End If
         Else
-            J104709.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104709.Text))
+            J104709.Text = String.Format("{0:###,###,###,##0}", CDec(J104709.Text))
         End If
 
         J104809.Text = StrConv(J104809.Text, VbStrConv.Narrow) '全角を半角変換
@@ -369,7 +369,7 @@ Partial Public Class J06001画
                 errc = J104809
             End If
         Else
-            J104809.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104809.Text))
+            J104809.Text = String.Format("{0:###,###,###,##0}", CDec(J104809.Text))
         End If
 
         J104210.Text = StrConv(J104210.Text, VbStrConv.Narrow) '全角を半角変換
@@ -380,7 +380,7 @@ Partial Public Class J06001画
                 errc = J104210
             End If
         Else
-            J104210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104210.Text))
+            J104210.Text = String.Format("{0:###,###,###,##0}", CDec(J104210.Text))
         End If
 
         J104710.Text = StrConv(J104710.Text, VbStrConv.Narrow) '全角を半角変換
@@ -391,7 +391,7 @@ Partial Public Class J06001画
                 errc = J104710
             End If
         Else
-            J104710.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104710.Text))
+            J104710.Text = String.Format("{0:###,###,###,##0}", CDec(J104710.Text))
         End If
 
         J104810.Text = StrConv(J104810.Text, VbStrConv.Narrow) '全角を半角変換
@@ -402,7 +402,7 @@ Partial Public Class J06001画
                 errc = J104810
             End If
         Else
-            J104810.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104810.Text))
+            J104810.Text = String.Format("{0:###,###,###,##0}", CDec(J104810.Text))
         End If
 
         J104211.Text = StrConv(J104211.Text, VbStrConv.Narrow) '全角を半角変換
@@ -413,7 +413,7 @@ Partial Public Class J06001画
                 errc = J104211
             End If
         Else
-            J104211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104211.Text))
+            J104211.Text = String.Format("{0:###,###,###,##0}", CDec(J104211.Text))
         End If
 
         J104711.Text = StrConv(J104711.Text, VbStrConv.Narrow) '全角を半角変換
@@ -424,7 +424,7 @@ Partial Public Class J06001画
                 errc = J104711
             End If
         Else
-            J104711.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104711.Text))
+            J104711.Text = String.Format("{0:###,###,###,##0}", CDec(J104711.Text))
         End If
 
         J104811.Text = StrConv(J104811.Text, VbStrConv.Narrow) '全角を半角変換
@@ -435,7 +435,7 @@ Partial Public Class J06001画
                 errc = J104811
             End If
         Else
-            J104811.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104811.Text))
+            J104811.Text = String.Format("{0:###,###,###,##0}", CDec(J104811.Text))
         End If
 
         J104212.Text = StrConv(J104212.Text, VbStrConv.Narrow) '全角を半角変換
@@ -446,7 +446,7 @@ Partial Public Class J06001画
                 errc = J104212
             End If
         Else
-            J104212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104212.Text))
+            J104212.Text = String.Format("{0:###,###,###,##0}", CDec(J104212.Text))
         End If
 
         J104712.Text = StrConv(J104712.Text, VbStrConv.Narrow) '全角を半角変換
@@ -457,7 +457,7 @@ Partial Public Class J06001画
                 errc = J104712
             End If
         Else
-            J104712.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104712.Text))
+            J104712.Text = String.Format("{0:###,###,###,##0}", CDec(J104712.Text))
         End If
 
         J104812.Text = StrConv(J104812.Text, VbStrConv.Narrow) '全角を半角変換
@@ -468,7 +468,7 @@ Partial Public Class J06001画
                 errc = J104812
             End If
         Else
-            J104812.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104812.Text))
+            J104812.Text = String.Format("{0:###,###,###,##0}", CDec(J104812.Text))
         End If
 
         J104213.Text = StrConv(J104213.Text, VbStrConv.Narrow) '全角を半角変換
@@ -479,7 +479,7 @@ Partial Public Class J06001画
                 errc = J104213
             End If
         Else
-            J104213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104213.Text))
+            J104213.Text = String.Format("{0:###,###,###,##0}", CDec(J104213.Text))
         End If
 
         J104713.Text = StrConv(J104713.Text, VbStrConv.Narrow) '全角を半角変換
@@ -490,7 +490,7 @@ Partial Public Class J06001画
                 errc = J104713
             End If
         Else
-            J104713.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104713.Text))
+            J104713.Text = String.Format("{0:###,###,###,##0}", CDec(J104713.Text))
         End If
 
         J104813.Text = StrConv(J104813.Text, VbStrConv.Narrow) '全角を半角変換
@@ -501,7 +501,7 @@ Partial Public Class J06001画
                 errc = J104813
             End If
         Else
-            J104813.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104813.Text))
+            J104813.Text = String.Format("{0:###,###,###,##0}", CDec(J104813.Text))
         End If
 
         J104214.Text = StrConv(J104214.Text, VbStrConv.Narrow) '全角を半角変換
@@ -512,7 +512,7 @@ Partial Public Class J06001画
                 errc = J104214
             End If
         Else
-            J104214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104214.Text))
+            J104214.Text = String.Format("{0:###,###,###,##0}", CDec(J104214.Text))
         End If
 
         J104714.Text = StrConv(J104714.Text, VbStrConv.Narrow) '全角を半角変換
@@ -523,7 +523,7 @@ Partial Public Class J06001画
                 errc = J104714
             End If
         Else
-            J104714.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104714.Text))
+            J104714.Text = String.Format("{0:###,###,###,##0}", CDec(J104714.Text))
         End If
 
         J104814.Text = StrConv(J104814.Text, VbStrConv.Narrow) '全角を半角変換
@@ -534,7 +534,7 @@ Partial Public Class J06001画
                 errc = J104814
             End If
         Else
-            J104814.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104814.Text))
+            J104814.Text = String.Format("{0:###,###,###,##0}", CDec(J104814.Text))
         End If
 
         J104215.Text = StrConv(J104215.Text, VbStrConv.Narrow) '全角を半角変換
@@ -545,7 +545,7 @@ Partial Public Class J06001画
                 errc = J104215
             End If
         Else
-            J104215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104215.Text))
+            J104215.Text = String.Format("{0:###,###,###,##0}", CDec(J104215.Text))
         End If
 
         J104715.Text = StrConv(J104715.Text, VbStrConv.Narrow) '全角を半角変換
@@ -556,7 +556,7 @@ Partial Public Class J06001画
                 errc = J104715
             End If
         Else
-            J104715.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104715.Text))
+            J104715.Text = String.Format("{0:###,###,###,##0}", CDec(J104715.Text))
         End If
 
         J104815.Text = StrConv(J104815.Text, VbStrConv.Narrow) '全角を半角変換
@@ -567,7 +567,7 @@ Partial Public Class J06001画
                 errc = J104815
             End If
         Else
-            J104815.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104815.Text))
+            J104815.Text = String.Format("{0:###,###,###,##0}", CDec(J104815.Text))
         End If
 
         J1212.Text = StrConv(J1212.Text, VbStrConv.Narrow) '全角を半角変換
@@ -578,7 +578,7 @@ Partial Public Class J06001画
                 errc = J1212
             End If
         Else
-            J1212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1212.Text))
+            J1212.Text = String.Format("{0:###,###,###,##0}", CDec(J1212.Text))
         End If
 
         J1217.Text = StrConv(J1217.Text, VbStrConv.Narrow) '全角を半角変換
@@ -589,7 +589,7 @@ Partial Public Class J06001画
                 errc = J1217
             End If
         Else
-            J1217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1217.Text))
+            J1217.Text = String.Format("{0:###,###,###,##0}", CDec(J1217.Text))
         End If
 
         J1218.Text = StrConv(J1218.Text, VbStrConv.Narrow) '全角を半角変換
@@ -600,7 +600,7 @@ Partial Public Class J06001画
                 errc = J1218
             End If
         Else
-            J1218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1218.Text))
+            J1218.Text = String.Format("{0:###,###,###,##0}", CDec(J1218.Text))
         End If
 
         J204201.Text = StrConv(J204201.Text, VbStrConv.Narrow) '全角を半角変換
@@ -611,7 +611,7 @@ Partial Public Class J06001画
                 errc = J204201
             End If
         Else
-            J204201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204201.Text))
+            J204201.Text = String.Format("{0:###,###,###,##0}", CDec(J204201.Text))
         End If
 
         J204701.Text = StrConv(J204701.Text, VbStrConv.Narrow) '全角を半角変換
@@ -622,7 +622,7 @@ Partial Public Class J06001画
                 errc = J204701
             End If
         Else
-            J204701.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204701.Text))
+            J204701.Text = String.Format("{0:###,###,###,##0}", CDec(J204701.Text))
         End If
 
         J204801.Text = StrConv(J204801.Text, VbStrConv.Narrow) '全角を半角変換
@@ -633,7 +633,7 @@ Partial Public Class J06001画
                 errc = J204801
             End If
         Else
-            J204801.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204801.Text))
+            J204801.Text = String.Format("{0:###,###,###,##0}", CDec(J204801.Text))
         End If
 
         J204202.Text = StrConv(J204202.Text, VbStrConv.Narrow) '全角を半角変換
@@ -644,7 +644,7 @@ Partial Public Class J06001画
                 errc = J204202
             End If
         Else
-            J204202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204202.Text))
+            J204202.Text = String.Format("{0:###,###,###,##0}", CDec(J204202.Text))
         End If
 
         J204702.Text = StrConv(J204702.Text, VbStrConv.Narrow) '全角を半角変換
@@ -655,7 +655,7 @@ Partial Public Class J06001画
                 errc = J204702
             End If
         Else
-            J204702.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204702.Text))
+            J204702.Text = String.Format("{0:###,###,###,##0}", CDec(J204702.Text))
         End If
 
         J204802.Text = StrConv(J204802.Text, VbStrConv.Narrow) '全角を半角変換
@@ -666,7 +666,7 @@ Partial Public Class J06001画
                 errc = J204802
             End If
         Else
-            J204802.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204802.Text))
+            J204802.Text = String.Format("{0:###,###,###,##0}", CDec(J204802.Text))
         End If
 
         J204203.Text = StrConv(J204203.Text, VbStrConv.Narrow) '全角を半角変換
@@ -677,7 +677,7 @@ Partial Public Class J06001画
                 errc = J204203
             End If
         Else
-            J204203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204203.Text))
+            J204203.Text = String.Format("{0:###,###,###,##0}", CDec(J204203.Text))
         End If
 
         J204703.Text = StrConv(J204703.Text, VbStrConv.Narrow) '全角を半角変換
@@ -688,7 +688,7 @@ Partial Public Class J06001画
                 errc = J204703
             End If
         Else
-            J204703.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204703.Text))
+            J204703.Text = String.Format("{0:###,###,###,##0}", CDec(J204703.Text))
         End If
 
         J204803.Text = StrConv(J204803.Text, VbStrConv.Narrow) '全角を半角変換
@@ -699,7 +699,7 @@ Partial Public Class J06001画
                 errc = J204803
             End If
         Else
-            J204803.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204803.Text))
+            J204803.Text = String.Format("{0:###,###,###,##0}", CDec(J204803.Text))
         End If
 
         J204204.Text = StrConv(J204204.Text, VbStrConv.Narrow) '全角を半角変換
@@ -710,7 +710,7 @@ Partial Public Class J06001画
                 errc = J204204
             End If
         Else
-            J204204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204204.Text))
+            J204204.Text = String.Format("{0:###,###,###,##0}", CDec(J204204.Text))
         End If
 
         J204704.Text = StrConv(J204704.Text, VbStrConv.Narrow) '全角を半角変換
@@ -721,7 +721,7 @@ Partial Public Class J06001画
                 errc = J204704
             End If
         Else
-            J204704.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204704.Text))
+            J204704.Text = String.Format("{0:###,###,###,##0}", CDec(J204704.Text))
         End If
 
         J204804.Text = StrConv(J204804.Text, VbStrConv.Narrow) '全角を半角変換
@@ -732,7 +732,7 @@ Partial Public Class J06001画
                 errc = J204804
             End If
         Else
-            J204804.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204804.Text))
+            J204804.Text = String.Format("{0:###,###,###,##0}", CDec(J204804.Text))
         End If
 
         J204205.Text = StrConv(J204205.Text, VbStrConv.Narrow) '全角を半角変換
@@ -743,7 +743,7 @@ Partial Public Class J06001画
                 errc = J204205
             End If
         Else
-            J204205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204205.Text))
+            J204205.Text = String.Format("{0:###,###,###,##0}", CDec(J204205.Text))
         End If
 
         J204705.Text = StrConv(J204705.Text, VbStrConv.Narrow) '全角を半角変換
@@ -754,7 +754,7 @@ Partial Public Class J06001画
                 errc = J204705
             End If
         Else
-            J204705.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204705.Text))
+            J204705.Text = String.Format("{0:###,###,###,##0}", CDec(J204705.Text))
         End If
 
         J204805.Text = StrConv(J204805.Text, VbStrConv.Narrow) '全角を半角変換
@@ -765,7 +765,7 @@ Partial Public Class J06001画
                 errc = J204805
             End If
         Else
-            J204805.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204805.Text))
+            J204805.Text = String.Format("{0:###,###,###,##0}", CDec(J204805.Text))
         End If
 
         J204206.Text = StrConv(J204206.Text, VbStrConv.Narrow) '全角を半角変換
@@ -776,7 +776,7 @@ Partial Public Class J06001画
                 errc = J204206
             End If
         Else
-            J204206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204206.Text))
+            J204206.Text = String.Format("{0:###,###,###,##0}", CDec(J204206.Text))
         End If
 
         J204706.Text = StrConv(J204706.Text, VbStrConv.Narrow) '全角を半角変換
@@ -787,7 +787,7 @@ Partial Public Class J06001画
                 errc = J204706
             End If
         Else
-            J204706.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204706.Text))
+            J204706.Text = String.Format("{0:###,###,###,##0}", CDec(J204706.Text))
         End If
 
         J204806.Text = StrConv(J204806.Text, VbStrConv.Narrow) '全角を半角変換
@@ -798,7 +798,7 @@ Partial Public Class J06001画
                 errc = J204806
             End If
         Else
-            J204806.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204806.Text))
+            J204806.Text = String.Format("{0:###,###,###,##0}", CDec(J204806.Text))
         End If
 
         J204207.Text = StrConv(J204207.Text, VbStrConv.Narrow) '全角を半角変換
@@ -809,7 +809,7 @@ Partial Public Class J06001画
                 errc = J204207
             End If
         Else
-            J204207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204207.Text))
+            J204207.Text = String.Format("{0:###,###,###,##0}", CDec(J204207.Text))
         End If
 
         J204707.Text = StrConv(J204707.Text, VbStrConv.Narrow) '全角を半角変換
@@ -820,7 +820,7 @@ Partial Public Class J06001画
                 errc = J204707
             End If
         Else
-            J204707.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204707.Text))
+            J204707.Text = String.Format("{0:###,###,###,##0}", CDec(J204707.Text))
         End If
 
         J204807.Text = StrConv(J204807.Text, VbStrConv.Narrow) '全角を半角変換
@@ -831,7 +831,7 @@ Partial Public Class J06001画
                 errc = J204807
             End If
         Else
-            J204807.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204807.Text))
+            J204807.Text = String.Format("{0:###,###,###,##0}", CDec(J204807.Text))
         End If
 
         J204208.Text = StrConv(J204208.Text, VbStrConv.Narrow) '全角を半角変換
@@ -842,7 +842,7 @@ Partial Public Class J06001画
                 errc = J204208
             End If
         Else
-            J204208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204208.Text))
+            J204208.Text = String.Format("{0:###,###,###,##0}", CDec(J204208.Text))
         End If
 
         J204708.Text = StrConv(J204708.Text, VbStrConv.Narrow) '全角を半角変換
@@ -853,7 +853,7 @@ Partial Public Class J06001画
                 errc = J204708
             End If
         Else
-            J204708.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204708.Text))
+            J204708.Text = String.Format("{0:###,###,###,##0}", CDec(J204708.Text))
         End If
 
         J204808.Text = StrConv(J204808.Text, VbStrConv.Narrow) '全角を半角変換
@@ -864,7 +864,7 @@ Partial Public Class J06001画
                 errc = J204808
             End If
         Else
-            J204808.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204808.Text))
+            J204808.Text = String.Format("{0:###,###,###,##0}", CDec(J204808.Text))
         End If
 
         J204209.Text = StrConv(J204209.Text, VbStrConv.Narrow) '全角を半角変換
@@ -875,7 +875,7 @@ Partial Public Class J06001画
                 errc = J204209
             End If
         Else
-            J204209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204209.Text))
+            J204209.Text = String.Format("{0:###,###,###,##0}", CDec(J204209.Text))
         End If
 
         J204709.Text = StrConv(J204709.Text, VbStrConv.Narrow) '全角を半角変換
@@ -886,7 +886,7 @@ Partial Public Class J06001画
                 errc = J204709
             End If
         Else
-            J204709.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204709.Text))
+            J204709.Text = String.Format("{0:###,###,###,##0}", CDec(J204709.Text))
         End If
 
         J204809.Text = StrConv(J204809.Text, VbStrConv.Narrow) '全角を半角変換
@@ -897,7 +897,7 @@ Partial Public Class J06001画
                 errc = J204809
             End If
         Else
-            J204809.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204809.Text))
+            J204809.Text = String.Format("{0:###,###,###,##0}", CDec(J204809.Text))
         End If
 
         J204210.Text = StrConv(J204210.Text, VbStrConv.Narrow) '全角を半角変換
@@ -908,7 +908,7 @@ Partial Public Class J06001画
                 errc = J204210
             End If
         Else
-            J204210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204210.Text))
+            J204210.Text = String.Format("{0:###,###,###,##0}", CDec(J204210.Text))
         End If
 
         J204710.Text = StrConv(J204710.Text, VbStrConv.Narrow) '全角を半角変換
@@ -919,7 +919,7 @@ Partial Public Class J06001画
                 errc = J204710
             End If
         Else
-            J204710.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204710.Text))
+            J204710.Text = String.Format("{0:###,###,###,##0}", CDec(J204710.Text))
         End If
 
         J204810.Text = StrConv(J204810.Text, VbStrConv.Narrow) '全角を半角変換
@@ -930,7 +930,7 @@ Partial Public Class J06001画
                 errc = J204810
             End If
         Else
-            J204810.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204810.Text))
+            J204810.Text = String.Format("{0:###,###,###,##0}", CDec(J204810.Text))
         End If
 
         J204211.Text = StrConv(J204211.Text, VbStrConv.Narrow) '全角を半角変換
@@ -941,7 +941,7 @@ Partial Public Class J06001画
                 errc = J204211
             End If
         Else
-            J204211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204211.Text))
+            J204211.Text = String.Format("{0:###,###,###,##0}", CDec(J204211.Text))
         End If
 
         J204711.Text = StrConv(J204711.Text, VbStrConv.Narrow) '全角を半角変換
@@ -952,7 +952,7 @@ Partial Public Class J06001画
                 errc = J204711
             End If
         Else
-            J204711.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204711.Text))
+            J204711.Text = String.Format("{0:###,###,###,##0}", CDec(J204711.Text))
         End If
 
         J204811.Text = StrConv(J204811.Text, VbStrConv.Narrow) '全角を半角変換
@@ -963,7 +963,7 @@ Partial Public Class J06001画
                 errc = J204811
             End If
         Else
-            J204811.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204811.Text))
+            J204811.Text = String.Format("{0:###,###,###,##0}", CDec(J204811.Text))
         End If
 
         J204212.Text = StrConv(J204212.Text, VbStrConv.Narrow) '全角を半角変換
@@ -974,7 +974,7 @@ Partial Public Class J06001画
                 errc = J204212
             End If
         Else
-            J204212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204212.Text))
+            J204212.Text = String.Format("{0:###,###,###,##0}", CDec(J204212.Text))
         End If
 
         J204712.Text = StrConv(J204712.Text, VbStrConv.Narrow) '全角を半角変換
@@ -985,7 +985,7 @@ Partial Public Class J06001画
                 errc = J204712
             End If
         Else
-            J204712.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204712.Text))
+            J204712.Text = String.Format("{0:###,###,###,##0}", CDec(J204712.Text))
         End If
 
         J204812.Text = StrConv(J204812.Text, VbStrConv.Narrow) '全角を半角変換
@@ -996,7 +996,7 @@ Partial Public Class J06001画
                 errc = J204812
             End If
         Else
-            J204812.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204812.Text))
+            J204812.Text = String.Format("{0:###,###,###,##0}", CDec(J204812.Text))
         End If
 
         J204213.Text = StrConv(J204213.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1007,7 +1007,7 @@ Partial Public Class J06001画
                 errc = J204213
             End If
         Else
-            J204213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204213.Text))
+            J204213.Text = String.Format("{0:###,###,###,##0}", CDec(J204213.Text))
         End If
 
         J204713.Text = StrConv(J204713.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1018,7 +1018,7 @@ Partial Public Class J06001画
                 errc = J204713
             End If
         Else
-            J204713.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204713.Text))
+            J204713.Text = String.Format("{0:###,###,###,##0}", CDec(J204713.Text))
         End If
 
         J204813.Text = StrConv(J204813.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1029,7 +1029,7 @@ Partial Public Class J06001画
                 errc = J204813
             End If
         Else
-            J204813.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204813.Text))
+            J204813.Text = String.Format("{0:###,###,###,##0}", CDec(J204813.Text))
         End If
 
         J204214.Text = StrConv(J204214.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1040,7 +1040,7 @@ Partial Public Class J06001画
                 errc = J204214
             End If
         Else
-            J204214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204214.Text))
+            J204214.Text = String.Format("{0:###,###,###,##0}", CDec(J204214.Text))
         End If
 
         J204714.Text = StrConv(J204714.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1051,7 +1051,7 @@ Partial Public Class J06001画
                 errc = J204714
             End If
         Else
-            J204714.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204714.Text))
+            J204714.Text = String.Format("{0:###,###,###,##0}", CDec(J204714.Text))
         End If
 
         J204814.Text = StrConv(J204814.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1062,7 +1062,7 @@ Partial Public Class J06001画
                 errc = J204814
             End If
         Else
-            J204814.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204814.Text))
+            J204814.Text = String.Format("{0:###,###,###,##0}", CDec(J204814.Text))
         End If
 
         J204215.Text = StrConv(J204215.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1073,7 +1073,7 @@ Partial Public Class J06001画
                 errc = J204215
             End If
         Else
-            J204215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204215.Text))
+            J204215.Text = String.Format("{0:###,###,###,##0}", CDec(J204215.Text))
         End If
 
         J204715.Text = StrConv(J204715.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1084,7 +1084,7 @@ Partial Public Class J06001画
                 errc = J204715
             End If
         Else
-            J204715.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204715.Text))
+            J204715.Text = String.Format("{0:###,###,###,##0}", CDec(J204715.Text))
         End If
 
         J204815.Text = StrConv(J204815.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1095,7 +1095,7 @@ Partial Public Class J06001画
                 errc = J204815
             End If
         Else
-            J204815.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204815.Text))
+            J204815.Text = String.Format("{0:###,###,###,##0}", CDec(J204815.Text))
         End If
 
         J2212.Text = StrConv(J2212.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1106,7 +1106,7 @@ Partial Public Class J06001画
                 errc = J2212
             End If
         Else
-            J2212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2212.Text))
+            J2212.Text = String.Format("{0:###,###,###,##0}", CDec(J2212.Text))
         End If
 
         J2217.Text = StrConv(J2217.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1117,7 +1117,7 @@ Partial Public Class J06001画
                 errc = J2217
             End If
         Else
-            J2217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2217.Text))
+            J2217.Text = String.Format("{0:###,###,###,##0}", CDec(J2217.Text))
         End If
 
         J2218.Text = StrConv(J2218.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1128,7 +1128,7 @@ Partial Public Class J06001画
                 errc = J2218
             End If
         Else
-            J2218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2218.Text))
+            J2218.Text = String.Format("{0:###,###,###,##0}", CDec(J2218.Text))
         End If
 
         J304201.Text = StrConv(J304201.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1139,7 +1139,7 @@ Partial Public Class J06001画
                 errc = J304201
             End If
         Else
-            J304201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304201.Text))
+            J304201.Text = String.Format("{0:###,###,###,##0}", CDec(J304201.Text))
         End If
 
         J304701.Text = StrConv(J304701.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1150,7 +1150,7 @@ Partial Public Class J06001画
                 errc = J304701
             End If
         Else
-            J304701.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304701.Text))
+            J304701.Text = String.Format("{0:###,###,###,##0}", CDec(J304701.Text))
         End If
 
         J304801.Text = StrConv(J304801.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1161,7 +1161,7 @@ Partial Public Class J06001画
                 errc = J304801
             End If
         Else
-            J304801.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304801.Text))
+            J304801.Text = String.Format("{0:###,###,###,##0}", CDec(J304801.Text))
         End If
 
         J304202.Text = StrConv(J304202.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1172,7 +1172,7 @@ Partial Public Class J06001画
                 errc = J304202
             End If
         Else
-            J304202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304202.Text))
+            J304202.Text = String.Format("{0:###,###,###,##0}", CDec(J304202.Text))
         End If
 
         J304702.Text = StrConv(J304702.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1183,7 +1183,7 @@ Partial Public Class J06001画
                 errc = J304702
             End If
         Else
-            J304702.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304702.Text))
+            J304702.Text = String.Format("{0:###,###,###,##0}", CDec(J304702.Text))
         End If
 
         J304802.Text = StrConv(J304802.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1194,7 +1194,7 @@ Partial Public Class J06001画
                 errc = J304802
             End If
         Else
-            J304802.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304802.Text))
+            J304802.Text = String.Format("{0:###,###,###,##0}", CDec(J304802.Text))
         End If
 
         J304203.Text = StrConv(J304203.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1205,7 +1205,7 @@ Partial Public Class J06001画
                 errc = J304203
             End If
         Else
-            J304203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304203.Text))
+            J304203.Text = String.Format("{0:###,###,###,##0}", CDec(J304203.Text))
         End If
 
         J304703.Text = StrConv(J304703.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1216,7 +1216,7 @@ Partial Public Class J06001画
                 errc = J304703
             End If
         Else
-            J304703.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304703.Text))
+            J304703.Text = String.Format("{0:###,###,###,##0}", CDec(J304703.Text))
         End If
 
         J304803.Text = StrConv(J304803.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1227,7 +1227,7 @@ Partial Public Class J06001画
                 errc = J304803
             End If
         Else
-            J304803.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304803.Text))
+            J304803.Text = String.Format("{0:###,###,###,##0}", CDec(J304803.Text))
         End If
 
         J304204.Text = StrConv(J304204.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1238,7 +1238,7 @@ Partial Public Class J06001画
                 errc = J304204
             End If
         Else
-            J304204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304204.Text))
+            J304204.Text = String.Format("{0:###,###,###,##0}", CDec(J304204.Text))
         End If
 
         J304704.Text = StrConv(J304704.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1249,7 +1249,7 @@ Partial Public Class J06001画
                 errc = J304704
             End If
         Else
-            J304704.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304704.Text))
+            J304704.Text = String.Format("{0:###,###,###,##0}", CDec(J304704.Text))
         End If
 
         J304804.Text = StrConv(J304804.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1260,7 +1260,7 @@ Partial Public Class J06001画
                 errc = J304804
             End If
         Else
-            J304804.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304804.Text))
+            J304804.Text = String.Format("{0:###,###,###,##0}", CDec(J304804.Text))
         End If
 
         J304205.Text = StrConv(J304205.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1271,7 +1271,7 @@ Partial Public Class J06001画
                 errc = J304205
             End If
         Else
-            J304205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304205.Text))
+            J304205.Text = String.Format("{0:###,###,###,##0}", CDec(J304205.Text))
         End If
 
         J304705.Text = StrConv(J304705.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1282,7 +1282,7 @@ Partial Public Class J06001画
                 errc = J304705
             End If
         Else
-            J304705.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304705.Text))
+            J304705.Text = String.Format("{0:###,###,###,##0}", CDec(J304705.Text))
         End If
 
         J304805.Text = StrConv(J304805.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1293,7 +1293,7 @@ Partial Public Class J06001画
                 errc = J304805
             End If
         Else
-            J304805.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304805.Text))
+            J304805.Text = String.Format("{0:###,###,###,##0}", CDec(J304805.Text))
         End If
 
         J304206.Text = StrConv(J304206.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1304,7 +1304,7 @@ Partial Public Class J06001画
                 errc = J304206
             End If
         Else
-            J304206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304206.Text))
+            J304206.Text = String.Format("{0:###,###,###,##0}", CDec(J304206.Text))
         End If
 
         J304706.Text = StrConv(J304706.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1315,7 +1315,7 @@ Partial Public Class J06001画
                 errc = J304706
             End If
         Else
-            J304706.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304706.Text))
+            J304706.Text = String.Format("{0:###,###,###,##0}", CDec(J304706.Text))
         End If
 
         J304806.Text = StrConv(J304806.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1326,7 +1326,7 @@ Partial Public Class J06001画
                 errc = J304806
             End If
         Else
-            J304806.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304806.Text))
+            J304806.Text = String.Format("{0:###,###,###,##0}", CDec(J304806.Text))
         End If
 
         J304207.Text = StrConv(J304207.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1337,7 +1337,7 @@ Partial Public Class J06001画
                 errc = J304207
             End If
         Else
-            J304207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304207.Text))
+            J304207.Text = String.Format("{0:###,###,###,##0}", CDec(J304207.Text))
         End If
 
         J304707.Text = StrConv(J304707.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1348,7 +1348,7 @@ Partial Public Class J06001画
                 errc = J304707
             End If
         Else
-            J304707.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304707.Text))
+            J304707.Text = String.Format("{0:###,###,###,##0}", CDec(J304707.Text))
         End If
 
         J304807.Text = StrConv(J304807.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1359,7 +1359,7 @@ Partial Public Class J06001画
                 errc = J304807
             End If
         Else
-            J304807.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304807.Text))
+            J304807.Text = String.Format("{0:###,###,###,##0}", CDec(J304807.Text))
         End If
 
         J304208.Text = StrConv(J304208.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1370,7 +1370,7 @@ Partial Public Class J06001画
                 errc = J304208
             End If
         Else
-            J304208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304208.Text))
+            J304208.Text = String.Format("{0:###,###,###,##0}", CDec(J304208.Text))
         End If
 
         J304708.Text = StrConv(J304708.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1381,7 +1381,7 @@ Partial Public Class J06001画
                 errc = J304708
             End If
         Else
-            J304708.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304708.Text))
+            J304708.Text = String.Format("{0:###,###,###,##0}", CDec(J304708.Text))
         End If
 
         J304808.Text = StrConv(J304808.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1392,7 +1392,7 @@ Partial Public Class J06001画
                 errc = J304808
             End If
         Else
-            J304808.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304808.Text))
+            J304808.Text = String.Format("{0:###,###,###,##0}", CDec(J304808.Text))
         End If
 
         J304209.Text = StrConv(J304209.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1403,7 +1403,7 @@ Partial Public Class J06001画
                 errc = J304209
             End If
         Else
-            J304209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304209.Text))
+            J304209.Text = String.Format("{0:###,###,###,##0}", CDec(J304209.Text))
         End If
 
         J304709.Text = StrConv(J304709.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1414,7 +1414,7 @@ Partial Public Class J06001画
                 errc = J304709
             End If
         Else
-            J304709.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304709.Text))
+            J304709.Text = String.Format("{0:###,###,###,##0}", CDec(J304709.Text))
         End If
 
         J304809.Text = StrConv(J304809.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1425,7 +1425,7 @@ Partial Public Class J06001画
                 errc = J304809
             End If
         Else
-            J304809.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304809.Text))
+            J304809.Text = String.Format("{0:###,###,###,##0}", CDec(J304809.Text))
         End If
 
         J3212.Text = StrConv(J3212.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1436,7 +1436,7 @@ Partial Public Class J06001画
                 errc = J3212
             End If
         Else
-            J3212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3212.Text))
+            J3212.Text = String.Format("{0:###,###,###,##0}", CDec(J3212.Text))
         End If
 
         J3217.Text = StrConv(J3217.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1447,7 +1447,7 @@ Partial Public Class J06001画
                 errc = J3217
             End If
         Else
-            J3217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3217.Text))
+            J3217.Text = String.Format("{0:###,###,###,##0}", CDec(J3217.Text))
         End If
 
         J3218.Text = StrConv(J3218.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1458,7 +1458,7 @@ Partial Public Class J06001画
                 errc = J3218
             End If
         Else
-            J3218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3218.Text))
+            J3218.Text = String.Format("{0:###,###,###,##0}", CDec(J3218.Text))
         End If
 
         J404201.Text = StrConv(J404201.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1469,7 +1469,7 @@ Partial Public Class J06001画
                 errc = J404201
             End If
         Else
-            J404201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404201.Text))
+            J404201.Text = String.Format("{0:###,###,###,##0}", CDec(J404201.Text))
         End If
 
         J404701.Text = StrConv(J404701.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1480,7 +1480,7 @@ Partial Public Class J06001画
                 errc = J404701
             End If
         Else
-            J404701.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404701.Text))
+            J404701.Text = String.Format("{0:###,###,###,##0}", CDec(J404701.Text))
         End If
 
         J404801.Text = StrConv(J404801.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1491,7 +1491,7 @@ Partial Public Class J06001画
                 errc = J404801
             End If
         Else
-            J404801.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404801.Text))
+            J404801.Text = String.Format("{0:###,###,###,##0}", CDec(J404801.Text))
         End If
 
         J404202.Text = StrConv(J404202.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1502,7 +1502,7 @@ Partial Public Class J06001画
                 errc = J404202
             End If
         Else
-            J404202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404202.Text))
+            J404202.Text = String.Format("{0:###,###,###,##0}", CDec(J404202.Text))
         End If
 
         J404702.Text = StrConv(J404702.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1513,7 +1513,7 @@ Partial Public Class J06001画
                 errc = J404702
             End If
         Else
-            J404702.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404702.Text))
+            J404702.Text = String.Format("{0:###,###,###,##0}", CDec(J404702.Text))
         End If
 
         J404802.Text = StrConv(J404802.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1524,7 +1524,7 @@ Partial Public Class J06001画
                 errc = J404802
             End If
         Else
-            J404802.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404802.Text))
+            J404802.Text = String.Format("{0:###,###,###,##0}", CDec(J404802.Text))
         End If
 
         J404203.Text = StrConv(J404203.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1535,7 +1535,7 @@ Partial Public Class J06001画
                 errc = J404203
             End If
         Else
-            J404203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404203.Text))
+            J404203.Text = String.Format("{0:###,###,###,##0}", CDec(J404203.Text))
         End If
 
         J404703.Text = StrConv(J404703.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1546,7 +1546,7 @@ Partial Public Class J06001画
                 errc = J404703
             End If
         Else
-            J404703.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404703.Text))
+            J404703.Text = String.Format("{0:###,###,###,##0}", CDec(J404703.Text))
         End If
 
         J404803.Text = StrConv(J404803.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1557,7 +1557,7 @@ Partial Public Class J06001画
                 errc = J404803
             End If
         Else
-            J404803.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404803.Text))
+            J404803.Text = String.Format("{0:###,###,###,##0}", CDec(J404803.Text))
         End If
 
         J404204.Text = StrConv(J404204.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1568,7 +1568,7 @@ Partial Public Class J06001画
                 errc = J404204
             End If
         Else
-            J404204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404204.Text))
+            J404204.Text = String.Format("{0:###,###,###,##0}", CDec(J404204.Text))
         End If
 
         J404704.Text = StrConv(J404704.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1579,7 +1579,7 @@ Partial Public Class J06001画
                 errc = J404704
             End If
         Else
-            J404704.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404704.Text))
+            J404704.Text = String.Format("{0:###,###,###,##0}", CDec(J404704.Text))
         End If
 
         J404804.Text = StrConv(J404804.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1590,7 +1590,7 @@ Partial Public Class J06001画
                 errc = J404804
             End If
         Else
-            J404804.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404804.Text))
+            J404804.Text = String.Format("{0:###,###,###,##0}", CDec(J404804.Text))
         End If
 
         J404205.Text = StrConv(J404205.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1601,7 +1601,7 @@ Partial Public Class J06001画
                 errc = J404205
             End If
         Else
-            J404205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404205.Text))
+            J404205.Text = String.Format("{0:###,###,###,##0}", CDec(J404205.Text))
         End If
 
         J404705.Text = StrConv(J404705.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1612,7 +1612,7 @@ Partial Public Class J06001画
                 errc = J404705
             End If
         Else
-            J404705.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404705.Text))
+            J404705.Text = String.Format("{0:###,###,###,##0}", CDec(J404705.Text))
         End If
 
         J404805.Text = StrConv(J404805.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1623,7 +1623,7 @@ Partial Public Class J06001画
                 errc = J404805
             End If
         Else
-            J404805.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404805.Text))
+            J404805.Text = String.Format("{0:###,###,###,##0}", CDec(J404805.Text))
         End If
 
         J404206.Text = StrConv(J404206.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1634,7 +1634,7 @@ Partial Public Class J06001画
                 errc = J404206
             End If
         Else
-            J404206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404206.Text))
+            J404206.Text = String.Format("{0:###,###,###,##0}", CDec(J404206.Text))
         End If
 
         J404706.Text = StrConv(J404706.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1645,7 +1645,7 @@ Partial Public Class J06001画
                 errc = J404706
             End If
         Else
-            J404706.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404706.Text))
+            J404706.Text = String.Format("{0:###,###,###,##0}", CDec(J404706.Text))
         End If
 
         J404806.Text = StrConv(J404806.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1656,7 +1656,7 @@ Partial Public Class J06001画
                 errc = J404806
             End If
         Else
-            J404806.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404806.Text))
+            J404806.Text = String.Format("{0:###,###,###,##0}", CDec(J404806.Text))
         End If
 
         J404207.Text = StrConv(J404207.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1667,7 +1667,7 @@ Partial Public Class J06001画
                 errc = J404207
             End If
         Else
-            J404207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404207.Text))
+            J404207.Text = String.Format("{0:###,###,###,##0}", CDec(J404207.Text))
         End If
 
         J404707.Text = StrConv(J404707.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1678,7 +1678,7 @@ Partial Public Class J06001画
                 errc = J404707
             End If
         Else
-            J404707.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404707.Text))
+            J404707.Text = String.Format("{0:###,###,###,##0}", CDec(J404707.Text))
         End If
 
         J404807.Text = StrConv(J404807.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1689,7 +1689,7 @@ Partial Public Class J06001画
                 errc = J404807
             End If
         Else
-            J404807.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404807.Text))
+            J404807.Text = String.Format("{0:###,###,###,##0}", CDec(J404807.Text))
         End If
 
         J404208.Text = StrConv(J404208.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1700,7 +1700,7 @@ Partial Public Class J06001画
                 errc = J404208
             End If
         Else
-            J404208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404208.Text))
+            J404208.Text = String.Format("{0:###,###,###,##0}", CDec(J404208.Text))
         End If
 
         J404708.Text = StrConv(J404708.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1711,7 +1711,7 @@ Partial Public Class J06001画
                 errc = J404708
             End If
         Else
-            J404708.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404708.Text))
+            J404708.Text = String.Format("{0:###,###,###,##0}", CDec(J404708.Text))
         End If
 
         J404808.Text = StrConv(J404808.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1722,7 +1722,7 @@ Partial Public Class J06001画
                 errc = J404808
             End If
         Else
-            J404808.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404808.Text))
+            J404808.Text = String.Format("{0:###,###,###,##0}", CDec(J404808.Text))
         End If
 
         J404209.Text = StrConv(J404209.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1733,7 +1733,7 @@ Partial Public Class J06001画
                 errc = J404209
             End If
         Else
-            J404209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404209.Text))
+            J404209.Text = String.Format("{0:###,###,###,##0}", CDec(J404209.Text))
         End If
 
         J404709.Text = StrConv(J404709.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1744,7 +1744,7 @@ Partial Public Class J06001画
                 errc = J404709
             End If
         Else
-            J404709.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404709.Text))
+            J404709.Text = String.Format("{0:###,###,###,##0}", CDec(J404709.Text))
         End If
 
         J404809.Text = StrConv(J404809.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1755,7 +1755,7 @@ Partial Public Class J06001画
                 errc = J404809
             End If
         Else
-            J404809.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404809.Text))
+            J404809.Text = String.Format("{0:###,###,###,##0}", CDec(J404809.Text))
         End If
 
         J4212.Text = StrConv(J4212.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1766,7 +1766,7 @@ Partial Public Class J06001画
                 errc = J4212
             End If
         Else
-            J4212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4212.Text))
+            J4212.Text = String.Format("{0:###,###,###,##0}", CDec(J4212.Text))
         End If
 
         J4217.Text = StrConv(J4217.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1777,7 +1777,7 @@ Partial Public Class J06001画
                 errc = J4217
             End If
         Else
-            J4217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4217.Text))
+            J4217.Text = String.Format("{0:###,###,###,##0}", CDec(J4217.Text))
         End If
 
         J4218.Text = StrConv(J4218.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1788,7 +1788,7 @@ Partial Public Class J06001画
                 errc = J4218
             End If
         Else
-            J4218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4218.Text))
+            J4218.Text = String.Format("{0:###,###,###,##0}", CDec(J4218.Text))
         End If
 
         ' These four boxes are checked last, so they get the focus only when every box above them
@@ -1801,7 +1801,7 @@ Partial Public Class J06001画
                 errc = J1191
             End If
         Else
-            J1191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1191.Text))
+            J1191.Text = String.Format("{0:###,###,###,##0}", CDec(J1191.Text))
         End If
 
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1812,7 +1812,7 @@ Partial Public Class J06001画
                 errc = J2191
             End If
         Else
-            J2191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2191.Text))
+            J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
 
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1823,7 +1823,7 @@ Partial Public Class J06001画
                 errc = J3191
             End If
         Else
-            J3191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3191.Text))
+            J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
         End If
 
         J4191.Text = StrConv(J4191.Text, VbStrConv.Narrow) '全角を半角変換
@@ -1834,7 +1834,7 @@ Partial Public Class J06001画
                 errc = J4191
             End If
         Else
-            J4191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4191.Text))
+            J4191.Text = String.Format("{0:###,###,###,##0}", CDec(J4191.Text))
         End If
 
 

@@ -44,7 +44,7 @@ Partial Public Class J06002画
             ' final 0 placeholder makes zero show as "0" rather than an empty string. Values
             ' longer than the pattern still show all their digits, because extra integer digits
             ' are never truncated.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
         If Not IsNumeric(J0015.Text) Then
@@ -54,7 +54,7 @@ Partial Public Class J06002画
                 errTarget = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0022.Text = StrConv(J0022.Text, VbStrConv.Narrow)
         If Not IsNumeric(J0022.Text) Then
@@ -64,7 +64,7 @@ Partial Public Class J06002画
                 errTarget = J0022
             End If
         Else
-            J0022.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0022.Text))
+            J0022.Text = String.Format("{0:###,###,###,##0}", CDec(J0022.Text))
         End If
         ' The same narrow, test, reset and format steps repeat for each field. A new field needs
         ' its own block in the position that matches the focus priority it should have.
@@ -76,7 +76,7 @@ Partial Public Class J06002画
                 errTarget = J1212
             End If
         Else
-            J1212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1212.Text))
+            J1212.Text = String.Format("{0:###,###,###,##0}", CDec(J1212.Text))
         End If
         J1217.Text = StrConv(J1217.Text, VbStrConv.Narrow)
         If Not IsNumeric(J1217.Text) Then
@@ -86,7 +86,7 @@ Partial Public Class J06002画
                 errTarget = J1217
             End If
         Else
-            J1217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1217.Text))
+            J1217.Text = String.Format("{0:###,###,###,##0}", CDec(J1217.Text))
         End If
         J1218.Text = StrConv(J1218.Text, VbStrConv.Narrow)
         If Not IsNumeric(J1218.Text) Then
@@ -96,7 +96,7 @@ Partial Public Class J06002画
                 errTarget = J1218
             End If
         Else
-            J1218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1218.Text))
+            J1218.Text = String.Format("{0:###,###,###,##0}", CDec(J1218.Text))
         End If
         J204201.Text = StrConv(J204201.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204201.Text) Then
@@ -106,7 +106,7 @@ Partial Public Class J06002画
                 errTarget = J204201
             End If
         Else
-            J204201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204201.Text))
+            J204201.Text = String.Format("{0:###,###,###,##0}", CDec(J204201.Text))
         End If
         J204701.Text = StrConv(J204701.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204701.Text) Then
@@ -116,7 +116,7 @@ Partial Public Class J06002画
                 errTarget = J204701
             End If
         Else
-            J204701.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204701.Text))
+            J204701.Text = String.Format("{0:###,###,###,##0}", CDec(J204701.Text))
         End If
         J204801.Text = StrConv(J204801.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204801.Text) Then
@@ -126,7 +126,7 @@ Partial Public Class J06002画
                 errTarget = J204801
             End If
         Else
-            J204801.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204801.Text))
+            J204801.Text = String.Format("{0:###,###,###,##0}", CDec(J204801.Text))
         End If
         J204202.Text = StrConv(J204202.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204202.Text) Then
@@ -136,7 +136,7 @@ Partial Public Class J06002画
                 errTarget = J204202
             End If
         Else
-            J204202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204202.Text))
+            J204202.Text = String.Format("{0:###,###,###,##0}", CDec(J204202.Text))
         End If
         J204702.Text = StrConv(J204702.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204702.Text) Then
@@ -146,7 +146,7 @@ Partial Public Class J06002画
                 errTarget = J204702
             End If
         Else
-            J204702.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204702.Text))
+            J204702.Text = String.Format("{0:###,###,###,##0}", CDec(J204702.Text))
         End If
         J204802.Text = StrConv(J204802.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204802.Text) Then
@@ -156,7 +156,7 @@ Partial Public Class J06002画
                 errTarget = J204802
             End If
         Else
-            J204802.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204802.Text))
+            J204802.Text = String.Format("{0:###,###,###,##0}", CDec(J204802.Text))
         End If
         J204203.Text = StrConv(J204203.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204203.Text) Then
@@ -166,7 +166,7 @@ Partial Public Class J06002画
                 errTarget = J204203
             End If
         Else
-            J204203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204203.Text))
+            J204203.Text = String.Format("{0:###,###,###,##0}", CDec(J204203.Text))
         End If
         J204703.Text = StrConv(J204703.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204703.Text) Then
@@ -176,7 +176,7 @@ Partial Public Class J06002画
                 errTarget = J204703
             End If
         Else
-            J204703.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204703.Text))
+            J204703.Text = String.Format("{0:###,###,###,##0}", CDec(J204703.Text))
         End If
         J204803.Text = StrConv(J204803.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204803.Text) Then
@@ -186,7 +186,7 @@ Partial Public Class J06002画
                 errTarget = J204803
             End If
         Else
-            J204803.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204803.Text))
+            J204803.Text = String.Format("{0:###,###,###,##0}", CDec(J204803.Text))
         End If
         J204204.Text = StrConv(J204204.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204204.Text) Then
@@ -196,7 +196,7 @@ Partial Public Class J06002画
                 errTarget = J204204
             End If
         Else
-            J204204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204204.Text))
+            J204204.Text = String.Format("{0:###,###,###,##0}", CDec(J204204.Text))
         End If
         J204704.Text = StrConv(J204704.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204704.Text) Then
@@ -206,7 +206,7 @@ Partial Public Class J06002画
                 errTarget = J204704
             End If
         Else
-            J204704.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204704.Text))
+            J204704.Text = String.Format("{0:###,###,###,##0}", CDec(J204704.Text))
         End If
         J204804.Text = StrConv(J204804.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204804.Text) Then
@@ -216,7 +216,7 @@ Partial Public Class J06002画
                 errTarget = J204804
             End If
         Else
-            J204804.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204804.Text))
+            J204804.Text = String.Format("{0:###,###,###,##0}", CDec(J204804.Text))
         End If
         J204205.Text = StrConv(J204205.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204205.Text) Then
@@ -226,7 +226,7 @@ Partial Public Class J06002画
                 errTarget = J204205
             End If
         Else
-            J204205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204205.Text))
+            J204205.Text = String.Format("{0:###,###,###,##0}", CDec(J204205.Text))
         End If
         J204705.Text = StrConv(J204705.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204705.Text) Then
@@ -236,7 +236,7 @@ Partial Public Class J06002画
                 errTarget = J204705
             End If
         Else
-            J204705.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204705.Text))
+            J204705.Text = String.Format("{0:###,###,###,##0}", CDec(J204705.Text))
         End If
         J204805.Text = StrConv(J204805.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204805.Text) Then
@@ -246,7 +246,7 @@ Partial Public Class J06002画
                 errTarget = J204805
             End If
         Else
-            J204805.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204805.Text))
+            J204805.Text = String.Format("{0:###,###,###,##0}", CDec(J204805.Text))
         End If
         J204206.Text = StrConv(J204206.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204206.Text) Then
@@ -256,7 +256,7 @@ Partial Public Class J06002画
                 errTarget = J204206
             End If
         Else
-            J204206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204206.Text))
+            J204206.Text = String.Format("{0:###,###,###,##0}", CDec(J204206.Text))
         End If
         J204706.Text = StrConv(J204706.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204706.Text) Then
@@ -266,7 +266,7 @@ Partial Public Class J06002画
                 errTarget = J204706
             End If
         Else
-            J204706.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204706.Text))
+            J204706.Text = String.Format("{0:###,###,###,##0}", CDec(J204706.Text))
         End If
         J204806.Text = StrConv(J204806.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204806.Text) Then
@@ -276,7 +276,7 @@ Partial Public Class J06002画
                 errTarget = J204806
             End If
         Else
-            J204806.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204806.Text))
+            J204806.Text = String.Format("{0:###,###,###,##0}", CDec(J204806.Text))
         End If
         J204207.Text = StrConv(J204207.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204207.Text) Then
@@ -286,7 +286,7 @@ Partial Public Class J06002画
                 errTarget = J204207
             End If
         Else
-            J204207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204207.Text))
+            J204207.Text = String.Format("{0:###,###,###,##0}", CDec(J204207.Text))
         End If
         J204707.Text = StrConv(J204707.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204707.Text) Then
@@ -296,7 +296,7 @@ Partial Public Class J06002画
                 errTarget = J204707
             End If
         Else
-            J204707.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204707.Text))
+            J204707.Text = String.Format("{0:###,###,###,##0}", CDec(J204707.Text))
         End If
         J204807.Text = StrConv(J204807.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204807.Text) Then
@@ -306,7 +306,7 @@ Partial Public Class J06002画
                 errTarget = J204807
             End If
         Else
-            J204807.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204807.Text))
+            J204807.Text = String.Format("{0:###,###,###,##0}", CDec(J204807.Text))
         End If
         J204208.Text = StrConv(J204208.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204208.Text) Then
@@ -316,7 +316,7 @@ Partial Public Class J06002画
                 errTarget = J204208
             End If
         Else
-            J204208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204208.Text))
+            J204208.Text = String.Format("{0:###,###,###,##0}", CDec(J204208.Text))
         End If
         J204708.Text = StrConv(J204708.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204708.Text) Then
@@ -326,7 +326,7 @@ Partial Public Class J06002画
                 errTarget = J204708
             End If
         Else
-            J204708.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204708.Text))
+            J204708.Text = String.Format("{0:###,###,###,##0}", CDec(J204708.Text))
         End If
         J204808.Text = StrConv(J204808.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204808.Text) Then
@@ -336,7 +336,7 @@ Partial Public Class J06002画
                 errTarget = J204808
             End If
         Else
-            J204808.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204808.Text))
+            J204808.Text = String.Format("{0:###,###,###,##0}", CDec(J204808.Text))
         End If
         J204209.Text = StrConv(J204209.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204209.Text) Then
@@ -346,7 +346,7 @@ Partial Public Class J06002画
                 errTarget = J204209
             End If
         Else
-            J204209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204209.Text))
+            J204209.Text = String.Format("{0:###,###,###,##0}", CDec(J204209.Text))
         End If
         J204709.Text = StrConv(J204709.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204709.Text) Then
@@ -356,7 +356,7 @@ Partial Public Class J06002画
                 errTarget = J204709
             End If
         Else
-            J204709.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204709.Text))
+            J204709.Text = String.Format("{0:###,###,###,##0}", CDec(J204709.Text))
         End If
         J204809.Text = StrConv(J204809.Text, VbStrConv.Narrow)
         If Not IsNumeric(J204809.Text) Then
@@ -366,7 +366,7 @@ Partial Public Class J06002画
                 errTarget = J204809
             End If
         Else
-            J204809.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204809.Text))
+            J204809.Text = String.Format("{0:###,###,###,##0}", CDec(J204809.Text))
         End If
         ' This group follows the J2042, J2047 and J2048 blocks. Its fields can only receive focus
         ' when every field checked above is valid.
@@ -378,7 +378,7 @@ Partial Public Class J06002画
                 errTarget = J2212
             End If
         Else
-            J2212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2212.Text))
+            J2212.Text = String.Format("{0:###,###,###,##0}", CDec(J2212.Text))
         End If
         J2217.Text = StrConv(J2217.Text, VbStrConv.Narrow)
         If Not IsNumeric(J2217.Text) Then
@@ -388,7 +388,7 @@ Partial Public Class J06002画
                 errTarget = J2217
             End If
         Else
-            J2217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2217.Text))
+            J2217.Text = String.Format("{0:###,###,###,##0}", CDec(J2217.Text))
         End If
         J2218.Text = StrConv(J2218.Text, VbStrConv.Narrow)
         If Not IsNumeric(J2218.Text) Then
@@ -398,7 +398,7 @@ Partial Public Class J06002画
                 errTarget = J2218
             End If
         Else
-            J2218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2218.Text))
+            J2218.Text = String.Format("{0:###,###,###,##0}", CDec(J2218.Text))
         End If
         ' The J3042, J3047 and J3048 blocks rank below all the J1, J2 and J204 fields for focus.
         J304201.Text = StrConv(J304201.Text, VbStrConv.Narrow)
@@ -409,7 +409,7 @@ Partial Public Class J06002画
                 errTarget = J304201
             End If
         Else
-            J304201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304201.Text))
+            J304201.Text = String.Format("{0:###,###,###,##0}", CDec(J304201.Text))
         End If
         J304701.Text = StrConv(J304701.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304701.Text) Then
@@ -419,7 +419,7 @@ Partial Public Class J06002画
                 errTarget = J304701
             End If
         Else
-            J304701.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304701.Text))
+            J304701.Text = String.Format("{0:###,###,###,##0}", CDec(J304701.Text))
         End If
         J304801.Text = StrConv(J304801.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304801.Text) Then
@@ -429,7 +429,7 @@ Partial Public Class J06002画
                 errTarget = J304801
             End If
         Else
-            J304801.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304801.Text))
+            J304801.Text = String.Format("{0:###,###,###,##0}", CDec(J304801.Text))
         End If
         J304202.Text = StrConv(J304202.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304202.Text) Then
@@ -439,7 +439,7 @@ Partial Public Class J06002画
                 errTarget = J304202
             End If
         Else
-            J304202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304202.Text))
+            J304202.Text = String.Format("{0:###,###,###,##0}", CDec(J304202.Text))
         End If
         J304702.Text = StrConv(J304702.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304702.Text) Then
@@ -449,7 +449,7 @@ Partial Public Class J06002画
                 errTarget = J304702
             End If
         Else
-            J304702.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304702.Text))
+            J304702.Text = String.Format("{0:###,###,###,##0}", CDec(J304702.Text))
         End If
         J304802.Text = StrConv(J304802.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304802.Text) Then
@@ -459,7 +459,7 @@ Partial Public Class J06002画
                 errTarget = J304802
             End If
         Else
-            J304802.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304802.Text))
+            J304802.Text = String.Format("{0:###,###,###,##0}", CDec(J304802.Text))
         End If
         J304203.Text = StrConv(J304203.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304203.Text) Then
@@ -469,7 +469,7 @@ Partial Public Class J06002画
                 errTarget = J304203
             End If
         Else
-            J304203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304203.Text))
+            J304203.Text = String.Format("{0:###,###,###,##0}", CDec(J304203.Text))
         End If
         J304703.Text = StrConv(J304703.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304703.Text) Then
@@ -479,7 +479,7 @@ Partial Public Class J06002画
                 errTarget = J304703
             End If
         Else
-            J304703.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304703.Text))
+            J304703.Text = String.Format("{0:###,###,###,##0}", CDec(J304703.Text))
         End If
         J304803.Text = StrConv(J304803.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304803.Text) Then
@@ -489,7 +489,7 @@ Partial Public Class J06002画
                 errTarget = J304803
             End If
         Else
-            J304803.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304803.Text))
+            J304803.Text = String.Format("{0:###,###,###,##0}", CDec(J304803.Text))
         End If
         J304204.Text = StrConv(J304204.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304204.Text) Then
@@ -499,7 +499,7 @@ Partial Public Class J06002画
                 errTarget = J304204
             End If
         Else
-            J304204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304204.Text))
+            J304204.Text = String.Format("{0:###,###,###,##0}", CDec(J304204.Text))
         End If
         J304704.Text = StrConv(J304704.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304704.Text) Then
@@ -509,7 +509,7 @@ Partial Public Class J06002画
                 errTarget = J304704
             End If
         Else
-            J304704.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304704.Text))
+            J304704.Text = String.Format("{0:###,###,###,##0}", CDec(J304704.Text))
         End If
         J304804.Text = StrConv(J304804.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304804.Text) Then
@@ -519,7 +519,7 @@ Partial Public Class J06002画
                 errTarget = J304804
             End If
         Else
-            J304804.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304804.Text))
+            J304804.Text = String.Format("{0:###,###,###,##0}", CDec(J304804.Text))
         End If
         J304205.Text = StrConv(J304205.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304205.Text) Then
@@ -529,7 +529,7 @@ Partial Public Class J06002画
                 errTarget = J304205
             End If
         Else
-            J304205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304205.Text))
+            J304205.Text = String.Format("{0:###,###,###,##0}", CDec(J304205.Text))
         End If
         J304705.Text = StrConv(J304705.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304705.Text) Then
@@ -539,7 +539,7 @@ Partial Public Class J06002画
                 errTarget = J304705
             End If
         Else
-            J304705.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304705.Text))
+            J304705.Text = String.Format("{0:###,###,###,##0}", CDec(J304705.Text))
         End If
         J304805.Text = StrConv(J304805.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304805.Text) Then
@@ -549,7 +549,7 @@ Partial Public Class J06002画
                 errTarget = J304805
             End If
         Else
-            J304805.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304805.Text))
+            J304805.Text = String.Format("{0:###,###,###,##0}", CDec(J304805.Text))
         End If
         J304206.Text = StrConv(J304206.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304206.Text) Then
@@ -559,7 +559,7 @@ Partial Public Class J06002画
                 errTarget = J304206
             End If
         Else
-            J304206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304206.Text))
+            J304206.Text = String.Format("{0:###,###,###,##0}", CDec(J304206.Text))
         End If
         J304706.Text = StrConv(J304706.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304706.Text) Then
@@ -569,7 +569,7 @@ Partial Public Class J06002画
                 errTarget = J304706
             End If
         Else
-            J304706.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304706.Text))
+            J304706.Text = String.Format("{0:###,###,###,##0}", CDec(J304706.Text))
         End If
         J304806.Text = StrConv(J304806.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304806.Text) Then
@@ -579,7 +579,7 @@ Partial Public Class J06002画
                 errTarget = J304806
             End If
         Else
-            J304806.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304806.Text))
+            J304806.Text = String.Format("{0:###,###,###,##0}", CDec(J304806.Text))
         End If
         J304207.Text = StrConv(J304207.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304207.Text) Then
@@ -589,7 +589,7 @@ Partial Public Class J06002画
                 errTarget = J304207
             End If
         Else
-            J304207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304207.Text))
+            J304207.Text = String.Format("{0:###,###,###,##0}", CDec(J304207.Text))
         End If
         J304707.Text = StrConv(J304707.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304707.Text) Then
@@ -599,7 +599,7 @@ Partial Public Class J06002画
                 errTarget = J304707
             End If
         Else
-            J304707.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304707.Text))
+            J304707.Text = String.Format("{0:###,###,###,##0}", CDec(J304707.Text))
         End If
         J304807.Text = StrConv(J304807.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304807.Text) Then
@@ -609,7 +609,7 @@ Partial Public Class J06002画
                 errTarget = J304807
             End If
         Else
-            J304807.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304807.Text))
+            J304807.Text = String.Format("{0:###,###,###,##0}", CDec(J304807.Text))
         End If
         J304208.Text = StrConv(J304208.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304208.Text) Then
@@ -619,7 +619,7 @@ Partial Public Class J06002画
                 errTarget = J304208
             End If
         Else
-            J304208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304208.Text))
+            J304208.Text = String.Format("{0:###,###,###,##0}", CDec(J304208.Text))
         End If
         J304708.Text = StrConv(J304708.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304708.Text) Then
@@ -629,7 +629,7 @@ Partial Public Class J06002画
                 errTarget = J304708
             End If
         Else
-            J304708.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304708.Text))
+            J304708.Text = String.Format("{0:###,###,###,##0}", CDec(J304708.Text))
         End If
         J304808.Text = StrConv(J304808.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304808.Text) Then
@@ -639,7 +639,7 @@ Partial Public Class J06002画
                 errTarget = J304808
             End If
         Else
-            J304808.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304808.Text))
+            J304808.Text = String.Format("{0:###,###,###,##0}", CDec(J304808.Text))
         End If
         J304209.Text = StrConv(J304209.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304209.Text) Then
@@ -649,7 +649,7 @@ Partial Public Class J06002画
                 errTarget = J304209
             End If
         Else
-            J304209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304209.Text))
+            J304209.Text = String.Format("{0:###,###,###,##0}", CDec(J304209.Text))
         End If
         J304709.Text = StrConv(J304709.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304709.Text) Then
@@ -659,7 +659,7 @@ Partial Public Class J06002画
                 errTarget = J304709
             End If
         Else
-            J304709.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304709.Text))
+            J304709.Text = String.Format("{0:###,###,###,##0}", CDec(J304709.Text))
         End If
         J304809.Text = StrConv(J304809.Text, VbStrConv.Narrow)
         If Not IsNumeric(J304809.Text) Then
@@ -669,7 +669,7 @@ Partial Public Class J06002画
                 errTarget = J304809
             End If
         Else
-            J304809.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304809.Text))
+            J304809.Text = String.Format("{0:###,###,###,##0}", CDec(J304809.Text))
         End If
         ' These fields are checked after all the J304 blocks.
         J3212.Text = StrConv(J3212.Text, VbStrConv.Narrow)
@@ -680,7 +680,7 @@ Partial Public Class J06002画
                 errTarget = J3212
             End If
         Else
-            J3212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3212.Text))
+            J3212.Text = String.Format("{0:###,###,###,##0}", CDec(J3212.Text))
         End If
         J3217.Text = StrConv(J3217.Text, VbStrConv.Narrow)
         If Not IsNumeric(J3217.Text) Then
@@ -690,7 +690,7 @@ Partial Public Class J06002画
                 errTarget = J3217
             End If
         Else
-            J3217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3217.Text))
+            J3217.Text = String.Format("{0:###,###,###,##0}", CDec(J3217.Text))
         End If
         J3218.Text = StrConv(J3218.Text, VbStrConv.Narrow)
         If Not IsNumeric(J3218.Text) Then
@@ -700,7 +700,7 @@ Partial Public Class J06002画
                 errTarget = J3218
             End If
         Else
-            J3218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3218.Text))
+            J3218.Text = String.Format("{0:###,###,###,##0}", CDec(J3218.Text))
         End If
         J4212.Text = StrConv(J4212.Text, VbStrConv.Narrow)
         If Not IsNumeric(J4212.Text) Then
@@ -710,7 +710,7 @@ Partial Public Class J06002画
                 errTarget = J4212
             End If
         Else
-            J4212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4212.Text))
+            J4212.Text = String.Format("{0:###,###,###,##0}", CDec(J4212.Text))
         End If
         J4217.Text = StrConv(J4217.Text, VbStrConv.Narrow)
         If Not IsNumeric(J4217.Text) Then
@@ -720,7 +720,7 @@ Partial Public Class J06002画
                 errTarget = J4217
             End If
         Else
-            J4217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4217.Text))
+            J4217.Text = String.Format("{0:###,###,###,##0}", CDec(J4217.Text))
         End If
         J4218.Text = StrConv(J4218.Text, VbStrConv.Narrow)
         If Not IsNumeric(J4218.Text) Then
@@ -730,7 +730,7 @@ Partial Public Class J06002画
                 errTarget = J4218
             End If
         Else
-            J4218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4218.Text))
+            J4218.Text = String.Format("{0:###,###,###,##0}", CDec(J4218.Text))
         End If
         ' J2191 and J3191 are checked last, after the J4 fields. Either of them receives focus
         ' only when every field above is valid, whatever their names suggest about grouping.
@@ -742,7 +742,7 @@ Partial Public Class J06002画
                 errTarget = J2191
             End If
         Else
-            J2191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2191.Text))
+            J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)
         If Not IsNumeric(J3191.Text) Then
@@ -752,7 +752,7 @@ Partial Public Class J06002画
                 errTarget = J3191
             End If
         Else
-            J3191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3191.Text))
+            J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
         End If
 
         ' This is reached only after every field has been normalised. Even when the check fails,

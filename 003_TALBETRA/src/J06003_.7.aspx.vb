@@ -36,7 +36,7 @@ Partial Public Class J06003画
             ' Rounds to a whole number with grouping, for example "1234567" becomes "1,234,567".
             ' Decimal.Parse accepts the separators, so the formatted text can later be saved as
             ' is.
-            J1191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1191.Text))
+            J1191.Text = String.Format("{0:###,###,###,##0}", CDec(J1191.Text))
         End If
 
         '=== 3 ===
@@ -48,7 +48,7 @@ Partial Public Class J06003画
                 wcontrol = J2191
             End If
         Else
-            J2191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2191.Text))
+            J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
 
         '=== 2 ===
@@ -60,7 +60,7 @@ Partial Public Class J06003画
                 wcontrol = J3191
             End If
         Else
-            J3191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3191.Text))
+            J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
         End If
 
         '=== 5 ===
@@ -72,7 +72,7 @@ Partial Public Class J06003画
                 wcontrol = J4191
             End If
         Else
-            J4191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4191.Text))
+            J4191.Text = String.Format("{0:###,###,###,##0}", CDec(J4191.Text))
         End If
 
         If check Then

@@ -30,7 +30,7 @@ Partial Public Class J06004画
         Else
             ' Decimal.Parse accepts the thousands separators it writes here. A value shown as
             ' "1,234,567" therefore parses back to 1234567 when the SQL is built.
-            J2191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2191.Text))
+            J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J3191.Text) Then
@@ -41,7 +41,7 @@ Partial Public Class J06004画
                 pc = J3191
             End If
         Else
-            J3191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3191.Text))
+            J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
         End If
 
         If First Then

@@ -32,7 +32,7 @@ Partial Public Class J06005画
                 ' The format has no decimal places, so 1234567 shows as "1,234,567" and 1234.6 as
                 ' "1,235". This text is what Sql_Update_Set_02 later parses and saves.
                 ' Decimal.Parse accepts the thousands separators.
-                J1191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1191.Text))
+                J1191.Text = String.Format("{0:###,###,###,##0}", CDec(J1191.Text))
             End If
 
             '入力項目値チェック (J2191)
@@ -41,7 +41,7 @@ Partial Public Class J06005画
                 J2191.Text = 0  '値が無いときはゼロ補完
                 If Not blnErr Then FocusTargetControl = J2191 : blnErr = True
             Else
-                J2191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2191.Text))
+                J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
             End If
 
             '入力項目値チェック (J3191)
@@ -50,7 +50,7 @@ Partial Public Class J06005画
                 J3191.Text = 0  '値が無いときはゼロ補完
                 If Not blnErr Then FocusTargetControl = J3191 : blnErr = True
             Else
-                J3191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3191.Text))
+                J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
             End If
 
             '入力項目値チェック (J4191)
@@ -59,7 +59,7 @@ Partial Public Class J06005画
                 J4191.Text = 0  '値が無いときはゼロ補完
                 If Not blnErr Then FocusTargetControl = J4191 : blnErr = True
             Else
-                J4191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4191.Text))
+                J4191.Text = String.Format("{0:###,###,###,##0}", CDec(J4191.Text))
             End If
 
             If blnErr Then

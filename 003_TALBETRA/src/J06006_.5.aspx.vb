@@ -28,28 +28,28 @@ Partial Public Class J06006画
             ' Adds thousands separators and no decimals, e.g. 1234567 becomes "1,234,567" and 0
             ' stays "0". IsNumeric accepts the comma form, so a value that was already formatted
             ' passes again on the next submit.
-            J1191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1191.Text))
+            J1191.Text = String.Format("{0:###,###,###,##0}", CDec(J1191.Text))
         End If
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow)
         If Not IsNumeric(J2191.Text) Then
             J2191.Text = 0
             If errFlag = False Then errFlag = True : errObj = J2191
         Else
-            J2191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2191.Text))
+            J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)
         If Not IsNumeric(J3191.Text) Then
             J3191.Text = 0
             If errFlag = False Then errFlag = True : errObj = J3191
         Else
-            J3191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3191.Text))
+            J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
         End If
         J4191.Text = StrConv(J4191.Text, VbStrConv.Narrow)
         If Not IsNumeric(J4191.Text) Then
             J4191.Text = 0
             If errFlag = False Then errFlag = True : errObj = J4191
         Else
-            J4191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4191.Text))
+            J4191.Text = String.Format("{0:###,###,###,##0}", CDec(J4191.Text))
         End If
 #End Region
 

@@ -509,7 +509,7 @@ Public Class J0600B画
         Else
             ' No decimal places are shown, so a fraction is rounded to a whole number here. That
             ' rounded value is what gets saved.
-            J5222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5222.Text))
+            J5222.Text = String.Format("{0:###,###,###,##0}", CDec(J5222.Text))
         End If
 
         J5223.Text = StrConv(J5223.Text, vbNarrow)
@@ -520,7 +520,7 @@ Public Class J0600B画
                 focusTextBox = J5223
             End If
         Else
-            J5223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5223.Text))
+            J5223.Text = String.Format("{0:###,###,###,##0}", CDec(J5223.Text))
         End If
 
         J5241.Text = StrConv(J5241.Text, vbNarrow)
@@ -531,7 +531,7 @@ Public Class J0600B画
                 focusTextBox = J5241
             End If
         Else
-            J5241.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5241.Text))
+            J5241.Text = String.Format("{0:###,###,###,##0}", CDec(J5241.Text))
         End If
 
         J5252.Text = StrConv(J5252.Text, vbNarrow)
@@ -542,7 +542,7 @@ Public Class J0600B画
                 focusTextBox = J5252
             End If
         Else
-            J5252.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5252.Text))
+            J5252.Text = String.Format("{0:###,###,###,##0}", CDec(J5252.Text))
         End If
 
         J5211.Text = StrConv(J5211.Text, vbNarrow)
@@ -553,7 +553,7 @@ Public Class J0600B画
                 focusTextBox = J5211
             End If
         Else
-            J5211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5211.Text))
+            J5211.Text = String.Format("{0:###,###,###,##0}", CDec(J5211.Text))
         End If
 
         J5212.Text = StrConv(J5212.Text, vbNarrow)
@@ -564,7 +564,7 @@ Public Class J0600B画
                 focusTextBox = J5212
             End If
         Else
-            J5212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5212.Text))
+            J5212.Text = String.Format("{0:###,###,###,##0}", CDec(J5212.Text))
         End If
 
         J5301.Text = StrConv(J5301.Text, vbNarrow)
@@ -575,7 +575,7 @@ Public Class J0600B画
                 focusTextBox = J5301
             End If
         Else
-            J5301.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5301.Text))
+            J5301.Text = String.Format("{0:###,###,###,##0}", CDec(J5301.Text))
         End If
 
         J5302.Text = StrConv(J5302.Text, vbNarrow)
@@ -586,7 +586,7 @@ Public Class J0600B画
                 focusTextBox = J5302
             End If
         Else
-            J5302.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5302.Text))
+            J5302.Text = String.Format("{0:###,###,###,##0}", CDec(J5302.Text))
         End If
 
         J5311.Text = StrConv(J5311.Text, vbNarrow)
@@ -597,7 +597,7 @@ Public Class J0600B画
                 focusTextBox = J5311
             End If
         Else
-            J5311.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5311.Text))
+            J5311.Text = String.Format("{0:###,###,###,##0}", CDec(J5311.Text))
         End If
 
         J5312.Text = StrConv(J5312.Text, vbNarrow)
@@ -608,7 +608,7 @@ Public Class J0600B画
                 focusTextBox = J5312
             End If
         Else
-            J5312.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5312.Text))
+            J5312.Text = String.Format("{0:###,###,###,##0}", CDec(J5312.Text))
         End If
 
         ' focusTextBox is always set when bErr is True.

@@ -19,7 +19,7 @@ Partial Public Class J060111画
                 sFocus = J1191
             End If
         Else
-            J1191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1191.Text))
+            J1191.Text = String.Format("{0:###,###,###,##0}", CDec(J1191.Text))
         End If
 
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow)
@@ -30,7 +30,7 @@ Partial Public Class J060111画
                 sFocus = J2191
             End If
         Else
-            J2191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2191.Text))
+            J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
 
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)
@@ -41,7 +41,7 @@ Partial Public Class J060111画
                 sFocus = J3191
             End If
         Else
-            J3191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3191.Text))
+            J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
         End If
 
         J4191.Text = StrConv(J4191.Text, VbStrConv.Narrow)
@@ -52,7 +52,7 @@ Partial Public Class J060111画
                 sFocus = J4191
             End If
         Else
-            J4191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4191.Text))
+            J4191.Text = String.Format("{0:###,###,###,##0}", CDec(J4191.Text))
         End If
         J1491.Text = StrConv(J1491.Text, VbStrConv.Narrow)
         If Not IsNumeric(J1491.Text) Then
@@ -62,7 +62,7 @@ Partial Public Class J060111画
                 sFocus = J1491
             End If
         Else
-            J1491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1491.Text))
+            J1491.Text = String.Format("{0:###,###,###,##0}", CDec(J1491.Text))
         End If
 
         J2491.Text = StrConv(J2491.Text, VbStrConv.Narrow)
@@ -73,7 +73,7 @@ Partial Public Class J060111画
                 sFocus = J2491
             End If
         Else
-            J2491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2491.Text))
+            J2491.Text = String.Format("{0:###,###,###,##0}", CDec(J2491.Text))
         End If
 
         J3491.Text = StrConv(J3491.Text, VbStrConv.Narrow)
@@ -84,7 +84,7 @@ Partial Public Class J060111画
                 sFocus = J3491
             End If
         Else
-            J3491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3491.Text))
+            J3491.Text = String.Format("{0:###,###,###,##0}", CDec(J3491.Text))
         End If
 
         J4491.Text = StrConv(J4491.Text, VbStrConv.Narrow)
@@ -95,7 +95,7 @@ Partial Public Class J060111画
                 sFocus = J4491
             End If
         Else
-            J4491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4491.Text))
+            J4491.Text = String.Format("{0:###,###,###,##0}", CDec(J4491.Text))
         End If
         J1791.Text = StrConv(J1791.Text, VbStrConv.Narrow)
         If Not IsNumeric(J1791.Text) Then
@@ -105,7 +105,7 @@ Partial Public Class J060111画
                 sFocus = J1791
             End If
         Else
-            J1791.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1791.Text))
+            J1791.Text = String.Format("{0:###,###,###,##0}", CDec(J1791.Text))
         End If
 
         J2791.Text = StrConv(J2791.Text, VbStrConv.Narrow)
@@ -116,7 +116,7 @@ Partial Public Class J060111画
                 sFocus = J2791
             End If
         Else
-            J2791.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2791.Text))
+            J2791.Text = String.Format("{0:###,###,###,##0}", CDec(J2791.Text))
         End If
 
         J3791.Text = StrConv(J3791.Text, VbStrConv.Narrow)
@@ -127,7 +127,7 @@ Partial Public Class J060111画
                 sFocus = J3791
             End If
         Else
-            J3791.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3791.Text))
+            J3791.Text = String.Format("{0:###,###,###,##0}", CDec(J3791.Text))
         End If
 
         J4791.Text = StrConv(J4791.Text, VbStrConv.Narrow)
@@ -138,7 +138,7 @@ Partial Public Class J060111画
                 sFocus = J4791
             End If
         Else
-            J4791.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4791.Text))
+            J4791.Text = String.Format("{0:###,###,###,##0}", CDec(J4791.Text))
         End If
 
         If sErr = True Then

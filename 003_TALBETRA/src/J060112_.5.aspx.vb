@@ -22,7 +22,7 @@ Partial Public Class J060112画
                     headerTextBox = J1191
                 End If
             Else
-                J1191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1191.Text))
+                J1191.Text = String.Format("{0:###,###,###,##0}", CDec(J1191.Text))
             End If
             J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow, 0)
             If Not IsNumeric(J2191.Text) Then
@@ -32,7 +32,7 @@ Partial Public Class J060112画
                     headerTextBox = J2191
                 End If
             Else
-                J2191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2191.Text))
+                J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
             End If
             J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow, 0)
             If Not IsNumeric(J3191.Text) Then
@@ -42,7 +42,7 @@ Partial Public Class J060112画
                     headerTextBox = J3191
                 End If
             Else
-                J3191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3191.Text))
+                J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
             End If
             J4191.Text = StrConv(J4191.Text, VbStrConv.Narrow, 0)
             If Not IsNumeric(J4191.Text) Then
@@ -52,7 +52,7 @@ Partial Public Class J060112画
                     headerTextBox = J4191
                 End If
             Else
-                J4191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4191.Text))
+                J4191.Text = String.Format("{0:###,###,###,##0}", CDec(J4191.Text))
             End If
             J1491.Text = StrConv(J1491.Text, VbStrConv.Narrow, 0)
             If Not IsNumeric(J1491.Text) Then
@@ -62,7 +62,7 @@ Partial Public Class J060112画
                     headerTextBox = J1491
                 End If
             Else
-                J1491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1491.Text))
+                J1491.Text = String.Format("{0:###,###,###,##0}", CDec(J1491.Text))
             End If
             J2491.Text = StrConv(J2491.Text, VbStrConv.Narrow, 0)
             If Not IsNumeric(J2491.Text) Then
@@ -72,7 +72,7 @@ Partial Public Class J060112画
                     headerTextBox = J2491
                 End If
             Else
-                J2491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2491.Text))
+                J2491.Text = String.Format("{0:###,###,###,##0}", CDec(J2491.Text))
             End If
             J3491.Text = StrConv(J3491.Text, VbStrConv.Narrow, 0)
             If Not IsNumeric(J3491.Text) Then
@@ -82,7 +82,7 @@ Partial Public Class J060112画
                     headerTextBox = J3491
                 End If
             Else
-                J3491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3491.Text))
+                J3491.Text = String.Format("{0:###,###,###,##0}", CDec(J3491.Text))
             End If
             J4491.Text = StrConv(J4491.Text, VbStrConv.Narrow, 0)
             If Not IsNumeric(J4491.Text) Then
@@ -92,7 +92,7 @@ Partial Public Class J060112画
                     headerTextBox = J4491
                 End If
             Else
-                J4491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4491.Text))
+                J4491.Text = String.Format("{0:###,###,###,##0}", CDec(J4491.Text))
             End If
 
             If headerF Then

@@ -16,7 +16,7 @@ Partial Public Class J060113画
                 cntFocus = J1191
             End If
         Else
-            J1191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1191.Text))
+            J1191.Text = String.Format("{0:###,###,###,##0}", CDec(J1191.Text))
         End If
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow)
         If IsNumeric(J2191.Text) = False Then
@@ -26,7 +26,7 @@ Partial Public Class J060113画
                 cntFocus = J2191
             End If
         Else
-            J2191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2191.Text))
+            J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)
         If IsNumeric(J3191.Text) = False Then
@@ -36,7 +36,7 @@ Partial Public Class J060113画
                 cntFocus = J3191
             End If
         Else
-            J3191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3191.Text))
+            J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
         End If
         J4191.Text = StrConv(J4191.Text, VbStrConv.Narrow)
         If IsNumeric(J4191.Text) = False Then
@@ -46,7 +46,7 @@ Partial Public Class J060113画
                 cntFocus = J4191
             End If
         Else
-            J4191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4191.Text))
+            J4191.Text = String.Format("{0:###,###,###,##0}", CDec(J4191.Text))
         End If
         J1491.Text = StrConv(J1491.Text, VbStrConv.Narrow)
         If IsNumeric(J1491.Text) = False Then
@@ -56,7 +56,7 @@ Partial Public Class J060113画
                 cntFocus = J1491
             End If
         Else
-            J1491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1491.Text))
+            J1491.Text = String.Format("{0:###,###,###,##0}", CDec(J1491.Text))
         End If
         J2491.Text = StrConv(J2491.Text, VbStrConv.Narrow)
         If IsNumeric(J2491.Text) = False Then
@@ -66,7 +66,7 @@ Partial Public Class J060113画
                 cntFocus = J2491
             End If
         Else
-            J2491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2491.Text))
+            J2491.Text = String.Format("{0:###,###,###,##0}", CDec(J2491.Text))
         End If
         J3491.Text = StrConv(J3491.Text, VbStrConv.Narrow)
         If IsNumeric(J3491.Text) = False Then
@@ -76,7 +76,7 @@ Partial Public Class J060113画
                 cntFocus = J3491
             End If
         Else
-            J3491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3491.Text))
+            J3491.Text = String.Format("{0:###,###,###,##0}", CDec(J3491.Text))
         End If
         J4491.Text = StrConv(J4491.Text, VbStrConv.Narrow)
         If IsNumeric(J4491.Text) = False Then
@@ -86,7 +86,7 @@ Partial Public Class J060113画
                 cntFocus = J4491
             End If
         Else
-            J4491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4491.Text))
+            J4491.Text = String.Format("{0:###,###,###,##0}", CDec(J4491.Text))
         End If
 
         If iFg = True Then

@@ -34,7 +34,7 @@ Partial Public Class J06011画
             ' Text is rewritten with thousands separators, e.g. "1234567" becomes "1,234,567". The
             ' format has no decimal places, so "12.5" is shown as "13", and that rounded value is
             ' what gets saved later.
-            J1191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1191.Text))
+            J1191.Text = String.Format("{0:###,###,###,##0}", CDec(J1191.Text))
         End If
 
 
@@ -52,7 +52,7 @@ Partial Public Class J06011画
                 vErrObj = J2191
             End If
         Else
-            J2191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2191.Text))
+            J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
 
 
@@ -72,7 +72,7 @@ Partial Public Class J06011画
                 vErrObj = J3191
             End If
         Else
-            J3191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3191.Text))
+            J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
         End If
 
 
@@ -90,7 +90,7 @@ Partial Public Class J06011画
                 vErrObj = J4191
             End If
         Else
-            J4191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4191.Text))
+            J4191.Text = String.Format("{0:###,###,###,##0}", CDec(J4191.Text))
         End If
 
 

@@ -32,7 +32,7 @@ Partial Public Class J060121画
             ' "0". The pattern has no decimal places, so a fraction is rounded off, e.g. "12.5"
             ' becomes "13". Decimal.Parse accepts the grouped form, so "1,234,567" is written to
             ' the database as 1234567.
-            J2191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2191.Text))
+            J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
 
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)
@@ -43,7 +43,7 @@ Partial Public Class J060121画
                 ErrOBJ = J3191
             End If
         Else
-            J3191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3191.Text))
+            J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
         End If
 
         J2491.Text = StrConv(J2491.Text, VbStrConv.Narrow)
@@ -54,7 +54,7 @@ Partial Public Class J060121画
                 ErrOBJ = J2491
             End If
         Else
-            J2491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2491.Text))
+            J2491.Text = String.Format("{0:###,###,###,##0}", CDec(J2491.Text))
         End If
 
         J3491.Text = StrConv(J3491.Text, VbStrConv.Narrow)
@@ -65,7 +65,7 @@ Partial Public Class J060121画
                 ErrOBJ = J3491
             End If
         Else
-            J3491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3491.Text))
+            J3491.Text = String.Format("{0:###,###,###,##0}", CDec(J3491.Text))
         End If
 
         J2791.Text = StrConv(J2791.Text, VbStrConv.Narrow)
@@ -76,7 +76,7 @@ Partial Public Class J060121画
                 ErrOBJ = J2791
             End If
         Else
-            J2791.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2791.Text))
+            J2791.Text = String.Format("{0:###,###,###,##0}", CDec(J2791.Text))
         End If
 
         J3791.Text = StrConv(J3791.Text, VbStrConv.Narrow)
@@ -87,7 +87,7 @@ Partial Public Class J060121画
                 ErrOBJ = J3791
             End If
         Else
-            J3791.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3791.Text))
+            J3791.Text = String.Format("{0:###,###,###,##0}", CDec(J3791.Text))
         End If
 
         ' ErrOBJ is always set when ErrFLG is True, so Focus is never called on Nothing.

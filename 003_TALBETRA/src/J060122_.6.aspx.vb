@@ -30,7 +30,7 @@ Partial Public Class J060122画
             ' The last digit of the format is 0, so zero shows as "0" rather than blank. Digits
             ' are grouped in threes, so 1234567 becomes "1,234,567". Decimals are rounded away, so
             ' 12.6 becomes "13".
-            J2191.Text = String.Format("{0:" & "###,###,###,##0" & "}", Decimal.Parse(J2191.Text))
+            J2191.Text = String.Format("{0:" & "###,###,###,##0" & "}", CDec(J2191.Text))
         End If
 
         J3191.Text = StrConv(J3191.Text, vbNarrow)
@@ -41,7 +41,7 @@ Partial Public Class J060122画
                 erflg = True : erobj = J3191
             End If
         Else
-            J3191.Text = String.Format("{0:" & "###,###,###,##0" & "}", Decimal.Parse(J3191.Text))
+            J3191.Text = String.Format("{0:" & "###,###,###,##0" & "}", CDec(J3191.Text))
         End If
 
         J2491.Text = StrConv(J2491.Text, vbNarrow)
@@ -52,7 +52,7 @@ Partial Public Class J060122画
                 erflg = True : erobj = J2491
             End If
         Else
-            J2491.Text = String.Format("{0:" & "###,###,###,##0" & "}", Decimal.Parse(J2491.Text))
+            J2491.Text = String.Format("{0:" & "###,###,###,##0" & "}", CDec(J2491.Text))
         End If
 
         J3491.Text = StrConv(J3491.Text, vbNarrow)
@@ -63,7 +63,7 @@ Partial Public Class J060122画
                 erflg = True : erobj = J3491
             End If
         Else
-            J3491.Text = String.Format("{0:" & "###,###,###,##0" & "}", Decimal.Parse(J3491.Text))
+            J3491.Text = String.Format("{0:" & "###,###,###,##0" & "}", CDec(J3491.Text))
         End If
         '実績数を３桁セパレート 2012.04.06↑
 

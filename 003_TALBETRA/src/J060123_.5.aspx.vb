@@ -22,7 +22,7 @@ Partial Public Class J060123画
         Else
             ' Numbers are rewritten with thousands separators, e.g. "1234567" becomes "1,234,567"
             ' and "0" stays "0". Decimal.Parse in the SQL builders reads this text back.
-            J2191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2191.Text))
+            J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
 
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)
@@ -33,7 +33,7 @@ Partial Public Class J060123画
                 errText = J3191
             End If
         Else
-            J3191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3191.Text))
+            J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
         End If
 
         J2491.Text = StrConv(J2491.Text, VbStrConv.Narrow)
@@ -44,7 +44,7 @@ Partial Public Class J060123画
                 errText = J2491
             End If
         Else
-            J2491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2491.Text))
+            J2491.Text = String.Format("{0:###,###,###,##0}", CDec(J2491.Text))
         End If
 
         J3491.Text = StrConv(J3491.Text, VbStrConv.Narrow)
@@ -55,7 +55,7 @@ Partial Public Class J060123画
                 errText = J3491
             End If
         Else
-            J3491.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3491.Text))
+            J3491.Text = String.Format("{0:###,###,###,##0}", CDec(J3491.Text))
         End If
 
         ' errText is set whenever errFlg is True, so Focus has a control here.

@@ -643,7 +643,7 @@ Partial Public Class J060124画
         Else
             ' Reformats a valid entry the same way Gamen_Set does, so the UPDATE parses both
             ' alike.
-            J2191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2191.Text))
+            J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
 
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow, 0)
@@ -654,7 +654,7 @@ Partial Public Class J060124画
                 focusCtrl = J3191
             End If
         Else
-            J3191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3191.Text))
+            J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
         End If
 
         If bError Then

@@ -658,7 +658,7 @@ Public Class J06012画
                 errSet = J2191
             End If
         Else
-            J2191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2191.Text))
+            J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
         J3191.Text = StrConv(J3191.Text, vbNarrow)      '全角数字を半角数字に変換
         If Not IsNumeric(J3191.Text) Then
@@ -668,7 +668,7 @@ Public Class J06012画
                 errSet = J3191
             End If
         Else
-            J3191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3191.Text))
+            J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
         End If
 
 

@@ -664,7 +664,7 @@ Public Class J06022画
             J2191.Text = 0  '未入力は０セット
             If blnErrFlg = False Then blnErrFlg = True : objFocus = J2191
         Else
-            J2191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2191.Text))
+            J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
         '数値変換
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)    '全角⇒半角変換
@@ -672,7 +672,7 @@ Public Class J06022画
             J3191.Text = 0  '未入力は０セット
             If blnErrFlg = False Then blnErrFlg = True : objFocus = J3191
         Else
-            J3191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3191.Text))
+            J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
         End If
 
         If blnErrFlg = True Then

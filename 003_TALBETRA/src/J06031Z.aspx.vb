@@ -29,7 +29,7 @@ Partial Public Class J06031Z画
         Else
             ' This reformats with thousands separators and no decimal places, so 1234567 becomes
             ' "1,234,567" and any fraction is rounded to a whole number.
-            J204201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204201.Text))
+            J204201.Text = String.Format("{0:###,###,###,##0}", CDec(J204201.Text))
         End If
 
         J204701.Text = StrConv(J204701.Text, VbStrConv.Narrow, 0)
@@ -40,7 +40,7 @@ Partial Public Class J06031Z画
                 focusobj = J204701
             End If
         Else
-            J204701.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204701.Text))
+            J204701.Text = String.Format("{0:###,###,###,##0}", CDec(J204701.Text))
         End If
 
         J204801.Text = StrConv(J204801.Text, VbStrConv.Narrow, 0)
@@ -51,7 +51,7 @@ Partial Public Class J06031Z画
                 focusobj = J204801
             End If
         Else
-            J204801.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204801.Text))
+            J204801.Text = String.Format("{0:###,###,###,##0}", CDec(J204801.Text))
         End If
         J204202.Text = StrConv(J204202.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J204202.Text) = False Then
@@ -61,7 +61,7 @@ Partial Public Class J06031Z画
                 focusobj = J204202
             End If
         Else
-            J204202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204202.Text))
+            J204202.Text = String.Format("{0:###,###,###,##0}", CDec(J204202.Text))
         End If
 
         J204702.Text = StrConv(J204702.Text, VbStrConv.Narrow, 0)
@@ -72,7 +72,7 @@ Partial Public Class J06031Z画
                 focusobj = J204702
             End If
         Else
-            J204702.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204702.Text))
+            J204702.Text = String.Format("{0:###,###,###,##0}", CDec(J204702.Text))
         End If
 
         J204802.Text = StrConv(J204802.Text, VbStrConv.Narrow, 0)
@@ -83,7 +83,7 @@ Partial Public Class J06031Z画
                 focusobj = J204802
             End If
         Else
-            J204802.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204802.Text))
+            J204802.Text = String.Format("{0:###,###,###,##0}", CDec(J204802.Text))
         End If
 
         J204203.Text = StrConv(J204203.Text, VbStrConv.Narrow, 0)
@@ -94,7 +94,7 @@ Partial Public Class J06031Z画
                 focusobj = J204203
             End If
         Else
-            J204203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204203.Text))
+            J204203.Text = String.Format("{0:###,###,###,##0}", CDec(J204203.Text))
         End If
 
         J204703.Text = StrConv(J204703.Text, VbStrConv.Narrow, 0)
@@ -105,7 +105,7 @@ Partial Public Class J06031Z画
                 focusobj = J204703
             End If
         Else
-            J204703.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204703.Text))
+            J204703.Text = String.Format("{0:###,###,###,##0}", CDec(J204703.Text))
         End If
 
         J204803.Text = StrConv(J204803.Text, VbStrConv.Narrow, 0)
@@ -116,7 +116,7 @@ Partial Public Class J06031Z画
                 focusobj = J204803
             End If
         Else
-            J204803.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204803.Text))
+            J204803.Text = String.Format("{0:###,###,###,##0}", CDec(J204803.Text))
         End If
 
         J204204.Text = StrConv(J204204.Text, VbStrConv.Narrow, 0)
@@ -127,7 +127,7 @@ Partial Public Class J06031Z画
                 focusobj = J204204
             End If
         Else
-            J204204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204204.Text))
+            J204204.Text = String.Format("{0:###,###,###,##0}", CDec(J204204.Text))
         End If
 
         J204704.Text = StrConv(J204704.Text, VbStrConv.Narrow, 0)
@@ -138,7 +138,7 @@ Partial Public Class J06031Z画
                 focusobj = J204704
             End If
         Else
-            J204704.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204704.Text))
+            J204704.Text = String.Format("{0:###,###,###,##0}", CDec(J204704.Text))
         End If
 
         J204804.Text = StrConv(J204804.Text, VbStrConv.Narrow, 0)
@@ -149,7 +149,7 @@ Partial Public Class J06031Z画
                 focusobj = J204804
             End If
         Else
-            J204804.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204804.Text))
+            J204804.Text = String.Format("{0:###,###,###,##0}", CDec(J204804.Text))
         End If
 
         J204205.Text = StrConv(J204205.Text, VbStrConv.Narrow, 0)
@@ -160,7 +160,7 @@ Partial Public Class J06031Z画
                 focusobj = J204205
             End If
         Else
-            J204205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204205.Text))
+            J204205.Text = String.Format("{0:###,###,###,##0}", CDec(J204205.Text))
         End If
 
         J204705.Text = StrConv(J204705.Text, VbStrConv.Narrow, 0)
@@ -171,7 +171,7 @@ Partial Public Class J06031Z画
                 focusobj = J204705
             End If
         Else
-            J204705.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204705.Text))
+            J204705.Text = String.Format("{0:###,###,###,##0}", CDec(J204705.Text))
         End If
 
         J204805.Text = StrConv(J204805.Text, VbStrConv.Narrow, 0)
@@ -182,7 +182,7 @@ Partial Public Class J06031Z画
                 focusobj = J204805
             End If
         Else
-            J204805.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204805.Text))
+            J204805.Text = String.Format("{0:###,###,###,##0}", CDec(J204805.Text))
         End If
 
         J204206.Text = StrConv(J204206.Text, VbStrConv.Narrow, 0)
@@ -193,7 +193,7 @@ Partial Public Class J06031Z画
                 focusobj = J204206
             End If
         Else
-            J204206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204206.Text))
+            J204206.Text = String.Format("{0:###,###,###,##0}", CDec(J204206.Text))
         End If
 
         J204706.Text = StrConv(J204706.Text, VbStrConv.Narrow, 0)
@@ -204,7 +204,7 @@ Partial Public Class J06031Z画
                 focusobj = J204706
             End If
         Else
-            J204706.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204706.Text))
+            J204706.Text = String.Format("{0:###,###,###,##0}", CDec(J204706.Text))
         End If
 
         J204806.Text = StrConv(J204806.Text, VbStrConv.Narrow, 0)
@@ -215,7 +215,7 @@ Partial Public Class J06031Z画
                 focusobj = J204806
             End If
         Else
-            J204806.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204806.Text))
+            J204806.Text = String.Format("{0:###,###,###,##0}", CDec(J204806.Text))
         End If
 
         J204207.Text = StrConv(J204207.Text, VbStrConv.Narrow, 0)
@@ -226,7 +226,7 @@ Partial Public Class J06031Z画
                 focusobj = J204207
             End If
         Else
-            J204207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204207.Text))
+            J204207.Text = String.Format("{0:###,###,###,##0}", CDec(J204207.Text))
         End If
 
         J204707.Text = StrConv(J204707.Text, VbStrConv.Narrow, 0)
@@ -237,7 +237,7 @@ Partial Public Class J06031Z画
                 focusobj = J204707
             End If
         Else
-            J204707.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204707.Text))
+            J204707.Text = String.Format("{0:###,###,###,##0}", CDec(J204707.Text))
         End If
 
         J204807.Text = StrConv(J204807.Text, VbStrConv.Narrow, 0)
@@ -248,7 +248,7 @@ Partial Public Class J06031Z画
                 focusobj = J204807
             End If
         Else
-            J204807.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204807.Text))
+            J204807.Text = String.Format("{0:###,###,###,##0}", CDec(J204807.Text))
         End If
 
         J204208.Text = StrConv(J204208.Text, VbStrConv.Narrow, 0)
@@ -259,7 +259,7 @@ Partial Public Class J06031Z画
                 focusobj = J204208
             End If
         Else
-            J204208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204208.Text))
+            J204208.Text = String.Format("{0:###,###,###,##0}", CDec(J204208.Text))
         End If
 
         J204708.Text = StrConv(J204708.Text, VbStrConv.Narrow, 0)
@@ -270,7 +270,7 @@ Partial Public Class J06031Z画
                 focusobj = J204708
             End If
         Else
-            J204708.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204708.Text))
+            J204708.Text = String.Format("{0:###,###,###,##0}", CDec(J204708.Text))
         End If
 
         J204808.Text = StrConv(J204808.Text, VbStrConv.Narrow, 0)
@@ -281,7 +281,7 @@ Partial Public Class J06031Z画
                 focusobj = J204808
             End If
         Else
-            J204808.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204808.Text))
+            J204808.Text = String.Format("{0:###,###,###,##0}", CDec(J204808.Text))
         End If
 
         J204209.Text = StrConv(J204209.Text, VbStrConv.Narrow, 0)
@@ -292,7 +292,7 @@ Partial Public Class J06031Z画
                 focusobj = J204209
             End If
         Else
-            J204209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204209.Text))
+            J204209.Text = String.Format("{0:###,###,###,##0}", CDec(J204209.Text))
         End If
 
         J204709.Text = StrConv(J204709.Text, VbStrConv.Narrow, 0)
@@ -303,7 +303,7 @@ Partial Public Class J06031Z画
                 focusobj = J204709
             End If
         Else
-            J204709.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204709.Text))
+            J204709.Text = String.Format("{0:###,###,###,##0}", CDec(J204709.Text))
         End If
 
         J204809.Text = StrConv(J204809.Text, VbStrConv.Narrow, 0)
@@ -314,7 +314,7 @@ Partial Public Class J06031Z画
                 focusobj = J204809
             End If
         Else
-            J204809.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204809.Text))
+            J204809.Text = String.Format("{0:###,###,###,##0}", CDec(J204809.Text))
         End If
 
         ' focusobj is set whenever エラーFLG is set, so Focus is never called on Nothing here.

@@ -50,7 +50,7 @@ Partial Public Class J06031画
             ' Decimal.Parse and String.Format both use the current culture, so the separator
             ' written here is one that Decimal.Parse accepts. That means running the check again
             ' on its own output leaves the text unchanged.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
 
         ' Each block writes the narrowed text back to the box before testing it. On failure that
@@ -66,7 +66,7 @@ Partial Public Class J06031画
             ' This field is written without group separators or decimals, unlike the amount
             ' fields. For example, 12345 gives "12345" and 12.6 gives "13". Switching it to the
             ' separator pattern would change the text the box holds after the check.
-            J0019.Text = String.Format("{0:#0}", Decimal.Parse(J0019.Text))
+            J0019.Text = String.Format("{0:#0}", CDec(J0019.Text))
         End If
 
         ' This one takes the thousands-separator pattern again, unlike the J0019 block just above
@@ -79,7 +79,7 @@ Partial Public Class J06031画
                 obj = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
 
         ' This block uses the plain digit pattern, so a value such as 12345 is kept as "12345"
@@ -94,7 +94,7 @@ Partial Public Class J06031画
         Else
             ' The "0" pattern gives the same output as "#0" above: digits only, no separators, the
             ' fraction rounded off, and a zero shown as "0".
-            J0020.Text = String.Format("{0:0}", Decimal.Parse(J0020.Text))
+            J0020.Text = String.Format("{0:0}", CDec(J0020.Text))
         End If
 
         ' From this block to the end, every field uses the thousands-separator pattern and the
@@ -107,7 +107,7 @@ Partial Public Class J06031画
                 obj = J0024
             End If
         Else
-            J0024.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0024.Text))
+            J0024.Text = String.Format("{0:###,###,###,##0}", CDec(J0024.Text))
         End If
 
         ' A failure in this block or any later one gets focus only when every field checked before
@@ -120,7 +120,7 @@ Partial Public Class J06031画
                 obj = J104201
             End If
         Else
-            J104201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104201.Text))
+            J104201.Text = String.Format("{0:###,###,###,##0}", CDec(J104201.Text))
         End If
 
         J104701.Text = StrConv(J104701.Text, VbStrConv.Narrow)
@@ -131,7 +131,7 @@ Partial Public Class J06031画
                 obj = J104701
             End If
         Else
-            J104701.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104701.Text))
+            J104701.Text = String.Format("{0:###,###,###,##0}", CDec(J104701.Text))
         End If
 
         J104801.Text = StrConv(J104801.Text, VbStrConv.Narrow)
@@ -142,7 +142,7 @@ Partial Public Class J06031画
                 obj = J104801
             End If
         Else
-            J104801.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104801.Text))
+            J104801.Text = String.Format("{0:###,###,###,##0}", CDec(J104801.Text))
         End If
 
         J104202.Text = StrConv(J104202.Text, VbStrConv.Narrow)
@@ -153,7 +153,7 @@ Partial Public Class J06031画
                 obj = J104202
             End If
         Else
-            J104202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104202.Text))
+            J104202.Text = String.Format("{0:###,###,###,##0}", CDec(J104202.Text))
         End If
 
         J104702.Text = StrConv(J104702.Text, VbStrConv.Narrow)
@@ -164,7 +164,7 @@ Partial Public Class J06031画
                 obj = J104702
             End If
         Else
-            J104702.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104702.Text))
+            J104702.Text = String.Format("{0:###,###,###,##0}", CDec(J104702.Text))
         End If
 
         J104802.Text = StrConv(J104802.Text, VbStrConv.Narrow)
@@ -175,7 +175,7 @@ Partial Public Class J06031画
                 obj = J104802
             End If
         Else
-            J104802.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104802.Text))
+            J104802.Text = String.Format("{0:###,###,###,##0}", CDec(J104802.Text))
         End If
 
         J104203.Text = StrConv(J104203.Text, VbStrConv.Narrow)
@@ -186,7 +186,7 @@ Partial Public Class J06031画
                 obj = J104203
             End If
         Else
-            J104203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104203.Text))
+            J104203.Text = String.Format("{0:###,###,###,##0}", CDec(J104203.Text))
         End If
 
         J104703.Text = StrConv(J104703.Text, VbStrConv.Narrow)
@@ -197,7 +197,7 @@ Partial Public Class J06031画
                 obj = J104703
             End If
         Else
-            J104703.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104703.Text))
+            J104703.Text = String.Format("{0:###,###,###,##0}", CDec(J104703.Text))
         End If
 
         J104803.Text = StrConv(J104803.Text, VbStrConv.Narrow)
@@ -208,7 +208,7 @@ Partial Public Class J06031画
                 obj = J104803
             End If
         Else
-            J104803.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104803.Text))
+            J104803.Text = String.Format("{0:###,###,###,##0}", CDec(J104803.Text))
         End If
 
         J104204.Text = StrConv(J104204.Text, VbStrConv.Narrow)
@@ -219,7 +219,7 @@ Partial Public Class J06031画
                 obj = J104204
             End If
         Else
-            J104204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104204.Text))
+            J104204.Text = String.Format("{0:###,###,###,##0}", CDec(J104204.Text))
         End If
 
         J104704.Text = StrConv(J104704.Text, VbStrConv.Narrow)
@@ -230,7 +230,7 @@ Partial Public Class J06031画
                 obj = J104704
             End If
         Else
-            J104704.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104704.Text))
+            J104704.Text = String.Format("{0:###,###,###,##0}", CDec(J104704.Text))
         End If
 
         J104804.Text = StrConv(J104804.Text, VbStrConv.Narrow)
@@ -241,7 +241,7 @@ Partial Public Class J06031画
                 obj = J104804
             End If
         Else
-            J104804.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104804.Text))
+            J104804.Text = String.Format("{0:###,###,###,##0}", CDec(J104804.Text))
         End If
 
         J104205.Text = StrConv(J104205.Text, VbStrConv.Narrow)
@@ -252,7 +252,7 @@ Partial Public Class J06031画
                 obj = J104205
             End If
         Else
-            J104205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104205.Text))
+            J104205.Text = String.Format("{0:###,###,###,##0}", CDec(J104205.Text))
         End If
 
         J104705.Text = StrConv(J104705.Text, VbStrConv.Narrow)
@@ -263,7 +263,7 @@ Partial Public Class J06031画
                 obj = J104705
             End If
         Else
-            J104705.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104705.Text))
+            J104705.Text = String.Format("{0:###,###,###,##0}", CDec(J104705.Text))
         End If
 
         J104805.Text = StrConv(J104805.Text, VbStrConv.Narrow)
@@ -274,7 +274,7 @@ Partial Public Class J06031画
                 obj = J104805
             End If
         Else
-            J104805.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104805.Text))
+            J104805.Text = String.Format("{0:###,###,###,##0}", CDec(J104805.Text))
         End If
 
         J104206.Text = StrConv(J104206.Text, VbStrConv.Narrow)
@@ -285,7 +285,7 @@ Partial Public Class J06031画
                 obj = J104206
             End If
         Else
-            J104206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104206.Text))
+            J104206.Text = String.Format("{0:###,###,###,##0}", CDec(J104206.Text))
         End If
 
         J104706.Text = StrConv(J104706.Text, VbStrConv.Narrow)
@@ -296,7 +296,7 @@ Partial Public Class J06031画
                 obj = J104706
             End If
         Else
-            J104706.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104706.Text))
+            J104706.Text = String.Format("{0:###,###,###,##0}", CDec(J104706.Text))
         End If
 
         J104806.Text = StrConv(J104806.Text, VbStrConv.Narrow)
@@ -307,7 +307,7 @@ Partial Public Class J06031画
                 obj = J104806
             End If
         Else
-            J104806.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104806.Text))
+            J104806.Text = String.Format("{0:###,###,###,##0}", CDec(J104806.Text))
         End If
 
         J104207.Text = StrConv(J104207.Text, VbStrConv.Narrow)
@@ -318,7 +318,7 @@ Partial Public Class J06031画
                 obj = J104207
             End If
         Else
-            J104207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104207.Text))
+            J104207.Text = String.Format("{0:###,###,###,##0}", CDec(J104207.Text))
         End If
 
         J104707.Text = StrConv(J104707.Text, VbStrConv.Narrow)
@@ -329,7 +329,7 @@ Partial Public Class J06031画
                 obj = J104707
             End If
         Else
-            J104707.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104707.Text))
+            J104707.Text = String.Format("{0:###,###,###,##0}", CDec(J104707.Text))
         End If
 
         J104807.Text = StrConv(J104807.Text, VbStrConv.Narrow)
@@ -340,7 +340,7 @@ Partial Public Class J06031画
                 obj = J104807
             End If
         Else
-            J104807.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104807.Text))
+            J104807.Text = String.Format("{0:###,###,###,##0}", CDec(J104807.Text))
         End If
 
         J104208.Text = StrConv(J104208.Text, VbStrConv.Narrow)
@@ -351,7 +351,7 @@ Partial Public Class J06031画
                 obj = J104208
             End If
         Else
-            J104208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104208.Text))
+            J104208.Text = String.Format("{0:###,###,###,##0}", CDec(J104208.Text))
         End If
 
         J104708.Text = StrConv(J104708.Text, VbStrConv.Narrow)
@@ -362,7 +362,7 @@ Partial Public Class J06031画
                 obj = J104708
             End If
         Else
-            J104708.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104708.Text))
+            J104708.Text = String.Format("{0:###,###,###,##0}", CDec(J104708.Text))
         End If
 
         J104808.Text = StrConv(J104808.Text, VbStrConv.Narrow)
@@ -373,7 +373,7 @@ Partial Public Class J06031画
                 obj = J104808
             End If
         Else
-            J104808.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104808.Text))
+            J104808.Text = String.Format("{0:###,###,###,##0}", CDec(J104808.Text))
         End If
 
         J104209.Text = StrConv(J104209.Text, VbStrConv.Narrow)
@@ -384,7 +384,7 @@ Partial Public Class J06031画
                 obj = J104209
             End If
         Else
-            J104209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104209.Text))
+            J104209.Text = String.Format("{0:###,###,###,##0}", CDec(J104209.Text))
         End If
 
         J104709.Text = StrConv(J104709.Text, VbStrConv.Narrow)
@@ -395,7 +395,7 @@ Partial Public Class J06031画
                 obj = J104709
             End If
         Else
-            J104709.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104709.Text))
+            J104709.Text = String.Format("{0:###,###,###,##0}", CDec(J104709.Text))
         End If
 
         J104809.Text = StrConv(J104809.Text, VbStrConv.Narrow)
@@ -406,7 +406,7 @@ Partial Public Class J06031画
                 obj = J104809
             End If
         Else
-            J104809.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J104809.Text))
+            J104809.Text = String.Format("{0:###,###,###,##0}", CDec(J104809.Text))
         End If
 
         ' Same steps as above. This block's place in the order sets its focus priority among the
@@ -419,7 +419,7 @@ Partial Public Class J06031画
                 obj = J1212
             End If
         Else
-            J1212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1212.Text))
+            J1212.Text = String.Format("{0:###,###,###,##0}", CDec(J1212.Text))
         End If
 
         J1217.Text = StrConv(J1217.Text, VbStrConv.Narrow)
@@ -430,7 +430,7 @@ Partial Public Class J06031画
                 obj = J1217
             End If
         Else
-            J1217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1217.Text))
+            J1217.Text = String.Format("{0:###,###,###,##0}", CDec(J1217.Text))
         End If
 
         J1218.Text = StrConv(J1218.Text, VbStrConv.Narrow)
@@ -441,7 +441,7 @@ Partial Public Class J06031画
                 obj = J1218
             End If
         Else
-            J1218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1218.Text))
+            J1218.Text = String.Format("{0:###,###,###,##0}", CDec(J1218.Text))
         End If
 
         ' Blocks from here on follow the same narrow, test, reset or reformat sequence. Keep new
@@ -454,7 +454,7 @@ Partial Public Class J06031画
                 obj = J204201
             End If
         Else
-            J204201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204201.Text))
+            J204201.Text = String.Format("{0:###,###,###,##0}", CDec(J204201.Text))
         End If
 
         J204701.Text = StrConv(J204701.Text, VbStrConv.Narrow)
@@ -465,7 +465,7 @@ Partial Public Class J06031画
                 obj = J204701
             End If
         Else
-            J204701.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204701.Text))
+            J204701.Text = String.Format("{0:###,###,###,##0}", CDec(J204701.Text))
         End If
 
         J204801.Text = StrConv(J204801.Text, VbStrConv.Narrow)
@@ -476,7 +476,7 @@ Partial Public Class J06031画
                 obj = J204801
             End If
         Else
-            J204801.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204801.Text))
+            J204801.Text = String.Format("{0:###,###,###,##0}", CDec(J204801.Text))
         End If
 
         J204202.Text = StrConv(J204202.Text, VbStrConv.Narrow)
@@ -487,7 +487,7 @@ Partial Public Class J06031画
                 obj = J204202
             End If
         Else
-            J204202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204202.Text))
+            J204202.Text = String.Format("{0:###,###,###,##0}", CDec(J204202.Text))
         End If
 
         J204702.Text = StrConv(J204702.Text, VbStrConv.Narrow)
@@ -498,7 +498,7 @@ Partial Public Class J06031画
                 obj = J204702
             End If
         Else
-            J204702.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204702.Text))
+            J204702.Text = String.Format("{0:###,###,###,##0}", CDec(J204702.Text))
         End If
 
         J204802.Text = StrConv(J204802.Text, VbStrConv.Narrow)
@@ -509,7 +509,7 @@ Partial Public Class J06031画
                 obj = J204802
             End If
         Else
-            J204802.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204802.Text))
+            J204802.Text = String.Format("{0:###,###,###,##0}", CDec(J204802.Text))
         End If
 
         J204203.Text = StrConv(J204203.Text, VbStrConv.Narrow)
@@ -520,7 +520,7 @@ Partial Public Class J06031画
                 obj = J204203
             End If
         Else
-            J204203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204203.Text))
+            J204203.Text = String.Format("{0:###,###,###,##0}", CDec(J204203.Text))
         End If
 
         J204703.Text = StrConv(J204703.Text, VbStrConv.Narrow)
@@ -531,7 +531,7 @@ Partial Public Class J06031画
                 obj = J204703
             End If
         Else
-            J204703.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204703.Text))
+            J204703.Text = String.Format("{0:###,###,###,##0}", CDec(J204703.Text))
         End If
 
         J204803.Text = StrConv(J204803.Text, VbStrConv.Narrow)
@@ -542,7 +542,7 @@ Partial Public Class J06031画
                 obj = J204803
             End If
         Else
-            J204803.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204803.Text))
+            J204803.Text = String.Format("{0:###,###,###,##0}", CDec(J204803.Text))
         End If
 
         J204204.Text = StrConv(J204204.Text, VbStrConv.Narrow)
@@ -553,7 +553,7 @@ Partial Public Class J06031画
                 obj = J204204
             End If
         Else
-            J204204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204204.Text))
+            J204204.Text = String.Format("{0:###,###,###,##0}", CDec(J204204.Text))
         End If
 
         J204704.Text = StrConv(J204704.Text, VbStrConv.Narrow)
@@ -564,7 +564,7 @@ Partial Public Class J06031画
                 obj = J204704
             End If
         Else
-            J204704.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204704.Text))
+            J204704.Text = String.Format("{0:###,###,###,##0}", CDec(J204704.Text))
         End If
 
         J204804.Text = StrConv(J204804.Text, VbStrConv.Narrow)
@@ -575,7 +575,7 @@ Partial Public Class J06031画
                 obj = J204804
             End If
         Else
-            J204804.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204804.Text))
+            J204804.Text = String.Format("{0:###,###,###,##0}", CDec(J204804.Text))
         End If
 
         J204205.Text = StrConv(J204205.Text, VbStrConv.Narrow)
@@ -586,7 +586,7 @@ Partial Public Class J06031画
                 obj = J204205
             End If
         Else
-            J204205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204205.Text))
+            J204205.Text = String.Format("{0:###,###,###,##0}", CDec(J204205.Text))
         End If
 
         J204705.Text = StrConv(J204705.Text, VbStrConv.Narrow)
@@ -597,7 +597,7 @@ Partial Public Class J06031画
                 obj = J204705
             End If
         Else
-            J204705.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204705.Text))
+            J204705.Text = String.Format("{0:###,###,###,##0}", CDec(J204705.Text))
         End If
 
         J204805.Text = StrConv(J204805.Text, VbStrConv.Narrow)
@@ -608,7 +608,7 @@ Partial Public Class J06031画
                 obj = J204805
             End If
         Else
-            J204805.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204805.Text))
+            J204805.Text = String.Format("{0:###,###,###,##0}", CDec(J204805.Text))
         End If
 
         J204206.Text = StrConv(J204206.Text, VbStrConv.Narrow)
@@ -619,7 +619,7 @@ Partial Public Class J06031画
                 obj = J204206
             End If
         Else
-            J204206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204206.Text))
+            J204206.Text = String.Format("{0:###,###,###,##0}", CDec(J204206.Text))
         End If
 
         J204706.Text = StrConv(J204706.Text, VbStrConv.Narrow)
@@ -630,7 +630,7 @@ Partial Public Class J06031画
                 obj = J204706
             End If
         Else
-            J204706.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204706.Text))
+            J204706.Text = String.Format("{0:###,###,###,##0}", CDec(J204706.Text))
         End If
 
         J204806.Text = StrConv(J204806.Text, VbStrConv.Narrow)
@@ -641,7 +641,7 @@ Partial Public Class J06031画
                 obj = J204806
             End If
         Else
-            J204806.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204806.Text))
+            J204806.Text = String.Format("{0:###,###,###,##0}", CDec(J204806.Text))
         End If
 
         J204207.Text = StrConv(J204207.Text, VbStrConv.Narrow)
@@ -652,7 +652,7 @@ Partial Public Class J06031画
                 obj = J204207
             End If
         Else
-            J204207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204207.Text))
+            J204207.Text = String.Format("{0:###,###,###,##0}", CDec(J204207.Text))
         End If
 
         J204707.Text = StrConv(J204707.Text, VbStrConv.Narrow)
@@ -663,7 +663,7 @@ Partial Public Class J06031画
                 obj = J204707
             End If
         Else
-            J204707.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204707.Text))
+            J204707.Text = String.Format("{0:###,###,###,##0}", CDec(J204707.Text))
         End If
 
         J204807.Text = StrConv(J204807.Text, VbStrConv.Narrow)
@@ -674,7 +674,7 @@ Partial Public Class J06031画
                 obj = J204807
             End If
         Else
-            J204807.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204807.Text))
+            J204807.Text = String.Format("{0:###,###,###,##0}", CDec(J204807.Text))
         End If
 
         J204208.Text = StrConv(J204208.Text, VbStrConv.Narrow)
@@ -685,7 +685,7 @@ Partial Public Class J06031画
                 obj = J204208
             End If
         Else
-            J204208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204208.Text))
+            J204208.Text = String.Format("{0:###,###,###,##0}", CDec(J204208.Text))
         End If
 
         J204708.Text = StrConv(J204708.Text, VbStrConv.Narrow)
@@ -696,7 +696,7 @@ Partial Public Class J06031画
                 obj = J204708
             End If
         Else
-            J204708.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204708.Text))
+            J204708.Text = String.Format("{0:###,###,###,##0}", CDec(J204708.Text))
         End If
 
         J204808.Text = StrConv(J204808.Text, VbStrConv.Narrow)
@@ -707,7 +707,7 @@ Partial Public Class J06031画
                 obj = J204808
             End If
         Else
-            J204808.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204808.Text))
+            J204808.Text = String.Format("{0:###,###,###,##0}", CDec(J204808.Text))
         End If
 
         J204209.Text = StrConv(J204209.Text, VbStrConv.Narrow)
@@ -718,7 +718,7 @@ Partial Public Class J06031画
                 obj = J204209
             End If
         Else
-            J204209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204209.Text))
+            J204209.Text = String.Format("{0:###,###,###,##0}", CDec(J204209.Text))
         End If
 
         J204709.Text = StrConv(J204709.Text, VbStrConv.Narrow)
@@ -729,7 +729,7 @@ Partial Public Class J06031画
                 obj = J204709
             End If
         Else
-            J204709.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204709.Text))
+            J204709.Text = String.Format("{0:###,###,###,##0}", CDec(J204709.Text))
         End If
 
         J204809.Text = StrConv(J204809.Text, VbStrConv.Narrow)
@@ -740,7 +740,7 @@ Partial Public Class J06031画
                 obj = J204809
             End If
         Else
-            J204809.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204809.Text))
+            J204809.Text = String.Format("{0:###,###,###,##0}", CDec(J204809.Text))
         End If
 
         ' A bad entry here is zeroed even when an earlier field has already failed. Only the focus
@@ -753,7 +753,7 @@ Partial Public Class J06031画
                 obj = J2212
             End If
         Else
-            J2212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2212.Text))
+            J2212.Text = String.Format("{0:###,###,###,##0}", CDec(J2212.Text))
         End If
 
         J2217.Text = StrConv(J2217.Text, VbStrConv.Narrow)
@@ -764,7 +764,7 @@ Partial Public Class J06031画
                 obj = J2217
             End If
         Else
-            J2217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2217.Text))
+            J2217.Text = String.Format("{0:###,###,###,##0}", CDec(J2217.Text))
         End If
 
         J2218.Text = StrConv(J2218.Text, VbStrConv.Narrow)
@@ -775,7 +775,7 @@ Partial Public Class J06031画
                 obj = J2218
             End If
         Else
-            J2218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2218.Text))
+            J2218.Text = String.Format("{0:###,###,###,##0}", CDec(J2218.Text))
         End If
 
         ' Same pattern. The reformatted comma text passes IsNumeric and Decimal.Parse on the next
@@ -788,7 +788,7 @@ Partial Public Class J06031画
                 obj = J304201
             End If
         Else
-            J304201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304201.Text))
+            J304201.Text = String.Format("{0:###,###,###,##0}", CDec(J304201.Text))
         End If
 
         J304701.Text = StrConv(J304701.Text, VbStrConv.Narrow)
@@ -799,7 +799,7 @@ Partial Public Class J06031画
                 obj = J304701
             End If
         Else
-            J304701.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304701.Text))
+            J304701.Text = String.Format("{0:###,###,###,##0}", CDec(J304701.Text))
         End If
 
         J304801.Text = StrConv(J304801.Text, VbStrConv.Narrow)
@@ -810,7 +810,7 @@ Partial Public Class J06031画
                 obj = J304801
             End If
         Else
-            J304801.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304801.Text))
+            J304801.Text = String.Format("{0:###,###,###,##0}", CDec(J304801.Text))
         End If
 
         J304202.Text = StrConv(J304202.Text, VbStrConv.Narrow)
@@ -821,7 +821,7 @@ Partial Public Class J06031画
                 obj = J304202
             End If
         Else
-            J304202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304202.Text))
+            J304202.Text = String.Format("{0:###,###,###,##0}", CDec(J304202.Text))
         End If
 
         J304702.Text = StrConv(J304702.Text, VbStrConv.Narrow)
@@ -832,7 +832,7 @@ Partial Public Class J06031画
                 obj = J304702
             End If
         Else
-            J304702.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304702.Text))
+            J304702.Text = String.Format("{0:###,###,###,##0}", CDec(J304702.Text))
         End If
 
         J304802.Text = StrConv(J304802.Text, VbStrConv.Narrow)
@@ -843,7 +843,7 @@ Partial Public Class J06031画
                 obj = J304802
             End If
         Else
-            J304802.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304802.Text))
+            J304802.Text = String.Format("{0:###,###,###,##0}", CDec(J304802.Text))
         End If
 
         J304203.Text = StrConv(J304203.Text, VbStrConv.Narrow)
@@ -854,7 +854,7 @@ Partial Public Class J06031画
                 obj = J304203
             End If
         Else
-            J304203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304203.Text))
+            J304203.Text = String.Format("{0:###,###,###,##0}", CDec(J304203.Text))
         End If
 
         J304703.Text = StrConv(J304703.Text, VbStrConv.Narrow)
@@ -865,7 +865,7 @@ Partial Public Class J06031画
                 obj = J304703
             End If
         Else
-            J304703.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304703.Text))
+            J304703.Text = String.Format("{0:###,###,###,##0}", CDec(J304703.Text))
         End If
 
         J304803.Text = StrConv(J304803.Text, VbStrConv.Narrow)
@@ -876,7 +876,7 @@ Partial Public Class J06031画
                 obj = J304803
             End If
         Else
-            J304803.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304803.Text))
+            J304803.Text = String.Format("{0:###,###,###,##0}", CDec(J304803.Text))
         End If
 
         J304204.Text = StrConv(J304204.Text, VbStrConv.Narrow)
@@ -887,7 +887,7 @@ Partial Public Class J06031画
                 obj = J304204
             End If
         Else
-            J304204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304204.Text))
+            J304204.Text = String.Format("{0:###,###,###,##0}", CDec(J304204.Text))
         End If
 
         J304704.Text = StrConv(J304704.Text, VbStrConv.Narrow)
@@ -898,7 +898,7 @@ Partial Public Class J06031画
                 obj = J304704
             End If
         Else
-            J304704.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304704.Text))
+            J304704.Text = String.Format("{0:###,###,###,##0}", CDec(J304704.Text))
         End If
 
         J304804.Text = StrConv(J304804.Text, VbStrConv.Narrow)
@@ -909,7 +909,7 @@ Partial Public Class J06031画
                 obj = J304804
             End If
         Else
-            J304804.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304804.Text))
+            J304804.Text = String.Format("{0:###,###,###,##0}", CDec(J304804.Text))
         End If
 
         J304205.Text = StrConv(J304205.Text, VbStrConv.Narrow)
@@ -920,7 +920,7 @@ Partial Public Class J06031画
                 obj = J304205
             End If
         Else
-            J304205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304205.Text))
+            J304205.Text = String.Format("{0:###,###,###,##0}", CDec(J304205.Text))
         End If
 
         J304705.Text = StrConv(J304705.Text, VbStrConv.Narrow)
@@ -931,7 +931,7 @@ Partial Public Class J06031画
                 obj = J304705
             End If
         Else
-            J304705.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304705.Text))
+            J304705.Text = String.Format("{0:###,###,###,##0}", CDec(J304705.Text))
         End If
 
         J304805.Text = StrConv(J304805.Text, VbStrConv.Narrow)
@@ -942,7 +942,7 @@ Partial Public Class J06031画
                 obj = J304805
             End If
         Else
-            J304805.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304805.Text))
+            J304805.Text = String.Format("{0:###,###,###,##0}", CDec(J304805.Text))
         End If
 
         J304206.Text = StrConv(J304206.Text, VbStrConv.Narrow)
@@ -953,7 +953,7 @@ Partial Public Class J06031画
                 obj = J304206
             End If
         Else
-            J304206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304206.Text))
+            J304206.Text = String.Format("{0:###,###,###,##0}", CDec(J304206.Text))
         End If
 
         J304706.Text = StrConv(J304706.Text, VbStrConv.Narrow)
@@ -964,7 +964,7 @@ Partial Public Class J06031画
                 obj = J304706
             End If
         Else
-            J304706.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304706.Text))
+            J304706.Text = String.Format("{0:###,###,###,##0}", CDec(J304706.Text))
         End If
 
         J304806.Text = StrConv(J304806.Text, VbStrConv.Narrow)
@@ -975,7 +975,7 @@ Partial Public Class J06031画
                 obj = J304806
             End If
         Else
-            J304806.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304806.Text))
+            J304806.Text = String.Format("{0:###,###,###,##0}", CDec(J304806.Text))
         End If
 
         J304207.Text = StrConv(J304207.Text, VbStrConv.Narrow)
@@ -986,7 +986,7 @@ Partial Public Class J06031画
                 obj = J304207
             End If
         Else
-            J304207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304207.Text))
+            J304207.Text = String.Format("{0:###,###,###,##0}", CDec(J304207.Text))
         End If
 
         J304707.Text = StrConv(J304707.Text, VbStrConv.Narrow)
@@ -997,7 +997,7 @@ Partial Public Class J06031画
                 obj = J304707
             End If
         Else
-            J304707.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304707.Text))
+            J304707.Text = String.Format("{0:###,###,###,##0}", CDec(J304707.Text))
         End If
 
         J304807.Text = StrConv(J304807.Text, VbStrConv.Narrow)
@@ -1008,7 +1008,7 @@ Partial Public Class J06031画
                 obj = J304807
             End If
         Else
-            J304807.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304807.Text))
+            J304807.Text = String.Format("{0:###,###,###,##0}", CDec(J304807.Text))
         End If
 
         ' Same pattern. A fractional entry here is rounded to a whole number when it is rewritten.
@@ -1020,7 +1020,7 @@ Partial Public Class J06031画
                 obj = J3212
             End If
         Else
-            J3212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3212.Text))
+            J3212.Text = String.Format("{0:###,###,###,##0}", CDec(J3212.Text))
         End If
 
         J3217.Text = StrConv(J3217.Text, VbStrConv.Narrow)
@@ -1031,7 +1031,7 @@ Partial Public Class J06031画
                 obj = J3217
             End If
         Else
-            J3217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3217.Text))
+            J3217.Text = String.Format("{0:###,###,###,##0}", CDec(J3217.Text))
         End If
 
         J3218.Text = StrConv(J3218.Text, VbStrConv.Narrow)
@@ -1042,7 +1042,7 @@ Partial Public Class J06031画
                 obj = J3218
             End If
         Else
-            J3218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3218.Text))
+            J3218.Text = String.Format("{0:###,###,###,##0}", CDec(J3218.Text))
         End If
 
         ' Same pattern. Full-width digits and signs in these boxes are converted before they are
@@ -1055,7 +1055,7 @@ Partial Public Class J06031画
                 obj = J404201
             End If
         Else
-            J404201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404201.Text))
+            J404201.Text = String.Format("{0:###,###,###,##0}", CDec(J404201.Text))
         End If
 
         J404701.Text = StrConv(J404701.Text, VbStrConv.Narrow)
@@ -1066,7 +1066,7 @@ Partial Public Class J06031画
                 obj = J404701
             End If
         Else
-            J404701.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404701.Text))
+            J404701.Text = String.Format("{0:###,###,###,##0}", CDec(J404701.Text))
         End If
 
         J404801.Text = StrConv(J404801.Text, VbStrConv.Narrow)
@@ -1077,7 +1077,7 @@ Partial Public Class J06031画
                 obj = J404801
             End If
         Else
-            J404801.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404801.Text))
+            J404801.Text = String.Format("{0:###,###,###,##0}", CDec(J404801.Text))
         End If
 
         J404202.Text = StrConv(J404202.Text, VbStrConv.Narrow)
@@ -1088,7 +1088,7 @@ Partial Public Class J06031画
                 obj = J404202
             End If
         Else
-            J404202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404202.Text))
+            J404202.Text = String.Format("{0:###,###,###,##0}", CDec(J404202.Text))
         End If
 
         J404702.Text = StrConv(J404702.Text, VbStrConv.Narrow)
@@ -1099,7 +1099,7 @@ Partial Public Class J06031画
                 obj = J404702
             End If
         Else
-            J404702.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404702.Text))
+            J404702.Text = String.Format("{0:###,###,###,##0}", CDec(J404702.Text))
         End If
 
         J404802.Text = StrConv(J404802.Text, VbStrConv.Narrow)
@@ -1110,7 +1110,7 @@ Partial Public Class J06031画
                 obj = J404802
             End If
         Else
-            J404802.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404802.Text))
+            J404802.Text = String.Format("{0:###,###,###,##0}", CDec(J404802.Text))
         End If
 
         J404203.Text = StrConv(J404203.Text, VbStrConv.Narrow)
@@ -1121,7 +1121,7 @@ Partial Public Class J06031画
                 obj = J404203
             End If
         Else
-            J404203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404203.Text))
+            J404203.Text = String.Format("{0:###,###,###,##0}", CDec(J404203.Text))
         End If
 
         J404703.Text = StrConv(J404703.Text, VbStrConv.Narrow)
@@ -1132,7 +1132,7 @@ Partial Public Class J06031画
                 obj = J404703
             End If
         Else
-            J404703.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404703.Text))
+            J404703.Text = String.Format("{0:###,###,###,##0}", CDec(J404703.Text))
         End If
 
         J404803.Text = StrConv(J404803.Text, VbStrConv.Narrow)
@@ -1143,7 +1143,7 @@ Partial Public Class J06031画
                 obj = J404803
             End If
         Else
-            J404803.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404803.Text))
+            J404803.Text = String.Format("{0:###,###,###,##0}", CDec(J404803.Text))
         End If
 
         J404204.Text = StrConv(J404204.Text, VbStrConv.Narrow)
@@ -1154,7 +1154,7 @@ Partial Public Class J06031画
                 obj = J404204
             End If
         Else
-            J404204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404204.Text))
+            J404204.Text = String.Format("{0:###,###,###,##0}", CDec(J404204.Text))
         End If
 
         J404704.Text = StrConv(J404704.Text, VbStrConv.Narrow)
@@ -1165,7 +1165,7 @@ Partial Public Class J06031画
                 obj = J404704
             End If
         Else
-            J404704.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404704.Text))
+            J404704.Text = String.Format("{0:###,###,###,##0}", CDec(J404704.Text))
         End If
 
         J404804.Text = StrConv(J404804.Text, VbStrConv.Narrow)
@@ -1176,7 +1176,7 @@ Partial Public Class J06031画
                 obj = J404804
             End If
         Else
-            J404804.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404804.Text))
+            J404804.Text = String.Format("{0:###,###,###,##0}", CDec(J404804.Text))
         End If
 
         J404205.Text = StrConv(J404205.Text, VbStrConv.Narrow)
@@ -1187,7 +1187,7 @@ Partial Public Class J06031画
                 obj = J404205
             End If
         Else
-            J404205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404205.Text))
+            J404205.Text = String.Format("{0:###,###,###,##0}", CDec(J404205.Text))
         End If
 
         J404705.Text = StrConv(J404705.Text, VbStrConv.Narrow)
@@ -1198,7 +1198,7 @@ Partial Public Class J06031画
                 obj = J404705
             End If
         Else
-            J404705.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404705.Text))
+            J404705.Text = String.Format("{0:###,###,###,##0}", CDec(J404705.Text))
         End If
 
         J404805.Text = StrConv(J404805.Text, VbStrConv.Narrow)
@@ -1209,7 +1209,7 @@ Partial Public Class J06031画
                 obj = J404805
             End If
         Else
-            J404805.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404805.Text))
+            J404805.Text = String.Format("{0:###,###,###,##0}", CDec(J404805.Text))
         End If
 
         J404206.Text = StrConv(J404206.Text, VbStrConv.Narrow)
@@ -1220,7 +1220,7 @@ Partial Public Class J06031画
                 obj = J404206
             End If
         Else
-            J404206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404206.Text))
+            J404206.Text = String.Format("{0:###,###,###,##0}", CDec(J404206.Text))
         End If
 
         J404706.Text = StrConv(J404706.Text, VbStrConv.Narrow)
@@ -1231,7 +1231,7 @@ Partial Public Class J06031画
                 obj = J404706
             End If
         Else
-            J404706.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404706.Text))
+            J404706.Text = String.Format("{0:###,###,###,##0}", CDec(J404706.Text))
         End If
 
         J404806.Text = StrConv(J404806.Text, VbStrConv.Narrow)
@@ -1242,7 +1242,7 @@ Partial Public Class J06031画
                 obj = J404806
             End If
         Else
-            J404806.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404806.Text))
+            J404806.Text = String.Format("{0:###,###,###,##0}", CDec(J404806.Text))
         End If
 
         J404207.Text = StrConv(J404207.Text, VbStrConv.Narrow)
@@ -1253,7 +1253,7 @@ Partial Public Class J06031画
                 obj = J404207
             End If
         Else
-            J404207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404207.Text))
+            J404207.Text = String.Format("{0:###,###,###,##0}", CDec(J404207.Text))
         End If
 
         J404707.Text = StrConv(J404707.Text, VbStrConv.Narrow)
@@ -1264,7 +1264,7 @@ Partial Public Class J06031画
                 obj = J404707
             End If
         Else
-            J404707.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404707.Text))
+            J404707.Text = String.Format("{0:###,###,###,##0}", CDec(J404707.Text))
         End If
 
         J404807.Text = StrConv(J404807.Text, VbStrConv.Narrow)
@@ -1275,7 +1275,7 @@ Partial Public Class J06031画
                 obj = J404807
             End If
         Else
-            J404807.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J404807.Text))
+            J404807.Text = String.Format("{0:###,###,###,##0}", CDec(J404807.Text))
         End If
 
         ' Same pattern. These are the last fields checked, so they receive focus only when every
@@ -1288,7 +1288,7 @@ Partial Public Class J06031画
                 obj = J4212
             End If
         Else
-            J4212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4212.Text))
+            J4212.Text = String.Format("{0:###,###,###,##0}", CDec(J4212.Text))
         End If
 
         J4217.Text = StrConv(J4217.Text, VbStrConv.Narrow)
@@ -1299,7 +1299,7 @@ Partial Public Class J06031画
                 obj = J4217
             End If
         Else
-            J4217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4217.Text))
+            J4217.Text = String.Format("{0:###,###,###,##0}", CDec(J4217.Text))
         End If
 
         ' The final block. After it, flg reflects all fields in the form.
@@ -1311,7 +1311,7 @@ Partial Public Class J06031画
                 obj = J4218
             End If
         Else
-            J4218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4218.Text))
+            J4218.Text = String.Format("{0:###,###,###,##0}", CDec(J4218.Text))
         End If
 
         ' This is reached only after every field has been processed, so the warning appears at

@@ -55,7 +55,7 @@ Partial Public Class J06032画
             ' check runs again on a later postback. Fractions are rounded to a whole number:
             ' "1234567.6" becomes "1,234,568" and "-1234" becomes "-1,234". Values with more
             ' digits than the pattern keep all of them, and the grouping continues to the left.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
 
         '  入力タイミング　2019/04/01　正誤表No.217　ADD START
@@ -67,7 +67,7 @@ Partial Public Class J06032画
             ' Unlike the grouped fields, this one is written without separators. "1,234" is stored
             ' as "1234" and "12.7" as "13". The final 0 placeholder makes a zero value print as
             ' "0", not as an empty string.
-            J0019.Text = String.Format("{0:#0}", Decimal.Parse(J0019.Text))
+            J0019.Text = String.Format("{0:#0}", CDec(J0019.Text))
         End If
         '  入力タイミング　2019/04/01　正誤表No.217　ADD E N D
 
@@ -76,7 +76,7 @@ Partial Public Class J06032画
             J0015.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J0015 : End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
 
         J0020.Text = StrConv(J0020.Text, VbStrConv.Narrow, 0)
@@ -86,7 +86,7 @@ Partial Public Class J06032画
         Else
             ' The pattern "0" gives the same result as "#0" above: a whole number with no
             ' separators, so "2,019" becomes "2019".
-            J0020.Text = String.Format("{0:0}", Decimal.Parse(J0020.Text))
+            J0020.Text = String.Format("{0:0}", CDec(J0020.Text))
         End If
 
         J0024.Text = StrConv(J0024.Text, VbStrConv.Narrow, 0)
@@ -94,7 +94,7 @@ Partial Public Class J06032画
             J0024.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J0024 : End If
         Else
-            J0024.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0024.Text))
+            J0024.Text = String.Format("{0:###,###,###,##0}", CDec(J0024.Text))
         End If
 
         ' ************************************************************************
@@ -104,7 +104,7 @@ Partial Public Class J06032画
             J1212.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J1212 : End If
         Else
-            J1212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1212.Text))
+            J1212.Text = String.Format("{0:###,###,###,##0}", CDec(J1212.Text))
         End If
 
         J1217.Text = StrConv(J1217.Text, VbStrConv.Narrow, 0)
@@ -112,7 +112,7 @@ Partial Public Class J06032画
             J1217.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J1217 : End If
         Else
-            J1217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1217.Text))
+            J1217.Text = String.Format("{0:###,###,###,##0}", CDec(J1217.Text))
         End If
 
         J1218.Text = StrConv(J1218.Text, VbStrConv.Narrow, 0)
@@ -120,7 +120,7 @@ Partial Public Class J06032画
             J1218.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J1218 : End If
         Else
-            J1218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1218.Text))
+            J1218.Text = String.Format("{0:###,###,###,##0}", CDec(J1218.Text))
         End If
 
         J204201.Text = StrConv(J204201.Text, VbStrConv.Narrow, 0)
@@ -128,7 +128,7 @@ Partial Public Class J06032画
             J204201.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204201 : End If
         Else
-            J204201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204201.Text))
+            J204201.Text = String.Format("{0:###,###,###,##0}", CDec(J204201.Text))
         End If
 
         J204701.Text = StrConv(J204701.Text, VbStrConv.Narrow, 0)
@@ -136,7 +136,7 @@ Partial Public Class J06032画
             J204701.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204701 : End If
         Else
-            J204701.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204701.Text))
+            J204701.Text = String.Format("{0:###,###,###,##0}", CDec(J204701.Text))
         End If
 
         J204801.Text = StrConv(J204801.Text, VbStrConv.Narrow, 0)
@@ -144,7 +144,7 @@ Partial Public Class J06032画
             J204801.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204801 : End If
         Else
-            J204801.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204801.Text))
+            J204801.Text = String.Format("{0:###,###,###,##0}", CDec(J204801.Text))
         End If
 
         J204202.Text = StrConv(J204202.Text, VbStrConv.Narrow, 0)
@@ -152,7 +152,7 @@ Partial Public Class J06032画
             J204202.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204202 : End If
         Else
-            J204202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204202.Text))
+            J204202.Text = String.Format("{0:###,###,###,##0}", CDec(J204202.Text))
         End If
 
         J204702.Text = StrConv(J204702.Text, VbStrConv.Narrow, 0)
@@ -160,7 +160,7 @@ Partial Public Class J06032画
             J204702.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204702 : End If
         Else
-            J204702.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204702.Text))
+            J204702.Text = String.Format("{0:###,###,###,##0}", CDec(J204702.Text))
         End If
 
         J204802.Text = StrConv(J204802.Text, VbStrConv.Narrow, 0)
@@ -168,7 +168,7 @@ Partial Public Class J06032画
             J204802.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204802 : End If
         Else
-            J204802.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204802.Text))
+            J204802.Text = String.Format("{0:###,###,###,##0}", CDec(J204802.Text))
         End If
 
         J204203.Text = StrConv(J204203.Text, VbStrConv.Narrow, 0)
@@ -176,7 +176,7 @@ Partial Public Class J06032画
             J204203.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204203 : End If
         Else
-            J204203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204203.Text))
+            J204203.Text = String.Format("{0:###,###,###,##0}", CDec(J204203.Text))
         End If
 
         J204703.Text = StrConv(J204703.Text, VbStrConv.Narrow, 0)
@@ -184,7 +184,7 @@ Partial Public Class J06032画
             J204703.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204703 : End If
         Else
-            J204703.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204703.Text))
+            J204703.Text = String.Format("{0:###,###,###,##0}", CDec(J204703.Text))
         End If
 
         J204803.Text = StrConv(J204803.Text, VbStrConv.Narrow, 0)
@@ -192,7 +192,7 @@ Partial Public Class J06032画
             J204803.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204803 : End If
         Else
-            J204803.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204803.Text))
+            J204803.Text = String.Format("{0:###,###,###,##0}", CDec(J204803.Text))
         End If
 
         J204204.Text = StrConv(J204204.Text, VbStrConv.Narrow, 0)
@@ -200,7 +200,7 @@ Partial Public Class J06032画
             J204204.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204204 : End If
         Else
-            J204204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204204.Text))
+            J204204.Text = String.Format("{0:###,###,###,##0}", CDec(J204204.Text))
         End If
 
         J204704.Text = StrConv(J204704.Text, VbStrConv.Narrow, 0)
@@ -208,7 +208,7 @@ Partial Public Class J06032画
             J204704.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204704 : End If
         Else
-            J204704.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204704.Text))
+            J204704.Text = String.Format("{0:###,###,###,##0}", CDec(J204704.Text))
         End If
 
         J204804.Text = StrConv(J204804.Text, VbStrConv.Narrow, 0)
@@ -216,7 +216,7 @@ Partial Public Class J06032画
             J204804.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204804 : End If
         Else
-            J204804.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204804.Text))
+            J204804.Text = String.Format("{0:###,###,###,##0}", CDec(J204804.Text))
         End If
 
         J204205.Text = StrConv(J204205.Text, VbStrConv.Narrow, 0)
@@ -224,7 +224,7 @@ Partial Public Class J06032画
             J204205.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204205 : End If
         Else
-            J204205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204205.Text))
+            J204205.Text = String.Format("{0:###,###,###,##0}", CDec(J204205.Text))
         End If
 
         J204705.Text = StrConv(J204705.Text, VbStrConv.Narrow, 0)
@@ -232,7 +232,7 @@ Partial Public Class J06032画
             J204705.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204705 : End If
         Else
-            J204705.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204705.Text))
+            J204705.Text = String.Format("{0:###,###,###,##0}", CDec(J204705.Text))
         End If
 
         J204805.Text = StrConv(J204805.Text, VbStrConv.Narrow, 0)
@@ -240,7 +240,7 @@ Partial Public Class J06032画
             J204805.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204805 : End If
         Else
-            J204805.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204805.Text))
+            J204805.Text = String.Format("{0:###,###,###,##0}", CDec(J204805.Text))
         End If
 
         J204206.Text = StrConv(J204206.Text, VbStrConv.Narrow, 0)
@@ -248,7 +248,7 @@ Partial Public Class J06032画
             J204206.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204206 : End If
         Else
-            J204206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204206.Text))
+            J204206.Text = String.Format("{0:###,###,###,##0}", CDec(J204206.Text))
         End If
 
         J204706.Text = StrConv(J204706.Text, VbStrConv.Narrow, 0)
@@ -256,7 +256,7 @@ Partial Public Class J06032画
             J204706.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204706 : End If
         Else
-            J204706.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204706.Text))
+            J204706.Text = String.Format("{0:###,###,###,##0}", CDec(J204706.Text))
         End If
 
         J204806.Text = StrConv(J204806.Text, VbStrConv.Narrow, 0)
@@ -264,7 +264,7 @@ Partial Public Class J06032画
             J204806.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204806 : End If
         Else
-            J204806.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204806.Text))
+            J204806.Text = String.Format("{0:###,###,###,##0}", CDec(J204806.Text))
         End If
 
         J204207.Text = StrConv(J204207.Text, VbStrConv.Narrow, 0)
@@ -272,7 +272,7 @@ Partial Public Class J06032画
             J204207.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204207 : End If
         Else
-            J204207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204207.Text))
+            J204207.Text = String.Format("{0:###,###,###,##0}", CDec(J204207.Text))
         End If
 
         J204707.Text = StrConv(J204707.Text, VbStrConv.Narrow, 0)
@@ -280,7 +280,7 @@ Partial Public Class J06032画
             J204707.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204707 : End If
         Else
-            J204707.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204707.Text))
+            J204707.Text = String.Format("{0:###,###,###,##0}", CDec(J204707.Text))
         End If
 
         J204807.Text = StrConv(J204807.Text, VbStrConv.Narrow, 0)
@@ -288,7 +288,7 @@ Partial Public Class J06032画
             J204807.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204807 : End If
         Else
-            J204807.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J204807.Text))
+            J204807.Text = String.Format("{0:###,###,###,##0}", CDec(J204807.Text))
         End If
 
         ' ************************************************************************ START 機種追加 2022/08/02 --------->
@@ -300,7 +300,7 @@ Partial Public Class J06032画
             J2212.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J2212 : End If
         Else
-            J2212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2212.Text))
+            J2212.Text = String.Format("{0:###,###,###,##0}", CDec(J2212.Text))
         End If
 
         J2217.Text = StrConv(J2217.Text, VbStrConv.Narrow, 0)
@@ -308,7 +308,7 @@ Partial Public Class J06032画
             J2217.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J2217 : End If
         Else
-            J2217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2217.Text))
+            J2217.Text = String.Format("{0:###,###,###,##0}", CDec(J2217.Text))
         End If
 
         J2218.Text = StrConv(J2218.Text, VbStrConv.Narrow, 0)
@@ -316,7 +316,7 @@ Partial Public Class J06032画
             J2218.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J2218 : End If
         Else
-            J2218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2218.Text))
+            J2218.Text = String.Format("{0:###,###,###,##0}", CDec(J2218.Text))
         End If
 
         J304201.Text = StrConv(J304201.Text, VbStrConv.Narrow, 0)
@@ -324,7 +324,7 @@ Partial Public Class J06032画
             J304201.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304201 : End If
         Else
-            J304201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304201.Text))
+            J304201.Text = String.Format("{0:###,###,###,##0}", CDec(J304201.Text))
         End If
 
         J304701.Text = StrConv(J304701.Text, VbStrConv.Narrow, 0)
@@ -332,7 +332,7 @@ Partial Public Class J06032画
             J304701.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304701 : End If
         Else
-            J304701.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304701.Text))
+            J304701.Text = String.Format("{0:###,###,###,##0}", CDec(J304701.Text))
         End If
 
         J304801.Text = StrConv(J304801.Text, VbStrConv.Narrow, 0)
@@ -340,7 +340,7 @@ Partial Public Class J06032画
             J304801.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304801 : End If
         Else
-            J304801.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304801.Text))
+            J304801.Text = String.Format("{0:###,###,###,##0}", CDec(J304801.Text))
         End If
 
         J304202.Text = StrConv(J304202.Text, VbStrConv.Narrow, 0)
@@ -348,7 +348,7 @@ Partial Public Class J06032画
             J304202.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304202 : End If
         Else
-            J304202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304202.Text))
+            J304202.Text = String.Format("{0:###,###,###,##0}", CDec(J304202.Text))
         End If
 
         J304702.Text = StrConv(J304702.Text, VbStrConv.Narrow, 0)
@@ -356,7 +356,7 @@ Partial Public Class J06032画
             J304702.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304702 : End If
         Else
-            J304702.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304702.Text))
+            J304702.Text = String.Format("{0:###,###,###,##0}", CDec(J304702.Text))
         End If
 
         J304802.Text = StrConv(J304802.Text, VbStrConv.Narrow, 0)
@@ -364,7 +364,7 @@ Partial Public Class J06032画
             J304802.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304802 : End If
         Else
-            J304802.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304802.Text))
+            J304802.Text = String.Format("{0:###,###,###,##0}", CDec(J304802.Text))
         End If
 
         J304203.Text = StrConv(J304203.Text, VbStrConv.Narrow, 0)
@@ -372,7 +372,7 @@ Partial Public Class J06032画
             J304203.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304203 : End If
         Else
-            J304203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304203.Text))
+            J304203.Text = String.Format("{0:###,###,###,##0}", CDec(J304203.Text))
         End If
 
         J304703.Text = StrConv(J304703.Text, VbStrConv.Narrow, 0)
@@ -380,7 +380,7 @@ Partial Public Class J06032画
             J304703.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304703 : End If
         Else
-            J304703.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304703.Text))
+            J304703.Text = String.Format("{0:###,###,###,##0}", CDec(J304703.Text))
         End If
 
         J304803.Text = StrConv(J304803.Text, VbStrConv.Narrow, 0)
@@ -388,7 +388,7 @@ Partial Public Class J06032画
             J304803.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304803 : End If
         Else
-            J304803.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304803.Text))
+            J304803.Text = String.Format("{0:###,###,###,##0}", CDec(J304803.Text))
         End If
 
         J304204.Text = StrConv(J304204.Text, VbStrConv.Narrow, 0)
@@ -396,7 +396,7 @@ Partial Public Class J06032画
             J304204.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304204 : End If
         Else
-            J304204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304204.Text))
+            J304204.Text = String.Format("{0:###,###,###,##0}", CDec(J304204.Text))
         End If
 
         J304704.Text = StrConv(J304704.Text, VbStrConv.Narrow, 0)
@@ -404,7 +404,7 @@ Partial Public Class J06032画
             J304704.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304704 : End If
         Else
-            J304704.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304704.Text))
+            J304704.Text = String.Format("{0:###,###,###,##0}", CDec(J304704.Text))
         End If
 
         J304804.Text = StrConv(J304804.Text, VbStrConv.Narrow, 0)
@@ -412,7 +412,7 @@ Partial Public Class J06032画
             J304804.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304804 : End If
         Else
-            J304804.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304804.Text))
+            J304804.Text = String.Format("{0:###,###,###,##0}", CDec(J304804.Text))
         End If
 
         J304205.Text = StrConv(J304205.Text, VbStrConv.Narrow, 0)
@@ -420,7 +420,7 @@ Partial Public Class J06032画
             J304205.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304205 : End If
         Else
-            J304205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304205.Text))
+            J304205.Text = String.Format("{0:###,###,###,##0}", CDec(J304205.Text))
         End If
 
         J304705.Text = StrConv(J304705.Text, VbStrConv.Narrow, 0)
@@ -428,7 +428,7 @@ Partial Public Class J06032画
             J304705.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304705 : End If
         Else
-            J304705.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304705.Text))
+            J304705.Text = String.Format("{0:###,###,###,##0}", CDec(J304705.Text))
         End If
 
         J304805.Text = StrConv(J304805.Text, VbStrConv.Narrow, 0)
@@ -436,7 +436,7 @@ Partial Public Class J06032画
             J304805.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304805 : End If
         Else
-            J304805.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304805.Text))
+            J304805.Text = String.Format("{0:###,###,###,##0}", CDec(J304805.Text))
         End If
 
         J304206.Text = StrConv(J304206.Text, VbStrConv.Narrow, 0)
@@ -444,7 +444,7 @@ Partial Public Class J06032画
             J304206.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304206 : End If
         Else
-            J304206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304206.Text))
+            J304206.Text = String.Format("{0:###,###,###,##0}", CDec(J304206.Text))
         End If
 
         J304706.Text = StrConv(J304706.Text, VbStrConv.Narrow, 0)
@@ -452,7 +452,7 @@ Partial Public Class J06032画
             J304706.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304706 : End If
         Else
-            J304706.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304706.Text))
+            J304706.Text = String.Format("{0:###,###,###,##0}", CDec(J304706.Text))
         End If
 
         J304806.Text = StrConv(J304806.Text, VbStrConv.Narrow, 0)
@@ -460,7 +460,7 @@ Partial Public Class J06032画
             J304806.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304806 : End If
         Else
-            J304806.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304806.Text))
+            J304806.Text = String.Format("{0:###,###,###,##0}", CDec(J304806.Text))
         End If
 
         J304207.Text = StrConv(J304207.Text, VbStrConv.Narrow, 0)
@@ -468,7 +468,7 @@ Partial Public Class J06032画
             J304207.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304207 : End If
         Else
-            J304207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304207.Text))
+            J304207.Text = String.Format("{0:###,###,###,##0}", CDec(J304207.Text))
         End If
 
         J304707.Text = StrConv(J304707.Text, VbStrConv.Narrow, 0)
@@ -476,7 +476,7 @@ Partial Public Class J06032画
             J304707.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304707 : End If
         Else
-            J304707.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304707.Text))
+            J304707.Text = String.Format("{0:###,###,###,##0}", CDec(J304707.Text))
         End If
 
         J304807.Text = StrConv(J304807.Text, VbStrConv.Narrow, 0)
@@ -484,7 +484,7 @@ Partial Public Class J06032画
             J304807.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304807 : End If
         Else
-            J304807.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J304807.Text))
+            J304807.Text = String.Format("{0:###,###,###,##0}", CDec(J304807.Text))
         End If
 
         ' ************************************************************************
@@ -494,7 +494,7 @@ Partial Public Class J06032画
             J3212.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J3212 : End If
         Else
-            J3212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3212.Text))
+            J3212.Text = String.Format("{0:###,###,###,##0}", CDec(J3212.Text))
         End If
 
         J3217.Text = StrConv(J3217.Text, VbStrConv.Narrow, 0)
@@ -502,7 +502,7 @@ Partial Public Class J06032画
             J3217.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J3217 : End If
         Else
-            J3217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3217.Text))
+            J3217.Text = String.Format("{0:###,###,###,##0}", CDec(J3217.Text))
         End If
 
         J3218.Text = StrConv(J3218.Text, VbStrConv.Narrow, 0)
@@ -510,7 +510,7 @@ Partial Public Class J06032画
             J3218.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J3218 : End If
         Else
-            J3218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3218.Text))
+            J3218.Text = String.Format("{0:###,###,###,##0}", CDec(J3218.Text))
         End If
         ' ************************************************************************
         ' ************************************************************************
@@ -519,7 +519,7 @@ Partial Public Class J06032画
             J4212.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J4212 : End If
         Else
-            J4212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4212.Text))
+            J4212.Text = String.Format("{0:###,###,###,##0}", CDec(J4212.Text))
         End If
 
         J4217.Text = StrConv(J4217.Text, VbStrConv.Narrow, 0)
@@ -527,7 +527,7 @@ Partial Public Class J06032画
             J4217.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J4217 : End If
         Else
-            J4217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4217.Text))
+            J4217.Text = String.Format("{0:###,###,###,##0}", CDec(J4217.Text))
         End If
 
         J4218.Text = StrConv(J4218.Text, VbStrConv.Narrow, 0)
@@ -535,7 +535,7 @@ Partial Public Class J06032画
             J4218.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J4218 : End If
         Else
-            J4218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4218.Text))
+            J4218.Text = String.Format("{0:###,###,###,##0}", CDec(J4218.Text))
         End If
         ' ************************************************************************ E N D 機種追加 2022/08/02 <---------
         ' エラーの場合

@@ -35,7 +35,7 @@ Partial Public Class J0604画
             ' Comma-grouped whole number, e.g. 1234567 gives "1,234,567"; a fraction is rounded,
             ' so 12.6 is shown as "13". Sql_Update_Set_01 parses this text, so the rounded value
             ' is the one saved; Decimal.Parse accepts the group separators by default.
-            J5251.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5251.Text))
+            J5251.Text = String.Format("{0:###,###,###,##0}", CDec(J5251.Text))
         End If
         '
         J5252.Text = StrConv(J5252.Text, vbNarrow, 0)
@@ -46,7 +46,7 @@ Partial Public Class J0604画
                 focusobj = J5252
             End If
         Else
-            J5252.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5252.Text))
+            J5252.Text = String.Format("{0:###,###,###,##0}", CDec(J5252.Text))
         End If
         '
         J5291.Text = StrConv(J5291.Text, vbNarrow, 0)
@@ -57,7 +57,7 @@ Partial Public Class J0604画
                 focusobj = J5291
             End If
         Else
-            J5291.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5291.Text))
+            J5291.Text = String.Format("{0:###,###,###,##0}", CDec(J5291.Text))
         End If
         '
         J5292.Text = StrConv(J5292.Text, vbNarrow, 0)
@@ -68,7 +68,7 @@ Partial Public Class J0604画
                 focusobj = J5292
             End If
         Else
-            J5292.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5292.Text))
+            J5292.Text = String.Format("{0:###,###,###,##0}", CDec(J5292.Text))
         End If
         '
         J5331.Text = StrConv(J5331.Text, vbNarrow, 0)
@@ -79,7 +79,7 @@ Partial Public Class J0604画
                 focusobj = J5331
             End If
         Else
-            J5331.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5331.Text))
+            J5331.Text = String.Format("{0:###,###,###,##0}", CDec(J5331.Text))
         End If
         '
         J5332.Text = StrConv(J5332.Text, vbNarrow, 0)
@@ -90,7 +90,7 @@ Partial Public Class J0604画
                 focusobj = J5332
             End If
         Else
-            J5332.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5332.Text))
+            J5332.Text = String.Format("{0:###,###,###,##0}", CDec(J5332.Text))
         End If
         '
         J5441.Text = StrConv(J5441.Text, vbNarrow, 0)
@@ -101,7 +101,7 @@ Partial Public Class J0604画
                 focusobj = J5441
             End If
         Else
-            J5441.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5441.Text))
+            J5441.Text = String.Format("{0:###,###,###,##0}", CDec(J5441.Text))
         End If
         '
         J5442.Text = StrConv(J5442.Text, vbNarrow, 0)
@@ -112,7 +112,7 @@ Partial Public Class J0604画
                 focusobj = J5442
             End If
         Else
-            J5442.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5442.Text))
+            J5442.Text = String.Format("{0:###,###,###,##0}", CDec(J5442.Text))
         End If
         '
         J5242.Text = StrConv(J5242.Text, vbNarrow, 0)
@@ -123,7 +123,7 @@ Partial Public Class J0604画
                 focusobj = J5242
             End If
         Else
-            J5242.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5242.Text))
+            J5242.Text = String.Format("{0:###,###,###,##0}", CDec(J5242.Text))
         End If
         '
         J5321.Text = StrConv(J5321.Text, vbNarrow, 0)
@@ -134,7 +134,7 @@ Partial Public Class J0604画
                 focusobj = J5321
             End If
         Else
-            J5321.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5321.Text))
+            J5321.Text = String.Format("{0:###,###,###,##0}", CDec(J5321.Text))
         End If
         '
         J5322.Text = StrConv(J5322.Text, vbNarrow, 0)
@@ -145,7 +145,7 @@ Partial Public Class J0604画
                 focusobj = J5322
             End If
         Else
-            J5322.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5322.Text))
+            J5322.Text = String.Format("{0:###,###,###,##0}", CDec(J5322.Text))
         End If
         '
         J5281.Text = StrConv(J5281.Text, vbNarrow, 0)
@@ -156,7 +156,7 @@ Partial Public Class J0604画
                 focusobj = J5281
             End If
         Else
-            J5281.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5281.Text))
+            J5281.Text = String.Format("{0:###,###,###,##0}", CDec(J5281.Text))
         End If
         '
         J5282.Text = StrConv(J5282.Text, vbNarrow, 0)
@@ -167,7 +167,7 @@ Partial Public Class J0604画
                 focusobj = J5282
             End If
         Else
-            J5282.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5282.Text))
+            J5282.Text = String.Format("{0:###,###,###,##0}", CDec(J5282.Text))
         End If
         '
         J5391.Text = StrConv(J5391.Text, vbNarrow, 0)
@@ -178,7 +178,7 @@ Partial Public Class J0604画
                 focusobj = J5391
             End If
         Else
-            J5391.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5391.Text))
+            J5391.Text = String.Format("{0:###,###,###,##0}", CDec(J5391.Text))
         End If
         '
         J5392.Text = StrConv(J5392.Text, vbNarrow, 0)
@@ -189,7 +189,7 @@ Partial Public Class J0604画
                 focusobj = J5392
             End If
         Else
-            J5392.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5392.Text))
+            J5392.Text = String.Format("{0:###,###,###,##0}", CDec(J5392.Text))
         End If
         '
         J5421.Text = StrConv(J5421.Text, vbNarrow, 0)
@@ -200,7 +200,7 @@ Partial Public Class J0604画
                 focusobj = J5421
             End If
         Else
-            J5421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5421.Text))
+            J5421.Text = String.Format("{0:###,###,###,##0}", CDec(J5421.Text))
         End If
         '
         J5422.Text = StrConv(J5422.Text, vbNarrow, 0)
@@ -211,7 +211,7 @@ Partial Public Class J0604画
                 focusobj = J5422
             End If
         Else
-            J5422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5422.Text))
+            J5422.Text = String.Format("{0:###,###,###,##0}", CDec(J5422.Text))
         End If
         '
         J5521.Text = StrConv(J5521.Text, vbNarrow, 0)
@@ -222,7 +222,7 @@ Partial Public Class J0604画
                 focusobj = J5521
             End If
         Else
-            J5521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5521.Text))
+            J5521.Text = String.Format("{0:###,###,###,##0}", CDec(J5521.Text))
         End If
         '
         J5431.Text = StrConv(J5431.Text, vbNarrow, 0)
@@ -233,7 +233,7 @@ Partial Public Class J0604画
                 focusobj = J5431
             End If
         Else
-            J5431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5431.Text))
+            J5431.Text = String.Format("{0:###,###,###,##0}", CDec(J5431.Text))
         End If
         '
         J5432.Text = StrConv(J5432.Text, vbNarrow, 0)
@@ -244,7 +244,7 @@ Partial Public Class J0604画
                 focusobj = J5432
             End If
         Else
-            J5432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5432.Text))
+            J5432.Text = String.Format("{0:###,###,###,##0}", CDec(J5432.Text))
         End If
         '
         J5531.Text = StrConv(J5531.Text, vbNarrow, 0)
@@ -255,7 +255,7 @@ Partial Public Class J0604画
                 focusobj = J5531
             End If
         Else
-            J5531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5531.Text))
+            J5531.Text = String.Format("{0:###,###,###,##0}", CDec(J5531.Text))
         End If
         '
         J5532.Text = StrConv(J5532.Text, vbNarrow, 0)
@@ -266,7 +266,7 @@ Partial Public Class J0604画
                 focusobj = J5532
             End If
         Else
-            J5532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5532.Text))
+            J5532.Text = String.Format("{0:###,###,###,##0}", CDec(J5532.Text))
         End If
         '
         J5533.Text = StrConv(J5533.Text, vbNarrow, 0)
@@ -279,7 +279,7 @@ Partial Public Class J0604画
         Else
             ' J5533 alone keeps five decimal places, e.g. 1234.5 gives "1,234.50000"; rounding
             ' happens at the fifth place.
-            J5533.Text = String.Format("{0:#,###,##0.00000}", Decimal.Parse(J5533.Text))
+            J5533.Text = String.Format("{0:#,###,##0.00000}", CDec(J5533.Text))
         End If
         '
         J5561.Text = StrConv(J5561.Text, vbNarrow, 0)
@@ -290,7 +290,7 @@ Partial Public Class J0604画
                 focusobj = J5561
             End If
         Else
-            J5561.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5561.Text))
+            J5561.Text = String.Format("{0:###,###,###,##0}", CDec(J5561.Text))
         End If
         '
         If warnflg = True Then

@@ -40,7 +40,7 @@ Partial Public Class J070111F画
             ' becomes "1,234,567", "12.6" becomes "13" and "-500" stays "-500". Amounts longer
             ' than the pattern still show all their digits, for example 12345678901234 becomes
             ' "12,345,678,901,234".
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001201.Text) Then
@@ -50,7 +50,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J016101.Text = StrConv(J016101.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016101.Text) Then
@@ -60,7 +60,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016101
             End If
         Else
-            J016101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016101.Text))
+            J016101.Text = String.Format("{0:###,###,###,##0}", CDec(J016101.Text))
         End If
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001401.Text) Then
@@ -70,7 +70,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001501.Text) Then
@@ -80,7 +80,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001601.Text) Then
@@ -90,7 +90,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
 
         '↓ 2015/02/06 追加
@@ -105,7 +105,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001202.Text) Then
@@ -115,7 +115,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J016102.Text = StrConv(J016102.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016102.Text) Then
@@ -125,7 +125,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016102
             End If
         Else
-            J016102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016102.Text))
+            J016102.Text = String.Format("{0:###,###,###,##0}", CDec(J016102.Text))
         End If
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001402.Text) Then
@@ -135,7 +135,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001502.Text) Then
@@ -145,7 +145,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001602.Text) Then
@@ -155,7 +155,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
 
 
@@ -169,7 +169,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001203.Text) Then
@@ -179,7 +179,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J016103.Text = StrConv(J016103.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016103.Text) Then
@@ -189,7 +189,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016103
             End If
         Else
-            J016103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016103.Text))
+            J016103.Text = String.Format("{0:###,###,###,##0}", CDec(J016103.Text))
         End If
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001403.Text) Then
@@ -199,7 +199,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001503.Text) Then
@@ -209,7 +209,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001603.Text) Then
@@ -219,7 +219,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
 
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
@@ -230,7 +230,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001204.Text) Then
@@ -240,7 +240,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J016104.Text = StrConv(J016104.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016104.Text) Then
@@ -250,7 +250,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016104
             End If
         Else
-            J016104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016104.Text))
+            J016104.Text = String.Format("{0:###,###,###,##0}", CDec(J016104.Text))
         End If
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001404.Text) Then
@@ -260,7 +260,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001504.Text) Then
@@ -270,7 +270,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001604.Text) Then
@@ -280,7 +280,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
 
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
@@ -291,7 +291,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001205.Text) Then
@@ -301,7 +301,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J016105.Text = StrConv(J016105.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016105.Text) Then
@@ -311,7 +311,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016105
             End If
         Else
-            J016105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016105.Text))
+            J016105.Text = String.Format("{0:###,###,###,##0}", CDec(J016105.Text))
         End If
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001405.Text) Then
@@ -321,7 +321,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001505.Text) Then
@@ -331,7 +331,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001605.Text) Then
@@ -341,7 +341,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
 
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
@@ -352,7 +352,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001206.Text) Then
@@ -362,7 +362,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J016106.Text = StrConv(J016106.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016106.Text) Then
@@ -372,7 +372,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016106
             End If
         Else
-            J016106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016106.Text))
+            J016106.Text = String.Format("{0:###,###,###,##0}", CDec(J016106.Text))
         End If
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001406.Text) Then
@@ -382,7 +382,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001506.Text) Then
@@ -392,7 +392,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001606.Text) Then
@@ -402,7 +402,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
 
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
@@ -413,7 +413,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001207.Text) Then
@@ -423,7 +423,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J016107.Text = StrConv(J016107.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016107.Text) Then
@@ -433,7 +433,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016107
             End If
         Else
-            J016107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016107.Text))
+            J016107.Text = String.Format("{0:###,###,###,##0}", CDec(J016107.Text))
         End If
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001407.Text) Then
@@ -443,7 +443,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001507.Text) Then
@@ -453,7 +453,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001607.Text) Then
@@ -463,7 +463,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
 
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
@@ -474,7 +474,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001208.Text) Then
@@ -484,7 +484,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J016108.Text = StrConv(J016108.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016108.Text) Then
@@ -494,7 +494,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016108
             End If
         Else
-            J016108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016108.Text))
+            J016108.Text = String.Format("{0:###,###,###,##0}", CDec(J016108.Text))
         End If
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001408.Text) Then
@@ -504,7 +504,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001508.Text) Then
@@ -514,7 +514,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001608.Text) Then
@@ -524,7 +524,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
 
 
@@ -536,7 +536,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001209.Text) Then
@@ -546,7 +546,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J016109.Text = StrConv(J016109.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016109.Text) Then
@@ -556,7 +556,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016109
             End If
         Else
-            J016109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016109.Text))
+            J016109.Text = String.Format("{0:###,###,###,##0}", CDec(J016109.Text))
         End If
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001409.Text) Then
@@ -566,7 +566,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001509.Text) Then
@@ -576,7 +576,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001609.Text) Then
@@ -586,7 +586,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
 
 
@@ -598,7 +598,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001210.Text) Then
@@ -608,7 +608,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J016110.Text = StrConv(J016110.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016110.Text) Then
@@ -618,7 +618,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016110
             End If
         Else
-            J016110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016110.Text))
+            J016110.Text = String.Format("{0:###,###,###,##0}", CDec(J016110.Text))
         End If
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001410.Text) Then
@@ -628,7 +628,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001510.Text) Then
@@ -638,7 +638,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001610.Text) Then
@@ -648,7 +648,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
 
 
@@ -660,7 +660,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001211.Text) Then
@@ -670,7 +670,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J016111.Text = StrConv(J016111.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016111.Text) Then
@@ -680,7 +680,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016111
             End If
         Else
-            J016111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016111.Text))
+            J016111.Text = String.Format("{0:###,###,###,##0}", CDec(J016111.Text))
         End If
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001411.Text) Then
@@ -690,7 +690,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001511.Text) Then
@@ -700,7 +700,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001611.Text) Then
@@ -710,7 +710,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
 
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
@@ -721,7 +721,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001212.Text) Then
@@ -731,7 +731,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J016112.Text = StrConv(J016112.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016112.Text) Then
@@ -741,7 +741,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016112
             End If
         Else
-            J016112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016112.Text))
+            J016112.Text = String.Format("{0:###,###,###,##0}", CDec(J016112.Text))
         End If
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001412.Text) Then
@@ -751,7 +751,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001512.Text) Then
@@ -761,7 +761,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001612.Text) Then
@@ -771,7 +771,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
 
 
@@ -783,7 +783,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001213.Text) Then
@@ -793,7 +793,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J016113.Text = StrConv(J016113.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016113.Text) Then
@@ -803,7 +803,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016113
             End If
         Else
-            J016113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016113.Text))
+            J016113.Text = String.Format("{0:###,###,###,##0}", CDec(J016113.Text))
         End If
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001413.Text) Then
@@ -813,7 +813,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001513.Text) Then
@@ -823,7 +823,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001613.Text) Then
@@ -833,7 +833,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
 
 
@@ -845,7 +845,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001214.Text) Then
@@ -855,7 +855,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J016114.Text = StrConv(J016114.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016114.Text) Then
@@ -865,7 +865,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016114
             End If
         Else
-            J016114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016114.Text))
+            J016114.Text = String.Format("{0:###,###,###,##0}", CDec(J016114.Text))
         End If
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001414.Text) Then
@@ -875,7 +875,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001514.Text) Then
@@ -885,7 +885,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001614.Text) Then
@@ -895,7 +895,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
 
 
@@ -907,7 +907,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001215.Text) Then
@@ -917,7 +917,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J016115.Text = StrConv(J016115.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016115.Text) Then
@@ -927,7 +927,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016115
             End If
         Else
-            J016115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016115.Text))
+            J016115.Text = String.Format("{0:###,###,###,##0}", CDec(J016115.Text))
         End If
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001415.Text) Then
@@ -937,7 +937,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001515.Text) Then
@@ -947,7 +947,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001615.Text) Then
@@ -957,7 +957,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
 
 
@@ -969,7 +969,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001216.Text) Then
@@ -979,7 +979,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J016116.Text = StrConv(J016116.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016116.Text) Then
@@ -989,7 +989,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016116
             End If
         Else
-            J016116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016116.Text))
+            J016116.Text = String.Format("{0:###,###,###,##0}", CDec(J016116.Text))
         End If
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001416.Text) Then
@@ -999,7 +999,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001516.Text) Then
@@ -1009,7 +1009,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001616.Text) Then
@@ -1019,7 +1019,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
 
 
@@ -1031,7 +1031,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001217.Text) Then
@@ -1041,7 +1041,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J016117.Text = StrConv(J016117.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016117.Text) Then
@@ -1051,7 +1051,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016117
             End If
         Else
-            J016117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016117.Text))
+            J016117.Text = String.Format("{0:###,###,###,##0}", CDec(J016117.Text))
         End If
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001417.Text) Then
@@ -1061,7 +1061,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001517.Text) Then
@@ -1071,7 +1071,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001617.Text) Then
@@ -1081,7 +1081,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
 
 
@@ -1093,7 +1093,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001218.Text) Then
@@ -1103,7 +1103,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J016118.Text = StrConv(J016118.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016118.Text) Then
@@ -1113,7 +1113,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016118
             End If
         Else
-            J016118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016118.Text))
+            J016118.Text = String.Format("{0:###,###,###,##0}", CDec(J016118.Text))
         End If
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001418.Text) Then
@@ -1123,7 +1123,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001518.Text) Then
@@ -1133,7 +1133,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001618.Text) Then
@@ -1143,7 +1143,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
 
 
@@ -1155,7 +1155,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001219.Text) Then
@@ -1165,7 +1165,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J016119.Text = StrConv(J016119.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016119.Text) Then
@@ -1175,7 +1175,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016119
             End If
         Else
-            J016119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016119.Text))
+            J016119.Text = String.Format("{0:###,###,###,##0}", CDec(J016119.Text))
         End If
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001419.Text) Then
@@ -1185,7 +1185,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001519.Text) Then
@@ -1195,7 +1195,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
         J001619.Text = StrConv(J001619.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001619.Text) Then
@@ -1205,7 +1205,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001619
             End If
         Else
-            J001619.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001619.Text))
+            J001619.Text = String.Format("{0:###,###,###,##0}", CDec(J001619.Text))
         End If
 
 
@@ -1217,7 +1217,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001220.Text) Then
@@ -1227,7 +1227,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J016120.Text = StrConv(J016120.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016120.Text) Then
@@ -1237,7 +1237,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016120
             End If
         Else
-            J016120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016120.Text))
+            J016120.Text = String.Format("{0:###,###,###,##0}", CDec(J016120.Text))
         End If
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001420.Text) Then
@@ -1247,7 +1247,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001520.Text) Then
@@ -1257,7 +1257,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         J001620.Text = StrConv(J001620.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001620.Text) Then
@@ -1267,7 +1267,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001620
             End If
         Else
-            J001620.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001620.Text))
+            J001620.Text = String.Format("{0:###,###,###,##0}", CDec(J001620.Text))
         End If
 
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)
@@ -1278,7 +1278,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001221.Text) Then
@@ -1288,7 +1288,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J016121.Text = StrConv(J016121.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016121.Text) Then
@@ -1298,7 +1298,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016121
             End If
         Else
-            J016121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016121.Text))
+            J016121.Text = String.Format("{0:###,###,###,##0}", CDec(J016121.Text))
         End If
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001421.Text) Then
@@ -1308,7 +1308,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001521.Text) Then
@@ -1318,7 +1318,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         J001621.Text = StrConv(J001621.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001621.Text) Then
@@ -1328,7 +1328,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001621
             End If
         Else
-            J001621.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001621.Text))
+            J001621.Text = String.Format("{0:###,###,###,##0}", CDec(J001621.Text))
         End If
 
 
@@ -1340,7 +1340,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001222.Text) Then
@@ -1350,7 +1350,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J016122.Text = StrConv(J016122.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016122.Text) Then
@@ -1360,7 +1360,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016122
             End If
         Else
-            J016122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016122.Text))
+            J016122.Text = String.Format("{0:###,###,###,##0}", CDec(J016122.Text))
         End If
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001422.Text) Then
@@ -1370,7 +1370,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001522.Text) Then
@@ -1380,7 +1380,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         J001622.Text = StrConv(J001622.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001622.Text) Then
@@ -1390,7 +1390,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001622
             End If
         Else
-            J001622.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001622.Text))
+            J001622.Text = String.Format("{0:###,###,###,##0}", CDec(J001622.Text))
         End If
 
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)
@@ -1401,7 +1401,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001223.Text) Then
@@ -1411,7 +1411,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J016123.Text = StrConv(J016123.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016123.Text) Then
@@ -1421,7 +1421,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016123
             End If
         Else
-            J016123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016123.Text))
+            J016123.Text = String.Format("{0:###,###,###,##0}", CDec(J016123.Text))
         End If
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001423.Text) Then
@@ -1431,7 +1431,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001523.Text) Then
@@ -1441,7 +1441,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         J001623.Text = StrConv(J001623.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001623.Text) Then
@@ -1451,7 +1451,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001623
             End If
         Else
-            J001623.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001623.Text))
+            J001623.Text = String.Format("{0:###,###,###,##0}", CDec(J001623.Text))
         End If
 
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)
@@ -1462,7 +1462,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001224.Text) Then
@@ -1472,7 +1472,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J016124.Text = StrConv(J016124.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016124.Text) Then
@@ -1482,7 +1482,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016124
             End If
         Else
-            J016124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016124.Text))
+            J016124.Text = String.Format("{0:###,###,###,##0}", CDec(J016124.Text))
         End If
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001424.Text) Then
@@ -1492,7 +1492,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001524.Text) Then
@@ -1502,7 +1502,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         J001624.Text = StrConv(J001624.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001624.Text) Then
@@ -1512,7 +1512,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001624
             End If
         Else
-            J001624.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001624.Text))
+            J001624.Text = String.Format("{0:###,###,###,##0}", CDec(J001624.Text))
         End If
 
 
@@ -1524,7 +1524,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001225.Text) Then
@@ -1534,7 +1534,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J016125.Text = StrConv(J016125.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016125.Text) Then
@@ -1544,7 +1544,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016125
             End If
         Else
-            J016125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016125.Text))
+            J016125.Text = String.Format("{0:###,###,###,##0}", CDec(J016125.Text))
         End If
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001425.Text) Then
@@ -1554,7 +1554,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001525.Text) Then
@@ -1564,7 +1564,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         J001625.Text = StrConv(J001625.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001625.Text) Then
@@ -1574,7 +1574,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001625
             End If
         Else
-            J001625.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001625.Text))
+            J001625.Text = String.Format("{0:###,###,###,##0}", CDec(J001625.Text))
         End If
 
 
@@ -1586,7 +1586,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001226.Text) Then
@@ -1596,7 +1596,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J016126.Text = StrConv(J016126.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016126.Text) Then
@@ -1606,7 +1606,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016126
             End If
         Else
-            J016126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016126.Text))
+            J016126.Text = String.Format("{0:###,###,###,##0}", CDec(J016126.Text))
         End If
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001426.Text) Then
@@ -1616,7 +1616,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001526.Text) Then
@@ -1626,7 +1626,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         J001626.Text = StrConv(J001626.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001626.Text) Then
@@ -1636,7 +1636,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001626
             End If
         Else
-            J001626.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001626.Text))
+            J001626.Text = String.Format("{0:###,###,###,##0}", CDec(J001626.Text))
         End If
 
 
@@ -1648,7 +1648,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001227.Text) Then
@@ -1658,7 +1658,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J016127.Text = StrConv(J016127.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016127.Text) Then
@@ -1668,7 +1668,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016127
             End If
         Else
-            J016127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016127.Text))
+            J016127.Text = String.Format("{0:###,###,###,##0}", CDec(J016127.Text))
         End If
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001427.Text) Then
@@ -1678,7 +1678,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001527.Text) Then
@@ -1688,7 +1688,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         J001627.Text = StrConv(J001627.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001627.Text) Then
@@ -1698,7 +1698,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001627
             End If
         Else
-            J001627.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001627.Text))
+            J001627.Text = String.Format("{0:###,###,###,##0}", CDec(J001627.Text))
         End If
 
 
@@ -1710,7 +1710,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001228.Text) Then
@@ -1720,7 +1720,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J016128.Text = StrConv(J016128.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016128.Text) Then
@@ -1730,7 +1730,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016128
             End If
         Else
-            J016128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016128.Text))
+            J016128.Text = String.Format("{0:###,###,###,##0}", CDec(J016128.Text))
         End If
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001428.Text) Then
@@ -1740,7 +1740,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001528.Text) Then
@@ -1750,7 +1750,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
         J001628.Text = StrConv(J001628.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001628.Text) Then
@@ -1760,7 +1760,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001628
             End If
         Else
-            J001628.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001628.Text))
+            J001628.Text = String.Format("{0:###,###,###,##0}", CDec(J001628.Text))
         End If
 
 
@@ -1772,7 +1772,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001129
             End If
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001229.Text) Then
@@ -1782,7 +1782,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001229
             End If
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         J016129.Text = StrConv(J016129.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016129.Text) Then
@@ -1792,7 +1792,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016129
             End If
         Else
-            J016129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016129.Text))
+            J016129.Text = String.Format("{0:###,###,###,##0}", CDec(J016129.Text))
         End If
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001429.Text) Then
@@ -1802,7 +1802,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001429
             End If
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001529.Text) Then
@@ -1812,7 +1812,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001529
             End If
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
         J001629.Text = StrConv(J001629.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001629.Text) Then
@@ -1822,7 +1822,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001629
             End If
         Else
-            J001629.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001629.Text))
+            J001629.Text = String.Format("{0:###,###,###,##0}", CDec(J001629.Text))
         End If
 
 
@@ -1834,7 +1834,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001130
             End If
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001230.Text) Then
@@ -1844,7 +1844,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001230
             End If
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         J016130.Text = StrConv(J016130.Text, VbStrConv.Narrow)
         If Not IsNumeric(J016130.Text) Then
@@ -1854,7 +1854,7 @@ Partial Public Class J070111F画
                 chkTextBox = J016130
             End If
         Else
-            J016130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016130.Text))
+            J016130.Text = String.Format("{0:###,###,###,##0}", CDec(J016130.Text))
         End If
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001430.Text) Then
@@ -1864,7 +1864,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001430
             End If
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001530.Text) Then
@@ -1874,7 +1874,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001530
             End If
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
         J001630.Text = StrConv(J001630.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001630.Text) Then
@@ -1884,7 +1884,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001630
             End If
         Else
-            J001630.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001630.Text))
+            J001630.Text = String.Format("{0:###,###,###,##0}", CDec(J001630.Text))
         End If
 
 
@@ -1898,7 +1898,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001131
             End If
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001231.Text) Then
@@ -1908,7 +1908,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001231
             End If
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001431.Text) Then
@@ -1918,7 +1918,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001431
             End If
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001531.Text) Then
@@ -1928,7 +1928,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001531
             End If
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
 
 
@@ -1940,7 +1940,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001132
             End If
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001232.Text) Then
@@ -1950,7 +1950,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001232
             End If
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001432.Text) Then
@@ -1960,7 +1960,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001432
             End If
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001532.Text) Then
@@ -1970,7 +1970,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001532
             End If
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
 
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)
@@ -1981,7 +1981,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001133
             End If
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001233.Text) Then
@@ -1991,7 +1991,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001233
             End If
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001433.Text) Then
@@ -2001,7 +2001,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001433
             End If
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001533.Text) Then
@@ -2011,7 +2011,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001533
             End If
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
 
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)
@@ -2022,7 +2022,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001134
             End If
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001234.Text) Then
@@ -2032,7 +2032,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001234
             End If
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001434.Text) Then
@@ -2042,7 +2042,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001434
             End If
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001534.Text) Then
@@ -2052,7 +2052,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001534
             End If
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
 
 
@@ -2064,7 +2064,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001135
             End If
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001235.Text) Then
@@ -2074,7 +2074,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001235
             End If
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001435.Text) Then
@@ -2084,7 +2084,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001435
             End If
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001535.Text) Then
@@ -2094,7 +2094,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001535
             End If
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
 
 
@@ -2106,7 +2106,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001136
             End If
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001236.Text) Then
@@ -2116,7 +2116,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001236
             End If
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001436.Text) Then
@@ -2126,7 +2126,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001436
             End If
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001536.Text) Then
@@ -2136,7 +2136,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001536
             End If
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
 
 
@@ -2148,7 +2148,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001137
             End If
         Else
-            J001137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001137.Text))
+            J001137.Text = String.Format("{0:###,###,###,##0}", CDec(J001137.Text))
         End If
         J001237.Text = StrConv(J001237.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001237.Text) Then
@@ -2158,7 +2158,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001237
             End If
         Else
-            J001237.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001237.Text))
+            J001237.Text = String.Format("{0:###,###,###,##0}", CDec(J001237.Text))
         End If
         J001437.Text = StrConv(J001437.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001437.Text) Then
@@ -2168,7 +2168,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001437
             End If
         Else
-            J001437.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001437.Text))
+            J001437.Text = String.Format("{0:###,###,###,##0}", CDec(J001437.Text))
         End If
         J001537.Text = StrConv(J001537.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001537.Text) Then
@@ -2178,7 +2178,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001537
             End If
         Else
-            J001537.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001537.Text))
+            J001537.Text = String.Format("{0:###,###,###,##0}", CDec(J001537.Text))
         End If
 
 
@@ -2190,7 +2190,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001138
             End If
         Else
-            J001138.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001138.Text))
+            J001138.Text = String.Format("{0:###,###,###,##0}", CDec(J001138.Text))
         End If
         J001238.Text = StrConv(J001238.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001238.Text) Then
@@ -2200,7 +2200,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001238
             End If
         Else
-            J001238.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001238.Text))
+            J001238.Text = String.Format("{0:###,###,###,##0}", CDec(J001238.Text))
         End If
         J001438.Text = StrConv(J001438.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001438.Text) Then
@@ -2210,7 +2210,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001438
             End If
         Else
-            J001438.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001438.Text))
+            J001438.Text = String.Format("{0:###,###,###,##0}", CDec(J001438.Text))
         End If
         J001538.Text = StrConv(J001538.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001538.Text) Then
@@ -2220,7 +2220,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001538
             End If
         Else
-            J001538.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001538.Text))
+            J001538.Text = String.Format("{0:###,###,###,##0}", CDec(J001538.Text))
         End If
 
 
@@ -2232,7 +2232,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001139
             End If
         Else
-            J001139.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001139.Text))
+            J001139.Text = String.Format("{0:###,###,###,##0}", CDec(J001139.Text))
         End If
         J001239.Text = StrConv(J001239.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001239.Text) Then
@@ -2242,7 +2242,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001239
             End If
         Else
-            J001239.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001239.Text))
+            J001239.Text = String.Format("{0:###,###,###,##0}", CDec(J001239.Text))
         End If
         J001439.Text = StrConv(J001439.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001439.Text) Then
@@ -2252,7 +2252,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001439
             End If
         Else
-            J001439.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001439.Text))
+            J001439.Text = String.Format("{0:###,###,###,##0}", CDec(J001439.Text))
         End If
         J001539.Text = StrConv(J001539.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001539.Text) Then
@@ -2262,7 +2262,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001539
             End If
         Else
-            J001539.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001539.Text))
+            J001539.Text = String.Format("{0:###,###,###,##0}", CDec(J001539.Text))
         End If
 
 
@@ -2274,7 +2274,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001140
             End If
         Else
-            J001140.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001140.Text))
+            J001140.Text = String.Format("{0:###,###,###,##0}", CDec(J001140.Text))
         End If
         J001240.Text = StrConv(J001240.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001240.Text) Then
@@ -2284,7 +2284,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001240
             End If
         Else
-            J001240.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001240.Text))
+            J001240.Text = String.Format("{0:###,###,###,##0}", CDec(J001240.Text))
         End If
         J001440.Text = StrConv(J001440.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001440.Text) Then
@@ -2294,7 +2294,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001440
             End If
         Else
-            J001440.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001440.Text))
+            J001440.Text = String.Format("{0:###,###,###,##0}", CDec(J001440.Text))
         End If
         J001540.Text = StrConv(J001540.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001540.Text) Then
@@ -2304,7 +2304,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001540
             End If
         Else
-            J001540.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001540.Text))
+            J001540.Text = String.Format("{0:###,###,###,##0}", CDec(J001540.Text))
         End If
 
 
@@ -2316,7 +2316,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001141
             End If
         Else
-            J001141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001141.Text))
+            J001141.Text = String.Format("{0:###,###,###,##0}", CDec(J001141.Text))
         End If
         J001241.Text = StrConv(J001241.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001241.Text) Then
@@ -2326,7 +2326,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001241
             End If
         Else
-            J001241.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001241.Text))
+            J001241.Text = String.Format("{0:###,###,###,##0}", CDec(J001241.Text))
         End If
         J001441.Text = StrConv(J001441.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001441.Text) Then
@@ -2336,7 +2336,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001441
             End If
         Else
-            J001441.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001441.Text))
+            J001441.Text = String.Format("{0:###,###,###,##0}", CDec(J001441.Text))
         End If
         J001541.Text = StrConv(J001541.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001541.Text) Then
@@ -2346,7 +2346,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001541
             End If
         Else
-            J001541.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001541.Text))
+            J001541.Text = String.Format("{0:###,###,###,##0}", CDec(J001541.Text))
         End If
 
 
@@ -2358,7 +2358,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001142
             End If
         Else
-            J001142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001142.Text))
+            J001142.Text = String.Format("{0:###,###,###,##0}", CDec(J001142.Text))
         End If
         J001242.Text = StrConv(J001242.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001242.Text) Then
@@ -2368,7 +2368,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001242
             End If
         Else
-            J001242.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001242.Text))
+            J001242.Text = String.Format("{0:###,###,###,##0}", CDec(J001242.Text))
         End If
         J001442.Text = StrConv(J001442.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001442.Text) Then
@@ -2378,7 +2378,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001442
             End If
         Else
-            J001442.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001442.Text))
+            J001442.Text = String.Format("{0:###,###,###,##0}", CDec(J001442.Text))
         End If
         J001542.Text = StrConv(J001542.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001542.Text) Then
@@ -2388,7 +2388,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001542
             End If
         Else
-            J001542.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001542.Text))
+            J001542.Text = String.Format("{0:###,###,###,##0}", CDec(J001542.Text))
         End If
 
 
@@ -2400,7 +2400,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001143
             End If
         Else
-            J001143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001143.Text))
+            J001143.Text = String.Format("{0:###,###,###,##0}", CDec(J001143.Text))
         End If
         J001243.Text = StrConv(J001243.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001243.Text) Then
@@ -2410,7 +2410,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001243
             End If
         Else
-            J001243.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001243.Text))
+            J001243.Text = String.Format("{0:###,###,###,##0}", CDec(J001243.Text))
         End If
         J001443.Text = StrConv(J001443.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001443.Text) Then
@@ -2420,7 +2420,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001443
             End If
         Else
-            J001443.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001443.Text))
+            J001443.Text = String.Format("{0:###,###,###,##0}", CDec(J001443.Text))
         End If
         J001543.Text = StrConv(J001543.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001543.Text) Then
@@ -2430,7 +2430,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001543
             End If
         Else
-            J001543.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001543.Text))
+            J001543.Text = String.Format("{0:###,###,###,##0}", CDec(J001543.Text))
         End If
 
 
@@ -2442,7 +2442,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001144
             End If
         Else
-            J001144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001144.Text))
+            J001144.Text = String.Format("{0:###,###,###,##0}", CDec(J001144.Text))
         End If
         J001244.Text = StrConv(J001244.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001244.Text) Then
@@ -2452,7 +2452,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001244
             End If
         Else
-            J001244.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001244.Text))
+            J001244.Text = String.Format("{0:###,###,###,##0}", CDec(J001244.Text))
         End If
         J001444.Text = StrConv(J001444.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001444.Text) Then
@@ -2462,7 +2462,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001444
             End If
         Else
-            J001444.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001444.Text))
+            J001444.Text = String.Format("{0:###,###,###,##0}", CDec(J001444.Text))
         End If
         J001544.Text = StrConv(J001544.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001544.Text) Then
@@ -2472,7 +2472,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001544
             End If
         Else
-            J001544.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001544.Text))
+            J001544.Text = String.Format("{0:###,###,###,##0}", CDec(J001544.Text))
         End If
 
 
@@ -2484,7 +2484,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001145
             End If
         Else
-            J001145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001145.Text))
+            J001145.Text = String.Format("{0:###,###,###,##0}", CDec(J001145.Text))
         End If
         J001245.Text = StrConv(J001245.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001245.Text) Then
@@ -2494,7 +2494,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001245
             End If
         Else
-            J001245.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001245.Text))
+            J001245.Text = String.Format("{0:###,###,###,##0}", CDec(J001245.Text))
         End If
         J001445.Text = StrConv(J001445.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001445.Text) Then
@@ -2504,7 +2504,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001445
             End If
         Else
-            J001445.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001445.Text))
+            J001445.Text = String.Format("{0:###,###,###,##0}", CDec(J001445.Text))
         End If
         J001545.Text = StrConv(J001545.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001545.Text) Then
@@ -2514,7 +2514,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001545
             End If
         Else
-            J001545.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001545.Text))
+            J001545.Text = String.Format("{0:###,###,###,##0}", CDec(J001545.Text))
         End If
 
 
@@ -2526,7 +2526,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001146
             End If
         Else
-            J001146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001146.Text))
+            J001146.Text = String.Format("{0:###,###,###,##0}", CDec(J001146.Text))
         End If
         J001246.Text = StrConv(J001246.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001246.Text) Then
@@ -2536,7 +2536,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001246
             End If
         Else
-            J001246.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001246.Text))
+            J001246.Text = String.Format("{0:###,###,###,##0}", CDec(J001246.Text))
         End If
         J001446.Text = StrConv(J001446.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001446.Text) Then
@@ -2546,7 +2546,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001446
             End If
         Else
-            J001446.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001446.Text))
+            J001446.Text = String.Format("{0:###,###,###,##0}", CDec(J001446.Text))
         End If
         J001546.Text = StrConv(J001546.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001546.Text) Then
@@ -2556,7 +2556,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001546
             End If
         Else
-            J001546.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001546.Text))
+            J001546.Text = String.Format("{0:###,###,###,##0}", CDec(J001546.Text))
         End If
 
 
@@ -2568,7 +2568,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001147
             End If
         Else
-            J001147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001147.Text))
+            J001147.Text = String.Format("{0:###,###,###,##0}", CDec(J001147.Text))
         End If
         J001247.Text = StrConv(J001247.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001247.Text) Then
@@ -2578,7 +2578,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001247
             End If
         Else
-            J001247.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001247.Text))
+            J001247.Text = String.Format("{0:###,###,###,##0}", CDec(J001247.Text))
         End If
         J001447.Text = StrConv(J001447.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001447.Text) Then
@@ -2588,7 +2588,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001447
             End If
         Else
-            J001447.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001447.Text))
+            J001447.Text = String.Format("{0:###,###,###,##0}", CDec(J001447.Text))
         End If
         J001547.Text = StrConv(J001547.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001547.Text) Then
@@ -2598,7 +2598,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001547
             End If
         Else
-            J001547.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001547.Text))
+            J001547.Text = String.Format("{0:###,###,###,##0}", CDec(J001547.Text))
         End If
 
 
@@ -2610,7 +2610,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001148
             End If
         Else
-            J001148.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001148.Text))
+            J001148.Text = String.Format("{0:###,###,###,##0}", CDec(J001148.Text))
         End If
         J001248.Text = StrConv(J001248.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001248.Text) Then
@@ -2620,7 +2620,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001248
             End If
         Else
-            J001248.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001248.Text))
+            J001248.Text = String.Format("{0:###,###,###,##0}", CDec(J001248.Text))
         End If
         J001448.Text = StrConv(J001448.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001448.Text) Then
@@ -2630,7 +2630,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001448
             End If
         Else
-            J001448.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001448.Text))
+            J001448.Text = String.Format("{0:###,###,###,##0}", CDec(J001448.Text))
         End If
         J001548.Text = StrConv(J001548.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001548.Text) Then
@@ -2640,7 +2640,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001548
             End If
         Else
-            J001548.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001548.Text))
+            J001548.Text = String.Format("{0:###,###,###,##0}", CDec(J001548.Text))
         End If
 
 
@@ -2652,7 +2652,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001149
             End If
         Else
-            J001149.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001149.Text))
+            J001149.Text = String.Format("{0:###,###,###,##0}", CDec(J001149.Text))
         End If
         J001249.Text = StrConv(J001249.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001249.Text) Then
@@ -2662,7 +2662,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001249
             End If
         Else
-            J001249.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001249.Text))
+            J001249.Text = String.Format("{0:###,###,###,##0}", CDec(J001249.Text))
         End If
         J001449.Text = StrConv(J001449.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001449.Text) Then
@@ -2672,7 +2672,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001449
             End If
         Else
-            J001449.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001449.Text))
+            J001449.Text = String.Format("{0:###,###,###,##0}", CDec(J001449.Text))
         End If
         J001549.Text = StrConv(J001549.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001549.Text) Then
@@ -2682,7 +2682,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001549
             End If
         Else
-            J001549.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001549.Text))
+            J001549.Text = String.Format("{0:###,###,###,##0}", CDec(J001549.Text))
         End If
 
 
@@ -2694,7 +2694,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001150
             End If
         Else
-            J001150.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001150.Text))
+            J001150.Text = String.Format("{0:###,###,###,##0}", CDec(J001150.Text))
         End If
         J001250.Text = StrConv(J001250.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001250.Text) Then
@@ -2704,7 +2704,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001250
             End If
         Else
-            J001250.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001250.Text))
+            J001250.Text = String.Format("{0:###,###,###,##0}", CDec(J001250.Text))
         End If
         J001450.Text = StrConv(J001450.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001450.Text) Then
@@ -2714,7 +2714,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001450
             End If
         Else
-            J001450.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001450.Text))
+            J001450.Text = String.Format("{0:###,###,###,##0}", CDec(J001450.Text))
         End If
         J001550.Text = StrConv(J001550.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001550.Text) Then
@@ -2724,7 +2724,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001550
             End If
         Else
-            J001550.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001550.Text))
+            J001550.Text = String.Format("{0:###,###,###,##0}", CDec(J001550.Text))
         End If
 
 
@@ -2736,7 +2736,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001151
             End If
         Else
-            J001151.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001151.Text))
+            J001151.Text = String.Format("{0:###,###,###,##0}", CDec(J001151.Text))
         End If
         J001251.Text = StrConv(J001251.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001251.Text) Then
@@ -2746,7 +2746,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001251
             End If
         Else
-            J001251.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001251.Text))
+            J001251.Text = String.Format("{0:###,###,###,##0}", CDec(J001251.Text))
         End If
         J001451.Text = StrConv(J001451.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001451.Text) Then
@@ -2756,7 +2756,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001451
             End If
         Else
-            J001451.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001451.Text))
+            J001451.Text = String.Format("{0:###,###,###,##0}", CDec(J001451.Text))
         End If
         J001551.Text = StrConv(J001551.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001551.Text) Then
@@ -2766,7 +2766,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001551
             End If
         Else
-            J001551.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001551.Text))
+            J001551.Text = String.Format("{0:###,###,###,##0}", CDec(J001551.Text))
         End If
 
 
@@ -2778,7 +2778,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001152
             End If
         Else
-            J001152.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001152.Text))
+            J001152.Text = String.Format("{0:###,###,###,##0}", CDec(J001152.Text))
         End If
         J001252.Text = StrConv(J001252.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001252.Text) Then
@@ -2788,7 +2788,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001252
             End If
         Else
-            J001252.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001252.Text))
+            J001252.Text = String.Format("{0:###,###,###,##0}", CDec(J001252.Text))
         End If
         J001452.Text = StrConv(J001452.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001452.Text) Then
@@ -2798,7 +2798,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001452
             End If
         Else
-            J001452.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001452.Text))
+            J001452.Text = String.Format("{0:###,###,###,##0}", CDec(J001452.Text))
         End If
         J001552.Text = StrConv(J001552.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001552.Text) Then
@@ -2808,7 +2808,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001552
             End If
         Else
-            J001552.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001552.Text))
+            J001552.Text = String.Format("{0:###,###,###,##0}", CDec(J001552.Text))
         End If
 
 
@@ -2820,7 +2820,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001153
             End If
         Else
-            J001153.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001153.Text))
+            J001153.Text = String.Format("{0:###,###,###,##0}", CDec(J001153.Text))
         End If
         J001253.Text = StrConv(J001253.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001253.Text) Then
@@ -2830,7 +2830,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001253
             End If
         Else
-            J001253.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001253.Text))
+            J001253.Text = String.Format("{0:###,###,###,##0}", CDec(J001253.Text))
         End If
         J001453.Text = StrConv(J001453.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001453.Text) Then
@@ -2840,7 +2840,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001453
             End If
         Else
-            J001453.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001453.Text))
+            J001453.Text = String.Format("{0:###,###,###,##0}", CDec(J001453.Text))
         End If
         J001553.Text = StrConv(J001553.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001553.Text) Then
@@ -2850,7 +2850,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001553
             End If
         Else
-            J001553.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001553.Text))
+            J001553.Text = String.Format("{0:###,###,###,##0}", CDec(J001553.Text))
         End If
 
 
@@ -2862,7 +2862,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001154
             End If
         Else
-            J001154.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001154.Text))
+            J001154.Text = String.Format("{0:###,###,###,##0}", CDec(J001154.Text))
         End If
         J001254.Text = StrConv(J001254.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001254.Text) Then
@@ -2872,7 +2872,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001254
             End If
         Else
-            J001254.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001254.Text))
+            J001254.Text = String.Format("{0:###,###,###,##0}", CDec(J001254.Text))
         End If
         J001454.Text = StrConv(J001454.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001454.Text) Then
@@ -2882,7 +2882,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001454
             End If
         Else
-            J001454.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001454.Text))
+            J001454.Text = String.Format("{0:###,###,###,##0}", CDec(J001454.Text))
         End If
         J001554.Text = StrConv(J001554.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001554.Text) Then
@@ -2892,7 +2892,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001554
             End If
         Else
-            J001554.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001554.Text))
+            J001554.Text = String.Format("{0:###,###,###,##0}", CDec(J001554.Text))
         End If
 
 
@@ -2904,7 +2904,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001155
             End If
         Else
-            J001155.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001155.Text))
+            J001155.Text = String.Format("{0:###,###,###,##0}", CDec(J001155.Text))
         End If
         J001255.Text = StrConv(J001255.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001255.Text) Then
@@ -2914,7 +2914,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001255
             End If
         Else
-            J001255.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001255.Text))
+            J001255.Text = String.Format("{0:###,###,###,##0}", CDec(J001255.Text))
         End If
         J001455.Text = StrConv(J001455.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001455.Text) Then
@@ -2924,7 +2924,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001455
             End If
         Else
-            J001455.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001455.Text))
+            J001455.Text = String.Format("{0:###,###,###,##0}", CDec(J001455.Text))
         End If
         J001555.Text = StrConv(J001555.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001555.Text) Then
@@ -2934,7 +2934,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001555
             End If
         Else
-            J001555.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001555.Text))
+            J001555.Text = String.Format("{0:###,###,###,##0}", CDec(J001555.Text))
         End If
 
 
@@ -2946,7 +2946,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001156
             End If
         Else
-            J001156.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001156.Text))
+            J001156.Text = String.Format("{0:###,###,###,##0}", CDec(J001156.Text))
         End If
         J001256.Text = StrConv(J001256.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001256.Text) Then
@@ -2956,7 +2956,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001256
             End If
         Else
-            J001256.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001256.Text))
+            J001256.Text = String.Format("{0:###,###,###,##0}", CDec(J001256.Text))
         End If
         J001456.Text = StrConv(J001456.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001456.Text) Then
@@ -2966,7 +2966,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001456
             End If
         Else
-            J001456.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001456.Text))
+            J001456.Text = String.Format("{0:###,###,###,##0}", CDec(J001456.Text))
         End If
         J001556.Text = StrConv(J001556.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001556.Text) Then
@@ -2976,7 +2976,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001556
             End If
         Else
-            J001556.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001556.Text))
+            J001556.Text = String.Format("{0:###,###,###,##0}", CDec(J001556.Text))
         End If
 
 
@@ -2988,7 +2988,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001157
             End If
         Else
-            J001157.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001157.Text))
+            J001157.Text = String.Format("{0:###,###,###,##0}", CDec(J001157.Text))
         End If
         J001257.Text = StrConv(J001257.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001257.Text) Then
@@ -2998,7 +2998,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001257
             End If
         Else
-            J001257.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001257.Text))
+            J001257.Text = String.Format("{0:###,###,###,##0}", CDec(J001257.Text))
         End If
         J001457.Text = StrConv(J001457.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001457.Text) Then
@@ -3008,7 +3008,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001457
             End If
         Else
-            J001457.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001457.Text))
+            J001457.Text = String.Format("{0:###,###,###,##0}", CDec(J001457.Text))
         End If
         J001557.Text = StrConv(J001557.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001557.Text) Then
@@ -3018,7 +3018,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001557
             End If
         Else
-            J001557.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001557.Text))
+            J001557.Text = String.Format("{0:###,###,###,##0}", CDec(J001557.Text))
         End If
 
 
@@ -3030,7 +3030,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001158
             End If
         Else
-            J001158.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001158.Text))
+            J001158.Text = String.Format("{0:###,###,###,##0}", CDec(J001158.Text))
         End If
         J001258.Text = StrConv(J001258.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001258.Text) Then
@@ -3040,7 +3040,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001258
             End If
         Else
-            J001258.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001258.Text))
+            J001258.Text = String.Format("{0:###,###,###,##0}", CDec(J001258.Text))
         End If
         J001458.Text = StrConv(J001458.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001458.Text) Then
@@ -3050,7 +3050,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001458
             End If
         Else
-            J001458.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001458.Text))
+            J001458.Text = String.Format("{0:###,###,###,##0}", CDec(J001458.Text))
         End If
         J001558.Text = StrConv(J001558.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001558.Text) Then
@@ -3060,7 +3060,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001558
             End If
         Else
-            J001558.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001558.Text))
+            J001558.Text = String.Format("{0:###,###,###,##0}", CDec(J001558.Text))
         End If
 
 
@@ -3072,7 +3072,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001159
             End If
         Else
-            J001159.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001159.Text))
+            J001159.Text = String.Format("{0:###,###,###,##0}", CDec(J001159.Text))
         End If
         J001259.Text = StrConv(J001259.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001259.Text) Then
@@ -3082,7 +3082,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001259
             End If
         Else
-            J001259.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001259.Text))
+            J001259.Text = String.Format("{0:###,###,###,##0}", CDec(J001259.Text))
         End If
         J001459.Text = StrConv(J001459.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001459.Text) Then
@@ -3092,7 +3092,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001459
             End If
         Else
-            J001459.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001459.Text))
+            J001459.Text = String.Format("{0:###,###,###,##0}", CDec(J001459.Text))
         End If
         J001559.Text = StrConv(J001559.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001559.Text) Then
@@ -3102,7 +3102,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001559
             End If
         Else
-            J001559.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001559.Text))
+            J001559.Text = String.Format("{0:###,###,###,##0}", CDec(J001559.Text))
         End If
 
 
@@ -3116,7 +3116,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001160
             End If
         Else
-            J001160.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001160.Text))
+            J001160.Text = String.Format("{0:###,###,###,##0}", CDec(J001160.Text))
         End If
         J001260.Text = StrConv(J001260.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001260.Text) Then
@@ -3126,7 +3126,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001260
             End If
         Else
-            J001260.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001260.Text))
+            J001260.Text = String.Format("{0:###,###,###,##0}", CDec(J001260.Text))
         End If
         J001460.Text = StrConv(J001460.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001460.Text) Then
@@ -3136,7 +3136,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001460
             End If
         Else
-            J001460.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001460.Text))
+            J001460.Text = String.Format("{0:###,###,###,##0}", CDec(J001460.Text))
         End If
         J001560.Text = StrConv(J001560.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001560.Text) Then
@@ -3146,7 +3146,7 @@ Partial Public Class J070111F画
                 chkTextBox = J001560
             End If
         Else
-            J001560.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001560.Text))
+            J001560.Text = String.Format("{0:###,###,###,##0}", CDec(J001560.Text))
         End If
 
 

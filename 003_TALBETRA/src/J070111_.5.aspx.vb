@@ -36,7 +36,7 @@ Partial Public Class J070111画
             ' minus sign is kept. Decimal.Parse reads the group separator of the current culture,
             ' so text formatted on an earlier postback parses back to the same value, and running
             ' this check again leaves the field unchanged.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
 
         '全角入力の場合半角にする 1.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -50,7 +50,7 @@ Partial Public Class J070111画
                 ErrCT = J0012
             End If
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
 
         '全角入力の場合半角にする 3.過年度修正額　to　20100203
@@ -62,7 +62,7 @@ Partial Public Class J070111画
                 ErrCT = J0014
             End If
         Else
-            J0014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0014.Text))
+            J0014.Text = String.Format("{0:###,###,###,##0}", CDec(J0014.Text))
         End If
 
         '全角入力の場合半角にする 4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
@@ -74,7 +74,7 @@ Partial Public Class J070111画
                 ErrCT = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
 
         '全角入力の場合半角にする 5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
@@ -88,7 +88,7 @@ Partial Public Class J070111画
                 ErrCT = J0016
             End If
         Else
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
 
         '全角入力の場合半角にする 6.減額(法第７条の４第３項)　to　20100203
@@ -100,7 +100,7 @@ Partial Public Class J070111画
                 ErrCT = J0017
             End If
         Else
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
 
         '全角入力の場合半角にする 保育所等（計）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -112,7 +112,7 @@ Partial Public Class J070111画
                 ErrCT = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
 
         '全角入力の場合半角にする 保育所等（計）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -124,7 +124,7 @@ Partial Public Class J070111画
                 ErrCT = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
 
         '全角入力の場合半角にする 保育所等（計）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
@@ -136,7 +136,7 @@ Partial Public Class J070111画
                 ErrCT = J0034
             End If
         Else
-            J0034.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0034.Text))
+            J0034.Text = String.Format("{0:###,###,###,##0}", CDec(J0034.Text))
         End If
 
         '全角入力の場合半角にする 保育所等（計）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
@@ -148,7 +148,7 @@ Partial Public Class J070111画
                 ErrCT = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
 
         '全角入力の場合半角にする 保育所等（計）6.減額(法第７条の４第３項)　to　20100203
@@ -160,7 +160,7 @@ Partial Public Class J070111画
                 ErrCT = J0036
             End If
         Else
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
 
         '全角入力の場合半角にする 保育所等（計）8.収入増加額の分配額(法第７条の４第２項)　to　20100203
@@ -172,7 +172,7 @@ Partial Public Class J070111画
                 ErrCT = J0037
             End If
         Else
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
 
         '全角入力の場合半角にする 保育所等（公立）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -184,7 +184,7 @@ Partial Public Class J070111画
                 ErrCT = J0051
             End If
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
 
         '全角入力の場合半角にする 保育所等（公立）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -196,7 +196,7 @@ Partial Public Class J070111画
                 ErrCT = J0052
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
 
         '全角入力の場合半角にする 保育所等（公立）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
@@ -208,7 +208,7 @@ Partial Public Class J070111画
                 ErrCT = J0054
             End If
         Else
-            J0054.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0054.Text))
+            J0054.Text = String.Format("{0:###,###,###,##0}", CDec(J0054.Text))
         End If
 
         '全角入力の場合半角にする 保育所等（公立）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
@@ -220,7 +220,7 @@ Partial Public Class J070111画
                 ErrCT = J0055
             End If
         Else
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
 
         '全角入力の場合半角にする 保育所等（公立）6.減額(法第７条の４第３項)　to　20100203
@@ -232,7 +232,7 @@ Partial Public Class J070111画
                 ErrCT = J0056
             End If
         Else
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
 
         '全角入力の場合半角にする 保育所等（公立）8.収入増加額の分配額(法第７条の４第２項)　to　20100203
@@ -244,7 +244,7 @@ Partial Public Class J070111画
                 ErrCT = J0057
             End If
         Else
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
 
         '全角入力の場合半角にする 保育所等（私立）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -256,7 +256,7 @@ Partial Public Class J070111画
                 ErrCT = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
 
         '全角入力の場合半角にする 保育所等（私立）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -268,7 +268,7 @@ Partial Public Class J070111画
                 ErrCT = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
 
         '全角入力の場合半角にする 保育所等（私立）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
@@ -280,7 +280,7 @@ Partial Public Class J070111画
                 ErrCT = J0075
             End If
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
 
         '全角入力の場合半角にする 保育所等（私立）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
@@ -292,7 +292,7 @@ Partial Public Class J070111画
                 ErrCT = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
 
         '全角入力の場合半角にする 認定こども園等（計）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -304,7 +304,7 @@ Partial Public Class J070111画
                 ErrCT = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
 
         '全角入力の場合半角にする 認定こども園等（計）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -316,7 +316,7 @@ Partial Public Class J070111画
                 ErrCT = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
 
         '全角入力の場合半角にする 認定こども園等（計）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
@@ -328,7 +328,7 @@ Partial Public Class J070111画
                 ErrCT = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
 
         '全角入力の場合半角にする 認定こども園等（計）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
@@ -340,7 +340,7 @@ Partial Public Class J070111画
                 ErrCT = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
 
         '全角入力の場合半角にする 認定こども園等（公立）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -352,7 +352,7 @@ Partial Public Class J070111画
                 ErrCT = J0111
             End If
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
 
         '全角入力の場合半角にする 認定こども園等（公立）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -364,7 +364,7 @@ Partial Public Class J070111画
                 ErrCT = J0112
             End If
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
 
         '全角入力の場合半角にする 認定こども園等（公立）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
@@ -376,7 +376,7 @@ Partial Public Class J070111画
                 ErrCT = J0115
             End If
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
 
         '全角入力の場合半角にする 認定こども園等（公立）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
@@ -388,7 +388,7 @@ Partial Public Class J070111画
                 ErrCT = J0116
             End If
         Else
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
 
         '全角入力の場合半角にする 認定こども園等（私立）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -400,7 +400,7 @@ Partial Public Class J070111画
                 ErrCT = J0131
             End If
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
 
         '全角入力の場合半角にする 認定こども園等（私立）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -412,7 +412,7 @@ Partial Public Class J070111画
                 ErrCT = J0132
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
 
         '全角入力の場合半角にする 認定こども園等（私立）3.過年度修正額　to　20100203
@@ -424,7 +424,7 @@ Partial Public Class J070111画
                 ErrCT = J0134
             End If
         Else
-            J0134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0134.Text))
+            J0134.Text = String.Format("{0:###,###,###,##0}", CDec(J0134.Text))
         End If
 
         '全角入力の場合半角にする 認定こども園等（私立）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
@@ -436,7 +436,7 @@ Partial Public Class J070111画
                 ErrCT = J0135
             End If
         Else
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
 
         '全角入力の場合半角にする 認定こども園等（私立）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
@@ -448,7 +448,7 @@ Partial Public Class J070111画
                 ErrCT = J0136
             End If
         Else
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
 
         '全角入力の場合半角にする 認定こども園等（私立）6.減額(法第７条の４第３項)　to　20100203
@@ -460,7 +460,7 @@ Partial Public Class J070111画
                 ErrCT = J0137
             End If
         Else
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
 
         '全角入力の場合半角にする 認定こども園等（私立）8.収入増加額の分配額(法第７条の４第２項)　to　20100203
@@ -472,7 +472,7 @@ Partial Public Class J070111画
                 ErrCT = J0141
             End If
         Else
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
 
         '全角入力の場合半角にする 　（うち、保育所型認定こども園）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -484,7 +484,7 @@ Partial Public Class J070111画
                 ErrCT = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
 
         '全角入力の場合半角にする 　（うち、保育所型認定こども園）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -496,7 +496,7 @@ Partial Public Class J070111画
                 ErrCT = J0144
             End If
         Else
-            J0144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0144.Text))
+            J0144.Text = String.Format("{0:###,###,###,##0}", CDec(J0144.Text))
         End If
 
         '全角入力の場合半角にする 　（うち、保育所型認定こども園）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
@@ -508,7 +508,7 @@ Partial Public Class J070111画
                 ErrCT = J0145
             End If
         Else
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
 
         '全角入力の場合半角にする 　（うち、保育所型認定こども園）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
@@ -520,7 +520,7 @@ Partial Public Class J070111画
                 ErrCT = J0146
             End If
         Else
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
 
         '全角入力の場合半角にする 　（うち、保育所型認定こども園）6.減額(法第７条の４第３項)　to　20100203
@@ -532,7 +532,7 @@ Partial Public Class J070111画
                 ErrCT = J0147
             End If
         Else
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
 
         '全角入力の場合半角にする 小規模住居型児童養育事業（計）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -544,7 +544,7 @@ Partial Public Class J070111画
                 ErrCT = J0161
             End If
         Else
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
 
         '全角入力の場合半角にする 小規模住居型児童養育事業（計）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -556,7 +556,7 @@ Partial Public Class J070111画
                 ErrCT = J0162
             End If
         Else
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
 
         '全角入力の場合半角にする 小規模住居型児童養育事業（計）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
@@ -568,7 +568,7 @@ Partial Public Class J070111画
                 ErrCT = J0165
             End If
         Else
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
 
         '全角入力の場合半角にする 小規模住居型児童養育事業（計）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
@@ -580,7 +580,7 @@ Partial Public Class J070111画
                 ErrCT = J0166
             End If
         Else
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
 
         '全角入力の場合半角にする 小規模住居型児童養育事業（計）6.減額(法第７条の４第３項)　to　20100203
@@ -592,7 +592,7 @@ Partial Public Class J070111画
                 ErrCT = J0167
             End If
         Else
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
 
         '全角入力の場合半角にする 　（　私立　）1.補助金の前年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -604,7 +604,7 @@ Partial Public Class J070111画
                 ErrCT = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
 
         '全角入力の場合半角にする 　（　私立　）2.補助金の当年度事業別負担金収入額（Ｄの（１４）＋（２３）＋（２４）＋（８１）＋（８２））to　20100203
@@ -616,7 +616,7 @@ Partial Public Class J070111画
                 ErrCT = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
 
         '全角入力の場合半角にする 　（　私立　）4.（（１）から（３）の額が千円に満たない場合に、全国的な基準に合理的に接続する額）　to　20100203
@@ -628,7 +628,7 @@ Partial Public Class J070111画
                 ErrCT = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
 
         '全角入力の場合半角にする 　（　私立　）5.差引額（（１）＋（２）＋（３）－（４））※増加の場合マイナス　to　20100203
@@ -640,7 +640,7 @@ Partial Public Class J070111画
                 ErrCT = J0176
             End If
         Else
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
 
         '全角入力の場合半角にする 　（　私立　）6.減額(法第７条の４第３項)　to　20100203
@@ -652,7 +652,7 @@ Partial Public Class J070111画
                 ErrCT = J0177
             End If
         Else
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text))
         End If
 
         ' Reached only after every field has been converted, so the page shows the normalized and

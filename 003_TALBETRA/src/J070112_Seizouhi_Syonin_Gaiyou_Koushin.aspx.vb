@@ -41,7 +41,7 @@ Partial Public Class J070112画
             ' becomes "1,234,567", "1234.6" becomes "1,235", "0.4" becomes "0" and "-1500" becomes
             ' "-1,500". Decimal.Parse accepts group separators by default, so running the check
             ' again on already formatted text keeps the same value.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -55,7 +55,7 @@ Partial Public Class J070112画
                 lastCnt = J0012
             End If
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -67,7 +67,7 @@ Partial Public Class J070112画
                 lastCnt = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -79,7 +79,7 @@ Partial Public Class J070112画
                 lastCnt = J0016
             End If
         Else
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -91,7 +91,7 @@ Partial Public Class J070112画
                 lastCnt = J0017
             End If
         Else
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -103,7 +103,7 @@ Partial Public Class J070112画
                 lastCnt = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -115,7 +115,7 @@ Partial Public Class J070112画
                 lastCnt = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -127,7 +127,7 @@ Partial Public Class J070112画
                 lastCnt = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -139,7 +139,7 @@ Partial Public Class J070112画
                 lastCnt = J0036
             End If
         Else
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -151,7 +151,7 @@ Partial Public Class J070112画
                 lastCnt = J0037
             End If
         Else
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -163,7 +163,7 @@ Partial Public Class J070112画
                 lastCnt = J0051
             End If
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -175,7 +175,7 @@ Partial Public Class J070112画
                 lastCnt = J0052
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -187,7 +187,7 @@ Partial Public Class J070112画
                 lastCnt = J0055
             End If
         Else
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -199,7 +199,7 @@ Partial Public Class J070112画
                 lastCnt = J0056
             End If
         Else
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -211,7 +211,7 @@ Partial Public Class J070112画
                 lastCnt = J0057
             End If
         Else
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -223,7 +223,7 @@ Partial Public Class J070112画
                 lastCnt = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -235,7 +235,7 @@ Partial Public Class J070112画
                 lastCnt = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -247,7 +247,7 @@ Partial Public Class J070112画
                 lastCnt = J0075
             End If
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -259,7 +259,7 @@ Partial Public Class J070112画
                 lastCnt = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -271,7 +271,7 @@ Partial Public Class J070112画
                 lastCnt = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -283,7 +283,7 @@ Partial Public Class J070112画
                 lastCnt = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -295,7 +295,7 @@ Partial Public Class J070112画
                 lastCnt = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -307,7 +307,7 @@ Partial Public Class J070112画
                 lastCnt = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -319,7 +319,7 @@ Partial Public Class J070112画
                 lastCnt = J0111
             End If
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -331,7 +331,7 @@ Partial Public Class J070112画
                 lastCnt = J0112
             End If
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -343,7 +343,7 @@ Partial Public Class J070112画
                 lastCnt = J0115
             End If
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -355,7 +355,7 @@ Partial Public Class J070112画
                 lastCnt = J0116
             End If
         Else
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -367,7 +367,7 @@ Partial Public Class J070112画
                 lastCnt = J0131
             End If
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -379,7 +379,7 @@ Partial Public Class J070112画
                 lastCnt = J0132
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -391,7 +391,7 @@ Partial Public Class J070112画
                 lastCnt = J0135
             End If
         Else
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -403,7 +403,7 @@ Partial Public Class J070112画
                 lastCnt = J0136
             End If
         Else
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -415,7 +415,7 @@ Partial Public Class J070112画
                 lastCnt = J0137
             End If
         Else
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -427,7 +427,7 @@ Partial Public Class J070112画
                 lastCnt = J0141
             End If
         Else
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -439,7 +439,7 @@ Partial Public Class J070112画
                 lastCnt = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -451,7 +451,7 @@ Partial Public Class J070112画
                 lastCnt = J0145
             End If
         Else
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -463,7 +463,7 @@ Partial Public Class J070112画
                 lastCnt = J0146
             End If
         Else
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -475,7 +475,7 @@ Partial Public Class J070112画
                 lastCnt = J0147
             End If
         Else
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -487,7 +487,7 @@ Partial Public Class J070112画
                 lastCnt = J0161
             End If
         Else
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -499,7 +499,7 @@ Partial Public Class J070112画
                 lastCnt = J0162
             End If
         Else
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -511,7 +511,7 @@ Partial Public Class J070112画
                 lastCnt = J0165
             End If
         Else
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -523,7 +523,7 @@ Partial Public Class J070112画
                 lastCnt = J0166
             End If
         Else
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -535,7 +535,7 @@ Partial Public Class J070112画
                 lastCnt = J0167
             End If
         Else
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -547,7 +547,7 @@ Partial Public Class J070112画
                 lastCnt = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -559,7 +559,7 @@ Partial Public Class J070112画
                 lastCnt = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -571,7 +571,7 @@ Partial Public Class J070112画
                 lastCnt = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -583,7 +583,7 @@ Partial Public Class J070112画
                 lastCnt = J0176
             End If
         Else
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
 
         '数字以外のチェックかつフォーマット
@@ -595,7 +595,7 @@ Partial Public Class J070112画
                 lastCnt = J0177
             End If
         Else
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text))
         End If
 
         ' The warning appears once, however many boxes failed.

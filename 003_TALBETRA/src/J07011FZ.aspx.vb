@@ -43,7 +43,7 @@ Partial Public Class J07011FZ画
             ' to a whole number, so 1234.5 shows as "1,235". Digits beyond the twelve placeholders
             ' are still printed, with separators repeating, so 1234567890123 gives
             ' "1,234,567,890,123".
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
 
         ' Every block that follows repeats the same narrow, test, reset-or-format steps. Block
@@ -53,7 +53,7 @@ Partial Public Class J07011FZ画
             J001201.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001201
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
 
         ' Within each suffix, J0161xx is checked between J0012xx and J0014xx. If both J016101 and
@@ -63,7 +63,7 @@ Partial Public Class J07011FZ画
             J016101.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016101
         Else
-            J016101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016101.Text))
+            J016101.Text = String.Format("{0:###,###,###,##0}", CDec(J016101.Text))
         End If
 
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
@@ -71,7 +71,7 @@ Partial Public Class J07011FZ画
             J001401.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001401
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
 
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
@@ -79,7 +79,7 @@ Partial Public Class J07011FZ画
             J001501.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001501
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
 
         ' J001601 closes suffix 01. Each of suffixes 01 to 30 has six fields in the order J0011,
@@ -89,7 +89,7 @@ Partial Public Class J07011FZ画
             J001601.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001601
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
 
         ' Suffix 02 starts here. Fields are checked by suffix first and column second. If J001201
@@ -100,7 +100,7 @@ Partial Public Class J07011FZ画
             J001102.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001102
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
 
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
@@ -108,7 +108,7 @@ Partial Public Class J07011FZ画
             J001202.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001202
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
 
         J016102.Text = StrConv(J016102.Text, VbStrConv.Narrow)
@@ -116,7 +116,7 @@ Partial Public Class J07011FZ画
             J016102.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016102
         Else
-            J016102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016102.Text))
+            J016102.Text = String.Format("{0:###,###,###,##0}", CDec(J016102.Text))
         End If
 
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
@@ -124,7 +124,7 @@ Partial Public Class J07011FZ画
             J001402.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001402
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
 
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
@@ -132,7 +132,7 @@ Partial Public Class J07011FZ画
             J001502.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001502
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
 
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
@@ -140,7 +140,7 @@ Partial Public Class J07011FZ画
             J001602.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001602
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
 
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)
@@ -148,7 +148,7 @@ Partial Public Class J07011FZ画
             J001103.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001103
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
 
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
@@ -156,7 +156,7 @@ Partial Public Class J07011FZ画
             J001203.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001203
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
 
         J016103.Text = StrConv(J016103.Text, VbStrConv.Narrow)
@@ -164,7 +164,7 @@ Partial Public Class J07011FZ画
             J016103.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016103
         Else
-            J016103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016103.Text))
+            J016103.Text = String.Format("{0:###,###,###,##0}", CDec(J016103.Text))
         End If
 
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
@@ -172,7 +172,7 @@ Partial Public Class J07011FZ画
             J001403.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001403
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
 
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
@@ -180,7 +180,7 @@ Partial Public Class J07011FZ画
             J001503.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001503
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
 
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
@@ -188,7 +188,7 @@ Partial Public Class J07011FZ画
             J001603.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001603
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
 
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
@@ -196,7 +196,7 @@ Partial Public Class J07011FZ画
             J001104.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001104
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
 
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
@@ -204,7 +204,7 @@ Partial Public Class J07011FZ画
             J001204.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001204
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
 
         J016104.Text = StrConv(J016104.Text, VbStrConv.Narrow)
@@ -212,7 +212,7 @@ Partial Public Class J07011FZ画
             J016104.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016104
         Else
-            J016104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016104.Text))
+            J016104.Text = String.Format("{0:###,###,###,##0}", CDec(J016104.Text))
         End If
 
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
@@ -220,7 +220,7 @@ Partial Public Class J07011FZ画
             J001404.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001404
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
 
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
@@ -228,7 +228,7 @@ Partial Public Class J07011FZ画
             J001504.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001504
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
 
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
@@ -236,7 +236,7 @@ Partial Public Class J07011FZ画
             J001604.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001604
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
 
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
@@ -244,7 +244,7 @@ Partial Public Class J07011FZ画
             J001105.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001105
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
 
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
@@ -252,7 +252,7 @@ Partial Public Class J07011FZ画
             J001205.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001205
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
 
         J016105.Text = StrConv(J016105.Text, VbStrConv.Narrow)
@@ -260,7 +260,7 @@ Partial Public Class J07011FZ画
             J016105.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016105
         Else
-            J016105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016105.Text))
+            J016105.Text = String.Format("{0:###,###,###,##0}", CDec(J016105.Text))
         End If
 
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
@@ -268,7 +268,7 @@ Partial Public Class J07011FZ画
             J001405.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001405
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
 
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
@@ -276,7 +276,7 @@ Partial Public Class J07011FZ画
             J001505.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001505
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
 
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
@@ -284,7 +284,7 @@ Partial Public Class J07011FZ画
             J001605.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001605
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
 
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
@@ -292,7 +292,7 @@ Partial Public Class J07011FZ画
             J001106.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001106
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
 
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
@@ -300,7 +300,7 @@ Partial Public Class J07011FZ画
             J001206.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001206
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
 
         J016106.Text = StrConv(J016106.Text, VbStrConv.Narrow)
@@ -308,7 +308,7 @@ Partial Public Class J07011FZ画
             J016106.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016106
         Else
-            J016106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016106.Text))
+            J016106.Text = String.Format("{0:###,###,###,##0}", CDec(J016106.Text))
         End If
 
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
@@ -316,7 +316,7 @@ Partial Public Class J07011FZ画
             J001406.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001406
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
 
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
@@ -324,7 +324,7 @@ Partial Public Class J07011FZ画
             J001506.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001506
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
 
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
@@ -332,7 +332,7 @@ Partial Public Class J07011FZ画
             J001606.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001606
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
 
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
@@ -340,7 +340,7 @@ Partial Public Class J07011FZ画
             J001107.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001107
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
 
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
@@ -348,7 +348,7 @@ Partial Public Class J07011FZ画
             J001207.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001207
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
 
         J016107.Text = StrConv(J016107.Text, VbStrConv.Narrow)
@@ -356,7 +356,7 @@ Partial Public Class J07011FZ画
             J016107.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016107
         Else
-            J016107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016107.Text))
+            J016107.Text = String.Format("{0:###,###,###,##0}", CDec(J016107.Text))
         End If
 
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
@@ -364,7 +364,7 @@ Partial Public Class J07011FZ画
             J001407.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001407
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
 
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
@@ -372,7 +372,7 @@ Partial Public Class J07011FZ画
             J001507.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001507
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
 
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
@@ -380,7 +380,7 @@ Partial Public Class J07011FZ画
             J001607.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001607
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
 
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
@@ -388,7 +388,7 @@ Partial Public Class J07011FZ画
             J001108.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001108
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
 
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
@@ -396,7 +396,7 @@ Partial Public Class J07011FZ画
             J001208.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001208
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
 
         J016108.Text = StrConv(J016108.Text, VbStrConv.Narrow)
@@ -404,7 +404,7 @@ Partial Public Class J07011FZ画
             J016108.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016108
         Else
-            J016108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016108.Text))
+            J016108.Text = String.Format("{0:###,###,###,##0}", CDec(J016108.Text))
         End If
 
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
@@ -412,7 +412,7 @@ Partial Public Class J07011FZ画
             J001408.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001408
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
 
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
@@ -420,7 +420,7 @@ Partial Public Class J07011FZ画
             J001508.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001508
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
 
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
@@ -428,7 +428,7 @@ Partial Public Class J07011FZ画
             J001608.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001608
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
 
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)
@@ -436,7 +436,7 @@ Partial Public Class J07011FZ画
             J001109.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001109
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
 
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
@@ -444,7 +444,7 @@ Partial Public Class J07011FZ画
             J001209.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001209
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
 
         J016109.Text = StrConv(J016109.Text, VbStrConv.Narrow)
@@ -452,7 +452,7 @@ Partial Public Class J07011FZ画
             J016109.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016109
         Else
-            J016109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016109.Text))
+            J016109.Text = String.Format("{0:###,###,###,##0}", CDec(J016109.Text))
         End If
 
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
@@ -460,7 +460,7 @@ Partial Public Class J07011FZ画
             J001409.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001409
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
 
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
@@ -468,7 +468,7 @@ Partial Public Class J07011FZ画
             J001509.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001509
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
 
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
@@ -476,7 +476,7 @@ Partial Public Class J07011FZ画
             J001609.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001609
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
 
         ' Suffix 10 starts here, at field 55 of 300 (9 suffixes × 6 = 54 fields before it). An
@@ -486,7 +486,7 @@ Partial Public Class J07011FZ画
             J001110.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001110
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
 
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
@@ -494,7 +494,7 @@ Partial Public Class J07011FZ画
             J001210.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001210
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
 
         J016110.Text = StrConv(J016110.Text, VbStrConv.Narrow)
@@ -502,7 +502,7 @@ Partial Public Class J07011FZ画
             J016110.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016110
         Else
-            J016110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016110.Text))
+            J016110.Text = String.Format("{0:###,###,###,##0}", CDec(J016110.Text))
         End If
 
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
@@ -510,7 +510,7 @@ Partial Public Class J07011FZ画
             J001410.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001410
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
 
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
@@ -518,7 +518,7 @@ Partial Public Class J07011FZ画
             J001510.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001510
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
 
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
@@ -526,7 +526,7 @@ Partial Public Class J07011FZ画
             J001610.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001610
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
 
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)
@@ -534,7 +534,7 @@ Partial Public Class J07011FZ画
             J001111.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001111
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
 
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
@@ -542,7 +542,7 @@ Partial Public Class J07011FZ画
             J001211.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001211
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
 
         J016111.Text = StrConv(J016111.Text, VbStrConv.Narrow)
@@ -550,7 +550,7 @@ Partial Public Class J07011FZ画
             J016111.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016111
         Else
-            J016111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016111.Text))
+            J016111.Text = String.Format("{0:###,###,###,##0}", CDec(J016111.Text))
         End If
 
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
@@ -558,7 +558,7 @@ Partial Public Class J07011FZ画
             J001411.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001411
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
 
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
@@ -566,7 +566,7 @@ Partial Public Class J07011FZ画
             J001511.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001511
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
 
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
@@ -574,7 +574,7 @@ Partial Public Class J07011FZ画
             J001611.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001611
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
 
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
@@ -582,7 +582,7 @@ Partial Public Class J07011FZ画
             J001112.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001112
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
 
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
@@ -590,7 +590,7 @@ Partial Public Class J07011FZ画
             J001212.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001212
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
 
         J016112.Text = StrConv(J016112.Text, VbStrConv.Narrow)
@@ -598,7 +598,7 @@ Partial Public Class J07011FZ画
             J016112.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016112
         Else
-            J016112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016112.Text))
+            J016112.Text = String.Format("{0:###,###,###,##0}", CDec(J016112.Text))
         End If
 
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
@@ -606,7 +606,7 @@ Partial Public Class J07011FZ画
             J001412.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001412
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
 
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
@@ -614,7 +614,7 @@ Partial Public Class J07011FZ画
             J001512.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001512
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
 
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
@@ -622,7 +622,7 @@ Partial Public Class J07011FZ画
             J001612.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001612
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
 
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)
@@ -630,7 +630,7 @@ Partial Public Class J07011FZ画
             J001113.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001113
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
 
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
@@ -638,7 +638,7 @@ Partial Public Class J07011FZ画
             J001213.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001213
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
 
         J016113.Text = StrConv(J016113.Text, VbStrConv.Narrow)
@@ -646,7 +646,7 @@ Partial Public Class J07011FZ画
             J016113.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016113
         Else
-            J016113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016113.Text))
+            J016113.Text = String.Format("{0:###,###,###,##0}", CDec(J016113.Text))
         End If
 
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
@@ -654,7 +654,7 @@ Partial Public Class J07011FZ画
             J001413.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001413
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
 
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
@@ -662,7 +662,7 @@ Partial Public Class J07011FZ画
             J001513.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001513
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
 
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
@@ -670,7 +670,7 @@ Partial Public Class J07011FZ画
             J001613.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001613
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
 
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)
@@ -678,7 +678,7 @@ Partial Public Class J07011FZ画
             J001114.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001114
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
 
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
@@ -686,7 +686,7 @@ Partial Public Class J07011FZ画
             J001214.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001214
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
 
         J016114.Text = StrConv(J016114.Text, VbStrConv.Narrow)
@@ -694,7 +694,7 @@ Partial Public Class J07011FZ画
             J016114.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016114
         Else
-            J016114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016114.Text))
+            J016114.Text = String.Format("{0:###,###,###,##0}", CDec(J016114.Text))
         End If
 
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
@@ -702,7 +702,7 @@ Partial Public Class J07011FZ画
             J001414.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001414
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
 
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
@@ -710,7 +710,7 @@ Partial Public Class J07011FZ画
             J001514.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001514
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
 
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
@@ -718,7 +718,7 @@ Partial Public Class J07011FZ画
             J001614.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001614
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
 
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)
@@ -726,7 +726,7 @@ Partial Public Class J07011FZ画
             J001115.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001115
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
 
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
@@ -734,7 +734,7 @@ Partial Public Class J07011FZ画
             J001215.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001215
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
 
         J016115.Text = StrConv(J016115.Text, VbStrConv.Narrow)
@@ -742,7 +742,7 @@ Partial Public Class J07011FZ画
             J016115.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016115
         Else
-            J016115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016115.Text))
+            J016115.Text = String.Format("{0:###,###,###,##0}", CDec(J016115.Text))
         End If
 
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
@@ -750,7 +750,7 @@ Partial Public Class J07011FZ画
             J001415.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001415
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
 
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
@@ -758,7 +758,7 @@ Partial Public Class J07011FZ画
             J001515.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001515
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
 
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
@@ -766,7 +766,7 @@ Partial Public Class J07011FZ画
             J001615.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001615
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
 
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)
@@ -774,7 +774,7 @@ Partial Public Class J07011FZ画
             J001116.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001116
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
 
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
@@ -782,7 +782,7 @@ Partial Public Class J07011FZ画
             J001216.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001216
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
 
         J016116.Text = StrConv(J016116.Text, VbStrConv.Narrow)
@@ -790,7 +790,7 @@ Partial Public Class J07011FZ画
             J016116.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016116
         Else
-            J016116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016116.Text))
+            J016116.Text = String.Format("{0:###,###,###,##0}", CDec(J016116.Text))
         End If
 
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
@@ -798,7 +798,7 @@ Partial Public Class J07011FZ画
             J001416.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001416
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
 
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
@@ -806,7 +806,7 @@ Partial Public Class J07011FZ画
             J001516.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001516
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
 
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
@@ -814,7 +814,7 @@ Partial Public Class J07011FZ画
             J001616.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001616
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
 
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)
@@ -822,7 +822,7 @@ Partial Public Class J07011FZ画
             J001117.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001117
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
 
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
@@ -830,7 +830,7 @@ Partial Public Class J07011FZ画
             J001217.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001217
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
 
         J016117.Text = StrConv(J016117.Text, VbStrConv.Narrow)
@@ -838,7 +838,7 @@ Partial Public Class J07011FZ画
             J016117.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016117
         Else
-            J016117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016117.Text))
+            J016117.Text = String.Format("{0:###,###,###,##0}", CDec(J016117.Text))
         End If
 
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
@@ -846,7 +846,7 @@ Partial Public Class J07011FZ画
             J001417.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001417
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
 
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
@@ -854,7 +854,7 @@ Partial Public Class J07011FZ画
             J001517.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001517
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
 
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
@@ -862,7 +862,7 @@ Partial Public Class J07011FZ画
             J001617.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001617
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
 
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)
@@ -870,7 +870,7 @@ Partial Public Class J07011FZ画
             J001118.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001118
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
 
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
@@ -878,7 +878,7 @@ Partial Public Class J07011FZ画
             J001218.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001218
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
 
         J016118.Text = StrConv(J016118.Text, VbStrConv.Narrow)
@@ -886,7 +886,7 @@ Partial Public Class J07011FZ画
             J016118.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016118
         Else
-            J016118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016118.Text))
+            J016118.Text = String.Format("{0:###,###,###,##0}", CDec(J016118.Text))
         End If
 
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
@@ -894,7 +894,7 @@ Partial Public Class J07011FZ画
             J001418.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001418
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
 
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
@@ -902,7 +902,7 @@ Partial Public Class J07011FZ画
             J001518.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001518
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
 
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
@@ -910,7 +910,7 @@ Partial Public Class J07011FZ画
             J001618.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001618
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
 
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow)
@@ -918,7 +918,7 @@ Partial Public Class J07011FZ画
             J001119.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001119
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
 
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
@@ -926,7 +926,7 @@ Partial Public Class J07011FZ画
             J001219.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001219
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
 
         J016119.Text = StrConv(J016119.Text, VbStrConv.Narrow)
@@ -934,7 +934,7 @@ Partial Public Class J07011FZ画
             J016119.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016119
         Else
-            J016119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016119.Text))
+            J016119.Text = String.Format("{0:###,###,###,##0}", CDec(J016119.Text))
         End If
 
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
@@ -942,7 +942,7 @@ Partial Public Class J07011FZ画
             J001419.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001419
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
 
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
@@ -950,7 +950,7 @@ Partial Public Class J07011FZ画
             J001519.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001519
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
 
         J001619.Text = StrConv(J001619.Text, VbStrConv.Narrow)
@@ -958,7 +958,7 @@ Partial Public Class J07011FZ画
             J001619.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001619
         Else
-            J001619.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001619.Text))
+            J001619.Text = String.Format("{0:###,###,###,##0}", CDec(J001619.Text))
         End If
 
         ' Suffix 20 starts here, at field 115 of 300, after 19 × 6 = 114 fields.
@@ -967,7 +967,7 @@ Partial Public Class J07011FZ画
             J001120.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001120
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
 
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
@@ -975,7 +975,7 @@ Partial Public Class J07011FZ画
             J001220.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001220
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
 
         J016120.Text = StrConv(J016120.Text, VbStrConv.Narrow)
@@ -983,7 +983,7 @@ Partial Public Class J07011FZ画
             J016120.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016120
         Else
-            J016120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016120.Text))
+            J016120.Text = String.Format("{0:###,###,###,##0}", CDec(J016120.Text))
         End If
 
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
@@ -991,7 +991,7 @@ Partial Public Class J07011FZ画
             J001420.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001420
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
 
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
@@ -999,7 +999,7 @@ Partial Public Class J07011FZ画
             J001520.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001520
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
 
         J001620.Text = StrConv(J001620.Text, VbStrConv.Narrow)
@@ -1007,7 +1007,7 @@ Partial Public Class J07011FZ画
             J001620.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001620
         Else
-            J001620.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001620.Text))
+            J001620.Text = String.Format("{0:###,###,###,##0}", CDec(J001620.Text))
         End If
 
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)
@@ -1015,7 +1015,7 @@ Partial Public Class J07011FZ画
             J001121.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001121
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
 
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
@@ -1023,7 +1023,7 @@ Partial Public Class J07011FZ画
             J001221.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001221
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
 
         J016121.Text = StrConv(J016121.Text, VbStrConv.Narrow)
@@ -1031,7 +1031,7 @@ Partial Public Class J07011FZ画
             J016121.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016121
         Else
-            J016121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016121.Text))
+            J016121.Text = String.Format("{0:###,###,###,##0}", CDec(J016121.Text))
         End If
 
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
@@ -1039,7 +1039,7 @@ Partial Public Class J07011FZ画
             J001421.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001421
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
 
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
@@ -1047,7 +1047,7 @@ Partial Public Class J07011FZ画
             J001521.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001521
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
 
         J001621.Text = StrConv(J001621.Text, VbStrConv.Narrow)
@@ -1055,7 +1055,7 @@ Partial Public Class J07011FZ画
             J001621.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001621
         Else
-            J001621.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001621.Text))
+            J001621.Text = String.Format("{0:###,###,###,##0}", CDec(J001621.Text))
         End If
 
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)
@@ -1063,7 +1063,7 @@ Partial Public Class J07011FZ画
             J001122.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001122
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
 
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
@@ -1071,7 +1071,7 @@ Partial Public Class J07011FZ画
             J001222.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001222
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
 
         J016122.Text = StrConv(J016122.Text, VbStrConv.Narrow)
@@ -1079,7 +1079,7 @@ Partial Public Class J07011FZ画
             J016122.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016122
         Else
-            J016122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016122.Text))
+            J016122.Text = String.Format("{0:###,###,###,##0}", CDec(J016122.Text))
         End If
 
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
@@ -1087,7 +1087,7 @@ Partial Public Class J07011FZ画
             J001422.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001422
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
 
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
@@ -1095,7 +1095,7 @@ Partial Public Class J07011FZ画
             J001522.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001522
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
 
         J001622.Text = StrConv(J001622.Text, VbStrConv.Narrow)
@@ -1103,7 +1103,7 @@ Partial Public Class J07011FZ画
             J001622.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001622
         Else
-            J001622.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001622.Text))
+            J001622.Text = String.Format("{0:###,###,###,##0}", CDec(J001622.Text))
         End If
 
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)
@@ -1111,7 +1111,7 @@ Partial Public Class J07011FZ画
             J001123.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001123
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
 
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
@@ -1119,7 +1119,7 @@ Partial Public Class J07011FZ画
             J001223.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001223
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
 
         J016123.Text = StrConv(J016123.Text, VbStrConv.Narrow)
@@ -1127,7 +1127,7 @@ Partial Public Class J07011FZ画
             J016123.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016123
         Else
-            J016123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016123.Text))
+            J016123.Text = String.Format("{0:###,###,###,##0}", CDec(J016123.Text))
         End If
 
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
@@ -1135,7 +1135,7 @@ Partial Public Class J07011FZ画
             J001423.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001423
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
 
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
@@ -1143,7 +1143,7 @@ Partial Public Class J07011FZ画
             J001523.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001523
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
 
         J001623.Text = StrConv(J001623.Text, VbStrConv.Narrow)
@@ -1151,7 +1151,7 @@ Partial Public Class J07011FZ画
             J001623.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001623
         Else
-            J001623.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001623.Text))
+            J001623.Text = String.Format("{0:###,###,###,##0}", CDec(J001623.Text))
         End If
 
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)
@@ -1159,7 +1159,7 @@ Partial Public Class J07011FZ画
             J001124.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001124
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
 
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
@@ -1167,7 +1167,7 @@ Partial Public Class J07011FZ画
             J001224.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001224
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
 
         J016124.Text = StrConv(J016124.Text, VbStrConv.Narrow)
@@ -1175,7 +1175,7 @@ Partial Public Class J07011FZ画
             J016124.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016124
         Else
-            J016124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016124.Text))
+            J016124.Text = String.Format("{0:###,###,###,##0}", CDec(J016124.Text))
         End If
 
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
@@ -1183,7 +1183,7 @@ Partial Public Class J07011FZ画
             J001424.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001424
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
 
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
@@ -1191,7 +1191,7 @@ Partial Public Class J07011FZ画
             J001524.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001524
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
 
         J001624.Text = StrConv(J001624.Text, VbStrConv.Narrow)
@@ -1199,7 +1199,7 @@ Partial Public Class J07011FZ画
             J001624.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001624
         Else
-            J001624.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001624.Text))
+            J001624.Text = String.Format("{0:###,###,###,##0}", CDec(J001624.Text))
         End If
 
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)
@@ -1207,7 +1207,7 @@ Partial Public Class J07011FZ画
             J001125.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001125
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
 
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
@@ -1215,7 +1215,7 @@ Partial Public Class J07011FZ画
             J001225.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001225
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
 
         J016125.Text = StrConv(J016125.Text, VbStrConv.Narrow)
@@ -1223,7 +1223,7 @@ Partial Public Class J07011FZ画
             J016125.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016125
         Else
-            J016125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016125.Text))
+            J016125.Text = String.Format("{0:###,###,###,##0}", CDec(J016125.Text))
         End If
 
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
@@ -1231,7 +1231,7 @@ Partial Public Class J07011FZ画
             J001425.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001425
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
 
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
@@ -1239,7 +1239,7 @@ Partial Public Class J07011FZ画
             J001525.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001525
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
 
         J001625.Text = StrConv(J001625.Text, VbStrConv.Narrow)
@@ -1247,7 +1247,7 @@ Partial Public Class J07011FZ画
             J001625.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001625
         Else
-            J001625.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001625.Text))
+            J001625.Text = String.Format("{0:###,###,###,##0}", CDec(J001625.Text))
         End If
 
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)
@@ -1255,7 +1255,7 @@ Partial Public Class J07011FZ画
             J001126.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001126
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
 
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
@@ -1263,7 +1263,7 @@ Partial Public Class J07011FZ画
             J001226.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001226
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
 
         J016126.Text = StrConv(J016126.Text, VbStrConv.Narrow)
@@ -1271,7 +1271,7 @@ Partial Public Class J07011FZ画
             J016126.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016126
         Else
-            J016126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016126.Text))
+            J016126.Text = String.Format("{0:###,###,###,##0}", CDec(J016126.Text))
         End If
 
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
@@ -1279,7 +1279,7 @@ Partial Public Class J07011FZ画
             J001426.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001426
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
 
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
@@ -1287,7 +1287,7 @@ Partial Public Class J07011FZ画
             J001526.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001526
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
 
         J001626.Text = StrConv(J001626.Text, VbStrConv.Narrow)
@@ -1295,7 +1295,7 @@ Partial Public Class J07011FZ画
             J001626.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001626
         Else
-            J001626.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001626.Text))
+            J001626.Text = String.Format("{0:###,###,###,##0}", CDec(J001626.Text))
         End If
 
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)
@@ -1303,7 +1303,7 @@ Partial Public Class J07011FZ画
             J001127.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001127
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
 
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
@@ -1311,7 +1311,7 @@ Partial Public Class J07011FZ画
             J001227.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001227
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
 
         J016127.Text = StrConv(J016127.Text, VbStrConv.Narrow)
@@ -1319,7 +1319,7 @@ Partial Public Class J07011FZ画
             J016127.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016127
         Else
-            J016127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016127.Text))
+            J016127.Text = String.Format("{0:###,###,###,##0}", CDec(J016127.Text))
         End If
 
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
@@ -1327,7 +1327,7 @@ Partial Public Class J07011FZ画
             J001427.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001427
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
 
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
@@ -1335,7 +1335,7 @@ Partial Public Class J07011FZ画
             J001527.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001527
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
 
         J001627.Text = StrConv(J001627.Text, VbStrConv.Narrow)
@@ -1343,7 +1343,7 @@ Partial Public Class J07011FZ画
             J001627.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001627
         Else
-            J001627.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001627.Text))
+            J001627.Text = String.Format("{0:###,###,###,##0}", CDec(J001627.Text))
         End If
 
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)
@@ -1351,7 +1351,7 @@ Partial Public Class J07011FZ画
             J001128.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001128
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
 
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
@@ -1359,7 +1359,7 @@ Partial Public Class J07011FZ画
             J001228.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001228
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
 
         J016128.Text = StrConv(J016128.Text, VbStrConv.Narrow)
@@ -1367,7 +1367,7 @@ Partial Public Class J07011FZ画
             J016128.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016128
         Else
-            J016128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016128.Text))
+            J016128.Text = String.Format("{0:###,###,###,##0}", CDec(J016128.Text))
         End If
 
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
@@ -1375,7 +1375,7 @@ Partial Public Class J07011FZ画
             J001428.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001428
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
 
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
@@ -1383,7 +1383,7 @@ Partial Public Class J07011FZ画
             J001528.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001528
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
 
         J001628.Text = StrConv(J001628.Text, VbStrConv.Narrow)
@@ -1391,7 +1391,7 @@ Partial Public Class J07011FZ画
             J001628.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001628
         Else
-            J001628.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001628.Text))
+            J001628.Text = String.Format("{0:###,###,###,##0}", CDec(J001628.Text))
         End If
 
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)
@@ -1399,7 +1399,7 @@ Partial Public Class J07011FZ画
             J001129.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001129
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
 
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
@@ -1407,7 +1407,7 @@ Partial Public Class J07011FZ画
             J001229.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001229
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
 
         J016129.Text = StrConv(J016129.Text, VbStrConv.Narrow)
@@ -1415,7 +1415,7 @@ Partial Public Class J07011FZ画
             J016129.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016129
         Else
-            J016129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016129.Text))
+            J016129.Text = String.Format("{0:###,###,###,##0}", CDec(J016129.Text))
         End If
 
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
@@ -1423,7 +1423,7 @@ Partial Public Class J07011FZ画
             J001429.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001429
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
 
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
@@ -1431,7 +1431,7 @@ Partial Public Class J07011FZ画
             J001529.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001529
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
 
         J001629.Text = StrConv(J001629.Text, VbStrConv.Narrow)
@@ -1439,7 +1439,7 @@ Partial Public Class J07011FZ画
             J001629.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001629
         Else
-            J001629.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001629.Text))
+            J001629.Text = String.Format("{0:###,###,###,##0}", CDec(J001629.Text))
         End If
 
         ' Suffix 30 is the last suffix with six fields. Its fields are 175 to 180.
@@ -1448,7 +1448,7 @@ Partial Public Class J07011FZ画
             J001130.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001130
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
 
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
@@ -1456,7 +1456,7 @@ Partial Public Class J07011FZ画
             J001230.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001230
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
 
         J016130.Text = StrConv(J016130.Text, VbStrConv.Narrow)
@@ -1464,7 +1464,7 @@ Partial Public Class J07011FZ画
             J016130.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J016130
         Else
-            J016130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016130.Text))
+            J016130.Text = String.Format("{0:###,###,###,##0}", CDec(J016130.Text))
         End If
 
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
@@ -1472,7 +1472,7 @@ Partial Public Class J07011FZ画
             J001430.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001430
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
 
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
@@ -1480,7 +1480,7 @@ Partial Public Class J07011FZ画
             J001530.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001530
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
 
         ' J001630 is the last J0016xx field. The J0161xx and J0016xx columns exist only for
@@ -1490,7 +1490,7 @@ Partial Public Class J07011FZ画
             J001630.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001630
         Else
-            J001630.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001630.Text))
+            J001630.Text = String.Format("{0:###,###,###,##0}", CDec(J001630.Text))
         End If
 
         ' From suffix 31 on, each suffix has four fields: J0011, J0012, J0014 and J0015. This
@@ -1500,7 +1500,7 @@ Partial Public Class J07011FZ画
             J001131.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001131
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
 
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
@@ -1508,7 +1508,7 @@ Partial Public Class J07011FZ画
             J001231.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001231
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
 
         ' For suffixes 31 to 60, J0014xx directly follows J0012xx because there is no J0161xx
@@ -1518,7 +1518,7 @@ Partial Public Class J07011FZ画
             J001431.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001431
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
 
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
@@ -1526,7 +1526,7 @@ Partial Public Class J07011FZ画
             J001531.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001531
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
 
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)
@@ -1534,7 +1534,7 @@ Partial Public Class J07011FZ画
             J001132.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001132
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
 
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
@@ -1542,7 +1542,7 @@ Partial Public Class J07011FZ画
             J001232.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001232
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
 
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
@@ -1550,7 +1550,7 @@ Partial Public Class J07011FZ画
             J001432.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001432
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
 
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
@@ -1558,7 +1558,7 @@ Partial Public Class J07011FZ画
             J001532.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001532
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
 
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)
@@ -1566,7 +1566,7 @@ Partial Public Class J07011FZ画
             J001133.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001133
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
 
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
@@ -1574,7 +1574,7 @@ Partial Public Class J07011FZ画
             J001233.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001233
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
 
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
@@ -1582,7 +1582,7 @@ Partial Public Class J07011FZ画
             J001433.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001433
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
 
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
@@ -1590,7 +1590,7 @@ Partial Public Class J07011FZ画
             J001533.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001533
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
 
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)
@@ -1598,7 +1598,7 @@ Partial Public Class J07011FZ画
             J001134.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001134
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
 
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
@@ -1606,7 +1606,7 @@ Partial Public Class J07011FZ画
             J001234.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001234
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
 
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
@@ -1614,7 +1614,7 @@ Partial Public Class J07011FZ画
             J001434.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001434
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
 
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
@@ -1622,7 +1622,7 @@ Partial Public Class J07011FZ画
             J001534.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001534
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
 
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)
@@ -1630,7 +1630,7 @@ Partial Public Class J07011FZ画
             J001135.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001135
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
 
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
@@ -1638,7 +1638,7 @@ Partial Public Class J07011FZ画
             J001235.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001235
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
 
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
@@ -1646,7 +1646,7 @@ Partial Public Class J07011FZ画
             J001435.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001435
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
 
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
@@ -1654,7 +1654,7 @@ Partial Public Class J07011FZ画
             J001535.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001535
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
 
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)
@@ -1662,7 +1662,7 @@ Partial Public Class J07011FZ画
             J001136.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001136
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
 
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
@@ -1670,7 +1670,7 @@ Partial Public Class J07011FZ画
             J001236.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001236
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
 
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
@@ -1678,7 +1678,7 @@ Partial Public Class J07011FZ画
             J001436.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001436
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
 
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)
@@ -1686,7 +1686,7 @@ Partial Public Class J07011FZ画
             J001536.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001536
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
 
         J001137.Text = StrConv(J001137.Text, VbStrConv.Narrow)
@@ -1694,7 +1694,7 @@ Partial Public Class J07011FZ画
             J001137.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001137
         Else
-            J001137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001137.Text))
+            J001137.Text = String.Format("{0:###,###,###,##0}", CDec(J001137.Text))
         End If
 
         J001237.Text = StrConv(J001237.Text, VbStrConv.Narrow)
@@ -1702,7 +1702,7 @@ Partial Public Class J07011FZ画
             J001237.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001237
         Else
-            J001237.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001237.Text))
+            J001237.Text = String.Format("{0:###,###,###,##0}", CDec(J001237.Text))
         End If
 
         J001437.Text = StrConv(J001437.Text, VbStrConv.Narrow)
@@ -1710,7 +1710,7 @@ Partial Public Class J07011FZ画
             J001437.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001437
         Else
-            J001437.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001437.Text))
+            J001437.Text = String.Format("{0:###,###,###,##0}", CDec(J001437.Text))
         End If
 
         J001537.Text = StrConv(J001537.Text, VbStrConv.Narrow)
@@ -1718,7 +1718,7 @@ Partial Public Class J07011FZ画
             J001537.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001537
         Else
-            J001537.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001537.Text))
+            J001537.Text = String.Format("{0:###,###,###,##0}", CDec(J001537.Text))
         End If
 
         J001138.Text = StrConv(J001138.Text, VbStrConv.Narrow)
@@ -1726,7 +1726,7 @@ Partial Public Class J07011FZ画
             J001138.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001138
         Else
-            J001138.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001138.Text))
+            J001138.Text = String.Format("{0:###,###,###,##0}", CDec(J001138.Text))
         End If
 
         J001238.Text = StrConv(J001238.Text, VbStrConv.Narrow)
@@ -1734,7 +1734,7 @@ Partial Public Class J07011FZ画
             J001238.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001238
         Else
-            J001238.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001238.Text))
+            J001238.Text = String.Format("{0:###,###,###,##0}", CDec(J001238.Text))
         End If
 
         J001438.Text = StrConv(J001438.Text, VbStrConv.Narrow)
@@ -1742,7 +1742,7 @@ Partial Public Class J07011FZ画
             J001438.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001438
         Else
-            J001438.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001438.Text))
+            J001438.Text = String.Format("{0:###,###,###,##0}", CDec(J001438.Text))
         End If
 
         J001538.Text = StrConv(J001538.Text, VbStrConv.Narrow)
@@ -1750,7 +1750,7 @@ Partial Public Class J07011FZ画
             J001538.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001538
         Else
-            J001538.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001538.Text))
+            J001538.Text = String.Format("{0:###,###,###,##0}", CDec(J001538.Text))
         End If
 
         J001139.Text = StrConv(J001139.Text, VbStrConv.Narrow)
@@ -1758,7 +1758,7 @@ Partial Public Class J07011FZ画
             J001139.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001139
         Else
-            J001139.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001139.Text))
+            J001139.Text = String.Format("{0:###,###,###,##0}", CDec(J001139.Text))
         End If
 
         J001239.Text = StrConv(J001239.Text, VbStrConv.Narrow)
@@ -1766,7 +1766,7 @@ Partial Public Class J07011FZ画
             J001239.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001239
         Else
-            J001239.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001239.Text))
+            J001239.Text = String.Format("{0:###,###,###,##0}", CDec(J001239.Text))
         End If
 
         J001439.Text = StrConv(J001439.Text, VbStrConv.Narrow)
@@ -1774,7 +1774,7 @@ Partial Public Class J07011FZ画
             J001439.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001439
         Else
-            J001439.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001439.Text))
+            J001439.Text = String.Format("{0:###,###,###,##0}", CDec(J001439.Text))
         End If
 
         J001539.Text = StrConv(J001539.Text, VbStrConv.Narrow)
@@ -1782,7 +1782,7 @@ Partial Public Class J07011FZ画
             J001539.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001539
         Else
-            J001539.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001539.Text))
+            J001539.Text = String.Format("{0:###,###,###,##0}", CDec(J001539.Text))
         End If
 
         ' Suffix 40 starts here, at field 217 of 300 (180 + 9 × 4 + 1).
@@ -1791,7 +1791,7 @@ Partial Public Class J07011FZ画
             J001140.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001140
         Else
-            J001140.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001140.Text))
+            J001140.Text = String.Format("{0:###,###,###,##0}", CDec(J001140.Text))
         End If
 
         J001240.Text = StrConv(J001240.Text, VbStrConv.Narrow)
@@ -1799,7 +1799,7 @@ Partial Public Class J07011FZ画
             J001240.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001240
         Else
-            J001240.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001240.Text))
+            J001240.Text = String.Format("{0:###,###,###,##0}", CDec(J001240.Text))
         End If
 
         J001440.Text = StrConv(J001440.Text, VbStrConv.Narrow)
@@ -1807,7 +1807,7 @@ Partial Public Class J07011FZ画
             J001440.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001440
         Else
-            J001440.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001440.Text))
+            J001440.Text = String.Format("{0:###,###,###,##0}", CDec(J001440.Text))
         End If
 
         J001540.Text = StrConv(J001540.Text, VbStrConv.Narrow)
@@ -1815,7 +1815,7 @@ Partial Public Class J07011FZ画
             J001540.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001540
         Else
-            J001540.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001540.Text))
+            J001540.Text = String.Format("{0:###,###,###,##0}", CDec(J001540.Text))
         End If
 
         J001141.Text = StrConv(J001141.Text, VbStrConv.Narrow)
@@ -1823,7 +1823,7 @@ Partial Public Class J07011FZ画
             J001141.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001141
         Else
-            J001141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001141.Text))
+            J001141.Text = String.Format("{0:###,###,###,##0}", CDec(J001141.Text))
         End If
 
         J001241.Text = StrConv(J001241.Text, VbStrConv.Narrow)
@@ -1831,7 +1831,7 @@ Partial Public Class J07011FZ画
             J001241.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001241
         Else
-            J001241.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001241.Text))
+            J001241.Text = String.Format("{0:###,###,###,##0}", CDec(J001241.Text))
         End If
 
         J001441.Text = StrConv(J001441.Text, VbStrConv.Narrow)
@@ -1839,7 +1839,7 @@ Partial Public Class J07011FZ画
             J001441.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001441
         Else
-            J001441.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001441.Text))
+            J001441.Text = String.Format("{0:###,###,###,##0}", CDec(J001441.Text))
         End If
 
         J001541.Text = StrConv(J001541.Text, VbStrConv.Narrow)
@@ -1847,7 +1847,7 @@ Partial Public Class J07011FZ画
             J001541.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001541
         Else
-            J001541.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001541.Text))
+            J001541.Text = String.Format("{0:###,###,###,##0}", CDec(J001541.Text))
         End If
 
         J001142.Text = StrConv(J001142.Text, VbStrConv.Narrow)
@@ -1855,7 +1855,7 @@ Partial Public Class J07011FZ画
             J001142.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001142
         Else
-            J001142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001142.Text))
+            J001142.Text = String.Format("{0:###,###,###,##0}", CDec(J001142.Text))
         End If
 
         J001242.Text = StrConv(J001242.Text, VbStrConv.Narrow)
@@ -1863,7 +1863,7 @@ Partial Public Class J07011FZ画
             J001242.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001242
         Else
-            J001242.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001242.Text))
+            J001242.Text = String.Format("{0:###,###,###,##0}", CDec(J001242.Text))
         End If
 
         J001442.Text = StrConv(J001442.Text, VbStrConv.Narrow)
@@ -1871,7 +1871,7 @@ Partial Public Class J07011FZ画
             J001442.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001442
         Else
-            J001442.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001442.Text))
+            J001442.Text = String.Format("{0:###,###,###,##0}", CDec(J001442.Text))
         End If
 
         J001542.Text = StrConv(J001542.Text, VbStrConv.Narrow)
@@ -1879,7 +1879,7 @@ Partial Public Class J07011FZ画
             J001542.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001542
         Else
-            J001542.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001542.Text))
+            J001542.Text = String.Format("{0:###,###,###,##0}", CDec(J001542.Text))
         End If
 
         J001143.Text = StrConv(J001143.Text, VbStrConv.Narrow)
@@ -1887,7 +1887,7 @@ Partial Public Class J07011FZ画
             J001143.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001143
         Else
-            J001143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001143.Text))
+            J001143.Text = String.Format("{0:###,###,###,##0}", CDec(J001143.Text))
         End If
 
         J001243.Text = StrConv(J001243.Text, VbStrConv.Narrow)
@@ -1895,7 +1895,7 @@ Partial Public Class J07011FZ画
             J001243.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001243
         Else
-            J001243.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001243.Text))
+            J001243.Text = String.Format("{0:###,###,###,##0}", CDec(J001243.Text))
         End If
 
         J001443.Text = StrConv(J001443.Text, VbStrConv.Narrow)
@@ -1903,7 +1903,7 @@ Partial Public Class J07011FZ画
             J001443.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001443
         Else
-            J001443.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001443.Text))
+            J001443.Text = String.Format("{0:###,###,###,##0}", CDec(J001443.Text))
         End If
 
         J001543.Text = StrConv(J001543.Text, VbStrConv.Narrow)
@@ -1911,7 +1911,7 @@ Partial Public Class J07011FZ画
             J001543.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001543
         Else
-            J001543.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001543.Text))
+            J001543.Text = String.Format("{0:###,###,###,##0}", CDec(J001543.Text))
         End If
 
         J001144.Text = StrConv(J001144.Text, VbStrConv.Narrow)
@@ -1919,7 +1919,7 @@ Partial Public Class J07011FZ画
             J001144.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001144
         Else
-            J001144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001144.Text))
+            J001144.Text = String.Format("{0:###,###,###,##0}", CDec(J001144.Text))
         End If
 
         J001244.Text = StrConv(J001244.Text, VbStrConv.Narrow)
@@ -1927,7 +1927,7 @@ Partial Public Class J07011FZ画
             J001244.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001244
         Else
-            J001244.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001244.Text))
+            J001244.Text = String.Format("{0:###,###,###,##0}", CDec(J001244.Text))
         End If
 
         J001444.Text = StrConv(J001444.Text, VbStrConv.Narrow)
@@ -1935,7 +1935,7 @@ Partial Public Class J07011FZ画
             J001444.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001444
         Else
-            J001444.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001444.Text))
+            J001444.Text = String.Format("{0:###,###,###,##0}", CDec(J001444.Text))
         End If
 
         J001544.Text = StrConv(J001544.Text, VbStrConv.Narrow)
@@ -1943,7 +1943,7 @@ Partial Public Class J07011FZ画
             J001544.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001544
         Else
-            J001544.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001544.Text))
+            J001544.Text = String.Format("{0:###,###,###,##0}", CDec(J001544.Text))
         End If
 
         J001145.Text = StrConv(J001145.Text, VbStrConv.Narrow)
@@ -1951,7 +1951,7 @@ Partial Public Class J07011FZ画
             J001145.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001145
         Else
-            J001145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001145.Text))
+            J001145.Text = String.Format("{0:###,###,###,##0}", CDec(J001145.Text))
         End If
 
         J001245.Text = StrConv(J001245.Text, VbStrConv.Narrow)
@@ -1959,7 +1959,7 @@ Partial Public Class J07011FZ画
             J001245.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001245
         Else
-            J001245.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001245.Text))
+            J001245.Text = String.Format("{0:###,###,###,##0}", CDec(J001245.Text))
         End If
 
         J001445.Text = StrConv(J001445.Text, VbStrConv.Narrow)
@@ -1967,7 +1967,7 @@ Partial Public Class J07011FZ画
             J001445.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001445
         Else
-            J001445.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001445.Text))
+            J001445.Text = String.Format("{0:###,###,###,##0}", CDec(J001445.Text))
         End If
 
         J001545.Text = StrConv(J001545.Text, VbStrConv.Narrow)
@@ -1975,7 +1975,7 @@ Partial Public Class J07011FZ画
             J001545.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001545
         Else
-            J001545.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001545.Text))
+            J001545.Text = String.Format("{0:###,###,###,##0}", CDec(J001545.Text))
         End If
 
         J001146.Text = StrConv(J001146.Text, VbStrConv.Narrow)
@@ -1983,7 +1983,7 @@ Partial Public Class J07011FZ画
             J001146.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001146
         Else
-            J001146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001146.Text))
+            J001146.Text = String.Format("{0:###,###,###,##0}", CDec(J001146.Text))
         End If
 
         J001246.Text = StrConv(J001246.Text, VbStrConv.Narrow)
@@ -1991,7 +1991,7 @@ Partial Public Class J07011FZ画
             J001246.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001246
         Else
-            J001246.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001246.Text))
+            J001246.Text = String.Format("{0:###,###,###,##0}", CDec(J001246.Text))
         End If
 
         J001446.Text = StrConv(J001446.Text, VbStrConv.Narrow)
@@ -1999,7 +1999,7 @@ Partial Public Class J07011FZ画
             J001446.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001446
         Else
-            J001446.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001446.Text))
+            J001446.Text = String.Format("{0:###,###,###,##0}", CDec(J001446.Text))
         End If
 
         J001546.Text = StrConv(J001546.Text, VbStrConv.Narrow)
@@ -2007,7 +2007,7 @@ Partial Public Class J07011FZ画
             J001546.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001546
         Else
-            J001546.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001546.Text))
+            J001546.Text = String.Format("{0:###,###,###,##0}", CDec(J001546.Text))
         End If
 
         J001147.Text = StrConv(J001147.Text, VbStrConv.Narrow)
@@ -2015,7 +2015,7 @@ Partial Public Class J07011FZ画
             J001147.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001147
         Else
-            J001147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001147.Text))
+            J001147.Text = String.Format("{0:###,###,###,##0}", CDec(J001147.Text))
         End If
 
         J001247.Text = StrConv(J001247.Text, VbStrConv.Narrow)
@@ -2023,7 +2023,7 @@ Partial Public Class J07011FZ画
             J001247.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001247
         Else
-            J001247.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001247.Text))
+            J001247.Text = String.Format("{0:###,###,###,##0}", CDec(J001247.Text))
         End If
 
         J001447.Text = StrConv(J001447.Text, VbStrConv.Narrow)
@@ -2031,7 +2031,7 @@ Partial Public Class J07011FZ画
             J001447.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001447
         Else
-            J001447.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001447.Text))
+            J001447.Text = String.Format("{0:###,###,###,##0}", CDec(J001447.Text))
         End If
 
         J001547.Text = StrConv(J001547.Text, VbStrConv.Narrow)
@@ -2039,7 +2039,7 @@ Partial Public Class J07011FZ画
             J001547.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001547
         Else
-            J001547.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001547.Text))
+            J001547.Text = String.Format("{0:###,###,###,##0}", CDec(J001547.Text))
         End If
 
         J001148.Text = StrConv(J001148.Text, VbStrConv.Narrow)
@@ -2047,7 +2047,7 @@ Partial Public Class J07011FZ画
             J001148.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001148
         Else
-            J001148.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001148.Text))
+            J001148.Text = String.Format("{0:###,###,###,##0}", CDec(J001148.Text))
         End If
 
         J001248.Text = StrConv(J001248.Text, VbStrConv.Narrow)
@@ -2055,7 +2055,7 @@ Partial Public Class J07011FZ画
             J001248.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001248
         Else
-            J001248.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001248.Text))
+            J001248.Text = String.Format("{0:###,###,###,##0}", CDec(J001248.Text))
         End If
 
         J001448.Text = StrConv(J001448.Text, VbStrConv.Narrow)
@@ -2063,7 +2063,7 @@ Partial Public Class J07011FZ画
             J001448.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001448
         Else
-            J001448.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001448.Text))
+            J001448.Text = String.Format("{0:###,###,###,##0}", CDec(J001448.Text))
         End If
 
         J001548.Text = StrConv(J001548.Text, VbStrConv.Narrow)
@@ -2071,7 +2071,7 @@ Partial Public Class J07011FZ画
             J001548.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001548
         Else
-            J001548.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001548.Text))
+            J001548.Text = String.Format("{0:###,###,###,##0}", CDec(J001548.Text))
         End If
 
         J001149.Text = StrConv(J001149.Text, VbStrConv.Narrow)
@@ -2079,7 +2079,7 @@ Partial Public Class J07011FZ画
             J001149.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001149
         Else
-            J001149.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001149.Text))
+            J001149.Text = String.Format("{0:###,###,###,##0}", CDec(J001149.Text))
         End If
 
         J001249.Text = StrConv(J001249.Text, VbStrConv.Narrow)
@@ -2087,7 +2087,7 @@ Partial Public Class J07011FZ画
             J001249.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001249
         Else
-            J001249.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001249.Text))
+            J001249.Text = String.Format("{0:###,###,###,##0}", CDec(J001249.Text))
         End If
 
         J001449.Text = StrConv(J001449.Text, VbStrConv.Narrow)
@@ -2095,7 +2095,7 @@ Partial Public Class J07011FZ画
             J001449.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001449
         Else
-            J001449.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001449.Text))
+            J001449.Text = String.Format("{0:###,###,###,##0}", CDec(J001449.Text))
         End If
 
         J001549.Text = StrConv(J001549.Text, VbStrConv.Narrow)
@@ -2103,7 +2103,7 @@ Partial Public Class J07011FZ画
             J001549.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001549
         Else
-            J001549.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001549.Text))
+            J001549.Text = String.Format("{0:###,###,###,##0}", CDec(J001549.Text))
         End If
 
         ' Suffix 50 starts here, at field 257 of 300 (180 + 19 × 4 + 1).
@@ -2112,7 +2112,7 @@ Partial Public Class J07011FZ画
             J001150.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001150
         Else
-            J001150.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001150.Text))
+            J001150.Text = String.Format("{0:###,###,###,##0}", CDec(J001150.Text))
         End If
 
         J001250.Text = StrConv(J001250.Text, VbStrConv.Narrow)
@@ -2120,7 +2120,7 @@ Partial Public Class J07011FZ画
             J001250.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001250
         Else
-            J001250.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001250.Text))
+            J001250.Text = String.Format("{0:###,###,###,##0}", CDec(J001250.Text))
         End If
 
         J001450.Text = StrConv(J001450.Text, VbStrConv.Narrow)
@@ -2128,7 +2128,7 @@ Partial Public Class J07011FZ画
             J001450.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001450
         Else
-            J001450.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001450.Text))
+            J001450.Text = String.Format("{0:###,###,###,##0}", CDec(J001450.Text))
         End If
 
         J001550.Text = StrConv(J001550.Text, VbStrConv.Narrow)
@@ -2136,7 +2136,7 @@ Partial Public Class J07011FZ画
             J001550.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001550
         Else
-            J001550.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001550.Text))
+            J001550.Text = String.Format("{0:###,###,###,##0}", CDec(J001550.Text))
         End If
 
         J001151.Text = StrConv(J001151.Text, VbStrConv.Narrow)
@@ -2144,7 +2144,7 @@ Partial Public Class J07011FZ画
             J001151.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001151
         Else
-            J001151.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001151.Text))
+            J001151.Text = String.Format("{0:###,###,###,##0}", CDec(J001151.Text))
         End If
 
         J001251.Text = StrConv(J001251.Text, VbStrConv.Narrow)
@@ -2152,7 +2152,7 @@ Partial Public Class J07011FZ画
             J001251.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001251
         Else
-            J001251.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001251.Text))
+            J001251.Text = String.Format("{0:###,###,###,##0}", CDec(J001251.Text))
         End If
 
         J001451.Text = StrConv(J001451.Text, VbStrConv.Narrow)
@@ -2160,7 +2160,7 @@ Partial Public Class J07011FZ画
             J001451.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001451
         Else
-            J001451.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001451.Text))
+            J001451.Text = String.Format("{0:###,###,###,##0}", CDec(J001451.Text))
         End If
 
         J001551.Text = StrConv(J001551.Text, VbStrConv.Narrow)
@@ -2168,7 +2168,7 @@ Partial Public Class J07011FZ画
             J001551.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001551
         Else
-            J001551.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001551.Text))
+            J001551.Text = String.Format("{0:###,###,###,##0}", CDec(J001551.Text))
         End If
 
         J001152.Text = StrConv(J001152.Text, VbStrConv.Narrow)
@@ -2176,7 +2176,7 @@ Partial Public Class J07011FZ画
             J001152.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001152
         Else
-            J001152.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001152.Text))
+            J001152.Text = String.Format("{0:###,###,###,##0}", CDec(J001152.Text))
         End If
 
         J001252.Text = StrConv(J001252.Text, VbStrConv.Narrow)
@@ -2184,7 +2184,7 @@ Partial Public Class J07011FZ画
             J001252.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001252
         Else
-            J001252.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001252.Text))
+            J001252.Text = String.Format("{0:###,###,###,##0}", CDec(J001252.Text))
         End If
 
         J001452.Text = StrConv(J001452.Text, VbStrConv.Narrow)
@@ -2192,7 +2192,7 @@ Partial Public Class J07011FZ画
             J001452.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001452
         Else
-            J001452.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001452.Text))
+            J001452.Text = String.Format("{0:###,###,###,##0}", CDec(J001452.Text))
         End If
 
         J001552.Text = StrConv(J001552.Text, VbStrConv.Narrow)
@@ -2200,7 +2200,7 @@ Partial Public Class J07011FZ画
             J001552.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001552
         Else
-            J001552.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001552.Text))
+            J001552.Text = String.Format("{0:###,###,###,##0}", CDec(J001552.Text))
         End If
 
         J001153.Text = StrConv(J001153.Text, VbStrConv.Narrow)
@@ -2208,7 +2208,7 @@ Partial Public Class J07011FZ画
             J001153.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001153
         Else
-            J001153.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001153.Text))
+            J001153.Text = String.Format("{0:###,###,###,##0}", CDec(J001153.Text))
         End If
 
         J001253.Text = StrConv(J001253.Text, VbStrConv.Narrow)
@@ -2216,7 +2216,7 @@ Partial Public Class J07011FZ画
             J001253.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001253
         Else
-            J001253.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001253.Text))
+            J001253.Text = String.Format("{0:###,###,###,##0}", CDec(J001253.Text))
         End If
 
         J001453.Text = StrConv(J001453.Text, VbStrConv.Narrow)
@@ -2224,7 +2224,7 @@ Partial Public Class J07011FZ画
             J001453.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001453
         Else
-            J001453.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001453.Text))
+            J001453.Text = String.Format("{0:###,###,###,##0}", CDec(J001453.Text))
         End If
 
         J001553.Text = StrConv(J001553.Text, VbStrConv.Narrow)
@@ -2232,7 +2232,7 @@ Partial Public Class J07011FZ画
             J001553.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001553
         Else
-            J001553.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001553.Text))
+            J001553.Text = String.Format("{0:###,###,###,##0}", CDec(J001553.Text))
         End If
 
         J001154.Text = StrConv(J001154.Text, VbStrConv.Narrow)
@@ -2240,7 +2240,7 @@ Partial Public Class J07011FZ画
             J001154.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001154
         Else
-            J001154.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001154.Text))
+            J001154.Text = String.Format("{0:###,###,###,##0}", CDec(J001154.Text))
         End If
 
         J001254.Text = StrConv(J001254.Text, VbStrConv.Narrow)
@@ -2248,7 +2248,7 @@ Partial Public Class J07011FZ画
             J001254.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001254
         Else
-            J001254.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001254.Text))
+            J001254.Text = String.Format("{0:###,###,###,##0}", CDec(J001254.Text))
         End If
 
         J001454.Text = StrConv(J001454.Text, VbStrConv.Narrow)
@@ -2256,7 +2256,7 @@ Partial Public Class J07011FZ画
             J001454.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001454
         Else
-            J001454.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001454.Text))
+            J001454.Text = String.Format("{0:###,###,###,##0}", CDec(J001454.Text))
         End If
 
         J001554.Text = StrConv(J001554.Text, VbStrConv.Narrow)
@@ -2264,7 +2264,7 @@ Partial Public Class J07011FZ画
             J001554.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001554
         Else
-            J001554.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001554.Text))
+            J001554.Text = String.Format("{0:###,###,###,##0}", CDec(J001554.Text))
         End If
 
         J001155.Text = StrConv(J001155.Text, VbStrConv.Narrow)
@@ -2272,7 +2272,7 @@ Partial Public Class J07011FZ画
             J001155.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001155
         Else
-            J001155.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001155.Text))
+            J001155.Text = String.Format("{0:###,###,###,##0}", CDec(J001155.Text))
         End If
 
         J001255.Text = StrConv(J001255.Text, VbStrConv.Narrow)
@@ -2280,7 +2280,7 @@ Partial Public Class J07011FZ画
             J001255.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001255
         Else
-            J001255.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001255.Text))
+            J001255.Text = String.Format("{0:###,###,###,##0}", CDec(J001255.Text))
         End If
 
         J001455.Text = StrConv(J001455.Text, VbStrConv.Narrow)
@@ -2288,7 +2288,7 @@ Partial Public Class J07011FZ画
             J001455.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001455
         Else
-            J001455.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001455.Text))
+            J001455.Text = String.Format("{0:###,###,###,##0}", CDec(J001455.Text))
         End If
 
         J001555.Text = StrConv(J001555.Text, VbStrConv.Narrow)
@@ -2296,7 +2296,7 @@ Partial Public Class J07011FZ画
             J001555.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001555
         Else
-            J001555.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001555.Text))
+            J001555.Text = String.Format("{0:###,###,###,##0}", CDec(J001555.Text))
         End If
 
         J001156.Text = StrConv(J001156.Text, VbStrConv.Narrow)
@@ -2304,7 +2304,7 @@ Partial Public Class J07011FZ画
             J001156.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001156
         Else
-            J001156.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001156.Text))
+            J001156.Text = String.Format("{0:###,###,###,##0}", CDec(J001156.Text))
         End If
 
         J001256.Text = StrConv(J001256.Text, VbStrConv.Narrow)
@@ -2312,7 +2312,7 @@ Partial Public Class J07011FZ画
             J001256.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001256
         Else
-            J001256.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001256.Text))
+            J001256.Text = String.Format("{0:###,###,###,##0}", CDec(J001256.Text))
         End If
 
         J001456.Text = StrConv(J001456.Text, VbStrConv.Narrow)
@@ -2320,7 +2320,7 @@ Partial Public Class J07011FZ画
             J001456.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001456
         Else
-            J001456.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001456.Text))
+            J001456.Text = String.Format("{0:###,###,###,##0}", CDec(J001456.Text))
         End If
 
         J001556.Text = StrConv(J001556.Text, VbStrConv.Narrow)
@@ -2328,7 +2328,7 @@ Partial Public Class J07011FZ画
             J001556.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001556
         Else
-            J001556.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001556.Text))
+            J001556.Text = String.Format("{0:###,###,###,##0}", CDec(J001556.Text))
         End If
 
         J001157.Text = StrConv(J001157.Text, VbStrConv.Narrow)
@@ -2336,7 +2336,7 @@ Partial Public Class J07011FZ画
             J001157.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001157
         Else
-            J001157.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001157.Text))
+            J001157.Text = String.Format("{0:###,###,###,##0}", CDec(J001157.Text))
         End If
 
         J001257.Text = StrConv(J001257.Text, VbStrConv.Narrow)
@@ -2344,7 +2344,7 @@ Partial Public Class J07011FZ画
             J001257.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001257
         Else
-            J001257.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001257.Text))
+            J001257.Text = String.Format("{0:###,###,###,##0}", CDec(J001257.Text))
         End If
 
         J001457.Text = StrConv(J001457.Text, VbStrConv.Narrow)
@@ -2352,7 +2352,7 @@ Partial Public Class J07011FZ画
             J001457.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001457
         Else
-            J001457.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001457.Text))
+            J001457.Text = String.Format("{0:###,###,###,##0}", CDec(J001457.Text))
         End If
 
         J001557.Text = StrConv(J001557.Text, VbStrConv.Narrow)
@@ -2360,7 +2360,7 @@ Partial Public Class J07011FZ画
             J001557.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001557
         Else
-            J001557.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001557.Text))
+            J001557.Text = String.Format("{0:###,###,###,##0}", CDec(J001557.Text))
         End If
 
         J001158.Text = StrConv(J001158.Text, VbStrConv.Narrow)
@@ -2368,7 +2368,7 @@ Partial Public Class J07011FZ画
             J001158.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001158
         Else
-            J001158.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001158.Text))
+            J001158.Text = String.Format("{0:###,###,###,##0}", CDec(J001158.Text))
         End If
 
         J001258.Text = StrConv(J001258.Text, VbStrConv.Narrow)
@@ -2376,7 +2376,7 @@ Partial Public Class J07011FZ画
             J001258.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001258
         Else
-            J001258.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001258.Text))
+            J001258.Text = String.Format("{0:###,###,###,##0}", CDec(J001258.Text))
         End If
 
         J001458.Text = StrConv(J001458.Text, VbStrConv.Narrow)
@@ -2384,7 +2384,7 @@ Partial Public Class J07011FZ画
             J001458.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001458
         Else
-            J001458.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001458.Text))
+            J001458.Text = String.Format("{0:###,###,###,##0}", CDec(J001458.Text))
         End If
 
         J001558.Text = StrConv(J001558.Text, VbStrConv.Narrow)
@@ -2392,7 +2392,7 @@ Partial Public Class J07011FZ画
             J001558.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001558
         Else
-            J001558.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001558.Text))
+            J001558.Text = String.Format("{0:###,###,###,##0}", CDec(J001558.Text))
         End If
 
         J001159.Text = StrConv(J001159.Text, VbStrConv.Narrow)
@@ -2400,7 +2400,7 @@ Partial Public Class J07011FZ画
             J001159.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001159
         Else
-            J001159.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001159.Text))
+            J001159.Text = String.Format("{0:###,###,###,##0}", CDec(J001159.Text))
         End If
 
         J001259.Text = StrConv(J001259.Text, VbStrConv.Narrow)
@@ -2408,7 +2408,7 @@ Partial Public Class J07011FZ画
             J001259.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001259
         Else
-            J001259.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001259.Text))
+            J001259.Text = String.Format("{0:###,###,###,##0}", CDec(J001259.Text))
         End If
 
         J001459.Text = StrConv(J001459.Text, VbStrConv.Narrow)
@@ -2416,7 +2416,7 @@ Partial Public Class J07011FZ画
             J001459.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001459
         Else
-            J001459.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001459.Text))
+            J001459.Text = String.Format("{0:###,###,###,##0}", CDec(J001459.Text))
         End If
 
         J001559.Text = StrConv(J001559.Text, VbStrConv.Narrow)
@@ -2424,7 +2424,7 @@ Partial Public Class J07011FZ画
             J001559.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001559
         Else
-            J001559.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001559.Text))
+            J001559.Text = String.Format("{0:###,###,###,##0}", CDec(J001559.Text))
         End If
 
         ' Suffix 60 is the last suffix, covering fields 297 to 300. The total is 30 × 6 + 30 × 4 =
@@ -2434,7 +2434,7 @@ Partial Public Class J07011FZ画
             J001160.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001160
         Else
-            J001160.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001160.Text))
+            J001160.Text = String.Format("{0:###,###,###,##0}", CDec(J001160.Text))
         End If
 
         J001260.Text = StrConv(J001260.Text, VbStrConv.Narrow)
@@ -2442,7 +2442,7 @@ Partial Public Class J07011FZ画
             J001260.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001260
         Else
-            J001260.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001260.Text))
+            J001260.Text = String.Format("{0:###,###,###,##0}", CDec(J001260.Text))
         End If
 
         J001460.Text = StrConv(J001460.Text, VbStrConv.Narrow)
@@ -2450,7 +2450,7 @@ Partial Public Class J07011FZ画
             J001460.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001460
         Else
-            J001460.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001460.Text))
+            J001460.Text = String.Format("{0:###,###,###,##0}", CDec(J001460.Text))
         End If
 
         J001560.Text = StrConv(J001560.Text, VbStrConv.Narrow)
@@ -2458,7 +2458,7 @@ Partial Public Class J07011FZ画
             J001560.Text = 0
             If hasError = False Then hasError = True : NextCltrl = J001560
         Else
-            J001560.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001560.Text))
+            J001560.Text = String.Format("{0:###,###,###,##0}", CDec(J001560.Text))
         End If
 
         ' Every field has already been rewritten at this point. Valid ones carry separators and

@@ -53,7 +53,7 @@ Partial Public Class J07011F画
             ' "-5000" becomes "-5,000". Digits beyond the twelve placeholders are still shown and
             ' grouped. Both the parse and the format use the current culture, so the separator
             ' written here is the one Decimal.Parse accepts on the next pass.
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
         ' Within one suffix the boxes are checked in the order J0011, J0012, J0161, J0014, J0015,
         ' J0016. A failure here gets focus only if J001101 passed.
@@ -68,7 +68,7 @@ Partial Public Class J07011F画
         Else
             ' Same formatting as above. The result must stay parseable by Decimal.Parse, because
             ' this text is checked again on the next save.
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         ' The J0161 boxes exist only for suffixes 01 to 30. From suffix 31 on, each row skips this
         ' step.
@@ -83,7 +83,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016101
             End If
         Else
-            J016101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016101.Text))
+            J016101.Text = String.Format("{0:###,###,###,##0}", CDec(J016101.Text))
         End If
         ' Each box repeats the same narrow, test, then reset-or-format steps. Any box added to the
         ' screen needs its own block, placed where it should rank in the focus order.
@@ -96,7 +96,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, 8)
 
@@ -107,7 +107,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         ' J0016 is the last box checked for each suffix from 01 to 30.
         J001601.Text = StrConv(J001601.Text, 8)
@@ -119,7 +119,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
         ' Suffix 02 is checked only after all six boxes of suffix 01. A bad box here gets focus
         ' only when every suffix-01 box passed. Every later suffix follows this same rule.
@@ -136,7 +136,7 @@ Partial Public Class J07011F画
         Else
             ' Formatting an already formatted value gives the same text back. For example,
             ' "12,000" parses to 12000 and is written back as "12,000".
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, 8)
 
@@ -147,7 +147,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         ' This is the J0161 box for suffix 02. It is checked between J001202 and J001402, so it
         ' ranks ahead of both of those for focus.
@@ -160,7 +160,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016102
             End If
         Else
-            J016102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016102.Text))
+            J016102.Text = String.Format("{0:###,###,###,##0}", CDec(J016102.Text))
         End If
         J001402.Text = StrConv(J001402.Text, 8)
 
@@ -171,7 +171,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, 8)
 
@@ -182,7 +182,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001602.Text = StrConv(J001602.Text, 8)
 
@@ -193,7 +193,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
         J001103.Text = StrConv(J001103.Text, 8)
 
@@ -204,7 +204,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, 8)
 
@@ -215,7 +215,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J016103.Text = StrConv(J016103.Text, 8)
 
@@ -226,7 +226,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016103
             End If
         Else
-            J016103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016103.Text))
+            J016103.Text = String.Format("{0:###,###,###,##0}", CDec(J016103.Text))
         End If
         J001403.Text = StrConv(J001403.Text, 8)
 
@@ -237,7 +237,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, 8)
 
@@ -248,7 +248,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001603.Text = StrConv(J001603.Text, 8)
 
@@ -259,7 +259,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
         J001104.Text = StrConv(J001104.Text, 8)
 
@@ -270,7 +270,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, 8)
 
@@ -281,7 +281,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J016104.Text = StrConv(J016104.Text, 8)
 
@@ -292,7 +292,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016104
             End If
         Else
-            J016104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016104.Text))
+            J016104.Text = String.Format("{0:###,###,###,##0}", CDec(J016104.Text))
         End If
         J001404.Text = StrConv(J001404.Text, 8)
 
@@ -303,7 +303,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, 8)
 
@@ -314,7 +314,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001604.Text = StrConv(J001604.Text, 8)
 
@@ -325,7 +325,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
         J001105.Text = StrConv(J001105.Text, 8)
 
@@ -336,7 +336,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, 8)
 
@@ -347,7 +347,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J016105.Text = StrConv(J016105.Text, 8)
 
@@ -358,7 +358,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016105
             End If
         Else
-            J016105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016105.Text))
+            J016105.Text = String.Format("{0:###,###,###,##0}", CDec(J016105.Text))
         End If
         J001405.Text = StrConv(J001405.Text, 8)
 
@@ -369,7 +369,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, 8)
 
@@ -380,7 +380,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001605.Text = StrConv(J001605.Text, 8)
 
@@ -391,7 +391,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
         J001106.Text = StrConv(J001106.Text, 8)
 
@@ -402,7 +402,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, 8)
 
@@ -413,7 +413,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J016106.Text = StrConv(J016106.Text, 8)
 
@@ -424,7 +424,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016106
             End If
         Else
-            J016106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016106.Text))
+            J016106.Text = String.Format("{0:###,###,###,##0}", CDec(J016106.Text))
         End If
         J001406.Text = StrConv(J001406.Text, 8)
 
@@ -435,7 +435,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, 8)
 
@@ -446,7 +446,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001606.Text = StrConv(J001606.Text, 8)
 
@@ -457,7 +457,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
         J001107.Text = StrConv(J001107.Text, 8)
 
@@ -468,7 +468,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, 8)
 
@@ -479,7 +479,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J016107.Text = StrConv(J016107.Text, 8)
 
@@ -490,7 +490,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016107
             End If
         Else
-            J016107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016107.Text))
+            J016107.Text = String.Format("{0:###,###,###,##0}", CDec(J016107.Text))
         End If
         J001407.Text = StrConv(J001407.Text, 8)
 
@@ -501,7 +501,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, 8)
 
@@ -512,7 +512,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001607.Text = StrConv(J001607.Text, 8)
 
@@ -523,7 +523,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
         J001108.Text = StrConv(J001108.Text, 8)
 
@@ -534,7 +534,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, 8)
 
@@ -545,7 +545,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J016108.Text = StrConv(J016108.Text, 8)
 
@@ -556,7 +556,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016108
             End If
         Else
-            J016108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016108.Text))
+            J016108.Text = String.Format("{0:###,###,###,##0}", CDec(J016108.Text))
         End If
         J001408.Text = StrConv(J001408.Text, 8)
 
@@ -567,7 +567,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, 8)
 
@@ -578,7 +578,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001608.Text = StrConv(J001608.Text, 8)
 
@@ -589,7 +589,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
         J001109.Text = StrConv(J001109.Text, 8)
 
@@ -600,7 +600,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, 8)
 
@@ -611,7 +611,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J016109.Text = StrConv(J016109.Text, 8)
 
@@ -622,7 +622,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016109
             End If
         Else
-            J016109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016109.Text))
+            J016109.Text = String.Format("{0:###,###,###,##0}", CDec(J016109.Text))
         End If
         J001409.Text = StrConv(J001409.Text, 8)
 
@@ -633,7 +633,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, 8)
 
@@ -644,7 +644,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         J001609.Text = StrConv(J001609.Text, 8)
 
@@ -655,7 +655,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
         J001110.Text = StrConv(J001110.Text, 8)
 
@@ -666,7 +666,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, 8)
 
@@ -677,7 +677,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J016110.Text = StrConv(J016110.Text, 8)
 
@@ -688,7 +688,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016110
             End If
         Else
-            J016110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016110.Text))
+            J016110.Text = String.Format("{0:###,###,###,##0}", CDec(J016110.Text))
         End If
         J001410.Text = StrConv(J001410.Text, 8)
 
@@ -699,7 +699,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, 8)
 
@@ -710,7 +710,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, 8)
 
@@ -721,7 +721,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
         J001111.Text = StrConv(J001111.Text, 8)
 
@@ -732,7 +732,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, 8)
 
@@ -743,7 +743,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J016111.Text = StrConv(J016111.Text, 8)
 
@@ -754,7 +754,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016111
             End If
         Else
-            J016111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016111.Text))
+            J016111.Text = String.Format("{0:###,###,###,##0}", CDec(J016111.Text))
         End If
         J001411.Text = StrConv(J001411.Text, 8)
 
@@ -765,7 +765,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, 8)
 
@@ -776,7 +776,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, 8)
 
@@ -787,7 +787,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
         J001112.Text = StrConv(J001112.Text, 8)
 
@@ -798,7 +798,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, 8)
 
@@ -809,7 +809,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J016112.Text = StrConv(J016112.Text, 8)
 
@@ -820,7 +820,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016112
             End If
         Else
-            J016112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016112.Text))
+            J016112.Text = String.Format("{0:###,###,###,##0}", CDec(J016112.Text))
         End If
         J001412.Text = StrConv(J001412.Text, 8)
 
@@ -831,7 +831,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, 8)
 
@@ -842,7 +842,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, 8)
 
@@ -853,7 +853,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
         J001113.Text = StrConv(J001113.Text, 8)
 
@@ -864,7 +864,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, 8)
 
@@ -875,7 +875,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J016113.Text = StrConv(J016113.Text, 8)
 
@@ -886,7 +886,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016113
             End If
         Else
-            J016113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016113.Text))
+            J016113.Text = String.Format("{0:###,###,###,##0}", CDec(J016113.Text))
         End If
         J001413.Text = StrConv(J001413.Text, 8)
 
@@ -897,7 +897,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, 8)
 
@@ -908,7 +908,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, 8)
 
@@ -919,7 +919,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
         J001114.Text = StrConv(J001114.Text, 8)
 
@@ -930,7 +930,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, 8)
 
@@ -941,7 +941,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J016114.Text = StrConv(J016114.Text, 8)
 
@@ -952,7 +952,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016114
             End If
         Else
-            J016114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016114.Text))
+            J016114.Text = String.Format("{0:###,###,###,##0}", CDec(J016114.Text))
         End If
         J001414.Text = StrConv(J001414.Text, 8)
 
@@ -963,7 +963,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, 8)
 
@@ -974,7 +974,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, 8)
 
@@ -985,7 +985,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
         J001115.Text = StrConv(J001115.Text, 8)
 
@@ -996,7 +996,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, 8)
 
@@ -1007,7 +1007,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J016115.Text = StrConv(J016115.Text, 8)
 
@@ -1018,7 +1018,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016115
             End If
         Else
-            J016115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016115.Text))
+            J016115.Text = String.Format("{0:###,###,###,##0}", CDec(J016115.Text))
         End If
         J001415.Text = StrConv(J001415.Text, 8)
 
@@ -1029,7 +1029,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, 8)
 
@@ -1040,7 +1040,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001615.Text = StrConv(J001615.Text, 8)
 
@@ -1051,7 +1051,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
         J001116.Text = StrConv(J001116.Text, 8)
 
@@ -1062,7 +1062,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, 8)
 
@@ -1073,7 +1073,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J016116.Text = StrConv(J016116.Text, 8)
 
@@ -1084,7 +1084,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016116
             End If
         Else
-            J016116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016116.Text))
+            J016116.Text = String.Format("{0:###,###,###,##0}", CDec(J016116.Text))
         End If
         J001416.Text = StrConv(J001416.Text, 8)
 
@@ -1095,7 +1095,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, 8)
 
@@ -1106,7 +1106,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001616.Text = StrConv(J001616.Text, 8)
 
@@ -1117,7 +1117,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
         J001117.Text = StrConv(J001117.Text, 8)
 
@@ -1128,7 +1128,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, 8)
 
@@ -1139,7 +1139,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J016117.Text = StrConv(J016117.Text, 8)
 
@@ -1150,7 +1150,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016117
             End If
         Else
-            J016117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016117.Text))
+            J016117.Text = String.Format("{0:###,###,###,##0}", CDec(J016117.Text))
         End If
         J001417.Text = StrConv(J001417.Text, 8)
 
@@ -1161,7 +1161,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, 8)
 
@@ -1172,7 +1172,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001617.Text = StrConv(J001617.Text, 8)
 
@@ -1183,7 +1183,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
         J001118.Text = StrConv(J001118.Text, 8)
 
@@ -1194,7 +1194,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, 8)
 
@@ -1205,7 +1205,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J016118.Text = StrConv(J016118.Text, 8)
 
@@ -1216,7 +1216,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016118
             End If
         Else
-            J016118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016118.Text))
+            J016118.Text = String.Format("{0:###,###,###,##0}", CDec(J016118.Text))
         End If
         J001418.Text = StrConv(J001418.Text, 8)
 
@@ -1227,7 +1227,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, 8)
 
@@ -1238,7 +1238,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001618.Text = StrConv(J001618.Text, 8)
 
@@ -1249,7 +1249,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
         J001119.Text = StrConv(J001119.Text, 8)
 
@@ -1260,7 +1260,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, 8)
 
@@ -1271,7 +1271,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J016119.Text = StrConv(J016119.Text, 8)
 
@@ -1282,7 +1282,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016119
             End If
         Else
-            J016119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016119.Text))
+            J016119.Text = String.Format("{0:###,###,###,##0}", CDec(J016119.Text))
         End If
         J001419.Text = StrConv(J001419.Text, 8)
 
@@ -1293,7 +1293,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, 8)
 
@@ -1304,7 +1304,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
         J001619.Text = StrConv(J001619.Text, 8)
 
@@ -1315,7 +1315,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001619
             End If
         Else
-            J001619.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001619.Text))
+            J001619.Text = String.Format("{0:###,###,###,##0}", CDec(J001619.Text))
         End If
         J001120.Text = StrConv(J001120.Text, 8)
 
@@ -1326,7 +1326,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, 8)
 
@@ -1337,7 +1337,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J016120.Text = StrConv(J016120.Text, 8)
 
@@ -1348,7 +1348,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016120
             End If
         Else
-            J016120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016120.Text))
+            J016120.Text = String.Format("{0:###,###,###,##0}", CDec(J016120.Text))
         End If
         J001420.Text = StrConv(J001420.Text, 8)
 
@@ -1359,7 +1359,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, 8)
 
@@ -1370,7 +1370,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         J001620.Text = StrConv(J001620.Text, 8)
 
@@ -1381,7 +1381,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001620
             End If
         Else
-            J001620.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001620.Text))
+            J001620.Text = String.Format("{0:###,###,###,##0}", CDec(J001620.Text))
         End If
         J001121.Text = StrConv(J001121.Text, 8)
 
@@ -1392,7 +1392,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, 8)
 
@@ -1403,7 +1403,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J016121.Text = StrConv(J016121.Text, 8)
 
@@ -1414,7 +1414,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016121
             End If
         Else
-            J016121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016121.Text))
+            J016121.Text = String.Format("{0:###,###,###,##0}", CDec(J016121.Text))
         End If
         J001421.Text = StrConv(J001421.Text, 8)
 
@@ -1425,7 +1425,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, 8)
 
@@ -1436,7 +1436,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         J001621.Text = StrConv(J001621.Text, 8)
 
@@ -1447,7 +1447,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001621
             End If
         Else
-            J001621.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001621.Text))
+            J001621.Text = String.Format("{0:###,###,###,##0}", CDec(J001621.Text))
         End If
         J001122.Text = StrConv(J001122.Text, 8)
 
@@ -1458,7 +1458,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, 8)
 
@@ -1469,7 +1469,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J016122.Text = StrConv(J016122.Text, 8)
 
@@ -1480,7 +1480,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016122
             End If
         Else
-            J016122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016122.Text))
+            J016122.Text = String.Format("{0:###,###,###,##0}", CDec(J016122.Text))
         End If
         J001422.Text = StrConv(J001422.Text, 8)
 
@@ -1491,7 +1491,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, 8)
 
@@ -1502,7 +1502,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         J001622.Text = StrConv(J001622.Text, 8)
 
@@ -1513,7 +1513,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001622
             End If
         Else
-            J001622.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001622.Text))
+            J001622.Text = String.Format("{0:###,###,###,##0}", CDec(J001622.Text))
         End If
         J001123.Text = StrConv(J001123.Text, 8)
 
@@ -1524,7 +1524,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, 8)
 
@@ -1535,7 +1535,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J016123.Text = StrConv(J016123.Text, 8)
 
@@ -1546,7 +1546,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016123
             End If
         Else
-            J016123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016123.Text))
+            J016123.Text = String.Format("{0:###,###,###,##0}", CDec(J016123.Text))
         End If
         J001423.Text = StrConv(J001423.Text, 8)
 
@@ -1557,7 +1557,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, 8)
 
@@ -1568,7 +1568,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         J001623.Text = StrConv(J001623.Text, 8)
 
@@ -1579,7 +1579,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001623
             End If
         Else
-            J001623.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001623.Text))
+            J001623.Text = String.Format("{0:###,###,###,##0}", CDec(J001623.Text))
         End If
         J001124.Text = StrConv(J001124.Text, 8)
 
@@ -1590,7 +1590,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, 8)
 
@@ -1601,7 +1601,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J016124.Text = StrConv(J016124.Text, 8)
 
@@ -1612,7 +1612,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016124
             End If
         Else
-            J016124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016124.Text))
+            J016124.Text = String.Format("{0:###,###,###,##0}", CDec(J016124.Text))
         End If
         J001424.Text = StrConv(J001424.Text, 8)
 
@@ -1623,7 +1623,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, 8)
 
@@ -1634,7 +1634,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         J001624.Text = StrConv(J001624.Text, 8)
 
@@ -1645,7 +1645,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001624
             End If
         Else
-            J001624.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001624.Text))
+            J001624.Text = String.Format("{0:###,###,###,##0}", CDec(J001624.Text))
         End If
         J001125.Text = StrConv(J001125.Text, 8)
 
@@ -1656,7 +1656,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, 8)
 
@@ -1667,7 +1667,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J016125.Text = StrConv(J016125.Text, 8)
 
@@ -1678,7 +1678,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016125
             End If
         Else
-            J016125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016125.Text))
+            J016125.Text = String.Format("{0:###,###,###,##0}", CDec(J016125.Text))
         End If
         J001425.Text = StrConv(J001425.Text, 8)
 
@@ -1689,7 +1689,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, 8)
 
@@ -1700,7 +1700,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         J001625.Text = StrConv(J001625.Text, 8)
 
@@ -1711,7 +1711,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001625
             End If
         Else
-            J001625.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001625.Text))
+            J001625.Text = String.Format("{0:###,###,###,##0}", CDec(J001625.Text))
         End If
         J001126.Text = StrConv(J001126.Text, 8)
 
@@ -1722,7 +1722,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, 8)
 
@@ -1733,7 +1733,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J016126.Text = StrConv(J016126.Text, 8)
 
@@ -1744,7 +1744,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016126
             End If
         Else
-            J016126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016126.Text))
+            J016126.Text = String.Format("{0:###,###,###,##0}", CDec(J016126.Text))
         End If
         J001426.Text = StrConv(J001426.Text, 8)
 
@@ -1755,7 +1755,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, 8)
 
@@ -1766,7 +1766,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         J001626.Text = StrConv(J001626.Text, 8)
 
@@ -1777,7 +1777,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001626
             End If
         Else
-            J001626.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001626.Text))
+            J001626.Text = String.Format("{0:###,###,###,##0}", CDec(J001626.Text))
         End If
         J001127.Text = StrConv(J001127.Text, 8)
 
@@ -1788,7 +1788,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, 8)
 
@@ -1799,7 +1799,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J016127.Text = StrConv(J016127.Text, 8)
 
@@ -1810,7 +1810,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016127
             End If
         Else
-            J016127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016127.Text))
+            J016127.Text = String.Format("{0:###,###,###,##0}", CDec(J016127.Text))
         End If
         J001427.Text = StrConv(J001427.Text, 8)
 
@@ -1821,7 +1821,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, 8)
 
@@ -1832,7 +1832,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         J001627.Text = StrConv(J001627.Text, 8)
 
@@ -1843,7 +1843,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001627
             End If
         Else
-            J001627.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001627.Text))
+            J001627.Text = String.Format("{0:###,###,###,##0}", CDec(J001627.Text))
         End If
         J001128.Text = StrConv(J001128.Text, 8)
 
@@ -1854,7 +1854,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, 8)
 
@@ -1865,7 +1865,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J016128.Text = StrConv(J016128.Text, 8)
 
@@ -1876,7 +1876,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016128
             End If
         Else
-            J016128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016128.Text))
+            J016128.Text = String.Format("{0:###,###,###,##0}", CDec(J016128.Text))
         End If
         J001428.Text = StrConv(J001428.Text, 8)
 
@@ -1887,7 +1887,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         J001528.Text = StrConv(J001528.Text, 8)
 
@@ -1898,7 +1898,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
         J001628.Text = StrConv(J001628.Text, 8)
 
@@ -1909,7 +1909,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001628
             End If
         Else
-            J001628.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001628.Text))
+            J001628.Text = String.Format("{0:###,###,###,##0}", CDec(J001628.Text))
         End If
         J001129.Text = StrConv(J001129.Text, 8)
 
@@ -1920,7 +1920,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001129
             End If
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         J001229.Text = StrConv(J001229.Text, 8)
 
@@ -1931,7 +1931,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001229
             End If
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         J016129.Text = StrConv(J016129.Text, 8)
 
@@ -1942,7 +1942,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016129
             End If
         Else
-            J016129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016129.Text))
+            J016129.Text = String.Format("{0:###,###,###,##0}", CDec(J016129.Text))
         End If
         J001429.Text = StrConv(J001429.Text, 8)
 
@@ -1953,7 +1953,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001429
             End If
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         J001529.Text = StrConv(J001529.Text, 8)
 
@@ -1964,7 +1964,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001529
             End If
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
         J001629.Text = StrConv(J001629.Text, 8)
 
@@ -1975,7 +1975,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001629
             End If
         Else
-            J001629.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001629.Text))
+            J001629.Text = String.Format("{0:###,###,###,##0}", CDec(J001629.Text))
         End If
         J001130.Text = StrConv(J001130.Text, 8)
 
@@ -1986,7 +1986,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001130
             End If
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         J001230.Text = StrConv(J001230.Text, 8)
 
@@ -1997,7 +1997,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001230
             End If
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         ' J016130 is the last J0161 box. No J016131 to J016160 are checked.
         J016130.Text = StrConv(J016130.Text, 8)
@@ -2009,7 +2009,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J016130
             End If
         Else
-            J016130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016130.Text))
+            J016130.Text = String.Format("{0:###,###,###,##0}", CDec(J016130.Text))
         End If
         J001430.Text = StrConv(J001430.Text, 8)
 
@@ -2020,7 +2020,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001430
             End If
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         J001530.Text = StrConv(J001530.Text, 8)
 
@@ -2031,7 +2031,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001530
             End If
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
         ' J001630 is the last six-box row. After this, the J0016 column is also not checked for
         ' suffixes 31 to 60.
@@ -2044,7 +2044,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001630
             End If
         Else
-            J001630.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001630.Text))
+            J001630.Text = String.Format("{0:###,###,###,##0}", CDec(J001630.Text))
         End If
         ' From suffix 31 to 60 each row has four boxes, checked in the order J0011, J0012, J0014,
         ' J0015. A failure here gets focus only if all 180 boxes of suffixes 01 to 30 passed.
@@ -2057,7 +2057,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001131
             End If
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         J001231.Text = StrConv(J001231.Text, 8)
 
@@ -2068,7 +2068,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001231
             End If
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         ' Here J001431 follows J001231 directly, because suffix 31 has no J0161 box.
         J001431.Text = StrConv(J001431.Text, 8)
@@ -2080,7 +2080,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001431
             End If
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         ' J001531 is the last box for suffix 31. The next step moves on to suffix 32.
         J001531.Text = StrConv(J001531.Text, 8)
@@ -2092,7 +2092,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001531
             End If
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
         J001132.Text = StrConv(J001132.Text, 8)
 
@@ -2103,7 +2103,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001132
             End If
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         J001232.Text = StrConv(J001232.Text, 8)
 
@@ -2114,7 +2114,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001232
             End If
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         J001432.Text = StrConv(J001432.Text, 8)
 
@@ -2125,7 +2125,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001432
             End If
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         J001532.Text = StrConv(J001532.Text, 8)
 
@@ -2136,7 +2136,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001532
             End If
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
         J001133.Text = StrConv(J001133.Text, 8)
 
@@ -2147,7 +2147,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001133
             End If
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         J001233.Text = StrConv(J001233.Text, 8)
 
@@ -2158,7 +2158,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001233
             End If
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         J001433.Text = StrConv(J001433.Text, 8)
 
@@ -2169,7 +2169,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001433
             End If
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         J001533.Text = StrConv(J001533.Text, 8)
 
@@ -2180,7 +2180,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001533
             End If
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
         J001134.Text = StrConv(J001134.Text, 8)
 
@@ -2191,7 +2191,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001134
             End If
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         J001234.Text = StrConv(J001234.Text, 8)
 
@@ -2202,7 +2202,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001234
             End If
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         J001434.Text = StrConv(J001434.Text, 8)
 
@@ -2213,7 +2213,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001434
             End If
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         J001534.Text = StrConv(J001534.Text, 8)
 
@@ -2224,7 +2224,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001534
             End If
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
         J001135.Text = StrConv(J001135.Text, 8)
 
@@ -2235,7 +2235,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001135
             End If
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         J001235.Text = StrConv(J001235.Text, 8)
 
@@ -2246,7 +2246,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001235
             End If
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         J001435.Text = StrConv(J001435.Text, 8)
 
@@ -2257,7 +2257,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001435
             End If
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         J001535.Text = StrConv(J001535.Text, 8)
 
@@ -2268,7 +2268,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001535
             End If
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
         J001136.Text = StrConv(J001136.Text, 8)
 
@@ -2279,7 +2279,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001136
             End If
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         J001236.Text = StrConv(J001236.Text, 8)
 
@@ -2290,7 +2290,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001236
             End If
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         J001436.Text = StrConv(J001436.Text, 8)
 
@@ -2301,7 +2301,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001436
             End If
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         J001536.Text = StrConv(J001536.Text, 8)
 
@@ -2312,7 +2312,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001536
             End If
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
         J001137.Text = StrConv(J001137.Text, 8)
 
@@ -2323,7 +2323,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001137
             End If
         Else
-            J001137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001137.Text))
+            J001137.Text = String.Format("{0:###,###,###,##0}", CDec(J001137.Text))
         End If
         J001237.Text = StrConv(J001237.Text, 8)
 
@@ -2334,7 +2334,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001237
             End If
         Else
-            J001237.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001237.Text))
+            J001237.Text = String.Format("{0:###,###,###,##0}", CDec(J001237.Text))
         End If
         J001437.Text = StrConv(J001437.Text, 8)
 
@@ -2345,7 +2345,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001437
             End If
         Else
-            J001437.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001437.Text))
+            J001437.Text = String.Format("{0:###,###,###,##0}", CDec(J001437.Text))
         End If
         J001537.Text = StrConv(J001537.Text, 8)
 
@@ -2356,7 +2356,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001537
             End If
         Else
-            J001537.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001537.Text))
+            J001537.Text = String.Format("{0:###,###,###,##0}", CDec(J001537.Text))
         End If
         J001138.Text = StrConv(J001138.Text, 8)
 
@@ -2367,7 +2367,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001138
             End If
         Else
-            J001138.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001138.Text))
+            J001138.Text = String.Format("{0:###,###,###,##0}", CDec(J001138.Text))
         End If
         J001238.Text = StrConv(J001238.Text, 8)
 
@@ -2378,7 +2378,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001238
             End If
         Else
-            J001238.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001238.Text))
+            J001238.Text = String.Format("{0:###,###,###,##0}", CDec(J001238.Text))
         End If
         J001438.Text = StrConv(J001438.Text, 8)
 
@@ -2389,7 +2389,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001438
             End If
         Else
-            J001438.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001438.Text))
+            J001438.Text = String.Format("{0:###,###,###,##0}", CDec(J001438.Text))
         End If
         J001538.Text = StrConv(J001538.Text, 8)
 
@@ -2400,7 +2400,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001538
             End If
         Else
-            J001538.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001538.Text))
+            J001538.Text = String.Format("{0:###,###,###,##0}", CDec(J001538.Text))
         End If
         J001139.Text = StrConv(J001139.Text, 8)
 
@@ -2411,7 +2411,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001139
             End If
         Else
-            J001139.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001139.Text))
+            J001139.Text = String.Format("{0:###,###,###,##0}", CDec(J001139.Text))
         End If
         J001239.Text = StrConv(J001239.Text, 8)
 
@@ -2422,7 +2422,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001239
             End If
         Else
-            J001239.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001239.Text))
+            J001239.Text = String.Format("{0:###,###,###,##0}", CDec(J001239.Text))
         End If
         J001439.Text = StrConv(J001439.Text, 8)
 
@@ -2433,7 +2433,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001439
             End If
         Else
-            J001439.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001439.Text))
+            J001439.Text = String.Format("{0:###,###,###,##0}", CDec(J001439.Text))
         End If
         J001539.Text = StrConv(J001539.Text, 8)
 
@@ -2444,7 +2444,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001539
             End If
         Else
-            J001539.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001539.Text))
+            J001539.Text = String.Format("{0:###,###,###,##0}", CDec(J001539.Text))
         End If
         J001140.Text = StrConv(J001140.Text, 8)
 
@@ -2455,7 +2455,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001140
             End If
         Else
-            J001140.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001140.Text))
+            J001140.Text = String.Format("{0:###,###,###,##0}", CDec(J001140.Text))
         End If
         J001240.Text = StrConv(J001240.Text, 8)
 
@@ -2466,7 +2466,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001240
             End If
         Else
-            J001240.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001240.Text))
+            J001240.Text = String.Format("{0:###,###,###,##0}", CDec(J001240.Text))
         End If
         J001440.Text = StrConv(J001440.Text, 8)
 
@@ -2477,7 +2477,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001440
             End If
         Else
-            J001440.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001440.Text))
+            J001440.Text = String.Format("{0:###,###,###,##0}", CDec(J001440.Text))
         End If
         J001540.Text = StrConv(J001540.Text, 8)
 
@@ -2488,7 +2488,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001540
             End If
         Else
-            J001540.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001540.Text))
+            J001540.Text = String.Format("{0:###,###,###,##0}", CDec(J001540.Text))
         End If
         J001141.Text = StrConv(J001141.Text, 8)
 
@@ -2499,7 +2499,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001141
             End If
         Else
-            J001141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001141.Text))
+            J001141.Text = String.Format("{0:###,###,###,##0}", CDec(J001141.Text))
         End If
         J001241.Text = StrConv(J001241.Text, 8)
 
@@ -2510,7 +2510,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001241
             End If
         Else
-            J001241.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001241.Text))
+            J001241.Text = String.Format("{0:###,###,###,##0}", CDec(J001241.Text))
         End If
         J001441.Text = StrConv(J001441.Text, 8)
 
@@ -2521,7 +2521,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001441
             End If
         Else
-            J001441.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001441.Text))
+            J001441.Text = String.Format("{0:###,###,###,##0}", CDec(J001441.Text))
         End If
         J001541.Text = StrConv(J001541.Text, 8)
 
@@ -2532,7 +2532,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001541
             End If
         Else
-            J001541.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001541.Text))
+            J001541.Text = String.Format("{0:###,###,###,##0}", CDec(J001541.Text))
         End If
         J001142.Text = StrConv(J001142.Text, 8)
 
@@ -2543,7 +2543,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001142
             End If
         Else
-            J001142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001142.Text))
+            J001142.Text = String.Format("{0:###,###,###,##0}", CDec(J001142.Text))
         End If
         J001242.Text = StrConv(J001242.Text, 8)
 
@@ -2554,7 +2554,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001242
             End If
         Else
-            J001242.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001242.Text))
+            J001242.Text = String.Format("{0:###,###,###,##0}", CDec(J001242.Text))
         End If
         J001442.Text = StrConv(J001442.Text, 8)
 
@@ -2565,7 +2565,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001442
             End If
         Else
-            J001442.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001442.Text))
+            J001442.Text = String.Format("{0:###,###,###,##0}", CDec(J001442.Text))
         End If
         J001542.Text = StrConv(J001542.Text, 8)
 
@@ -2576,7 +2576,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001542
             End If
         Else
-            J001542.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001542.Text))
+            J001542.Text = String.Format("{0:###,###,###,##0}", CDec(J001542.Text))
         End If
         J001143.Text = StrConv(J001143.Text, 8)
 
@@ -2587,7 +2587,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001143
             End If
         Else
-            J001143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001143.Text))
+            J001143.Text = String.Format("{0:###,###,###,##0}", CDec(J001143.Text))
         End If
         J001243.Text = StrConv(J001243.Text, 8)
 
@@ -2598,7 +2598,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001243
             End If
         Else
-            J001243.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001243.Text))
+            J001243.Text = String.Format("{0:###,###,###,##0}", CDec(J001243.Text))
         End If
         J001443.Text = StrConv(J001443.Text, 8)
 
@@ -2609,7 +2609,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001443
             End If
         Else
-            J001443.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001443.Text))
+            J001443.Text = String.Format("{0:###,###,###,##0}", CDec(J001443.Text))
         End If
         J001543.Text = StrConv(J001543.Text, 8)
 
@@ -2620,7 +2620,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001543
             End If
         Else
-            J001543.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001543.Text))
+            J001543.Text = String.Format("{0:###,###,###,##0}", CDec(J001543.Text))
         End If
         J001144.Text = StrConv(J001144.Text, 8)
 
@@ -2631,7 +2631,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001144
             End If
         Else
-            J001144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001144.Text))
+            J001144.Text = String.Format("{0:###,###,###,##0}", CDec(J001144.Text))
         End If
         J001244.Text = StrConv(J001244.Text, 8)
 
@@ -2642,7 +2642,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001244
             End If
         Else
-            J001244.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001244.Text))
+            J001244.Text = String.Format("{0:###,###,###,##0}", CDec(J001244.Text))
         End If
         J001444.Text = StrConv(J001444.Text, 8)
 
@@ -2653,7 +2653,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001444
             End If
         Else
-            J001444.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001444.Text))
+            J001444.Text = String.Format("{0:###,###,###,##0}", CDec(J001444.Text))
         End If
         J001544.Text = StrConv(J001544.Text, 8)
 
@@ -2664,7 +2664,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001544
             End If
         Else
-            J001544.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001544.Text))
+            J001544.Text = String.Format("{0:###,###,###,##0}", CDec(J001544.Text))
         End If
         J001145.Text = StrConv(J001145.Text, 8)
 
@@ -2675,7 +2675,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001145
             End If
         Else
-            J001145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001145.Text))
+            J001145.Text = String.Format("{0:###,###,###,##0}", CDec(J001145.Text))
         End If
         J001245.Text = StrConv(J001245.Text, 8)
 
@@ -2686,7 +2686,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001245
             End If
         Else
-            J001245.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001245.Text))
+            J001245.Text = String.Format("{0:###,###,###,##0}", CDec(J001245.Text))
         End If
         J001445.Text = StrConv(J001445.Text, 8)
 
@@ -2697,7 +2697,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001445
             End If
         Else
-            J001445.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001445.Text))
+            J001445.Text = String.Format("{0:###,###,###,##0}", CDec(J001445.Text))
         End If
         J001545.Text = StrConv(J001545.Text, 8)
 
@@ -2708,7 +2708,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001545
             End If
         Else
-            J001545.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001545.Text))
+            J001545.Text = String.Format("{0:###,###,###,##0}", CDec(J001545.Text))
         End If
         J001146.Text = StrConv(J001146.Text, 8)
 
@@ -2719,7 +2719,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001146
             End If
         Else
-            J001146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001146.Text))
+            J001146.Text = String.Format("{0:###,###,###,##0}", CDec(J001146.Text))
         End If
         J001246.Text = StrConv(J001246.Text, 8)
 
@@ -2730,7 +2730,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001246
             End If
         Else
-            J001246.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001246.Text))
+            J001246.Text = String.Format("{0:###,###,###,##0}", CDec(J001246.Text))
         End If
         J001446.Text = StrConv(J001446.Text, 8)
 
@@ -2741,7 +2741,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001446
             End If
         Else
-            J001446.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001446.Text))
+            J001446.Text = String.Format("{0:###,###,###,##0}", CDec(J001446.Text))
         End If
         J001546.Text = StrConv(J001546.Text, 8)
 
@@ -2752,7 +2752,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001546
             End If
         Else
-            J001546.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001546.Text))
+            J001546.Text = String.Format("{0:###,###,###,##0}", CDec(J001546.Text))
         End If
         J001147.Text = StrConv(J001147.Text, 8)
 
@@ -2763,7 +2763,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001147
             End If
         Else
-            J001147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001147.Text))
+            J001147.Text = String.Format("{0:###,###,###,##0}", CDec(J001147.Text))
         End If
         J001247.Text = StrConv(J001247.Text, 8)
 
@@ -2774,7 +2774,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001247
             End If
         Else
-            J001247.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001247.Text))
+            J001247.Text = String.Format("{0:###,###,###,##0}", CDec(J001247.Text))
         End If
         J001447.Text = StrConv(J001447.Text, 8)
 
@@ -2785,7 +2785,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001447
             End If
         Else
-            J001447.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001447.Text))
+            J001447.Text = String.Format("{0:###,###,###,##0}", CDec(J001447.Text))
         End If
         J001547.Text = StrConv(J001547.Text, 8)
 
@@ -2796,7 +2796,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001547
             End If
         Else
-            J001547.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001547.Text))
+            J001547.Text = String.Format("{0:###,###,###,##0}", CDec(J001547.Text))
         End If
         J001148.Text = StrConv(J001148.Text, 8)
 
@@ -2807,7 +2807,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001148
             End If
         Else
-            J001148.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001148.Text))
+            J001148.Text = String.Format("{0:###,###,###,##0}", CDec(J001148.Text))
         End If
         J001248.Text = StrConv(J001248.Text, 8)
 
@@ -2818,7 +2818,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001248
             End If
         Else
-            J001248.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001248.Text))
+            J001248.Text = String.Format("{0:###,###,###,##0}", CDec(J001248.Text))
         End If
         J001448.Text = StrConv(J001448.Text, 8)
 
@@ -2829,7 +2829,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001448
             End If
         Else
-            J001448.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001448.Text))
+            J001448.Text = String.Format("{0:###,###,###,##0}", CDec(J001448.Text))
         End If
         J001548.Text = StrConv(J001548.Text, 8)
 
@@ -2840,7 +2840,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001548
             End If
         Else
-            J001548.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001548.Text))
+            J001548.Text = String.Format("{0:###,###,###,##0}", CDec(J001548.Text))
         End If
         J001149.Text = StrConv(J001149.Text, 8)
 
@@ -2851,7 +2851,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001149
             End If
         Else
-            J001149.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001149.Text))
+            J001149.Text = String.Format("{0:###,###,###,##0}", CDec(J001149.Text))
         End If
         J001249.Text = StrConv(J001249.Text, 8)
 
@@ -2862,7 +2862,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001249
             End If
         Else
-            J001249.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001249.Text))
+            J001249.Text = String.Format("{0:###,###,###,##0}", CDec(J001249.Text))
         End If
         J001449.Text = StrConv(J001449.Text, 8)
 
@@ -2873,7 +2873,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001449
             End If
         Else
-            J001449.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001449.Text))
+            J001449.Text = String.Format("{0:###,###,###,##0}", CDec(J001449.Text))
         End If
         J001549.Text = StrConv(J001549.Text, 8)
 
@@ -2884,7 +2884,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001549
             End If
         Else
-            J001549.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001549.Text))
+            J001549.Text = String.Format("{0:###,###,###,##0}", CDec(J001549.Text))
         End If
         J001150.Text = StrConv(J001150.Text, 8)
 
@@ -2895,7 +2895,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001150
             End If
         Else
-            J001150.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001150.Text))
+            J001150.Text = String.Format("{0:###,###,###,##0}", CDec(J001150.Text))
         End If
         J001250.Text = StrConv(J001250.Text, 8)
 
@@ -2906,7 +2906,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001250
             End If
         Else
-            J001250.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001250.Text))
+            J001250.Text = String.Format("{0:###,###,###,##0}", CDec(J001250.Text))
         End If
         J001450.Text = StrConv(J001450.Text, 8)
 
@@ -2917,7 +2917,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001450
             End If
         Else
-            J001450.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001450.Text))
+            J001450.Text = String.Format("{0:###,###,###,##0}", CDec(J001450.Text))
         End If
         J001550.Text = StrConv(J001550.Text, 8)
 
@@ -2928,7 +2928,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001550
             End If
         Else
-            J001550.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001550.Text))
+            J001550.Text = String.Format("{0:###,###,###,##0}", CDec(J001550.Text))
         End If
         J001151.Text = StrConv(J001151.Text, 8)
 
@@ -2939,7 +2939,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001151
             End If
         Else
-            J001151.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001151.Text))
+            J001151.Text = String.Format("{0:###,###,###,##0}", CDec(J001151.Text))
         End If
         J001251.Text = StrConv(J001251.Text, 8)
 
@@ -2950,7 +2950,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001251
             End If
         Else
-            J001251.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001251.Text))
+            J001251.Text = String.Format("{0:###,###,###,##0}", CDec(J001251.Text))
         End If
         J001451.Text = StrConv(J001451.Text, 8)
 
@@ -2961,7 +2961,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001451
             End If
         Else
-            J001451.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001451.Text))
+            J001451.Text = String.Format("{0:###,###,###,##0}", CDec(J001451.Text))
         End If
         J001551.Text = StrConv(J001551.Text, 8)
 
@@ -2972,7 +2972,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001551
             End If
         Else
-            J001551.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001551.Text))
+            J001551.Text = String.Format("{0:###,###,###,##0}", CDec(J001551.Text))
         End If
         J001152.Text = StrConv(J001152.Text, 8)
 
@@ -2983,7 +2983,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001152
             End If
         Else
-            J001152.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001152.Text))
+            J001152.Text = String.Format("{0:###,###,###,##0}", CDec(J001152.Text))
         End If
         J001252.Text = StrConv(J001252.Text, 8)
 
@@ -2994,7 +2994,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001252
             End If
         Else
-            J001252.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001252.Text))
+            J001252.Text = String.Format("{0:###,###,###,##0}", CDec(J001252.Text))
         End If
         J001452.Text = StrConv(J001452.Text, 8)
 
@@ -3005,7 +3005,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001452
             End If
         Else
-            J001452.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001452.Text))
+            J001452.Text = String.Format("{0:###,###,###,##0}", CDec(J001452.Text))
         End If
         J001552.Text = StrConv(J001552.Text, 8)
 
@@ -3016,7 +3016,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001552
             End If
         Else
-            J001552.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001552.Text))
+            J001552.Text = String.Format("{0:###,###,###,##0}", CDec(J001552.Text))
         End If
         J001153.Text = StrConv(J001153.Text, 8)
 
@@ -3027,7 +3027,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001153
             End If
         Else
-            J001153.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001153.Text))
+            J001153.Text = String.Format("{0:###,###,###,##0}", CDec(J001153.Text))
         End If
         J001253.Text = StrConv(J001253.Text, 8)
 
@@ -3038,7 +3038,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001253
             End If
         Else
-            J001253.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001253.Text))
+            J001253.Text = String.Format("{0:###,###,###,##0}", CDec(J001253.Text))
         End If
         J001453.Text = StrConv(J001453.Text, 8)
 
@@ -3049,7 +3049,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001453
             End If
         Else
-            J001453.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001453.Text))
+            J001453.Text = String.Format("{0:###,###,###,##0}", CDec(J001453.Text))
         End If
         J001553.Text = StrConv(J001553.Text, 8)
 
@@ -3060,7 +3060,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001553
             End If
         Else
-            J001553.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001553.Text))
+            J001553.Text = String.Format("{0:###,###,###,##0}", CDec(J001553.Text))
         End If
         J001154.Text = StrConv(J001154.Text, 8)
 
@@ -3071,7 +3071,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001154
             End If
         Else
-            J001154.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001154.Text))
+            J001154.Text = String.Format("{0:###,###,###,##0}", CDec(J001154.Text))
         End If
         J001254.Text = StrConv(J001254.Text, 8)
 
@@ -3082,7 +3082,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001254
             End If
         Else
-            J001254.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001254.Text))
+            J001254.Text = String.Format("{0:###,###,###,##0}", CDec(J001254.Text))
         End If
         J001454.Text = StrConv(J001454.Text, 8)
 
@@ -3093,7 +3093,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001454
             End If
         Else
-            J001454.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001454.Text))
+            J001454.Text = String.Format("{0:###,###,###,##0}", CDec(J001454.Text))
         End If
         J001554.Text = StrConv(J001554.Text, 8)
 
@@ -3104,7 +3104,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001554
             End If
         Else
-            J001554.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001554.Text))
+            J001554.Text = String.Format("{0:###,###,###,##0}", CDec(J001554.Text))
         End If
         J001155.Text = StrConv(J001155.Text, 8)
 
@@ -3115,7 +3115,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001155
             End If
         Else
-            J001155.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001155.Text))
+            J001155.Text = String.Format("{0:###,###,###,##0}", CDec(J001155.Text))
         End If
         J001255.Text = StrConv(J001255.Text, 8)
 
@@ -3126,7 +3126,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001255
             End If
         Else
-            J001255.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001255.Text))
+            J001255.Text = String.Format("{0:###,###,###,##0}", CDec(J001255.Text))
         End If
         J001455.Text = StrConv(J001455.Text, 8)
 
@@ -3137,7 +3137,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001455
             End If
         Else
-            J001455.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001455.Text))
+            J001455.Text = String.Format("{0:###,###,###,##0}", CDec(J001455.Text))
         End If
         J001555.Text = StrConv(J001555.Text, 8)
 
@@ -3148,7 +3148,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001555
             End If
         Else
-            J001555.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001555.Text))
+            J001555.Text = String.Format("{0:###,###,###,##0}", CDec(J001555.Text))
         End If
         J001156.Text = StrConv(J001156.Text, 8)
 
@@ -3159,7 +3159,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001156
             End If
         Else
-            J001156.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001156.Text))
+            J001156.Text = String.Format("{0:###,###,###,##0}", CDec(J001156.Text))
         End If
         J001256.Text = StrConv(J001256.Text, 8)
 
@@ -3170,7 +3170,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001256
             End If
         Else
-            J001256.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001256.Text))
+            J001256.Text = String.Format("{0:###,###,###,##0}", CDec(J001256.Text))
         End If
         J001456.Text = StrConv(J001456.Text, 8)
 
@@ -3181,7 +3181,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001456
             End If
         Else
-            J001456.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001456.Text))
+            J001456.Text = String.Format("{0:###,###,###,##0}", CDec(J001456.Text))
         End If
         J001556.Text = StrConv(J001556.Text, 8)
 
@@ -3192,7 +3192,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001556
             End If
         Else
-            J001556.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001556.Text))
+            J001556.Text = String.Format("{0:###,###,###,##0}", CDec(J001556.Text))
         End If
         J001157.Text = StrConv(J001157.Text, 8)
 
@@ -3203,7 +3203,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001157
             End If
         Else
-            J001157.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001157.Text))
+            J001157.Text = String.Format("{0:###,###,###,##0}", CDec(J001157.Text))
         End If
         J001257.Text = StrConv(J001257.Text, 8)
 
@@ -3214,7 +3214,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001257
             End If
         Else
-            J001257.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001257.Text))
+            J001257.Text = String.Format("{0:###,###,###,##0}", CDec(J001257.Text))
         End If
         J001457.Text = StrConv(J001457.Text, 8)
 
@@ -3225,7 +3225,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001457
             End If
         Else
-            J001457.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001457.Text))
+            J001457.Text = String.Format("{0:###,###,###,##0}", CDec(J001457.Text))
         End If
         J001557.Text = StrConv(J001557.Text, 8)
 
@@ -3236,7 +3236,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001557
             End If
         Else
-            J001557.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001557.Text))
+            J001557.Text = String.Format("{0:###,###,###,##0}", CDec(J001557.Text))
         End If
         J001158.Text = StrConv(J001158.Text, 8)
 
@@ -3247,7 +3247,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001158
             End If
         Else
-            J001158.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001158.Text))
+            J001158.Text = String.Format("{0:###,###,###,##0}", CDec(J001158.Text))
         End If
         J001258.Text = StrConv(J001258.Text, 8)
 
@@ -3258,7 +3258,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001258
             End If
         Else
-            J001258.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001258.Text))
+            J001258.Text = String.Format("{0:###,###,###,##0}", CDec(J001258.Text))
         End If
         J001458.Text = StrConv(J001458.Text, 8)
 
@@ -3269,7 +3269,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001458
             End If
         Else
-            J001458.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001458.Text))
+            J001458.Text = String.Format("{0:###,###,###,##0}", CDec(J001458.Text))
         End If
         J001558.Text = StrConv(J001558.Text, 8)
 
@@ -3280,7 +3280,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001558
             End If
         Else
-            J001558.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001558.Text))
+            J001558.Text = String.Format("{0:###,###,###,##0}", CDec(J001558.Text))
         End If
         J001159.Text = StrConv(J001159.Text, 8)
 
@@ -3291,7 +3291,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001159
             End If
         Else
-            J001159.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001159.Text))
+            J001159.Text = String.Format("{0:###,###,###,##0}", CDec(J001159.Text))
         End If
         J001259.Text = StrConv(J001259.Text, 8)
 
@@ -3302,7 +3302,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001259
             End If
         Else
-            J001259.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001259.Text))
+            J001259.Text = String.Format("{0:###,###,###,##0}", CDec(J001259.Text))
         End If
         J001459.Text = StrConv(J001459.Text, 8)
 
@@ -3313,7 +3313,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001459
             End If
         Else
-            J001459.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001459.Text))
+            J001459.Text = String.Format("{0:###,###,###,##0}", CDec(J001459.Text))
         End If
         J001559.Text = StrConv(J001559.Text, 8)
 
@@ -3324,7 +3324,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001559
             End If
         Else
-            J001559.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001559.Text))
+            J001559.Text = String.Format("{0:###,###,###,##0}", CDec(J001559.Text))
         End If
         J001160.Text = StrConv(J001160.Text, 8)
 
@@ -3335,7 +3335,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001160
             End If
         Else
-            J001160.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001160.Text))
+            J001160.Text = String.Format("{0:###,###,###,##0}", CDec(J001160.Text))
         End If
         J001260.Text = StrConv(J001260.Text, 8)
 
@@ -3346,7 +3346,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001260
             End If
         Else
-            J001260.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001260.Text))
+            J001260.Text = String.Format("{0:###,###,###,##0}", CDec(J001260.Text))
         End If
         J001460.Text = StrConv(J001460.Text, 8)
 
@@ -3357,7 +3357,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001460
             End If
         Else
-            J001460.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001460.Text))
+            J001460.Text = String.Format("{0:###,###,###,##0}", CDec(J001460.Text))
         End If
         ' This is the last box checked. A failure here gets focus only when every other box on the
         ' screen passed.
@@ -3370,7 +3370,7 @@ Partial Public Class J07011F画
                 setFocusTextBox = J001560
             End If
         Else
-            J001560.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001560.Text))
+            J001560.Text = String.Format("{0:###,###,###,##0}", CDec(J001560.Text))
         End If
 
         ' bFirstErr is True if any box failed, not only the first one. All boxes have already been

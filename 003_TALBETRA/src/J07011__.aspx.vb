@@ -53,7 +53,7 @@ Partial Public Class J07011画
             ' into an empty string. Integer digits beyond the pattern's length are still shown.
             ' Parse and format both follow the current culture, so the separator written here is
             ' the one accepted on the next pass.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
 
         ' This block repeats the J0011 steps. The order of these blocks decides which invalid
@@ -70,7 +70,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
 
         J0014.Text = StrConv(J0014.Text, VbStrConv.Narrow, 0)
@@ -84,7 +84,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0014.Text))
+            J0014.Text = String.Format("{0:###,###,###,##0}", CDec(J0014.Text))
         End If
 
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow, 0)
@@ -98,7 +98,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
 
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow, 0)
@@ -112,7 +112,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
 
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow, 0)
@@ -126,7 +126,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
 
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow, 0)
@@ -140,7 +140,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow, 0)
@@ -154,7 +154,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
 
         J0034.Text = StrConv(J0034.Text, VbStrConv.Narrow, 0)
@@ -168,7 +168,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0034.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0034.Text))
+            J0034.Text = String.Format("{0:###,###,###,##0}", CDec(J0034.Text))
         End If
 
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow, 0)
@@ -182,7 +182,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
 
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow, 0)
@@ -196,7 +196,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
 
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow, 0)
@@ -210,7 +210,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
 
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow, 0)
@@ -224,7 +224,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
 
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow, 0)
@@ -238,7 +238,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
 
         J0054.Text = StrConv(J0054.Text, VbStrConv.Narrow, 0)
@@ -252,7 +252,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0054.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0054.Text))
+            J0054.Text = String.Format("{0:###,###,###,##0}", CDec(J0054.Text))
         End If
 
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow, 0)
@@ -266,7 +266,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
 
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow, 0)
@@ -280,7 +280,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
 
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow, 0)
@@ -294,7 +294,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
 
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow, 0)
@@ -308,7 +308,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
 
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow, 0)
@@ -322,7 +322,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
 
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow, 0)
@@ -336,7 +336,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
 
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow, 0)
@@ -350,7 +350,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
 
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow, 0)
@@ -364,7 +364,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)
@@ -378,7 +378,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
 
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow, 0)
@@ -392,7 +392,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
 
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow, 0)
@@ -406,7 +406,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
 
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow, 0)
@@ -420,7 +420,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
 
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow, 0)
@@ -434,7 +434,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
 
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow, 0)
@@ -448,7 +448,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
 
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow, 0)
@@ -462,7 +462,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow, 0)
@@ -476,7 +476,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
 
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow, 0)
@@ -490,7 +490,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
 
         J0134.Text = StrConv(J0134.Text, VbStrConv.Narrow, 0)
@@ -504,7 +504,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0134.Text))
+            J0134.Text = String.Format("{0:###,###,###,##0}", CDec(J0134.Text))
         End If
 
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow, 0)
@@ -518,7 +518,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
 
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow, 0)
@@ -532,7 +532,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
 
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow, 0)
@@ -546,7 +546,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
 
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow, 0)
@@ -560,7 +560,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow, 0)
@@ -574,7 +574,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
 
         J0144.Text = StrConv(J0144.Text, VbStrConv.Narrow, 0)
@@ -588,7 +588,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0144.Text))
+            J0144.Text = String.Format("{0:###,###,###,##0}", CDec(J0144.Text))
         End If
 
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow, 0)
@@ -602,7 +602,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
 
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow, 0)
@@ -616,7 +616,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
 
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow, 0)
@@ -630,7 +630,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
 
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow, 0)
@@ -644,7 +644,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
 
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow, 0)
@@ -658,7 +658,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
 
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow, 0)
@@ -672,7 +672,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
 
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow, 0)
@@ -686,7 +686,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
 
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow, 0)
@@ -700,7 +700,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
 
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow, 0)
@@ -714,7 +714,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow, 0)
@@ -728,7 +728,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
 
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow, 0)
@@ -742,7 +742,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
 
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow, 0)
@@ -756,7 +756,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
 
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow, 0)
@@ -770,7 +770,7 @@ Partial Public Class J07011画
             End If
         Else
 
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text))
         End If
 
         'エラーフラグがTrueであればエラー

@@ -51,7 +51,7 @@ Partial Public Class J07013F画
             ' "1,235" and "0.4" as "0". The count of # signs does not cap the length:
             ' "12345678901234" becomes "12,345,678,901,234". The separator character comes from
             ' the current culture.
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
 
         '●表示Text変換１コマ
@@ -67,7 +67,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
 
         '●表示Text変換１コマ
@@ -82,7 +82,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
 
         '●表示Text変換１コマ
@@ -95,7 +95,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
 
         '●表示Text変換１コマ
@@ -108,7 +108,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
 
         '●表示Text変換１コマ
@@ -123,7 +123,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
 
         '●表示Text変換１コマ
@@ -136,7 +136,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
 
         '●表示Text変換１コマ
@@ -149,7 +149,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
 
         '●表示Text変換１コマ
@@ -162,7 +162,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
 
         '●表示Text変換１コマ
@@ -177,7 +177,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
 
         '●表示Text変換１コマ
@@ -190,7 +190,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
 
         '●表示Text変換１コマ
@@ -203,7 +203,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
 
         '●表示Text変換１コマ
@@ -216,7 +216,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
 
         '●表示Text変換１コマ
@@ -229,7 +229,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
 
         '●表示Text変換１コマ
@@ -242,7 +242,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
 
         '●表示Text変換１コマ
@@ -255,7 +255,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
 
         '●表示Text変換１コマ
@@ -268,7 +268,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
 
         '●表示Text変換１コマ
@@ -281,7 +281,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
 
         '●表示Text変換１コマ
@@ -294,7 +294,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
 
         '●表示Text変換１コマ
@@ -307,7 +307,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
 
         '●表示Text変換１コマ
@@ -320,7 +320,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
 
         '●表示Text変換１コマ
@@ -333,7 +333,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
 
         '●表示Text変換１コマ
@@ -346,7 +346,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
 
         '●表示Text変換１コマ
@@ -359,7 +359,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
 
         '●表示Text変換１コマ
@@ -372,7 +372,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
 
         '●表示Text変換１コマ
@@ -385,7 +385,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
 
         '●表示Text変換１コマ
@@ -398,7 +398,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
 
         '●表示Text変換１コマ
@@ -411,7 +411,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
 
         '●表示Text変換１コマ
@@ -424,7 +424,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
 
         '●表示Text変換１コマ
@@ -437,7 +437,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
 
         '●表示Text変換１コマ
@@ -450,7 +450,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
 
         '●表示Text変換１コマ
@@ -463,7 +463,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
 
         '●表示Text変換１コマ
@@ -476,7 +476,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
 
         '●表示Text変換１コマ
@@ -489,7 +489,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
 
         '●表示Text変換１コマ
@@ -502,7 +502,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
 
         '●表示Text変換１コマ
@@ -515,7 +515,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
 
         '●表示Text変換１コマ
@@ -528,7 +528,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
 
         '●表示Text変換１コマ
@@ -541,7 +541,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
 
         '●表示Text変換１コマ
@@ -554,7 +554,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
 
         '●表示Text変換１コマ
@@ -567,7 +567,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
 
         '●表示Text変換１コマ
@@ -580,7 +580,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
 
         '●表示Text変換１コマ
@@ -593,7 +593,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
 
         '●表示Text変換１コマ
@@ -606,7 +606,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
 
         '●表示Text変換１コマ
@@ -619,7 +619,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
 
         '●表示Text変換１コマ
@@ -632,7 +632,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
 
         '●表示Text変換１コマ
@@ -646,7 +646,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
 
         '●表示Text変換１コマ
@@ -659,7 +659,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
 
         '●表示Text変換１コマ
@@ -672,7 +672,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
 
         '●表示Text変換１コマ
@@ -685,7 +685,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
 
         '●表示Text変換１コマ
@@ -698,7 +698,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
 
         '●表示Text変換１コマ
@@ -711,7 +711,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
 
         '●表示Text変換１コマ
@@ -724,7 +724,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
 
         '●表示Text変換１コマ
@@ -737,7 +737,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
 
         '●表示Text変換１コマ
@@ -750,7 +750,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
 
         '●表示Text変換１コマ
@@ -763,7 +763,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
 
         '●表示Text変換１コマ
@@ -776,7 +776,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
 
         '●表示Text変換１コマ
@@ -789,7 +789,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
 
         '●表示Text変換１コマ
@@ -802,7 +802,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
 
         '●表示Text変換１コマ
@@ -815,7 +815,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
 
         '●表示Text変換１コマ
@@ -828,7 +828,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
 
         '●表示Text変換１コマ
@@ -841,7 +841,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
 
         '●表示Text変換１コマ
@@ -854,7 +854,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
 
         '●表示Text変換１コマ
@@ -867,7 +867,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
 
         '●表示Text変換１コマ
@@ -880,7 +880,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
 
         '●表示Text変換１コマ
@@ -893,7 +893,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
 
         '●表示Text変換１コマ
@@ -906,7 +906,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
 
         '●表示Text変換１コマ
@@ -919,7 +919,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
 
         '●表示Text変換１コマ
@@ -932,7 +932,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
 
         '●表示Text変換１コマ
@@ -945,7 +945,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
 
         '●表示Text変換１コマ
@@ -958,7 +958,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
 
         '●表示Text変換１コマ
@@ -971,7 +971,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
 
         '●表示Text変換１コマ
@@ -984,7 +984,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
 
         '●表示Text変換１コマ
@@ -997,7 +997,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1010,7 +1010,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1023,7 +1023,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1036,7 +1036,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1049,7 +1049,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1062,7 +1062,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1075,7 +1075,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1088,7 +1088,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1101,7 +1101,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1114,7 +1114,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1127,7 +1127,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1140,7 +1140,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1153,7 +1153,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1166,7 +1166,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1179,7 +1179,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1192,7 +1192,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1205,7 +1205,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1218,7 +1218,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1231,7 +1231,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1244,7 +1244,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1257,7 +1257,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1270,7 +1270,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1283,7 +1283,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001619
             End If
         Else
-            J001619.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001619.Text))
+            J001619.Text = String.Format("{0:###,###,###,##0}", CDec(J001619.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1296,7 +1296,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1309,7 +1309,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1322,7 +1322,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1335,7 +1335,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1348,7 +1348,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001620
             End If
         Else
-            J001620.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001620.Text))
+            J001620.Text = String.Format("{0:###,###,###,##0}", CDec(J001620.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1361,7 +1361,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1374,7 +1374,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1387,7 +1387,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1400,7 +1400,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1413,7 +1413,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001621
             End If
         Else
-            J001621.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001621.Text))
+            J001621.Text = String.Format("{0:###,###,###,##0}", CDec(J001621.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1426,7 +1426,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1439,7 +1439,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1452,7 +1452,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1465,7 +1465,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1478,7 +1478,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001622
             End If
         Else
-            J001622.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001622.Text))
+            J001622.Text = String.Format("{0:###,###,###,##0}", CDec(J001622.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1491,7 +1491,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1504,7 +1504,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1517,7 +1517,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1530,7 +1530,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1543,7 +1543,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001623
             End If
         Else
-            J001623.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001623.Text))
+            J001623.Text = String.Format("{0:###,###,###,##0}", CDec(J001623.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1556,7 +1556,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1569,7 +1569,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1582,7 +1582,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1595,7 +1595,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1608,7 +1608,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001624
             End If
         Else
-            J001624.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001624.Text))
+            J001624.Text = String.Format("{0:###,###,###,##0}", CDec(J001624.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1621,7 +1621,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1634,7 +1634,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1647,7 +1647,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1660,7 +1660,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1673,7 +1673,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001625
             End If
         Else
-            J001625.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001625.Text))
+            J001625.Text = String.Format("{0:###,###,###,##0}", CDec(J001625.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1686,7 +1686,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1699,7 +1699,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1712,7 +1712,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1725,7 +1725,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1738,7 +1738,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001626
             End If
         Else
-            J001626.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001626.Text))
+            J001626.Text = String.Format("{0:###,###,###,##0}", CDec(J001626.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1751,7 +1751,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1764,7 +1764,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1777,7 +1777,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1790,7 +1790,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1803,7 +1803,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001627
             End If
         Else
-            J001627.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001627.Text))
+            J001627.Text = String.Format("{0:###,###,###,##0}", CDec(J001627.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1816,7 +1816,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1829,7 +1829,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1842,7 +1842,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1855,7 +1855,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1868,7 +1868,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001628
             End If
         Else
-            J001628.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001628.Text))
+            J001628.Text = String.Format("{0:###,###,###,##0}", CDec(J001628.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1881,7 +1881,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001129
             End If
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1894,7 +1894,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001229
             End If
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1907,7 +1907,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001429
             End If
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1920,7 +1920,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001529
             End If
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1933,7 +1933,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001629
             End If
         Else
-            J001629.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001629.Text))
+            J001629.Text = String.Format("{0:###,###,###,##0}", CDec(J001629.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1946,7 +1946,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001130
             End If
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1959,7 +1959,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001230
             End If
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1972,7 +1972,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001430
             End If
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1985,7 +1985,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001530
             End If
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
 
         '●表示Text変換１コマ
@@ -1998,7 +1998,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001630
             End If
         Else
-            J001630.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001630.Text))
+            J001630.Text = String.Format("{0:###,###,###,##0}", CDec(J001630.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2011,7 +2011,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001131
             End If
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2024,7 +2024,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001231
             End If
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2037,7 +2037,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001431
             End If
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2050,7 +2050,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001531
             End If
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2064,7 +2064,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001631
             End If
         Else
-            J001631.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001631.Text))
+            J001631.Text = String.Format("{0:###,###,###,##0}", CDec(J001631.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2077,7 +2077,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001132
             End If
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2090,7 +2090,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001232
             End If
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2103,7 +2103,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001432
             End If
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2116,7 +2116,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001532
             End If
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2131,7 +2131,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001133
             End If
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2144,7 +2144,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001233
             End If
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2157,7 +2157,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001433
             End If
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2170,7 +2170,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001533
             End If
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2183,7 +2183,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001134
             End If
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2196,7 +2196,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001234
             End If
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2209,7 +2209,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001434
             End If
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2222,7 +2222,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001534
             End If
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2236,7 +2236,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001135
             End If
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2249,7 +2249,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001235
             End If
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2262,7 +2262,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001435
             End If
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2275,7 +2275,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001535
             End If
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2288,7 +2288,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001136
             End If
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2301,7 +2301,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001236
             End If
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2314,7 +2314,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001436
             End If
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2327,7 +2327,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001536
             End If
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2340,7 +2340,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001137
             End If
         Else
-            J001137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001137.Text))
+            J001137.Text = String.Format("{0:###,###,###,##0}", CDec(J001137.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2353,7 +2353,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001237
             End If
         Else
-            J001237.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001237.Text))
+            J001237.Text = String.Format("{0:###,###,###,##0}", CDec(J001237.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2366,7 +2366,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001437
             End If
         Else
-            J001437.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001437.Text))
+            J001437.Text = String.Format("{0:###,###,###,##0}", CDec(J001437.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2379,7 +2379,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001537
             End If
         Else
-            J001537.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001537.Text))
+            J001537.Text = String.Format("{0:###,###,###,##0}", CDec(J001537.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2392,7 +2392,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001138
             End If
         Else
-            J001138.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001138.Text))
+            J001138.Text = String.Format("{0:###,###,###,##0}", CDec(J001138.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2405,7 +2405,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001238
             End If
         Else
-            J001238.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001238.Text))
+            J001238.Text = String.Format("{0:###,###,###,##0}", CDec(J001238.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2418,7 +2418,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001438
             End If
         Else
-            J001438.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001438.Text))
+            J001438.Text = String.Format("{0:###,###,###,##0}", CDec(J001438.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2431,7 +2431,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001538
             End If
         Else
-            J001538.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001538.Text))
+            J001538.Text = String.Format("{0:###,###,###,##0}", CDec(J001538.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2444,7 +2444,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001139
             End If
         Else
-            J001139.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001139.Text))
+            J001139.Text = String.Format("{0:###,###,###,##0}", CDec(J001139.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2457,7 +2457,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001239
             End If
         Else
-            J001239.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001239.Text))
+            J001239.Text = String.Format("{0:###,###,###,##0}", CDec(J001239.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2470,7 +2470,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001439
             End If
         Else
-            J001439.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001439.Text))
+            J001439.Text = String.Format("{0:###,###,###,##0}", CDec(J001439.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2483,7 +2483,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001539
             End If
         Else
-            J001539.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001539.Text))
+            J001539.Text = String.Format("{0:###,###,###,##0}", CDec(J001539.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2496,7 +2496,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001140
             End If
         Else
-            J001140.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001140.Text))
+            J001140.Text = String.Format("{0:###,###,###,##0}", CDec(J001140.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2509,7 +2509,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001240
             End If
         Else
-            J001240.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001240.Text))
+            J001240.Text = String.Format("{0:###,###,###,##0}", CDec(J001240.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2522,7 +2522,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001440
             End If
         Else
-            J001440.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001440.Text))
+            J001440.Text = String.Format("{0:###,###,###,##0}", CDec(J001440.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2535,7 +2535,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001540
             End If
         Else
-            J001540.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001540.Text))
+            J001540.Text = String.Format("{0:###,###,###,##0}", CDec(J001540.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2548,7 +2548,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001141
             End If
         Else
-            J001141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001141.Text))
+            J001141.Text = String.Format("{0:###,###,###,##0}", CDec(J001141.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2561,7 +2561,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001241
             End If
         Else
-            J001241.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001241.Text))
+            J001241.Text = String.Format("{0:###,###,###,##0}", CDec(J001241.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2574,7 +2574,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001441
             End If
         Else
-            J001441.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001441.Text))
+            J001441.Text = String.Format("{0:###,###,###,##0}", CDec(J001441.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2587,7 +2587,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001541
             End If
         Else
-            J001541.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001541.Text))
+            J001541.Text = String.Format("{0:###,###,###,##0}", CDec(J001541.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2600,7 +2600,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001142
             End If
         Else
-            J001142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001142.Text))
+            J001142.Text = String.Format("{0:###,###,###,##0}", CDec(J001142.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2613,7 +2613,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001242
             End If
         Else
-            J001242.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001242.Text))
+            J001242.Text = String.Format("{0:###,###,###,##0}", CDec(J001242.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2626,7 +2626,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001442
             End If
         Else
-            J001442.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001442.Text))
+            J001442.Text = String.Format("{0:###,###,###,##0}", CDec(J001442.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2639,7 +2639,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001542
             End If
         Else
-            J001542.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001542.Text))
+            J001542.Text = String.Format("{0:###,###,###,##0}", CDec(J001542.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2652,7 +2652,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001143
             End If
         Else
-            J001143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001143.Text))
+            J001143.Text = String.Format("{0:###,###,###,##0}", CDec(J001143.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2665,7 +2665,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001243
             End If
         Else
-            J001243.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001243.Text))
+            J001243.Text = String.Format("{0:###,###,###,##0}", CDec(J001243.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2678,7 +2678,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001443
             End If
         Else
-            J001443.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001443.Text))
+            J001443.Text = String.Format("{0:###,###,###,##0}", CDec(J001443.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2691,7 +2691,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001543
             End If
         Else
-            J001543.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001543.Text))
+            J001543.Text = String.Format("{0:###,###,###,##0}", CDec(J001543.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2704,7 +2704,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001144
             End If
         Else
-            J001144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001144.Text))
+            J001144.Text = String.Format("{0:###,###,###,##0}", CDec(J001144.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2717,7 +2717,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001244
             End If
         Else
-            J001244.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001244.Text))
+            J001244.Text = String.Format("{0:###,###,###,##0}", CDec(J001244.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2730,7 +2730,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001444
             End If
         Else
-            J001444.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001444.Text))
+            J001444.Text = String.Format("{0:###,###,###,##0}", CDec(J001444.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2743,7 +2743,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001544
             End If
         Else
-            J001544.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001544.Text))
+            J001544.Text = String.Format("{0:###,###,###,##0}", CDec(J001544.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2756,7 +2756,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001145
             End If
         Else
-            J001145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001145.Text))
+            J001145.Text = String.Format("{0:###,###,###,##0}", CDec(J001145.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2769,7 +2769,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001245
             End If
         Else
-            J001245.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001245.Text))
+            J001245.Text = String.Format("{0:###,###,###,##0}", CDec(J001245.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2782,7 +2782,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001445
             End If
         Else
-            J001445.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001445.Text))
+            J001445.Text = String.Format("{0:###,###,###,##0}", CDec(J001445.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2795,7 +2795,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001545
             End If
         Else
-            J001545.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001545.Text))
+            J001545.Text = String.Format("{0:###,###,###,##0}", CDec(J001545.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2808,7 +2808,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001146
             End If
         Else
-            J001146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001146.Text))
+            J001146.Text = String.Format("{0:###,###,###,##0}", CDec(J001146.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2821,7 +2821,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001246
             End If
         Else
-            J001246.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001246.Text))
+            J001246.Text = String.Format("{0:###,###,###,##0}", CDec(J001246.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2834,7 +2834,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001446
             End If
         Else
-            J001446.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001446.Text))
+            J001446.Text = String.Format("{0:###,###,###,##0}", CDec(J001446.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2847,7 +2847,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001546
             End If
         Else
-            J001546.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001546.Text))
+            J001546.Text = String.Format("{0:###,###,###,##0}", CDec(J001546.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2860,7 +2860,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001147
             End If
         Else
-            J001147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001147.Text))
+            J001147.Text = String.Format("{0:###,###,###,##0}", CDec(J001147.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2873,7 +2873,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001247
             End If
         Else
-            J001247.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001247.Text))
+            J001247.Text = String.Format("{0:###,###,###,##0}", CDec(J001247.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2886,7 +2886,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001447
             End If
         Else
-            J001447.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001447.Text))
+            J001447.Text = String.Format("{0:###,###,###,##0}", CDec(J001447.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2899,7 +2899,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001547
             End If
         Else
-            J001547.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001547.Text))
+            J001547.Text = String.Format("{0:###,###,###,##0}", CDec(J001547.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2912,7 +2912,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001148
             End If
         Else
-            J001148.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001148.Text))
+            J001148.Text = String.Format("{0:###,###,###,##0}", CDec(J001148.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2925,7 +2925,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001248
             End If
         Else
-            J001248.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001248.Text))
+            J001248.Text = String.Format("{0:###,###,###,##0}", CDec(J001248.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2938,7 +2938,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001448
             End If
         Else
-            J001448.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001448.Text))
+            J001448.Text = String.Format("{0:###,###,###,##0}", CDec(J001448.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2951,7 +2951,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001548
             End If
         Else
-            J001548.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001548.Text))
+            J001548.Text = String.Format("{0:###,###,###,##0}", CDec(J001548.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2964,7 +2964,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001149
             End If
         Else
-            J001149.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001149.Text))
+            J001149.Text = String.Format("{0:###,###,###,##0}", CDec(J001149.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2977,7 +2977,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001249
             End If
         Else
-            J001249.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001249.Text))
+            J001249.Text = String.Format("{0:###,###,###,##0}", CDec(J001249.Text))
         End If
 
         '●表示Text変換１コマ
@@ -2990,7 +2990,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001449
             End If
         Else
-            J001449.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001449.Text))
+            J001449.Text = String.Format("{0:###,###,###,##0}", CDec(J001449.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3003,7 +3003,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001549
             End If
         Else
-            J001549.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001549.Text))
+            J001549.Text = String.Format("{0:###,###,###,##0}", CDec(J001549.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3016,7 +3016,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001150
             End If
         Else
-            J001150.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001150.Text))
+            J001150.Text = String.Format("{0:###,###,###,##0}", CDec(J001150.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3029,7 +3029,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001250
             End If
         Else
-            J001250.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001250.Text))
+            J001250.Text = String.Format("{0:###,###,###,##0}", CDec(J001250.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3042,7 +3042,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001450
             End If
         Else
-            J001450.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001450.Text))
+            J001450.Text = String.Format("{0:###,###,###,##0}", CDec(J001450.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3055,7 +3055,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001550
             End If
         Else
-            J001550.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001550.Text))
+            J001550.Text = String.Format("{0:###,###,###,##0}", CDec(J001550.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3068,7 +3068,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001151
             End If
         Else
-            J001151.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001151.Text))
+            J001151.Text = String.Format("{0:###,###,###,##0}", CDec(J001151.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3081,7 +3081,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001251
             End If
         Else
-            J001251.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001251.Text))
+            J001251.Text = String.Format("{0:###,###,###,##0}", CDec(J001251.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3094,7 +3094,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001451
             End If
         Else
-            J001451.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001451.Text))
+            J001451.Text = String.Format("{0:###,###,###,##0}", CDec(J001451.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3107,7 +3107,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001551
             End If
         Else
-            J001551.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001551.Text))
+            J001551.Text = String.Format("{0:###,###,###,##0}", CDec(J001551.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3120,7 +3120,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001152
             End If
         Else
-            J001152.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001152.Text))
+            J001152.Text = String.Format("{0:###,###,###,##0}", CDec(J001152.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3133,7 +3133,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001252
             End If
         Else
-            J001252.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001252.Text))
+            J001252.Text = String.Format("{0:###,###,###,##0}", CDec(J001252.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3146,7 +3146,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001452
             End If
         Else
-            J001452.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001452.Text))
+            J001452.Text = String.Format("{0:###,###,###,##0}", CDec(J001452.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3159,7 +3159,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001552
             End If
         Else
-            J001552.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001552.Text))
+            J001552.Text = String.Format("{0:###,###,###,##0}", CDec(J001552.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3172,7 +3172,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001153
             End If
         Else
-            J001153.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001153.Text))
+            J001153.Text = String.Format("{0:###,###,###,##0}", CDec(J001153.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3185,7 +3185,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001253
             End If
         Else
-            J001253.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001253.Text))
+            J001253.Text = String.Format("{0:###,###,###,##0}", CDec(J001253.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3198,7 +3198,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001453
             End If
         Else
-            J001453.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001453.Text))
+            J001453.Text = String.Format("{0:###,###,###,##0}", CDec(J001453.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3211,7 +3211,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001553
             End If
         Else
-            J001553.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001553.Text))
+            J001553.Text = String.Format("{0:###,###,###,##0}", CDec(J001553.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3224,7 +3224,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001154
             End If
         Else
-            J001154.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001154.Text))
+            J001154.Text = String.Format("{0:###,###,###,##0}", CDec(J001154.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3237,7 +3237,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001254
             End If
         Else
-            J001254.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001254.Text))
+            J001254.Text = String.Format("{0:###,###,###,##0}", CDec(J001254.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3250,7 +3250,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001454
             End If
         Else
-            J001454.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001454.Text))
+            J001454.Text = String.Format("{0:###,###,###,##0}", CDec(J001454.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3263,7 +3263,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001554
             End If
         Else
-            J001554.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001554.Text))
+            J001554.Text = String.Format("{0:###,###,###,##0}", CDec(J001554.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3276,7 +3276,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001155
             End If
         Else
-            J001155.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001155.Text))
+            J001155.Text = String.Format("{0:###,###,###,##0}", CDec(J001155.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3289,7 +3289,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001255
             End If
         Else
-            J001255.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001255.Text))
+            J001255.Text = String.Format("{0:###,###,###,##0}", CDec(J001255.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3302,7 +3302,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001455
             End If
         Else
-            J001455.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001455.Text))
+            J001455.Text = String.Format("{0:###,###,###,##0}", CDec(J001455.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3315,7 +3315,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001555
             End If
         Else
-            J001555.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001555.Text))
+            J001555.Text = String.Format("{0:###,###,###,##0}", CDec(J001555.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3328,7 +3328,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001156
             End If
         Else
-            J001156.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001156.Text))
+            J001156.Text = String.Format("{0:###,###,###,##0}", CDec(J001156.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3341,7 +3341,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001256
             End If
         Else
-            J001256.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001256.Text))
+            J001256.Text = String.Format("{0:###,###,###,##0}", CDec(J001256.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3354,7 +3354,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001456
             End If
         Else
-            J001456.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001456.Text))
+            J001456.Text = String.Format("{0:###,###,###,##0}", CDec(J001456.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3367,7 +3367,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001556
             End If
         Else
-            J001556.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001556.Text))
+            J001556.Text = String.Format("{0:###,###,###,##0}", CDec(J001556.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3380,7 +3380,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001157
             End If
         Else
-            J001157.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001157.Text))
+            J001157.Text = String.Format("{0:###,###,###,##0}", CDec(J001157.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3393,7 +3393,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001257
             End If
         Else
-            J001257.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001257.Text))
+            J001257.Text = String.Format("{0:###,###,###,##0}", CDec(J001257.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3406,7 +3406,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001457
             End If
         Else
-            J001457.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001457.Text))
+            J001457.Text = String.Format("{0:###,###,###,##0}", CDec(J001457.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3419,7 +3419,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001557
             End If
         Else
-            J001557.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001557.Text))
+            J001557.Text = String.Format("{0:###,###,###,##0}", CDec(J001557.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3432,7 +3432,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001158
             End If
         Else
-            J001158.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001158.Text))
+            J001158.Text = String.Format("{0:###,###,###,##0}", CDec(J001158.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3445,7 +3445,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001258
             End If
         Else
-            J001258.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001258.Text))
+            J001258.Text = String.Format("{0:###,###,###,##0}", CDec(J001258.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3458,7 +3458,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001458
             End If
         Else
-            J001458.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001458.Text))
+            J001458.Text = String.Format("{0:###,###,###,##0}", CDec(J001458.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3471,7 +3471,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001558
             End If
         Else
-            J001558.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001558.Text))
+            J001558.Text = String.Format("{0:###,###,###,##0}", CDec(J001558.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3484,7 +3484,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001159
             End If
         Else
-            J001159.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001159.Text))
+            J001159.Text = String.Format("{0:###,###,###,##0}", CDec(J001159.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3497,7 +3497,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001259
             End If
         Else
-            J001259.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001259.Text))
+            J001259.Text = String.Format("{0:###,###,###,##0}", CDec(J001259.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3510,7 +3510,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001459
             End If
         Else
-            J001459.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001459.Text))
+            J001459.Text = String.Format("{0:###,###,###,##0}", CDec(J001459.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3523,7 +3523,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001559
             End If
         Else
-            J001559.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001559.Text))
+            J001559.Text = String.Format("{0:###,###,###,##0}", CDec(J001559.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3537,7 +3537,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001160
             End If
         Else
-            J001160.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001160.Text))
+            J001160.Text = String.Format("{0:###,###,###,##0}", CDec(J001160.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3550,7 +3550,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001260
             End If
         Else
-            J001260.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001260.Text))
+            J001260.Text = String.Format("{0:###,###,###,##0}", CDec(J001260.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3563,7 +3563,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001460
             End If
         Else
-            J001460.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001460.Text))
+            J001460.Text = String.Format("{0:###,###,###,##0}", CDec(J001460.Text))
         End If
 
         '●表示Text変換１コマ
@@ -3578,7 +3578,7 @@ Partial Public Class J07013F画
                 oFocTtargetSet = J001560
             End If
         Else
-            J001560.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001560.Text))
+            J001560.Text = String.Format("{0:###,###,###,##0}", CDec(J001560.Text))
         End If
 
 

@@ -39,7 +39,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
 
         ' Each block below repeats the same steps for one field. A new field needs a full block in
@@ -53,7 +53,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
 
         J0014.Text = StrConv(J0014.Text, VbStrConv.Narrow)
@@ -65,7 +65,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0014.Text))
+            J0014.Text = String.Format("{0:###,###,###,##0}", CDec(J0014.Text))
         End If
 
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
@@ -77,7 +77,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
 
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)
@@ -89,7 +89,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
 
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)
@@ -101,7 +101,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
 
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
@@ -113,7 +113,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
@@ -125,7 +125,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
 
         J0034.Text = StrConv(J0034.Text, VbStrConv.Narrow)
@@ -137,7 +137,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0034.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0034.Text))
+            J0034.Text = String.Format("{0:###,###,###,##0}", CDec(J0034.Text))
         End If
 
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)
@@ -149,7 +149,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
 
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)
@@ -161,7 +161,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
 
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)
@@ -173,7 +173,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
 
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)
@@ -185,7 +185,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
 
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)
@@ -197,7 +197,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
 
         J0054.Text = StrConv(J0054.Text, VbStrConv.Narrow)
@@ -209,7 +209,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0054.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0054.Text))
+            J0054.Text = String.Format("{0:###,###,###,##0}", CDec(J0054.Text))
         End If
 
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)
@@ -221,7 +221,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
 
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)
@@ -233,7 +233,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
 
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)
@@ -245,7 +245,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
 
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
@@ -257,7 +257,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
 
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
@@ -269,7 +269,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
 
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)
@@ -281,7 +281,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
 
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
@@ -293,7 +293,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
 
 
@@ -306,7 +306,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
@@ -318,7 +318,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
 
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)
@@ -330,7 +330,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
 
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
@@ -342,7 +342,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
 
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
@@ -354,7 +354,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
 
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
@@ -366,7 +366,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
         If Not IsNumeric(J0115.Text) Then
@@ -377,7 +377,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
 
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)
@@ -389,7 +389,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
@@ -401,7 +401,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
 
 
@@ -414,7 +414,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
 
         J0134.Text = StrConv(J0134.Text, VbStrConv.Narrow)
@@ -426,7 +426,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0134.Text))
+            J0134.Text = String.Format("{0:###,###,###,##0}", CDec(J0134.Text))
         End If
 
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)
@@ -438,7 +438,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
 
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)
@@ -450,7 +450,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
 
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)
@@ -462,7 +462,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
 
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)
@@ -474,7 +474,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
@@ -486,7 +486,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
 
         J0144.Text = StrConv(J0144.Text, VbStrConv.Narrow)
@@ -498,7 +498,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0144.Text))
+            J0144.Text = String.Format("{0:###,###,###,##0}", CDec(J0144.Text))
         End If
 
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)
@@ -510,7 +510,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
 
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)
@@ -522,7 +522,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
 
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)
@@ -534,7 +534,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
 
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)
@@ -546,7 +546,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
 
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)
@@ -558,7 +558,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
 
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)
@@ -570,7 +570,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
 
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)
@@ -582,7 +582,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
 
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)
@@ -594,7 +594,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
 
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
@@ -606,7 +606,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
@@ -618,7 +618,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
 
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
@@ -630,7 +630,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
 
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)
@@ -642,7 +642,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
 
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)
@@ -654,7 +654,7 @@ Partial Public Class J07016画
             End If
         Else
             '数値の場合、カンマ編集
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text))
         End If
 
         ' One message is shown no matter how many fields failed. Only the first is marked, by

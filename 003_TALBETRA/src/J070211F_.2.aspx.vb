@@ -41,7 +41,7 @@ Partial Public Class J070211F画
             ' "1,234,567" parses back to the same value, so running the check again on a good
             ' screen leaves the text unchanged. Both the parse and the separator follow the
             ' current culture.
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
         ' Same steps as the first box. The order of these blocks is the order that decides which
         ' bad box gets the focus: first by the last two digits (01 up to 60), then within a row by
@@ -54,7 +54,7 @@ Partial Public Class J070211F画
                 t = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001401.Text) Then
@@ -64,7 +64,7 @@ Partial Public Class J070211F画
                 t = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001501.Text) Then
@@ -74,7 +74,7 @@ Partial Public Class J070211F画
                 t = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         ' Fifth and last box of row 01. Rows 01 through 30 each have five boxes, ending with a 16
         ' box.
@@ -86,7 +86,7 @@ Partial Public Class J070211F画
                 t = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
         ' Row 02 starts here. A bad box in this row gets the focus only if all five boxes of row
         ' 01 were good.
@@ -98,7 +98,7 @@ Partial Public Class J070211F画
                 t = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001202.Text) Then
@@ -108,7 +108,7 @@ Partial Public Class J070211F画
                 t = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001402.Text) Then
@@ -118,7 +118,7 @@ Partial Public Class J070211F画
                 t = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001502.Text) Then
@@ -128,7 +128,7 @@ Partial Public Class J070211F画
                 t = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001602.Text) Then
@@ -138,7 +138,7 @@ Partial Public Class J070211F画
                 t = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001103.Text) Then
@@ -148,7 +148,7 @@ Partial Public Class J070211F画
                 t = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001203.Text) Then
@@ -158,7 +158,7 @@ Partial Public Class J070211F画
                 t = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001403.Text) Then
@@ -168,7 +168,7 @@ Partial Public Class J070211F画
                 t = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001503.Text) Then
@@ -178,7 +178,7 @@ Partial Public Class J070211F画
                 t = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001603.Text) Then
@@ -188,7 +188,7 @@ Partial Public Class J070211F画
                 t = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001104.Text) Then
@@ -198,7 +198,7 @@ Partial Public Class J070211F画
                 t = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001204.Text) Then
@@ -208,7 +208,7 @@ Partial Public Class J070211F画
                 t = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001404.Text) Then
@@ -218,7 +218,7 @@ Partial Public Class J070211F画
                 t = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001504.Text) Then
@@ -228,7 +228,7 @@ Partial Public Class J070211F画
                 t = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001604.Text) Then
@@ -238,7 +238,7 @@ Partial Public Class J070211F画
                 t = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001105.Text) Then
@@ -248,7 +248,7 @@ Partial Public Class J070211F画
                 t = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001205.Text) Then
@@ -258,7 +258,7 @@ Partial Public Class J070211F画
                 t = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001405.Text) Then
@@ -268,7 +268,7 @@ Partial Public Class J070211F画
                 t = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001505.Text) Then
@@ -278,7 +278,7 @@ Partial Public Class J070211F画
                 t = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001605.Text) Then
@@ -288,7 +288,7 @@ Partial Public Class J070211F画
                 t = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001106.Text) Then
@@ -298,7 +298,7 @@ Partial Public Class J070211F画
                 t = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001206.Text) Then
@@ -308,7 +308,7 @@ Partial Public Class J070211F画
                 t = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001406.Text) Then
@@ -318,7 +318,7 @@ Partial Public Class J070211F画
                 t = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001506.Text) Then
@@ -328,7 +328,7 @@ Partial Public Class J070211F画
                 t = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001606.Text) Then
@@ -338,7 +338,7 @@ Partial Public Class J070211F画
                 t = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001107.Text) Then
@@ -348,7 +348,7 @@ Partial Public Class J070211F画
                 t = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001207.Text) Then
@@ -358,7 +358,7 @@ Partial Public Class J070211F画
                 t = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001407.Text) Then
@@ -368,7 +368,7 @@ Partial Public Class J070211F画
                 t = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001507.Text) Then
@@ -378,7 +378,7 @@ Partial Public Class J070211F画
                 t = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001607.Text) Then
@@ -388,7 +388,7 @@ Partial Public Class J070211F画
                 t = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001108.Text) Then
@@ -398,7 +398,7 @@ Partial Public Class J070211F画
                 t = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001208.Text) Then
@@ -408,7 +408,7 @@ Partial Public Class J070211F画
                 t = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001408.Text) Then
@@ -418,7 +418,7 @@ Partial Public Class J070211F画
                 t = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001508.Text) Then
@@ -428,7 +428,7 @@ Partial Public Class J070211F画
                 t = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001608.Text) Then
@@ -438,7 +438,7 @@ Partial Public Class J070211F画
                 t = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001109.Text) Then
@@ -448,7 +448,7 @@ Partial Public Class J070211F画
                 t = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001209.Text) Then
@@ -458,7 +458,7 @@ Partial Public Class J070211F画
                 t = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001409.Text) Then
@@ -468,7 +468,7 @@ Partial Public Class J070211F画
                 t = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001509.Text) Then
@@ -478,7 +478,7 @@ Partial Public Class J070211F画
                 t = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001609.Text) Then
@@ -488,7 +488,7 @@ Partial Public Class J070211F画
                 t = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001110.Text) Then
@@ -498,7 +498,7 @@ Partial Public Class J070211F画
                 t = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001210.Text) Then
@@ -508,7 +508,7 @@ Partial Public Class J070211F画
                 t = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001410.Text) Then
@@ -518,7 +518,7 @@ Partial Public Class J070211F画
                 t = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001510.Text) Then
@@ -528,7 +528,7 @@ Partial Public Class J070211F画
                 t = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001610.Text) Then
@@ -538,7 +538,7 @@ Partial Public Class J070211F画
                 t = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
         ' From row 11 on, the steps stay the same. Only the box names change.
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)
@@ -549,7 +549,7 @@ Partial Public Class J070211F画
                 t = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001211.Text) Then
@@ -559,7 +559,7 @@ Partial Public Class J070211F画
                 t = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001411.Text) Then
@@ -569,7 +569,7 @@ Partial Public Class J070211F画
                 t = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001511.Text) Then
@@ -579,7 +579,7 @@ Partial Public Class J070211F画
                 t = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001611.Text) Then
@@ -589,7 +589,7 @@ Partial Public Class J070211F画
                 t = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001112.Text) Then
@@ -599,7 +599,7 @@ Partial Public Class J070211F画
                 t = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001212.Text) Then
@@ -609,7 +609,7 @@ Partial Public Class J070211F画
                 t = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001412.Text) Then
@@ -619,7 +619,7 @@ Partial Public Class J070211F画
                 t = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001512.Text) Then
@@ -629,7 +629,7 @@ Partial Public Class J070211F画
                 t = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001612.Text) Then
@@ -639,7 +639,7 @@ Partial Public Class J070211F画
                 t = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001113.Text) Then
@@ -649,7 +649,7 @@ Partial Public Class J070211F画
                 t = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001213.Text) Then
@@ -659,7 +659,7 @@ Partial Public Class J070211F画
                 t = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001413.Text) Then
@@ -669,7 +669,7 @@ Partial Public Class J070211F画
                 t = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001513.Text) Then
@@ -679,7 +679,7 @@ Partial Public Class J070211F画
                 t = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001613.Text) Then
@@ -689,7 +689,7 @@ Partial Public Class J070211F画
                 t = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001114.Text) Then
@@ -699,7 +699,7 @@ Partial Public Class J070211F画
                 t = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001214.Text) Then
@@ -709,7 +709,7 @@ Partial Public Class J070211F画
                 t = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001414.Text) Then
@@ -719,7 +719,7 @@ Partial Public Class J070211F画
                 t = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001514.Text) Then
@@ -729,7 +729,7 @@ Partial Public Class J070211F画
                 t = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001614.Text) Then
@@ -739,7 +739,7 @@ Partial Public Class J070211F画
                 t = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001115.Text) Then
@@ -749,7 +749,7 @@ Partial Public Class J070211F画
                 t = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001215.Text) Then
@@ -759,7 +759,7 @@ Partial Public Class J070211F画
                 t = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001415.Text) Then
@@ -769,7 +769,7 @@ Partial Public Class J070211F画
                 t = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001515.Text) Then
@@ -779,7 +779,7 @@ Partial Public Class J070211F画
                 t = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001615.Text) Then
@@ -789,7 +789,7 @@ Partial Public Class J070211F画
                 t = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001116.Text) Then
@@ -799,7 +799,7 @@ Partial Public Class J070211F画
                 t = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001216.Text) Then
@@ -809,7 +809,7 @@ Partial Public Class J070211F画
                 t = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001416.Text) Then
@@ -819,7 +819,7 @@ Partial Public Class J070211F画
                 t = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001516.Text) Then
@@ -829,7 +829,7 @@ Partial Public Class J070211F画
                 t = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001616.Text) Then
@@ -839,7 +839,7 @@ Partial Public Class J070211F画
                 t = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001117.Text) Then
@@ -849,7 +849,7 @@ Partial Public Class J070211F画
                 t = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001217.Text) Then
@@ -859,7 +859,7 @@ Partial Public Class J070211F画
                 t = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001417.Text) Then
@@ -869,7 +869,7 @@ Partial Public Class J070211F画
                 t = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001517.Text) Then
@@ -879,7 +879,7 @@ Partial Public Class J070211F画
                 t = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001617.Text) Then
@@ -889,7 +889,7 @@ Partial Public Class J070211F画
                 t = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001118.Text) Then
@@ -899,7 +899,7 @@ Partial Public Class J070211F画
                 t = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001218.Text) Then
@@ -909,7 +909,7 @@ Partial Public Class J070211F画
                 t = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001418.Text) Then
@@ -919,7 +919,7 @@ Partial Public Class J070211F画
                 t = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001518.Text) Then
@@ -929,7 +929,7 @@ Partial Public Class J070211F画
                 t = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001618.Text) Then
@@ -939,7 +939,7 @@ Partial Public Class J070211F画
                 t = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001119.Text) Then
@@ -949,7 +949,7 @@ Partial Public Class J070211F画
                 t = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001219.Text) Then
@@ -959,7 +959,7 @@ Partial Public Class J070211F画
                 t = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001419.Text) Then
@@ -969,7 +969,7 @@ Partial Public Class J070211F画
                 t = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001519.Text) Then
@@ -979,7 +979,7 @@ Partial Public Class J070211F画
                 t = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
         J001619.Text = StrConv(J001619.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001619.Text) Then
@@ -989,7 +989,7 @@ Partial Public Class J070211F画
                 t = J001619
             End If
         Else
-            J001619.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001619.Text))
+            J001619.Text = String.Format("{0:###,###,###,##0}", CDec(J001619.Text))
         End If
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001120.Text) Then
@@ -999,7 +999,7 @@ Partial Public Class J070211F画
                 t = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001220.Text) Then
@@ -1009,7 +1009,7 @@ Partial Public Class J070211F画
                 t = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001420.Text) Then
@@ -1019,7 +1019,7 @@ Partial Public Class J070211F画
                 t = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001520.Text) Then
@@ -1029,7 +1029,7 @@ Partial Public Class J070211F画
                 t = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         J001620.Text = StrConv(J001620.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001620.Text) Then
@@ -1039,7 +1039,7 @@ Partial Public Class J070211F画
                 t = J001620
             End If
         Else
-            J001620.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001620.Text))
+            J001620.Text = String.Format("{0:###,###,###,##0}", CDec(J001620.Text))
         End If
         ' Row 21. Focus order still runs through every earlier row first.
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)
@@ -1050,7 +1050,7 @@ Partial Public Class J070211F画
                 t = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001221.Text) Then
@@ -1060,7 +1060,7 @@ Partial Public Class J070211F画
                 t = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001421.Text) Then
@@ -1070,7 +1070,7 @@ Partial Public Class J070211F画
                 t = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001521.Text) Then
@@ -1080,7 +1080,7 @@ Partial Public Class J070211F画
                 t = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         J001621.Text = StrConv(J001621.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001621.Text) Then
@@ -1090,7 +1090,7 @@ Partial Public Class J070211F画
                 t = J001621
             End If
         Else
-            J001621.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001621.Text))
+            J001621.Text = String.Format("{0:###,###,###,##0}", CDec(J001621.Text))
         End If
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001122.Text) Then
@@ -1100,7 +1100,7 @@ Partial Public Class J070211F画
                 t = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001222.Text) Then
@@ -1110,7 +1110,7 @@ Partial Public Class J070211F画
                 t = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001422.Text) Then
@@ -1120,7 +1120,7 @@ Partial Public Class J070211F画
                 t = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001522.Text) Then
@@ -1130,7 +1130,7 @@ Partial Public Class J070211F画
                 t = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         J001622.Text = StrConv(J001622.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001622.Text) Then
@@ -1140,7 +1140,7 @@ Partial Public Class J070211F画
                 t = J001622
             End If
         Else
-            J001622.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001622.Text))
+            J001622.Text = String.Format("{0:###,###,###,##0}", CDec(J001622.Text))
         End If
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001123.Text) Then
@@ -1150,7 +1150,7 @@ Partial Public Class J070211F画
                 t = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001223.Text) Then
@@ -1160,7 +1160,7 @@ Partial Public Class J070211F画
                 t = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001423.Text) Then
@@ -1170,7 +1170,7 @@ Partial Public Class J070211F画
                 t = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001523.Text) Then
@@ -1180,7 +1180,7 @@ Partial Public Class J070211F画
                 t = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         J001623.Text = StrConv(J001623.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001623.Text) Then
@@ -1190,7 +1190,7 @@ Partial Public Class J070211F画
                 t = J001623
             End If
         Else
-            J001623.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001623.Text))
+            J001623.Text = String.Format("{0:###,###,###,##0}", CDec(J001623.Text))
         End If
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001124.Text) Then
@@ -1200,7 +1200,7 @@ Partial Public Class J070211F画
                 t = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001224.Text) Then
@@ -1210,7 +1210,7 @@ Partial Public Class J070211F画
                 t = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001424.Text) Then
@@ -1220,7 +1220,7 @@ Partial Public Class J070211F画
                 t = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001524.Text) Then
@@ -1230,7 +1230,7 @@ Partial Public Class J070211F画
                 t = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         J001624.Text = StrConv(J001624.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001624.Text) Then
@@ -1240,7 +1240,7 @@ Partial Public Class J070211F画
                 t = J001624
             End If
         Else
-            J001624.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001624.Text))
+            J001624.Text = String.Format("{0:###,###,###,##0}", CDec(J001624.Text))
         End If
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001125.Text) Then
@@ -1250,7 +1250,7 @@ Partial Public Class J070211F画
                 t = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001225.Text) Then
@@ -1260,7 +1260,7 @@ Partial Public Class J070211F画
                 t = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001425.Text) Then
@@ -1270,7 +1270,7 @@ Partial Public Class J070211F画
                 t = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001525.Text) Then
@@ -1280,7 +1280,7 @@ Partial Public Class J070211F画
                 t = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         J001625.Text = StrConv(J001625.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001625.Text) Then
@@ -1290,7 +1290,7 @@ Partial Public Class J070211F画
                 t = J001625
             End If
         Else
-            J001625.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001625.Text))
+            J001625.Text = String.Format("{0:###,###,###,##0}", CDec(J001625.Text))
         End If
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001126.Text) Then
@@ -1300,7 +1300,7 @@ Partial Public Class J070211F画
                 t = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001226.Text) Then
@@ -1310,7 +1310,7 @@ Partial Public Class J070211F画
                 t = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001426.Text) Then
@@ -1320,7 +1320,7 @@ Partial Public Class J070211F画
                 t = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001526.Text) Then
@@ -1330,7 +1330,7 @@ Partial Public Class J070211F画
                 t = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         J001626.Text = StrConv(J001626.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001626.Text) Then
@@ -1340,7 +1340,7 @@ Partial Public Class J070211F画
                 t = J001626
             End If
         Else
-            J001626.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001626.Text))
+            J001626.Text = String.Format("{0:###,###,###,##0}", CDec(J001626.Text))
         End If
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001127.Text) Then
@@ -1350,7 +1350,7 @@ Partial Public Class J070211F画
                 t = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001227.Text) Then
@@ -1360,7 +1360,7 @@ Partial Public Class J070211F画
                 t = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001427.Text) Then
@@ -1370,7 +1370,7 @@ Partial Public Class J070211F画
                 t = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001527.Text) Then
@@ -1380,7 +1380,7 @@ Partial Public Class J070211F画
                 t = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         J001627.Text = StrConv(J001627.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001627.Text) Then
@@ -1390,7 +1390,7 @@ Partial Public Class J070211F画
                 t = J001627
             End If
         Else
-            J001627.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001627.Text))
+            J001627.Text = String.Format("{0:###,###,###,##0}", CDec(J001627.Text))
         End If
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001128.Text) Then
@@ -1400,7 +1400,7 @@ Partial Public Class J070211F画
                 t = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001228.Text) Then
@@ -1410,7 +1410,7 @@ Partial Public Class J070211F画
                 t = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001428.Text) Then
@@ -1420,7 +1420,7 @@ Partial Public Class J070211F画
                 t = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001528.Text) Then
@@ -1430,7 +1430,7 @@ Partial Public Class J070211F画
                 t = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
         J001628.Text = StrConv(J001628.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001628.Text) Then
@@ -1440,7 +1440,7 @@ Partial Public Class J070211F画
                 t = J001628
             End If
         Else
-            J001628.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001628.Text))
+            J001628.Text = String.Format("{0:###,###,###,##0}", CDec(J001628.Text))
         End If
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001129.Text) Then
@@ -1450,7 +1450,7 @@ Partial Public Class J070211F画
                 t = J001129
             End If
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001229.Text) Then
@@ -1460,7 +1460,7 @@ Partial Public Class J070211F画
                 t = J001229
             End If
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001429.Text) Then
@@ -1470,7 +1470,7 @@ Partial Public Class J070211F画
                 t = J001429
             End If
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001529.Text) Then
@@ -1480,7 +1480,7 @@ Partial Public Class J070211F画
                 t = J001529
             End If
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
         J001629.Text = StrConv(J001629.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001629.Text) Then
@@ -1490,7 +1490,7 @@ Partial Public Class J070211F画
                 t = J001629
             End If
         Else
-            J001629.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001629.Text))
+            J001629.Text = String.Format("{0:###,###,###,##0}", CDec(J001629.Text))
         End If
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001130.Text) Then
@@ -1500,7 +1500,7 @@ Partial Public Class J070211F画
                 t = J001130
             End If
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001230.Text) Then
@@ -1510,7 +1510,7 @@ Partial Public Class J070211F画
                 t = J001230
             End If
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001430.Text) Then
@@ -1520,7 +1520,7 @@ Partial Public Class J070211F画
                 t = J001430
             End If
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001530.Text) Then
@@ -1530,7 +1530,7 @@ Partial Public Class J070211F画
                 t = J001530
             End If
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
         ' Last 16 box that is checked. Rows 31 to 60 have only the 11, 12, 14 and 15 boxes here.
         J001630.Text = StrConv(J001630.Text, VbStrConv.Narrow)
@@ -1541,7 +1541,7 @@ Partial Public Class J070211F画
                 t = J001630
             End If
         Else
-            J001630.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001630.Text))
+            J001630.Text = String.Format("{0:###,###,###,##0}", CDec(J001630.Text))
         End If
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001131.Text) Then
@@ -1551,7 +1551,7 @@ Partial Public Class J070211F画
                 t = J001131
             End If
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001231.Text) Then
@@ -1561,7 +1561,7 @@ Partial Public Class J070211F画
                 t = J001231
             End If
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001431.Text) Then
@@ -1571,7 +1571,7 @@ Partial Public Class J070211F画
                 t = J001431
             End If
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001531.Text) Then
@@ -1581,7 +1581,7 @@ Partial Public Class J070211F画
                 t = J001531
             End If
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
         ' Row 32. From row 31 on, each row has four boxes, so the next row starts right after the
         ' 15 box.
@@ -1593,7 +1593,7 @@ Partial Public Class J070211F画
                 t = J001132
             End If
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001232.Text) Then
@@ -1603,7 +1603,7 @@ Partial Public Class J070211F画
                 t = J001232
             End If
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001432.Text) Then
@@ -1613,7 +1613,7 @@ Partial Public Class J070211F画
                 t = J001432
             End If
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001532.Text) Then
@@ -1623,7 +1623,7 @@ Partial Public Class J070211F画
                 t = J001532
             End If
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001133.Text) Then
@@ -1633,7 +1633,7 @@ Partial Public Class J070211F画
                 t = J001133
             End If
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001233.Text) Then
@@ -1643,7 +1643,7 @@ Partial Public Class J070211F画
                 t = J001233
             End If
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001433.Text) Then
@@ -1653,7 +1653,7 @@ Partial Public Class J070211F画
                 t = J001433
             End If
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001533.Text) Then
@@ -1663,7 +1663,7 @@ Partial Public Class J070211F画
                 t = J001533
             End If
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001134.Text) Then
@@ -1673,7 +1673,7 @@ Partial Public Class J070211F画
                 t = J001134
             End If
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001234.Text) Then
@@ -1683,7 +1683,7 @@ Partial Public Class J070211F画
                 t = J001234
             End If
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001434.Text) Then
@@ -1693,7 +1693,7 @@ Partial Public Class J070211F画
                 t = J001434
             End If
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001534.Text) Then
@@ -1703,7 +1703,7 @@ Partial Public Class J070211F画
                 t = J001534
             End If
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001135.Text) Then
@@ -1713,7 +1713,7 @@ Partial Public Class J070211F画
                 t = J001135
             End If
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001235.Text) Then
@@ -1723,7 +1723,7 @@ Partial Public Class J070211F画
                 t = J001235
             End If
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001435.Text) Then
@@ -1733,7 +1733,7 @@ Partial Public Class J070211F画
                 t = J001435
             End If
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001535.Text) Then
@@ -1743,7 +1743,7 @@ Partial Public Class J070211F画
                 t = J001535
             End If
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001136.Text) Then
@@ -1753,7 +1753,7 @@ Partial Public Class J070211F画
                 t = J001136
             End If
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001236.Text) Then
@@ -1763,7 +1763,7 @@ Partial Public Class J070211F画
                 t = J001236
             End If
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001436.Text) Then
@@ -1773,7 +1773,7 @@ Partial Public Class J070211F画
                 t = J001436
             End If
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001536.Text) Then
@@ -1783,7 +1783,7 @@ Partial Public Class J070211F画
                 t = J001536
             End If
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
         J001137.Text = StrConv(J001137.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001137.Text) Then
@@ -1793,7 +1793,7 @@ Partial Public Class J070211F画
                 t = J001137
             End If
         Else
-            J001137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001137.Text))
+            J001137.Text = String.Format("{0:###,###,###,##0}", CDec(J001137.Text))
         End If
         J001237.Text = StrConv(J001237.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001237.Text) Then
@@ -1803,7 +1803,7 @@ Partial Public Class J070211F画
                 t = J001237
             End If
         Else
-            J001237.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001237.Text))
+            J001237.Text = String.Format("{0:###,###,###,##0}", CDec(J001237.Text))
         End If
         J001437.Text = StrConv(J001437.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001437.Text) Then
@@ -1813,7 +1813,7 @@ Partial Public Class J070211F画
                 t = J001437
             End If
         Else
-            J001437.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001437.Text))
+            J001437.Text = String.Format("{0:###,###,###,##0}", CDec(J001437.Text))
         End If
         J001537.Text = StrConv(J001537.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001537.Text) Then
@@ -1823,7 +1823,7 @@ Partial Public Class J070211F画
                 t = J001537
             End If
         Else
-            J001537.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001537.Text))
+            J001537.Text = String.Format("{0:###,###,###,##0}", CDec(J001537.Text))
         End If
         J001138.Text = StrConv(J001138.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001138.Text) Then
@@ -1833,7 +1833,7 @@ Partial Public Class J070211F画
                 t = J001138
             End If
         Else
-            J001138.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001138.Text))
+            J001138.Text = String.Format("{0:###,###,###,##0}", CDec(J001138.Text))
         End If
         J001238.Text = StrConv(J001238.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001238.Text) Then
@@ -1843,7 +1843,7 @@ Partial Public Class J070211F画
                 t = J001238
             End If
         Else
-            J001238.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001238.Text))
+            J001238.Text = String.Format("{0:###,###,###,##0}", CDec(J001238.Text))
         End If
         J001438.Text = StrConv(J001438.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001438.Text) Then
@@ -1853,7 +1853,7 @@ Partial Public Class J070211F画
                 t = J001438
             End If
         Else
-            J001438.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001438.Text))
+            J001438.Text = String.Format("{0:###,###,###,##0}", CDec(J001438.Text))
         End If
         J001538.Text = StrConv(J001538.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001538.Text) Then
@@ -1863,7 +1863,7 @@ Partial Public Class J070211F画
                 t = J001538
             End If
         Else
-            J001538.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001538.Text))
+            J001538.Text = String.Format("{0:###,###,###,##0}", CDec(J001538.Text))
         End If
         J001139.Text = StrConv(J001139.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001139.Text) Then
@@ -1873,7 +1873,7 @@ Partial Public Class J070211F画
                 t = J001139
             End If
         Else
-            J001139.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001139.Text))
+            J001139.Text = String.Format("{0:###,###,###,##0}", CDec(J001139.Text))
         End If
         J001239.Text = StrConv(J001239.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001239.Text) Then
@@ -1883,7 +1883,7 @@ Partial Public Class J070211F画
                 t = J001239
             End If
         Else
-            J001239.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001239.Text))
+            J001239.Text = String.Format("{0:###,###,###,##0}", CDec(J001239.Text))
         End If
         J001439.Text = StrConv(J001439.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001439.Text) Then
@@ -1893,7 +1893,7 @@ Partial Public Class J070211F画
                 t = J001439
             End If
         Else
-            J001439.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001439.Text))
+            J001439.Text = String.Format("{0:###,###,###,##0}", CDec(J001439.Text))
         End If
         J001539.Text = StrConv(J001539.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001539.Text) Then
@@ -1903,7 +1903,7 @@ Partial Public Class J070211F画
                 t = J001539
             End If
         Else
-            J001539.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001539.Text))
+            J001539.Text = String.Format("{0:###,###,###,##0}", CDec(J001539.Text))
         End If
         J001140.Text = StrConv(J001140.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001140.Text) Then
@@ -1913,7 +1913,7 @@ Partial Public Class J070211F画
                 t = J001140
             End If
         Else
-            J001140.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001140.Text))
+            J001140.Text = String.Format("{0:###,###,###,##0}", CDec(J001140.Text))
         End If
         J001240.Text = StrConv(J001240.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001240.Text) Then
@@ -1923,7 +1923,7 @@ Partial Public Class J070211F画
                 t = J001240
             End If
         Else
-            J001240.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001240.Text))
+            J001240.Text = String.Format("{0:###,###,###,##0}", CDec(J001240.Text))
         End If
         J001440.Text = StrConv(J001440.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001440.Text) Then
@@ -1933,7 +1933,7 @@ Partial Public Class J070211F画
                 t = J001440
             End If
         Else
-            J001440.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001440.Text))
+            J001440.Text = String.Format("{0:###,###,###,##0}", CDec(J001440.Text))
         End If
         J001540.Text = StrConv(J001540.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001540.Text) Then
@@ -1943,7 +1943,7 @@ Partial Public Class J070211F画
                 t = J001540
             End If
         Else
-            J001540.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001540.Text))
+            J001540.Text = String.Format("{0:###,###,###,##0}", CDec(J001540.Text))
         End If
         J001141.Text = StrConv(J001141.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001141.Text) Then
@@ -1953,7 +1953,7 @@ Partial Public Class J070211F画
                 t = J001141
             End If
         Else
-            J001141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001141.Text))
+            J001141.Text = String.Format("{0:###,###,###,##0}", CDec(J001141.Text))
         End If
         J001241.Text = StrConv(J001241.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001241.Text) Then
@@ -1963,7 +1963,7 @@ Partial Public Class J070211F画
                 t = J001241
             End If
         Else
-            J001241.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001241.Text))
+            J001241.Text = String.Format("{0:###,###,###,##0}", CDec(J001241.Text))
         End If
         J001441.Text = StrConv(J001441.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001441.Text) Then
@@ -1973,7 +1973,7 @@ Partial Public Class J070211F画
                 t = J001441
             End If
         Else
-            J001441.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001441.Text))
+            J001441.Text = String.Format("{0:###,###,###,##0}", CDec(J001441.Text))
         End If
         J001541.Text = StrConv(J001541.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001541.Text) Then
@@ -1983,7 +1983,7 @@ Partial Public Class J070211F画
                 t = J001541
             End If
         Else
-            J001541.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001541.Text))
+            J001541.Text = String.Format("{0:###,###,###,##0}", CDec(J001541.Text))
         End If
         J001142.Text = StrConv(J001142.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001142.Text) Then
@@ -1993,7 +1993,7 @@ Partial Public Class J070211F画
                 t = J001142
             End If
         Else
-            J001142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001142.Text))
+            J001142.Text = String.Format("{0:###,###,###,##0}", CDec(J001142.Text))
         End If
         J001242.Text = StrConv(J001242.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001242.Text) Then
@@ -2003,7 +2003,7 @@ Partial Public Class J070211F画
                 t = J001242
             End If
         Else
-            J001242.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001242.Text))
+            J001242.Text = String.Format("{0:###,###,###,##0}", CDec(J001242.Text))
         End If
         J001442.Text = StrConv(J001442.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001442.Text) Then
@@ -2013,7 +2013,7 @@ Partial Public Class J070211F画
                 t = J001442
             End If
         Else
-            J001442.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001442.Text))
+            J001442.Text = String.Format("{0:###,###,###,##0}", CDec(J001442.Text))
         End If
         J001542.Text = StrConv(J001542.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001542.Text) Then
@@ -2023,7 +2023,7 @@ Partial Public Class J070211F画
                 t = J001542
             End If
         Else
-            J001542.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001542.Text))
+            J001542.Text = String.Format("{0:###,###,###,##0}", CDec(J001542.Text))
         End If
         J001143.Text = StrConv(J001143.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001143.Text) Then
@@ -2033,7 +2033,7 @@ Partial Public Class J070211F画
                 t = J001143
             End If
         Else
-            J001143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001143.Text))
+            J001143.Text = String.Format("{0:###,###,###,##0}", CDec(J001143.Text))
         End If
         J001243.Text = StrConv(J001243.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001243.Text) Then
@@ -2043,7 +2043,7 @@ Partial Public Class J070211F画
                 t = J001243
             End If
         Else
-            J001243.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001243.Text))
+            J001243.Text = String.Format("{0:###,###,###,##0}", CDec(J001243.Text))
         End If
         J001443.Text = StrConv(J001443.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001443.Text) Then
@@ -2053,7 +2053,7 @@ Partial Public Class J070211F画
                 t = J001443
             End If
         Else
-            J001443.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001443.Text))
+            J001443.Text = String.Format("{0:###,###,###,##0}", CDec(J001443.Text))
         End If
         J001543.Text = StrConv(J001543.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001543.Text) Then
@@ -2063,7 +2063,7 @@ Partial Public Class J070211F画
                 t = J001543
             End If
         Else
-            J001543.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001543.Text))
+            J001543.Text = String.Format("{0:###,###,###,##0}", CDec(J001543.Text))
         End If
         ' Row 44. Same four-box pattern down to row 60.
         J001144.Text = StrConv(J001144.Text, VbStrConv.Narrow)
@@ -2074,7 +2074,7 @@ Partial Public Class J070211F画
                 t = J001144
             End If
         Else
-            J001144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001144.Text))
+            J001144.Text = String.Format("{0:###,###,###,##0}", CDec(J001144.Text))
         End If
         J001244.Text = StrConv(J001244.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001244.Text) Then
@@ -2084,7 +2084,7 @@ Partial Public Class J070211F画
                 t = J001244
             End If
         Else
-            J001244.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001244.Text))
+            J001244.Text = String.Format("{0:###,###,###,##0}", CDec(J001244.Text))
         End If
         J001444.Text = StrConv(J001444.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001444.Text) Then
@@ -2094,7 +2094,7 @@ Partial Public Class J070211F画
                 t = J001444
             End If
         Else
-            J001444.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001444.Text))
+            J001444.Text = String.Format("{0:###,###,###,##0}", CDec(J001444.Text))
         End If
         J001544.Text = StrConv(J001544.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001544.Text) Then
@@ -2104,7 +2104,7 @@ Partial Public Class J070211F画
                 t = J001544
             End If
         Else
-            J001544.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001544.Text))
+            J001544.Text = String.Format("{0:###,###,###,##0}", CDec(J001544.Text))
         End If
         J001145.Text = StrConv(J001145.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001145.Text) Then
@@ -2114,7 +2114,7 @@ Partial Public Class J070211F画
                 t = J001145
             End If
         Else
-            J001145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001145.Text))
+            J001145.Text = String.Format("{0:###,###,###,##0}", CDec(J001145.Text))
         End If
         J001245.Text = StrConv(J001245.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001245.Text) Then
@@ -2124,7 +2124,7 @@ Partial Public Class J070211F画
                 t = J001245
             End If
         Else
-            J001245.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001245.Text))
+            J001245.Text = String.Format("{0:###,###,###,##0}", CDec(J001245.Text))
         End If
         J001445.Text = StrConv(J001445.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001445.Text) Then
@@ -2134,7 +2134,7 @@ Partial Public Class J070211F画
                 t = J001445
             End If
         Else
-            J001445.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001445.Text))
+            J001445.Text = String.Format("{0:###,###,###,##0}", CDec(J001445.Text))
         End If
         J001545.Text = StrConv(J001545.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001545.Text) Then
@@ -2144,7 +2144,7 @@ Partial Public Class J070211F画
                 t = J001545
             End If
         Else
-            J001545.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001545.Text))
+            J001545.Text = String.Format("{0:###,###,###,##0}", CDec(J001545.Text))
         End If
         J001146.Text = StrConv(J001146.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001146.Text) Then
@@ -2154,7 +2154,7 @@ Partial Public Class J070211F画
                 t = J001146
             End If
         Else
-            J001146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001146.Text))
+            J001146.Text = String.Format("{0:###,###,###,##0}", CDec(J001146.Text))
         End If
         J001246.Text = StrConv(J001246.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001246.Text) Then
@@ -2164,7 +2164,7 @@ Partial Public Class J070211F画
                 t = J001246
             End If
         Else
-            J001246.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001246.Text))
+            J001246.Text = String.Format("{0:###,###,###,##0}", CDec(J001246.Text))
         End If
         J001446.Text = StrConv(J001446.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001446.Text) Then
@@ -2174,7 +2174,7 @@ Partial Public Class J070211F画
                 t = J001446
             End If
         Else
-            J001446.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001446.Text))
+            J001446.Text = String.Format("{0:###,###,###,##0}", CDec(J001446.Text))
         End If
         J001546.Text = StrConv(J001546.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001546.Text) Then
@@ -2184,7 +2184,7 @@ Partial Public Class J070211F画
                 t = J001546
             End If
         Else
-            J001546.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001546.Text))
+            J001546.Text = String.Format("{0:###,###,###,##0}", CDec(J001546.Text))
         End If
         J001147.Text = StrConv(J001147.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001147.Text) Then
@@ -2194,7 +2194,7 @@ Partial Public Class J070211F画
                 t = J001147
             End If
         Else
-            J001147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001147.Text))
+            J001147.Text = String.Format("{0:###,###,###,##0}", CDec(J001147.Text))
         End If
         J001247.Text = StrConv(J001247.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001247.Text) Then
@@ -2204,7 +2204,7 @@ Partial Public Class J070211F画
                 t = J001247
             End If
         Else
-            J001247.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001247.Text))
+            J001247.Text = String.Format("{0:###,###,###,##0}", CDec(J001247.Text))
         End If
         J001447.Text = StrConv(J001447.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001447.Text) Then
@@ -2214,7 +2214,7 @@ Partial Public Class J070211F画
                 t = J001447
             End If
         Else
-            J001447.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001447.Text))
+            J001447.Text = String.Format("{0:###,###,###,##0}", CDec(J001447.Text))
         End If
         J001547.Text = StrConv(J001547.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001547.Text) Then
@@ -2224,7 +2224,7 @@ Partial Public Class J070211F画
                 t = J001547
             End If
         Else
-            J001547.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001547.Text))
+            J001547.Text = String.Format("{0:###,###,###,##0}", CDec(J001547.Text))
         End If
         J001148.Text = StrConv(J001148.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001148.Text) Then
@@ -2234,7 +2234,7 @@ Partial Public Class J070211F画
                 t = J001148
             End If
         Else
-            J001148.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001148.Text))
+            J001148.Text = String.Format("{0:###,###,###,##0}", CDec(J001148.Text))
         End If
         J001248.Text = StrConv(J001248.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001248.Text) Then
@@ -2244,7 +2244,7 @@ Partial Public Class J070211F画
                 t = J001248
             End If
         Else
-            J001248.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001248.Text))
+            J001248.Text = String.Format("{0:###,###,###,##0}", CDec(J001248.Text))
         End If
         J001448.Text = StrConv(J001448.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001448.Text) Then
@@ -2254,7 +2254,7 @@ Partial Public Class J070211F画
                 t = J001448
             End If
         Else
-            J001448.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001448.Text))
+            J001448.Text = String.Format("{0:###,###,###,##0}", CDec(J001448.Text))
         End If
         J001548.Text = StrConv(J001548.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001548.Text) Then
@@ -2264,7 +2264,7 @@ Partial Public Class J070211F画
                 t = J001548
             End If
         Else
-            J001548.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001548.Text))
+            J001548.Text = String.Format("{0:###,###,###,##0}", CDec(J001548.Text))
         End If
         J001149.Text = StrConv(J001149.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001149.Text) Then
@@ -2274,7 +2274,7 @@ Partial Public Class J070211F画
                 t = J001149
             End If
         Else
-            J001149.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001149.Text))
+            J001149.Text = String.Format("{0:###,###,###,##0}", CDec(J001149.Text))
         End If
         J001249.Text = StrConv(J001249.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001249.Text) Then
@@ -2284,7 +2284,7 @@ Partial Public Class J070211F画
                 t = J001249
             End If
         Else
-            J001249.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001249.Text))
+            J001249.Text = String.Format("{0:###,###,###,##0}", CDec(J001249.Text))
         End If
         J001449.Text = StrConv(J001449.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001449.Text) Then
@@ -2294,7 +2294,7 @@ Partial Public Class J070211F画
                 t = J001449
             End If
         Else
-            J001449.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001449.Text))
+            J001449.Text = String.Format("{0:###,###,###,##0}", CDec(J001449.Text))
         End If
         J001549.Text = StrConv(J001549.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001549.Text) Then
@@ -2304,7 +2304,7 @@ Partial Public Class J070211F画
                 t = J001549
             End If
         Else
-            J001549.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001549.Text))
+            J001549.Text = String.Format("{0:###,###,###,##0}", CDec(J001549.Text))
         End If
         J001150.Text = StrConv(J001150.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001150.Text) Then
@@ -2314,7 +2314,7 @@ Partial Public Class J070211F画
                 t = J001150
             End If
         Else
-            J001150.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001150.Text))
+            J001150.Text = String.Format("{0:###,###,###,##0}", CDec(J001150.Text))
         End If
         J001250.Text = StrConv(J001250.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001250.Text) Then
@@ -2324,7 +2324,7 @@ Partial Public Class J070211F画
                 t = J001250
             End If
         Else
-            J001250.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001250.Text))
+            J001250.Text = String.Format("{0:###,###,###,##0}", CDec(J001250.Text))
         End If
         J001450.Text = StrConv(J001450.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001450.Text) Then
@@ -2334,7 +2334,7 @@ Partial Public Class J070211F画
                 t = J001450
             End If
         Else
-            J001450.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001450.Text))
+            J001450.Text = String.Format("{0:###,###,###,##0}", CDec(J001450.Text))
         End If
         J001550.Text = StrConv(J001550.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001550.Text) Then
@@ -2344,7 +2344,7 @@ Partial Public Class J070211F画
                 t = J001550
             End If
         Else
-            J001550.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001550.Text))
+            J001550.Text = String.Format("{0:###,###,###,##0}", CDec(J001550.Text))
         End If
         J001151.Text = StrConv(J001151.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001151.Text) Then
@@ -2354,7 +2354,7 @@ Partial Public Class J070211F画
                 t = J001151
             End If
         Else
-            J001151.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001151.Text))
+            J001151.Text = String.Format("{0:###,###,###,##0}", CDec(J001151.Text))
         End If
         J001251.Text = StrConv(J001251.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001251.Text) Then
@@ -2364,7 +2364,7 @@ Partial Public Class J070211F画
                 t = J001251
             End If
         Else
-            J001251.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001251.Text))
+            J001251.Text = String.Format("{0:###,###,###,##0}", CDec(J001251.Text))
         End If
         J001451.Text = StrConv(J001451.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001451.Text) Then
@@ -2374,7 +2374,7 @@ Partial Public Class J070211F画
                 t = J001451
             End If
         Else
-            J001451.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001451.Text))
+            J001451.Text = String.Format("{0:###,###,###,##0}", CDec(J001451.Text))
         End If
         J001551.Text = StrConv(J001551.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001551.Text) Then
@@ -2384,7 +2384,7 @@ Partial Public Class J070211F画
                 t = J001551
             End If
         Else
-            J001551.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001551.Text))
+            J001551.Text = String.Format("{0:###,###,###,##0}", CDec(J001551.Text))
         End If
         J001152.Text = StrConv(J001152.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001152.Text) Then
@@ -2394,7 +2394,7 @@ Partial Public Class J070211F画
                 t = J001152
             End If
         Else
-            J001152.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001152.Text))
+            J001152.Text = String.Format("{0:###,###,###,##0}", CDec(J001152.Text))
         End If
         J001252.Text = StrConv(J001252.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001252.Text) Then
@@ -2404,7 +2404,7 @@ Partial Public Class J070211F画
                 t = J001252
             End If
         Else
-            J001252.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001252.Text))
+            J001252.Text = String.Format("{0:###,###,###,##0}", CDec(J001252.Text))
         End If
         J001452.Text = StrConv(J001452.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001452.Text) Then
@@ -2414,7 +2414,7 @@ Partial Public Class J070211F画
                 t = J001452
             End If
         Else
-            J001452.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001452.Text))
+            J001452.Text = String.Format("{0:###,###,###,##0}", CDec(J001452.Text))
         End If
         J001552.Text = StrConv(J001552.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001552.Text) Then
@@ -2424,7 +2424,7 @@ Partial Public Class J070211F画
                 t = J001552
             End If
         Else
-            J001552.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001552.Text))
+            J001552.Text = String.Format("{0:###,###,###,##0}", CDec(J001552.Text))
         End If
         J001153.Text = StrConv(J001153.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001153.Text) Then
@@ -2434,7 +2434,7 @@ Partial Public Class J070211F画
                 t = J001153
             End If
         Else
-            J001153.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001153.Text))
+            J001153.Text = String.Format("{0:###,###,###,##0}", CDec(J001153.Text))
         End If
         J001253.Text = StrConv(J001253.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001253.Text) Then
@@ -2444,7 +2444,7 @@ Partial Public Class J070211F画
                 t = J001253
             End If
         Else
-            J001253.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001253.Text))
+            J001253.Text = String.Format("{0:###,###,###,##0}", CDec(J001253.Text))
         End If
         J001453.Text = StrConv(J001453.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001453.Text) Then
@@ -2454,7 +2454,7 @@ Partial Public Class J070211F画
                 t = J001453
             End If
         Else
-            J001453.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001453.Text))
+            J001453.Text = String.Format("{0:###,###,###,##0}", CDec(J001453.Text))
         End If
         J001553.Text = StrConv(J001553.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001553.Text) Then
@@ -2464,7 +2464,7 @@ Partial Public Class J070211F画
                 t = J001553
             End If
         Else
-            J001553.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001553.Text))
+            J001553.Text = String.Format("{0:###,###,###,##0}", CDec(J001553.Text))
         End If
         J001154.Text = StrConv(J001154.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001154.Text) Then
@@ -2474,7 +2474,7 @@ Partial Public Class J070211F画
                 t = J001154
             End If
         Else
-            J001154.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001154.Text))
+            J001154.Text = String.Format("{0:###,###,###,##0}", CDec(J001154.Text))
         End If
         J001254.Text = StrConv(J001254.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001254.Text) Then
@@ -2484,7 +2484,7 @@ Partial Public Class J070211F画
                 t = J001254
             End If
         Else
-            J001254.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001254.Text))
+            J001254.Text = String.Format("{0:###,###,###,##0}", CDec(J001254.Text))
         End If
         J001454.Text = StrConv(J001454.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001454.Text) Then
@@ -2494,7 +2494,7 @@ Partial Public Class J070211F画
                 t = J001454
             End If
         Else
-            J001454.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001454.Text))
+            J001454.Text = String.Format("{0:###,###,###,##0}", CDec(J001454.Text))
         End If
         J001554.Text = StrConv(J001554.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001554.Text) Then
@@ -2504,7 +2504,7 @@ Partial Public Class J070211F画
                 t = J001554
             End If
         Else
-            J001554.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001554.Text))
+            J001554.Text = String.Format("{0:###,###,###,##0}", CDec(J001554.Text))
         End If
         J001155.Text = StrConv(J001155.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001155.Text) Then
@@ -2514,7 +2514,7 @@ Partial Public Class J070211F画
                 t = J001155
             End If
         Else
-            J001155.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001155.Text))
+            J001155.Text = String.Format("{0:###,###,###,##0}", CDec(J001155.Text))
         End If
         J001255.Text = StrConv(J001255.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001255.Text) Then
@@ -2524,7 +2524,7 @@ Partial Public Class J070211F画
                 t = J001255
             End If
         Else
-            J001255.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001255.Text))
+            J001255.Text = String.Format("{0:###,###,###,##0}", CDec(J001255.Text))
         End If
         J001455.Text = StrConv(J001455.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001455.Text) Then
@@ -2534,7 +2534,7 @@ Partial Public Class J070211F画
                 t = J001455
             End If
         Else
-            J001455.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001455.Text))
+            J001455.Text = String.Format("{0:###,###,###,##0}", CDec(J001455.Text))
         End If
         J001555.Text = StrConv(J001555.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001555.Text) Then
@@ -2544,7 +2544,7 @@ Partial Public Class J070211F画
                 t = J001555
             End If
         Else
-            J001555.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001555.Text))
+            J001555.Text = String.Format("{0:###,###,###,##0}", CDec(J001555.Text))
         End If
         J001156.Text = StrConv(J001156.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001156.Text) Then
@@ -2554,7 +2554,7 @@ Partial Public Class J070211F画
                 t = J001156
             End If
         Else
-            J001156.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001156.Text))
+            J001156.Text = String.Format("{0:###,###,###,##0}", CDec(J001156.Text))
         End If
         J001256.Text = StrConv(J001256.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001256.Text) Then
@@ -2564,7 +2564,7 @@ Partial Public Class J070211F画
                 t = J001256
             End If
         Else
-            J001256.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001256.Text))
+            J001256.Text = String.Format("{0:###,###,###,##0}", CDec(J001256.Text))
         End If
         J001456.Text = StrConv(J001456.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001456.Text) Then
@@ -2574,7 +2574,7 @@ Partial Public Class J070211F画
                 t = J001456
             End If
         Else
-            J001456.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001456.Text))
+            J001456.Text = String.Format("{0:###,###,###,##0}", CDec(J001456.Text))
         End If
         J001556.Text = StrConv(J001556.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001556.Text) Then
@@ -2584,7 +2584,7 @@ Partial Public Class J070211F画
                 t = J001556
             End If
         Else
-            J001556.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001556.Text))
+            J001556.Text = String.Format("{0:###,###,###,##0}", CDec(J001556.Text))
         End If
         J001157.Text = StrConv(J001157.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001157.Text) Then
@@ -2594,7 +2594,7 @@ Partial Public Class J070211F画
                 t = J001157
             End If
         Else
-            J001157.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001157.Text))
+            J001157.Text = String.Format("{0:###,###,###,##0}", CDec(J001157.Text))
         End If
         J001257.Text = StrConv(J001257.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001257.Text) Then
@@ -2604,7 +2604,7 @@ Partial Public Class J070211F画
                 t = J001257
             End If
         Else
-            J001257.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001257.Text))
+            J001257.Text = String.Format("{0:###,###,###,##0}", CDec(J001257.Text))
         End If
         J001457.Text = StrConv(J001457.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001457.Text) Then
@@ -2614,7 +2614,7 @@ Partial Public Class J070211F画
                 t = J001457
             End If
         Else
-            J001457.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001457.Text))
+            J001457.Text = String.Format("{0:###,###,###,##0}", CDec(J001457.Text))
         End If
         J001557.Text = StrConv(J001557.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001557.Text) Then
@@ -2624,7 +2624,7 @@ Partial Public Class J070211F画
                 t = J001557
             End If
         Else
-            J001557.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001557.Text))
+            J001557.Text = String.Format("{0:###,###,###,##0}", CDec(J001557.Text))
         End If
         J001158.Text = StrConv(J001158.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001158.Text) Then
@@ -2634,7 +2634,7 @@ Partial Public Class J070211F画
                 t = J001158
             End If
         Else
-            J001158.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001158.Text))
+            J001158.Text = String.Format("{0:###,###,###,##0}", CDec(J001158.Text))
         End If
         J001258.Text = StrConv(J001258.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001258.Text) Then
@@ -2644,7 +2644,7 @@ Partial Public Class J070211F画
                 t = J001258
             End If
         Else
-            J001258.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001258.Text))
+            J001258.Text = String.Format("{0:###,###,###,##0}", CDec(J001258.Text))
         End If
         J001458.Text = StrConv(J001458.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001458.Text) Then
@@ -2654,7 +2654,7 @@ Partial Public Class J070211F画
                 t = J001458
             End If
         Else
-            J001458.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001458.Text))
+            J001458.Text = String.Format("{0:###,###,###,##0}", CDec(J001458.Text))
         End If
         J001558.Text = StrConv(J001558.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001558.Text) Then
@@ -2664,7 +2664,7 @@ Partial Public Class J070211F画
                 t = J001558
             End If
         Else
-            J001558.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001558.Text))
+            J001558.Text = String.Format("{0:###,###,###,##0}", CDec(J001558.Text))
         End If
         J001159.Text = StrConv(J001159.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001159.Text) Then
@@ -2674,7 +2674,7 @@ Partial Public Class J070211F画
                 t = J001159
             End If
         Else
-            J001159.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001159.Text))
+            J001159.Text = String.Format("{0:###,###,###,##0}", CDec(J001159.Text))
         End If
         J001259.Text = StrConv(J001259.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001259.Text) Then
@@ -2684,7 +2684,7 @@ Partial Public Class J070211F画
                 t = J001259
             End If
         Else
-            J001259.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001259.Text))
+            J001259.Text = String.Format("{0:###,###,###,##0}", CDec(J001259.Text))
         End If
         J001459.Text = StrConv(J001459.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001459.Text) Then
@@ -2694,7 +2694,7 @@ Partial Public Class J070211F画
                 t = J001459
             End If
         Else
-            J001459.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001459.Text))
+            J001459.Text = String.Format("{0:###,###,###,##0}", CDec(J001459.Text))
         End If
         J001559.Text = StrConv(J001559.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001559.Text) Then
@@ -2704,7 +2704,7 @@ Partial Public Class J070211F画
                 t = J001559
             End If
         Else
-            J001559.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001559.Text))
+            J001559.Text = String.Format("{0:###,###,###,##0}", CDec(J001559.Text))
         End If
         ' Last row, 60.
         J001160.Text = StrConv(J001160.Text, VbStrConv.Narrow)
@@ -2715,7 +2715,7 @@ Partial Public Class J070211F画
                 t = J001160
             End If
         Else
-            J001160.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001160.Text))
+            J001160.Text = String.Format("{0:###,###,###,##0}", CDec(J001160.Text))
         End If
         J001260.Text = StrConv(J001260.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001260.Text) Then
@@ -2725,7 +2725,7 @@ Partial Public Class J070211F画
                 t = J001260
             End If
         Else
-            J001260.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001260.Text))
+            J001260.Text = String.Format("{0:###,###,###,##0}", CDec(J001260.Text))
         End If
         J001460.Text = StrConv(J001460.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001460.Text) Then
@@ -2735,7 +2735,7 @@ Partial Public Class J070211F画
                 t = J001460
             End If
         Else
-            J001460.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001460.Text))
+            J001460.Text = String.Format("{0:###,###,###,##0}", CDec(J001460.Text))
         End If
         ' Last box checked. If it is bad, it gets the focus only when every earlier box was good.
         J001560.Text = StrConv(J001560.Text, VbStrConv.Narrow)
@@ -2746,7 +2746,7 @@ Partial Public Class J070211F画
                 t = J001560
             End If
         Else
-            J001560.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001560.Text))
+            J001560.Text = String.Format("{0:###,###,###,##0}", CDec(J001560.Text))
         End If
         ' True when at least one box failed the numeric test. Boxes that were only reformatted
         ' (full-width to half-width, separators added) do not count as bad.

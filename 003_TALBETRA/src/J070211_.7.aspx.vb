@@ -42,7 +42,7 @@ Partial Public Class J070211画
             ' placeholder. The leading # placeholders take any extra digits, so amounts longer
             ' than twelve digits are not cut. The output parses again on the next check, so
             ' repeated saves keep the same text.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         ' Each block from here repeats the same convert, check, reset-or-reformat steps for one
         ' box. A box added to the page is only checked if it gets its own block. The block's
@@ -55,7 +55,7 @@ Partial Public Class J070211画
                 objErrControl = J0012
             End If
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
         If IsNumeric(J0015.Text) = False Then
@@ -65,7 +65,7 @@ Partial Public Class J070211画
                 objErrControl = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)
         If IsNumeric(J0016.Text) = False Then
@@ -75,7 +75,7 @@ Partial Public Class J070211画
                 objErrControl = J0016
             End If
         Else
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)
         If IsNumeric(J0017.Text) = False Then
@@ -85,7 +85,7 @@ Partial Public Class J070211画
                 objErrControl = J0017
             End If
         Else
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
         If IsNumeric(J0031.Text) = False Then
@@ -95,7 +95,7 @@ Partial Public Class J070211画
                 objErrControl = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
         If IsNumeric(J0032.Text) = False Then
@@ -105,7 +105,7 @@ Partial Public Class J070211画
                 objErrControl = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)
         If IsNumeric(J0035.Text) = False Then
@@ -115,7 +115,7 @@ Partial Public Class J070211画
                 objErrControl = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)
         If IsNumeric(J0036.Text) = False Then
@@ -125,7 +125,7 @@ Partial Public Class J070211画
                 objErrControl = J0036
             End If
         Else
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)
         If IsNumeric(J0037.Text) = False Then
@@ -135,7 +135,7 @@ Partial Public Class J070211画
                 objErrControl = J0037
             End If
         Else
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)
         If IsNumeric(J0051.Text) = False Then
@@ -145,7 +145,7 @@ Partial Public Class J070211画
                 objErrControl = J0051
             End If
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)
         If IsNumeric(J0052.Text) = False Then
@@ -155,7 +155,7 @@ Partial Public Class J070211画
                 objErrControl = J0052
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)
         If IsNumeric(J0055.Text) = False Then
@@ -165,7 +165,7 @@ Partial Public Class J070211画
                 objErrControl = J0055
             End If
         Else
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)
         If IsNumeric(J0056.Text) = False Then
@@ -175,7 +175,7 @@ Partial Public Class J070211画
                 objErrControl = J0056
             End If
         Else
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)
         If IsNumeric(J0057.Text) = False Then
@@ -185,7 +185,7 @@ Partial Public Class J070211画
                 objErrControl = J0057
             End If
         Else
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
         If IsNumeric(J0071.Text) = False Then
@@ -195,7 +195,7 @@ Partial Public Class J070211画
                 objErrControl = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
         If IsNumeric(J0072.Text) = False Then
@@ -205,7 +205,7 @@ Partial Public Class J070211画
                 objErrControl = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)
         If IsNumeric(J0075.Text) = False Then
@@ -215,7 +215,7 @@ Partial Public Class J070211画
                 objErrControl = J0075
             End If
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
         If IsNumeric(J0076.Text) = False Then
@@ -225,7 +225,7 @@ Partial Public Class J070211画
                 objErrControl = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
         If IsNumeric(J0091.Text) = False Then
@@ -235,7 +235,7 @@ Partial Public Class J070211画
                 objErrControl = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
         If IsNumeric(J0092.Text) = False Then
@@ -245,7 +245,7 @@ Partial Public Class J070211画
                 objErrControl = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)
         If IsNumeric(J0095.Text) = False Then
@@ -255,7 +255,7 @@ Partial Public Class J070211画
                 objErrControl = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
         If IsNumeric(J0096.Text) = False Then
@@ -265,7 +265,7 @@ Partial Public Class J070211画
                 objErrControl = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
         If IsNumeric(J0111.Text) = False Then
@@ -275,7 +275,7 @@ Partial Public Class J070211画
                 objErrControl = J0111
             End If
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
         If IsNumeric(J0112.Text) = False Then
@@ -285,7 +285,7 @@ Partial Public Class J070211画
                 objErrControl = J0112
             End If
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
         If IsNumeric(J0115.Text) = False Then
@@ -295,7 +295,7 @@ Partial Public Class J070211画
                 objErrControl = J0115
             End If
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)
         If IsNumeric(J0116.Text) = False Then
@@ -305,7 +305,7 @@ Partial Public Class J070211画
                 objErrControl = J0116
             End If
         Else
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
         If IsNumeric(J0131.Text) = False Then
@@ -315,7 +315,7 @@ Partial Public Class J070211画
                 objErrControl = J0131
             End If
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
         If IsNumeric(J0132.Text) = False Then
@@ -325,7 +325,7 @@ Partial Public Class J070211画
                 objErrControl = J0132
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)
         If IsNumeric(J0135.Text) = False Then
@@ -335,7 +335,7 @@ Partial Public Class J070211画
                 objErrControl = J0135
             End If
         Else
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)
         If IsNumeric(J0136.Text) = False Then
@@ -345,7 +345,7 @@ Partial Public Class J070211画
                 objErrControl = J0136
             End If
         Else
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)
         If IsNumeric(J0137.Text) = False Then
@@ -355,7 +355,7 @@ Partial Public Class J070211画
                 objErrControl = J0137
             End If
         Else
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)
         If IsNumeric(J0141.Text) = False Then
@@ -365,7 +365,7 @@ Partial Public Class J070211画
                 objErrControl = J0141
             End If
         Else
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
         If IsNumeric(J0142.Text) = False Then
@@ -375,7 +375,7 @@ Partial Public Class J070211画
                 objErrControl = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)
         If IsNumeric(J0145.Text) = False Then
@@ -385,7 +385,7 @@ Partial Public Class J070211画
                 objErrControl = J0145
             End If
         Else
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)
         If IsNumeric(J0146.Text) = False Then
@@ -395,7 +395,7 @@ Partial Public Class J070211画
                 objErrControl = J0146
             End If
         Else
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)
         If IsNumeric(J0147.Text) = False Then
@@ -405,7 +405,7 @@ Partial Public Class J070211画
                 objErrControl = J0147
             End If
         Else
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)
         If IsNumeric(J0161.Text) = False Then
@@ -415,7 +415,7 @@ Partial Public Class J070211画
                 objErrControl = J0161
             End If
         Else
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)
         If IsNumeric(J0162.Text) = False Then
@@ -425,7 +425,7 @@ Partial Public Class J070211画
                 objErrControl = J0162
             End If
         Else
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)
         If IsNumeric(J0165.Text) = False Then
@@ -435,7 +435,7 @@ Partial Public Class J070211画
                 objErrControl = J0165
             End If
         Else
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)
         If IsNumeric(J0166.Text) = False Then
@@ -445,7 +445,7 @@ Partial Public Class J070211画
                 objErrControl = J0166
             End If
         Else
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)
         If IsNumeric(J0167.Text) = False Then
@@ -455,7 +455,7 @@ Partial Public Class J070211画
                 objErrControl = J0167
             End If
         Else
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
         If IsNumeric(J0171.Text) = False Then
@@ -465,7 +465,7 @@ Partial Public Class J070211画
                 objErrControl = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
         If IsNumeric(J0172.Text) = False Then
@@ -475,7 +475,7 @@ Partial Public Class J070211画
                 objErrControl = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
         If IsNumeric(J0175.Text) = False Then
@@ -485,7 +485,7 @@ Partial Public Class J070211画
                 objErrControl = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)
         If IsNumeric(J0176.Text) = False Then
@@ -495,7 +495,7 @@ Partial Public Class J070211画
                 objErrControl = J0176
             End If
         Else
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)
         If IsNumeric(J0177.Text) = False Then
@@ -505,7 +505,7 @@ Partial Public Class J070211画
                 objErrControl = J0177
             End If
         Else
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text))
         End If
 
         ' One message covers all failures, and every failing box already reads 0 at this point.

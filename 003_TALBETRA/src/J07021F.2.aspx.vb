@@ -54,7 +54,7 @@ Partial Public Class J07021F画
             ' box keeps that text, the fraction is also gone on the next call. Values longer than
             ' the pattern still show all their digits with grouping, so 12345678901234 becomes
             ' "12,345,678,901,234". Parsing and separators follow the current culture.
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
 
         '数値チェック
@@ -67,7 +67,7 @@ Partial Public Class J07021F画
                 TCtl = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
 
 
@@ -82,7 +82,7 @@ Partial Public Class J07021F画
                 TCtl = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
 
         '数値チェック
@@ -94,7 +94,7 @@ Partial Public Class J07021F画
                 TCtl = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
 
 
@@ -109,7 +109,7 @@ Partial Public Class J07021F画
                 TCtl = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
 
         '数値チェック
@@ -123,7 +123,7 @@ Partial Public Class J07021F画
                 TCtl = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
 
         '数値チェック
@@ -135,7 +135,7 @@ Partial Public Class J07021F画
                 TCtl = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
 
 
@@ -148,7 +148,7 @@ Partial Public Class J07021F画
                 TCtl = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
 
         '数値チェック
@@ -160,7 +160,7 @@ Partial Public Class J07021F画
                 TCtl = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
 
 
@@ -173,7 +173,7 @@ Partial Public Class J07021F画
                 TCtl = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
 
         '数値チェック
@@ -187,7 +187,7 @@ Partial Public Class J07021F画
                 TCtl = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
 
         '数値チェック
@@ -199,7 +199,7 @@ Partial Public Class J07021F画
                 TCtl = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
 
 
@@ -212,7 +212,7 @@ Partial Public Class J07021F画
                 TCtl = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
 
         '数値チェック
@@ -224,7 +224,7 @@ Partial Public Class J07021F画
                 TCtl = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
 
 
@@ -237,7 +237,7 @@ Partial Public Class J07021F画
                 TCtl = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
 
 
@@ -251,7 +251,7 @@ Partial Public Class J07021F画
                 TCtl = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
 
         '数値チェック
@@ -263,7 +263,7 @@ Partial Public Class J07021F画
                 TCtl = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
 
 
@@ -276,7 +276,7 @@ Partial Public Class J07021F画
                 TCtl = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
 
         '数値チェック
@@ -288,7 +288,7 @@ Partial Public Class J07021F画
                 TCtl = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
 
 
@@ -301,7 +301,7 @@ Partial Public Class J07021F画
                 TCtl = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
 
         '数値チェック
@@ -315,7 +315,7 @@ Partial Public Class J07021F画
                 TCtl = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
 
         '数値チェック
@@ -327,7 +327,7 @@ Partial Public Class J07021F画
                 TCtl = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
 
 
@@ -340,7 +340,7 @@ Partial Public Class J07021F画
                 TCtl = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
 
         '数値チェック
@@ -352,7 +352,7 @@ Partial Public Class J07021F画
                 TCtl = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
 
 
@@ -365,7 +365,7 @@ Partial Public Class J07021F画
                 TCtl = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
 
         '数値チェック
@@ -378,7 +378,7 @@ Partial Public Class J07021F画
                 TCtl = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
 
         '数値チェック
@@ -390,7 +390,7 @@ Partial Public Class J07021F画
                 TCtl = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
 
 
@@ -403,7 +403,7 @@ Partial Public Class J07021F画
                 TCtl = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
 
         '数値チェック
@@ -415,7 +415,7 @@ Partial Public Class J07021F画
                 TCtl = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
 
 
@@ -428,7 +428,7 @@ Partial Public Class J07021F画
                 TCtl = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
 
         '数値チェック
@@ -442,7 +442,7 @@ Partial Public Class J07021F画
                 TCtl = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
 
         '数値チェック
@@ -454,7 +454,7 @@ Partial Public Class J07021F画
                 TCtl = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
 
 
@@ -467,7 +467,7 @@ Partial Public Class J07021F画
                 TCtl = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
 
         '数値チェック
@@ -479,7 +479,7 @@ Partial Public Class J07021F画
                 TCtl = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
 
 
@@ -492,7 +492,7 @@ Partial Public Class J07021F画
                 TCtl = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
 
         '数値チェック
@@ -505,7 +505,7 @@ Partial Public Class J07021F画
                 TCtl = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
 
         '数値チェック
@@ -517,7 +517,7 @@ Partial Public Class J07021F画
                 TCtl = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
 
 
@@ -530,7 +530,7 @@ Partial Public Class J07021F画
                 TCtl = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
 
         '数値チェック
@@ -542,7 +542,7 @@ Partial Public Class J07021F画
                 TCtl = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
 
 
@@ -555,7 +555,7 @@ Partial Public Class J07021F画
                 TCtl = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
 
         '数値チェック
@@ -568,7 +568,7 @@ Partial Public Class J07021F画
                 TCtl = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
 
         '数値チェック
@@ -580,7 +580,7 @@ Partial Public Class J07021F画
                 TCtl = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
 
 
@@ -593,7 +593,7 @@ Partial Public Class J07021F画
                 TCtl = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
 
         '数値チェック
@@ -605,7 +605,7 @@ Partial Public Class J07021F画
                 TCtl = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
 
 
@@ -618,7 +618,7 @@ Partial Public Class J07021F画
                 TCtl = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
 
         '数値チェック
@@ -631,7 +631,7 @@ Partial Public Class J07021F画
                 TCtl = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
 
         '数値チェック
@@ -643,7 +643,7 @@ Partial Public Class J07021F画
                 TCtl = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
 
 
@@ -656,7 +656,7 @@ Partial Public Class J07021F画
                 TCtl = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
 
         '数値チェック
@@ -668,7 +668,7 @@ Partial Public Class J07021F画
                 TCtl = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
 
 
@@ -681,7 +681,7 @@ Partial Public Class J07021F画
                 TCtl = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
 
         '数値チェック
@@ -695,7 +695,7 @@ Partial Public Class J07021F画
                 TCtl = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
 
         '数値チェック
@@ -707,7 +707,7 @@ Partial Public Class J07021F画
                 TCtl = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
 
 
@@ -720,7 +720,7 @@ Partial Public Class J07021F画
                 TCtl = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
 
         '数値チェック
@@ -732,7 +732,7 @@ Partial Public Class J07021F画
                 TCtl = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
 
 
@@ -745,7 +745,7 @@ Partial Public Class J07021F画
                 TCtl = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
 
         '数値チェック
@@ -759,7 +759,7 @@ Partial Public Class J07021F画
                 TCtl = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
 
         '数値チェック
@@ -771,7 +771,7 @@ Partial Public Class J07021F画
                 TCtl = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
 
 
@@ -784,7 +784,7 @@ Partial Public Class J07021F画
                 TCtl = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
 
         '数値チェック
@@ -796,7 +796,7 @@ Partial Public Class J07021F画
                 TCtl = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
 
 
@@ -809,7 +809,7 @@ Partial Public Class J07021F画
                 TCtl = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
 
         '数値チェック
@@ -822,7 +822,7 @@ Partial Public Class J07021F画
                 TCtl = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
 
         '数値チェック
@@ -834,7 +834,7 @@ Partial Public Class J07021F画
                 TCtl = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
 
 
@@ -847,7 +847,7 @@ Partial Public Class J07021F画
                 TCtl = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
 
         '数値チェック
@@ -859,7 +859,7 @@ Partial Public Class J07021F画
                 TCtl = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
 
 
@@ -872,7 +872,7 @@ Partial Public Class J07021F画
                 TCtl = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
 
         '数値チェック
@@ -885,7 +885,7 @@ Partial Public Class J07021F画
                 TCtl = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
 
         '数値チェック
@@ -897,7 +897,7 @@ Partial Public Class J07021F画
                 TCtl = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
 
 
@@ -910,7 +910,7 @@ Partial Public Class J07021F画
                 TCtl = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
 
         '数値チェック
@@ -922,7 +922,7 @@ Partial Public Class J07021F画
                 TCtl = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
 
 
@@ -935,7 +935,7 @@ Partial Public Class J07021F画
                 TCtl = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
 
         '数値チェック
@@ -948,7 +948,7 @@ Partial Public Class J07021F画
                 TCtl = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
 
         '数値チェック
@@ -960,7 +960,7 @@ Partial Public Class J07021F画
                 TCtl = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
 
 
@@ -973,7 +973,7 @@ Partial Public Class J07021F画
                 TCtl = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
 
         '数値チェック
@@ -985,7 +985,7 @@ Partial Public Class J07021F画
                 TCtl = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
 
 
@@ -998,7 +998,7 @@ Partial Public Class J07021F画
                 TCtl = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
 
         '数値チェック
@@ -1011,7 +1011,7 @@ Partial Public Class J07021F画
                 TCtl = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
 
         '数値チェック
@@ -1023,7 +1023,7 @@ Partial Public Class J07021F画
                 TCtl = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
 
 
@@ -1036,7 +1036,7 @@ Partial Public Class J07021F画
                 TCtl = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
 
         '数値チェック
@@ -1048,7 +1048,7 @@ Partial Public Class J07021F画
                 TCtl = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
 
 
@@ -1061,7 +1061,7 @@ Partial Public Class J07021F画
                 TCtl = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
 
         '数値チェック
@@ -1074,7 +1074,7 @@ Partial Public Class J07021F画
                 TCtl = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
 
         '数値チェック
@@ -1086,7 +1086,7 @@ Partial Public Class J07021F画
                 TCtl = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
 
 
@@ -1099,7 +1099,7 @@ Partial Public Class J07021F画
                 TCtl = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
 
         '数値チェック
@@ -1111,7 +1111,7 @@ Partial Public Class J07021F画
                 TCtl = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
 
 
@@ -1124,7 +1124,7 @@ Partial Public Class J07021F画
                 TCtl = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
 
         '数値チェック
@@ -1137,7 +1137,7 @@ Partial Public Class J07021F画
                 TCtl = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
 
         '数値チェック
@@ -1149,7 +1149,7 @@ Partial Public Class J07021F画
                 TCtl = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
 
 
@@ -1162,7 +1162,7 @@ Partial Public Class J07021F画
                 TCtl = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
 
         '数値チェック
@@ -1174,7 +1174,7 @@ Partial Public Class J07021F画
                 TCtl = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
 
 
@@ -1187,7 +1187,7 @@ Partial Public Class J07021F画
                 TCtl = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
 
         '数値チェック
@@ -1200,7 +1200,7 @@ Partial Public Class J07021F画
                 TCtl = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
 
         '数値チェック
@@ -1212,7 +1212,7 @@ Partial Public Class J07021F画
                 TCtl = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
 
 
@@ -1225,7 +1225,7 @@ Partial Public Class J07021F画
                 TCtl = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
 
         '数値チェック
@@ -1237,7 +1237,7 @@ Partial Public Class J07021F画
                 TCtl = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
 
 
@@ -1250,7 +1250,7 @@ Partial Public Class J07021F画
                 TCtl = J001619
             End If
         Else
-            J001619.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001619.Text))
+            J001619.Text = String.Format("{0:###,###,###,##0}", CDec(J001619.Text))
         End If
 
         '数値チェック
@@ -1264,7 +1264,7 @@ Partial Public Class J07021F画
                 TCtl = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
 
         '数値チェック
@@ -1276,7 +1276,7 @@ Partial Public Class J07021F画
                 TCtl = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
 
 
@@ -1289,7 +1289,7 @@ Partial Public Class J07021F画
                 TCtl = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
 
         '数値チェック
@@ -1301,7 +1301,7 @@ Partial Public Class J07021F画
                 TCtl = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
 
 
@@ -1314,7 +1314,7 @@ Partial Public Class J07021F画
                 TCtl = J001620
             End If
         Else
-            J001620.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001620.Text))
+            J001620.Text = String.Format("{0:###,###,###,##0}", CDec(J001620.Text))
         End If
 
         '数値チェック
@@ -1327,7 +1327,7 @@ Partial Public Class J07021F画
                 TCtl = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
 
         '数値チェック
@@ -1339,7 +1339,7 @@ Partial Public Class J07021F画
                 TCtl = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
 
 
@@ -1352,7 +1352,7 @@ Partial Public Class J07021F画
                 TCtl = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
 
         '数値チェック
@@ -1364,7 +1364,7 @@ Partial Public Class J07021F画
                 TCtl = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
 
 
@@ -1377,7 +1377,7 @@ Partial Public Class J07021F画
                 TCtl = J001621
             End If
         Else
-            J001621.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001621.Text))
+            J001621.Text = String.Format("{0:###,###,###,##0}", CDec(J001621.Text))
         End If
 
         '数値チェック
@@ -1390,7 +1390,7 @@ Partial Public Class J07021F画
                 TCtl = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
 
         '数値チェック
@@ -1402,7 +1402,7 @@ Partial Public Class J07021F画
                 TCtl = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
 
 
@@ -1415,7 +1415,7 @@ Partial Public Class J07021F画
                 TCtl = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
 
         '数値チェック
@@ -1427,7 +1427,7 @@ Partial Public Class J07021F画
                 TCtl = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
 
 
@@ -1440,7 +1440,7 @@ Partial Public Class J07021F画
                 TCtl = J001622
             End If
         Else
-            J001622.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001622.Text))
+            J001622.Text = String.Format("{0:###,###,###,##0}", CDec(J001622.Text))
         End If
 
         '数値チェック
@@ -1453,7 +1453,7 @@ Partial Public Class J07021F画
                 TCtl = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
 
         '数値チェック
@@ -1465,7 +1465,7 @@ Partial Public Class J07021F画
                 TCtl = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
 
 
@@ -1478,7 +1478,7 @@ Partial Public Class J07021F画
                 TCtl = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
 
         '数値チェック
@@ -1490,7 +1490,7 @@ Partial Public Class J07021F画
                 TCtl = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
 
 
@@ -1503,7 +1503,7 @@ Partial Public Class J07021F画
                 TCtl = J001623
             End If
         Else
-            J001623.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001623.Text))
+            J001623.Text = String.Format("{0:###,###,###,##0}", CDec(J001623.Text))
         End If
 
         '数値チェック
@@ -1516,7 +1516,7 @@ Partial Public Class J07021F画
                 TCtl = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
 
         '数値チェック
@@ -1528,7 +1528,7 @@ Partial Public Class J07021F画
                 TCtl = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
 
 
@@ -1541,7 +1541,7 @@ Partial Public Class J07021F画
                 TCtl = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
 
         '数値チェック
@@ -1553,7 +1553,7 @@ Partial Public Class J07021F画
                 TCtl = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
 
 
@@ -1566,7 +1566,7 @@ Partial Public Class J07021F画
                 TCtl = J001624
             End If
         Else
-            J001624.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001624.Text))
+            J001624.Text = String.Format("{0:###,###,###,##0}", CDec(J001624.Text))
         End If
 
         '数値チェック
@@ -1579,7 +1579,7 @@ Partial Public Class J07021F画
                 TCtl = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
 
         '数値チェック
@@ -1591,7 +1591,7 @@ Partial Public Class J07021F画
                 TCtl = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
 
 
@@ -1604,7 +1604,7 @@ Partial Public Class J07021F画
                 TCtl = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
 
         '数値チェック
@@ -1616,7 +1616,7 @@ Partial Public Class J07021F画
                 TCtl = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
 
 
@@ -1629,7 +1629,7 @@ Partial Public Class J07021F画
                 TCtl = J001625
             End If
         Else
-            J001625.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001625.Text))
+            J001625.Text = String.Format("{0:###,###,###,##0}", CDec(J001625.Text))
         End If
 
         '数値チェック
@@ -1642,7 +1642,7 @@ Partial Public Class J07021F画
                 TCtl = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
 
         '数値チェック
@@ -1654,7 +1654,7 @@ Partial Public Class J07021F画
                 TCtl = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
 
 
@@ -1667,7 +1667,7 @@ Partial Public Class J07021F画
                 TCtl = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
 
         '数値チェック
@@ -1679,7 +1679,7 @@ Partial Public Class J07021F画
                 TCtl = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
 
 
@@ -1692,7 +1692,7 @@ Partial Public Class J07021F画
                 TCtl = J001626
             End If
         Else
-            J001626.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001626.Text))
+            J001626.Text = String.Format("{0:###,###,###,##0}", CDec(J001626.Text))
         End If
 
         '数値チェック
@@ -1705,7 +1705,7 @@ Partial Public Class J07021F画
                 TCtl = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
 
         '数値チェック
@@ -1717,7 +1717,7 @@ Partial Public Class J07021F画
                 TCtl = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
 
 
@@ -1730,7 +1730,7 @@ Partial Public Class J07021F画
                 TCtl = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
 
         '数値チェック
@@ -1742,7 +1742,7 @@ Partial Public Class J07021F画
                 TCtl = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
 
 
@@ -1755,7 +1755,7 @@ Partial Public Class J07021F画
                 TCtl = J001627
             End If
         Else
-            J001627.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001627.Text))
+            J001627.Text = String.Format("{0:###,###,###,##0}", CDec(J001627.Text))
         End If
 
         '数値チェック
@@ -1768,7 +1768,7 @@ Partial Public Class J07021F画
                 TCtl = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
 
         '数値チェック
@@ -1780,7 +1780,7 @@ Partial Public Class J07021F画
                 TCtl = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
 
 
@@ -1793,7 +1793,7 @@ Partial Public Class J07021F画
                 TCtl = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
 
         '数値チェック
@@ -1805,7 +1805,7 @@ Partial Public Class J07021F画
                 TCtl = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
 
 
@@ -1818,7 +1818,7 @@ Partial Public Class J07021F画
                 TCtl = J001628
             End If
         Else
-            J001628.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001628.Text))
+            J001628.Text = String.Format("{0:###,###,###,##0}", CDec(J001628.Text))
         End If
 
         '数値チェック
@@ -1831,7 +1831,7 @@ Partial Public Class J07021F画
                 TCtl = J001129
             End If
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
 
         '数値チェック
@@ -1843,7 +1843,7 @@ Partial Public Class J07021F画
                 TCtl = J001229
             End If
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
 
 
@@ -1856,7 +1856,7 @@ Partial Public Class J07021F画
                 TCtl = J001429
             End If
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
 
         '数値チェック
@@ -1868,7 +1868,7 @@ Partial Public Class J07021F画
                 TCtl = J001529
             End If
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
 
 
@@ -1881,7 +1881,7 @@ Partial Public Class J07021F画
                 TCtl = J001629
             End If
         Else
-            J001629.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001629.Text))
+            J001629.Text = String.Format("{0:###,###,###,##0}", CDec(J001629.Text))
         End If
 
         '数値チェック
@@ -1894,7 +1894,7 @@ Partial Public Class J07021F画
                 TCtl = J001130
             End If
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
 
         '数値チェック
@@ -1906,7 +1906,7 @@ Partial Public Class J07021F画
                 TCtl = J001230
             End If
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
 
 
@@ -1919,7 +1919,7 @@ Partial Public Class J07021F画
                 TCtl = J001430
             End If
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
 
         '数値チェック
@@ -1931,7 +1931,7 @@ Partial Public Class J07021F画
                 TCtl = J001530
             End If
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
 
 
@@ -1945,7 +1945,7 @@ Partial Public Class J07021F画
                 TCtl = J001630
             End If
         Else
-            J001630.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001630.Text))
+            J001630.Text = String.Format("{0:###,###,###,##0}", CDec(J001630.Text))
         End If
 
         '数値チェック
@@ -1959,7 +1959,7 @@ Partial Public Class J07021F画
                 TCtl = J001131
             End If
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
 
         '数値チェック
@@ -1971,7 +1971,7 @@ Partial Public Class J07021F画
                 TCtl = J001231
             End If
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
 
 
@@ -1984,7 +1984,7 @@ Partial Public Class J07021F画
                 TCtl = J001431
             End If
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
 
         '数値チェック
@@ -1996,7 +1996,7 @@ Partial Public Class J07021F画
                 TCtl = J001531
             End If
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
 
         '数値チェック
@@ -2009,7 +2009,7 @@ Partial Public Class J07021F画
                 TCtl = J001132
             End If
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
 
         '数値チェック
@@ -2021,7 +2021,7 @@ Partial Public Class J07021F画
                 TCtl = J001232
             End If
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
 
 
@@ -2034,7 +2034,7 @@ Partial Public Class J07021F画
                 TCtl = J001432
             End If
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
 
         '数値チェック
@@ -2046,7 +2046,7 @@ Partial Public Class J07021F画
                 TCtl = J001532
             End If
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
 
         '数値チェック
@@ -2059,7 +2059,7 @@ Partial Public Class J07021F画
                 TCtl = J001133
             End If
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
 
         '数値チェック
@@ -2071,7 +2071,7 @@ Partial Public Class J07021F画
                 TCtl = J001233
             End If
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
 
 
@@ -2084,7 +2084,7 @@ Partial Public Class J07021F画
                 TCtl = J001433
             End If
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
 
         '数値チェック
@@ -2096,7 +2096,7 @@ Partial Public Class J07021F画
                 TCtl = J001533
             End If
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
 
         '数値チェック
@@ -2109,7 +2109,7 @@ Partial Public Class J07021F画
                 TCtl = J001134
             End If
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
 
         '数値チェック
@@ -2121,7 +2121,7 @@ Partial Public Class J07021F画
                 TCtl = J001234
             End If
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
 
 
@@ -2134,7 +2134,7 @@ Partial Public Class J07021F画
                 TCtl = J001434
             End If
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
 
         '数値チェック
@@ -2146,7 +2146,7 @@ Partial Public Class J07021F画
                 TCtl = J001534
             End If
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
 
         '数値チェック
@@ -2160,7 +2160,7 @@ Partial Public Class J07021F画
                 TCtl = J001135
             End If
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
 
         '数値チェック
@@ -2172,7 +2172,7 @@ Partial Public Class J07021F画
                 TCtl = J001235
             End If
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
 
 
@@ -2185,7 +2185,7 @@ Partial Public Class J07021F画
                 TCtl = J001435
             End If
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
 
         '数値チェック
@@ -2197,7 +2197,7 @@ Partial Public Class J07021F画
                 TCtl = J001535
             End If
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
 
         '数値チェック
@@ -2210,7 +2210,7 @@ Partial Public Class J07021F画
                 TCtl = J001136
             End If
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
 
         '数値チェック
@@ -2222,7 +2222,7 @@ Partial Public Class J07021F画
                 TCtl = J001236
             End If
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
 
 
@@ -2235,7 +2235,7 @@ Partial Public Class J07021F画
                 TCtl = J001436
             End If
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
 
         '数値チェック
@@ -2247,7 +2247,7 @@ Partial Public Class J07021F画
                 TCtl = J001536
             End If
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
 
         '数値チェック
@@ -2260,7 +2260,7 @@ Partial Public Class J07021F画
                 TCtl = J001137
             End If
         Else
-            J001137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001137.Text))
+            J001137.Text = String.Format("{0:###,###,###,##0}", CDec(J001137.Text))
         End If
 
         '数値チェック
@@ -2272,7 +2272,7 @@ Partial Public Class J07021F画
                 TCtl = J001237
             End If
         Else
-            J001237.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001237.Text))
+            J001237.Text = String.Format("{0:###,###,###,##0}", CDec(J001237.Text))
         End If
 
 
@@ -2285,7 +2285,7 @@ Partial Public Class J07021F画
                 TCtl = J001437
             End If
         Else
-            J001437.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001437.Text))
+            J001437.Text = String.Format("{0:###,###,###,##0}", CDec(J001437.Text))
         End If
 
         '数値チェック
@@ -2297,7 +2297,7 @@ Partial Public Class J07021F画
                 TCtl = J001537
             End If
         Else
-            J001537.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001537.Text))
+            J001537.Text = String.Format("{0:###,###,###,##0}", CDec(J001537.Text))
         End If
 
         '数値チェック
@@ -2310,7 +2310,7 @@ Partial Public Class J07021F画
                 TCtl = J001138
             End If
         Else
-            J001138.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001138.Text))
+            J001138.Text = String.Format("{0:###,###,###,##0}", CDec(J001138.Text))
         End If
 
         '数値チェック
@@ -2322,7 +2322,7 @@ Partial Public Class J07021F画
                 TCtl = J001238
             End If
         Else
-            J001238.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001238.Text))
+            J001238.Text = String.Format("{0:###,###,###,##0}", CDec(J001238.Text))
         End If
 
 
@@ -2335,7 +2335,7 @@ Partial Public Class J07021F画
                 TCtl = J001438
             End If
         Else
-            J001438.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001438.Text))
+            J001438.Text = String.Format("{0:###,###,###,##0}", CDec(J001438.Text))
         End If
 
         '数値チェック
@@ -2347,7 +2347,7 @@ Partial Public Class J07021F画
                 TCtl = J001538
             End If
         Else
-            J001538.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001538.Text))
+            J001538.Text = String.Format("{0:###,###,###,##0}", CDec(J001538.Text))
         End If
 
         '数値チェック
@@ -2360,7 +2360,7 @@ Partial Public Class J07021F画
                 TCtl = J001139
             End If
         Else
-            J001139.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001139.Text))
+            J001139.Text = String.Format("{0:###,###,###,##0}", CDec(J001139.Text))
         End If
 
         '数値チェック
@@ -2372,7 +2372,7 @@ Partial Public Class J07021F画
                 TCtl = J001239
             End If
         Else
-            J001239.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001239.Text))
+            J001239.Text = String.Format("{0:###,###,###,##0}", CDec(J001239.Text))
         End If
 
 
@@ -2385,7 +2385,7 @@ Partial Public Class J07021F画
                 TCtl = J001439
             End If
         Else
-            J001439.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001439.Text))
+            J001439.Text = String.Format("{0:###,###,###,##0}", CDec(J001439.Text))
         End If
 
         '数値チェック
@@ -2397,7 +2397,7 @@ Partial Public Class J07021F画
                 TCtl = J001539
             End If
         Else
-            J001539.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001539.Text))
+            J001539.Text = String.Format("{0:###,###,###,##0}", CDec(J001539.Text))
         End If
 
         '数値チェック
@@ -2410,7 +2410,7 @@ Partial Public Class J07021F画
                 TCtl = J001140
             End If
         Else
-            J001140.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001140.Text))
+            J001140.Text = String.Format("{0:###,###,###,##0}", CDec(J001140.Text))
         End If
 
         '数値チェック
@@ -2422,7 +2422,7 @@ Partial Public Class J07021F画
                 TCtl = J001240
             End If
         Else
-            J001240.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001240.Text))
+            J001240.Text = String.Format("{0:###,###,###,##0}", CDec(J001240.Text))
         End If
 
 
@@ -2435,7 +2435,7 @@ Partial Public Class J07021F画
                 TCtl = J001440
             End If
         Else
-            J001440.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001440.Text))
+            J001440.Text = String.Format("{0:###,###,###,##0}", CDec(J001440.Text))
         End If
 
         '数値チェック
@@ -2447,7 +2447,7 @@ Partial Public Class J07021F画
                 TCtl = J001540
             End If
         Else
-            J001540.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001540.Text))
+            J001540.Text = String.Format("{0:###,###,###,##0}", CDec(J001540.Text))
         End If
 
         '数値チェック
@@ -2460,7 +2460,7 @@ Partial Public Class J07021F画
                 TCtl = J001141
             End If
         Else
-            J001141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001141.Text))
+            J001141.Text = String.Format("{0:###,###,###,##0}", CDec(J001141.Text))
         End If
 
         '数値チェック
@@ -2472,7 +2472,7 @@ Partial Public Class J07021F画
                 TCtl = J001241
             End If
         Else
-            J001241.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001241.Text))
+            J001241.Text = String.Format("{0:###,###,###,##0}", CDec(J001241.Text))
         End If
 
 
@@ -2485,7 +2485,7 @@ Partial Public Class J07021F画
                 TCtl = J001441
             End If
         Else
-            J001441.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001441.Text))
+            J001441.Text = String.Format("{0:###,###,###,##0}", CDec(J001441.Text))
         End If
 
         '数値チェック
@@ -2497,7 +2497,7 @@ Partial Public Class J07021F画
                 TCtl = J001541
             End If
         Else
-            J001541.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001541.Text))
+            J001541.Text = String.Format("{0:###,###,###,##0}", CDec(J001541.Text))
         End If
 
         '数値チェック
@@ -2510,7 +2510,7 @@ Partial Public Class J07021F画
                 TCtl = J001142
             End If
         Else
-            J001142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001142.Text))
+            J001142.Text = String.Format("{0:###,###,###,##0}", CDec(J001142.Text))
         End If
 
         '数値チェック
@@ -2522,7 +2522,7 @@ Partial Public Class J07021F画
                 TCtl = J001242
             End If
         Else
-            J001242.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001242.Text))
+            J001242.Text = String.Format("{0:###,###,###,##0}", CDec(J001242.Text))
         End If
 
 
@@ -2535,7 +2535,7 @@ Partial Public Class J07021F画
                 TCtl = J001442
             End If
         Else
-            J001442.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001442.Text))
+            J001442.Text = String.Format("{0:###,###,###,##0}", CDec(J001442.Text))
         End If
 
         '数値チェック
@@ -2547,7 +2547,7 @@ Partial Public Class J07021F画
                 TCtl = J001542
             End If
         Else
-            J001542.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001542.Text))
+            J001542.Text = String.Format("{0:###,###,###,##0}", CDec(J001542.Text))
         End If
 
         '数値チェック
@@ -2560,7 +2560,7 @@ Partial Public Class J07021F画
                 TCtl = J001143
             End If
         Else
-            J001143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001143.Text))
+            J001143.Text = String.Format("{0:###,###,###,##0}", CDec(J001143.Text))
         End If
 
         '数値チェック
@@ -2572,7 +2572,7 @@ Partial Public Class J07021F画
                 TCtl = J001243
             End If
         Else
-            J001243.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001243.Text))
+            J001243.Text = String.Format("{0:###,###,###,##0}", CDec(J001243.Text))
         End If
 
 
@@ -2585,7 +2585,7 @@ Partial Public Class J07021F画
                 TCtl = J001443
             End If
         Else
-            J001443.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001443.Text))
+            J001443.Text = String.Format("{0:###,###,###,##0}", CDec(J001443.Text))
         End If
 
         '数値チェック
@@ -2597,7 +2597,7 @@ Partial Public Class J07021F画
                 TCtl = J001543
             End If
         Else
-            J001543.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001543.Text))
+            J001543.Text = String.Format("{0:###,###,###,##0}", CDec(J001543.Text))
         End If
 
         '数値チェック
@@ -2610,7 +2610,7 @@ Partial Public Class J07021F画
                 TCtl = J001144
             End If
         Else
-            J001144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001144.Text))
+            J001144.Text = String.Format("{0:###,###,###,##0}", CDec(J001144.Text))
         End If
 
         '数値チェック
@@ -2622,7 +2622,7 @@ Partial Public Class J07021F画
                 TCtl = J001244
             End If
         Else
-            J001244.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001244.Text))
+            J001244.Text = String.Format("{0:###,###,###,##0}", CDec(J001244.Text))
         End If
 
 
@@ -2635,7 +2635,7 @@ Partial Public Class J07021F画
                 TCtl = J001444
             End If
         Else
-            J001444.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001444.Text))
+            J001444.Text = String.Format("{0:###,###,###,##0}", CDec(J001444.Text))
         End If
 
         '数値チェック
@@ -2647,7 +2647,7 @@ Partial Public Class J07021F画
                 TCtl = J001544
             End If
         Else
-            J001544.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001544.Text))
+            J001544.Text = String.Format("{0:###,###,###,##0}", CDec(J001544.Text))
         End If
 
         '数値チェック
@@ -2661,7 +2661,7 @@ Partial Public Class J07021F画
                 TCtl = J001145
             End If
         Else
-            J001145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001145.Text))
+            J001145.Text = String.Format("{0:###,###,###,##0}", CDec(J001145.Text))
         End If
 
         '数値チェック
@@ -2673,7 +2673,7 @@ Partial Public Class J07021F画
                 TCtl = J001245
             End If
         Else
-            J001245.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001245.Text))
+            J001245.Text = String.Format("{0:###,###,###,##0}", CDec(J001245.Text))
         End If
 
 
@@ -2686,7 +2686,7 @@ Partial Public Class J07021F画
                 TCtl = J001445
             End If
         Else
-            J001445.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001445.Text))
+            J001445.Text = String.Format("{0:###,###,###,##0}", CDec(J001445.Text))
         End If
 
         '数値チェック
@@ -2698,7 +2698,7 @@ Partial Public Class J07021F画
                 TCtl = J001545
             End If
         Else
-            J001545.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001545.Text))
+            J001545.Text = String.Format("{0:###,###,###,##0}", CDec(J001545.Text))
         End If
 
         '数値チェック
@@ -2711,7 +2711,7 @@ Partial Public Class J07021F画
                 TCtl = J001146
             End If
         Else
-            J001146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001146.Text))
+            J001146.Text = String.Format("{0:###,###,###,##0}", CDec(J001146.Text))
         End If
 
         '数値チェック
@@ -2723,7 +2723,7 @@ Partial Public Class J07021F画
                 TCtl = J001246
             End If
         Else
-            J001246.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001246.Text))
+            J001246.Text = String.Format("{0:###,###,###,##0}", CDec(J001246.Text))
         End If
 
 
@@ -2736,7 +2736,7 @@ Partial Public Class J07021F画
                 TCtl = J001446
             End If
         Else
-            J001446.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001446.Text))
+            J001446.Text = String.Format("{0:###,###,###,##0}", CDec(J001446.Text))
         End If
 
         '数値チェック
@@ -2748,7 +2748,7 @@ Partial Public Class J07021F画
                 TCtl = J001546
             End If
         Else
-            J001546.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001546.Text))
+            J001546.Text = String.Format("{0:###,###,###,##0}", CDec(J001546.Text))
         End If
 
         '数値チェック
@@ -2761,7 +2761,7 @@ Partial Public Class J07021F画
                 TCtl = J001147
             End If
         Else
-            J001147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001147.Text))
+            J001147.Text = String.Format("{0:###,###,###,##0}", CDec(J001147.Text))
         End If
 
         '数値チェック
@@ -2773,7 +2773,7 @@ Partial Public Class J07021F画
                 TCtl = J001247
             End If
         Else
-            J001247.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001247.Text))
+            J001247.Text = String.Format("{0:###,###,###,##0}", CDec(J001247.Text))
         End If
 
 
@@ -2786,7 +2786,7 @@ Partial Public Class J07021F画
                 TCtl = J001447
             End If
         Else
-            J001447.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001447.Text))
+            J001447.Text = String.Format("{0:###,###,###,##0}", CDec(J001447.Text))
         End If
 
         '数値チェック
@@ -2798,7 +2798,7 @@ Partial Public Class J07021F画
                 TCtl = J001547
             End If
         Else
-            J001547.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001547.Text))
+            J001547.Text = String.Format("{0:###,###,###,##0}", CDec(J001547.Text))
         End If
 
         '数値チェック
@@ -2811,7 +2811,7 @@ Partial Public Class J07021F画
                 TCtl = J001148
             End If
         Else
-            J001148.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001148.Text))
+            J001148.Text = String.Format("{0:###,###,###,##0}", CDec(J001148.Text))
         End If
 
         '数値チェック
@@ -2823,7 +2823,7 @@ Partial Public Class J07021F画
                 TCtl = J001248
             End If
         Else
-            J001248.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001248.Text))
+            J001248.Text = String.Format("{0:###,###,###,##0}", CDec(J001248.Text))
         End If
 
 
@@ -2836,7 +2836,7 @@ Partial Public Class J07021F画
                 TCtl = J001448
             End If
         Else
-            J001448.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001448.Text))
+            J001448.Text = String.Format("{0:###,###,###,##0}", CDec(J001448.Text))
         End If
 
         '数値チェック
@@ -2848,7 +2848,7 @@ Partial Public Class J07021F画
                 TCtl = J001548
             End If
         Else
-            J001548.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001548.Text))
+            J001548.Text = String.Format("{0:###,###,###,##0}", CDec(J001548.Text))
         End If
 
         '数値チェック
@@ -2861,7 +2861,7 @@ Partial Public Class J07021F画
                 TCtl = J001149
             End If
         Else
-            J001149.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001149.Text))
+            J001149.Text = String.Format("{0:###,###,###,##0}", CDec(J001149.Text))
         End If
 
         '数値チェック
@@ -2873,7 +2873,7 @@ Partial Public Class J07021F画
                 TCtl = J001249
             End If
         Else
-            J001249.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001249.Text))
+            J001249.Text = String.Format("{0:###,###,###,##0}", CDec(J001249.Text))
         End If
 
 
@@ -2886,7 +2886,7 @@ Partial Public Class J07021F画
                 TCtl = J001449
             End If
         Else
-            J001449.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001449.Text))
+            J001449.Text = String.Format("{0:###,###,###,##0}", CDec(J001449.Text))
         End If
 
         '数値チェック
@@ -2898,7 +2898,7 @@ Partial Public Class J07021F画
                 TCtl = J001549
             End If
         Else
-            J001549.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001549.Text))
+            J001549.Text = String.Format("{0:###,###,###,##0}", CDec(J001549.Text))
         End If
 
         '数値チェック
@@ -2911,7 +2911,7 @@ Partial Public Class J07021F画
                 TCtl = J001150
             End If
         Else
-            J001150.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001150.Text))
+            J001150.Text = String.Format("{0:###,###,###,##0}", CDec(J001150.Text))
         End If
 
         '数値チェック
@@ -2923,7 +2923,7 @@ Partial Public Class J07021F画
                 TCtl = J001250
             End If
         Else
-            J001250.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001250.Text))
+            J001250.Text = String.Format("{0:###,###,###,##0}", CDec(J001250.Text))
         End If
 
 
@@ -2936,7 +2936,7 @@ Partial Public Class J07021F画
                 TCtl = J001450
             End If
         Else
-            J001450.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001450.Text))
+            J001450.Text = String.Format("{0:###,###,###,##0}", CDec(J001450.Text))
         End If
 
         '数値チェック
@@ -2948,7 +2948,7 @@ Partial Public Class J07021F画
                 TCtl = J001550
             End If
         Else
-            J001550.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001550.Text))
+            J001550.Text = String.Format("{0:###,###,###,##0}", CDec(J001550.Text))
         End If
 
         '数値チェック
@@ -2961,7 +2961,7 @@ Partial Public Class J07021F画
                 TCtl = J001151
             End If
         Else
-            J001151.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001151.Text))
+            J001151.Text = String.Format("{0:###,###,###,##0}", CDec(J001151.Text))
         End If
 
         '数値チェック
@@ -2973,7 +2973,7 @@ Partial Public Class J07021F画
                 TCtl = J001251
             End If
         Else
-            J001251.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001251.Text))
+            J001251.Text = String.Format("{0:###,###,###,##0}", CDec(J001251.Text))
         End If
 
 
@@ -2986,7 +2986,7 @@ Partial Public Class J07021F画
                 TCtl = J001451
             End If
         Else
-            J001451.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001451.Text))
+            J001451.Text = String.Format("{0:###,###,###,##0}", CDec(J001451.Text))
         End If
 
         '数値チェック
@@ -2998,7 +2998,7 @@ Partial Public Class J07021F画
                 TCtl = J001551
             End If
         Else
-            J001551.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001551.Text))
+            J001551.Text = String.Format("{0:###,###,###,##0}", CDec(J001551.Text))
         End If
 
         '数値チェック
@@ -3011,7 +3011,7 @@ Partial Public Class J07021F画
                 TCtl = J001152
             End If
         Else
-            J001152.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001152.Text))
+            J001152.Text = String.Format("{0:###,###,###,##0}", CDec(J001152.Text))
         End If
 
         '数値チェック
@@ -3023,7 +3023,7 @@ Partial Public Class J07021F画
                 TCtl = J001252
             End If
         Else
-            J001252.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001252.Text))
+            J001252.Text = String.Format("{0:###,###,###,##0}", CDec(J001252.Text))
         End If
 
 
@@ -3036,7 +3036,7 @@ Partial Public Class J07021F画
                 TCtl = J001452
             End If
         Else
-            J001452.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001452.Text))
+            J001452.Text = String.Format("{0:###,###,###,##0}", CDec(J001452.Text))
         End If
 
         '数値チェック
@@ -3048,7 +3048,7 @@ Partial Public Class J07021F画
                 TCtl = J001552
             End If
         Else
-            J001552.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001552.Text))
+            J001552.Text = String.Format("{0:###,###,###,##0}", CDec(J001552.Text))
         End If
 
         '数値チェック
@@ -3061,7 +3061,7 @@ Partial Public Class J07021F画
                 TCtl = J001153
             End If
         Else
-            J001153.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001153.Text))
+            J001153.Text = String.Format("{0:###,###,###,##0}", CDec(J001153.Text))
         End If
 
         '数値チェック
@@ -3073,7 +3073,7 @@ Partial Public Class J07021F画
                 TCtl = J001253
             End If
         Else
-            J001253.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001253.Text))
+            J001253.Text = String.Format("{0:###,###,###,##0}", CDec(J001253.Text))
         End If
 
 
@@ -3086,7 +3086,7 @@ Partial Public Class J07021F画
                 TCtl = J001453
             End If
         Else
-            J001453.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001453.Text))
+            J001453.Text = String.Format("{0:###,###,###,##0}", CDec(J001453.Text))
         End If
 
         '数値チェック
@@ -3098,7 +3098,7 @@ Partial Public Class J07021F画
                 TCtl = J001553
             End If
         Else
-            J001553.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001553.Text))
+            J001553.Text = String.Format("{0:###,###,###,##0}", CDec(J001553.Text))
         End If
 
         '数値チェック
@@ -3111,7 +3111,7 @@ Partial Public Class J07021F画
                 TCtl = J001154
             End If
         Else
-            J001154.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001154.Text))
+            J001154.Text = String.Format("{0:###,###,###,##0}", CDec(J001154.Text))
         End If
 
         '数値チェック
@@ -3123,7 +3123,7 @@ Partial Public Class J07021F画
                 TCtl = J001254
             End If
         Else
-            J001254.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001254.Text))
+            J001254.Text = String.Format("{0:###,###,###,##0}", CDec(J001254.Text))
         End If
 
 
@@ -3136,7 +3136,7 @@ Partial Public Class J07021F画
                 TCtl = J001454
             End If
         Else
-            J001454.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001454.Text))
+            J001454.Text = String.Format("{0:###,###,###,##0}", CDec(J001454.Text))
         End If
 
         '数値チェック
@@ -3148,7 +3148,7 @@ Partial Public Class J07021F画
                 TCtl = J001554
             End If
         Else
-            J001554.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001554.Text))
+            J001554.Text = String.Format("{0:###,###,###,##0}", CDec(J001554.Text))
         End If
 
         '数値チェック
@@ -3161,7 +3161,7 @@ Partial Public Class J07021F画
                 TCtl = J001155
             End If
         Else
-            J001155.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001155.Text))
+            J001155.Text = String.Format("{0:###,###,###,##0}", CDec(J001155.Text))
         End If
 
         '数値チェック
@@ -3173,7 +3173,7 @@ Partial Public Class J07021F画
                 TCtl = J001255
             End If
         Else
-            J001255.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001255.Text))
+            J001255.Text = String.Format("{0:###,###,###,##0}", CDec(J001255.Text))
         End If
 
 
@@ -3186,7 +3186,7 @@ Partial Public Class J07021F画
                 TCtl = J001455
             End If
         Else
-            J001455.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001455.Text))
+            J001455.Text = String.Format("{0:###,###,###,##0}", CDec(J001455.Text))
         End If
 
         '数値チェック
@@ -3198,7 +3198,7 @@ Partial Public Class J07021F画
                 TCtl = J001555
             End If
         Else
-            J001555.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001555.Text))
+            J001555.Text = String.Format("{0:###,###,###,##0}", CDec(J001555.Text))
         End If
 
         '数値チェック
@@ -3211,7 +3211,7 @@ Partial Public Class J07021F画
                 TCtl = J001156
             End If
         Else
-            J001156.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001156.Text))
+            J001156.Text = String.Format("{0:###,###,###,##0}", CDec(J001156.Text))
         End If
 
         '数値チェック
@@ -3223,7 +3223,7 @@ Partial Public Class J07021F画
                 TCtl = J001256
             End If
         Else
-            J001256.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001256.Text))
+            J001256.Text = String.Format("{0:###,###,###,##0}", CDec(J001256.Text))
         End If
 
 
@@ -3236,7 +3236,7 @@ Partial Public Class J07021F画
                 TCtl = J001456
             End If
         Else
-            J001456.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001456.Text))
+            J001456.Text = String.Format("{0:###,###,###,##0}", CDec(J001456.Text))
         End If
 
         '数値チェック
@@ -3248,7 +3248,7 @@ Partial Public Class J07021F画
                 TCtl = J001556
             End If
         Else
-            J001556.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001556.Text))
+            J001556.Text = String.Format("{0:###,###,###,##0}", CDec(J001556.Text))
         End If
 
         '数値チェック
@@ -3261,7 +3261,7 @@ Partial Public Class J07021F画
                 TCtl = J001157
             End If
         Else
-            J001157.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001157.Text))
+            J001157.Text = String.Format("{0:###,###,###,##0}", CDec(J001157.Text))
         End If
 
         '数値チェック
@@ -3273,7 +3273,7 @@ Partial Public Class J07021F画
                 TCtl = J001257
             End If
         Else
-            J001257.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001257.Text))
+            J001257.Text = String.Format("{0:###,###,###,##0}", CDec(J001257.Text))
         End If
 
 
@@ -3286,7 +3286,7 @@ Partial Public Class J07021F画
                 TCtl = J001457
             End If
         Else
-            J001457.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001457.Text))
+            J001457.Text = String.Format("{0:###,###,###,##0}", CDec(J001457.Text))
         End If
 
         '数値チェック
@@ -3298,7 +3298,7 @@ Partial Public Class J07021F画
                 TCtl = J001557
             End If
         Else
-            J001557.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001557.Text))
+            J001557.Text = String.Format("{0:###,###,###,##0}", CDec(J001557.Text))
         End If
 
         '数値チェック
@@ -3311,7 +3311,7 @@ Partial Public Class J07021F画
                 TCtl = J001158
             End If
         Else
-            J001158.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001158.Text))
+            J001158.Text = String.Format("{0:###,###,###,##0}", CDec(J001158.Text))
         End If
 
         '数値チェック
@@ -3323,7 +3323,7 @@ Partial Public Class J07021F画
                 TCtl = J001258
             End If
         Else
-            J001258.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001258.Text))
+            J001258.Text = String.Format("{0:###,###,###,##0}", CDec(J001258.Text))
         End If
 
 
@@ -3336,7 +3336,7 @@ Partial Public Class J07021F画
                 TCtl = J001458
             End If
         Else
-            J001458.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001458.Text))
+            J001458.Text = String.Format("{0:###,###,###,##0}", CDec(J001458.Text))
         End If
 
         '数値チェック
@@ -3348,7 +3348,7 @@ Partial Public Class J07021F画
                 TCtl = J001558
             End If
         Else
-            J001558.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001558.Text))
+            J001558.Text = String.Format("{0:###,###,###,##0}", CDec(J001558.Text))
         End If
 
         '数値チェック
@@ -3361,7 +3361,7 @@ Partial Public Class J07021F画
                 TCtl = J001159
             End If
         Else
-            J001159.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001159.Text))
+            J001159.Text = String.Format("{0:###,###,###,##0}", CDec(J001159.Text))
         End If
 
         '数値チェック
@@ -3373,7 +3373,7 @@ Partial Public Class J07021F画
                 TCtl = J001259
             End If
         Else
-            J001259.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001259.Text))
+            J001259.Text = String.Format("{0:###,###,###,##0}", CDec(J001259.Text))
         End If
 
 
@@ -3386,7 +3386,7 @@ Partial Public Class J07021F画
                 TCtl = J001459
             End If
         Else
-            J001459.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001459.Text))
+            J001459.Text = String.Format("{0:###,###,###,##0}", CDec(J001459.Text))
         End If
 
         '数値チェック
@@ -3398,7 +3398,7 @@ Partial Public Class J07021F画
                 TCtl = J001559
             End If
         Else
-            J001559.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001559.Text))
+            J001559.Text = String.Format("{0:###,###,###,##0}", CDec(J001559.Text))
         End If
 
         '数値チェック
@@ -3411,7 +3411,7 @@ Partial Public Class J07021F画
                 TCtl = J001160
             End If
         Else
-            J001160.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001160.Text))
+            J001160.Text = String.Format("{0:###,###,###,##0}", CDec(J001160.Text))
         End If
 
         '数値チェック
@@ -3423,7 +3423,7 @@ Partial Public Class J07021F画
                 TCtl = J001260
             End If
         Else
-            J001260.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001260.Text))
+            J001260.Text = String.Format("{0:###,###,###,##0}", CDec(J001260.Text))
         End If
 
 
@@ -3436,7 +3436,7 @@ Partial Public Class J07021F画
                 TCtl = J001460
             End If
         Else
-            J001460.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001460.Text))
+            J001460.Text = String.Format("{0:###,###,###,##0}", CDec(J001460.Text))
         End If
 
         '数値チェック
@@ -3450,7 +3450,7 @@ Partial Public Class J07021F画
                 TCtl = J001560
             End If
         Else
-            J001560.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001560.Text))
+            J001560.Text = String.Format("{0:###,###,###,##0}", CDec(J001560.Text))
         End If
 
         ' Tested only after the whole grid has been rewritten, so the notice appears once per call

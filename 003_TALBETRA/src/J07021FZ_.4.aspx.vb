@@ -45,7 +45,7 @@ Partial Public Class J07021FZ画
             ' -1500 as -1,500, and 0 as 0 because the last placeholder is 0. The commas only
             ' switch grouping on, and the number of # does not cap the digits: 1234567890123 shows
             ' as 1,234,567,890,123.
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
         ' Same rule as J001101. Each block below repeats the narrow, check, and reset-or-format
         ' steps with only the control name changed, so a change to the rule has to be made in
@@ -58,7 +58,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J001401.Text = StrConv(J001401.Text, vbNarrow)
         If Not IsNumeric(J001401.Text) Then
@@ -68,7 +68,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, vbNarrow)
         If Not IsNumeric(J001501.Text) Then
@@ -78,7 +78,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         J001601.Text = StrConv(J001601.Text, vbNarrow)
         If Not IsNumeric(J001601.Text) Then
@@ -88,7 +88,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
         ' Start of the nn = 02 group. It holds the same five fields as nn = 01, in the same order.
         J001102.Text = StrConv(J001102.Text, vbNarrow)
@@ -99,7 +99,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, vbNarrow)
         If Not IsNumeric(J001202.Text) Then
@@ -109,7 +109,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J001402.Text = StrConv(J001402.Text, vbNarrow)
         If Not IsNumeric(J001402.Text) Then
@@ -119,7 +119,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, vbNarrow)
         If Not IsNumeric(J001502.Text) Then
@@ -129,7 +129,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001602.Text = StrConv(J001602.Text, vbNarrow)
         If Not IsNumeric(J001602.Text) Then
@@ -139,7 +139,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
         J001103.Text = StrConv(J001103.Text, vbNarrow)
         If Not IsNumeric(J001103.Text) Then
@@ -149,7 +149,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, vbNarrow)
         If Not IsNumeric(J001203.Text) Then
@@ -159,7 +159,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J001403.Text = StrConv(J001403.Text, vbNarrow)
         If Not IsNumeric(J001403.Text) Then
@@ -169,7 +169,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, vbNarrow)
         If Not IsNumeric(J001503.Text) Then
@@ -179,7 +179,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001603.Text = StrConv(J001603.Text, vbNarrow)
         If Not IsNumeric(J001603.Text) Then
@@ -189,7 +189,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
         J001104.Text = StrConv(J001104.Text, vbNarrow)
         If Not IsNumeric(J001104.Text) Then
@@ -199,7 +199,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, vbNarrow)
         If Not IsNumeric(J001204.Text) Then
@@ -209,7 +209,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J001404.Text = StrConv(J001404.Text, vbNarrow)
         If Not IsNumeric(J001404.Text) Then
@@ -219,7 +219,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, vbNarrow)
         If Not IsNumeric(J001504.Text) Then
@@ -229,7 +229,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001604.Text = StrConv(J001604.Text, vbNarrow)
         If Not IsNumeric(J001604.Text) Then
@@ -239,7 +239,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
         J001105.Text = StrConv(J001105.Text, vbNarrow)
         If Not IsNumeric(J001105.Text) Then
@@ -249,7 +249,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, vbNarrow)
         If Not IsNumeric(J001205.Text) Then
@@ -259,7 +259,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J001405.Text = StrConv(J001405.Text, vbNarrow)
         If Not IsNumeric(J001405.Text) Then
@@ -269,7 +269,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, vbNarrow)
         If Not IsNumeric(J001505.Text) Then
@@ -279,7 +279,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001605.Text = StrConv(J001605.Text, vbNarrow)
         If Not IsNumeric(J001605.Text) Then
@@ -289,7 +289,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
         J001106.Text = StrConv(J001106.Text, vbNarrow)
         If Not IsNumeric(J001106.Text) Then
@@ -299,7 +299,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, vbNarrow)
         If Not IsNumeric(J001206.Text) Then
@@ -309,7 +309,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J001406.Text = StrConv(J001406.Text, vbNarrow)
         If Not IsNumeric(J001406.Text) Then
@@ -319,7 +319,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, vbNarrow)
         If Not IsNumeric(J001506.Text) Then
@@ -329,7 +329,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001606.Text = StrConv(J001606.Text, vbNarrow)
         If Not IsNumeric(J001606.Text) Then
@@ -339,7 +339,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
         J001107.Text = StrConv(J001107.Text, vbNarrow)
         If Not IsNumeric(J001107.Text) Then
@@ -349,7 +349,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, vbNarrow)
         If Not IsNumeric(J001207.Text) Then
@@ -359,7 +359,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J001407.Text = StrConv(J001407.Text, vbNarrow)
         If Not IsNumeric(J001407.Text) Then
@@ -369,7 +369,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, vbNarrow)
         If Not IsNumeric(J001507.Text) Then
@@ -379,7 +379,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001607.Text = StrConv(J001607.Text, vbNarrow)
         If Not IsNumeric(J001607.Text) Then
@@ -389,7 +389,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
         J001108.Text = StrConv(J001108.Text, vbNarrow)
         If Not IsNumeric(J001108.Text) Then
@@ -399,7 +399,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, vbNarrow)
         If Not IsNumeric(J001208.Text) Then
@@ -409,7 +409,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J001408.Text = StrConv(J001408.Text, vbNarrow)
         If Not IsNumeric(J001408.Text) Then
@@ -419,7 +419,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, vbNarrow)
         If Not IsNumeric(J001508.Text) Then
@@ -429,7 +429,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001608.Text = StrConv(J001608.Text, vbNarrow)
         If Not IsNumeric(J001608.Text) Then
@@ -439,7 +439,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
         J001109.Text = StrConv(J001109.Text, vbNarrow)
         If Not IsNumeric(J001109.Text) Then
@@ -449,7 +449,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, vbNarrow)
         If Not IsNumeric(J001209.Text) Then
@@ -459,7 +459,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J001409.Text = StrConv(J001409.Text, vbNarrow)
         If Not IsNumeric(J001409.Text) Then
@@ -469,7 +469,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, vbNarrow)
         If Not IsNumeric(J001509.Text) Then
@@ -479,7 +479,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         J001609.Text = StrConv(J001609.Text, vbNarrow)
         If Not IsNumeric(J001609.Text) Then
@@ -489,7 +489,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
         J001110.Text = StrConv(J001110.Text, vbNarrow)
         If Not IsNumeric(J001110.Text) Then
@@ -499,7 +499,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, vbNarrow)
         If Not IsNumeric(J001210.Text) Then
@@ -509,7 +509,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J001410.Text = StrConv(J001410.Text, vbNarrow)
         If Not IsNumeric(J001410.Text) Then
@@ -519,7 +519,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, vbNarrow)
         If Not IsNumeric(J001510.Text) Then
@@ -529,7 +529,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, vbNarrow)
         If Not IsNumeric(J001610.Text) Then
@@ -539,7 +539,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
         J001111.Text = StrConv(J001111.Text, vbNarrow)
         If Not IsNumeric(J001111.Text) Then
@@ -549,7 +549,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, vbNarrow)
         If Not IsNumeric(J001211.Text) Then
@@ -559,7 +559,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J001411.Text = StrConv(J001411.Text, vbNarrow)
         If Not IsNumeric(J001411.Text) Then
@@ -569,7 +569,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, vbNarrow)
         If Not IsNumeric(J001511.Text) Then
@@ -579,7 +579,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, vbNarrow)
         If Not IsNumeric(J001611.Text) Then
@@ -589,7 +589,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
         J001112.Text = StrConv(J001112.Text, vbNarrow)
         If Not IsNumeric(J001112.Text) Then
@@ -599,7 +599,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, vbNarrow)
         If Not IsNumeric(J001212.Text) Then
@@ -609,7 +609,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J001412.Text = StrConv(J001412.Text, vbNarrow)
         If Not IsNumeric(J001412.Text) Then
@@ -619,7 +619,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, vbNarrow)
         If Not IsNumeric(J001512.Text) Then
@@ -629,7 +629,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, vbNarrow)
         If Not IsNumeric(J001612.Text) Then
@@ -639,7 +639,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
         J001113.Text = StrConv(J001113.Text, vbNarrow)
         If Not IsNumeric(J001113.Text) Then
@@ -649,7 +649,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, vbNarrow)
         If Not IsNumeric(J001213.Text) Then
@@ -659,7 +659,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J001413.Text = StrConv(J001413.Text, vbNarrow)
         If Not IsNumeric(J001413.Text) Then
@@ -669,7 +669,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, vbNarrow)
         If Not IsNumeric(J001513.Text) Then
@@ -679,7 +679,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, vbNarrow)
         If Not IsNumeric(J001613.Text) Then
@@ -689,7 +689,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
         J001114.Text = StrConv(J001114.Text, vbNarrow)
         If Not IsNumeric(J001114.Text) Then
@@ -699,7 +699,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, vbNarrow)
         If Not IsNumeric(J001214.Text) Then
@@ -709,7 +709,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J001414.Text = StrConv(J001414.Text, vbNarrow)
         If Not IsNumeric(J001414.Text) Then
@@ -719,7 +719,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, vbNarrow)
         If Not IsNumeric(J001514.Text) Then
@@ -729,7 +729,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, vbNarrow)
         If Not IsNumeric(J001614.Text) Then
@@ -739,7 +739,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
         J001115.Text = StrConv(J001115.Text, vbNarrow)
         If Not IsNumeric(J001115.Text) Then
@@ -749,7 +749,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, vbNarrow)
         If Not IsNumeric(J001215.Text) Then
@@ -759,7 +759,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J001415.Text = StrConv(J001415.Text, vbNarrow)
         If Not IsNumeric(J001415.Text) Then
@@ -769,7 +769,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, vbNarrow)
         If Not IsNumeric(J001515.Text) Then
@@ -779,7 +779,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001615.Text = StrConv(J001615.Text, vbNarrow)
         If Not IsNumeric(J001615.Text) Then
@@ -789,7 +789,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
         J001116.Text = StrConv(J001116.Text, vbNarrow)
         If Not IsNumeric(J001116.Text) Then
@@ -799,7 +799,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, vbNarrow)
         If Not IsNumeric(J001216.Text) Then
@@ -809,7 +809,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J001416.Text = StrConv(J001416.Text, vbNarrow)
         If Not IsNumeric(J001416.Text) Then
@@ -819,7 +819,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, vbNarrow)
         If Not IsNumeric(J001516.Text) Then
@@ -829,7 +829,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001616.Text = StrConv(J001616.Text, vbNarrow)
         If Not IsNumeric(J001616.Text) Then
@@ -839,7 +839,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
         J001117.Text = StrConv(J001117.Text, vbNarrow)
         If Not IsNumeric(J001117.Text) Then
@@ -849,7 +849,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, vbNarrow)
         If Not IsNumeric(J001217.Text) Then
@@ -859,7 +859,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J001417.Text = StrConv(J001417.Text, vbNarrow)
         If Not IsNumeric(J001417.Text) Then
@@ -869,7 +869,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, vbNarrow)
         If Not IsNumeric(J001517.Text) Then
@@ -879,7 +879,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001617.Text = StrConv(J001617.Text, vbNarrow)
         If Not IsNumeric(J001617.Text) Then
@@ -889,7 +889,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
         J001118.Text = StrConv(J001118.Text, vbNarrow)
         If Not IsNumeric(J001118.Text) Then
@@ -899,7 +899,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, vbNarrow)
         If Not IsNumeric(J001218.Text) Then
@@ -909,7 +909,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J001418.Text = StrConv(J001418.Text, vbNarrow)
         If Not IsNumeric(J001418.Text) Then
@@ -919,7 +919,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, vbNarrow)
         If Not IsNumeric(J001518.Text) Then
@@ -929,7 +929,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001618.Text = StrConv(J001618.Text, vbNarrow)
         If Not IsNumeric(J001618.Text) Then
@@ -939,7 +939,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
         J001119.Text = StrConv(J001119.Text, vbNarrow)
         If Not IsNumeric(J001119.Text) Then
@@ -949,7 +949,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, vbNarrow)
         If Not IsNumeric(J001219.Text) Then
@@ -959,7 +959,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J001419.Text = StrConv(J001419.Text, vbNarrow)
         If Not IsNumeric(J001419.Text) Then
@@ -969,7 +969,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, vbNarrow)
         If Not IsNumeric(J001519.Text) Then
@@ -979,7 +979,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
         J001619.Text = StrConv(J001619.Text, vbNarrow)
         If Not IsNumeric(J001619.Text) Then
@@ -989,7 +989,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001619
             End If
         Else
-            J001619.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001619.Text))
+            J001619.Text = String.Format("{0:###,###,###,##0}", CDec(J001619.Text))
         End If
         J001120.Text = StrConv(J001120.Text, vbNarrow)
         If Not IsNumeric(J001120.Text) Then
@@ -999,7 +999,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, vbNarrow)
         If Not IsNumeric(J001220.Text) Then
@@ -1009,7 +1009,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J001420.Text = StrConv(J001420.Text, vbNarrow)
         If Not IsNumeric(J001420.Text) Then
@@ -1019,7 +1019,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, vbNarrow)
         If Not IsNumeric(J001520.Text) Then
@@ -1029,7 +1029,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         J001620.Text = StrConv(J001620.Text, vbNarrow)
         If Not IsNumeric(J001620.Text) Then
@@ -1039,7 +1039,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001620
             End If
         Else
-            J001620.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001620.Text))
+            J001620.Text = String.Format("{0:###,###,###,##0}", CDec(J001620.Text))
         End If
         J001121.Text = StrConv(J001121.Text, vbNarrow)
         If Not IsNumeric(J001121.Text) Then
@@ -1049,7 +1049,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, vbNarrow)
         If Not IsNumeric(J001221.Text) Then
@@ -1059,7 +1059,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J001421.Text = StrConv(J001421.Text, vbNarrow)
         If Not IsNumeric(J001421.Text) Then
@@ -1069,7 +1069,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, vbNarrow)
         If Not IsNumeric(J001521.Text) Then
@@ -1079,7 +1079,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         J001621.Text = StrConv(J001621.Text, vbNarrow)
         If Not IsNumeric(J001621.Text) Then
@@ -1089,7 +1089,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001621
             End If
         Else
-            J001621.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001621.Text))
+            J001621.Text = String.Format("{0:###,###,###,##0}", CDec(J001621.Text))
         End If
         J001122.Text = StrConv(J001122.Text, vbNarrow)
         If Not IsNumeric(J001122.Text) Then
@@ -1099,7 +1099,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, vbNarrow)
         If Not IsNumeric(J001222.Text) Then
@@ -1109,7 +1109,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J001422.Text = StrConv(J001422.Text, vbNarrow)
         If Not IsNumeric(J001422.Text) Then
@@ -1119,7 +1119,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, vbNarrow)
         If Not IsNumeric(J001522.Text) Then
@@ -1129,7 +1129,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         J001622.Text = StrConv(J001622.Text, vbNarrow)
         If Not IsNumeric(J001622.Text) Then
@@ -1139,7 +1139,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001622
             End If
         Else
-            J001622.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001622.Text))
+            J001622.Text = String.Format("{0:###,###,###,##0}", CDec(J001622.Text))
         End If
         J001123.Text = StrConv(J001123.Text, vbNarrow)
         If Not IsNumeric(J001123.Text) Then
@@ -1149,7 +1149,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, vbNarrow)
         If Not IsNumeric(J001223.Text) Then
@@ -1159,7 +1159,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J001423.Text = StrConv(J001423.Text, vbNarrow)
         If Not IsNumeric(J001423.Text) Then
@@ -1169,7 +1169,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, vbNarrow)
         If Not IsNumeric(J001523.Text) Then
@@ -1179,7 +1179,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         J001623.Text = StrConv(J001623.Text, vbNarrow)
         If Not IsNumeric(J001623.Text) Then
@@ -1189,7 +1189,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001623
             End If
         Else
-            J001623.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001623.Text))
+            J001623.Text = String.Format("{0:###,###,###,##0}", CDec(J001623.Text))
         End If
         J001124.Text = StrConv(J001124.Text, vbNarrow)
         If Not IsNumeric(J001124.Text) Then
@@ -1199,7 +1199,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, vbNarrow)
         If Not IsNumeric(J001224.Text) Then
@@ -1209,7 +1209,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J001424.Text = StrConv(J001424.Text, vbNarrow)
         If Not IsNumeric(J001424.Text) Then
@@ -1219,7 +1219,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, vbNarrow)
         If Not IsNumeric(J001524.Text) Then
@@ -1229,7 +1229,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         J001624.Text = StrConv(J001624.Text, vbNarrow)
         If Not IsNumeric(J001624.Text) Then
@@ -1239,7 +1239,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001624
             End If
         Else
-            J001624.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001624.Text))
+            J001624.Text = String.Format("{0:###,###,###,##0}", CDec(J001624.Text))
         End If
         J001125.Text = StrConv(J001125.Text, vbNarrow)
         If Not IsNumeric(J001125.Text) Then
@@ -1249,7 +1249,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, vbNarrow)
         If Not IsNumeric(J001225.Text) Then
@@ -1259,7 +1259,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J001425.Text = StrConv(J001425.Text, vbNarrow)
         If Not IsNumeric(J001425.Text) Then
@@ -1269,7 +1269,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, vbNarrow)
         If Not IsNumeric(J001525.Text) Then
@@ -1279,7 +1279,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         J001625.Text = StrConv(J001625.Text, vbNarrow)
         If Not IsNumeric(J001625.Text) Then
@@ -1289,7 +1289,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001625
             End If
         Else
-            J001625.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001625.Text))
+            J001625.Text = String.Format("{0:###,###,###,##0}", CDec(J001625.Text))
         End If
         J001126.Text = StrConv(J001126.Text, vbNarrow)
         If Not IsNumeric(J001126.Text) Then
@@ -1299,7 +1299,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, vbNarrow)
         If Not IsNumeric(J001226.Text) Then
@@ -1309,7 +1309,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J001426.Text = StrConv(J001426.Text, vbNarrow)
         If Not IsNumeric(J001426.Text) Then
@@ -1319,7 +1319,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, vbNarrow)
         If Not IsNumeric(J001526.Text) Then
@@ -1329,7 +1329,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         J001626.Text = StrConv(J001626.Text, vbNarrow)
         If Not IsNumeric(J001626.Text) Then
@@ -1339,7 +1339,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001626
             End If
         Else
-            J001626.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001626.Text))
+            J001626.Text = String.Format("{0:###,###,###,##0}", CDec(J001626.Text))
         End If
         J001127.Text = StrConv(J001127.Text, vbNarrow)
         If Not IsNumeric(J001127.Text) Then
@@ -1349,7 +1349,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, vbNarrow)
         If Not IsNumeric(J001227.Text) Then
@@ -1359,7 +1359,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J001427.Text = StrConv(J001427.Text, vbNarrow)
         If Not IsNumeric(J001427.Text) Then
@@ -1369,7 +1369,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, vbNarrow)
         If Not IsNumeric(J001527.Text) Then
@@ -1379,7 +1379,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         J001627.Text = StrConv(J001627.Text, vbNarrow)
         If Not IsNumeric(J001627.Text) Then
@@ -1389,7 +1389,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001627
             End If
         Else
-            J001627.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001627.Text))
+            J001627.Text = String.Format("{0:###,###,###,##0}", CDec(J001627.Text))
         End If
         J001128.Text = StrConv(J001128.Text, vbNarrow)
         If Not IsNumeric(J001128.Text) Then
@@ -1399,7 +1399,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, vbNarrow)
         If Not IsNumeric(J001228.Text) Then
@@ -1409,7 +1409,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J001428.Text = StrConv(J001428.Text, vbNarrow)
         If Not IsNumeric(J001428.Text) Then
@@ -1419,7 +1419,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         J001528.Text = StrConv(J001528.Text, vbNarrow)
         If Not IsNumeric(J001528.Text) Then
@@ -1429,7 +1429,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
         J001628.Text = StrConv(J001628.Text, vbNarrow)
         If Not IsNumeric(J001628.Text) Then
@@ -1439,7 +1439,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001628
             End If
         Else
-            J001628.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001628.Text))
+            J001628.Text = String.Format("{0:###,###,###,##0}", CDec(J001628.Text))
         End If
         J001129.Text = StrConv(J001129.Text, vbNarrow)
         If Not IsNumeric(J001129.Text) Then
@@ -1449,7 +1449,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001129
             End If
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         J001229.Text = StrConv(J001229.Text, vbNarrow)
         If Not IsNumeric(J001229.Text) Then
@@ -1459,7 +1459,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001229
             End If
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         J001429.Text = StrConv(J001429.Text, vbNarrow)
         If Not IsNumeric(J001429.Text) Then
@@ -1469,7 +1469,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001429
             End If
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         J001529.Text = StrConv(J001529.Text, vbNarrow)
         If Not IsNumeric(J001529.Text) Then
@@ -1479,7 +1479,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001529
             End If
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
         ' From here to the next block, the nn = 29 and nn = 30 groups are the last ones to include
         ' a J0016nn field.
@@ -1491,7 +1491,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001629
             End If
         Else
-            J001629.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001629.Text))
+            J001629.Text = String.Format("{0:###,###,###,##0}", CDec(J001629.Text))
         End If
         J001130.Text = StrConv(J001130.Text, vbNarrow)
         If Not IsNumeric(J001130.Text) Then
@@ -1501,7 +1501,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001130
             End If
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         J001230.Text = StrConv(J001230.Text, vbNarrow)
         If Not IsNumeric(J001230.Text) Then
@@ -1511,7 +1511,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001230
             End If
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         J001430.Text = StrConv(J001430.Text, vbNarrow)
         If Not IsNumeric(J001430.Text) Then
@@ -1521,7 +1521,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001430
             End If
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         J001530.Text = StrConv(J001530.Text, vbNarrow)
         If Not IsNumeric(J001530.Text) Then
@@ -1531,7 +1531,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001530
             End If
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
         ' Last J0016nn field. J0016 fields are checked only for nn 01 to 30.
         J001630.Text = StrConv(J001630.Text, vbNarrow)
@@ -1542,7 +1542,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001630
             End If
         Else
-            J001630.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001630.Text))
+            J001630.Text = String.Format("{0:###,###,###,##0}", CDec(J001630.Text))
         End If
         ' From nn = 31 on, each group has four fields: J0011nn, J0012nn, J0014nn and J0015nn, with
         ' no J0016nn.
@@ -1554,7 +1554,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001131
             End If
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         J001231.Text = StrConv(J001231.Text, vbNarrow)
         If Not IsNumeric(J001231.Text) Then
@@ -1564,7 +1564,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001231
             End If
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         J001431.Text = StrConv(J001431.Text, vbNarrow)
         If Not IsNumeric(J001431.Text) Then
@@ -1574,7 +1574,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001431
             End If
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         J001531.Text = StrConv(J001531.Text, vbNarrow)
         If Not IsNumeric(J001531.Text) Then
@@ -1584,7 +1584,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001531
             End If
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
         J001132.Text = StrConv(J001132.Text, vbNarrow)
         If Not IsNumeric(J001132.Text) Then
@@ -1594,7 +1594,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001132
             End If
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         J001232.Text = StrConv(J001232.Text, vbNarrow)
         If Not IsNumeric(J001232.Text) Then
@@ -1604,7 +1604,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001232
             End If
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         J001432.Text = StrConv(J001432.Text, vbNarrow)
         If Not IsNumeric(J001432.Text) Then
@@ -1614,7 +1614,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001432
             End If
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         J001532.Text = StrConv(J001532.Text, vbNarrow)
         If Not IsNumeric(J001532.Text) Then
@@ -1624,7 +1624,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001532
             End If
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
         J001133.Text = StrConv(J001133.Text, vbNarrow)
         If Not IsNumeric(J001133.Text) Then
@@ -1634,7 +1634,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001133
             End If
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         J001233.Text = StrConv(J001233.Text, vbNarrow)
         If Not IsNumeric(J001233.Text) Then
@@ -1644,7 +1644,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001233
             End If
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         J001433.Text = StrConv(J001433.Text, vbNarrow)
         If Not IsNumeric(J001433.Text) Then
@@ -1654,7 +1654,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001433
             End If
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         J001533.Text = StrConv(J001533.Text, vbNarrow)
         If Not IsNumeric(J001533.Text) Then
@@ -1664,7 +1664,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001533
             End If
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
         J001134.Text = StrConv(J001134.Text, vbNarrow)
         If Not IsNumeric(J001134.Text) Then
@@ -1674,7 +1674,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001134
             End If
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         J001234.Text = StrConv(J001234.Text, vbNarrow)
         If Not IsNumeric(J001234.Text) Then
@@ -1684,7 +1684,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001234
             End If
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         J001434.Text = StrConv(J001434.Text, vbNarrow)
         If Not IsNumeric(J001434.Text) Then
@@ -1694,7 +1694,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001434
             End If
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         J001534.Text = StrConv(J001534.Text, vbNarrow)
         If Not IsNumeric(J001534.Text) Then
@@ -1704,7 +1704,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001534
             End If
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
         J001135.Text = StrConv(J001135.Text, vbNarrow)
         If Not IsNumeric(J001135.Text) Then
@@ -1714,7 +1714,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001135
             End If
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         J001235.Text = StrConv(J001235.Text, vbNarrow)
         If Not IsNumeric(J001235.Text) Then
@@ -1724,7 +1724,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001235
             End If
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         J001435.Text = StrConv(J001435.Text, vbNarrow)
         If Not IsNumeric(J001435.Text) Then
@@ -1734,7 +1734,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001435
             End If
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         J001535.Text = StrConv(J001535.Text, vbNarrow)
         If Not IsNumeric(J001535.Text) Then
@@ -1744,7 +1744,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001535
             End If
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
         J001136.Text = StrConv(J001136.Text, vbNarrow)
         If Not IsNumeric(J001136.Text) Then
@@ -1754,7 +1754,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001136
             End If
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         J001236.Text = StrConv(J001236.Text, vbNarrow)
         If Not IsNumeric(J001236.Text) Then
@@ -1764,7 +1764,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001236
             End If
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         J001436.Text = StrConv(J001436.Text, vbNarrow)
         If Not IsNumeric(J001436.Text) Then
@@ -1774,7 +1774,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001436
             End If
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         J001536.Text = StrConv(J001536.Text, vbNarrow)
         If Not IsNumeric(J001536.Text) Then
@@ -1784,7 +1784,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001536
             End If
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
         J001137.Text = StrConv(J001137.Text, vbNarrow)
         If Not IsNumeric(J001137.Text) Then
@@ -1794,7 +1794,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001137
             End If
         Else
-            J001137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001137.Text))
+            J001137.Text = String.Format("{0:###,###,###,##0}", CDec(J001137.Text))
         End If
         J001237.Text = StrConv(J001237.Text, vbNarrow)
         If Not IsNumeric(J001237.Text) Then
@@ -1804,7 +1804,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001237
             End If
         Else
-            J001237.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001237.Text))
+            J001237.Text = String.Format("{0:###,###,###,##0}", CDec(J001237.Text))
         End If
         J001437.Text = StrConv(J001437.Text, vbNarrow)
         If Not IsNumeric(J001437.Text) Then
@@ -1814,7 +1814,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001437
             End If
         Else
-            J001437.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001437.Text))
+            J001437.Text = String.Format("{0:###,###,###,##0}", CDec(J001437.Text))
         End If
         J001537.Text = StrConv(J001537.Text, vbNarrow)
         If Not IsNumeric(J001537.Text) Then
@@ -1824,7 +1824,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001537
             End If
         Else
-            J001537.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001537.Text))
+            J001537.Text = String.Format("{0:###,###,###,##0}", CDec(J001537.Text))
         End If
         J001138.Text = StrConv(J001138.Text, vbNarrow)
         If Not IsNumeric(J001138.Text) Then
@@ -1834,7 +1834,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001138
             End If
         Else
-            J001138.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001138.Text))
+            J001138.Text = String.Format("{0:###,###,###,##0}", CDec(J001138.Text))
         End If
         J001238.Text = StrConv(J001238.Text, vbNarrow)
         If Not IsNumeric(J001238.Text) Then
@@ -1844,7 +1844,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001238
             End If
         Else
-            J001238.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001238.Text))
+            J001238.Text = String.Format("{0:###,###,###,##0}", CDec(J001238.Text))
         End If
         J001438.Text = StrConv(J001438.Text, vbNarrow)
         If Not IsNumeric(J001438.Text) Then
@@ -1854,7 +1854,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001438
             End If
         Else
-            J001438.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001438.Text))
+            J001438.Text = String.Format("{0:###,###,###,##0}", CDec(J001438.Text))
         End If
         J001538.Text = StrConv(J001538.Text, vbNarrow)
         If Not IsNumeric(J001538.Text) Then
@@ -1864,7 +1864,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001538
             End If
         Else
-            J001538.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001538.Text))
+            J001538.Text = String.Format("{0:###,###,###,##0}", CDec(J001538.Text))
         End If
         J001139.Text = StrConv(J001139.Text, vbNarrow)
         If Not IsNumeric(J001139.Text) Then
@@ -1874,7 +1874,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001139
             End If
         Else
-            J001139.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001139.Text))
+            J001139.Text = String.Format("{0:###,###,###,##0}", CDec(J001139.Text))
         End If
         J001239.Text = StrConv(J001239.Text, vbNarrow)
         If Not IsNumeric(J001239.Text) Then
@@ -1884,7 +1884,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001239
             End If
         Else
-            J001239.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001239.Text))
+            J001239.Text = String.Format("{0:###,###,###,##0}", CDec(J001239.Text))
         End If
         J001439.Text = StrConv(J001439.Text, vbNarrow)
         If Not IsNumeric(J001439.Text) Then
@@ -1894,7 +1894,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001439
             End If
         Else
-            J001439.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001439.Text))
+            J001439.Text = String.Format("{0:###,###,###,##0}", CDec(J001439.Text))
         End If
         J001539.Text = StrConv(J001539.Text, vbNarrow)
         If Not IsNumeric(J001539.Text) Then
@@ -1904,7 +1904,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001539
             End If
         Else
-            J001539.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001539.Text))
+            J001539.Text = String.Format("{0:###,###,###,##0}", CDec(J001539.Text))
         End If
         J001140.Text = StrConv(J001140.Text, vbNarrow)
         If Not IsNumeric(J001140.Text) Then
@@ -1914,7 +1914,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001140
             End If
         Else
-            J001140.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001140.Text))
+            J001140.Text = String.Format("{0:###,###,###,##0}", CDec(J001140.Text))
         End If
         J001240.Text = StrConv(J001240.Text, vbNarrow)
         If Not IsNumeric(J001240.Text) Then
@@ -1924,7 +1924,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001240
             End If
         Else
-            J001240.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001240.Text))
+            J001240.Text = String.Format("{0:###,###,###,##0}", CDec(J001240.Text))
         End If
         J001440.Text = StrConv(J001440.Text, vbNarrow)
         If Not IsNumeric(J001440.Text) Then
@@ -1934,7 +1934,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001440
             End If
         Else
-            J001440.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001440.Text))
+            J001440.Text = String.Format("{0:###,###,###,##0}", CDec(J001440.Text))
         End If
         J001540.Text = StrConv(J001540.Text, vbNarrow)
         If Not IsNumeric(J001540.Text) Then
@@ -1944,7 +1944,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001540
             End If
         Else
-            J001540.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001540.Text))
+            J001540.Text = String.Format("{0:###,###,###,##0}", CDec(J001540.Text))
         End If
         J001141.Text = StrConv(J001141.Text, vbNarrow)
         If Not IsNumeric(J001141.Text) Then
@@ -1954,7 +1954,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001141
             End If
         Else
-            J001141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001141.Text))
+            J001141.Text = String.Format("{0:###,###,###,##0}", CDec(J001141.Text))
         End If
         J001241.Text = StrConv(J001241.Text, vbNarrow)
         If Not IsNumeric(J001241.Text) Then
@@ -1964,7 +1964,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001241
             End If
         Else
-            J001241.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001241.Text))
+            J001241.Text = String.Format("{0:###,###,###,##0}", CDec(J001241.Text))
         End If
         J001441.Text = StrConv(J001441.Text, vbNarrow)
         If Not IsNumeric(J001441.Text) Then
@@ -1974,7 +1974,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001441
             End If
         Else
-            J001441.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001441.Text))
+            J001441.Text = String.Format("{0:###,###,###,##0}", CDec(J001441.Text))
         End If
         J001541.Text = StrConv(J001541.Text, vbNarrow)
         If Not IsNumeric(J001541.Text) Then
@@ -1984,7 +1984,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001541
             End If
         Else
-            J001541.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001541.Text))
+            J001541.Text = String.Format("{0:###,###,###,##0}", CDec(J001541.Text))
         End If
         J001142.Text = StrConv(J001142.Text, vbNarrow)
         If Not IsNumeric(J001142.Text) Then
@@ -1994,7 +1994,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001142
             End If
         Else
-            J001142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001142.Text))
+            J001142.Text = String.Format("{0:###,###,###,##0}", CDec(J001142.Text))
         End If
         J001242.Text = StrConv(J001242.Text, vbNarrow)
         If Not IsNumeric(J001242.Text) Then
@@ -2004,7 +2004,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001242
             End If
         Else
-            J001242.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001242.Text))
+            J001242.Text = String.Format("{0:###,###,###,##0}", CDec(J001242.Text))
         End If
         J001442.Text = StrConv(J001442.Text, vbNarrow)
         If Not IsNumeric(J001442.Text) Then
@@ -2014,7 +2014,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001442
             End If
         Else
-            J001442.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001442.Text))
+            J001442.Text = String.Format("{0:###,###,###,##0}", CDec(J001442.Text))
         End If
         J001542.Text = StrConv(J001542.Text, vbNarrow)
         If Not IsNumeric(J001542.Text) Then
@@ -2024,7 +2024,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001542
             End If
         Else
-            J001542.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001542.Text))
+            J001542.Text = String.Format("{0:###,###,###,##0}", CDec(J001542.Text))
         End If
         J001143.Text = StrConv(J001143.Text, vbNarrow)
         If Not IsNumeric(J001143.Text) Then
@@ -2034,7 +2034,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001143
             End If
         Else
-            J001143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001143.Text))
+            J001143.Text = String.Format("{0:###,###,###,##0}", CDec(J001143.Text))
         End If
         J001243.Text = StrConv(J001243.Text, vbNarrow)
         If Not IsNumeric(J001243.Text) Then
@@ -2044,7 +2044,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001243
             End If
         Else
-            J001243.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001243.Text))
+            J001243.Text = String.Format("{0:###,###,###,##0}", CDec(J001243.Text))
         End If
         J001443.Text = StrConv(J001443.Text, vbNarrow)
         If Not IsNumeric(J001443.Text) Then
@@ -2054,7 +2054,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001443
             End If
         Else
-            J001443.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001443.Text))
+            J001443.Text = String.Format("{0:###,###,###,##0}", CDec(J001443.Text))
         End If
         J001543.Text = StrConv(J001543.Text, vbNarrow)
         If Not IsNumeric(J001543.Text) Then
@@ -2064,7 +2064,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001543
             End If
         Else
-            J001543.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001543.Text))
+            J001543.Text = String.Format("{0:###,###,###,##0}", CDec(J001543.Text))
         End If
         J001144.Text = StrConv(J001144.Text, vbNarrow)
         If Not IsNumeric(J001144.Text) Then
@@ -2074,7 +2074,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001144
             End If
         Else
-            J001144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001144.Text))
+            J001144.Text = String.Format("{0:###,###,###,##0}", CDec(J001144.Text))
         End If
         J001244.Text = StrConv(J001244.Text, vbNarrow)
         If Not IsNumeric(J001244.Text) Then
@@ -2084,7 +2084,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001244
             End If
         Else
-            J001244.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001244.Text))
+            J001244.Text = String.Format("{0:###,###,###,##0}", CDec(J001244.Text))
         End If
         J001444.Text = StrConv(J001444.Text, vbNarrow)
         If Not IsNumeric(J001444.Text) Then
@@ -2094,7 +2094,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001444
             End If
         Else
-            J001444.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001444.Text))
+            J001444.Text = String.Format("{0:###,###,###,##0}", CDec(J001444.Text))
         End If
         J001544.Text = StrConv(J001544.Text, vbNarrow)
         If Not IsNumeric(J001544.Text) Then
@@ -2104,7 +2104,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001544
             End If
         Else
-            J001544.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001544.Text))
+            J001544.Text = String.Format("{0:###,###,###,##0}", CDec(J001544.Text))
         End If
         J001145.Text = StrConv(J001145.Text, vbNarrow)
         If Not IsNumeric(J001145.Text) Then
@@ -2114,7 +2114,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001145
             End If
         Else
-            J001145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001145.Text))
+            J001145.Text = String.Format("{0:###,###,###,##0}", CDec(J001145.Text))
         End If
         J001245.Text = StrConv(J001245.Text, vbNarrow)
         If Not IsNumeric(J001245.Text) Then
@@ -2124,7 +2124,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001245
             End If
         Else
-            J001245.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001245.Text))
+            J001245.Text = String.Format("{0:###,###,###,##0}", CDec(J001245.Text))
         End If
         J001445.Text = StrConv(J001445.Text, vbNarrow)
         If Not IsNumeric(J001445.Text) Then
@@ -2134,7 +2134,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001445
             End If
         Else
-            J001445.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001445.Text))
+            J001445.Text = String.Format("{0:###,###,###,##0}", CDec(J001445.Text))
         End If
         J001545.Text = StrConv(J001545.Text, vbNarrow)
         If Not IsNumeric(J001545.Text) Then
@@ -2144,7 +2144,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001545
             End If
         Else
-            J001545.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001545.Text))
+            J001545.Text = String.Format("{0:###,###,###,##0}", CDec(J001545.Text))
         End If
         J001146.Text = StrConv(J001146.Text, vbNarrow)
         If Not IsNumeric(J001146.Text) Then
@@ -2154,7 +2154,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001146
             End If
         Else
-            J001146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001146.Text))
+            J001146.Text = String.Format("{0:###,###,###,##0}", CDec(J001146.Text))
         End If
         J001246.Text = StrConv(J001246.Text, vbNarrow)
         If Not IsNumeric(J001246.Text) Then
@@ -2164,7 +2164,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001246
             End If
         Else
-            J001246.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001246.Text))
+            J001246.Text = String.Format("{0:###,###,###,##0}", CDec(J001246.Text))
         End If
         J001446.Text = StrConv(J001446.Text, vbNarrow)
         If Not IsNumeric(J001446.Text) Then
@@ -2174,7 +2174,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001446
             End If
         Else
-            J001446.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001446.Text))
+            J001446.Text = String.Format("{0:###,###,###,##0}", CDec(J001446.Text))
         End If
         J001546.Text = StrConv(J001546.Text, vbNarrow)
         If Not IsNumeric(J001546.Text) Then
@@ -2184,7 +2184,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001546
             End If
         Else
-            J001546.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001546.Text))
+            J001546.Text = String.Format("{0:###,###,###,##0}", CDec(J001546.Text))
         End If
         J001147.Text = StrConv(J001147.Text, vbNarrow)
         If Not IsNumeric(J001147.Text) Then
@@ -2194,7 +2194,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001147
             End If
         Else
-            J001147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001147.Text))
+            J001147.Text = String.Format("{0:###,###,###,##0}", CDec(J001147.Text))
         End If
         J001247.Text = StrConv(J001247.Text, vbNarrow)
         If Not IsNumeric(J001247.Text) Then
@@ -2204,7 +2204,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001247
             End If
         Else
-            J001247.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001247.Text))
+            J001247.Text = String.Format("{0:###,###,###,##0}", CDec(J001247.Text))
         End If
         J001447.Text = StrConv(J001447.Text, vbNarrow)
         If Not IsNumeric(J001447.Text) Then
@@ -2214,7 +2214,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001447
             End If
         Else
-            J001447.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001447.Text))
+            J001447.Text = String.Format("{0:###,###,###,##0}", CDec(J001447.Text))
         End If
         J001547.Text = StrConv(J001547.Text, vbNarrow)
         If Not IsNumeric(J001547.Text) Then
@@ -2224,7 +2224,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001547
             End If
         Else
-            J001547.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001547.Text))
+            J001547.Text = String.Format("{0:###,###,###,##0}", CDec(J001547.Text))
         End If
         J001148.Text = StrConv(J001148.Text, vbNarrow)
         If Not IsNumeric(J001148.Text) Then
@@ -2234,7 +2234,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001148
             End If
         Else
-            J001148.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001148.Text))
+            J001148.Text = String.Format("{0:###,###,###,##0}", CDec(J001148.Text))
         End If
         J001248.Text = StrConv(J001248.Text, vbNarrow)
         If Not IsNumeric(J001248.Text) Then
@@ -2244,7 +2244,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001248
             End If
         Else
-            J001248.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001248.Text))
+            J001248.Text = String.Format("{0:###,###,###,##0}", CDec(J001248.Text))
         End If
         J001448.Text = StrConv(J001448.Text, vbNarrow)
         If Not IsNumeric(J001448.Text) Then
@@ -2254,7 +2254,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001448
             End If
         Else
-            J001448.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001448.Text))
+            J001448.Text = String.Format("{0:###,###,###,##0}", CDec(J001448.Text))
         End If
         J001548.Text = StrConv(J001548.Text, vbNarrow)
         If Not IsNumeric(J001548.Text) Then
@@ -2264,7 +2264,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001548
             End If
         Else
-            J001548.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001548.Text))
+            J001548.Text = String.Format("{0:###,###,###,##0}", CDec(J001548.Text))
         End If
         J001149.Text = StrConv(J001149.Text, vbNarrow)
         If Not IsNumeric(J001149.Text) Then
@@ -2274,7 +2274,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001149
             End If
         Else
-            J001149.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001149.Text))
+            J001149.Text = String.Format("{0:###,###,###,##0}", CDec(J001149.Text))
         End If
         J001249.Text = StrConv(J001249.Text, vbNarrow)
         If Not IsNumeric(J001249.Text) Then
@@ -2284,7 +2284,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001249
             End If
         Else
-            J001249.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001249.Text))
+            J001249.Text = String.Format("{0:###,###,###,##0}", CDec(J001249.Text))
         End If
         J001449.Text = StrConv(J001449.Text, vbNarrow)
         If Not IsNumeric(J001449.Text) Then
@@ -2294,7 +2294,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001449
             End If
         Else
-            J001449.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001449.Text))
+            J001449.Text = String.Format("{0:###,###,###,##0}", CDec(J001449.Text))
         End If
         J001549.Text = StrConv(J001549.Text, vbNarrow)
         If Not IsNumeric(J001549.Text) Then
@@ -2304,7 +2304,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001549
             End If
         Else
-            J001549.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001549.Text))
+            J001549.Text = String.Format("{0:###,###,###,##0}", CDec(J001549.Text))
         End If
         J001150.Text = StrConv(J001150.Text, vbNarrow)
         If Not IsNumeric(J001150.Text) Then
@@ -2314,7 +2314,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001150
             End If
         Else
-            J001150.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001150.Text))
+            J001150.Text = String.Format("{0:###,###,###,##0}", CDec(J001150.Text))
         End If
         J001250.Text = StrConv(J001250.Text, vbNarrow)
         If Not IsNumeric(J001250.Text) Then
@@ -2324,7 +2324,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001250
             End If
         Else
-            J001250.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001250.Text))
+            J001250.Text = String.Format("{0:###,###,###,##0}", CDec(J001250.Text))
         End If
         J001450.Text = StrConv(J001450.Text, vbNarrow)
         If Not IsNumeric(J001450.Text) Then
@@ -2334,7 +2334,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001450
             End If
         Else
-            J001450.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001450.Text))
+            J001450.Text = String.Format("{0:###,###,###,##0}", CDec(J001450.Text))
         End If
         J001550.Text = StrConv(J001550.Text, vbNarrow)
         If Not IsNumeric(J001550.Text) Then
@@ -2344,7 +2344,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001550
             End If
         Else
-            J001550.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001550.Text))
+            J001550.Text = String.Format("{0:###,###,###,##0}", CDec(J001550.Text))
         End If
         J001151.Text = StrConv(J001151.Text, vbNarrow)
         If Not IsNumeric(J001151.Text) Then
@@ -2354,7 +2354,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001151
             End If
         Else
-            J001151.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001151.Text))
+            J001151.Text = String.Format("{0:###,###,###,##0}", CDec(J001151.Text))
         End If
         J001251.Text = StrConv(J001251.Text, vbNarrow)
         If Not IsNumeric(J001251.Text) Then
@@ -2364,7 +2364,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001251
             End If
         Else
-            J001251.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001251.Text))
+            J001251.Text = String.Format("{0:###,###,###,##0}", CDec(J001251.Text))
         End If
         J001451.Text = StrConv(J001451.Text, vbNarrow)
         If Not IsNumeric(J001451.Text) Then
@@ -2374,7 +2374,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001451
             End If
         Else
-            J001451.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001451.Text))
+            J001451.Text = String.Format("{0:###,###,###,##0}", CDec(J001451.Text))
         End If
         J001551.Text = StrConv(J001551.Text, vbNarrow)
         If Not IsNumeric(J001551.Text) Then
@@ -2384,7 +2384,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001551
             End If
         Else
-            J001551.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001551.Text))
+            J001551.Text = String.Format("{0:###,###,###,##0}", CDec(J001551.Text))
         End If
         J001152.Text = StrConv(J001152.Text, vbNarrow)
         If Not IsNumeric(J001152.Text) Then
@@ -2394,7 +2394,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001152
             End If
         Else
-            J001152.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001152.Text))
+            J001152.Text = String.Format("{0:###,###,###,##0}", CDec(J001152.Text))
         End If
         J001252.Text = StrConv(J001252.Text, vbNarrow)
         If Not IsNumeric(J001252.Text) Then
@@ -2404,7 +2404,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001252
             End If
         Else
-            J001252.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001252.Text))
+            J001252.Text = String.Format("{0:###,###,###,##0}", CDec(J001252.Text))
         End If
         J001452.Text = StrConv(J001452.Text, vbNarrow)
         If Not IsNumeric(J001452.Text) Then
@@ -2414,7 +2414,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001452
             End If
         Else
-            J001452.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001452.Text))
+            J001452.Text = String.Format("{0:###,###,###,##0}", CDec(J001452.Text))
         End If
         J001552.Text = StrConv(J001552.Text, vbNarrow)
         If Not IsNumeric(J001552.Text) Then
@@ -2424,7 +2424,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001552
             End If
         Else
-            J001552.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001552.Text))
+            J001552.Text = String.Format("{0:###,###,###,##0}", CDec(J001552.Text))
         End If
         J001153.Text = StrConv(J001153.Text, vbNarrow)
         If Not IsNumeric(J001153.Text) Then
@@ -2434,7 +2434,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001153
             End If
         Else
-            J001153.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001153.Text))
+            J001153.Text = String.Format("{0:###,###,###,##0}", CDec(J001153.Text))
         End If
         J001253.Text = StrConv(J001253.Text, vbNarrow)
         If Not IsNumeric(J001253.Text) Then
@@ -2444,7 +2444,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001253
             End If
         Else
-            J001253.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001253.Text))
+            J001253.Text = String.Format("{0:###,###,###,##0}", CDec(J001253.Text))
         End If
         J001453.Text = StrConv(J001453.Text, vbNarrow)
         If Not IsNumeric(J001453.Text) Then
@@ -2454,7 +2454,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001453
             End If
         Else
-            J001453.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001453.Text))
+            J001453.Text = String.Format("{0:###,###,###,##0}", CDec(J001453.Text))
         End If
         J001553.Text = StrConv(J001553.Text, vbNarrow)
         If Not IsNumeric(J001553.Text) Then
@@ -2464,7 +2464,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001553
             End If
         Else
-            J001553.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001553.Text))
+            J001553.Text = String.Format("{0:###,###,###,##0}", CDec(J001553.Text))
         End If
         J001154.Text = StrConv(J001154.Text, vbNarrow)
         If Not IsNumeric(J001154.Text) Then
@@ -2474,7 +2474,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001154
             End If
         Else
-            J001154.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001154.Text))
+            J001154.Text = String.Format("{0:###,###,###,##0}", CDec(J001154.Text))
         End If
         J001254.Text = StrConv(J001254.Text, vbNarrow)
         If Not IsNumeric(J001254.Text) Then
@@ -2484,7 +2484,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001254
             End If
         Else
-            J001254.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001254.Text))
+            J001254.Text = String.Format("{0:###,###,###,##0}", CDec(J001254.Text))
         End If
         J001454.Text = StrConv(J001454.Text, vbNarrow)
         If Not IsNumeric(J001454.Text) Then
@@ -2494,7 +2494,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001454
             End If
         Else
-            J001454.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001454.Text))
+            J001454.Text = String.Format("{0:###,###,###,##0}", CDec(J001454.Text))
         End If
         J001554.Text = StrConv(J001554.Text, vbNarrow)
         If Not IsNumeric(J001554.Text) Then
@@ -2504,7 +2504,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001554
             End If
         Else
-            J001554.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001554.Text))
+            J001554.Text = String.Format("{0:###,###,###,##0}", CDec(J001554.Text))
         End If
         J001155.Text = StrConv(J001155.Text, vbNarrow)
         If Not IsNumeric(J001155.Text) Then
@@ -2514,7 +2514,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001155
             End If
         Else
-            J001155.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001155.Text))
+            J001155.Text = String.Format("{0:###,###,###,##0}", CDec(J001155.Text))
         End If
         J001255.Text = StrConv(J001255.Text, vbNarrow)
         If Not IsNumeric(J001255.Text) Then
@@ -2524,7 +2524,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001255
             End If
         Else
-            J001255.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001255.Text))
+            J001255.Text = String.Format("{0:###,###,###,##0}", CDec(J001255.Text))
         End If
         J001455.Text = StrConv(J001455.Text, vbNarrow)
         If Not IsNumeric(J001455.Text) Then
@@ -2534,7 +2534,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001455
             End If
         Else
-            J001455.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001455.Text))
+            J001455.Text = String.Format("{0:###,###,###,##0}", CDec(J001455.Text))
         End If
         J001555.Text = StrConv(J001555.Text, vbNarrow)
         If Not IsNumeric(J001555.Text) Then
@@ -2544,7 +2544,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001555
             End If
         Else
-            J001555.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001555.Text))
+            J001555.Text = String.Format("{0:###,###,###,##0}", CDec(J001555.Text))
         End If
         J001156.Text = StrConv(J001156.Text, vbNarrow)
         If Not IsNumeric(J001156.Text) Then
@@ -2554,7 +2554,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001156
             End If
         Else
-            J001156.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001156.Text))
+            J001156.Text = String.Format("{0:###,###,###,##0}", CDec(J001156.Text))
         End If
         J001256.Text = StrConv(J001256.Text, vbNarrow)
         If Not IsNumeric(J001256.Text) Then
@@ -2564,7 +2564,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001256
             End If
         Else
-            J001256.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001256.Text))
+            J001256.Text = String.Format("{0:###,###,###,##0}", CDec(J001256.Text))
         End If
         J001456.Text = StrConv(J001456.Text, vbNarrow)
         If Not IsNumeric(J001456.Text) Then
@@ -2574,7 +2574,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001456
             End If
         Else
-            J001456.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001456.Text))
+            J001456.Text = String.Format("{0:###,###,###,##0}", CDec(J001456.Text))
         End If
         J001556.Text = StrConv(J001556.Text, vbNarrow)
         If Not IsNumeric(J001556.Text) Then
@@ -2584,7 +2584,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001556
             End If
         Else
-            J001556.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001556.Text))
+            J001556.Text = String.Format("{0:###,###,###,##0}", CDec(J001556.Text))
         End If
         J001157.Text = StrConv(J001157.Text, vbNarrow)
         If Not IsNumeric(J001157.Text) Then
@@ -2594,7 +2594,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001157
             End If
         Else
-            J001157.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001157.Text))
+            J001157.Text = String.Format("{0:###,###,###,##0}", CDec(J001157.Text))
         End If
         J001257.Text = StrConv(J001257.Text, vbNarrow)
         If Not IsNumeric(J001257.Text) Then
@@ -2604,7 +2604,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001257
             End If
         Else
-            J001257.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001257.Text))
+            J001257.Text = String.Format("{0:###,###,###,##0}", CDec(J001257.Text))
         End If
         J001457.Text = StrConv(J001457.Text, vbNarrow)
         If Not IsNumeric(J001457.Text) Then
@@ -2614,7 +2614,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001457
             End If
         Else
-            J001457.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001457.Text))
+            J001457.Text = String.Format("{0:###,###,###,##0}", CDec(J001457.Text))
         End If
         J001557.Text = StrConv(J001557.Text, vbNarrow)
         If Not IsNumeric(J001557.Text) Then
@@ -2624,7 +2624,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001557
             End If
         Else
-            J001557.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001557.Text))
+            J001557.Text = String.Format("{0:###,###,###,##0}", CDec(J001557.Text))
         End If
         J001158.Text = StrConv(J001158.Text, vbNarrow)
         If Not IsNumeric(J001158.Text) Then
@@ -2634,7 +2634,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001158
             End If
         Else
-            J001158.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001158.Text))
+            J001158.Text = String.Format("{0:###,###,###,##0}", CDec(J001158.Text))
         End If
         J001258.Text = StrConv(J001258.Text, vbNarrow)
         If Not IsNumeric(J001258.Text) Then
@@ -2644,7 +2644,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001258
             End If
         Else
-            J001258.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001258.Text))
+            J001258.Text = String.Format("{0:###,###,###,##0}", CDec(J001258.Text))
         End If
         J001458.Text = StrConv(J001458.Text, vbNarrow)
         If Not IsNumeric(J001458.Text) Then
@@ -2654,7 +2654,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001458
             End If
         Else
-            J001458.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001458.Text))
+            J001458.Text = String.Format("{0:###,###,###,##0}", CDec(J001458.Text))
         End If
         J001558.Text = StrConv(J001558.Text, vbNarrow)
         If Not IsNumeric(J001558.Text) Then
@@ -2664,7 +2664,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001558
             End If
         Else
-            J001558.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001558.Text))
+            J001558.Text = String.Format("{0:###,###,###,##0}", CDec(J001558.Text))
         End If
         J001159.Text = StrConv(J001159.Text, vbNarrow)
         If Not IsNumeric(J001159.Text) Then
@@ -2674,7 +2674,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001159
             End If
         Else
-            J001159.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001159.Text))
+            J001159.Text = String.Format("{0:###,###,###,##0}", CDec(J001159.Text))
         End If
         J001259.Text = StrConv(J001259.Text, vbNarrow)
         If Not IsNumeric(J001259.Text) Then
@@ -2684,7 +2684,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001259
             End If
         Else
-            J001259.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001259.Text))
+            J001259.Text = String.Format("{0:###,###,###,##0}", CDec(J001259.Text))
         End If
         J001459.Text = StrConv(J001459.Text, vbNarrow)
         If Not IsNumeric(J001459.Text) Then
@@ -2694,7 +2694,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001459
             End If
         Else
-            J001459.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001459.Text))
+            J001459.Text = String.Format("{0:###,###,###,##0}", CDec(J001459.Text))
         End If
         J001559.Text = StrConv(J001559.Text, vbNarrow)
         If Not IsNumeric(J001559.Text) Then
@@ -2704,7 +2704,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001559
             End If
         Else
-            J001559.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001559.Text))
+            J001559.Text = String.Format("{0:###,###,###,##0}", CDec(J001559.Text))
         End If
         J001160.Text = StrConv(J001160.Text, vbNarrow)
         If Not IsNumeric(J001160.Text) Then
@@ -2714,7 +2714,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001160
             End If
         Else
-            J001160.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001160.Text))
+            J001160.Text = String.Format("{0:###,###,###,##0}", CDec(J001160.Text))
         End If
         J001260.Text = StrConv(J001260.Text, vbNarrow)
         If Not IsNumeric(J001260.Text) Then
@@ -2724,7 +2724,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001260
             End If
         Else
-            J001260.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001260.Text))
+            J001260.Text = String.Format("{0:###,###,###,##0}", CDec(J001260.Text))
         End If
         J001460.Text = StrConv(J001460.Text, vbNarrow)
         If Not IsNumeric(J001460.Text) Then
@@ -2734,7 +2734,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001460
             End If
         Else
-            J001460.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001460.Text))
+            J001460.Text = String.Format("{0:###,###,###,##0}", CDec(J001460.Text))
         End If
         ' Last field in check order. A failure here takes the focus only if every earlier field
         ' passed.
@@ -2746,7 +2746,7 @@ Partial Public Class J07021FZ画
                 focusCtl = J001560
             End If
         Else
-            J001560.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001560.Text))
+            J001560.Text = String.Format("{0:###,###,###,##0}", CDec(J001560.Text))
         End If
         '----------------------------------------------------------
         '項目チェックのエラーがあった場合

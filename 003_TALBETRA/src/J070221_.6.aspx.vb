@@ -46,7 +46,7 @@ Partial Public Class J070221画
             ' becomes "-5,000", while 0 stays "0" because of the final 0 placeholder.
             ' Decimal.Parse uses the same current-culture separator, so a value already formatted
             ' on an earlier postback parses again to the same number.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         'N01()雑損（寄附金）
         '-------------------------------------------------------------------------
@@ -61,7 +61,7 @@ Partial Public Class J070221画
                 ErrObject = J0012
             End If
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         'N02()医療
         '-------------------------------------------------------------------------
@@ -73,7 +73,7 @@ Partial Public Class J070221画
                 ErrObject = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         'N02()医療（寄附金）
         '-------------------------------------------------------------------------
@@ -85,7 +85,7 @@ Partial Public Class J070221画
                 ErrObject = J0016
             End If
         Else
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         'N02()介護
         '-------------------------------------------------------------------------
@@ -97,7 +97,7 @@ Partial Public Class J070221画
                 ErrObject = J0017
             End If
         Else
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
         'N03()社会保険料
         '-------------------------------------------------------------------------
@@ -109,7 +109,7 @@ Partial Public Class J070221画
                 ErrObject = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         'N03()社会保険料寄附金
         '-------------------------------------------------------------------------
@@ -121,7 +121,7 @@ Partial Public Class J070221画
                 ErrObject = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         'N04()生命保険料
         '-------------------------------------------------------------------------
@@ -133,7 +133,7 @@ Partial Public Class J070221画
                 ErrObject = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         'N04()生命保険料寄附金
         '-------------------------------------------------------------------------
@@ -145,7 +145,7 @@ Partial Public Class J070221画
                 ErrObject = J0036
             End If
         Else
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         'N05()地震保険料
         '-------------------------------------------------------------------------
@@ -157,7 +157,7 @@ Partial Public Class J070221画
                 ErrObject = J0037
             End If
         Else
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
         'N05()地震保険料寄附金
         '-------------------------------------------------------------------------
@@ -169,7 +169,7 @@ Partial Public Class J070221画
                 ErrObject = J0051
             End If
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         'N07()住宅ローン（国民年金基金掛金）
         '-------------------------------------------------------------------------
@@ -181,7 +181,7 @@ Partial Public Class J070221画
                 ErrObject = J0052
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         'N07()住宅ローン（新生・旧長期ローン減税額）
         '-------------------------------------------------------------------------
@@ -193,7 +193,7 @@ Partial Public Class J070221画
                 ErrObject = J0055
             End If
         Else
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         'N07()住宅（ｻｰﾋﾞｽ・寄附金）
         '-------------------------------------------------------------------------
@@ -205,7 +205,7 @@ Partial Public Class J070221画
                 ErrObject = J0056
             End If
         Else
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         'N10()小規模企業共済掛金
         '-------------------------------------------------------------------------
@@ -217,7 +217,7 @@ Partial Public Class J070221画
                 ErrObject = J0057
             End If
         Else
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
         'N10()小規模企業共済掛金寄附金
         '-------------------------------------------------------------------------
@@ -229,7 +229,7 @@ Partial Public Class J070221画
                 ErrObject = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         'N13()配偶者特別（給与所得者の場合）
         '-------------------------------------------------------------------------
@@ -241,7 +241,7 @@ Partial Public Class J070221画
                 ErrObject = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         'N13()配偶者特別（給与所得者の場合）寄附金
         '-------------------------------------------------------------------------
@@ -253,7 +253,7 @@ Partial Public Class J070221画
                 ErrObject = J0075
             End If
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         'N14()配偶者特別（給与所得者（本人）寄附金
         '-------------------------------------------------------------------------
@@ -265,7 +265,7 @@ Partial Public Class J070221画
                 ErrObject = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         'N14()配偶者特別（給与所得者の場合）
         '-------------------------------------------------------------------------
@@ -277,7 +277,7 @@ Partial Public Class J070221画
                 ErrObject = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         'N14()配偶者特別（給与所得者の場合）寄附金
         '-------------------------------------------------------------------------
@@ -289,7 +289,7 @@ Partial Public Class J070221画
                 ErrObject = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         'N14()配偶者特別（給与所得者（本人）寄附金
         '-------------------------------------------------------------------------
@@ -301,7 +301,7 @@ Partial Public Class J070221画
                 ErrObject = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         'N14()配偶者特別（給与所得者の場合）
         '-------------------------------------------------------------------------
@@ -313,7 +313,7 @@ Partial Public Class J070221画
                 ErrObject = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         'N14()配偶者特別（給与所得者の場合）寄附金
         '-------------------------------------------------------------------------
@@ -325,7 +325,7 @@ Partial Public Class J070221画
                 ErrObject = J0111
             End If
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         'N14()配偶者特別（給与所得者（本人）寄附金
         '-------------------------------------------------------------------------
@@ -337,7 +337,7 @@ Partial Public Class J070221画
                 ErrObject = J0112
             End If
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         'N15()配偶者特別（給与所得者（本人）寄附金
         '-------------------------------------------------------------------------
@@ -349,7 +349,7 @@ Partial Public Class J070221画
                 ErrObject = J0115
             End If
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         'N15()配偶者特別（給与所得者の場合）
         '-------------------------------------------------------------------------
@@ -361,7 +361,7 @@ Partial Public Class J070221画
                 ErrObject = J0116
             End If
         Else
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
         'N16()配偶者特別（給与所得者の場合）寄附金
         '-------------------------------------------------------------------------
@@ -373,7 +373,7 @@ Partial Public Class J070221画
                 ErrObject = J0131
             End If
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         'N16()配偶者特別（給与所得者（本人）寄附金
         '-------------------------------------------------------------------------
@@ -385,7 +385,7 @@ Partial Public Class J070221画
                 ErrObject = J0132
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         'N19()障害者().
         '-------------------------------------------------------------------------
@@ -397,7 +397,7 @@ Partial Public Class J070221画
                 ErrObject = J0135
             End If
         Else
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         'N19()障害者().
         '-------------------------------------------------------------------------
@@ -409,7 +409,7 @@ Partial Public Class J070221画
                 ErrObject = J0136
             End If
         Else
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         'N20()寡婦()
         '-------------------------------------------------------------------------
@@ -421,7 +421,7 @@ Partial Public Class J070221画
                 ErrObject = J0137
             End If
         Else
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         'N21()寡婦()
         '-------------------------------------------------------------------------
@@ -433,7 +433,7 @@ Partial Public Class J070221画
                 ErrObject = J0141
             End If
         Else
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         '----------------------------------------------------------------------
         J0142.Text = StrConv(J0142.Text, vbNarrow)
@@ -444,7 +444,7 @@ Partial Public Class J070221画
                 ErrObject = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         'N22()勤労者()
         '-------------------------------------------------------------------------
@@ -456,7 +456,7 @@ Partial Public Class J070221画
                 ErrObject = J0145
             End If
         Else
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         'N22()勤労者()
         '-------------------------------------------------------------------------
@@ -468,7 +468,7 @@ Partial Public Class J070221画
                 ErrObject = J0146
             End If
         Else
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         'N23()扶養()
         '-------------------------------------------------------------------------
@@ -480,7 +480,7 @@ Partial Public Class J070221画
                 ErrObject = J0147
             End If
         Else
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         'N24()基礎()
         '-------------------------------------------------------------------------
@@ -492,7 +492,7 @@ Partial Public Class J070221画
                 ErrObject = J0161
             End If
         Else
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         'N24()基礎()
         '-------------------------------------------------------------------------
@@ -504,7 +504,7 @@ Partial Public Class J070221画
                 ErrObject = J0162
             End If
         Else
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         'N25(-)()
         '-------------------------------------------------------------------------
@@ -516,7 +516,7 @@ Partial Public Class J070221画
                 ErrObject = J0165
             End If
         Else
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         'N25(-)()
         '-------------------------------------------------------------------------
@@ -528,7 +528,7 @@ Partial Public Class J070221画
                 ErrObject = J0166
             End If
         Else
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         'N26()一般()
         '-------------------------------------------------------------------------
@@ -540,7 +540,7 @@ Partial Public Class J070221画
                 ErrObject = J0167
             End If
         Else
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         'N26()一般()
         '-------------------------------------------------------------------------
@@ -552,7 +552,7 @@ Partial Public Class J070221画
                 ErrObject = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         'N27()特定()
         '-------------------------------------------------------------------------
@@ -564,7 +564,7 @@ Partial Public Class J070221画
                 ErrObject = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         'N27()特定()
         '-------------------------------------------------------------------------
@@ -576,7 +576,7 @@ Partial Public Class J070221画
                 ErrObject = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         'N28()その他()
         '-------------------------------------------------------------------------
@@ -588,7 +588,7 @@ Partial Public Class J070221画
                 ErrObject = J0176
             End If
         Else
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         'N28()その他()
         '-------------------------------------------------------------------------
@@ -601,7 +601,7 @@ Partial Public Class J070221画
             End If
         Else
             ' J0177 is checked last, so it receives focus only when every earlier field was valid.
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text))
         End If
         '-------------------------------------------------------------------------
         'エラーの場合メッセージを表示してエラーオブジェクトへ集中させる

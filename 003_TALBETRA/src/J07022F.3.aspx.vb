@@ -48,7 +48,7 @@ Partial Public Class J07022F画
             ' already formatted by an earlier call, such as "12,345", parses back to the same
             ' value and is written out unchanged. Full-width "１，２３４" narrows to "1,234" and ends
             ' the same way. Both the parse and the "," in the format follow the current culture.
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
 
         '時間(分)
@@ -63,7 +63,7 @@ Partial Public Class J07022F画
                 objControl = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
 
         '休憩
@@ -77,7 +77,7 @@ Partial Public Class J07022F画
                 objControl = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
 
         '合計重量
@@ -91,7 +91,7 @@ Partial Public Class J07022F画
                 objControl = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
 
         '合計ケース
@@ -105,7 +105,7 @@ Partial Public Class J07022F画
                 objControl = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
 
         '数量
@@ -119,7 +119,7 @@ Partial Public Class J07022F画
                 objControl = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
 
         '時間(分)
@@ -131,7 +131,7 @@ Partial Public Class J07022F画
                 objControl = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
 
         '休憩
@@ -143,7 +143,7 @@ Partial Public Class J07022F画
                 objControl = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
 
         '合計重量
@@ -155,7 +155,7 @@ Partial Public Class J07022F画
                 objControl = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
 
         '合計ケース
@@ -167,7 +167,7 @@ Partial Public Class J07022F画
                 objControl = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
 
         '数量
@@ -179,7 +179,7 @@ Partial Public Class J07022F画
                 objControl = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
 
         '時間(分)
@@ -191,7 +191,7 @@ Partial Public Class J07022F画
                 objControl = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
 
         '休憩
@@ -203,7 +203,7 @@ Partial Public Class J07022F画
                 objControl = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
 
         '合計重量
@@ -215,7 +215,7 @@ Partial Public Class J07022F画
                 objControl = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
 
         '合計ケース
@@ -227,7 +227,7 @@ Partial Public Class J07022F画
                 objControl = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
 
         '数量
@@ -239,7 +239,7 @@ Partial Public Class J07022F画
                 objControl = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
 
         '時間(分)
@@ -251,7 +251,7 @@ Partial Public Class J07022F画
                 objControl = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
 
         '休憩
@@ -263,7 +263,7 @@ Partial Public Class J07022F画
                 objControl = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
 
         '合計重量
@@ -275,7 +275,7 @@ Partial Public Class J07022F画
                 objControl = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
 
         '合計ケース
@@ -287,7 +287,7 @@ Partial Public Class J07022F画
                 objControl = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
 
         '数量
@@ -299,7 +299,7 @@ Partial Public Class J07022F画
                 objControl = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
 
         '時間(分)
@@ -311,7 +311,7 @@ Partial Public Class J07022F画
                 objControl = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
 
         '休憩
@@ -323,7 +323,7 @@ Partial Public Class J07022F画
                 objControl = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
 
         '合計重量
@@ -335,7 +335,7 @@ Partial Public Class J07022F画
                 objControl = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
 
         '合計ケース
@@ -347,7 +347,7 @@ Partial Public Class J07022F画
                 objControl = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
 
         '数量
@@ -359,7 +359,7 @@ Partial Public Class J07022F画
                 objControl = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
 
         '時間(分)
@@ -371,7 +371,7 @@ Partial Public Class J07022F画
                 objControl = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
 
         '休憩
@@ -383,7 +383,7 @@ Partial Public Class J07022F画
                 objControl = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
 
         '合計重量
@@ -395,7 +395,7 @@ Partial Public Class J07022F画
                 objControl = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
 
         '合計ケース
@@ -407,7 +407,7 @@ Partial Public Class J07022F画
                 objControl = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
 
         '数量
@@ -419,7 +419,7 @@ Partial Public Class J07022F画
                 objControl = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
 
         '時間(分)
@@ -431,7 +431,7 @@ Partial Public Class J07022F画
                 objControl = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
 
         '休憩
@@ -443,7 +443,7 @@ Partial Public Class J07022F画
                 objControl = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
 
         '合計重量
@@ -455,7 +455,7 @@ Partial Public Class J07022F画
                 objControl = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
 
         '合計ケース
@@ -467,7 +467,7 @@ Partial Public Class J07022F画
                 objControl = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
 
         '数量
@@ -479,7 +479,7 @@ Partial Public Class J07022F画
                 objControl = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
 
         '時間(分)
@@ -491,7 +491,7 @@ Partial Public Class J07022F画
                 objControl = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
 
         '休憩
@@ -503,7 +503,7 @@ Partial Public Class J07022F画
                 objControl = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
 
         '合計重量
@@ -515,7 +515,7 @@ Partial Public Class J07022F画
                 objControl = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
 
         '合計ケース
@@ -527,7 +527,7 @@ Partial Public Class J07022F画
                 objControl = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
 
         '数量
@@ -539,7 +539,7 @@ Partial Public Class J07022F画
                 objControl = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
 
         '時間(分)
@@ -551,7 +551,7 @@ Partial Public Class J07022F画
                 objControl = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
 
         '休憩
@@ -563,7 +563,7 @@ Partial Public Class J07022F画
                 objControl = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
 
         '合計重量
@@ -575,7 +575,7 @@ Partial Public Class J07022F画
                 objControl = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
 
         '合計ケース
@@ -587,7 +587,7 @@ Partial Public Class J07022F画
                 objControl = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
 
         '数量
@@ -599,7 +599,7 @@ Partial Public Class J07022F画
                 objControl = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
 
         '時間(分)
@@ -611,7 +611,7 @@ Partial Public Class J07022F画
                 objControl = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
 
         '休憩
@@ -623,7 +623,7 @@ Partial Public Class J07022F画
                 objControl = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
 
         '合計重量
@@ -635,7 +635,7 @@ Partial Public Class J07022F画
                 objControl = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
 
         '合計ケース
@@ -647,7 +647,7 @@ Partial Public Class J07022F画
                 objControl = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
 
         '数量
@@ -659,7 +659,7 @@ Partial Public Class J07022F画
                 objControl = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
 
         '時間(分)
@@ -671,7 +671,7 @@ Partial Public Class J07022F画
                 objControl = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
 
         '休憩
@@ -683,7 +683,7 @@ Partial Public Class J07022F画
                 objControl = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
 
         '合計重量
@@ -695,7 +695,7 @@ Partial Public Class J07022F画
                 objControl = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
 
         '合計ケース
@@ -707,7 +707,7 @@ Partial Public Class J07022F画
                 objControl = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
 
         '数量
@@ -719,7 +719,7 @@ Partial Public Class J07022F画
                 objControl = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
 
         '時間(分)
@@ -731,7 +731,7 @@ Partial Public Class J07022F画
                 objControl = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
 
         '休憩
@@ -743,7 +743,7 @@ Partial Public Class J07022F画
                 objControl = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
 
         '合計重量
@@ -755,7 +755,7 @@ Partial Public Class J07022F画
                 objControl = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
 
         '合計ケース
@@ -767,7 +767,7 @@ Partial Public Class J07022F画
                 objControl = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
 
         '数量
@@ -779,7 +779,7 @@ Partial Public Class J07022F画
                 objControl = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
 
         '時間(分)
@@ -791,7 +791,7 @@ Partial Public Class J07022F画
                 objControl = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
 
         '休憩
@@ -803,7 +803,7 @@ Partial Public Class J07022F画
                 objControl = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
 
         '合計重量
@@ -815,7 +815,7 @@ Partial Public Class J07022F画
                 objControl = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
 
         '合計ケース
@@ -827,7 +827,7 @@ Partial Public Class J07022F画
                 objControl = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
 
         '数量
@@ -839,7 +839,7 @@ Partial Public Class J07022F画
                 objControl = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
 
         '時間(分)
@@ -851,7 +851,7 @@ Partial Public Class J07022F画
                 objControl = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
 
         '休憩
@@ -863,7 +863,7 @@ Partial Public Class J07022F画
                 objControl = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
 
         '合計重量
@@ -875,7 +875,7 @@ Partial Public Class J07022F画
                 objControl = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
 
         '合計ケース
@@ -887,7 +887,7 @@ Partial Public Class J07022F画
                 objControl = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
 
         '数量
@@ -899,7 +899,7 @@ Partial Public Class J07022F画
                 objControl = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
 
         '時間(分)
@@ -911,7 +911,7 @@ Partial Public Class J07022F画
                 objControl = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
 
         '休憩
@@ -923,7 +923,7 @@ Partial Public Class J07022F画
                 objControl = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
 
         '合計重量
@@ -935,7 +935,7 @@ Partial Public Class J07022F画
                 objControl = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
 
         '合計ケース
@@ -947,7 +947,7 @@ Partial Public Class J07022F画
                 objControl = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
 
         '数量
@@ -959,7 +959,7 @@ Partial Public Class J07022F画
                 objControl = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
 
         '時間(分)
@@ -971,7 +971,7 @@ Partial Public Class J07022F画
                 objControl = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
 
         '休憩
@@ -983,7 +983,7 @@ Partial Public Class J07022F画
                 objControl = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
 
         '合計重量
@@ -995,7 +995,7 @@ Partial Public Class J07022F画
                 objControl = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
 
         '合計ケース
@@ -1007,7 +1007,7 @@ Partial Public Class J07022F画
                 objControl = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
 
         '数量
@@ -1019,7 +1019,7 @@ Partial Public Class J07022F画
                 objControl = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
 
         '時間(分)
@@ -1031,7 +1031,7 @@ Partial Public Class J07022F画
                 objControl = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
 
         '休憩
@@ -1043,7 +1043,7 @@ Partial Public Class J07022F画
                 objControl = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
 
         '合計重量
@@ -1055,7 +1055,7 @@ Partial Public Class J07022F画
                 objControl = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
 
         '合計ケース
@@ -1067,7 +1067,7 @@ Partial Public Class J07022F画
                 objControl = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
 
         '数量
@@ -1079,7 +1079,7 @@ Partial Public Class J07022F画
                 objControl = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
 
         '時間(分)
@@ -1091,7 +1091,7 @@ Partial Public Class J07022F画
                 objControl = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
 
         '休憩
@@ -1103,7 +1103,7 @@ Partial Public Class J07022F画
                 objControl = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
 
         '合計重量
@@ -1115,7 +1115,7 @@ Partial Public Class J07022F画
                 objControl = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
 
         '合計ケース
@@ -1127,7 +1127,7 @@ Partial Public Class J07022F画
                 objControl = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
 
         '数量
@@ -1141,7 +1141,7 @@ Partial Public Class J07022F画
                 objControl = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
 
         '時間(分)
@@ -1153,7 +1153,7 @@ Partial Public Class J07022F画
                 objControl = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
 
         '休憩
@@ -1165,7 +1165,7 @@ Partial Public Class J07022F画
                 objControl = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
 
         '合計重量
@@ -1177,7 +1177,7 @@ Partial Public Class J07022F画
                 objControl = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
 
         '数量
@@ -1191,7 +1191,7 @@ Partial Public Class J07022F画
                 objControl = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
 
         '時間(分)
@@ -1203,7 +1203,7 @@ Partial Public Class J07022F画
                 objControl = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
 
         '休憩
@@ -1215,7 +1215,7 @@ Partial Public Class J07022F画
                 objControl = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
 
         '合計重量
@@ -1227,7 +1227,7 @@ Partial Public Class J07022F画
                 objControl = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
 
         '数量
@@ -1239,7 +1239,7 @@ Partial Public Class J07022F画
                 objControl = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
 
         '時間(分)
@@ -1251,7 +1251,7 @@ Partial Public Class J07022F画
                 objControl = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
 
         '休憩
@@ -1263,7 +1263,7 @@ Partial Public Class J07022F画
                 objControl = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
 
         '合計重量
@@ -1275,7 +1275,7 @@ Partial Public Class J07022F画
                 objControl = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
 
         '数量
@@ -1287,7 +1287,7 @@ Partial Public Class J07022F画
                 objControl = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
 
         '時間(分)
@@ -1299,7 +1299,7 @@ Partial Public Class J07022F画
                 objControl = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
 
         '休憩
@@ -1311,7 +1311,7 @@ Partial Public Class J07022F画
                 objControl = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
 
         '合計重量
@@ -1323,7 +1323,7 @@ Partial Public Class J07022F画
                 objControl = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
 
         '数量
@@ -1335,7 +1335,7 @@ Partial Public Class J07022F画
                 objControl = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
 
         '時間(分)
@@ -1347,7 +1347,7 @@ Partial Public Class J07022F画
                 objControl = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
 
         '休憩
@@ -1359,7 +1359,7 @@ Partial Public Class J07022F画
                 objControl = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
 
         '合計重量
@@ -1371,7 +1371,7 @@ Partial Public Class J07022F画
                 objControl = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
 
         '数量
@@ -1383,7 +1383,7 @@ Partial Public Class J07022F画
                 objControl = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
 
         '時間(分)
@@ -1395,7 +1395,7 @@ Partial Public Class J07022F画
                 objControl = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
 
         '休憩
@@ -1407,7 +1407,7 @@ Partial Public Class J07022F画
                 objControl = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
 
         '合計重量
@@ -1419,7 +1419,7 @@ Partial Public Class J07022F画
                 objControl = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
 
         '数量
@@ -1431,7 +1431,7 @@ Partial Public Class J07022F画
                 objControl = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
 
         '時間(分)
@@ -1443,7 +1443,7 @@ Partial Public Class J07022F画
                 objControl = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
 
         '休憩
@@ -1455,7 +1455,7 @@ Partial Public Class J07022F画
                 objControl = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
 
         '合計重量
@@ -1467,7 +1467,7 @@ Partial Public Class J07022F画
                 objControl = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
 
         '数量
@@ -1479,7 +1479,7 @@ Partial Public Class J07022F画
                 objControl = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
 
         '時間(分)
@@ -1491,7 +1491,7 @@ Partial Public Class J07022F画
                 objControl = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
 
         '休憩
@@ -1503,7 +1503,7 @@ Partial Public Class J07022F画
                 objControl = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
 
         '合計重量
@@ -1515,7 +1515,7 @@ Partial Public Class J07022F画
                 objControl = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
 
         '数量
@@ -1527,7 +1527,7 @@ Partial Public Class J07022F画
                 objControl = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
 
         '時間(分)
@@ -1539,7 +1539,7 @@ Partial Public Class J07022F画
                 objControl = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
 
         '休憩
@@ -1551,7 +1551,7 @@ Partial Public Class J07022F画
                 objControl = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
 
         '合計重量
@@ -1563,7 +1563,7 @@ Partial Public Class J07022F画
                 objControl = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
 
         '数量
@@ -1575,7 +1575,7 @@ Partial Public Class J07022F画
                 objControl = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
 
         '時間(分)
@@ -1587,7 +1587,7 @@ Partial Public Class J07022F画
                 objControl = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
 
         '休憩
@@ -1599,7 +1599,7 @@ Partial Public Class J07022F画
                 objControl = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
 
         '合計重量
@@ -1611,7 +1611,7 @@ Partial Public Class J07022F画
                 objControl = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
 
         '数量
@@ -1623,7 +1623,7 @@ Partial Public Class J07022F画
                 objControl = J001129
             End If
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
 
         '時間(分)
@@ -1635,7 +1635,7 @@ Partial Public Class J07022F画
                 objControl = J001229
             End If
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
 
         '休憩
@@ -1647,7 +1647,7 @@ Partial Public Class J07022F画
                 objControl = J001429
             End If
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
 
         '合計重量
@@ -1659,7 +1659,7 @@ Partial Public Class J07022F画
                 objControl = J001529
             End If
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
 
         '数量
@@ -1671,7 +1671,7 @@ Partial Public Class J07022F画
                 objControl = J001130
             End If
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
 
         '時間(分)
@@ -1683,7 +1683,7 @@ Partial Public Class J07022F画
                 objControl = J001230
             End If
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
 
         '休憩
@@ -1695,7 +1695,7 @@ Partial Public Class J07022F画
                 objControl = J001430
             End If
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
 
         '合計重量
@@ -1707,7 +1707,7 @@ Partial Public Class J07022F画
                 objControl = J001530
             End If
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
 
         '数量
@@ -1719,7 +1719,7 @@ Partial Public Class J07022F画
                 objControl = J001131
             End If
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
 
         '時間(分)
@@ -1731,7 +1731,7 @@ Partial Public Class J07022F画
                 objControl = J001231
             End If
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
 
         '休憩
@@ -1743,7 +1743,7 @@ Partial Public Class J07022F画
                 objControl = J001431
             End If
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
 
         '合計重量
@@ -1755,7 +1755,7 @@ Partial Public Class J07022F画
                 objControl = J001531
             End If
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
 
         '数量
@@ -1767,7 +1767,7 @@ Partial Public Class J07022F画
                 objControl = J001132
             End If
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
 
         '時間(分)
@@ -1779,7 +1779,7 @@ Partial Public Class J07022F画
                 objControl = J001232
             End If
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
 
         '休憩
@@ -1791,7 +1791,7 @@ Partial Public Class J07022F画
                 objControl = J001432
             End If
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
 
         '合計重量
@@ -1803,7 +1803,7 @@ Partial Public Class J07022F画
                 objControl = J001532
             End If
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
 
         '数量
@@ -1815,7 +1815,7 @@ Partial Public Class J07022F画
                 objControl = J001133
             End If
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
 
         '時間(分)
@@ -1827,7 +1827,7 @@ Partial Public Class J07022F画
                 objControl = J001233
             End If
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
 
         '休憩
@@ -1839,7 +1839,7 @@ Partial Public Class J07022F画
                 objControl = J001433
             End If
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
 
         '合計重量
@@ -1851,7 +1851,7 @@ Partial Public Class J07022F画
                 objControl = J001533
             End If
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
 
         '数量
@@ -1863,7 +1863,7 @@ Partial Public Class J07022F画
                 objControl = J001134
             End If
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
 
         '時間(分)
@@ -1875,7 +1875,7 @@ Partial Public Class J07022F画
                 objControl = J001234
             End If
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
 
         '休憩
@@ -1887,7 +1887,7 @@ Partial Public Class J07022F画
                 objControl = J001434
             End If
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
 
         '合計重量
@@ -1899,7 +1899,7 @@ Partial Public Class J07022F画
                 objControl = J001534
             End If
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
 
         '数量
@@ -1911,7 +1911,7 @@ Partial Public Class J07022F画
                 objControl = J001135
             End If
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
 
         '時間(分)
@@ -1923,7 +1923,7 @@ Partial Public Class J07022F画
                 objControl = J001235
             End If
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
 
         '休憩
@@ -1935,7 +1935,7 @@ Partial Public Class J07022F画
                 objControl = J001435
             End If
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
 
         '合計重量
@@ -1947,7 +1947,7 @@ Partial Public Class J07022F画
                 objControl = J001535
             End If
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
 
         '数量
@@ -1959,7 +1959,7 @@ Partial Public Class J07022F画
                 objControl = J001136
             End If
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
 
         '時間(分)
@@ -1971,7 +1971,7 @@ Partial Public Class J07022F画
                 objControl = J001236
             End If
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
 
         '休憩
@@ -1983,7 +1983,7 @@ Partial Public Class J07022F画
                 objControl = J001436
             End If
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
 
         '合計重量
@@ -1996,7 +1996,7 @@ Partial Public Class J07022F画
                 objControl = J001536
             End If
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
 
         ' Decided only after every box has been normalized, so the page shows the cleaned values

@@ -56,7 +56,7 @@ Partial Public Class J07023F画
       ' with that same culture. Its default style allows thousands separators, a sign and
       ' surrounding spaces. So text already written here, such as 1,234,567, parses back to the
       ' same value, and running the check again leaves the field unchanged.
-      J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+      J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
     End If
     ' Row 01 continues with the 12 series. Each field is checked even when an earlier one in the
     ' row failed, so all invalid fields in the row are reset to 0.
@@ -70,7 +70,7 @@ Partial Public Class J07023F画
     Else
       ' The 12 series uses the same format as the 11 series, so both columns always show the same
       ' separator style after a check.
-      J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+      J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
     End If
     ' There is no 13 series in any row. After the 12 field, the next field checked is the 14
     ' field.
@@ -82,7 +82,7 @@ Partial Public Class J07023F画
         Next_Focus = J001401
       End If
     Else
-      J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+      J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
     End If
     J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001501.Text) Then
@@ -92,7 +92,7 @@ Partial Public Class J07023F画
         Next_Focus = J001501
       End If
     Else
-      J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+      J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
     End If
     ' The J0016 field is the fifth and last field checked in rows 01 to 18. Within each of those
     ' rows the order is 11, 12, 14, 15, 16. That is the order in which the first invalid field is
@@ -105,7 +105,7 @@ Partial Public Class J07023F画
         Next_Focus = J001601
       End If
     Else
-      J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+      J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
     End If
     ' Rows are checked in order of the last two digits, so every field of row 01 is checked before
     ' any field of row 02. A bad entry in row 02 therefore gets focus only when all of row 01 is
@@ -118,7 +118,7 @@ Partial Public Class J07023F画
         Next_Focus = J001102
       End If
     Else
-      J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+      J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
     End If
     J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001202.Text) Then
@@ -128,7 +128,7 @@ Partial Public Class J07023F画
         Next_Focus = J001202
       End If
     Else
-      J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+      J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
     End If
     J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001402.Text) Then
@@ -138,7 +138,7 @@ Partial Public Class J07023F画
         Next_Focus = J001402
       End If
     Else
-      J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+      J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
     End If
     J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001502.Text) Then
@@ -148,7 +148,7 @@ Partial Public Class J07023F画
         Next_Focus = J001502
       End If
     Else
-      J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+      J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
     End If
     J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001602.Text) Then
@@ -158,7 +158,7 @@ Partial Public Class J07023F画
         Next_Focus = J001602
       End If
     Else
-      J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+      J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
     End If
     J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001103.Text) Then
@@ -168,7 +168,7 @@ Partial Public Class J07023F画
         Next_Focus = J001103
       End If
     Else
-      J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+      J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
     End If
     J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001203.Text) Then
@@ -178,7 +178,7 @@ Partial Public Class J07023F画
         Next_Focus = J001203
       End If
     Else
-      J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+      J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
     End If
     J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001403.Text) Then
@@ -188,7 +188,7 @@ Partial Public Class J07023F画
         Next_Focus = J001403
       End If
     Else
-      J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+      J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
     End If
     J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001503.Text) Then
@@ -198,7 +198,7 @@ Partial Public Class J07023F画
         Next_Focus = J001503
       End If
     Else
-      J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+      J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
     End If
     J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001603.Text) Then
@@ -208,7 +208,7 @@ Partial Public Class J07023F画
         Next_Focus = J001603
       End If
     Else
-      J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+      J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
     End If
     J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001104.Text) Then
@@ -218,7 +218,7 @@ Partial Public Class J07023F画
         Next_Focus = J001104
       End If
     Else
-      J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+      J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
     End If
     J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001204.Text) Then
@@ -228,7 +228,7 @@ Partial Public Class J07023F画
         Next_Focus = J001204
       End If
     Else
-      J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+      J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
     End If
     J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001404.Text) Then
@@ -238,7 +238,7 @@ Partial Public Class J07023F画
         Next_Focus = J001404
       End If
     Else
-      J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+      J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
     End If
     J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001504.Text) Then
@@ -248,7 +248,7 @@ Partial Public Class J07023F画
         Next_Focus = J001504
       End If
     Else
-      J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+      J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
     End If
     J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001604.Text) Then
@@ -258,7 +258,7 @@ Partial Public Class J07023F画
         Next_Focus = J001604
       End If
     Else
-      J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+      J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
     End If
     J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001105.Text) Then
@@ -268,7 +268,7 @@ Partial Public Class J07023F画
         Next_Focus = J001105
       End If
     Else
-      J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+      J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
     End If
     J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001205.Text) Then
@@ -278,7 +278,7 @@ Partial Public Class J07023F画
         Next_Focus = J001205
       End If
     Else
-      J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+      J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
     End If
     J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001405.Text) Then
@@ -288,7 +288,7 @@ Partial Public Class J07023F画
         Next_Focus = J001405
       End If
     Else
-      J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+      J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
     End If
     J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001505.Text) Then
@@ -298,7 +298,7 @@ Partial Public Class J07023F画
         Next_Focus = J001505
       End If
     Else
-      J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+      J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
     End If
     J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001605.Text) Then
@@ -308,7 +308,7 @@ Partial Public Class J07023F画
         Next_Focus = J001605
       End If
     Else
-      J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+      J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
     End If
     J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001106.Text) Then
@@ -318,7 +318,7 @@ Partial Public Class J07023F画
         Next_Focus = J001106
       End If
     Else
-      J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+      J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
     End If
     J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001206.Text) Then
@@ -328,7 +328,7 @@ Partial Public Class J07023F画
         Next_Focus = J001206
       End If
     Else
-      J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+      J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
     End If
     J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001406.Text) Then
@@ -338,7 +338,7 @@ Partial Public Class J07023F画
         Next_Focus = J001406
       End If
     Else
-      J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+      J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
     End If
     J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001506.Text) Then
@@ -348,7 +348,7 @@ Partial Public Class J07023F画
         Next_Focus = J001506
       End If
     Else
-      J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+      J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
     End If
     J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001606.Text) Then
@@ -358,7 +358,7 @@ Partial Public Class J07023F画
         Next_Focus = J001606
       End If
     Else
-      J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+      J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
     End If
     J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001107.Text) Then
@@ -368,7 +368,7 @@ Partial Public Class J07023F画
         Next_Focus = J001107
       End If
     Else
-      J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+      J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
     End If
     J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001207.Text) Then
@@ -378,7 +378,7 @@ Partial Public Class J07023F画
         Next_Focus = J001207
       End If
     Else
-      J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+      J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
     End If
     J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001407.Text) Then
@@ -388,7 +388,7 @@ Partial Public Class J07023F画
         Next_Focus = J001407
       End If
     Else
-      J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+      J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
     End If
     J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001507.Text) Then
@@ -398,7 +398,7 @@ Partial Public Class J07023F画
         Next_Focus = J001507
       End If
     Else
-      J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+      J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
     End If
     J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001607.Text) Then
@@ -408,7 +408,7 @@ Partial Public Class J07023F画
         Next_Focus = J001607
       End If
     Else
-      J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+      J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
     End If
     J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001108.Text) Then
@@ -418,7 +418,7 @@ Partial Public Class J07023F画
         Next_Focus = J001108
       End If
     Else
-      J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+      J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
     End If
     J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001208.Text) Then
@@ -428,7 +428,7 @@ Partial Public Class J07023F画
         Next_Focus = J001208
       End If
     Else
-      J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+      J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
     End If
     J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001408.Text) Then
@@ -438,7 +438,7 @@ Partial Public Class J07023F画
         Next_Focus = J001408
       End If
     Else
-      J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+      J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
     End If
     J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001508.Text) Then
@@ -448,7 +448,7 @@ Partial Public Class J07023F画
         Next_Focus = J001508
       End If
     Else
-      J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+      J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
     End If
     J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001608.Text) Then
@@ -458,7 +458,7 @@ Partial Public Class J07023F画
         Next_Focus = J001608
       End If
     Else
-      J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+      J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
     End If
     J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001109.Text) Then
@@ -468,7 +468,7 @@ Partial Public Class J07023F画
         Next_Focus = J001109
       End If
     Else
-      J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+      J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
     End If
     J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001209.Text) Then
@@ -478,7 +478,7 @@ Partial Public Class J07023F画
         Next_Focus = J001209
       End If
     Else
-      J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+      J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
     End If
     J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001409.Text) Then
@@ -488,7 +488,7 @@ Partial Public Class J07023F画
         Next_Focus = J001409
       End If
     Else
-      J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+      J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
     End If
     J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001509.Text) Then
@@ -498,7 +498,7 @@ Partial Public Class J07023F画
         Next_Focus = J001509
       End If
     Else
-      J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+      J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
     End If
     J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001609.Text) Then
@@ -508,7 +508,7 @@ Partial Public Class J07023F画
         Next_Focus = J001609
       End If
     Else
-      J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+      J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
     End If
     J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001110.Text) Then
@@ -518,7 +518,7 @@ Partial Public Class J07023F画
         Next_Focus = J001110
       End If
     Else
-      J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+      J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
     End If
     J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001210.Text) Then
@@ -528,7 +528,7 @@ Partial Public Class J07023F画
         Next_Focus = J001210
       End If
     Else
-      J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+      J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
     End If
     J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001410.Text) Then
@@ -538,7 +538,7 @@ Partial Public Class J07023F画
         Next_Focus = J001410
       End If
     Else
-      J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+      J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
     End If
     J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001510.Text) Then
@@ -548,7 +548,7 @@ Partial Public Class J07023F画
         Next_Focus = J001510
       End If
     Else
-      J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+      J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
     End If
     J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001610.Text) Then
@@ -558,7 +558,7 @@ Partial Public Class J07023F画
         Next_Focus = J001610
       End If
     Else
-      J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+      J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
     End If
     J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001111.Text) Then
@@ -568,7 +568,7 @@ Partial Public Class J07023F画
         Next_Focus = J001111
       End If
     Else
-      J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+      J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
     End If
     J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001211.Text) Then
@@ -578,7 +578,7 @@ Partial Public Class J07023F画
         Next_Focus = J001211
       End If
     Else
-      J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+      J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
     End If
     J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001411.Text) Then
@@ -588,7 +588,7 @@ Partial Public Class J07023F画
         Next_Focus = J001411
       End If
     Else
-      J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+      J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
     End If
     J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001511.Text) Then
@@ -598,7 +598,7 @@ Partial Public Class J07023F画
         Next_Focus = J001511
       End If
     Else
-      J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+      J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
     End If
     J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001611.Text) Then
@@ -608,7 +608,7 @@ Partial Public Class J07023F画
         Next_Focus = J001611
       End If
     Else
-      J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+      J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
     End If
     J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001112.Text) Then
@@ -618,7 +618,7 @@ Partial Public Class J07023F画
         Next_Focus = J001112
       End If
     Else
-      J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+      J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
     End If
     J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001212.Text) Then
@@ -628,7 +628,7 @@ Partial Public Class J07023F画
         Next_Focus = J001212
       End If
     Else
-      J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+      J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
     End If
     J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001412.Text) Then
@@ -638,7 +638,7 @@ Partial Public Class J07023F画
         Next_Focus = J001412
       End If
     Else
-      J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+      J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
     End If
     J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001512.Text) Then
@@ -648,7 +648,7 @@ Partial Public Class J07023F画
         Next_Focus = J001512
       End If
     Else
-      J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+      J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
     End If
     J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001612.Text) Then
@@ -658,7 +658,7 @@ Partial Public Class J07023F画
         Next_Focus = J001612
       End If
     Else
-      J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+      J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
     End If
     J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001113.Text) Then
@@ -668,7 +668,7 @@ Partial Public Class J07023F画
         Next_Focus = J001113
       End If
     Else
-      J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+      J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
     End If
     J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001213.Text) Then
@@ -678,7 +678,7 @@ Partial Public Class J07023F画
         Next_Focus = J001213
       End If
     Else
-      J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+      J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
     End If
     J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001413.Text) Then
@@ -688,7 +688,7 @@ Partial Public Class J07023F画
         Next_Focus = J001413
       End If
     Else
-      J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+      J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
     End If
     J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001513.Text) Then
@@ -698,7 +698,7 @@ Partial Public Class J07023F画
         Next_Focus = J001513
       End If
     Else
-      J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+      J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
     End If
     J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001613.Text) Then
@@ -708,7 +708,7 @@ Partial Public Class J07023F画
         Next_Focus = J001613
       End If
     Else
-      J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+      J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
     End If
     J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001114.Text) Then
@@ -718,7 +718,7 @@ Partial Public Class J07023F画
         Next_Focus = J001114
       End If
     Else
-      J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+      J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
     End If
     J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001214.Text) Then
@@ -728,7 +728,7 @@ Partial Public Class J07023F画
         Next_Focus = J001214
       End If
     Else
-      J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+      J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
     End If
     J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001414.Text) Then
@@ -738,7 +738,7 @@ Partial Public Class J07023F画
         Next_Focus = J001414
       End If
     Else
-      J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+      J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
     End If
     J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001514.Text) Then
@@ -748,7 +748,7 @@ Partial Public Class J07023F画
         Next_Focus = J001514
       End If
     Else
-      J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+      J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
     End If
     J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001614.Text) Then
@@ -758,7 +758,7 @@ Partial Public Class J07023F画
         Next_Focus = J001614
       End If
     Else
-      J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+      J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
     End If
     J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001115.Text) Then
@@ -768,7 +768,7 @@ Partial Public Class J07023F画
         Next_Focus = J001115
       End If
     Else
-      J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+      J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
     End If
     J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001215.Text) Then
@@ -778,7 +778,7 @@ Partial Public Class J07023F画
         Next_Focus = J001215
       End If
     Else
-      J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+      J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
     End If
     J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001415.Text) Then
@@ -788,7 +788,7 @@ Partial Public Class J07023F画
         Next_Focus = J001415
       End If
     Else
-      J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+      J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
     End If
     J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001515.Text) Then
@@ -798,7 +798,7 @@ Partial Public Class J07023F画
         Next_Focus = J001515
       End If
     Else
-      J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+      J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
     End If
     J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001615.Text) Then
@@ -808,7 +808,7 @@ Partial Public Class J07023F画
         Next_Focus = J001615
       End If
     Else
-      J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+      J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
     End If
     J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001116.Text) Then
@@ -818,7 +818,7 @@ Partial Public Class J07023F画
         Next_Focus = J001116
       End If
     Else
-      J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+      J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
     End If
     J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001216.Text) Then
@@ -828,7 +828,7 @@ Partial Public Class J07023F画
         Next_Focus = J001216
       End If
     Else
-      J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+      J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
     End If
     J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001416.Text) Then
@@ -838,7 +838,7 @@ Partial Public Class J07023F画
         Next_Focus = J001416
       End If
     Else
-      J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+      J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
     End If
     J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001516.Text) Then
@@ -848,7 +848,7 @@ Partial Public Class J07023F画
         Next_Focus = J001516
       End If
     Else
-      J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+      J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
     End If
     J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001616.Text) Then
@@ -858,7 +858,7 @@ Partial Public Class J07023F画
         Next_Focus = J001616
       End If
     Else
-      J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+      J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
     End If
     J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001117.Text) Then
@@ -868,7 +868,7 @@ Partial Public Class J07023F画
         Next_Focus = J001117
       End If
     Else
-      J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+      J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
     End If
     J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001217.Text) Then
@@ -878,7 +878,7 @@ Partial Public Class J07023F画
         Next_Focus = J001217
       End If
     Else
-      J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+      J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
     End If
     J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001417.Text) Then
@@ -888,7 +888,7 @@ Partial Public Class J07023F画
         Next_Focus = J001417
       End If
     Else
-      J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+      J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
     End If
     J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001517.Text) Then
@@ -898,7 +898,7 @@ Partial Public Class J07023F画
         Next_Focus = J001517
       End If
     Else
-      J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+      J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
     End If
     J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001617.Text) Then
@@ -908,7 +908,7 @@ Partial Public Class J07023F画
         Next_Focus = J001617
       End If
     Else
-      J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+      J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
     End If
     J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001118.Text) Then
@@ -918,7 +918,7 @@ Partial Public Class J07023F画
         Next_Focus = J001118
       End If
     Else
-      J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+      J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
     End If
     J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001218.Text) Then
@@ -928,7 +928,7 @@ Partial Public Class J07023F画
         Next_Focus = J001218
       End If
     Else
-      J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+      J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
     End If
     J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001418.Text) Then
@@ -938,7 +938,7 @@ Partial Public Class J07023F画
         Next_Focus = J001418
       End If
     Else
-      J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+      J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
     End If
     J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001518.Text) Then
@@ -948,7 +948,7 @@ Partial Public Class J07023F画
         Next_Focus = J001518
       End If
     Else
-      J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+      J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
     End If
     J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001618.Text) Then
@@ -958,7 +958,7 @@ Partial Public Class J07023F画
         Next_Focus = J001618
       End If
     Else
-      J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+      J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
     End If
     ' From row 19 on, each row checks four fields: the 11, 12, 14 and 15 series. No J0016 field is
     ' checked after J001618, so rows 19 to 36 contain no fifth field. Focus order within these
@@ -971,7 +971,7 @@ Partial Public Class J07023F画
         Next_Focus = J001119
       End If
     Else
-      J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+      J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
     End If
     J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001219.Text) Then
@@ -981,7 +981,7 @@ Partial Public Class J07023F画
         Next_Focus = J001219
       End If
     Else
-      J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+      J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
     End If
     J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001419.Text) Then
@@ -991,7 +991,7 @@ Partial Public Class J07023F画
         Next_Focus = J001419
       End If
     Else
-      J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+      J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
     End If
     J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001519.Text) Then
@@ -1001,7 +1001,7 @@ Partial Public Class J07023F画
         Next_Focus = J001519
       End If
     Else
-      J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+      J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
     End If
     J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001120.Text) Then
@@ -1011,7 +1011,7 @@ Partial Public Class J07023F画
         Next_Focus = J001120
       End If
     Else
-      J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+      J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
     End If
     J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001220.Text) Then
@@ -1021,7 +1021,7 @@ Partial Public Class J07023F画
         Next_Focus = J001220
       End If
     Else
-      J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+      J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
     End If
     J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001420.Text) Then
@@ -1031,7 +1031,7 @@ Partial Public Class J07023F画
         Next_Focus = J001420
       End If
     Else
-      J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+      J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
     End If
     J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001520.Text) Then
@@ -1041,7 +1041,7 @@ Partial Public Class J07023F画
         Next_Focus = J001520
       End If
     Else
-      J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+      J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
     End If
     J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001121.Text) Then
@@ -1051,7 +1051,7 @@ Partial Public Class J07023F画
         Next_Focus = J001121
       End If
     Else
-      J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+      J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
     End If
     J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001221.Text) Then
@@ -1061,7 +1061,7 @@ Partial Public Class J07023F画
         Next_Focus = J001221
       End If
     Else
-      J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+      J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
     End If
     J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001421.Text) Then
@@ -1071,7 +1071,7 @@ Partial Public Class J07023F画
         Next_Focus = J001421
       End If
     Else
-      J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+      J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
     End If
     J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001521.Text) Then
@@ -1081,7 +1081,7 @@ Partial Public Class J07023F画
         Next_Focus = J001521
       End If
     Else
-      J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+      J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
     End If
     J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001122.Text) Then
@@ -1091,7 +1091,7 @@ Partial Public Class J07023F画
         Next_Focus = J001122
       End If
     Else
-      J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+      J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
     End If
     J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001222.Text) Then
@@ -1101,7 +1101,7 @@ Partial Public Class J07023F画
         Next_Focus = J001222
       End If
     Else
-      J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+      J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
     End If
     J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001422.Text) Then
@@ -1111,7 +1111,7 @@ Partial Public Class J07023F画
         Next_Focus = J001422
       End If
     Else
-      J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+      J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
     End If
     J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001522.Text) Then
@@ -1121,7 +1121,7 @@ Partial Public Class J07023F画
         Next_Focus = J001522
       End If
     Else
-      J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+      J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
     End If
     J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001123.Text) Then
@@ -1131,7 +1131,7 @@ Partial Public Class J07023F画
         Next_Focus = J001123
       End If
     Else
-      J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+      J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
     End If
     J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001223.Text) Then
@@ -1141,7 +1141,7 @@ Partial Public Class J07023F画
         Next_Focus = J001223
       End If
     Else
-      J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+      J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
     End If
     J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001423.Text) Then
@@ -1151,7 +1151,7 @@ Partial Public Class J07023F画
         Next_Focus = J001423
       End If
     Else
-      J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+      J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
     End If
     J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001523.Text) Then
@@ -1161,7 +1161,7 @@ Partial Public Class J07023F画
         Next_Focus = J001523
       End If
     Else
-      J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+      J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
     End If
     J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001124.Text) Then
@@ -1171,7 +1171,7 @@ Partial Public Class J07023F画
         Next_Focus = J001124
       End If
     Else
-      J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+      J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
     End If
     J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001224.Text) Then
@@ -1181,7 +1181,7 @@ Partial Public Class J07023F画
         Next_Focus = J001224
       End If
     Else
-      J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+      J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
     End If
     J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001424.Text) Then
@@ -1191,7 +1191,7 @@ Partial Public Class J07023F画
         Next_Focus = J001424
       End If
     Else
-      J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+      J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
     End If
     J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001524.Text) Then
@@ -1201,7 +1201,7 @@ Partial Public Class J07023F画
         Next_Focus = J001524
       End If
     Else
-      J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+      J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
     End If
     J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001125.Text) Then
@@ -1211,7 +1211,7 @@ Partial Public Class J07023F画
         Next_Focus = J001125
       End If
     Else
-      J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+      J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
     End If
     J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001225.Text) Then
@@ -1221,7 +1221,7 @@ Partial Public Class J07023F画
         Next_Focus = J001225
       End If
     Else
-      J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+      J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
     End If
     J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001425.Text) Then
@@ -1231,7 +1231,7 @@ Partial Public Class J07023F画
         Next_Focus = J001425
       End If
     Else
-      J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+      J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
     End If
     J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001525.Text) Then
@@ -1241,7 +1241,7 @@ Partial Public Class J07023F画
         Next_Focus = J001525
       End If
     Else
-      J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+      J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
     End If
     J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001126.Text) Then
@@ -1251,7 +1251,7 @@ Partial Public Class J07023F画
         Next_Focus = J001126
       End If
     Else
-      J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+      J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
     End If
     J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001226.Text) Then
@@ -1261,7 +1261,7 @@ Partial Public Class J07023F画
         Next_Focus = J001226
       End If
     Else
-      J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+      J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
     End If
     J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001426.Text) Then
@@ -1271,7 +1271,7 @@ Partial Public Class J07023F画
         Next_Focus = J001426
       End If
     Else
-      J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+      J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
     End If
     J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001526.Text) Then
@@ -1281,7 +1281,7 @@ Partial Public Class J07023F画
         Next_Focus = J001526
       End If
     Else
-      J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+      J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
     End If
     J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001127.Text) Then
@@ -1291,7 +1291,7 @@ Partial Public Class J07023F画
         Next_Focus = J001127
       End If
     Else
-      J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+      J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
     End If
     J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001227.Text) Then
@@ -1301,7 +1301,7 @@ Partial Public Class J07023F画
         Next_Focus = J001227
       End If
     Else
-      J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+      J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
     End If
     J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001427.Text) Then
@@ -1311,7 +1311,7 @@ Partial Public Class J07023F画
         Next_Focus = J001427
       End If
     Else
-      J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+      J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
     End If
     J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001527.Text) Then
@@ -1321,7 +1321,7 @@ Partial Public Class J07023F画
         Next_Focus = J001527
       End If
     Else
-      J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+      J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
     End If
     J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001128.Text) Then
@@ -1331,7 +1331,7 @@ Partial Public Class J07023F画
         Next_Focus = J001128
       End If
     Else
-      J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+      J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
     End If
     J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001228.Text) Then
@@ -1341,7 +1341,7 @@ Partial Public Class J07023F画
         Next_Focus = J001228
       End If
     Else
-      J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+      J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
     End If
     J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001428.Text) Then
@@ -1351,7 +1351,7 @@ Partial Public Class J07023F画
         Next_Focus = J001428
       End If
     Else
-      J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+      J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
     End If
     J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001528.Text) Then
@@ -1361,7 +1361,7 @@ Partial Public Class J07023F画
         Next_Focus = J001528
       End If
     Else
-      J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+      J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
     End If
     J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001129.Text) Then
@@ -1371,7 +1371,7 @@ Partial Public Class J07023F画
         Next_Focus = J001129
       End If
     Else
-      J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+      J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
     End If
     J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001229.Text) Then
@@ -1381,7 +1381,7 @@ Partial Public Class J07023F画
         Next_Focus = J001229
       End If
     Else
-      J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+      J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
     End If
     J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001429.Text) Then
@@ -1391,7 +1391,7 @@ Partial Public Class J07023F画
         Next_Focus = J001429
       End If
     Else
-      J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+      J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
     End If
     J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001529.Text) Then
@@ -1401,7 +1401,7 @@ Partial Public Class J07023F画
         Next_Focus = J001529
       End If
     Else
-      J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+      J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
     End If
     J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001130.Text) Then
@@ -1411,7 +1411,7 @@ Partial Public Class J07023F画
         Next_Focus = J001130
       End If
     Else
-      J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+      J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
     End If
     J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001230.Text) Then
@@ -1421,7 +1421,7 @@ Partial Public Class J07023F画
         Next_Focus = J001230
       End If
     Else
-      J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+      J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
     End If
     J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001430.Text) Then
@@ -1431,7 +1431,7 @@ Partial Public Class J07023F画
         Next_Focus = J001430
       End If
     Else
-      J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+      J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
     End If
     J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001530.Text) Then
@@ -1441,7 +1441,7 @@ Partial Public Class J07023F画
         Next_Focus = J001530
       End If
     Else
-      J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+      J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
     End If
     J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001131.Text) Then
@@ -1451,7 +1451,7 @@ Partial Public Class J07023F画
         Next_Focus = J001131
       End If
     Else
-      J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+      J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
     End If
     J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001231.Text) Then
@@ -1461,7 +1461,7 @@ Partial Public Class J07023F画
         Next_Focus = J001231
       End If
     Else
-      J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+      J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
     End If
     J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001431.Text) Then
@@ -1471,7 +1471,7 @@ Partial Public Class J07023F画
         Next_Focus = J001431
       End If
     Else
-      J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+      J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
     End If
     J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001531.Text) Then
@@ -1481,7 +1481,7 @@ Partial Public Class J07023F画
         Next_Focus = J001531
       End If
     Else
-      J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+      J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
     End If
     J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001132.Text) Then
@@ -1491,7 +1491,7 @@ Partial Public Class J07023F画
         Next_Focus = J001132
       End If
     Else
-      J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+      J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
     End If
     J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001232.Text) Then
@@ -1501,7 +1501,7 @@ Partial Public Class J07023F画
         Next_Focus = J001232
       End If
     Else
-      J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+      J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
     End If
     J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001432.Text) Then
@@ -1511,7 +1511,7 @@ Partial Public Class J07023F画
         Next_Focus = J001432
       End If
     Else
-      J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+      J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
     End If
     J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001532.Text) Then
@@ -1521,7 +1521,7 @@ Partial Public Class J07023F画
         Next_Focus = J001532
       End If
     Else
-      J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+      J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
     End If
     J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001133.Text) Then
@@ -1531,7 +1531,7 @@ Partial Public Class J07023F画
         Next_Focus = J001133
       End If
     Else
-      J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+      J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
     End If
     J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001233.Text) Then
@@ -1541,7 +1541,7 @@ Partial Public Class J07023F画
         Next_Focus = J001233
       End If
     Else
-      J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+      J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
     End If
     J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001433.Text) Then
@@ -1551,7 +1551,7 @@ Partial Public Class J07023F画
         Next_Focus = J001433
       End If
     Else
-      J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+      J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
     End If
     J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001533.Text) Then
@@ -1561,7 +1561,7 @@ Partial Public Class J07023F画
         Next_Focus = J001533
       End If
     Else
-      J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+      J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
     End If
     J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001134.Text) Then
@@ -1571,7 +1571,7 @@ Partial Public Class J07023F画
         Next_Focus = J001134
       End If
     Else
-      J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+      J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
     End If
     J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001234.Text) Then
@@ -1581,7 +1581,7 @@ Partial Public Class J07023F画
         Next_Focus = J001234
       End If
     Else
-      J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+      J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
     End If
     J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001434.Text) Then
@@ -1591,7 +1591,7 @@ Partial Public Class J07023F画
         Next_Focus = J001434
       End If
     Else
-      J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+      J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
     End If
     J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001534.Text) Then
@@ -1601,7 +1601,7 @@ Partial Public Class J07023F画
         Next_Focus = J001534
       End If
     Else
-      J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+      J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
     End If
     J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001135.Text) Then
@@ -1611,7 +1611,7 @@ Partial Public Class J07023F画
         Next_Focus = J001135
       End If
     Else
-      J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+      J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
     End If
     J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001235.Text) Then
@@ -1621,7 +1621,7 @@ Partial Public Class J07023F画
         Next_Focus = J001235
       End If
     Else
-      J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+      J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
     End If
     J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001435.Text) Then
@@ -1631,7 +1631,7 @@ Partial Public Class J07023F画
         Next_Focus = J001435
       End If
     Else
-      J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+      J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
     End If
     J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001535.Text) Then
@@ -1641,7 +1641,7 @@ Partial Public Class J07023F画
         Next_Focus = J001535
       End If
     Else
-      J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+      J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
     End If
     ' Row 36 is the last row checked. After its four fields, every amount on the screen has been
     ' narrowed and either reformatted or reset to 0.
@@ -1653,7 +1653,7 @@ Partial Public Class J07023F画
         Next_Focus = J001136
       End If
     Else
-      J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+      J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
     End If
     J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001236.Text) Then
@@ -1663,7 +1663,7 @@ Partial Public Class J07023F画
         Next_Focus = J001236
       End If
     Else
-      J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+      J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
     End If
     J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow) '数字を半角に変換
     If Not IsNumeric(J001436.Text) Then
@@ -1673,7 +1673,7 @@ Partial Public Class J07023F画
         Next_Focus = J001436
       End If
     Else
-      J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+      J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
     End If
     ' This is the last block. Any failure here gets focus only when every earlier field passed.
     J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow) '数字を半角に変換
@@ -1684,7 +1684,7 @@ Partial Public Class J07023F画
         Next_Focus = J001536
       End If
     Else
-      J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+      J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
     End If
     ' Err_flag is True only if at least one field failed. In that case Next_Focus holds the first
     ' failing field in check order, so the Focus call cannot be made on Nothing. One message

@@ -53,7 +53,7 @@ Partial Public Class J07025F画
             ' rather than as an empty string. Examples: "1234567" gives "1,234,567", "1234.6"
             ' gives "1,235" and "-5000" gives "-5,000". Digits beyond the placeholders are not cut
             ' off, so "12345678901234" gives "12,345,678,901,234".
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
 
         ' Checking carries on after a failure with no early exit, so every bad field is reset to 0
@@ -67,7 +67,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
 
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
@@ -79,7 +79,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
 
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
@@ -91,7 +91,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
 
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)
@@ -103,7 +103,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
 
         ' The same steps repeat for each box from here on. The blocks run by the last two digits,
@@ -118,7 +118,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
 
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
@@ -130,7 +130,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
 
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
@@ -142,7 +142,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
 
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
@@ -154,7 +154,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
 
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
@@ -166,7 +166,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
 
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)
@@ -178,7 +178,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
 
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
@@ -190,7 +190,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
 
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
@@ -202,7 +202,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
 
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
@@ -214,7 +214,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
 
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
@@ -226,7 +226,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
 
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
@@ -238,7 +238,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
 
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
@@ -250,7 +250,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
 
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
@@ -262,7 +262,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
 
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
@@ -274,7 +274,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
 
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
@@ -286,7 +286,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
 
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
@@ -298,7 +298,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
 
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
@@ -310,7 +310,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
 
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
@@ -322,7 +322,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
 
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
@@ -334,7 +334,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
 
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
@@ -346,7 +346,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
 
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
@@ -358,7 +358,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
 
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
@@ -370,7 +370,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
 
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
@@ -382,7 +382,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
 
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
@@ -394,7 +394,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
 
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
@@ -406,7 +406,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
 
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
@@ -418,7 +418,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
 
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
@@ -430,7 +430,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
 
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
@@ -442,7 +442,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
 
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
@@ -454,7 +454,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
 
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
@@ -466,7 +466,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
 
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
@@ -478,7 +478,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
 
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
@@ -490,7 +490,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
 
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
@@ -502,7 +502,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
 
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
@@ -514,7 +514,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
 
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
@@ -526,7 +526,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
 
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)
@@ -538,7 +538,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
 
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
@@ -550,7 +550,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
 
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
@@ -562,7 +562,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
 
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
@@ -574,7 +574,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
 
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
@@ -586,7 +586,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
 
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)
@@ -598,7 +598,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
 
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
@@ -610,7 +610,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
 
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
@@ -622,7 +622,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
 
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
@@ -634,7 +634,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
 
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
@@ -646,7 +646,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
 
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)
@@ -658,7 +658,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
 
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
@@ -670,7 +670,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
 
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
@@ -682,7 +682,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
 
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
@@ -694,7 +694,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
 
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
@@ -706,7 +706,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
 
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
@@ -718,7 +718,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
 
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
@@ -730,7 +730,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
 
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
@@ -742,7 +742,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
 
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
@@ -754,7 +754,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
 
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
@@ -766,7 +766,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
 
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)
@@ -778,7 +778,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
 
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
@@ -790,7 +790,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
 
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
@@ -802,7 +802,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
 
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
@@ -814,7 +814,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
 
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
@@ -826,7 +826,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
 
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)
@@ -838,7 +838,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
 
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
@@ -850,7 +850,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
 
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
@@ -862,7 +862,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
 
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
@@ -874,7 +874,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
 
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
@@ -886,7 +886,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
 
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)
@@ -898,7 +898,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
 
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
@@ -910,7 +910,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
 
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
@@ -922,7 +922,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
 
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
@@ -934,7 +934,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
 
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
@@ -946,7 +946,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
 
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)
@@ -958,7 +958,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
 
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
@@ -970,7 +970,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
 
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
@@ -982,7 +982,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
 
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
@@ -994,7 +994,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
 
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
@@ -1006,7 +1006,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
 
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)
@@ -1018,7 +1018,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
 
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
@@ -1030,7 +1030,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
 
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
@@ -1042,7 +1042,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
 
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
@@ -1054,7 +1054,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
 
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
@@ -1066,7 +1066,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
 
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)
@@ -1078,7 +1078,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
 
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
@@ -1090,7 +1090,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
 
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
@@ -1102,7 +1102,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
 
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
@@ -1114,7 +1114,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
 
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
@@ -1126,7 +1126,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
 
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow)
@@ -1138,7 +1138,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
 
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
@@ -1150,7 +1150,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
 
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
@@ -1162,7 +1162,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
 
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
@@ -1174,7 +1174,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
 
         ' From number 20 on, each group has four fields and no J0016 member.
@@ -1187,7 +1187,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
 
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
@@ -1199,7 +1199,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
 
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
@@ -1211,7 +1211,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
 
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
@@ -1223,7 +1223,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
 
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)
@@ -1235,7 +1235,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
 
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
@@ -1247,7 +1247,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
 
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
@@ -1259,7 +1259,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
 
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
@@ -1271,7 +1271,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
 
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)
@@ -1283,7 +1283,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
 
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
@@ -1295,7 +1295,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
 
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
@@ -1307,7 +1307,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
 
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
@@ -1319,7 +1319,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
 
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)
@@ -1331,7 +1331,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
 
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
@@ -1343,7 +1343,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
 
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
@@ -1355,7 +1355,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
 
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
@@ -1367,7 +1367,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
 
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)
@@ -1379,7 +1379,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
 
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
@@ -1391,7 +1391,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
 
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
@@ -1403,7 +1403,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
 
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
@@ -1415,7 +1415,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
 
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)
@@ -1427,7 +1427,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
 
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
@@ -1439,7 +1439,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
 
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
@@ -1451,7 +1451,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
 
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
@@ -1463,7 +1463,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
 
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)
@@ -1475,7 +1475,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
 
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
@@ -1487,7 +1487,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
 
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
@@ -1499,7 +1499,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
 
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
@@ -1511,7 +1511,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
 
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)
@@ -1523,7 +1523,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
 
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
@@ -1535,7 +1535,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
 
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
@@ -1547,7 +1547,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
 
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
@@ -1559,7 +1559,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
 
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)
@@ -1571,7 +1571,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
 
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
@@ -1583,7 +1583,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
 
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
@@ -1595,7 +1595,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
 
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
@@ -1607,7 +1607,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
 
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)
@@ -1619,7 +1619,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001129
             End If
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
 
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
@@ -1631,7 +1631,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001229
             End If
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
 
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
@@ -1643,7 +1643,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001429
             End If
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
 
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
@@ -1655,7 +1655,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001529
             End If
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
 
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)
@@ -1667,7 +1667,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001130
             End If
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
 
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
@@ -1679,7 +1679,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001230
             End If
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
 
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
@@ -1691,7 +1691,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001430
             End If
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
 
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
@@ -1703,7 +1703,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001530
             End If
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
 
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)
@@ -1715,7 +1715,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001131
             End If
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
 
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
@@ -1727,7 +1727,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001231
             End If
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
 
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
@@ -1739,7 +1739,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001431
             End If
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
 
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
@@ -1751,7 +1751,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001531
             End If
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
 
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)
@@ -1763,7 +1763,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001132
             End If
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
 
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
@@ -1775,7 +1775,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001232
             End If
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
 
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
@@ -1787,7 +1787,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001432
             End If
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
 
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
@@ -1799,7 +1799,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001532
             End If
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
 
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)
@@ -1811,7 +1811,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001133
             End If
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
 
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
@@ -1823,7 +1823,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001233
             End If
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
 
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
@@ -1835,7 +1835,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001433
             End If
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
 
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
@@ -1847,7 +1847,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001533
             End If
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
 
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)
@@ -1859,7 +1859,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001134
             End If
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
 
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
@@ -1871,7 +1871,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001234
             End If
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
 
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
@@ -1883,7 +1883,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001434
             End If
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
 
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
@@ -1895,7 +1895,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001534
             End If
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
 
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)
@@ -1907,7 +1907,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001135
             End If
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
 
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
@@ -1919,7 +1919,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001235
             End If
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
 
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
@@ -1931,7 +1931,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001435
             End If
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
 
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
@@ -1943,7 +1943,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001535
             End If
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
 
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)
@@ -1955,7 +1955,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001136
             End If
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
 
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
@@ -1967,7 +1967,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001236
             End If
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
 
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
@@ -1979,7 +1979,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001436
             End If
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
 
         ' This is the last field checked and the lowest in focus priority. It becomes the focus
@@ -1993,7 +1993,7 @@ Partial Public Class J07025F画
                 FocusTextBox = J001536
             End If
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
 
 

@@ -43,7 +43,7 @@ Partial Public Class J07026F画
             ' box. The number of # signs does not cap the length, so "1234567890123" becomes
             ' "1,234,567,890,123". The commas stay in the text, and IsNumeric and Decimal.Parse
             ' both accept them, so a later call reads the value back and produces the same text.
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
 
         ' This is the second field checked. Only J001101 can take focus ahead of it.
@@ -60,7 +60,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
 
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -74,7 +74,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
 
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -88,7 +88,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
 
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -102,7 +102,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
 
         ' Suffix 02 runs J001102, J001202, J001402, J001502, J001602, in that order, after all of
@@ -119,7 +119,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
 
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -133,7 +133,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
 
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -147,7 +147,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
 
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -161,7 +161,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
 
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -175,7 +175,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
 
         ' Suffix 03 runs J001103, J001203, J001403, J001503, J001603. These are checked after
@@ -191,7 +191,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
 
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -205,7 +205,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
 
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -219,7 +219,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
 
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -233,7 +233,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
 
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -247,7 +247,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
 
         ' Suffix 04 runs J001104, J001204, J001404, J001504, J001604. A bad value here is still
@@ -263,7 +263,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
 
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -277,7 +277,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
 
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -291,7 +291,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
 
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -305,7 +305,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
 
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -319,7 +319,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
 
         ' Suffix 05 runs J001105, J001205, J001405, J001505, J001605. The order within the suffix
@@ -335,7 +335,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
 
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -349,7 +349,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
 
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -363,7 +363,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
 
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -377,7 +377,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
 
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -391,7 +391,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
 
         ' Suffix 06 runs J001106, J001206, J001406, J001506, J001606, all after suffix 05. Each
@@ -407,7 +407,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
 
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -421,7 +421,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
 
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -435,7 +435,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
 
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -449,7 +449,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
 
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -463,7 +463,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
 
         ' Suffix 07 runs J001107, J001207, J001407, J001507, J001607. As everywhere, an empty box
@@ -479,7 +479,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
 
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -493,7 +493,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
 
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -507,7 +507,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
 
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -521,7 +521,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
 
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -535,7 +535,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
 
         ' Suffix 08 runs J001108, J001208, J001408, J001508, J001608. Moving a block changes which
@@ -551,7 +551,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
 
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -565,7 +565,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
 
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -579,7 +579,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
 
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -593,7 +593,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
 
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -607,7 +607,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
 
         ' Suffix 09 runs J001109, J001209, J001409, J001509, J001609, checked after all of
@@ -623,7 +623,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
 
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -637,7 +637,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
 
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -651,7 +651,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
 
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -665,7 +665,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
 
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -679,7 +679,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
 
         ' Suffix 10 runs J001110, J001210, J001410, J001510, J001610. A failure here takes focus
@@ -695,7 +695,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
 
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -709,7 +709,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
 
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -723,7 +723,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
 
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -737,7 +737,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
 
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -751,7 +751,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
 
         ' Suffix 11 runs J001111, J001211, J001411, J001511, J001611. Passing fields are
@@ -767,7 +767,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
 
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -781,7 +781,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
 
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -795,7 +795,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
 
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -809,7 +809,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
 
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -823,7 +823,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
 
         ' Suffix 12 runs J001112, J001212, J001412, J001512, J001612, checked after suffix 11.
@@ -838,7 +838,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
 
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -852,7 +852,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
 
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -866,7 +866,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
 
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -880,7 +880,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
 
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -894,7 +894,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
 
         ' Suffix 13 runs J001113, J001213, J001413, J001513, J001613. Full-width input in these
@@ -910,7 +910,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
 
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -924,7 +924,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
 
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -938,7 +938,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
 
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -952,7 +952,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
 
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -966,7 +966,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
 
         ' Suffix 14 runs J001114, J001214, J001414, J001514, J001614. A failure here takes focus
@@ -982,7 +982,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
 
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -996,7 +996,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
 
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1010,7 +1010,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
 
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1024,7 +1024,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
 
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1038,7 +1038,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
 
         ' Suffix 15 runs J001115, J001215, J001415, J001515, J001615. The same convert, check and
@@ -1054,7 +1054,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
 
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1068,7 +1068,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
 
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1082,7 +1082,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
 
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1096,7 +1096,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
 
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1110,7 +1110,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
 
         ' Suffix 16 runs J001116, J001216, J001416, J001516, J001616, checked after suffix 15.
@@ -1125,7 +1125,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
 
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1139,7 +1139,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
 
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1153,7 +1153,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
 
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1167,7 +1167,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
 
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1181,7 +1181,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
 
         ' Suffix 17 runs J001117, J001217, J001417, J001517, J001617. An already grouped value
@@ -1197,7 +1197,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
 
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1211,7 +1211,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
 
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1225,7 +1225,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
 
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1239,7 +1239,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
 
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1253,7 +1253,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
 
         ' Suffix 18 runs J001118, J001218, J001418, J001518, J001618. These can take focus only
@@ -1269,7 +1269,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
 
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1283,7 +1283,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
 
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1297,7 +1297,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
 
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1311,7 +1311,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
 
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1325,7 +1325,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
 
         ' Suffix 19 runs J001119, J001219, J001419, J001519, J001619. This is the last suffix with
@@ -1341,7 +1341,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
 
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1355,7 +1355,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
 
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1369,7 +1369,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
 
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1383,7 +1383,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
 
         ' J001619 is the last J0016 field checked. It receives focus only when every field before
@@ -1399,7 +1399,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001619
             End If
         Else
-            J001619.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001619.Text))
+            J001619.Text = String.Format("{0:###,###,###,##0}", CDec(J001619.Text))
         End If
 
         ' From here each suffix has only four fields: J0011, J0012, J0014 and J0015. No J0016 box
@@ -1416,7 +1416,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
 
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1430,7 +1430,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
 
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1444,7 +1444,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
 
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1458,7 +1458,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
 
         ' Suffix 21 runs J001121, J001221, J001421, J001521, with four fields as from suffix 20.
@@ -1473,7 +1473,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
 
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1487,7 +1487,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
 
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1501,7 +1501,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
 
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1515,7 +1515,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
 
         ' Suffix 22 runs J001122, J001222, J001422, J001522. A failure takes focus only if every
@@ -1531,7 +1531,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
 
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1545,7 +1545,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
 
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1559,7 +1559,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
 
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1573,7 +1573,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
 
         ' Suffix 23 runs J001123, J001223, J001423, J001523, after suffix 22.
@@ -1588,7 +1588,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
 
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1602,7 +1602,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
 
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1616,7 +1616,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
 
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1630,7 +1630,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
 
         ' Suffix 24 runs J001124, J001224, J001424, J001524. An empty box here is reset to "0" and
@@ -1646,7 +1646,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
 
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1660,7 +1660,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
 
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1674,7 +1674,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
 
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1688,7 +1688,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
 
         ' Suffix 25 runs J001125, J001225, J001425, J001525, checked after suffix 24.
@@ -1703,7 +1703,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
 
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1717,7 +1717,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
 
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1731,7 +1731,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
 
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1745,7 +1745,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
 
         ' Suffix 26 runs J001126, J001226, J001426, J001526. Decimals typed here are rounded away
@@ -1761,7 +1761,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
 
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1775,7 +1775,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
 
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1789,7 +1789,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
 
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1803,7 +1803,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
 
         ' Suffix 27 runs J001127, J001227, J001427, J001527, after suffix 26.
@@ -1818,7 +1818,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
 
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1832,7 +1832,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
 
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1846,7 +1846,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
 
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1860,7 +1860,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
 
         ' Suffix 28 runs J001128, J001228, J001428, J001528. These take focus only when every
@@ -1876,7 +1876,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
 
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1890,7 +1890,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
 
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1904,7 +1904,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
 
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1918,7 +1918,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
 
         ' Suffix 29 runs J001129, J001229, J001429, J001529, checked after suffix 28.
@@ -1933,7 +1933,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001129
             End If
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
 
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1947,7 +1947,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001229
             End If
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
 
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1961,7 +1961,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001429
             End If
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
 
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -1975,7 +1975,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001529
             End If
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
 
         ' Suffix 30 runs J001130, J001230, J001430, J001530. Full-width digits are narrowed before
@@ -1991,7 +1991,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001130
             End If
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
 
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2005,7 +2005,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001230
             End If
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
 
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2019,7 +2019,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001430
             End If
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
 
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2033,7 +2033,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001530
             End If
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
 
         ' Suffix 31 runs J001131, J001231, J001431, J001531, after suffix 30.
@@ -2048,7 +2048,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001131
             End If
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
 
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2062,7 +2062,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001231
             End If
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
 
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2076,7 +2076,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001431
             End If
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
 
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2090,7 +2090,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001531
             End If
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
 
         ' Suffix 32 runs J001132, J001232, J001432, J001532. A failure here is reset even when
@@ -2106,7 +2106,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001132
             End If
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
 
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2120,7 +2120,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001232
             End If
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
 
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2134,7 +2134,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001432
             End If
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
 
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2148,7 +2148,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001532
             End If
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
 
         ' Suffix 33 runs J001133, J001233, J001433, J001533, checked after suffix 32.
@@ -2163,7 +2163,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001133
             End If
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
 
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2177,7 +2177,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001233
             End If
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
 
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2191,7 +2191,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001433
             End If
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
 
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2205,7 +2205,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001533
             End If
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
 
         ' Suffix 34 runs J001134, J001234, J001434, J001534. The order decides focus when several
@@ -2221,7 +2221,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001134
             End If
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
 
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2235,7 +2235,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001234
             End If
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
 
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2249,7 +2249,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001434
             End If
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
 
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2263,7 +2263,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001534
             End If
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
 
         ' Suffix 35 runs J001135, J001235, J001435, J001535, after suffix 34.
@@ -2278,7 +2278,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001135
             End If
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
 
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2292,7 +2292,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001235
             End If
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
 
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2306,7 +2306,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001435
             End If
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
 
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2320,7 +2320,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001535
             End If
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
 
         ' Suffix 36 runs J001136, J001236, J001436, J001536. These are the last fields checked
@@ -2336,7 +2336,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001136
             End If
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
 
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2350,7 +2350,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001236
             End If
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
 
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow) '全角数字→半角数字に変換
@@ -2364,7 +2364,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001436
             End If
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
 
         ' J001536 is the last field checked. It receives focus only when every other field passed.
@@ -2379,7 +2379,7 @@ Partial Public Class J07026F画
                 Move_Obj = J001536
             End If
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
 
 

@@ -47,7 +47,7 @@ Partial Public Class J070311F画
             ' decimal places, so a fraction is rounded off: 1234567.4 becomes "1,234,567". The
             ' number of # signs does not cap the length, so 12345678901234 becomes
             ' "12,345,678,901,234". A minus sign is kept, so -1234 becomes "-1,234".
-            J001101.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001101.Text))
         End If
 
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow)       '全角->半角
@@ -58,7 +58,7 @@ Partial Public Class J070311F画
                 tb_focus = J001201
             End If
         Else
-            J001201.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001201.Text))
         End If
 
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)       '全角->半角
@@ -69,7 +69,7 @@ Partial Public Class J070311F画
                 tb_focus = J001401
             End If
         Else
-            J001401.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001401.Text))
         End If
 
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)       '全角->半角
@@ -80,7 +80,7 @@ Partial Public Class J070311F画
                 tb_focus = J001501
             End If
         Else
-            J001501.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001501.Text))
         End If
 
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)       '全角->半角
@@ -91,7 +91,7 @@ Partial Public Class J070311F画
                 tb_focus = J001601
             End If
         Else
-            J001601.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001601.Text))
         End If
 
         ' The same five prefixes now repeat with suffix 02. The suffix keeps rising block by
@@ -104,7 +104,7 @@ Partial Public Class J070311F画
                 tb_focus = J001102
             End If
         Else
-            J001102.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001102.Text))
         End If
 
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)       '全角->半角
@@ -115,7 +115,7 @@ Partial Public Class J070311F画
                 tb_focus = J001202
             End If
         Else
-            J001202.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001202.Text))
         End If
 
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)       '全角->半角
@@ -126,7 +126,7 @@ Partial Public Class J070311F画
                 tb_focus = J001402
             End If
         Else
-            J001402.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001402.Text))
         End If
 
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)       '全角->半角
@@ -137,7 +137,7 @@ Partial Public Class J070311F画
                 tb_focus = J001502
             End If
         Else
-            J001502.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001502.Text))
         End If
 
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)       '全角->半角
@@ -148,7 +148,7 @@ Partial Public Class J070311F画
                 tb_focus = J001602
             End If
         Else
-            J001602.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001602.Text))
         End If
 
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)       '全角->半角
@@ -159,7 +159,7 @@ Partial Public Class J070311F画
                 tb_focus = J001103
             End If
         Else
-            J001103.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001103.Text))
         End If
 
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)       '全角->半角
@@ -170,7 +170,7 @@ Partial Public Class J070311F画
                 tb_focus = J001203
             End If
         Else
-            J001203.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001203.Text))
         End If
 
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)       '全角->半角
@@ -181,7 +181,7 @@ Partial Public Class J070311F画
                 tb_focus = J001403
             End If
         Else
-            J001403.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001403.Text))
         End If
 
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)       '全角->半角
@@ -192,7 +192,7 @@ Partial Public Class J070311F画
                 tb_focus = J001503
             End If
         Else
-            J001503.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001503.Text))
         End If
 
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)       '全角->半角
@@ -203,7 +203,7 @@ Partial Public Class J070311F画
                 tb_focus = J001603
             End If
         Else
-            J001603.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001603.Text))
         End If
 
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)       '全角->半角
@@ -214,7 +214,7 @@ Partial Public Class J070311F画
                 tb_focus = J001104
             End If
         Else
-            J001104.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001104.Text))
         End If
 
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)       '全角->半角
@@ -225,7 +225,7 @@ Partial Public Class J070311F画
                 tb_focus = J001204
             End If
         Else
-            J001204.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001204.Text))
         End If
 
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)       '全角->半角
@@ -236,7 +236,7 @@ Partial Public Class J070311F画
                 tb_focus = J001404
             End If
         Else
-            J001404.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001404.Text))
         End If
 
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)       '全角->半角
@@ -247,7 +247,7 @@ Partial Public Class J070311F画
                 tb_focus = J001504
             End If
         Else
-            J001504.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001504.Text))
         End If
 
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)       '全角->半角
@@ -258,7 +258,7 @@ Partial Public Class J070311F画
                 tb_focus = J001604
             End If
         Else
-            J001604.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001604.Text))
         End If
 
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)       '全角->半角
@@ -269,7 +269,7 @@ Partial Public Class J070311F画
                 tb_focus = J001105
             End If
         Else
-            J001105.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001105.Text))
         End If
 
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)       '全角->半角
@@ -280,7 +280,7 @@ Partial Public Class J070311F画
                 tb_focus = J001205
             End If
         Else
-            J001205.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001205.Text))
         End If
 
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)       '全角->半角
@@ -291,7 +291,7 @@ Partial Public Class J070311F画
                 tb_focus = J001405
             End If
         Else
-            J001405.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001405.Text))
         End If
 
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)       '全角->半角
@@ -302,7 +302,7 @@ Partial Public Class J070311F画
                 tb_focus = J001505
             End If
         Else
-            J001505.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001505.Text))
         End If
 
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)       '全角->半角
@@ -313,7 +313,7 @@ Partial Public Class J070311F画
                 tb_focus = J001605
             End If
         Else
-            J001605.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001605.Text))
         End If
 
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)       '全角->半角
@@ -324,7 +324,7 @@ Partial Public Class J070311F画
                 tb_focus = J001106
             End If
         Else
-            J001106.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001106.Text))
         End If
 
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)       '全角->半角
@@ -335,7 +335,7 @@ Partial Public Class J070311F画
                 tb_focus = J001206
             End If
         Else
-            J001206.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001206.Text))
         End If
 
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)       '全角->半角
@@ -346,7 +346,7 @@ Partial Public Class J070311F画
                 tb_focus = J001406
             End If
         Else
-            J001406.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001406.Text))
         End If
 
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)       '全角->半角
@@ -357,7 +357,7 @@ Partial Public Class J070311F画
                 tb_focus = J001506
             End If
         Else
-            J001506.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001506.Text))
         End If
 
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)       '全角->半角
@@ -368,7 +368,7 @@ Partial Public Class J070311F画
                 tb_focus = J001606
             End If
         Else
-            J001606.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001606.Text))
         End If
 
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)       '全角->半角
@@ -379,7 +379,7 @@ Partial Public Class J070311F画
                 tb_focus = J001107
             End If
         Else
-            J001107.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001107.Text))
         End If
 
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)       '全角->半角
@@ -390,7 +390,7 @@ Partial Public Class J070311F画
                 tb_focus = J001207
             End If
         Else
-            J001207.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001207.Text))
         End If
 
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)       '全角->半角
@@ -401,7 +401,7 @@ Partial Public Class J070311F画
                 tb_focus = J001407
             End If
         Else
-            J001407.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001407.Text))
         End If
 
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)       '全角->半角
@@ -412,7 +412,7 @@ Partial Public Class J070311F画
                 tb_focus = J001507
             End If
         Else
-            J001507.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001507.Text))
         End If
 
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)       '全角->半角
@@ -423,7 +423,7 @@ Partial Public Class J070311F画
                 tb_focus = J001607
             End If
         Else
-            J001607.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001607.Text))
         End If
 
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)       '全角->半角
@@ -434,7 +434,7 @@ Partial Public Class J070311F画
                 tb_focus = J001108
             End If
         Else
-            J001108.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001108.Text))
         End If
 
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)       '全角->半角
@@ -445,7 +445,7 @@ Partial Public Class J070311F画
                 tb_focus = J001208
             End If
         Else
-            J001208.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001208.Text))
         End If
 
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)       '全角->半角
@@ -456,7 +456,7 @@ Partial Public Class J070311F画
                 tb_focus = J001408
             End If
         Else
-            J001408.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001408.Text))
         End If
 
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)       '全角->半角
@@ -467,7 +467,7 @@ Partial Public Class J070311F画
                 tb_focus = J001508
             End If
         Else
-            J001508.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001508.Text))
         End If
 
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)       '全角->半角
@@ -478,7 +478,7 @@ Partial Public Class J070311F画
                 tb_focus = J001608
             End If
         Else
-            J001608.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001608.Text))
         End If
 
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)       '全角->半角
@@ -489,7 +489,7 @@ Partial Public Class J070311F画
                 tb_focus = J001109
             End If
         Else
-            J001109.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001109.Text))
         End If
 
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)       '全角->半角
@@ -500,7 +500,7 @@ Partial Public Class J070311F画
                 tb_focus = J001209
             End If
         Else
-            J001209.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001209.Text))
         End If
 
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)       '全角->半角
@@ -511,7 +511,7 @@ Partial Public Class J070311F画
                 tb_focus = J001409
             End If
         Else
-            J001409.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001409.Text))
         End If
 
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)       '全角->半角
@@ -522,7 +522,7 @@ Partial Public Class J070311F画
                 tb_focus = J001509
             End If
         Else
-            J001509.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001509.Text))
         End If
 
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)       '全角->半角
@@ -533,7 +533,7 @@ Partial Public Class J070311F画
                 tb_focus = J001609
             End If
         Else
-            J001609.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001609.Text))
         End If
 
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)       '全角->半角
@@ -544,7 +544,7 @@ Partial Public Class J070311F画
                 tb_focus = J001110
             End If
         Else
-            J001110.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001110.Text))
         End If
 
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)       '全角->半角
@@ -555,7 +555,7 @@ Partial Public Class J070311F画
                 tb_focus = J001210
             End If
         Else
-            J001210.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001210.Text))
         End If
 
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)       '全角->半角
@@ -566,7 +566,7 @@ Partial Public Class J070311F画
                 tb_focus = J001410
             End If
         Else
-            J001410.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001410.Text))
         End If
 
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)       '全角->半角
@@ -577,7 +577,7 @@ Partial Public Class J070311F画
                 tb_focus = J001510
             End If
         Else
-            J001510.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001510.Text))
         End If
 
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)       '全角->半角
@@ -588,7 +588,7 @@ Partial Public Class J070311F画
                 tb_focus = J001610
             End If
         Else
-            J001610.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001610.Text))
         End If
 
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)       '全角->半角
@@ -599,7 +599,7 @@ Partial Public Class J070311F画
                 tb_focus = J001111
             End If
         Else
-            J001111.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001111.Text))
         End If
 
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)       '全角->半角
@@ -610,7 +610,7 @@ Partial Public Class J070311F画
                 tb_focus = J001211
             End If
         Else
-            J001211.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001211.Text))
         End If
 
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)       '全角->半角
@@ -621,7 +621,7 @@ Partial Public Class J070311F画
                 tb_focus = J001411
             End If
         Else
-            J001411.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001411.Text))
         End If
 
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)       '全角->半角
@@ -632,7 +632,7 @@ Partial Public Class J070311F画
                 tb_focus = J001511
             End If
         Else
-            J001511.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001511.Text))
         End If
 
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)       '全角->半角
@@ -643,7 +643,7 @@ Partial Public Class J070311F画
                 tb_focus = J001611
             End If
         Else
-            J001611.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001611.Text))
         End If
 
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)       '全角->半角
@@ -654,7 +654,7 @@ Partial Public Class J070311F画
                 tb_focus = J001112
             End If
         Else
-            J001112.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001112.Text))
         End If
 
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)       '全角->半角
@@ -665,7 +665,7 @@ Partial Public Class J070311F画
                 tb_focus = J001212
             End If
         Else
-            J001212.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001212.Text))
         End If
 
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)       '全角->半角
@@ -676,7 +676,7 @@ Partial Public Class J070311F画
                 tb_focus = J001412
             End If
         Else
-            J001412.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001412.Text))
         End If
 
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)       '全角->半角
@@ -687,7 +687,7 @@ Partial Public Class J070311F画
                 tb_focus = J001512
             End If
         Else
-            J001512.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001512.Text))
         End If
 
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)       '全角->半角
@@ -698,7 +698,7 @@ Partial Public Class J070311F画
                 tb_focus = J001612
             End If
         Else
-            J001612.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001612.Text))
         End If
 
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)       '全角->半角
@@ -709,7 +709,7 @@ Partial Public Class J070311F画
                 tb_focus = J001113
             End If
         Else
-            J001113.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001113.Text))
         End If
 
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)       '全角->半角
@@ -720,7 +720,7 @@ Partial Public Class J070311F画
                 tb_focus = J001213
             End If
         Else
-            J001213.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001213.Text))
         End If
 
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)       '全角->半角
@@ -731,7 +731,7 @@ Partial Public Class J070311F画
                 tb_focus = J001413
             End If
         Else
-            J001413.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001413.Text))
         End If
 
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)       '全角->半角
@@ -742,7 +742,7 @@ Partial Public Class J070311F画
                 tb_focus = J001513
             End If
         Else
-            J001513.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001513.Text))
         End If
 
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)       '全角->半角
@@ -753,7 +753,7 @@ Partial Public Class J070311F画
                 tb_focus = J001613
             End If
         Else
-            J001613.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001613.Text))
         End If
 
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)       '全角->半角
@@ -764,7 +764,7 @@ Partial Public Class J070311F画
                 tb_focus = J001114
             End If
         Else
-            J001114.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001114.Text))
         End If
 
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)       '全角->半角
@@ -775,7 +775,7 @@ Partial Public Class J070311F画
                 tb_focus = J001214
             End If
         Else
-            J001214.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001214.Text))
         End If
 
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)       '全角->半角
@@ -786,7 +786,7 @@ Partial Public Class J070311F画
                 tb_focus = J001414
             End If
         Else
-            J001414.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001414.Text))
         End If
 
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)       '全角->半角
@@ -797,7 +797,7 @@ Partial Public Class J070311F画
                 tb_focus = J001514
             End If
         Else
-            J001514.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001514.Text))
         End If
 
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)       '全角->半角
@@ -808,7 +808,7 @@ Partial Public Class J070311F画
                 tb_focus = J001614
             End If
         Else
-            J001614.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001614.Text))
         End If
 
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)       '全角->半角
@@ -819,7 +819,7 @@ Partial Public Class J070311F画
                 tb_focus = J001115
             End If
         Else
-            J001115.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001115.Text))
         End If
 
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)       '全角->半角
@@ -830,7 +830,7 @@ Partial Public Class J070311F画
                 tb_focus = J001215
             End If
         Else
-            J001215.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001215.Text))
         End If
 
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)       '全角->半角
@@ -841,7 +841,7 @@ Partial Public Class J070311F画
                 tb_focus = J001415
             End If
         Else
-            J001415.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001415.Text))
         End If
 
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)       '全角->半角
@@ -852,7 +852,7 @@ Partial Public Class J070311F画
                 tb_focus = J001515
             End If
         Else
-            J001515.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001515.Text))
         End If
 
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)       '全角->半角
@@ -863,7 +863,7 @@ Partial Public Class J070311F画
                 tb_focus = J001615
             End If
         Else
-            J001615.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001615.Text))
         End If
 
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)       '全角->半角
@@ -874,7 +874,7 @@ Partial Public Class J070311F画
                 tb_focus = J001116
             End If
         Else
-            J001116.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001116.Text))
         End If
 
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)       '全角->半角
@@ -885,7 +885,7 @@ Partial Public Class J070311F画
                 tb_focus = J001216
             End If
         Else
-            J001216.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001216.Text))
         End If
 
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)       '全角->半角
@@ -896,7 +896,7 @@ Partial Public Class J070311F画
                 tb_focus = J001416
             End If
         Else
-            J001416.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001416.Text))
         End If
 
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)       '全角->半角
@@ -907,7 +907,7 @@ Partial Public Class J070311F画
                 tb_focus = J001516
             End If
         Else
-            J001516.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001516.Text))
         End If
 
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)       '全角->半角
@@ -918,7 +918,7 @@ Partial Public Class J070311F画
                 tb_focus = J001616
             End If
         Else
-            J001616.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001616.Text))
         End If
 
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)       '全角->半角
@@ -929,7 +929,7 @@ Partial Public Class J070311F画
                 tb_focus = J001117
             End If
         Else
-            J001117.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001117.Text))
         End If
 
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)       '全角->半角
@@ -940,7 +940,7 @@ Partial Public Class J070311F画
                 tb_focus = J001217
             End If
         Else
-            J001217.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001217.Text))
         End If
 
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)       '全角->半角
@@ -951,7 +951,7 @@ Partial Public Class J070311F画
                 tb_focus = J001417
             End If
         Else
-            J001417.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001417.Text))
         End If
 
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)       '全角->半角
@@ -962,7 +962,7 @@ Partial Public Class J070311F画
                 tb_focus = J001517
             End If
         Else
-            J001517.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001517.Text))
         End If
 
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)       '全角->半角
@@ -973,7 +973,7 @@ Partial Public Class J070311F画
                 tb_focus = J001617
             End If
         Else
-            J001617.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001617.Text))
         End If
 
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)       '全角->半角
@@ -984,7 +984,7 @@ Partial Public Class J070311F画
                 tb_focus = J001118
             End If
         Else
-            J001118.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001118.Text))
         End If
 
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)       '全角->半角
@@ -995,7 +995,7 @@ Partial Public Class J070311F画
                 tb_focus = J001218
             End If
         Else
-            J001218.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001218.Text))
         End If
 
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)       '全角->半角
@@ -1006,7 +1006,7 @@ Partial Public Class J070311F画
                 tb_focus = J001418
             End If
         Else
-            J001418.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001418.Text))
         End If
 
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)       '全角->半角
@@ -1017,7 +1017,7 @@ Partial Public Class J070311F画
                 tb_focus = J001518
             End If
         Else
-            J001518.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001518.Text))
         End If
 
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)       '全角->半角
@@ -1028,7 +1028,7 @@ Partial Public Class J070311F画
                 tb_focus = J001618
             End If
         Else
-            J001618.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001618.Text))
         End If
 
         ' The 16 prefix ends at suffix 18. From suffix 19 on, each suffix has four boxes, 11, 12,
@@ -1041,7 +1041,7 @@ Partial Public Class J070311F画
                 tb_focus = J001119
             End If
         Else
-            J001119.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001119.Text))
         End If
 
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)       '全角->半角
@@ -1052,7 +1052,7 @@ Partial Public Class J070311F画
                 tb_focus = J001219
             End If
         Else
-            J001219.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001219.Text))
         End If
 
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)       '全角->半角
@@ -1063,7 +1063,7 @@ Partial Public Class J070311F画
                 tb_focus = J001419
             End If
         Else
-            J001419.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001419.Text))
         End If
 
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)       '全角->半角
@@ -1074,7 +1074,7 @@ Partial Public Class J070311F画
                 tb_focus = J001519
             End If
         Else
-            J001519.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001519.Text))
         End If
 
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow)       '全角->半角
@@ -1085,7 +1085,7 @@ Partial Public Class J070311F画
                 tb_focus = J001120
             End If
         Else
-            J001120.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001120.Text))
         End If
 
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)       '全角->半角
@@ -1096,7 +1096,7 @@ Partial Public Class J070311F画
                 tb_focus = J001220
             End If
         Else
-            J001220.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001220.Text))
         End If
 
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)       '全角->半角
@@ -1107,7 +1107,7 @@ Partial Public Class J070311F画
                 tb_focus = J001420
             End If
         Else
-            J001420.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001420.Text))
         End If
 
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)       '全角->半角
@@ -1118,7 +1118,7 @@ Partial Public Class J070311F画
                 tb_focus = J001520
             End If
         Else
-            J001520.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001520.Text))
         End If
 
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)       '全角->半角
@@ -1129,7 +1129,7 @@ Partial Public Class J070311F画
                 tb_focus = J001121
             End If
         Else
-            J001121.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001121.Text))
         End If
 
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)       '全角->半角
@@ -1140,7 +1140,7 @@ Partial Public Class J070311F画
                 tb_focus = J001221
             End If
         Else
-            J001221.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001221.Text))
         End If
 
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)       '全角->半角
@@ -1151,7 +1151,7 @@ Partial Public Class J070311F画
                 tb_focus = J001421
             End If
         Else
-            J001421.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001421.Text))
         End If
 
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)       '全角->半角
@@ -1162,7 +1162,7 @@ Partial Public Class J070311F画
                 tb_focus = J001521
             End If
         Else
-            J001521.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001521.Text))
         End If
 
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)       '全角->半角
@@ -1173,7 +1173,7 @@ Partial Public Class J070311F画
                 tb_focus = J001122
             End If
         Else
-            J001122.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001122.Text))
         End If
 
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)       '全角->半角
@@ -1184,7 +1184,7 @@ Partial Public Class J070311F画
                 tb_focus = J001222
             End If
         Else
-            J001222.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001222.Text))
         End If
 
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)       '全角->半角
@@ -1195,7 +1195,7 @@ Partial Public Class J070311F画
                 tb_focus = J001422
             End If
         Else
-            J001422.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001422.Text))
         End If
 
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)       '全角->半角
@@ -1206,7 +1206,7 @@ Partial Public Class J070311F画
                 tb_focus = J001522
             End If
         Else
-            J001522.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001522.Text))
         End If
 
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)       '全角->半角
@@ -1217,7 +1217,7 @@ Partial Public Class J070311F画
                 tb_focus = J001123
             End If
         Else
-            J001123.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001123.Text))
         End If
 
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)       '全角->半角
@@ -1228,7 +1228,7 @@ Partial Public Class J070311F画
                 tb_focus = J001223
             End If
         Else
-            J001223.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001223.Text))
         End If
 
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)       '全角->半角
@@ -1239,7 +1239,7 @@ Partial Public Class J070311F画
                 tb_focus = J001423
             End If
         Else
-            J001423.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001423.Text))
         End If
 
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)       '全角->半角
@@ -1250,7 +1250,7 @@ Partial Public Class J070311F画
                 tb_focus = J001523
             End If
         Else
-            J001523.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001523.Text))
         End If
 
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)       '全角->半角
@@ -1261,7 +1261,7 @@ Partial Public Class J070311F画
                 tb_focus = J001124
             End If
         Else
-            J001124.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001124.Text))
         End If
 
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)       '全角->半角
@@ -1272,7 +1272,7 @@ Partial Public Class J070311F画
                 tb_focus = J001224
             End If
         Else
-            J001224.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001224.Text))
         End If
 
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)       '全角->半角
@@ -1283,7 +1283,7 @@ Partial Public Class J070311F画
                 tb_focus = J001424
             End If
         Else
-            J001424.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001424.Text))
         End If
 
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)       '全角->半角
@@ -1294,7 +1294,7 @@ Partial Public Class J070311F画
                 tb_focus = J001524
             End If
         Else
-            J001524.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001524.Text))
         End If
 
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)       '全角->半角
@@ -1305,7 +1305,7 @@ Partial Public Class J070311F画
                 tb_focus = J001125
             End If
         Else
-            J001125.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001125.Text))
         End If
 
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)       '全角->半角
@@ -1316,7 +1316,7 @@ Partial Public Class J070311F画
                 tb_focus = J001225
             End If
         Else
-            J001225.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001225.Text))
         End If
 
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)       '全角->半角
@@ -1327,7 +1327,7 @@ Partial Public Class J070311F画
                 tb_focus = J001425
             End If
         Else
-            J001425.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001425.Text))
         End If
 
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)       '全角->半角
@@ -1338,7 +1338,7 @@ Partial Public Class J070311F画
                 tb_focus = J001525
             End If
         Else
-            J001525.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001525.Text))
         End If
 
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)       '全角->半角
@@ -1349,7 +1349,7 @@ Partial Public Class J070311F画
                 tb_focus = J001126
             End If
         Else
-            J001126.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001126.Text))
         End If
 
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)       '全角->半角
@@ -1360,7 +1360,7 @@ Partial Public Class J070311F画
                 tb_focus = J001226
             End If
         Else
-            J001226.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001226.Text))
         End If
 
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)       '全角->半角
@@ -1371,7 +1371,7 @@ Partial Public Class J070311F画
                 tb_focus = J001426
             End If
         Else
-            J001426.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001426.Text))
         End If
 
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)       '全角->半角
@@ -1382,7 +1382,7 @@ Partial Public Class J070311F画
                 tb_focus = J001526
             End If
         Else
-            J001526.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001526.Text))
         End If
 
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)       '全角->半角
@@ -1393,7 +1393,7 @@ Partial Public Class J070311F画
                 tb_focus = J001127
             End If
         Else
-            J001127.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001127.Text))
         End If
 
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)       '全角->半角
@@ -1404,7 +1404,7 @@ Partial Public Class J070311F画
                 tb_focus = J001227
             End If
         Else
-            J001227.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001227.Text))
         End If
 
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)       '全角->半角
@@ -1415,7 +1415,7 @@ Partial Public Class J070311F画
                 tb_focus = J001427
             End If
         Else
-            J001427.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001427.Text))
         End If
 
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)       '全角->半角
@@ -1426,7 +1426,7 @@ Partial Public Class J070311F画
                 tb_focus = J001527
             End If
         Else
-            J001527.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001527.Text))
         End If
 
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)       '全角->半角
@@ -1437,7 +1437,7 @@ Partial Public Class J070311F画
                 tb_focus = J001128
             End If
         Else
-            J001128.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001128.Text))
         End If
 
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)       '全角->半角
@@ -1448,7 +1448,7 @@ Partial Public Class J070311F画
                 tb_focus = J001228
             End If
         Else
-            J001228.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001228.Text))
         End If
 
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)       '全角->半角
@@ -1459,7 +1459,7 @@ Partial Public Class J070311F画
                 tb_focus = J001428
             End If
         Else
-            J001428.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001428.Text))
         End If
 
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)       '全角->半角
@@ -1470,7 +1470,7 @@ Partial Public Class J070311F画
                 tb_focus = J001528
             End If
         Else
-            J001528.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001528.Text))
         End If
 
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)       '全角->半角
@@ -1481,7 +1481,7 @@ Partial Public Class J070311F画
                 tb_focus = J001129
             End If
         Else
-            J001129.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001129.Text))
         End If
 
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)       '全角->半角
@@ -1492,7 +1492,7 @@ Partial Public Class J070311F画
                 tb_focus = J001229
             End If
         Else
-            J001229.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001229.Text))
         End If
 
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)       '全角->半角
@@ -1503,7 +1503,7 @@ Partial Public Class J070311F画
                 tb_focus = J001429
             End If
         Else
-            J001429.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001429.Text))
         End If
 
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)       '全角->半角
@@ -1514,7 +1514,7 @@ Partial Public Class J070311F画
                 tb_focus = J001529
             End If
         Else
-            J001529.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001529.Text))
         End If
 
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)       '全角->半角
@@ -1525,7 +1525,7 @@ Partial Public Class J070311F画
                 tb_focus = J001130
             End If
         Else
-            J001130.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001130.Text))
         End If
 
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)       '全角->半角
@@ -1536,7 +1536,7 @@ Partial Public Class J070311F画
                 tb_focus = J001230
             End If
         Else
-            J001230.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001230.Text))
         End If
 
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)       '全角->半角
@@ -1547,7 +1547,7 @@ Partial Public Class J070311F画
                 tb_focus = J001430
             End If
         Else
-            J001430.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001430.Text))
         End If
 
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)       '全角->半角
@@ -1558,7 +1558,7 @@ Partial Public Class J070311F画
                 tb_focus = J001530
             End If
         Else
-            J001530.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001530.Text))
         End If
 
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)       '全角->半角
@@ -1569,7 +1569,7 @@ Partial Public Class J070311F画
                 tb_focus = J001131
             End If
         Else
-            J001131.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001131.Text))
         End If
 
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)       '全角->半角
@@ -1580,7 +1580,7 @@ Partial Public Class J070311F画
                 tb_focus = J001231
             End If
         Else
-            J001231.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001231.Text))
         End If
 
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)       '全角->半角
@@ -1591,7 +1591,7 @@ Partial Public Class J070311F画
                 tb_focus = J001431
             End If
         Else
-            J001431.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001431.Text))
         End If
 
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)       '全角->半角
@@ -1602,7 +1602,7 @@ Partial Public Class J070311F画
                 tb_focus = J001531
             End If
         Else
-            J001531.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001531.Text))
         End If
 
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)       '全角->半角
@@ -1613,7 +1613,7 @@ Partial Public Class J070311F画
                 tb_focus = J001132
             End If
         Else
-            J001132.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001132.Text))
         End If
 
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)       '全角->半角
@@ -1624,7 +1624,7 @@ Partial Public Class J070311F画
                 tb_focus = J001232
             End If
         Else
-            J001232.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001232.Text))
         End If
 
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)       '全角->半角
@@ -1635,7 +1635,7 @@ Partial Public Class J070311F画
                 tb_focus = J001432
             End If
         Else
-            J001432.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001432.Text))
         End If
 
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)       '全角->半角
@@ -1646,7 +1646,7 @@ Partial Public Class J070311F画
                 tb_focus = J001532
             End If
         Else
-            J001532.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001532.Text))
         End If
 
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)       '全角->半角
@@ -1657,7 +1657,7 @@ Partial Public Class J070311F画
                 tb_focus = J001133
             End If
         Else
-            J001133.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001133.Text))
         End If
 
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)       '全角->半角
@@ -1668,7 +1668,7 @@ Partial Public Class J070311F画
                 tb_focus = J001233
             End If
         Else
-            J001233.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001233.Text))
         End If
 
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)       '全角->半角
@@ -1679,7 +1679,7 @@ Partial Public Class J070311F画
                 tb_focus = J001433
             End If
         Else
-            J001433.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001433.Text))
         End If
 
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)       '全角->半角
@@ -1690,7 +1690,7 @@ Partial Public Class J070311F画
                 tb_focus = J001533
             End If
         Else
-            J001533.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001533.Text))
         End If
 
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)       '全角->半角
@@ -1701,7 +1701,7 @@ Partial Public Class J070311F画
                 tb_focus = J001134
             End If
         Else
-            J001134.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001134.Text))
         End If
 
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)       '全角->半角
@@ -1712,7 +1712,7 @@ Partial Public Class J070311F画
                 tb_focus = J001234
             End If
         Else
-            J001234.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001234.Text))
         End If
 
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)       '全角->半角
@@ -1723,7 +1723,7 @@ Partial Public Class J070311F画
                 tb_focus = J001434
             End If
         Else
-            J001434.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001434.Text))
         End If
 
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)       '全角->半角
@@ -1734,7 +1734,7 @@ Partial Public Class J070311F画
                 tb_focus = J001534
             End If
         Else
-            J001534.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001534.Text))
         End If
 
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)       '全角->半角
@@ -1745,7 +1745,7 @@ Partial Public Class J070311F画
                 tb_focus = J001135
             End If
         Else
-            J001135.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001135.Text))
         End If
 
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)       '全角->半角
@@ -1756,7 +1756,7 @@ Partial Public Class J070311F画
                 tb_focus = J001235
             End If
         Else
-            J001235.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001235.Text))
         End If
 
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)       '全角->半角
@@ -1767,7 +1767,7 @@ Partial Public Class J070311F画
                 tb_focus = J001435
             End If
         Else
-            J001435.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001435.Text))
         End If
 
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)       '全角->半角
@@ -1778,7 +1778,7 @@ Partial Public Class J070311F画
                 tb_focus = J001535
             End If
         Else
-            J001535.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001535.Text))
         End If
 
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)       '全角->半角
@@ -1789,7 +1789,7 @@ Partial Public Class J070311F画
                 tb_focus = J001136
             End If
         Else
-            J001136.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001136.Text))
         End If
 
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)       '全角->半角
@@ -1800,7 +1800,7 @@ Partial Public Class J070311F画
                 tb_focus = J001236
             End If
         Else
-            J001236.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001236.Text))
         End If
 
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)       '全角->半角
@@ -1811,7 +1811,7 @@ Partial Public Class J070311F画
                 tb_focus = J001436
             End If
         Else
-            J001436.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001436.Text))
         End If
 
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)       '全角->半角
@@ -1822,7 +1822,7 @@ Partial Public Class J070311F画
                 tb_focus = J001536
             End If
         Else
-            J001536.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format(CultureInfo.CurrentCulture, "{0:###,###,###,##0}", CDec(J001536.Text))
         End If
 
         ' The warning is shown once, however many boxes failed. It comes only after every box has

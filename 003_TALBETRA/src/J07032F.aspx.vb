@@ -53,7 +53,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
         ' This block and every block after it repeat the steps above. Each one differs only in the
         ' box it reads and writes, and in its position in the focus order.
@@ -67,7 +67,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001201.Text) = False Then
@@ -79,7 +79,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001401.Text) = False Then
@@ -91,7 +91,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001501.Text) = False Then
@@ -103,7 +103,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001602.Text) = False Then
@@ -115,7 +115,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001102.Text) = False Then
@@ -127,7 +127,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001202.Text) = False Then
@@ -139,7 +139,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001402.Text) = False Then
@@ -151,7 +151,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001502.Text) = False Then
@@ -163,7 +163,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001603.Text) = False Then
@@ -175,7 +175,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001103.Text) = False Then
@@ -187,7 +187,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001203.Text) = False Then
@@ -199,7 +199,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001403.Text) = False Then
@@ -211,7 +211,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001503.Text) = False Then
@@ -223,7 +223,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001604.Text) = False Then
@@ -235,7 +235,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001104.Text) = False Then
@@ -247,7 +247,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001204.Text) = False Then
@@ -259,7 +259,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001404.Text) = False Then
@@ -271,7 +271,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001504.Text) = False Then
@@ -283,7 +283,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001605.Text) = False Then
@@ -295,7 +295,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001105.Text) = False Then
@@ -307,7 +307,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001205.Text) = False Then
@@ -319,7 +319,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001405.Text) = False Then
@@ -331,7 +331,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001505.Text) = False Then
@@ -343,7 +343,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001606.Text) = False Then
@@ -355,7 +355,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001106.Text) = False Then
@@ -367,7 +367,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001206.Text) = False Then
@@ -379,7 +379,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001406.Text) = False Then
@@ -391,7 +391,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001506.Text) = False Then
@@ -403,7 +403,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001607.Text) = False Then
@@ -415,7 +415,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001107.Text) = False Then
@@ -427,7 +427,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001207.Text) = False Then
@@ -439,7 +439,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001407.Text) = False Then
@@ -451,7 +451,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001507.Text) = False Then
@@ -463,7 +463,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001608.Text) = False Then
@@ -475,7 +475,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001108.Text) = False Then
@@ -487,7 +487,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001208.Text) = False Then
@@ -499,7 +499,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001408.Text) = False Then
@@ -511,7 +511,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001508.Text) = False Then
@@ -523,7 +523,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001609.Text) = False Then
@@ -535,7 +535,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001109.Text) = False Then
@@ -547,7 +547,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001209.Text) = False Then
@@ -559,7 +559,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001409.Text) = False Then
@@ -571,7 +571,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001509.Text) = False Then
@@ -583,7 +583,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         ' From suffix 10 onward the order within each group changes: the J0016xx field is checked
         ' last, after J0015xx, instead of first. A bad J0016xx value in these groups gets focus
@@ -600,7 +600,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001210.Text) = False Then
@@ -612,7 +612,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001410.Text) = False Then
@@ -624,7 +624,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001510.Text) = False Then
@@ -636,7 +636,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001610.Text) = False Then
@@ -648,7 +648,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001111.Text) = False Then
@@ -660,7 +660,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001211.Text) = False Then
@@ -672,7 +672,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001411.Text) = False Then
@@ -684,7 +684,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001511.Text) = False Then
@@ -696,7 +696,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001611.Text) = False Then
@@ -708,7 +708,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001112.Text) = False Then
@@ -720,7 +720,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001212.Text) = False Then
@@ -732,7 +732,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001412.Text) = False Then
@@ -744,7 +744,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001512.Text) = False Then
@@ -756,7 +756,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001612.Text) = False Then
@@ -768,7 +768,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001113.Text) = False Then
@@ -780,7 +780,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001213.Text) = False Then
@@ -792,7 +792,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001413.Text) = False Then
@@ -804,7 +804,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001513.Text) = False Then
@@ -816,7 +816,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001613.Text) = False Then
@@ -828,7 +828,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001114.Text) = False Then
@@ -840,7 +840,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001214.Text) = False Then
@@ -852,7 +852,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001414.Text) = False Then
@@ -864,7 +864,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001514.Text) = False Then
@@ -876,7 +876,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001614.Text) = False Then
@@ -888,7 +888,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001115.Text) = False Then
@@ -900,7 +900,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001215.Text) = False Then
@@ -912,7 +912,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001415.Text) = False Then
@@ -924,7 +924,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001515.Text) = False Then
@@ -936,7 +936,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001615.Text) = False Then
@@ -948,7 +948,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001116.Text) = False Then
@@ -960,7 +960,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001216.Text) = False Then
@@ -972,7 +972,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001416.Text) = False Then
@@ -984,7 +984,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001516.Text) = False Then
@@ -996,7 +996,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001616.Text) = False Then
@@ -1008,7 +1008,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001117.Text) = False Then
@@ -1020,7 +1020,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001217.Text) = False Then
@@ -1032,7 +1032,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001417.Text) = False Then
@@ -1044,7 +1044,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001517.Text) = False Then
@@ -1056,7 +1056,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001617.Text) = False Then
@@ -1068,7 +1068,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001118.Text) = False Then
@@ -1080,7 +1080,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001218.Text) = False Then
@@ -1092,7 +1092,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001418.Text) = False Then
@@ -1104,7 +1104,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001518.Text) = False Then
@@ -1116,7 +1116,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001618.Text) = False Then
@@ -1128,7 +1128,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001119.Text) = False Then
@@ -1140,7 +1140,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001219.Text) = False Then
@@ -1152,7 +1152,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001419.Text) = False Then
@@ -1164,7 +1164,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001519.Text) = False Then
@@ -1176,7 +1176,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001120.Text) = False Then
@@ -1188,7 +1188,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001220.Text) = False Then
@@ -1200,7 +1200,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001420.Text) = False Then
@@ -1212,7 +1212,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001520.Text) = False Then
@@ -1224,7 +1224,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001121.Text) = False Then
@@ -1236,7 +1236,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001221.Text) = False Then
@@ -1248,7 +1248,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001421.Text) = False Then
@@ -1260,7 +1260,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001521.Text) = False Then
@@ -1272,7 +1272,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001122.Text) = False Then
@@ -1284,7 +1284,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001222.Text) = False Then
@@ -1296,7 +1296,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001422.Text) = False Then
@@ -1308,7 +1308,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001522.Text) = False Then
@@ -1320,7 +1320,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001123.Text) = False Then
@@ -1332,7 +1332,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001223.Text) = False Then
@@ -1344,7 +1344,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001423.Text) = False Then
@@ -1356,7 +1356,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001523.Text) = False Then
@@ -1368,7 +1368,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001124.Text) = False Then
@@ -1380,7 +1380,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001224.Text) = False Then
@@ -1392,7 +1392,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001424.Text) = False Then
@@ -1404,7 +1404,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001524.Text) = False Then
@@ -1416,7 +1416,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001125.Text) = False Then
@@ -1428,7 +1428,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001225.Text) = False Then
@@ -1440,7 +1440,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001425.Text) = False Then
@@ -1452,7 +1452,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001525.Text) = False Then
@@ -1464,7 +1464,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001126.Text) = False Then
@@ -1476,7 +1476,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001226.Text) = False Then
@@ -1488,7 +1488,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001426.Text) = False Then
@@ -1500,7 +1500,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001526.Text) = False Then
@@ -1512,7 +1512,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001127.Text) = False Then
@@ -1524,7 +1524,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001227.Text) = False Then
@@ -1536,7 +1536,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001427.Text) = False Then
@@ -1548,7 +1548,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001527.Text) = False Then
@@ -1560,7 +1560,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001128.Text) = False Then
@@ -1572,7 +1572,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001228.Text) = False Then
@@ -1584,7 +1584,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001428.Text) = False Then
@@ -1596,7 +1596,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001528.Text) = False Then
@@ -1608,7 +1608,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001129.Text) = False Then
@@ -1620,7 +1620,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001229.Text) = False Then
@@ -1632,7 +1632,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001429.Text) = False Then
@@ -1644,7 +1644,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001529.Text) = False Then
@@ -1656,7 +1656,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001130.Text) = False Then
@@ -1668,7 +1668,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001230.Text) = False Then
@@ -1680,7 +1680,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001430.Text) = False Then
@@ -1692,7 +1692,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001530.Text) = False Then
@@ -1704,7 +1704,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001131.Text) = False Then
@@ -1716,7 +1716,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001231.Text) = False Then
@@ -1728,7 +1728,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001431.Text) = False Then
@@ -1740,7 +1740,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001531.Text) = False Then
@@ -1752,7 +1752,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001132.Text) = False Then
@@ -1764,7 +1764,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001232.Text) = False Then
@@ -1776,7 +1776,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001432.Text) = False Then
@@ -1788,7 +1788,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001532.Text) = False Then
@@ -1800,7 +1800,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001133.Text) = False Then
@@ -1812,7 +1812,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001233.Text) = False Then
@@ -1824,7 +1824,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001433.Text) = False Then
@@ -1836,7 +1836,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001533.Text) = False Then
@@ -1848,7 +1848,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001134.Text) = False Then
@@ -1860,7 +1860,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001234.Text) = False Then
@@ -1872,7 +1872,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001434.Text) = False Then
@@ -1884,7 +1884,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001534.Text) = False Then
@@ -1896,7 +1896,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001135.Text) = False Then
@@ -1908,7 +1908,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001235.Text) = False Then
@@ -1920,7 +1920,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001435.Text) = False Then
@@ -1932,7 +1932,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001535.Text) = False Then
@@ -1944,7 +1944,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
         ' This is the last group in the sequence. Its J001536 check is the last one that can set
         ' ErrFocus, so it gets focus only when every earlier field passed.
@@ -1958,7 +1958,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001236.Text) = False Then
@@ -1970,7 +1970,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001436.Text) = False Then
@@ -1982,7 +1982,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001536.Text) = False Then
@@ -1994,7 +1994,7 @@ Partial Public Class J07032F画
             End If
         Else
             ' 数値の場合、カンマ編集
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
 
 

@@ -42,7 +42,7 @@ Partial Public Class J07032画
             ' rounded on display: 1234567 becomes "1,234,567", 1234.56 becomes "1,235", and -1234
             ' becomes "-1,234". The trailing 0 makes a zero value show as "0" instead of an empty
             ' box. Parsing and the separator character both follow the current culture.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0012.Text) = False Then
@@ -52,7 +52,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0012
             End If
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0015.Text) = False Then
@@ -62,7 +62,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0016.Text) = False Then
@@ -72,7 +72,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0016
             End If
         Else
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0017.Text) = False Then
@@ -82,7 +82,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0017
             End If
         Else
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0031.Text) = False Then
@@ -92,7 +92,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0032.Text) = False Then
@@ -102,7 +102,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0035.Text) = False Then
@@ -112,7 +112,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0036.Text) = False Then
@@ -122,7 +122,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0036
             End If
         Else
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0037.Text) = False Then
@@ -132,7 +132,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0037
             End If
         Else
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0051.Text) = False Then
@@ -142,7 +142,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0051
             End If
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0052.Text) = False Then
@@ -152,7 +152,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0052
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0055.Text) = False Then
@@ -162,7 +162,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0055
             End If
         Else
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0056.Text) = False Then
@@ -172,7 +172,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0056
             End If
         Else
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0057.Text) = False Then
@@ -182,7 +182,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0057
             End If
         Else
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0071.Text) = False Then
@@ -192,7 +192,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0072.Text) = False Then
@@ -202,7 +202,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0075.Text) = False Then
@@ -212,7 +212,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0075
             End If
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0076.Text) = False Then
@@ -222,7 +222,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0091.Text) = False Then
@@ -232,7 +232,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0092.Text) = False Then
@@ -242,7 +242,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0095.Text) = False Then
@@ -252,7 +252,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0096.Text) = False Then
@@ -262,7 +262,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0111.Text) = False Then
@@ -272,7 +272,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0111
             End If
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0112.Text) = False Then
@@ -282,7 +282,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0112
             End If
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0115.Text) = False Then
@@ -292,7 +292,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0115
             End If
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0116.Text) = False Then
@@ -302,7 +302,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0116
             End If
         Else
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0131.Text) = False Then
@@ -312,7 +312,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0131
             End If
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0132.Text) = False Then
@@ -322,7 +322,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0132
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0135.Text) = False Then
@@ -332,7 +332,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0135
             End If
         Else
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0136.Text) = False Then
@@ -342,7 +342,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0136
             End If
         Else
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0137.Text) = False Then
@@ -352,7 +352,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0137
             End If
         Else
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0141.Text) = False Then
@@ -362,7 +362,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0141
             End If
         Else
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0142.Text) = False Then
@@ -372,7 +372,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0145.Text) = False Then
@@ -382,7 +382,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0145
             End If
         Else
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0146.Text) = False Then
@@ -392,7 +392,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0146
             End If
         Else
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0147.Text) = False Then
@@ -402,7 +402,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0147
             End If
         Else
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0161.Text) = False Then
@@ -412,7 +412,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0161
             End If
         Else
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0162.Text) = False Then
@@ -422,7 +422,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0162
             End If
         Else
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0165.Text) = False Then
@@ -432,7 +432,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0165
             End If
         Else
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0166.Text) = False Then
@@ -442,7 +442,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0166
             End If
         Else
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0167.Text) = False Then
@@ -452,7 +452,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0167
             End If
         Else
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0171.Text) = False Then
@@ -462,7 +462,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0172.Text) = False Then
@@ -472,7 +472,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0175.Text) = False Then
@@ -482,7 +482,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0176.Text) = False Then
@@ -492,7 +492,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0176
             End If
         Else
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)          '半角変換
         If IsNumeric(J0177.Text) = False Then
@@ -502,7 +502,7 @@ Partial Public Class J07032画
                 FocusCtrl = J0177
             End If
         Else
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text))
         End If
 
         ' The warning and focus happen once, after every box has been processed, not once per bad

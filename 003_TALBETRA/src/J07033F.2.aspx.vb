@@ -48,7 +48,7 @@ Partial Public Class J07033F画
             ' 12345678901 becomes "12,345,678,901". Decimal.Parse accepts group separators, so a
             ' box that already shows "1,234" from an earlier round trip passes IsNumeric and is
             ' written back unchanged.
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
 
         '               出動台数（鳥取市）
@@ -62,7 +62,7 @@ Partial Public Class J07033F画
                 ErrCont = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
 
         '               出動台数（米子市）
@@ -75,7 +75,7 @@ Partial Public Class J07033F画
                 ErrCont = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
 
         '               出動台数（松江市）
@@ -89,7 +89,7 @@ Partial Public Class J07033F画
                 ErrCont = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
 
         '               出動台数（それ以外）
@@ -103,7 +103,7 @@ Partial Public Class J07033F画
                 ErrCont = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
 
         '               出動職員数（鳥取県）
@@ -117,7 +117,7 @@ Partial Public Class J07033F画
                 ErrCont = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
 
         '               出動職員数（鳥取市）
@@ -131,7 +131,7 @@ Partial Public Class J07033F画
                 ErrCont = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
 
         '               出動職員数（米子市）
@@ -143,7 +143,7 @@ Partial Public Class J07033F画
                 ErrCont = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
 
         '               出動職員数（松江市）
@@ -155,7 +155,7 @@ Partial Public Class J07033F画
                 ErrCont = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
 
         '               出動職員数（それ以外）
@@ -169,7 +169,7 @@ Partial Public Class J07033F画
                 ErrCont = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
 
         '               消防ヘリコプター（鳥取県）
@@ -183,7 +183,7 @@ Partial Public Class J07033F画
                 ErrCont = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
 
         '               消防ヘリコプター（鳥取市）
@@ -195,7 +195,7 @@ Partial Public Class J07033F画
                 ErrCont = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
 
         '               消防ヘリコプター（米子市）
@@ -207,7 +207,7 @@ Partial Public Class J07033F画
                 ErrCont = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
 
         '               消防ヘリコプター（松江市）
@@ -219,7 +219,7 @@ Partial Public Class J07033F画
                 ErrCont = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
 
         '               消防ヘリコプター（それ以外）
@@ -233,7 +233,7 @@ Partial Public Class J07033F画
                 ErrCont = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
 
         ' From here each group checks the same set of boxes in the same order as the captioned
@@ -247,7 +247,7 @@ Partial Public Class J07033F画
                 ErrCont = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
 
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
@@ -258,7 +258,7 @@ Partial Public Class J07033F画
                 ErrCont = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
 
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
@@ -269,7 +269,7 @@ Partial Public Class J07033F画
                 ErrCont = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
 
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
@@ -280,7 +280,7 @@ Partial Public Class J07033F画
                 ErrCont = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
 
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
@@ -291,7 +291,7 @@ Partial Public Class J07033F画
                 ErrCont = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
 
         ' Same steps as the group before. Each box is still rewritten here even when an earlier
@@ -304,7 +304,7 @@ Partial Public Class J07033F画
                 ErrCont = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
 
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
@@ -315,7 +315,7 @@ Partial Public Class J07033F画
                 ErrCont = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
 
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
@@ -326,7 +326,7 @@ Partial Public Class J07033F画
                 ErrCont = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
 
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
@@ -337,7 +337,7 @@ Partial Public Class J07033F画
                 ErrCont = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
 
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
@@ -348,7 +348,7 @@ Partial Public Class J07033F画
                 ErrCont = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
 
         ' Same steps. Fractions typed here are rounded on display. For example, "0.4" passes
@@ -361,7 +361,7 @@ Partial Public Class J07033F画
                 ErrCont = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
 
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
@@ -372,7 +372,7 @@ Partial Public Class J07033F画
                 ErrCont = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
 
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
@@ -383,7 +383,7 @@ Partial Public Class J07033F画
                 ErrCont = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
 
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
@@ -394,7 +394,7 @@ Partial Public Class J07033F画
                 ErrCont = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
 
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
@@ -405,7 +405,7 @@ Partial Public Class J07033F画
                 ErrCont = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
 
         ' Same steps. A box is flagged only for non-numeric text, never for its size, so a large
@@ -418,7 +418,7 @@ Partial Public Class J07033F画
                 ErrCont = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
 
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
@@ -429,7 +429,7 @@ Partial Public Class J07033F画
                 ErrCont = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
 
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
@@ -440,7 +440,7 @@ Partial Public Class J07033F画
                 ErrCont = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
 
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
@@ -451,7 +451,7 @@ Partial Public Class J07033F画
                 ErrCont = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
 
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
@@ -462,7 +462,7 @@ Partial Public Class J07033F画
                 ErrCont = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
 
         ' Same steps. If the page comes back with an error, boxes the user left alone already show
@@ -476,7 +476,7 @@ Partial Public Class J07033F画
                 ErrCont = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
 
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
@@ -487,7 +487,7 @@ Partial Public Class J07033F画
                 ErrCont = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
 
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
@@ -498,7 +498,7 @@ Partial Public Class J07033F画
                 ErrCont = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
 
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
@@ -509,7 +509,7 @@ Partial Public Class J07033F画
                 ErrCont = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
 
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
@@ -520,7 +520,7 @@ Partial Public Class J07033F画
                 ErrCont = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
 
         ' Same steps. Full-width digits are narrowed before the check, so "５" and "5" are treated
@@ -533,7 +533,7 @@ Partial Public Class J07033F画
                 ErrCont = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
 
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
@@ -544,7 +544,7 @@ Partial Public Class J07033F画
                 ErrCont = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
 
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
@@ -555,7 +555,7 @@ Partial Public Class J07033F画
                 ErrCont = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
 
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
@@ -566,7 +566,7 @@ Partial Public Class J07033F画
                 ErrCont = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
 
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
@@ -577,7 +577,7 @@ Partial Public Class J07033F画
                 ErrCont = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
 
         ' Same steps. Blank boxes here are flagged as errors and reset to "0" like text entries.
@@ -589,7 +589,7 @@ Partial Public Class J07033F画
                 ErrCont = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
 
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
@@ -600,7 +600,7 @@ Partial Public Class J07033F画
                 ErrCont = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
 
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
@@ -611,7 +611,7 @@ Partial Public Class J07033F画
                 ErrCont = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
 
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
@@ -622,7 +622,7 @@ Partial Public Class J07033F画
                 ErrCont = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
 
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
@@ -633,7 +633,7 @@ Partial Public Class J07033F画
                 ErrCont = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
 
         ' Same steps and position rule. The first failing box in source order keeps the focus.
@@ -645,7 +645,7 @@ Partial Public Class J07033F画
                 ErrCont = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
 
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
@@ -656,7 +656,7 @@ Partial Public Class J07033F画
                 ErrCont = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
 
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
@@ -667,7 +667,7 @@ Partial Public Class J07033F画
                 ErrCont = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
 
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
@@ -678,7 +678,7 @@ Partial Public Class J07033F画
                 ErrCont = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
 
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
@@ -689,7 +689,7 @@ Partial Public Class J07033F画
                 ErrCont = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
 
         ' Same steps. Group separators come from the current culture for both Format and Parse, so
@@ -702,7 +702,7 @@ Partial Public Class J07033F画
                 ErrCont = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
 
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
@@ -713,7 +713,7 @@ Partial Public Class J07033F画
                 ErrCont = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
 
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
@@ -724,7 +724,7 @@ Partial Public Class J07033F画
                 ErrCont = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
 
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
@@ -735,7 +735,7 @@ Partial Public Class J07033F画
                 ErrCont = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
 
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
@@ -746,7 +746,7 @@ Partial Public Class J07033F画
                 ErrCont = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
 
         ' Same steps. Each box is checked by itself, and no total or cross-box rule is applied
@@ -759,7 +759,7 @@ Partial Public Class J07033F画
                 ErrCont = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
 
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
@@ -770,7 +770,7 @@ Partial Public Class J07033F画
                 ErrCont = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
 
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
@@ -781,7 +781,7 @@ Partial Public Class J07033F画
                 ErrCont = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
 
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
@@ -792,7 +792,7 @@ Partial Public Class J07033F画
                 ErrCont = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
 
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
@@ -803,7 +803,7 @@ Partial Public Class J07033F画
                 ErrCont = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
 
         ' Same steps as the groups before.
@@ -815,7 +815,7 @@ Partial Public Class J07033F画
                 ErrCont = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
 
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
@@ -826,7 +826,7 @@ Partial Public Class J07033F画
                 ErrCont = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
 
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
@@ -837,7 +837,7 @@ Partial Public Class J07033F画
                 ErrCont = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
 
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
@@ -848,7 +848,7 @@ Partial Public Class J07033F画
                 ErrCont = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
 
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
@@ -859,7 +859,7 @@ Partial Public Class J07033F画
                 ErrCont = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
 
         ' Same steps. "0" is written back as "0" because of the "##0" tail of the pattern.
@@ -871,7 +871,7 @@ Partial Public Class J07033F画
                 ErrCont = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
 
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
@@ -882,7 +882,7 @@ Partial Public Class J07033F画
                 ErrCont = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
 
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
@@ -893,7 +893,7 @@ Partial Public Class J07033F画
                 ErrCont = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
 
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
@@ -904,7 +904,7 @@ Partial Public Class J07033F画
                 ErrCont = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
 
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
@@ -915,7 +915,7 @@ Partial Public Class J07033F画
                 ErrCont = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
 
         ' Same steps as the groups before.
@@ -927,7 +927,7 @@ Partial Public Class J07033F画
                 ErrCont = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
 
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
@@ -938,7 +938,7 @@ Partial Public Class J07033F画
                 ErrCont = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
 
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
@@ -949,7 +949,7 @@ Partial Public Class J07033F画
                 ErrCont = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
 
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
@@ -960,7 +960,7 @@ Partial Public Class J07033F画
                 ErrCont = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
 
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
@@ -971,7 +971,7 @@ Partial Public Class J07033F画
                 ErrCont = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
 
         ' Same steps. A bad box here gets the focus only if every box above, captioned or not,
@@ -984,7 +984,7 @@ Partial Public Class J07033F画
                 ErrCont = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
 
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
@@ -995,7 +995,7 @@ Partial Public Class J07033F画
                 ErrCont = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
 
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
@@ -1006,7 +1006,7 @@ Partial Public Class J07033F画
                 ErrCont = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
 
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
@@ -1017,7 +1017,7 @@ Partial Public Class J07033F画
                 ErrCont = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
 
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
@@ -1028,7 +1028,7 @@ Partial Public Class J07033F画
                 ErrCont = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
 
         ' Same steps as the groups before.
@@ -1040,7 +1040,7 @@ Partial Public Class J07033F画
                 ErrCont = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
 
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
@@ -1051,7 +1051,7 @@ Partial Public Class J07033F画
                 ErrCont = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
 
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
@@ -1062,7 +1062,7 @@ Partial Public Class J07033F画
                 ErrCont = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
 
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
@@ -1073,7 +1073,7 @@ Partial Public Class J07033F画
                 ErrCont = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
 
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
@@ -1084,7 +1084,7 @@ Partial Public Class J07033F画
                 ErrCont = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
 
         ' Same steps as the groups before.
@@ -1096,7 +1096,7 @@ Partial Public Class J07033F画
                 ErrCont = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
 
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
@@ -1107,7 +1107,7 @@ Partial Public Class J07033F画
                 ErrCont = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
 
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
@@ -1118,7 +1118,7 @@ Partial Public Class J07033F画
                 ErrCont = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
 
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
@@ -1129,7 +1129,7 @@ Partial Public Class J07033F画
                 ErrCont = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
 
         ' Each group from here on checks four boxes instead of five. The steps for each box are
@@ -1142,7 +1142,7 @@ Partial Public Class J07033F画
                 ErrCont = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
 
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
@@ -1153,7 +1153,7 @@ Partial Public Class J07033F画
                 ErrCont = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
 
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
@@ -1164,7 +1164,7 @@ Partial Public Class J07033F画
                 ErrCont = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
 
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
@@ -1175,7 +1175,7 @@ Partial Public Class J07033F画
                 ErrCont = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
 
         ' Same four-box steps as the group before.
@@ -1187,7 +1187,7 @@ Partial Public Class J07033F画
                 ErrCont = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
 
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
@@ -1198,7 +1198,7 @@ Partial Public Class J07033F画
                 ErrCont = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
 
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
@@ -1209,7 +1209,7 @@ Partial Public Class J07033F画
                 ErrCont = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
 
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
@@ -1220,7 +1220,7 @@ Partial Public Class J07033F画
                 ErrCont = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
 
         ' Same four-box steps.
@@ -1232,7 +1232,7 @@ Partial Public Class J07033F画
                 ErrCont = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
 
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
@@ -1243,7 +1243,7 @@ Partial Public Class J07033F画
                 ErrCont = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
 
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
@@ -1254,7 +1254,7 @@ Partial Public Class J07033F画
                 ErrCont = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
 
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
@@ -1265,7 +1265,7 @@ Partial Public Class J07033F画
                 ErrCont = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
 
         ' Same four-box steps.
@@ -1277,7 +1277,7 @@ Partial Public Class J07033F画
                 ErrCont = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
 
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
@@ -1288,7 +1288,7 @@ Partial Public Class J07033F画
                 ErrCont = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
 
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
@@ -1299,7 +1299,7 @@ Partial Public Class J07033F画
                 ErrCont = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
 
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
@@ -1310,7 +1310,7 @@ Partial Public Class J07033F画
                 ErrCont = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
 
         ' Same four-box steps.
@@ -1322,7 +1322,7 @@ Partial Public Class J07033F画
                 ErrCont = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
 
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
@@ -1333,7 +1333,7 @@ Partial Public Class J07033F画
                 ErrCont = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
 
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
@@ -1344,7 +1344,7 @@ Partial Public Class J07033F画
                 ErrCont = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
 
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
@@ -1355,7 +1355,7 @@ Partial Public Class J07033F画
                 ErrCont = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
 
         ' Same four-box steps.
@@ -1367,7 +1367,7 @@ Partial Public Class J07033F画
                 ErrCont = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
 
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
@@ -1378,7 +1378,7 @@ Partial Public Class J07033F画
                 ErrCont = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
 
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
@@ -1389,7 +1389,7 @@ Partial Public Class J07033F画
                 ErrCont = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
 
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
@@ -1400,7 +1400,7 @@ Partial Public Class J07033F画
                 ErrCont = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
 
         ' Same four-box steps.
@@ -1412,7 +1412,7 @@ Partial Public Class J07033F画
                 ErrCont = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
 
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
@@ -1423,7 +1423,7 @@ Partial Public Class J07033F画
                 ErrCont = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
 
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
@@ -1434,7 +1434,7 @@ Partial Public Class J07033F画
                 ErrCont = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
 
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
@@ -1445,7 +1445,7 @@ Partial Public Class J07033F画
                 ErrCont = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
 
         ' Same four-box steps.
@@ -1457,7 +1457,7 @@ Partial Public Class J07033F画
                 ErrCont = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
 
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
@@ -1468,7 +1468,7 @@ Partial Public Class J07033F画
                 ErrCont = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
 
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
@@ -1479,7 +1479,7 @@ Partial Public Class J07033F画
                 ErrCont = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
 
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
@@ -1490,7 +1490,7 @@ Partial Public Class J07033F画
                 ErrCont = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
 
         ' Same four-box steps.
@@ -1502,7 +1502,7 @@ Partial Public Class J07033F画
                 ErrCont = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
 
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
@@ -1513,7 +1513,7 @@ Partial Public Class J07033F画
                 ErrCont = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
 
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
@@ -1524,7 +1524,7 @@ Partial Public Class J07033F画
                 ErrCont = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
 
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
@@ -1535,7 +1535,7 @@ Partial Public Class J07033F画
                 ErrCont = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
 
         ' Same four-box steps.
@@ -1547,7 +1547,7 @@ Partial Public Class J07033F画
                 ErrCont = J001129
             End If
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
 
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
@@ -1558,7 +1558,7 @@ Partial Public Class J07033F画
                 ErrCont = J001229
             End If
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
 
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
@@ -1569,7 +1569,7 @@ Partial Public Class J07033F画
                 ErrCont = J001429
             End If
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
 
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
@@ -1580,7 +1580,7 @@ Partial Public Class J07033F画
                 ErrCont = J001529
             End If
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
 
         ' Same four-box steps.
@@ -1592,7 +1592,7 @@ Partial Public Class J07033F画
                 ErrCont = J001130
             End If
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
 
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
@@ -1603,7 +1603,7 @@ Partial Public Class J07033F画
                 ErrCont = J001230
             End If
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
 
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
@@ -1614,7 +1614,7 @@ Partial Public Class J07033F画
                 ErrCont = J001430
             End If
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
 
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
@@ -1625,7 +1625,7 @@ Partial Public Class J07033F画
                 ErrCont = J001530
             End If
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
 
         ' Same four-box steps.
@@ -1637,7 +1637,7 @@ Partial Public Class J07033F画
                 ErrCont = J001131
             End If
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
 
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
@@ -1648,7 +1648,7 @@ Partial Public Class J07033F画
                 ErrCont = J001231
             End If
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
 
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
@@ -1659,7 +1659,7 @@ Partial Public Class J07033F画
                 ErrCont = J001431
             End If
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
 
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
@@ -1670,7 +1670,7 @@ Partial Public Class J07033F画
                 ErrCont = J001531
             End If
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
 
         ' Same four-box steps.
@@ -1682,7 +1682,7 @@ Partial Public Class J07033F画
                 ErrCont = J001132
             End If
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
 
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
@@ -1693,7 +1693,7 @@ Partial Public Class J07033F画
                 ErrCont = J001232
             End If
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
 
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
@@ -1704,7 +1704,7 @@ Partial Public Class J07033F画
                 ErrCont = J001432
             End If
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
 
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
@@ -1715,7 +1715,7 @@ Partial Public Class J07033F画
                 ErrCont = J001532
             End If
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
 
         ' Same four-box steps.
@@ -1727,7 +1727,7 @@ Partial Public Class J07033F画
                 ErrCont = J001133
             End If
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
 
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
@@ -1738,7 +1738,7 @@ Partial Public Class J07033F画
                 ErrCont = J001233
             End If
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
 
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
@@ -1749,7 +1749,7 @@ Partial Public Class J07033F画
                 ErrCont = J001433
             End If
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
 
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
@@ -1760,7 +1760,7 @@ Partial Public Class J07033F画
                 ErrCont = J001533
             End If
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
 
         ' Same four-box steps.
@@ -1772,7 +1772,7 @@ Partial Public Class J07033F画
                 ErrCont = J001134
             End If
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
 
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
@@ -1783,7 +1783,7 @@ Partial Public Class J07033F画
                 ErrCont = J001234
             End If
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
 
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
@@ -1794,7 +1794,7 @@ Partial Public Class J07033F画
                 ErrCont = J001434
             End If
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
 
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
@@ -1805,7 +1805,7 @@ Partial Public Class J07033F画
                 ErrCont = J001534
             End If
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
 
         ' Same four-box steps.
@@ -1817,7 +1817,7 @@ Partial Public Class J07033F画
                 ErrCont = J001135
             End If
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
 
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
@@ -1828,7 +1828,7 @@ Partial Public Class J07033F画
                 ErrCont = J001235
             End If
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
 
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
@@ -1839,7 +1839,7 @@ Partial Public Class J07033F画
                 ErrCont = J001435
             End If
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
 
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
@@ -1850,7 +1850,7 @@ Partial Public Class J07033F画
                 ErrCont = J001535
             End If
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
 
         ' Last group. Any box here gets the focus only when every box checked before it passed.
@@ -1862,7 +1862,7 @@ Partial Public Class J07033F画
                 ErrCont = J001136
             End If
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
 
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
@@ -1873,7 +1873,7 @@ Partial Public Class J07033F画
                 ErrCont = J001236
             End If
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
 
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
@@ -1884,7 +1884,7 @@ Partial Public Class J07033F画
                 ErrCont = J001436
             End If
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
 
         ' Final box checked. If it is the only failure, it receives the focus.
@@ -1896,7 +1896,7 @@ Partial Public Class J07033F画
                 ErrCont = J001536
             End If
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
 
         '   戻り値とエラー個所処理

@@ -38,7 +38,7 @@ Partial Public Class J07034F画
             ' digit. For example, 1234567 becomes "1,234,567", 0.4 becomes "0" and -5000 becomes
             ' "-5,000". Values wider than the pattern are not cut off, so 12345678901234 becomes
             ' "12,345,678,901,234".
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
 
         ' Every block below repeats the same three steps (narrow, test, then zero or reformat);
@@ -55,7 +55,7 @@ Partial Public Class J07034F画
         Else
             ' Both Decimal.Parse and the format string use the current culture, so the group
             ' separator that is accepted on input matches the one written back.
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
 
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow, 0)
@@ -64,7 +64,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001401
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
 
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow, 0)
@@ -73,7 +73,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001501
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
 
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow, 0)
@@ -82,7 +82,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001601
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
 
         '***** No1 *****
@@ -95,7 +95,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001102
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
 
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow, 0)
@@ -104,7 +104,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001202
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
 
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow, 0)
@@ -113,7 +113,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001402
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
 
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow, 0)
@@ -122,7 +122,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001502
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
 
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow, 0)
@@ -131,7 +131,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001602
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
 
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow, 0)
@@ -140,7 +140,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001103
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
 
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow, 0)
@@ -149,7 +149,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001203
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
 
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow, 0)
@@ -158,7 +158,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001403
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
 
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow, 0)
@@ -167,7 +167,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001503
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
 
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow, 0)
@@ -176,7 +176,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001603
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
 
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow, 0)
@@ -185,7 +185,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001104
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
 
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow, 0)
@@ -194,7 +194,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001204
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
 
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow, 0)
@@ -203,7 +203,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001404
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
 
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow, 0)
@@ -212,7 +212,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001504
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
 
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow, 0)
@@ -221,7 +221,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001604
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
 
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow, 0)
@@ -230,7 +230,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001105
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
 
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow, 0)
@@ -239,7 +239,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001205
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
 
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow, 0)
@@ -248,7 +248,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001405
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
 
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow, 0)
@@ -257,7 +257,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001505
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
 
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow, 0)
@@ -266,7 +266,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001605
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
 
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow, 0)
@@ -275,7 +275,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001106
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
 
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow, 0)
@@ -284,7 +284,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001206
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
 
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow, 0)
@@ -293,7 +293,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001406
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
 
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow, 0)
@@ -302,7 +302,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001506
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
 
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow, 0)
@@ -311,7 +311,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001606
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
 
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow, 0)
@@ -320,7 +320,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001107
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
 
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow, 0)
@@ -329,7 +329,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001207
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
 
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow, 0)
@@ -338,7 +338,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001407
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
 
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow, 0)
@@ -347,7 +347,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001507
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
 
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow, 0)
@@ -356,7 +356,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001607
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
 
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow, 0)
@@ -365,7 +365,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001108
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
 
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow, 0)
@@ -374,7 +374,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001208
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
 
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow, 0)
@@ -383,7 +383,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001408
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
 
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow, 0)
@@ -392,7 +392,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001508
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
 
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow, 0)
@@ -401,7 +401,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001608
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
 
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow, 0)
@@ -410,7 +410,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001109
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
 
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow, 0)
@@ -419,7 +419,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001209
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
 
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow, 0)
@@ -428,7 +428,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001409
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
 
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow, 0)
@@ -437,7 +437,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001509
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
 
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow, 0)
@@ -446,7 +446,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001609
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
 
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow, 0)
@@ -455,7 +455,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001110
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
 
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow, 0)
@@ -464,7 +464,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001210
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
 
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow, 0)
@@ -473,7 +473,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001410
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
 
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow, 0)
@@ -482,7 +482,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001510
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
 
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow, 0)
@@ -491,7 +491,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001610
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
 
         '***** No2 *****
@@ -502,7 +502,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001111
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
 
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow, 0)
@@ -511,7 +511,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001211
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
 
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow, 0)
@@ -520,7 +520,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001411
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
 
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow, 0)
@@ -529,7 +529,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001511
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
 
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow, 0)
@@ -538,7 +538,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001611
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
 
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow, 0)
@@ -547,7 +547,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001112
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
 
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow, 0)
@@ -556,7 +556,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001212
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
 
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow, 0)
@@ -565,7 +565,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001412
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
 
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow, 0)
@@ -574,7 +574,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001512
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
 
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow, 0)
@@ -583,7 +583,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001612
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
 
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow, 0)
@@ -592,7 +592,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001113
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
 
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow, 0)
@@ -601,7 +601,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001213
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
 
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow, 0)
@@ -610,7 +610,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001413
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
 
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow, 0)
@@ -619,7 +619,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001513
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
 
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow, 0)
@@ -628,7 +628,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001613
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
 
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow, 0)
@@ -637,7 +637,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001114
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
 
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow, 0)
@@ -646,7 +646,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001214
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
 
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow, 0)
@@ -655,7 +655,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001414
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
 
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow, 0)
@@ -664,7 +664,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001514
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
 
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow, 0)
@@ -673,7 +673,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001614
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
 
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow, 0)
@@ -682,7 +682,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001115
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
 
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow, 0)
@@ -691,7 +691,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001215
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
 
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow, 0)
@@ -700,7 +700,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001415
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
 
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow, 0)
@@ -709,7 +709,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001515
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
 
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow, 0)
@@ -718,7 +718,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001615
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
 
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow, 0)
@@ -727,7 +727,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001116
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
 
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow, 0)
@@ -736,7 +736,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001216
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
 
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow, 0)
@@ -745,7 +745,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001416
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
 
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow, 0)
@@ -754,7 +754,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001516
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
 
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow, 0)
@@ -763,7 +763,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001616
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
 
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow, 0)
@@ -772,7 +772,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001117
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
 
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow, 0)
@@ -781,7 +781,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001217
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
 
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow, 0)
@@ -790,7 +790,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001417
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
 
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow, 0)
@@ -799,7 +799,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001517
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
 
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow, 0)
@@ -808,7 +808,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001617
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
 
         '***** No3 *****
@@ -820,7 +820,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001118
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
 
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow, 0)
@@ -829,7 +829,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001218
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
 
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow, 0)
@@ -838,7 +838,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001418
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
 
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow, 0)
@@ -847,7 +847,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001518
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
 
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow, 0)
@@ -856,7 +856,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001618
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
 
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow, 0)
@@ -865,7 +865,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001119
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
 
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow, 0)
@@ -874,7 +874,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001219
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
 
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow, 0)
@@ -883,7 +883,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001419
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
 
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow, 0)
@@ -892,7 +892,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001519
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
 
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow, 0)
@@ -901,7 +901,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001120
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
 
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow, 0)
@@ -910,7 +910,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001220
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
 
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow, 0)
@@ -919,7 +919,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001420
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
 
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow, 0)
@@ -928,7 +928,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001520
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
 
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow, 0)
@@ -937,7 +937,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001121
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
 
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow, 0)
@@ -946,7 +946,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001221
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
 
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow, 0)
@@ -955,7 +955,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001421
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
 
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow, 0)
@@ -964,7 +964,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001521
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
 
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow, 0)
@@ -973,7 +973,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001122
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
 
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow, 0)
@@ -982,7 +982,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001222
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
 
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow, 0)
@@ -991,7 +991,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001422
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
 
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow, 0)
@@ -1000,7 +1000,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001522
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
 
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow, 0)
@@ -1009,7 +1009,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001123
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
 
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow, 0)
@@ -1018,7 +1018,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001223
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
 
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow, 0)
@@ -1027,7 +1027,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001423
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
 
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow, 0)
@@ -1036,7 +1036,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001523
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
 
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow, 0)
@@ -1045,7 +1045,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001124
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
 
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow, 0)
@@ -1054,7 +1054,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001224
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
 
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow, 0)
@@ -1063,7 +1063,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001424
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
 
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow, 0)
@@ -1072,7 +1072,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001524
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
 
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow, 0)
@@ -1081,7 +1081,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001125
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
 
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow, 0)
@@ -1090,7 +1090,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001225
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
 
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow, 0)
@@ -1099,7 +1099,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001425
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
 
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow, 0)
@@ -1108,7 +1108,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001525
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
 
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow, 0)
@@ -1117,7 +1117,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001126
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
 
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow, 0)
@@ -1126,7 +1126,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001226
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
 
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow, 0)
@@ -1135,7 +1135,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001426
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
 
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow, 0)
@@ -1144,7 +1144,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001526
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
 
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow, 0)
@@ -1153,7 +1153,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001127
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
 
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow, 0)
@@ -1162,7 +1162,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001227
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
 
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow, 0)
@@ -1171,7 +1171,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001427
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
 
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow, 0)
@@ -1180,7 +1180,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001527
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
 
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow, 0)
@@ -1189,7 +1189,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001128
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
 
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow, 0)
@@ -1198,7 +1198,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001228
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
 
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow, 0)
@@ -1207,7 +1207,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001428
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
 
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow, 0)
@@ -1216,7 +1216,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001528
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
 
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow, 0)
@@ -1225,7 +1225,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001129
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
 
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow, 0)
@@ -1234,7 +1234,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001229
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
 
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow, 0)
@@ -1243,7 +1243,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001429
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
 
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow, 0)
@@ -1252,7 +1252,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001529
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
 
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow, 0)
@@ -1261,7 +1261,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001130
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
 
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow, 0)
@@ -1270,7 +1270,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001230
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
 
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow, 0)
@@ -1279,7 +1279,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001430
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
 
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow, 0)
@@ -1288,7 +1288,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001530
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
 
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow, 0)
@@ -1297,7 +1297,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001131
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
 
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow, 0)
@@ -1306,7 +1306,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001231
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
 
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow, 0)
@@ -1315,7 +1315,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001431
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
 
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow, 0)
@@ -1324,7 +1324,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001531
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
 
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow, 0)
@@ -1333,7 +1333,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001132
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
 
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow, 0)
@@ -1342,7 +1342,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001232
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
 
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow, 0)
@@ -1351,7 +1351,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001432
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
 
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow, 0)
@@ -1360,7 +1360,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001532
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
 
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow, 0)
@@ -1369,7 +1369,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001133
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
 
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow, 0)
@@ -1378,7 +1378,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001233
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
 
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow, 0)
@@ -1387,7 +1387,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001433
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
 
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow, 0)
@@ -1396,7 +1396,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001533
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
 
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow, 0)
@@ -1405,7 +1405,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001134
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
 
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow, 0)
@@ -1414,7 +1414,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001234
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
 
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow, 0)
@@ -1423,7 +1423,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001434
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
 
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow, 0)
@@ -1432,7 +1432,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001534
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
 
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow, 0)
@@ -1441,7 +1441,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001135
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
 
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow, 0)
@@ -1450,7 +1450,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001235
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
 
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow, 0)
@@ -1459,7 +1459,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001435
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
 
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow, 0)
@@ -1468,7 +1468,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001535
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
 
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow, 0)
@@ -1477,7 +1477,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001136
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
 
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow, 0)
@@ -1486,7 +1486,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001236
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
 
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow, 0)
@@ -1495,7 +1495,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001436
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
 
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow, 0)
@@ -1504,7 +1504,7 @@ Partial Public Class J07034F画
             '未入力の場合、可否のメッセージを表示します。
             If Bln_Error_Flg = False Then Bln_Error_Flg = True : Ctl_Ng_Focus = J001536
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
 
         ' Every box has already been rewritten by this point. The message therefore appears once

@@ -37,329 +37,329 @@ Partial Public Class J070311画
             ' grouped, so 12345678901234 shows as 12,345,678,901,234. The comma in the pattern
             ' becomes the current culture's group separator, and Decimal.Parse also reads by the
             ' current culture.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0012.Text) Then
             J0012.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0012
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0015.Text) Then
             J0015.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0015
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0016.Text) Then
             J0016.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0016
         Else
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0017.Text) Then
             J0017.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0017
         Else
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0031.Text) Then
             J0031.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0031
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0032.Text) Then
             J0032.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0032
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0035.Text) Then
             J0035.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0035
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0036.Text) Then
             J0036.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0036
         Else
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0037.Text) Then
             J0037.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0037
         Else
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0051.Text) Then
             J0051.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0051
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0052.Text) Then
             J0052.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0052
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0055.Text) Then
             J0055.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0055
         Else
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0056.Text) Then
             J0056.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0056
         Else
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0057.Text) Then
             J0057.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0057
         Else
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0071.Text) Then
             J0071.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0071
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0072.Text) Then
             J0072.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0072
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0075.Text) Then
             J0075.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0075
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0076.Text) Then
             J0076.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0076
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0091.Text) Then
             J0091.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0091
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0092.Text) Then
             J0092.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0092
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0095.Text) Then
             J0095.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0095
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0096.Text) Then
             J0096.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0096
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0111.Text) Then
             J0111.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0111
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0112.Text) Then
             J0112.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0112
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0115.Text) Then
             J0115.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0115
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0116.Text) Then
             J0116.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0116
         Else
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0131.Text) Then
             J0131.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0131
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0132.Text) Then
             J0132.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0132
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0135.Text) Then
             J0135.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0135
         Else
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0136.Text) Then
             J0136.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0136
         Else
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0137.Text) Then
             J0137.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0137
         Else
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0141.Text) Then
             J0141.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0141
         Else
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0142.Text) Then
             J0142.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0142
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0145.Text) Then
             J0145.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0145
         Else
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0146.Text) Then
             J0146.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0146
         Else
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0147.Text) Then
             J0147.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0147
         Else
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0161.Text) Then
             J0161.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0161
         Else
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0162.Text) Then
             J0162.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0162
         Else
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0165.Text) Then
             J0165.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0165
         Else
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0166.Text) Then
             J0166.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0166
         Else
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0167.Text) Then
             J0167.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0167
         Else
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0171.Text) Then
             J0171.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0171
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0172.Text) Then
             J0172.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0172
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0175.Text) Then
             J0175.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0175
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0176.Text) Then
             J0176.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0176
         Else
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0177.Text) Then
             J0177.Text = CStr(0)
             If flg = False Then flg = True : ctlMsg = J0177
         Else
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text))
         End If
         ' Reached only after every field has been processed, so all invalid boxes already show 0
         ' when the message appears.

@@ -44,7 +44,7 @@ Partial Public Class J07036画
             ' "-5000" becomes "-5,000". The final 0 placeholder makes zero show as "0" instead of
             ' an empty box. Both parsing and formatting follow the current thread culture's
             ' separators.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text)) 'カンマ編集
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text)) 'カンマ編集
         End If
 
         ' Each block from here on repeats the J0011 pattern: narrow, test, then either reset to 0
@@ -59,7 +59,7 @@ Partial Public Class J07036画
                 ErrFocus = J0012
             End If
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text)) 'カンマ編集
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text)) 'カンマ編集
         End If
 
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow) '半角変換
@@ -71,7 +71,7 @@ Partial Public Class J07036画
                 ErrFocus = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text)) 'カンマ編集
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text)) 'カンマ編集
         End If
 
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow) '半角変換
@@ -83,7 +83,7 @@ Partial Public Class J07036画
                 ErrFocus = J0016
             End If
         Else
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text)) 'カンマ編集
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text)) 'カンマ編集
         End If
 
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow) '半角変換
@@ -95,7 +95,7 @@ Partial Public Class J07036画
                 ErrFocus = J0017
             End If
         Else
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text)) 'カンマ編集
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text)) 'カンマ編集
         End If
 
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow) '半角変換
@@ -107,7 +107,7 @@ Partial Public Class J07036画
                 ErrFocus = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text)) 'カンマ編集
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text)) 'カンマ編集
         End If
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow) '半角変換
@@ -119,7 +119,7 @@ Partial Public Class J07036画
                 ErrFocus = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text)) 'カンマ編集
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text)) 'カンマ編集
         End If
 
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow) '半角変換
@@ -131,7 +131,7 @@ Partial Public Class J07036画
                 ErrFocus = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text)) 'カンマ編集
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text)) 'カンマ編集
         End If
 
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow) '半角変換
@@ -143,7 +143,7 @@ Partial Public Class J07036画
                 ErrFocus = J0036
             End If
         Else
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text)) 'カンマ編集
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text)) 'カンマ編集
         End If
 
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow) '半角変換
@@ -155,7 +155,7 @@ Partial Public Class J07036画
                 ErrFocus = J0037
             End If
         Else
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text)) 'カンマ編集
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text)) 'カンマ編集
         End If
 
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow) '半角変換
@@ -167,7 +167,7 @@ Partial Public Class J07036画
                 ErrFocus = J0051
             End If
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text)) 'カンマ編集
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text)) 'カンマ編集
         End If
 
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow) '半角変換
@@ -179,7 +179,7 @@ Partial Public Class J07036画
                 ErrFocus = J0052
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text)) 'カンマ編集
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text)) 'カンマ編集
         End If
 
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow) '半角変換
@@ -191,7 +191,7 @@ Partial Public Class J07036画
                 ErrFocus = J0055
             End If
         Else
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text)) 'カンマ編集
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text)) 'カンマ編集
         End If
 
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow) '半角変換
@@ -203,7 +203,7 @@ Partial Public Class J07036画
                 ErrFocus = J0056
             End If
         Else
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text)) 'カンマ編集
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text)) 'カンマ編集
         End If
 
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow) '半角変換
@@ -215,7 +215,7 @@ Partial Public Class J07036画
                 ErrFocus = J0057
             End If
         Else
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text)) 'カンマ編集
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text)) 'カンマ編集
         End If
 
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow) '半角変換
@@ -227,7 +227,7 @@ Partial Public Class J07036画
                 ErrFocus = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text)) 'カンマ編集
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text)) 'カンマ編集
         End If
 
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow) '半角変換
@@ -239,7 +239,7 @@ Partial Public Class J07036画
                 ErrFocus = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text)) 'カンマ編集
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text)) 'カンマ編集
         End If
 
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow) '半角変換
@@ -251,7 +251,7 @@ Partial Public Class J07036画
                 ErrFocus = J0075
             End If
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text)) 'カンマ編集
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text)) 'カンマ編集
         End If
 
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow) '半角変換
@@ -263,7 +263,7 @@ Partial Public Class J07036画
                 ErrFocus = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text)) 'カンマ編集
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text)) 'カンマ編集
         End If
 
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow) '半角変換
@@ -275,7 +275,7 @@ Partial Public Class J07036画
                 ErrFocus = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text)) 'カンマ編集
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text)) 'カンマ編集
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow) '半角変換
@@ -287,7 +287,7 @@ Partial Public Class J07036画
                 ErrFocus = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text)) 'カンマ編集
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text)) 'カンマ編集
         End If
 
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow) '半角変換
@@ -299,7 +299,7 @@ Partial Public Class J07036画
                 ErrFocus = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text)) 'カンマ編集
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text)) 'カンマ編集
         End If
 
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow) '半角変換
@@ -311,7 +311,7 @@ Partial Public Class J07036画
                 ErrFocus = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text)) 'カンマ編集
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text)) 'カンマ編集
         End If
 
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow) '半角変換
@@ -323,7 +323,7 @@ Partial Public Class J07036画
                 ErrFocus = J0111
             End If
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text)) 'カンマ編集
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text)) 'カンマ編集
         End If
 
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow) '半角変換
@@ -335,7 +335,7 @@ Partial Public Class J07036画
                 ErrFocus = J0112
             End If
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text)) 'カンマ編集
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text)) 'カンマ編集
         End If
 
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow) '半角変換
@@ -347,7 +347,7 @@ Partial Public Class J07036画
                 ErrFocus = J0115
             End If
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text)) 'カンマ編集
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text)) 'カンマ編集
         End If
 
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow) '半角変換
@@ -359,7 +359,7 @@ Partial Public Class J07036画
                 ErrFocus = J0116
             End If
         Else
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text)) 'カンマ編集
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text)) 'カンマ編集
         End If
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow) '半角変換
@@ -371,7 +371,7 @@ Partial Public Class J07036画
                 ErrFocus = J0131
             End If
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text)) 'カンマ編集
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text)) 'カンマ編集
         End If
 
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow) '半角変換
@@ -383,7 +383,7 @@ Partial Public Class J07036画
                 ErrFocus = J0132
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text)) 'カンマ編集
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text)) 'カンマ編集
         End If
 
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow) '半角変換
@@ -395,7 +395,7 @@ Partial Public Class J07036画
                 ErrFocus = J0135
             End If
         Else
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text)) 'カンマ編集
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text)) 'カンマ編集
         End If
 
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow) '半角変換
@@ -407,7 +407,7 @@ Partial Public Class J07036画
                 ErrFocus = J0136
             End If
         Else
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text)) 'カンマ編集
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text)) 'カンマ編集
         End If
 
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow) '半角変換
@@ -419,7 +419,7 @@ Partial Public Class J07036画
                 ErrFocus = J0137
             End If
         Else
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text)) 'カンマ編集
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text)) 'カンマ編集
         End If
 
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow) '半角変換
@@ -431,7 +431,7 @@ Partial Public Class J07036画
                 ErrFocus = J0141
             End If
         Else
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text)) 'カンマ編集
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text)) 'カンマ編集
         End If
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow) '半角変換
@@ -443,7 +443,7 @@ Partial Public Class J07036画
                 ErrFocus = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text)) 'カンマ編集
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text)) 'カンマ編集
         End If
 
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow) '半角変換
@@ -455,7 +455,7 @@ Partial Public Class J07036画
                 ErrFocus = J0145
             End If
         Else
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text)) 'カンマ編集
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text)) 'カンマ編集
         End If
 
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow) '半角変換
@@ -467,7 +467,7 @@ Partial Public Class J07036画
                 ErrFocus = J0146
             End If
         Else
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text)) 'カンマ編集
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text)) 'カンマ編集
         End If
 
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow) '半角変換
@@ -479,7 +479,7 @@ Partial Public Class J07036画
                 ErrFocus = J0147
             End If
         Else
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text)) 'カンマ編集
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text)) 'カンマ編集
         End If
 
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow) '半角変換
@@ -491,7 +491,7 @@ Partial Public Class J07036画
                 ErrFocus = J0161
             End If
         Else
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text)) 'カンマ編集
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text)) 'カンマ編集
         End If
 
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow) '半角変換
@@ -503,7 +503,7 @@ Partial Public Class J07036画
                 ErrFocus = J0162
             End If
         Else
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text)) 'カンマ編集
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text)) 'カンマ編集
         End If
 
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow) '半角変換
@@ -515,7 +515,7 @@ Partial Public Class J07036画
                 ErrFocus = J0165
             End If
         Else
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text)) 'カンマ編集
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text)) 'カンマ編集
         End If
 
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow) '半角変換
@@ -527,7 +527,7 @@ Partial Public Class J07036画
                 ErrFocus = J0166
             End If
         Else
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text)) 'カンマ編集
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text)) 'カンマ編集
         End If
 
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow) '半角変換
@@ -539,7 +539,7 @@ Partial Public Class J07036画
                 ErrFocus = J0167
             End If
         Else
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text)) 'カンマ編集
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text)) 'カンマ編集
         End If
 
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow) '半角変換
@@ -551,7 +551,7 @@ Partial Public Class J07036画
                 ErrFocus = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text)) 'カンマ編集
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text)) 'カンマ編集
         End If
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow) '半角変換
@@ -563,7 +563,7 @@ Partial Public Class J07036画
                 ErrFocus = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text)) 'カンマ編集
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text)) 'カンマ編集
         End If
 
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow) '半角変換
@@ -575,7 +575,7 @@ Partial Public Class J07036画
                 ErrFocus = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text)) 'カンマ編集
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text)) 'カンマ編集
         End If
 
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow) '半角変換
@@ -587,7 +587,7 @@ Partial Public Class J07036画
                 ErrFocus = J0176
             End If
         Else
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text)) 'カンマ編集
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text)) 'カンマ編集
         End If
 
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow) '半角変換
@@ -599,7 +599,7 @@ Partial Public Class J07036画
                 ErrFocus = J0177
             End If
         Else
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text)) 'カンマ編集
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text)) 'カンマ編集
         End If
 
 

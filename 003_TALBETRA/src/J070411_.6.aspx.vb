@@ -46,7 +46,7 @@ Partial Public Class J070411画
             ' placeholders still show every digit, grouped the same way. Decimal.Parse accepts the
             ' group separators written here, so a value already formatted by an earlier check
             ' parses again.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
 
         ' Same steps as J0011. The blocks differ only in the control they use, and that control
@@ -59,7 +59,7 @@ Partial Public Class J070411画
                 errObj = J0012
             End If
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
 
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)          'J0015.Text半角変換
@@ -70,7 +70,7 @@ Partial Public Class J070411画
                 errObj = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
 
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)          'J0016.Text半角変換
@@ -81,7 +81,7 @@ Partial Public Class J070411画
                 errObj = J0016
             End If
         Else
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
 
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)          'J0017.Text半角変換
@@ -92,7 +92,7 @@ Partial Public Class J070411画
                 errObj = J0017
             End If
         Else
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
 
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)          'J0031.Text半角変換
@@ -103,7 +103,7 @@ Partial Public Class J070411画
                 errObj = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)          'J0032.Text半角変換
@@ -114,7 +114,7 @@ Partial Public Class J070411画
                 errObj = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
 
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)          'J0035.Text半角変換
@@ -125,7 +125,7 @@ Partial Public Class J070411画
                 errObj = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
 
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)          'J0036.Text半角変換
@@ -136,7 +136,7 @@ Partial Public Class J070411画
                 errObj = J0036
             End If
         Else
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
 
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)          'J0037.Text半角変換
@@ -147,7 +147,7 @@ Partial Public Class J070411画
                 errObj = J0037
             End If
         Else
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
 
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)          'J0051.Text半角変換
@@ -158,7 +158,7 @@ Partial Public Class J070411画
                 errObj = J0051
             End If
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
 
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)          'J0052.Text半角変換
@@ -169,7 +169,7 @@ Partial Public Class J070411画
                 errObj = J0052
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
 
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)          'J0055.Text半角変換
@@ -180,7 +180,7 @@ Partial Public Class J070411画
                 errObj = J0055
             End If
         Else
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
 
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)          'J0056.Text半角変換
@@ -191,7 +191,7 @@ Partial Public Class J070411画
                 errObj = J0056
             End If
         Else
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
 
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)          'J0057.Text半角変換
@@ -202,7 +202,7 @@ Partial Public Class J070411画
                 errObj = J0057
             End If
         Else
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
 
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)          'J0071.Text半角変換
@@ -213,7 +213,7 @@ Partial Public Class J070411画
                 errObj = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
 
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)          'J0072.Text半角変換
@@ -224,7 +224,7 @@ Partial Public Class J070411画
                 errObj = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
 
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)          'J0075.Text半角変換
@@ -235,7 +235,7 @@ Partial Public Class J070411画
                 errObj = J0075
             End If
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
 
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)          'J0076.Text半角変換
@@ -246,7 +246,7 @@ Partial Public Class J070411画
                 errObj = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
 
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)          'J0091.Text半角変換
@@ -257,7 +257,7 @@ Partial Public Class J070411画
                 errObj = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)          'J0092.Text半角変換
@@ -268,7 +268,7 @@ Partial Public Class J070411画
                 errObj = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
 
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)          'J0095.Text半角変換
@@ -279,7 +279,7 @@ Partial Public Class J070411画
                 errObj = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
 
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)          'J0096.Text半角変換
@@ -290,7 +290,7 @@ Partial Public Class J070411画
                 errObj = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
 
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)          'J0111.Text半角変換
@@ -301,7 +301,7 @@ Partial Public Class J070411画
                 errObj = J0111
             End If
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
 
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)          'J0112.Text半角変換
@@ -312,7 +312,7 @@ Partial Public Class J070411画
                 errObj = J0112
             End If
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
 
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)          'J0115.Text半角変換
@@ -323,7 +323,7 @@ Partial Public Class J070411画
                 errObj = J0115
             End If
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
 
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)          'J0116.Text半角変換
@@ -334,7 +334,7 @@ Partial Public Class J070411画
                 errObj = J0116
             End If
         Else
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)          'J0131.Text半角変換
@@ -345,7 +345,7 @@ Partial Public Class J070411画
                 errObj = J0131
             End If
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
 
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)          'J0132.Text半角変換
@@ -356,7 +356,7 @@ Partial Public Class J070411画
                 errObj = J0132
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
 
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)          'J0135.Text半角変換
@@ -367,7 +367,7 @@ Partial Public Class J070411画
                 errObj = J0135
             End If
         Else
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
 
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)          'J0136.Text半角変換
@@ -378,7 +378,7 @@ Partial Public Class J070411画
                 errObj = J0136
             End If
         Else
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
 
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)          'J0137.Text半角変換
@@ -389,7 +389,7 @@ Partial Public Class J070411画
                 errObj = J0137
             End If
         Else
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
 
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)          'J0141.Text半角変換
@@ -400,7 +400,7 @@ Partial Public Class J070411画
                 errObj = J0141
             End If
         Else
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)          'J0142.Text半角変換
@@ -411,7 +411,7 @@ Partial Public Class J070411画
                 errObj = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
 
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)          'J0145.Text半角変換
@@ -422,7 +422,7 @@ Partial Public Class J070411画
                 errObj = J0145
             End If
         Else
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
 
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)          'J0146.Text半角変換
@@ -433,7 +433,7 @@ Partial Public Class J070411画
                 errObj = J0146
             End If
         Else
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
 
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)          'J0147.Text半角変換
@@ -444,7 +444,7 @@ Partial Public Class J070411画
                 errObj = J0147
             End If
         Else
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
 
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)          'J0161.Text半角変換
@@ -455,7 +455,7 @@ Partial Public Class J070411画
                 errObj = J0161
             End If
         Else
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
 
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)          'J0162.Text半角変換
@@ -466,7 +466,7 @@ Partial Public Class J070411画
                 errObj = J0162
             End If
         Else
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
 
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)          'J0165.Text半角変換
@@ -477,7 +477,7 @@ Partial Public Class J070411画
                 errObj = J0165
             End If
         Else
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
 
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)          'J0166.Text半角変換
@@ -488,7 +488,7 @@ Partial Public Class J070411画
                 errObj = J0166
             End If
         Else
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
 
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)          'J0167.Text半角変換
@@ -499,7 +499,7 @@ Partial Public Class J070411画
                 errObj = J0167
             End If
         Else
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
 
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)          'J0171.Text半角変換
@@ -510,7 +510,7 @@ Partial Public Class J070411画
                 errObj = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)          'J0172.Text半角変換
@@ -521,7 +521,7 @@ Partial Public Class J070411画
                 errObj = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
 
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)          'J0175.Text半角変換
@@ -532,7 +532,7 @@ Partial Public Class J070411画
                 errObj = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
 
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)          'J0176.Text半角変換
@@ -543,7 +543,7 @@ Partial Public Class J070411画
                 errObj = J0176
             End If
         Else
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
 
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)          'J0177.Text半角変換
@@ -554,7 +554,7 @@ Partial Public Class J070411画
                 errObj = J0177
             End If
         Else
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text))
         End If
 
         ' By this point every field has been processed, whether or not any failed. The page

@@ -53,7 +53,7 @@ Partial Public Class J07041F画
             ' prints all its digits, for example 1234567890123 as "1,234,567,890,123". Running the
             ' check again on its own output gives the same text, so repeated postbacks do not
             ' change a valid value.
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
         '全角を半角に変換してチェック
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow)
@@ -68,7 +68,7 @@ Partial Public Class J07041F画
                 cntl = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         '全角を半角に変換してチェック
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
@@ -79,7 +79,7 @@ Partial Public Class J07041F画
                 cntl = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         '全角を半角に変換してチェック
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
@@ -90,7 +90,7 @@ Partial Public Class J07041F画
                 cntl = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         '全角を半角に変換してチェック
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)
@@ -101,7 +101,7 @@ Partial Public Class J07041F画
                 cntl = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
         '全角を半角に変換してチェック
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow)
@@ -115,7 +115,7 @@ Partial Public Class J07041F画
                 cntl = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         '全角を半角に変換してチェック
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
@@ -126,7 +126,7 @@ Partial Public Class J07041F画
                 cntl = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         '全角を半角に変換してチェック
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
@@ -137,7 +137,7 @@ Partial Public Class J07041F画
                 cntl = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         '全角を半角に変換してチェック
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
@@ -148,7 +148,7 @@ Partial Public Class J07041F画
                 cntl = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         '全角を半角に変換してチェック
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
@@ -159,7 +159,7 @@ Partial Public Class J07041F画
                 cntl = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
         '全角を半角に変換してチェック
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)
@@ -173,7 +173,7 @@ Partial Public Class J07041F画
                 cntl = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         '全角を半角に変換してチェック
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
@@ -184,7 +184,7 @@ Partial Public Class J07041F画
                 cntl = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         '全角を半角に変換してチェック
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
@@ -195,7 +195,7 @@ Partial Public Class J07041F画
                 cntl = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         '全角を半角に変換してチェック
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
@@ -206,7 +206,7 @@ Partial Public Class J07041F画
                 cntl = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         '全角を半角に変換してチェック
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
@@ -217,7 +217,7 @@ Partial Public Class J07041F画
                 cntl = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
         '全角を半角に変換してチェック
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
@@ -228,7 +228,7 @@ Partial Public Class J07041F画
                 cntl = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         '全角を半角に変換してチェック
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
@@ -239,7 +239,7 @@ Partial Public Class J07041F画
                 cntl = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         '全角を半角に変換してチェック
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
@@ -250,7 +250,7 @@ Partial Public Class J07041F画
                 cntl = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         '全角を半角に変換してチェック
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
@@ -261,7 +261,7 @@ Partial Public Class J07041F画
                 cntl = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         '全角を半角に変換してチェック
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
@@ -272,7 +272,7 @@ Partial Public Class J07041F画
                 cntl = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
         '全角を半角に変換してチェック
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
@@ -283,7 +283,7 @@ Partial Public Class J07041F画
                 cntl = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         '全角を半角に変換してチェック
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
@@ -294,7 +294,7 @@ Partial Public Class J07041F画
                 cntl = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         '全角を半角に変換してチェック
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
@@ -305,7 +305,7 @@ Partial Public Class J07041F画
                 cntl = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         '全角を半角に変換してチェック
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
@@ -316,7 +316,7 @@ Partial Public Class J07041F画
                 cntl = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         '全角を半角に変換してチェック
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
@@ -327,7 +327,7 @@ Partial Public Class J07041F画
                 cntl = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
         '全角を半角に変換してチェック
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
@@ -338,7 +338,7 @@ Partial Public Class J07041F画
                 cntl = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         '全角を半角に変換してチェック
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
@@ -349,7 +349,7 @@ Partial Public Class J07041F画
                 cntl = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         '全角を半角に変換してチェック
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
@@ -360,7 +360,7 @@ Partial Public Class J07041F画
                 cntl = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         '全角を半角に変換してチェック
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
@@ -371,7 +371,7 @@ Partial Public Class J07041F画
                 cntl = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         '全角を半角に変換してチェック
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
@@ -382,7 +382,7 @@ Partial Public Class J07041F画
                 cntl = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
         '全角を半角に変換してチェック
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
@@ -393,7 +393,7 @@ Partial Public Class J07041F画
                 cntl = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         '全角を半角に変換してチェック
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
@@ -404,7 +404,7 @@ Partial Public Class J07041F画
                 cntl = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         '全角を半角に変換してチェック
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
@@ -415,7 +415,7 @@ Partial Public Class J07041F画
                 cntl = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         '全角を半角に変換してチェック
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
@@ -426,7 +426,7 @@ Partial Public Class J07041F画
                 cntl = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         '全角を半角に変換してチェック
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
@@ -437,7 +437,7 @@ Partial Public Class J07041F画
                 cntl = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
         '全角を半角に変換してチェック
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
@@ -448,7 +448,7 @@ Partial Public Class J07041F画
                 cntl = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         '全角を半角に変換してチェック
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
@@ -459,7 +459,7 @@ Partial Public Class J07041F画
                 cntl = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         '全角を半角に変換してチェック
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
@@ -470,7 +470,7 @@ Partial Public Class J07041F画
                 cntl = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         '全角を半角に変換してチェック
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
@@ -481,7 +481,7 @@ Partial Public Class J07041F画
                 cntl = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         '全角を半角に変換してチェック
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
@@ -492,7 +492,7 @@ Partial Public Class J07041F画
                 cntl = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
         '全角を半角に変換してチェック
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)
@@ -503,7 +503,7 @@ Partial Public Class J07041F画
                 cntl = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         '全角を半角に変換してチェック
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
@@ -514,7 +514,7 @@ Partial Public Class J07041F画
                 cntl = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         '全角を半角に変換してチェック
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
@@ -525,7 +525,7 @@ Partial Public Class J07041F画
                 cntl = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         '全角を半角に変換してチェック
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
@@ -536,7 +536,7 @@ Partial Public Class J07041F画
                 cntl = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         '全角を半角に変換してチェック
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
@@ -547,7 +547,7 @@ Partial Public Class J07041F画
                 cntl = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
         '全角を半角に変換してチェック
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)
@@ -558,7 +558,7 @@ Partial Public Class J07041F画
                 cntl = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         '全角を半角に変換してチェック
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
@@ -569,7 +569,7 @@ Partial Public Class J07041F画
                 cntl = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         '全角を半角に変換してチェック
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
@@ -580,7 +580,7 @@ Partial Public Class J07041F画
                 cntl = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         '全角を半角に変換してチェック
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
@@ -591,7 +591,7 @@ Partial Public Class J07041F画
                 cntl = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         '全角を半角に変換してチェック
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
@@ -602,7 +602,7 @@ Partial Public Class J07041F画
                 cntl = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
         '全角を半角に変換してチェック
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)
@@ -613,7 +613,7 @@ Partial Public Class J07041F画
                 cntl = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         '全角を半角に変換してチェック
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
@@ -624,7 +624,7 @@ Partial Public Class J07041F画
                 cntl = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         '全角を半角に変換してチェック
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
@@ -635,7 +635,7 @@ Partial Public Class J07041F画
                 cntl = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         '全角を半角に変換してチェック
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
@@ -646,7 +646,7 @@ Partial Public Class J07041F画
                 cntl = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         '全角を半角に変換してチェック
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
@@ -657,7 +657,7 @@ Partial Public Class J07041F画
                 cntl = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
         '全角を半角に変換してチェック
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
@@ -668,7 +668,7 @@ Partial Public Class J07041F画
                 cntl = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         '全角を半角に変換してチェック
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
@@ -679,7 +679,7 @@ Partial Public Class J07041F画
                 cntl = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         '全角を半角に変換してチェック
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
@@ -690,7 +690,7 @@ Partial Public Class J07041F画
                 cntl = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         '全角を半角に変換してチェック
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
@@ -701,7 +701,7 @@ Partial Public Class J07041F画
                 cntl = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         '全角を半角に変換してチェック
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
@@ -712,7 +712,7 @@ Partial Public Class J07041F画
                 cntl = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
         '全角を半角に変換してチェック
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)
@@ -723,7 +723,7 @@ Partial Public Class J07041F画
                 cntl = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         '全角を半角に変換してチェック
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
@@ -734,7 +734,7 @@ Partial Public Class J07041F画
                 cntl = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         '全角を半角に変換してチェック
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
@@ -745,7 +745,7 @@ Partial Public Class J07041F画
                 cntl = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         '全角を半角に変換してチェック
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
@@ -756,7 +756,7 @@ Partial Public Class J07041F画
                 cntl = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         '全角を半角に変換してチェック
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
@@ -767,7 +767,7 @@ Partial Public Class J07041F画
                 cntl = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
         '全角を半角に変換してチェック
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)
@@ -778,7 +778,7 @@ Partial Public Class J07041F画
                 cntl = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         '全角を半角に変換してチェック
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
@@ -789,7 +789,7 @@ Partial Public Class J07041F画
                 cntl = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         '全角を半角に変換してチェック
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
@@ -800,7 +800,7 @@ Partial Public Class J07041F画
                 cntl = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         '全角を半角に変換してチェック
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
@@ -811,7 +811,7 @@ Partial Public Class J07041F画
                 cntl = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         '全角を半角に変換してチェック
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
@@ -822,7 +822,7 @@ Partial Public Class J07041F画
                 cntl = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
         '全角を半角に変換してチェック
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)
@@ -833,7 +833,7 @@ Partial Public Class J07041F画
                 cntl = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         '全角を半角に変換してチェック
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
@@ -844,7 +844,7 @@ Partial Public Class J07041F画
                 cntl = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         '全角を半角に変換してチェック
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
@@ -855,7 +855,7 @@ Partial Public Class J07041F画
                 cntl = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         '全角を半角に変換してチェック
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
@@ -866,7 +866,7 @@ Partial Public Class J07041F画
                 cntl = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         '全角を半角に変換してチェック
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
@@ -877,7 +877,7 @@ Partial Public Class J07041F画
                 cntl = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
         '全角を半角に変換してチェック
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)
@@ -888,7 +888,7 @@ Partial Public Class J07041F画
                 cntl = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         '全角を半角に変換してチェック
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
@@ -899,7 +899,7 @@ Partial Public Class J07041F画
                 cntl = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         '全角を半角に変換してチェック
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
@@ -910,7 +910,7 @@ Partial Public Class J07041F画
                 cntl = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         '全角を半角に変換してチェック
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
@@ -921,7 +921,7 @@ Partial Public Class J07041F画
                 cntl = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         '全角を半角に変換してチェック
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
@@ -932,7 +932,7 @@ Partial Public Class J07041F画
                 cntl = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
         '全角を半角に変換してチェック
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)
@@ -943,7 +943,7 @@ Partial Public Class J07041F画
                 cntl = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         '全角を半角に変換してチェック
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
@@ -954,7 +954,7 @@ Partial Public Class J07041F画
                 cntl = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         '全角を半角に変換してチェック
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
@@ -965,7 +965,7 @@ Partial Public Class J07041F画
                 cntl = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         '全角を半角に変換してチェック
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
@@ -976,7 +976,7 @@ Partial Public Class J07041F画
                 cntl = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         '全角を半角に変換してチェック
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
@@ -987,7 +987,7 @@ Partial Public Class J07041F画
                 cntl = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
         '全角を半角に変換してチェック
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)
@@ -998,7 +998,7 @@ Partial Public Class J07041F画
                 cntl = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         '全角を半角に変換してチェック
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
@@ -1009,7 +1009,7 @@ Partial Public Class J07041F画
                 cntl = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         '全角を半角に変換してチェック
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
@@ -1020,7 +1020,7 @@ Partial Public Class J07041F画
                 cntl = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         '全角を半角に変換してチェック
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
@@ -1031,7 +1031,7 @@ Partial Public Class J07041F画
                 cntl = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         '全角を半角に変換してチェック
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
@@ -1044,7 +1044,7 @@ Partial Public Class J07041F画
                 cntl = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
         '全角を半角に変換してチェック
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow)
@@ -1058,7 +1058,7 @@ Partial Public Class J07041F画
                 cntl = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         '全角を半角に変換してチェック
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
@@ -1069,7 +1069,7 @@ Partial Public Class J07041F画
                 cntl = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         '全角を半角に変換してチェック
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
@@ -1080,7 +1080,7 @@ Partial Public Class J07041F画
                 cntl = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         '全角を半角に変換してチェック
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
@@ -1091,7 +1091,7 @@ Partial Public Class J07041F画
                 cntl = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
         '全角を半角に変換してチェック
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow)
@@ -1104,7 +1104,7 @@ Partial Public Class J07041F画
                 cntl = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         '全角を半角に変換してチェック
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
@@ -1115,7 +1115,7 @@ Partial Public Class J07041F画
                 cntl = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         '全角を半角に変換してチェック
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
@@ -1126,7 +1126,7 @@ Partial Public Class J07041F画
                 cntl = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         '全角を半角に変換してチェック
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
@@ -1137,7 +1137,7 @@ Partial Public Class J07041F画
                 cntl = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         '全角を半角に変換してチェック
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)
@@ -1148,7 +1148,7 @@ Partial Public Class J07041F画
                 cntl = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         '全角を半角に変換してチェック
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
@@ -1159,7 +1159,7 @@ Partial Public Class J07041F画
                 cntl = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         '全角を半角に変換してチェック
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
@@ -1170,7 +1170,7 @@ Partial Public Class J07041F画
                 cntl = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         '全角を半角に変換してチェック
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
@@ -1181,7 +1181,7 @@ Partial Public Class J07041F画
                 cntl = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         '全角を半角に変換してチェック
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)
@@ -1192,7 +1192,7 @@ Partial Public Class J07041F画
                 cntl = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         '全角を半角に変換してチェック
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
@@ -1203,7 +1203,7 @@ Partial Public Class J07041F画
                 cntl = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         '全角を半角に変換してチェック
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
@@ -1214,7 +1214,7 @@ Partial Public Class J07041F画
                 cntl = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         '全角を半角に変換してチェック
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
@@ -1225,7 +1225,7 @@ Partial Public Class J07041F画
                 cntl = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         '全角を半角に変換してチェック
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)
@@ -1236,7 +1236,7 @@ Partial Public Class J07041F画
                 cntl = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         '全角を半角に変換してチェック
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
@@ -1247,7 +1247,7 @@ Partial Public Class J07041F画
                 cntl = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         '全角を半角に変換してチェック
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
@@ -1258,7 +1258,7 @@ Partial Public Class J07041F画
                 cntl = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         '全角を半角に変換してチェック
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
@@ -1269,7 +1269,7 @@ Partial Public Class J07041F画
                 cntl = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         '全角を半角に変換してチェック
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)
@@ -1280,7 +1280,7 @@ Partial Public Class J07041F画
                 cntl = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         '全角を半角に変換してチェック
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
@@ -1291,7 +1291,7 @@ Partial Public Class J07041F画
                 cntl = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         '全角を半角に変換してチェック
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
@@ -1302,7 +1302,7 @@ Partial Public Class J07041F画
                 cntl = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         '全角を半角に変換してチェック
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
@@ -1313,7 +1313,7 @@ Partial Public Class J07041F画
                 cntl = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         '全角を半角に変換してチェック
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)
@@ -1324,7 +1324,7 @@ Partial Public Class J07041F画
                 cntl = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         '全角を半角に変換してチェック
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
@@ -1335,7 +1335,7 @@ Partial Public Class J07041F画
                 cntl = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         '全角を半角に変換してチェック
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
@@ -1346,7 +1346,7 @@ Partial Public Class J07041F画
                 cntl = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         '全角を半角に変換してチェック
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
@@ -1357,7 +1357,7 @@ Partial Public Class J07041F画
                 cntl = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         '全角を半角に変換してチェック
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)
@@ -1368,7 +1368,7 @@ Partial Public Class J07041F画
                 cntl = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         '全角を半角に変換してチェック
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
@@ -1379,7 +1379,7 @@ Partial Public Class J07041F画
                 cntl = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         '全角を半角に変換してチェック
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
@@ -1390,7 +1390,7 @@ Partial Public Class J07041F画
                 cntl = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         '全角を半角に変換してチェック
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
@@ -1401,7 +1401,7 @@ Partial Public Class J07041F画
                 cntl = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         '全角を半角に変換してチェック
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)
@@ -1412,7 +1412,7 @@ Partial Public Class J07041F画
                 cntl = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         '全角を半角に変換してチェック
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
@@ -1423,7 +1423,7 @@ Partial Public Class J07041F画
                 cntl = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         '全角を半角に変換してチェック
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
@@ -1434,7 +1434,7 @@ Partial Public Class J07041F画
                 cntl = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         '全角を半角に変換してチェック
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
@@ -1445,7 +1445,7 @@ Partial Public Class J07041F画
                 cntl = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         '全角を半角に変換してチェック
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)
@@ -1456,7 +1456,7 @@ Partial Public Class J07041F画
                 cntl = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         '全角を半角に変換してチェック
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
@@ -1467,7 +1467,7 @@ Partial Public Class J07041F画
                 cntl = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         '全角を半角に変換してチェック
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
@@ -1478,7 +1478,7 @@ Partial Public Class J07041F画
                 cntl = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         '全角を半角に変換してチェック
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
@@ -1489,7 +1489,7 @@ Partial Public Class J07041F画
                 cntl = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
         '全角を半角に変換してチェック
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)
@@ -1500,7 +1500,7 @@ Partial Public Class J07041F画
                 cntl = J001129
             End If
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         '全角を半角に変換してチェック
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
@@ -1511,7 +1511,7 @@ Partial Public Class J07041F画
                 cntl = J001229
             End If
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         '全角を半角に変換してチェック
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
@@ -1522,7 +1522,7 @@ Partial Public Class J07041F画
                 cntl = J001429
             End If
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         '全角を半角に変換してチェック
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
@@ -1533,7 +1533,7 @@ Partial Public Class J07041F画
                 cntl = J001529
             End If
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
         '全角を半角に変換してチェック
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)
@@ -1544,7 +1544,7 @@ Partial Public Class J07041F画
                 cntl = J001130
             End If
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         '全角を半角に変換してチェック
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
@@ -1555,7 +1555,7 @@ Partial Public Class J07041F画
                 cntl = J001230
             End If
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         '全角を半角に変換してチェック
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
@@ -1566,7 +1566,7 @@ Partial Public Class J07041F画
                 cntl = J001430
             End If
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         '全角を半角に変換してチェック
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
@@ -1577,7 +1577,7 @@ Partial Public Class J07041F画
                 cntl = J001530
             End If
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
         '全角を半角に変換してチェック
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)
@@ -1588,7 +1588,7 @@ Partial Public Class J07041F画
                 cntl = J001131
             End If
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         '全角を半角に変換してチェック
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
@@ -1599,7 +1599,7 @@ Partial Public Class J07041F画
                 cntl = J001231
             End If
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         '全角を半角に変換してチェック
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
@@ -1610,7 +1610,7 @@ Partial Public Class J07041F画
                 cntl = J001431
             End If
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         '全角を半角に変換してチェック
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
@@ -1621,7 +1621,7 @@ Partial Public Class J07041F画
                 cntl = J001531
             End If
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
         '全角を半角に変換してチェック
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)
@@ -1632,7 +1632,7 @@ Partial Public Class J07041F画
                 cntl = J001132
             End If
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         '全角を半角に変換してチェック
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
@@ -1643,7 +1643,7 @@ Partial Public Class J07041F画
                 cntl = J001232
             End If
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         '全角を半角に変換してチェック
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
@@ -1654,7 +1654,7 @@ Partial Public Class J07041F画
                 cntl = J001432
             End If
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         '全角を半角に変換してチェック
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
@@ -1665,7 +1665,7 @@ Partial Public Class J07041F画
                 cntl = J001532
             End If
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
         '全角を半角に変換してチェック
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)
@@ -1676,7 +1676,7 @@ Partial Public Class J07041F画
                 cntl = J001133
             End If
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         '全角を半角に変換してチェック
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
@@ -1687,7 +1687,7 @@ Partial Public Class J07041F画
                 cntl = J001233
             End If
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         '全角を半角に変換してチェック
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
@@ -1698,7 +1698,7 @@ Partial Public Class J07041F画
                 cntl = J001433
             End If
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         '全角を半角に変換してチェック
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
@@ -1709,7 +1709,7 @@ Partial Public Class J07041F画
                 cntl = J001533
             End If
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
         '全角を半角に変換してチェック
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)
@@ -1720,7 +1720,7 @@ Partial Public Class J07041F画
                 cntl = J001134
             End If
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         '全角を半角に変換してチェック
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
@@ -1731,7 +1731,7 @@ Partial Public Class J07041F画
                 cntl = J001234
             End If
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         '全角を半角に変換してチェック
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
@@ -1742,7 +1742,7 @@ Partial Public Class J07041F画
                 cntl = J001434
             End If
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         '全角を半角に変換してチェック
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
@@ -1753,7 +1753,7 @@ Partial Public Class J07041F画
                 cntl = J001534
             End If
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
         '全角を半角に変換してチェック
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)
@@ -1764,7 +1764,7 @@ Partial Public Class J07041F画
                 cntl = J001135
             End If
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         '全角を半角に変換してチェック
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
@@ -1775,7 +1775,7 @@ Partial Public Class J07041F画
                 cntl = J001235
             End If
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         '全角を半角に変換してチェック
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
@@ -1786,7 +1786,7 @@ Partial Public Class J07041F画
                 cntl = J001435
             End If
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         '全角を半角に変換してチェック
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
@@ -1797,7 +1797,7 @@ Partial Public Class J07041F画
                 cntl = J001535
             End If
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
         '全角を半角に変換してチェック
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)
@@ -1808,7 +1808,7 @@ Partial Public Class J07041F画
                 cntl = J001136
             End If
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         '全角を半角に変換してチェック
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
@@ -1819,7 +1819,7 @@ Partial Public Class J07041F画
                 cntl = J001236
             End If
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         '全角を半角に変換してチェック
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
@@ -1830,7 +1830,7 @@ Partial Public Class J07041F画
                 cntl = J001436
             End If
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         '全角を半角に変換してチェック
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)
@@ -1843,7 +1843,7 @@ Partial Public Class J07041F画
                 cntl = J001536
             End If
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
         ' By this point, every field holds either a formatted number or "0". The display is
         ' updated whether the method returns True or False, so the caller sees normalized text in

@@ -40,7 +40,7 @@ Partial Public Class J07041画
             ' that is already formatted, such as "1,234", parses back to 1234 and formats the same
             ' way, so running the check again leaves valid fields unchanged. Both parsing and
             ' formatting use the current culture's separators.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
 
         ' This block repeats the J0011 steps exactly, and every following block does the same for
@@ -54,7 +54,7 @@ Partial Public Class J07041画
                 gFM = J0012
             End If
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
 
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
@@ -65,7 +65,7 @@ Partial Public Class J07041画
                 gFM = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
 
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)
@@ -76,7 +76,7 @@ Partial Public Class J07041画
                 gFM = J0016
             End If
         Else
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
 
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)
@@ -87,7 +87,7 @@ Partial Public Class J07041画
                 gFM = J0017
             End If
         Else
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
 
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
@@ -98,7 +98,7 @@ Partial Public Class J07041画
                 gFM = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
@@ -109,7 +109,7 @@ Partial Public Class J07041画
                 gFM = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
 
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)
@@ -120,7 +120,7 @@ Partial Public Class J07041画
                 gFM = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
 
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)
@@ -131,7 +131,7 @@ Partial Public Class J07041画
                 gFM = J0036
             End If
         Else
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
 
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)
@@ -142,7 +142,7 @@ Partial Public Class J07041画
                 gFM = J0037
             End If
         Else
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
 
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)
@@ -153,7 +153,7 @@ Partial Public Class J07041画
                 gFM = J0051
             End If
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
 
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)
@@ -164,7 +164,7 @@ Partial Public Class J07041画
                 gFM = J0052
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
 
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)
@@ -175,7 +175,7 @@ Partial Public Class J07041画
                 gFM = J0055
             End If
         Else
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
 
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)
@@ -186,7 +186,7 @@ Partial Public Class J07041画
                 gFM = J0056
             End If
         Else
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
 
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)
@@ -197,7 +197,7 @@ Partial Public Class J07041画
                 gFM = J0057
             End If
         Else
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
 
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
@@ -208,7 +208,7 @@ Partial Public Class J07041画
                 gFM = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
 
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
@@ -219,7 +219,7 @@ Partial Public Class J07041画
                 gFM = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
 
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)
@@ -230,7 +230,7 @@ Partial Public Class J07041画
                 gFM = J0075
             End If
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
 
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
@@ -241,7 +241,7 @@ Partial Public Class J07041画
                 gFM = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
 
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
@@ -252,7 +252,7 @@ Partial Public Class J07041画
                 gFM = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
@@ -263,7 +263,7 @@ Partial Public Class J07041画
                 gFM = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
 
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)
@@ -274,7 +274,7 @@ Partial Public Class J07041画
                 gFM = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
 
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
@@ -285,7 +285,7 @@ Partial Public Class J07041画
                 gFM = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
 
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
@@ -296,7 +296,7 @@ Partial Public Class J07041画
                 gFM = J0111
             End If
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
 
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
@@ -307,7 +307,7 @@ Partial Public Class J07041画
                 gFM = J0112
             End If
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
 
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
@@ -318,7 +318,7 @@ Partial Public Class J07041画
                 gFM = J0115
             End If
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
 
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)
@@ -329,7 +329,7 @@ Partial Public Class J07041画
                 gFM = J0116
             End If
         Else
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
@@ -340,7 +340,7 @@ Partial Public Class J07041画
                 gFM = J0131
             End If
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
 
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
@@ -351,7 +351,7 @@ Partial Public Class J07041画
                 gFM = J0132
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
 
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)
@@ -362,7 +362,7 @@ Partial Public Class J07041画
                 gFM = J0135
             End If
         Else
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
 
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)
@@ -373,7 +373,7 @@ Partial Public Class J07041画
                 gFM = J0136
             End If
         Else
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
 
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)
@@ -384,7 +384,7 @@ Partial Public Class J07041画
                 gFM = J0137
             End If
         Else
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
 
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)
@@ -395,7 +395,7 @@ Partial Public Class J07041画
                 gFM = J0141
             End If
         Else
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
@@ -406,7 +406,7 @@ Partial Public Class J07041画
                 gFM = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
 
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)
@@ -417,7 +417,7 @@ Partial Public Class J07041画
                 gFM = J0145
             End If
         Else
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
 
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)
@@ -428,7 +428,7 @@ Partial Public Class J07041画
                 gFM = J0146
             End If
         Else
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
 
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)
@@ -439,7 +439,7 @@ Partial Public Class J07041画
                 gFM = J0147
             End If
         Else
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
 
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)
@@ -450,7 +450,7 @@ Partial Public Class J07041画
                 gFM = J0161
             End If
         Else
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
 
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)
@@ -461,7 +461,7 @@ Partial Public Class J07041画
                 gFM = J0162
             End If
         Else
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
 
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)
@@ -472,7 +472,7 @@ Partial Public Class J07041画
                 gFM = J0165
             End If
         Else
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
 
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)
@@ -483,7 +483,7 @@ Partial Public Class J07041画
                 gFM = J0166
             End If
         Else
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
 
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)
@@ -494,7 +494,7 @@ Partial Public Class J07041画
                 gFM = J0167
             End If
         Else
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
 
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
@@ -505,7 +505,7 @@ Partial Public Class J07041画
                 gFM = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
@@ -516,7 +516,7 @@ Partial Public Class J07041画
                 gFM = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
 
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
@@ -527,7 +527,7 @@ Partial Public Class J07041画
                 gFM = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
 
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)
@@ -538,7 +538,7 @@ Partial Public Class J07041画
                 gFM = J0176
             End If
         Else
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
 
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)
@@ -549,7 +549,7 @@ Partial Public Class J07041画
                 gFM = J0177
             End If
         Else
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text))
         End If
 
         'エラー有り

@@ -57,7 +57,7 @@ Partial Public Class J07043F画
             ' becomes "1,235", and "-500" keeps its sign as "-500". Decimal.Parse reads the commas
             ' back with the same culture, so formatting an already formatted value gives the same
             ' text again.
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
         '年計-法定控除額
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow, 0)
@@ -67,7 +67,7 @@ Partial Public Class J07043F画
             J001201.Text = 0
             If errflg = False Then errflg = True : errObj = J001201
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         '年計-控除計
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow, 0)
@@ -75,7 +75,7 @@ Partial Public Class J07043F画
             J001401.Text = 0
             If errflg = False Then errflg = True : errObj = J001401
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         '年計-控除後の額
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow, 0)
@@ -86,7 +86,7 @@ Partial Public Class J07043F画
             J001501.Text = 0
             If errflg = False Then errflg = True : errObj = J001501
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         '年計-課税対象手当
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow, 0)
@@ -96,7 +96,7 @@ Partial Public Class J07043F画
             J001601.Text = 0
             If errflg = False Then errflg = True : errObj = J001601
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
 
         '-----------------------------------------------
@@ -112,7 +112,7 @@ Partial Public Class J07043F画
             J001102.Text = 0
             If errflg = False Then errflg = True : errObj = J001102
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         '1月-法定控除額
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow, 0)
@@ -120,7 +120,7 @@ Partial Public Class J07043F画
             J001202.Text = 0
             If errflg = False Then errflg = True : errObj = J001202
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         '1月-控除計
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow, 0)
@@ -128,7 +128,7 @@ Partial Public Class J07043F画
             J001402.Text = 0
             If errflg = False Then errflg = True : errObj = J001402
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         '1月-控除後の額
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow, 0)
@@ -136,7 +136,7 @@ Partial Public Class J07043F画
             J001502.Text = 0
             If errflg = False Then errflg = True : errObj = J001502
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         '1月-課税対象手当
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow, 0)
@@ -144,7 +144,7 @@ Partial Public Class J07043F画
             J001602.Text = 0
             If errflg = False Then errflg = True : errObj = J001602
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
 
         '-----------------------------------------------
@@ -158,7 +158,7 @@ Partial Public Class J07043F画
             J001103.Text = 0
             If errflg = False Then errflg = True : errObj = J001103
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         '2月-法定控除額
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow, 0)
@@ -166,7 +166,7 @@ Partial Public Class J07043F画
             J001203.Text = 0
             If errflg = False Then errflg = True : errObj = J001203
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         '2月-控除計
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow, 0)
@@ -174,7 +174,7 @@ Partial Public Class J07043F画
             J001403.Text = 0
             If errflg = False Then errflg = True : errObj = J001403
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         '2月-控除後の額
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow, 0)
@@ -182,7 +182,7 @@ Partial Public Class J07043F画
             J001503.Text = 0
             If errflg = False Then errflg = True : errObj = J001503
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         '2月-課税対象手当
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow, 0)
@@ -190,7 +190,7 @@ Partial Public Class J07043F画
             J001603.Text = 0
             If errflg = False Then errflg = True : errObj = J001603
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
 
         '-----------------------------------------------
@@ -202,7 +202,7 @@ Partial Public Class J07043F画
             J001104.Text = 0
             If errflg = False Then errflg = True : errObj = J001104
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         '3月-法定控除額
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow, 0)
@@ -210,7 +210,7 @@ Partial Public Class J07043F画
             J001204.Text = 0
             If errflg = False Then errflg = True : errObj = J001204
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         '3月-控除計
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow, 0)
@@ -218,7 +218,7 @@ Partial Public Class J07043F画
             J001404.Text = 0
             If errflg = False Then errflg = True : errObj = J001404
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         '3月-控除後の額
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow, 0)
@@ -226,7 +226,7 @@ Partial Public Class J07043F画
             J001504.Text = 0
             If errflg = False Then errflg = True : errObj = J001504
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         '3月-課税対象手当
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow, 0)
@@ -234,7 +234,7 @@ Partial Public Class J07043F画
             J001604.Text = 0
             If errflg = False Then errflg = True : errObj = J001604
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
 
         '-----------------------------------------------
@@ -246,7 +246,7 @@ Partial Public Class J07043F画
             J001105.Text = 0
             If errflg = False Then errflg = True : errObj = J001105
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         '4月-法定控除額
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow, 0)
@@ -254,7 +254,7 @@ Partial Public Class J07043F画
             J001205.Text = 0
             If errflg = False Then errflg = True : errObj = J001205
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         '4月-控除計
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow, 0)
@@ -262,7 +262,7 @@ Partial Public Class J07043F画
             J001405.Text = 0
             If errflg = False Then errflg = True : errObj = J001405
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         '4月-控除後の額
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow, 0)
@@ -270,7 +270,7 @@ Partial Public Class J07043F画
             J001505.Text = 0
             If errflg = False Then errflg = True : errObj = J001505
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         '4月-課税対象手当
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow, 0)
@@ -278,7 +278,7 @@ Partial Public Class J07043F画
             J001605.Text = 0
             If errflg = False Then errflg = True : errObj = J001605
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
 
         '-----------------------------------------------
@@ -290,7 +290,7 @@ Partial Public Class J07043F画
             J001106.Text = 0
             If errflg = False Then errflg = True : errObj = J001106
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         '5月-法定控除額
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow, 0)
@@ -298,7 +298,7 @@ Partial Public Class J07043F画
             J001206.Text = 0
             If errflg = False Then errflg = True : errObj = J001206
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         '5月-控除計
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow, 0)
@@ -306,7 +306,7 @@ Partial Public Class J07043F画
             J001406.Text = 0
             If errflg = False Then errflg = True : errObj = J001406
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         '5月-控除後の額
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow, 0)
@@ -314,7 +314,7 @@ Partial Public Class J07043F画
             J001506.Text = 0
             If errflg = False Then errflg = True : errObj = J001506
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         '5月-課税対象手当
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow, 0)
@@ -322,7 +322,7 @@ Partial Public Class J07043F画
             J001606.Text = 0
             If errflg = False Then errflg = True : errObj = J001606
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
 
         '-----------------------------------------------
@@ -334,7 +334,7 @@ Partial Public Class J07043F画
             J001107.Text = 0
             If errflg = False Then errflg = True : errObj = J001107
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         '6月-法定控除額
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow, 0)
@@ -342,7 +342,7 @@ Partial Public Class J07043F画
             J001207.Text = 0
             If errflg = False Then errflg = True : errObj = J001207
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         '6月-控除計
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow, 0)
@@ -350,7 +350,7 @@ Partial Public Class J07043F画
             J001407.Text = 0
             If errflg = False Then errflg = True : errObj = J001407
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         '6月-控除後の額
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow, 0)
@@ -358,7 +358,7 @@ Partial Public Class J07043F画
             J001507.Text = 0
             If errflg = False Then errflg = True : errObj = J001507
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         '6月-課税対象手当
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow, 0)
@@ -366,7 +366,7 @@ Partial Public Class J07043F画
             J001607.Text = 0
             If errflg = False Then errflg = True : errObj = J001607
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
 
         '-----------------------------------------------
@@ -378,7 +378,7 @@ Partial Public Class J07043F画
             J001108.Text = 0
             If errflg = False Then errflg = True : errObj = J001108
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         '7月-法定控除額
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow, 0)
@@ -386,7 +386,7 @@ Partial Public Class J07043F画
             J001208.Text = 0
             If errflg = False Then errflg = True : errObj = J001208
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         '7月-控除計
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow, 0)
@@ -394,7 +394,7 @@ Partial Public Class J07043F画
             J001408.Text = 0
             If errflg = False Then errflg = True : errObj = J001408
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         '7月-控除後の額
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow, 0)
@@ -402,7 +402,7 @@ Partial Public Class J07043F画
             J001508.Text = 0
             If errflg = False Then errflg = True : errObj = J001508
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         '7月-課税対象手当
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow, 0)
@@ -410,7 +410,7 @@ Partial Public Class J07043F画
             J001608.Text = 0
             If errflg = False Then errflg = True : errObj = J001608
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
 
         '-----------------------------------------------
@@ -422,7 +422,7 @@ Partial Public Class J07043F画
             J001109.Text = 0
             If errflg = False Then errflg = True : errObj = J001109
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         '8月-法定控除額
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow, 0)
@@ -430,7 +430,7 @@ Partial Public Class J07043F画
             J001209.Text = 0
             If errflg = False Then errflg = True : errObj = J001209
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         '8月-控除計
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow, 0)
@@ -438,7 +438,7 @@ Partial Public Class J07043F画
             J001409.Text = 0
             If errflg = False Then errflg = True : errObj = J001409
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         '8月-控除後の額
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow, 0)
@@ -446,7 +446,7 @@ Partial Public Class J07043F画
             J001509.Text = 0
             If errflg = False Then errflg = True : errObj = J001509
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         '8月-課税対象手当
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow, 0)
@@ -454,7 +454,7 @@ Partial Public Class J07043F画
             J001609.Text = 0
             If errflg = False Then errflg = True : errObj = J001609
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
 
         '-----------------------------------------------
@@ -466,7 +466,7 @@ Partial Public Class J07043F画
             J001110.Text = 0
             If errflg = False Then errflg = True : errObj = J001110
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         '9月-法定控除額
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow, 0)
@@ -474,7 +474,7 @@ Partial Public Class J07043F画
             J001210.Text = 0
             If errflg = False Then errflg = True : errObj = J001210
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         '9月-控除計
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow, 0)
@@ -482,7 +482,7 @@ Partial Public Class J07043F画
             J001410.Text = 0
             If errflg = False Then errflg = True : errObj = J001410
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         '9月-控除後の額
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow, 0)
@@ -490,7 +490,7 @@ Partial Public Class J07043F画
             J001510.Text = 0
             If errflg = False Then errflg = True : errObj = J001510
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         '9月-課税対象手当
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow, 0)
@@ -498,7 +498,7 @@ Partial Public Class J07043F画
             J001610.Text = 0
             If errflg = False Then errflg = True : errObj = J001610
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
 
         '-----------------------------------------------
@@ -510,7 +510,7 @@ Partial Public Class J07043F画
             J001111.Text = 0
             If errflg = False Then errflg = True : errObj = J001111
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         '10月-法定控除額
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow, 0)
@@ -518,7 +518,7 @@ Partial Public Class J07043F画
             J001211.Text = 0
             If errflg = False Then errflg = True : errObj = J001211
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         '10月-控除計
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow, 0)
@@ -526,7 +526,7 @@ Partial Public Class J07043F画
             J001411.Text = 0
             If errflg = False Then errflg = True : errObj = J001411
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         '10月-控除後の額
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow, 0)
@@ -534,7 +534,7 @@ Partial Public Class J07043F画
             J001511.Text = 0
             If errflg = False Then errflg = True : errObj = J001511
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         '10月-課税対象手当
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow, 0)
@@ -542,7 +542,7 @@ Partial Public Class J07043F画
             J001611.Text = 0
             If errflg = False Then errflg = True : errObj = J001611
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
 
         '-----------------------------------------------
@@ -554,7 +554,7 @@ Partial Public Class J07043F画
             J001112.Text = 0
             If errflg = False Then errflg = True : errObj = J001112
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         '11月-法定控除額
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow, 0)
@@ -562,7 +562,7 @@ Partial Public Class J07043F画
             J001212.Text = 0
             If errflg = False Then errflg = True : errObj = J001212
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         '11月-控除計
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow, 0)
@@ -570,7 +570,7 @@ Partial Public Class J07043F画
             J001412.Text = 0
             If errflg = False Then errflg = True : errObj = J001412
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         '11月-控除後の額
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow, 0)
@@ -578,7 +578,7 @@ Partial Public Class J07043F画
             J001512.Text = 0
             If errflg = False Then errflg = True : errObj = J001512
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         '11月-課税対象手当
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow, 0)
@@ -586,7 +586,7 @@ Partial Public Class J07043F画
             J001612.Text = 0
             If errflg = False Then errflg = True : errObj = J001612
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
 
         '-----------------------------------------------
@@ -598,7 +598,7 @@ Partial Public Class J07043F画
             J001113.Text = 0
             If errflg = False Then errflg = True : errObj = J001113
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         '12月-法定控除額
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow, 0)
@@ -606,7 +606,7 @@ Partial Public Class J07043F画
             J001213.Text = 0
             If errflg = False Then errflg = True : errObj = J001213
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         '12月-控除計
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow, 0)
@@ -614,7 +614,7 @@ Partial Public Class J07043F画
             J001413.Text = 0
             If errflg = False Then errflg = True : errObj = J001413
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         '12月-控除後の額
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow, 0)
@@ -622,7 +622,7 @@ Partial Public Class J07043F画
             J001513.Text = 0
             If errflg = False Then errflg = True : errObj = J001513
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         '12月-課税対象手当
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow, 0)
@@ -630,7 +630,7 @@ Partial Public Class J07043F画
             J001613.Text = 0
             If errflg = False Then errflg = True : errObj = J001613
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
 
         '-----------------------------------------------
@@ -644,7 +644,7 @@ Partial Public Class J07043F画
             J001114.Text = 0
             If errflg = False Then errflg = True : errObj = J001114
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         '01月-法定控除額
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow, 0)
@@ -652,7 +652,7 @@ Partial Public Class J07043F画
             J001214.Text = 0
             If errflg = False Then errflg = True : errObj = J001214
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         '01月-控除計
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow, 0)
@@ -660,7 +660,7 @@ Partial Public Class J07043F画
             J001414.Text = 0
             If errflg = False Then errflg = True : errObj = J001414
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         '01月-控除後の額
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow, 0)
@@ -668,7 +668,7 @@ Partial Public Class J07043F画
             J001514.Text = 0
             If errflg = False Then errflg = True : errObj = J001514
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         '01月-課税対象手当
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow, 0)
@@ -676,7 +676,7 @@ Partial Public Class J07043F画
             J001614.Text = 0
             If errflg = False Then errflg = True : errObj = J001614
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
 
         '-----------------------------------------------
@@ -688,7 +688,7 @@ Partial Public Class J07043F画
             J001115.Text = 0
             If errflg = False Then errflg = True : errObj = J001115
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         '02月-法定控除額
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow, 0)
@@ -696,7 +696,7 @@ Partial Public Class J07043F画
             J001215.Text = 0
             If errflg = False Then errflg = True : errObj = J001215
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         '02月-控除計
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow, 0)
@@ -704,7 +704,7 @@ Partial Public Class J07043F画
             J001415.Text = 0
             If errflg = False Then errflg = True : errObj = J001415
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         '02月-控除後の額
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow, 0)
@@ -712,7 +712,7 @@ Partial Public Class J07043F画
             J001515.Text = 0
             If errflg = False Then errflg = True : errObj = J001515
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         '02月-課税対象手当
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow, 0)
@@ -720,7 +720,7 @@ Partial Public Class J07043F画
             J001615.Text = 0
             If errflg = False Then errflg = True : errObj = J001615
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
 
         '-----------------------------------------------
@@ -732,7 +732,7 @@ Partial Public Class J07043F画
             J001116.Text = 0
             If errflg = False Then errflg = True : errObj = J001116
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         '03月-法定控除額
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow, 0)
@@ -740,7 +740,7 @@ Partial Public Class J07043F画
             J001216.Text = 0
             If errflg = False Then errflg = True : errObj = J001216
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         '03月-控除計
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow, 0)
@@ -748,7 +748,7 @@ Partial Public Class J07043F画
             J001416.Text = 0
             If errflg = False Then errflg = True : errObj = J001416
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         '03月-控除後の額
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow, 0)
@@ -756,7 +756,7 @@ Partial Public Class J07043F画
             J001516.Text = 0
             If errflg = False Then errflg = True : errObj = J001516
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         '03月-課税対象手当
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow, 0)
@@ -764,7 +764,7 @@ Partial Public Class J07043F画
             J001616.Text = 0
             If errflg = False Then errflg = True : errObj = J001616
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
 
         '-----------------------------------------------
@@ -776,7 +776,7 @@ Partial Public Class J07043F画
             J001117.Text = 0
             If errflg = False Then errflg = True : errObj = J001117
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         '04月-法定控除額
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow, 0)
@@ -784,7 +784,7 @@ Partial Public Class J07043F画
             J001217.Text = 0
             If errflg = False Then errflg = True : errObj = J001217
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         '04月-控除計
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow, 0)
@@ -792,7 +792,7 @@ Partial Public Class J07043F画
             J001417.Text = 0
             If errflg = False Then errflg = True : errObj = J001417
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         '04月-控除後の額
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow, 0)
@@ -800,7 +800,7 @@ Partial Public Class J07043F画
             J001517.Text = 0
             If errflg = False Then errflg = True : errObj = J001517
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         '04月-課税対象手当
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow, 0)
@@ -808,7 +808,7 @@ Partial Public Class J07043F画
             J001617.Text = 0
             If errflg = False Then errflg = True : errObj = J001617
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
 
         '-----------------------------------------------
@@ -822,7 +822,7 @@ Partial Public Class J07043F画
             J001118.Text = 0
             If errflg = False Then errflg = True : errObj = J001118
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         '05月-法定控除額
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow, 0)
@@ -830,7 +830,7 @@ Partial Public Class J07043F画
             J001218.Text = 0
             If errflg = False Then errflg = True : errObj = J001218
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         '05月-控除計
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow, 0)
@@ -838,7 +838,7 @@ Partial Public Class J07043F画
             J001418.Text = 0
             If errflg = False Then errflg = True : errObj = J001418
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         '05月-控除後の額
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow, 0)
@@ -846,7 +846,7 @@ Partial Public Class J07043F画
             J001518.Text = 0
             If errflg = False Then errflg = True : errObj = J001518
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         '05月-課税対象手当
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow, 0)
@@ -854,7 +854,7 @@ Partial Public Class J07043F画
             J001618.Text = 0
             If errflg = False Then errflg = True : errObj = J001618
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
 
         '-----------------------------------------------
@@ -869,7 +869,7 @@ Partial Public Class J07043F画
             J001119.Text = 0
             If errflg = False Then errflg = True : errObj = J001119
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         '06月-法定控除額
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow, 0)
@@ -877,7 +877,7 @@ Partial Public Class J07043F画
             J001219.Text = 0
             If errflg = False Then errflg = True : errObj = J001219
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         '06月-控除計
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow, 0)
@@ -885,7 +885,7 @@ Partial Public Class J07043F画
             J001419.Text = 0
             If errflg = False Then errflg = True : errObj = J001419
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         '06月-控除後の額
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow, 0)
@@ -893,7 +893,7 @@ Partial Public Class J07043F画
             J001519.Text = 0
             If errflg = False Then errflg = True : errObj = J001519
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
 
         '-----------------------------------------------
@@ -905,7 +905,7 @@ Partial Public Class J07043F画
             J001120.Text = 0
             If errflg = False Then errflg = True : errObj = J001120
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         '07月-法定控除額
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow, 0)
@@ -913,7 +913,7 @@ Partial Public Class J07043F画
             J001220.Text = 0
             If errflg = False Then errflg = True : errObj = J001220
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         '07月-控除計
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow, 0)
@@ -921,7 +921,7 @@ Partial Public Class J07043F画
             J001420.Text = 0
             If errflg = False Then errflg = True : errObj = J001420
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         '07月-控除後の額
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow, 0)
@@ -929,7 +929,7 @@ Partial Public Class J07043F画
             J001520.Text = 0
             If errflg = False Then errflg = True : errObj = J001520
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
 
         '-----------------------------------------------
@@ -941,7 +941,7 @@ Partial Public Class J07043F画
             J001121.Text = 0
             If errflg = False Then errflg = True : errObj = J001121
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         '08月-法定控除額
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow, 0)
@@ -949,7 +949,7 @@ Partial Public Class J07043F画
             J001221.Text = 0
             If errflg = False Then errflg = True : errObj = J001221
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         '08月-控除計
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow, 0)
@@ -957,7 +957,7 @@ Partial Public Class J07043F画
             J001421.Text = 0
             If errflg = False Then errflg = True : errObj = J001421
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         '08月-控除後の額
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow, 0)
@@ -965,7 +965,7 @@ Partial Public Class J07043F画
             J001521.Text = 0
             If errflg = False Then errflg = True : errObj = J001521
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
 
         '-----------------------------------------------
@@ -977,7 +977,7 @@ Partial Public Class J07043F画
             J001122.Text = 0
             If errflg = False Then errflg = True : errObj = J001122
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         '09月-法定控除額
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow, 0)
@@ -985,7 +985,7 @@ Partial Public Class J07043F画
             J001222.Text = 0
             If errflg = False Then errflg = True : errObj = J001222
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         '09月-控除計
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow, 0)
@@ -993,7 +993,7 @@ Partial Public Class J07043F画
             J001422.Text = 0
             If errflg = False Then errflg = True : errObj = J001422
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         '09月-控除後の額
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow, 0)
@@ -1001,7 +1001,7 @@ Partial Public Class J07043F画
             J001522.Text = 0
             If errflg = False Then errflg = True : errObj = J001522
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
 
         '-----------------------------------------------
@@ -1013,7 +1013,7 @@ Partial Public Class J07043F画
             J001123.Text = 0
             If errflg = False Then errflg = True : errObj = J001123
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         '10月-法定控除額
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow, 0)
@@ -1021,7 +1021,7 @@ Partial Public Class J07043F画
             J001223.Text = 0
             If errflg = False Then errflg = True : errObj = J001223
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         '10月-控除計
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow, 0)
@@ -1029,7 +1029,7 @@ Partial Public Class J07043F画
             J001423.Text = 0
             If errflg = False Then errflg = True : errObj = J001423
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         '10月-控除後の額
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow, 0)
@@ -1037,7 +1037,7 @@ Partial Public Class J07043F画
             J001523.Text = 0
             If errflg = False Then errflg = True : errObj = J001523
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
 
         '-----------------------------------------------
@@ -1049,7 +1049,7 @@ Partial Public Class J07043F画
             J001124.Text = 0
             If errflg = False Then errflg = True : errObj = J001124
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         '11月-法定控除額
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow, 0)
@@ -1057,7 +1057,7 @@ Partial Public Class J07043F画
             J001224.Text = 0
             If errflg = False Then errflg = True : errObj = J001224
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         '11月-控除計
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow, 0)
@@ -1065,7 +1065,7 @@ Partial Public Class J07043F画
             J001424.Text = 0
             If errflg = False Then errflg = True : errObj = J001424
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         '11月-控除後の額
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow, 0)
@@ -1073,7 +1073,7 @@ Partial Public Class J07043F画
             J001524.Text = 0
             If errflg = False Then errflg = True : errObj = J001524
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
 
         '-----------------------------------------------
@@ -1085,7 +1085,7 @@ Partial Public Class J07043F画
             J001125.Text = 0
             If errflg = False Then errflg = True : errObj = J001125
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         '12月-法定控除額
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow, 0)
@@ -1093,7 +1093,7 @@ Partial Public Class J07043F画
             J001225.Text = 0
             If errflg = False Then errflg = True : errObj = J001225
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         '12月-控除計
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow, 0)
@@ -1101,7 +1101,7 @@ Partial Public Class J07043F画
             J001425.Text = 0
             If errflg = False Then errflg = True : errObj = J001425
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         '12月-控除後の額
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow, 0)
@@ -1109,7 +1109,7 @@ Partial Public Class J07043F画
             J001525.Text = 0
             If errflg = False Then errflg = True : errObj = J001525
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
 
         '-----------------------------------------------
@@ -1123,7 +1123,7 @@ Partial Public Class J07043F画
             J001126.Text = 0
             If errflg = False Then errflg = True : errObj = J001126
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         '01月-法定控除額
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow, 0)
@@ -1131,7 +1131,7 @@ Partial Public Class J07043F画
             J001226.Text = 0
             If errflg = False Then errflg = True : errObj = J001226
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         '01月-控除計
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow, 0)
@@ -1139,7 +1139,7 @@ Partial Public Class J07043F画
             J001426.Text = 0
             If errflg = False Then errflg = True : errObj = J001426
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         '01月-控除後の額
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow, 0)
@@ -1147,7 +1147,7 @@ Partial Public Class J07043F画
             J001526.Text = 0
             If errflg = False Then errflg = True : errObj = J001526
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
 
         '-----------------------------------------------
@@ -1159,7 +1159,7 @@ Partial Public Class J07043F画
             J001127.Text = 0
             If errflg = False Then errflg = True : errObj = J001127
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         '02月-法定控除額
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow, 0)
@@ -1167,7 +1167,7 @@ Partial Public Class J07043F画
             J001227.Text = 0
             If errflg = False Then errflg = True : errObj = J001227
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         '02月-控除計
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow, 0)
@@ -1175,7 +1175,7 @@ Partial Public Class J07043F画
             J001427.Text = 0
             If errflg = False Then errflg = True : errObj = J001427
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         '02月-控除後の額
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow, 0)
@@ -1183,7 +1183,7 @@ Partial Public Class J07043F画
             J001527.Text = 0
             If errflg = False Then errflg = True : errObj = J001527
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
 
         '-----------------------------------------------
@@ -1195,7 +1195,7 @@ Partial Public Class J07043F画
             J001128.Text = 0
             If errflg = False Then errflg = True : errObj = J001128
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         '03月-法定控除額
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow, 0)
@@ -1203,7 +1203,7 @@ Partial Public Class J07043F画
             J001228.Text = 0
             If errflg = False Then errflg = True : errObj = J001228
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         '03月-控除計
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow, 0)
@@ -1211,7 +1211,7 @@ Partial Public Class J07043F画
             J001428.Text = 0
             If errflg = False Then errflg = True : errObj = J001428
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         '03月-控除後の額
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow, 0)
@@ -1219,7 +1219,7 @@ Partial Public Class J07043F画
             J001528.Text = 0
             If errflg = False Then errflg = True : errObj = J001528
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
 
         '-----------------------------------------------
@@ -1231,7 +1231,7 @@ Partial Public Class J07043F画
             J001129.Text = 0
             If errflg = False Then errflg = True : errObj = J001129
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         '04月-法定控除額
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow, 0)
@@ -1239,7 +1239,7 @@ Partial Public Class J07043F画
             J001229.Text = 0
             If errflg = False Then errflg = True : errObj = J001229
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         '04月-控除計
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow, 0)
@@ -1247,7 +1247,7 @@ Partial Public Class J07043F画
             J001429.Text = 0
             If errflg = False Then errflg = True : errObj = J001429
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         '04月-控除後の額
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow, 0)
@@ -1255,7 +1255,7 @@ Partial Public Class J07043F画
             J001529.Text = 0
             If errflg = False Then errflg = True : errObj = J001529
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
 
         '-----------------------------------------------
@@ -1267,7 +1267,7 @@ Partial Public Class J07043F画
             J001130.Text = 0
             If errflg = False Then errflg = True : errObj = J001130
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         '05月-法定控除額
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow, 0)
@@ -1275,7 +1275,7 @@ Partial Public Class J07043F画
             J001230.Text = 0
             If errflg = False Then errflg = True : errObj = J001230
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         '05月-控除計
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow, 0)
@@ -1283,7 +1283,7 @@ Partial Public Class J07043F画
             J001430.Text = 0
             If errflg = False Then errflg = True : errObj = J001430
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         '05月-控除後の額
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow, 0)
@@ -1291,7 +1291,7 @@ Partial Public Class J07043F画
             J001530.Text = 0
             If errflg = False Then errflg = True : errObj = J001530
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
 
         '-----------------------------------------------
@@ -1303,7 +1303,7 @@ Partial Public Class J07043F画
             J001131.Text = 0
             If errflg = False Then errflg = True : errObj = J001131
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         '06月-法定控除額
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow, 0)
@@ -1311,7 +1311,7 @@ Partial Public Class J07043F画
             J001231.Text = 0
             If errflg = False Then errflg = True : errObj = J001231
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         '06月-控除計
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow, 0)
@@ -1319,7 +1319,7 @@ Partial Public Class J07043F画
             J001431.Text = 0
             If errflg = False Then errflg = True : errObj = J001431
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         '06月-控除後の額
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow, 0)
@@ -1327,7 +1327,7 @@ Partial Public Class J07043F画
             J001531.Text = 0
             If errflg = False Then errflg = True : errObj = J001531
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
 
         '-----------------------------------------------
@@ -1339,7 +1339,7 @@ Partial Public Class J07043F画
             J001132.Text = 0
             If errflg = False Then errflg = True : errObj = J001132
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         '07月-法定控除額
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow, 0)
@@ -1347,7 +1347,7 @@ Partial Public Class J07043F画
             J001232.Text = 0
             If errflg = False Then errflg = True : errObj = J001232
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         '07月-控除計
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow, 0)
@@ -1355,7 +1355,7 @@ Partial Public Class J07043F画
             J001432.Text = 0
             If errflg = False Then errflg = True : errObj = J001432
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         '07月-控除後の額
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow, 0)
@@ -1363,7 +1363,7 @@ Partial Public Class J07043F画
             J001532.Text = 0
             If errflg = False Then errflg = True : errObj = J001532
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
 
         '-----------------------------------------------
@@ -1375,7 +1375,7 @@ Partial Public Class J07043F画
             J001133.Text = 0
             If errflg = False Then errflg = True : errObj = J001133
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         '08月-法定控除額
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow, 0)
@@ -1383,7 +1383,7 @@ Partial Public Class J07043F画
             J001233.Text = 0
             If errflg = False Then errflg = True : errObj = J001233
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         '08月-控除計
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow, 0)
@@ -1391,7 +1391,7 @@ Partial Public Class J07043F画
             J001433.Text = 0
             If errflg = False Then errflg = True : errObj = J001433
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         '08月-控除後の額
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow, 0)
@@ -1399,7 +1399,7 @@ Partial Public Class J07043F画
             J001533.Text = 0
             If errflg = False Then errflg = True : errObj = J001533
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
 
         '-----------------------------------------------
@@ -1411,7 +1411,7 @@ Partial Public Class J07043F画
             J001134.Text = 0
             If errflg = False Then errflg = True : errObj = J001134
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         '09月-法定控除額
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow, 0)
@@ -1419,7 +1419,7 @@ Partial Public Class J07043F画
             J001234.Text = 0
             If errflg = False Then errflg = True : errObj = J001234
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         '09月-控除計
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow, 0)
@@ -1427,7 +1427,7 @@ Partial Public Class J07043F画
             J001434.Text = 0
             If errflg = False Then errflg = True : errObj = J001434
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         '09月-控除後の額
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow, 0)
@@ -1435,7 +1435,7 @@ Partial Public Class J07043F画
             J001534.Text = 0
             If errflg = False Then errflg = True : errObj = J001534
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
 
         '-----------------------------------------------
@@ -1447,7 +1447,7 @@ Partial Public Class J07043F画
             J001135.Text = 0
             If errflg = False Then errflg = True : errObj = J001135
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         '10月-法定控除額
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow, 0)
@@ -1455,7 +1455,7 @@ Partial Public Class J07043F画
             J001235.Text = 0
             If errflg = False Then errflg = True : errObj = J001235
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         '10月-控除計
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow, 0)
@@ -1463,7 +1463,7 @@ Partial Public Class J07043F画
             J001435.Text = 0
             If errflg = False Then errflg = True : errObj = J001435
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         '10月-控除後の額
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow, 0)
@@ -1471,7 +1471,7 @@ Partial Public Class J07043F画
             J001535.Text = 0
             If errflg = False Then errflg = True : errObj = J001535
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
 
         '-----------------------------------------------
@@ -1485,7 +1485,7 @@ Partial Public Class J07043F画
             J001136.Text = 0
             If errflg = False Then errflg = True : errObj = J001136
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         '11月-法定控除額
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow, 0)
@@ -1493,7 +1493,7 @@ Partial Public Class J07043F画
             J001236.Text = 0
             If errflg = False Then errflg = True : errObj = J001236
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         '11月-控除計
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow, 0)
@@ -1501,7 +1501,7 @@ Partial Public Class J07043F画
             J001436.Text = 0
             If errflg = False Then errflg = True : errObj = J001436
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         '11月-控除後の額
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow, 0)
@@ -1511,7 +1511,7 @@ Partial Public Class J07043F画
             J001536.Text = 0
             If errflg = False Then errflg = True : errObj = J001536
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
 
         ' The message is shown once per call, however many fields were reset.

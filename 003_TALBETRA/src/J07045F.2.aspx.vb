@@ -45,7 +45,7 @@ Partial Public Class J07045F画
             ' placeholder makes zero print as "0" instead of an empty string. Examples: "1234567"
             ' becomes "1,234,567" and "-2500" becomes "-2,500". Values wider than the pattern
             ' still keep every digit; the leading # only sets where grouping starts.
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
         ' Same steps as the field above. The order of these blocks decides which invalid field
         ' gets the focus, so moving a block changes which field is reported first.
@@ -57,7 +57,7 @@ Partial Public Class J07045F画
                 TB1 = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
         If IsNumeric(J001401.Text) = False Then
@@ -67,7 +67,7 @@ Partial Public Class J07045F画
                 TB1 = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
         If IsNumeric(J001501.Text) = False Then
@@ -77,7 +77,7 @@ Partial Public Class J07045F画
                 TB1 = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)
         If IsNumeric(J001601.Text) = False Then
@@ -87,7 +87,7 @@ Partial Public Class J07045F画
                 TB1 = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow)
         If IsNumeric(J001102.Text) = False Then
@@ -97,7 +97,7 @@ Partial Public Class J07045F画
                 TB1 = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
         If IsNumeric(J001202.Text) = False Then
@@ -107,7 +107,7 @@ Partial Public Class J07045F画
                 TB1 = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
         If IsNumeric(J001402.Text) = False Then
@@ -117,7 +117,7 @@ Partial Public Class J07045F画
                 TB1 = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
         If IsNumeric(J001502.Text) = False Then
@@ -127,7 +127,7 @@ Partial Public Class J07045F画
                 TB1 = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
         If IsNumeric(J001602.Text) = False Then
@@ -137,7 +137,7 @@ Partial Public Class J07045F画
                 TB1 = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)
         If IsNumeric(J001103.Text) = False Then
@@ -147,7 +147,7 @@ Partial Public Class J07045F画
                 TB1 = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
         If IsNumeric(J001203.Text) = False Then
@@ -157,7 +157,7 @@ Partial Public Class J07045F画
                 TB1 = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
         If IsNumeric(J001403.Text) = False Then
@@ -167,7 +167,7 @@ Partial Public Class J07045F画
                 TB1 = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
         If IsNumeric(J001503.Text) = False Then
@@ -177,7 +177,7 @@ Partial Public Class J07045F画
                 TB1 = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
         If IsNumeric(J001603.Text) = False Then
@@ -187,7 +187,7 @@ Partial Public Class J07045F画
                 TB1 = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
         If IsNumeric(J001104.Text) = False Then
@@ -197,7 +197,7 @@ Partial Public Class J07045F画
                 TB1 = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
         If IsNumeric(J001204.Text) = False Then
@@ -207,7 +207,7 @@ Partial Public Class J07045F画
                 TB1 = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
         If IsNumeric(J001404.Text) = False Then
@@ -217,7 +217,7 @@ Partial Public Class J07045F画
                 TB1 = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
         If IsNumeric(J001504.Text) = False Then
@@ -227,7 +227,7 @@ Partial Public Class J07045F画
                 TB1 = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
         If IsNumeric(J001604.Text) = False Then
@@ -237,7 +237,7 @@ Partial Public Class J07045F画
                 TB1 = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
         If IsNumeric(J001105.Text) = False Then
@@ -247,7 +247,7 @@ Partial Public Class J07045F画
                 TB1 = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
         If IsNumeric(J001205.Text) = False Then
@@ -257,7 +257,7 @@ Partial Public Class J07045F画
                 TB1 = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
         If IsNumeric(J001405.Text) = False Then
@@ -267,7 +267,7 @@ Partial Public Class J07045F画
                 TB1 = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
         If IsNumeric(J001505.Text) = False Then
@@ -277,7 +277,7 @@ Partial Public Class J07045F画
                 TB1 = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
         If IsNumeric(J001605.Text) = False Then
@@ -287,7 +287,7 @@ Partial Public Class J07045F画
                 TB1 = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
         If IsNumeric(J001106.Text) = False Then
@@ -297,7 +297,7 @@ Partial Public Class J07045F画
                 TB1 = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
         If IsNumeric(J001206.Text) = False Then
@@ -307,7 +307,7 @@ Partial Public Class J07045F画
                 TB1 = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
         If IsNumeric(J001406.Text) = False Then
@@ -317,7 +317,7 @@ Partial Public Class J07045F画
                 TB1 = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
         If IsNumeric(J001506.Text) = False Then
@@ -327,7 +327,7 @@ Partial Public Class J07045F画
                 TB1 = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
         If IsNumeric(J001606.Text) = False Then
@@ -337,7 +337,7 @@ Partial Public Class J07045F画
                 TB1 = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
         If IsNumeric(J001107.Text) = False Then
@@ -347,7 +347,7 @@ Partial Public Class J07045F画
                 TB1 = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
         If IsNumeric(J001207.Text) = False Then
@@ -357,7 +357,7 @@ Partial Public Class J07045F画
                 TB1 = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
         If IsNumeric(J001407.Text) = False Then
@@ -367,7 +367,7 @@ Partial Public Class J07045F画
                 TB1 = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
         If IsNumeric(J001507.Text) = False Then
@@ -377,7 +377,7 @@ Partial Public Class J07045F画
                 TB1 = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
         If IsNumeric(J001607.Text) = False Then
@@ -387,7 +387,7 @@ Partial Public Class J07045F画
                 TB1 = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
         If IsNumeric(J001108.Text) = False Then
@@ -397,7 +397,7 @@ Partial Public Class J07045F画
                 TB1 = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
         If IsNumeric(J001208.Text) = False Then
@@ -407,7 +407,7 @@ Partial Public Class J07045F画
                 TB1 = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
         If IsNumeric(J001408.Text) = False Then
@@ -417,7 +417,7 @@ Partial Public Class J07045F画
                 TB1 = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
         If IsNumeric(J001508.Text) = False Then
@@ -427,7 +427,7 @@ Partial Public Class J07045F画
                 TB1 = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
         If IsNumeric(J001608.Text) = False Then
@@ -437,7 +437,7 @@ Partial Public Class J07045F画
                 TB1 = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)
         If IsNumeric(J001109.Text) = False Then
@@ -447,7 +447,7 @@ Partial Public Class J07045F画
                 TB1 = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
         If IsNumeric(J001209.Text) = False Then
@@ -457,7 +457,7 @@ Partial Public Class J07045F画
                 TB1 = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
         If IsNumeric(J001409.Text) = False Then
@@ -467,7 +467,7 @@ Partial Public Class J07045F画
                 TB1 = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
         If IsNumeric(J001509.Text) = False Then
@@ -477,7 +477,7 @@ Partial Public Class J07045F画
                 TB1 = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
         If IsNumeric(J001609.Text) = False Then
@@ -487,7 +487,7 @@ Partial Public Class J07045F画
                 TB1 = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)
         If IsNumeric(J001110.Text) = False Then
@@ -497,7 +497,7 @@ Partial Public Class J07045F画
                 TB1 = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
         If IsNumeric(J001210.Text) = False Then
@@ -507,7 +507,7 @@ Partial Public Class J07045F画
                 TB1 = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
         If IsNumeric(J001410.Text) = False Then
@@ -517,7 +517,7 @@ Partial Public Class J07045F画
                 TB1 = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
         If IsNumeric(J001510.Text) = False Then
@@ -527,7 +527,7 @@ Partial Public Class J07045F画
                 TB1 = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
         If IsNumeric(J001610.Text) = False Then
@@ -537,7 +537,7 @@ Partial Public Class J07045F画
                 TB1 = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)
         If IsNumeric(J001111.Text) = False Then
@@ -547,7 +547,7 @@ Partial Public Class J07045F画
                 TB1 = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
         If IsNumeric(J001211.Text) = False Then
@@ -557,7 +557,7 @@ Partial Public Class J07045F画
                 TB1 = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
         If IsNumeric(J001411.Text) = False Then
@@ -567,7 +567,7 @@ Partial Public Class J07045F画
                 TB1 = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
         If IsNumeric(J001511.Text) = False Then
@@ -577,7 +577,7 @@ Partial Public Class J07045F画
                 TB1 = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
         If IsNumeric(J001611.Text) = False Then
@@ -587,7 +587,7 @@ Partial Public Class J07045F画
                 TB1 = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
         If IsNumeric(J001112.Text) = False Then
@@ -597,7 +597,7 @@ Partial Public Class J07045F画
                 TB1 = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
         If IsNumeric(J001212.Text) = False Then
@@ -607,7 +607,7 @@ Partial Public Class J07045F画
                 TB1 = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
         If IsNumeric(J001412.Text) = False Then
@@ -617,7 +617,7 @@ Partial Public Class J07045F画
                 TB1 = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
         If IsNumeric(J001512.Text) = False Then
@@ -627,7 +627,7 @@ Partial Public Class J07045F画
                 TB1 = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
         If IsNumeric(J001612.Text) = False Then
@@ -637,7 +637,7 @@ Partial Public Class J07045F画
                 TB1 = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)
         If IsNumeric(J001113.Text) = False Then
@@ -647,7 +647,7 @@ Partial Public Class J07045F画
                 TB1 = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
         If IsNumeric(J001213.Text) = False Then
@@ -657,7 +657,7 @@ Partial Public Class J07045F画
                 TB1 = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
         If IsNumeric(J001413.Text) = False Then
@@ -667,7 +667,7 @@ Partial Public Class J07045F画
                 TB1 = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
         If IsNumeric(J001513.Text) = False Then
@@ -677,7 +677,7 @@ Partial Public Class J07045F画
                 TB1 = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
         If IsNumeric(J001613.Text) = False Then
@@ -687,7 +687,7 @@ Partial Public Class J07045F画
                 TB1 = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)
         If IsNumeric(J001114.Text) = False Then
@@ -697,7 +697,7 @@ Partial Public Class J07045F画
                 TB1 = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
         If IsNumeric(J001214.Text) = False Then
@@ -707,7 +707,7 @@ Partial Public Class J07045F画
                 TB1 = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
         If IsNumeric(J001414.Text) = False Then
@@ -717,7 +717,7 @@ Partial Public Class J07045F画
                 TB1 = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
         If IsNumeric(J001514.Text) = False Then
@@ -727,7 +727,7 @@ Partial Public Class J07045F画
                 TB1 = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
         If IsNumeric(J001614.Text) = False Then
@@ -737,7 +737,7 @@ Partial Public Class J07045F画
                 TB1 = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)
         If IsNumeric(J001115.Text) = False Then
@@ -747,7 +747,7 @@ Partial Public Class J07045F画
                 TB1 = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
         If IsNumeric(J001215.Text) = False Then
@@ -757,7 +757,7 @@ Partial Public Class J07045F画
                 TB1 = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
         If IsNumeric(J001415.Text) = False Then
@@ -767,7 +767,7 @@ Partial Public Class J07045F画
                 TB1 = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
         If IsNumeric(J001515.Text) = False Then
@@ -777,7 +777,7 @@ Partial Public Class J07045F画
                 TB1 = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
         If IsNumeric(J001615.Text) = False Then
@@ -787,7 +787,7 @@ Partial Public Class J07045F画
                 TB1 = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)
         If IsNumeric(J001116.Text) = False Then
@@ -797,7 +797,7 @@ Partial Public Class J07045F画
                 TB1 = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
         If IsNumeric(J001216.Text) = False Then
@@ -807,7 +807,7 @@ Partial Public Class J07045F画
                 TB1 = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
         If IsNumeric(J001416.Text) = False Then
@@ -817,7 +817,7 @@ Partial Public Class J07045F画
                 TB1 = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
         If IsNumeric(J001516.Text) = False Then
@@ -827,7 +827,7 @@ Partial Public Class J07045F画
                 TB1 = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
         If IsNumeric(J001616.Text) = False Then
@@ -837,7 +837,7 @@ Partial Public Class J07045F画
                 TB1 = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)
         If IsNumeric(J001117.Text) = False Then
@@ -847,7 +847,7 @@ Partial Public Class J07045F画
                 TB1 = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
         If IsNumeric(J001217.Text) = False Then
@@ -857,7 +857,7 @@ Partial Public Class J07045F画
                 TB1 = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
         If IsNumeric(J001417.Text) = False Then
@@ -867,7 +867,7 @@ Partial Public Class J07045F画
                 TB1 = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
         If IsNumeric(J001517.Text) = False Then
@@ -877,7 +877,7 @@ Partial Public Class J07045F画
                 TB1 = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
         If IsNumeric(J001617.Text) = False Then
@@ -887,7 +887,7 @@ Partial Public Class J07045F画
                 TB1 = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)
         If IsNumeric(J001118.Text) = False Then
@@ -897,7 +897,7 @@ Partial Public Class J07045F画
                 TB1 = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
         If IsNumeric(J001218.Text) = False Then
@@ -907,7 +907,7 @@ Partial Public Class J07045F画
                 TB1 = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
         If IsNumeric(J001418.Text) = False Then
@@ -917,7 +917,7 @@ Partial Public Class J07045F画
                 TB1 = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
         If IsNumeric(J001518.Text) = False Then
@@ -927,7 +927,7 @@ Partial Public Class J07045F画
                 TB1 = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
         If IsNumeric(J001618.Text) = False Then
@@ -937,7 +937,7 @@ Partial Public Class J07045F画
                 TB1 = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
         ' From this group on, each group checks four fields instead of five. The first-error order
         ' still follows the sequence of blocks as written.
@@ -949,7 +949,7 @@ Partial Public Class J07045F画
                 TB1 = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
         If IsNumeric(J001219.Text) = False Then
@@ -959,7 +959,7 @@ Partial Public Class J07045F画
                 TB1 = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
         If IsNumeric(J001419.Text) = False Then
@@ -969,7 +969,7 @@ Partial Public Class J07045F画
                 TB1 = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
         If IsNumeric(J001519.Text) = False Then
@@ -979,7 +979,7 @@ Partial Public Class J07045F画
                 TB1 = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow)
         If IsNumeric(J001120.Text) = False Then
@@ -989,7 +989,7 @@ Partial Public Class J07045F画
                 TB1 = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
         If IsNumeric(J001220.Text) = False Then
@@ -999,7 +999,7 @@ Partial Public Class J07045F画
                 TB1 = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
         If IsNumeric(J001420.Text) = False Then
@@ -1009,7 +1009,7 @@ Partial Public Class J07045F画
                 TB1 = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
         If IsNumeric(J001520.Text) = False Then
@@ -1019,7 +1019,7 @@ Partial Public Class J07045F画
                 TB1 = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)
         If IsNumeric(J001121.Text) = False Then
@@ -1029,7 +1029,7 @@ Partial Public Class J07045F画
                 TB1 = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
         If IsNumeric(J001221.Text) = False Then
@@ -1039,7 +1039,7 @@ Partial Public Class J07045F画
                 TB1 = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
         If IsNumeric(J001421.Text) = False Then
@@ -1049,7 +1049,7 @@ Partial Public Class J07045F画
                 TB1 = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
         If IsNumeric(J001521.Text) = False Then
@@ -1059,7 +1059,7 @@ Partial Public Class J07045F画
                 TB1 = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)
         If IsNumeric(J001122.Text) = False Then
@@ -1069,7 +1069,7 @@ Partial Public Class J07045F画
                 TB1 = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
         If IsNumeric(J001222.Text) = False Then
@@ -1079,7 +1079,7 @@ Partial Public Class J07045F画
                 TB1 = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
         If IsNumeric(J001422.Text) = False Then
@@ -1089,7 +1089,7 @@ Partial Public Class J07045F画
                 TB1 = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
         If IsNumeric(J001522.Text) = False Then
@@ -1099,7 +1099,7 @@ Partial Public Class J07045F画
                 TB1 = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)
         If IsNumeric(J001123.Text) = False Then
@@ -1109,7 +1109,7 @@ Partial Public Class J07045F画
                 TB1 = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
         If IsNumeric(J001223.Text) = False Then
@@ -1119,7 +1119,7 @@ Partial Public Class J07045F画
                 TB1 = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
         If IsNumeric(J001423.Text) = False Then
@@ -1129,7 +1129,7 @@ Partial Public Class J07045F画
                 TB1 = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
         If IsNumeric(J001523.Text) = False Then
@@ -1139,7 +1139,7 @@ Partial Public Class J07045F画
                 TB1 = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)
         If IsNumeric(J001124.Text) = False Then
@@ -1149,7 +1149,7 @@ Partial Public Class J07045F画
                 TB1 = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
         If IsNumeric(J001224.Text) = False Then
@@ -1159,7 +1159,7 @@ Partial Public Class J07045F画
                 TB1 = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
         If IsNumeric(J001424.Text) = False Then
@@ -1169,7 +1169,7 @@ Partial Public Class J07045F画
                 TB1 = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
         If IsNumeric(J001524.Text) = False Then
@@ -1179,7 +1179,7 @@ Partial Public Class J07045F画
                 TB1 = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)
         If IsNumeric(J001125.Text) = False Then
@@ -1189,7 +1189,7 @@ Partial Public Class J07045F画
                 TB1 = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
         If IsNumeric(J001225.Text) = False Then
@@ -1199,7 +1199,7 @@ Partial Public Class J07045F画
                 TB1 = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
         If IsNumeric(J001425.Text) = False Then
@@ -1209,7 +1209,7 @@ Partial Public Class J07045F画
                 TB1 = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
         If IsNumeric(J001525.Text) = False Then
@@ -1219,7 +1219,7 @@ Partial Public Class J07045F画
                 TB1 = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)
         If IsNumeric(J001126.Text) = False Then
@@ -1229,7 +1229,7 @@ Partial Public Class J07045F画
                 TB1 = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
         If IsNumeric(J001226.Text) = False Then
@@ -1239,7 +1239,7 @@ Partial Public Class J07045F画
                 TB1 = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
         If IsNumeric(J001426.Text) = False Then
@@ -1249,7 +1249,7 @@ Partial Public Class J07045F画
                 TB1 = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
         If IsNumeric(J001526.Text) = False Then
@@ -1259,7 +1259,7 @@ Partial Public Class J07045F画
                 TB1 = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)
         If IsNumeric(J001127.Text) = False Then
@@ -1269,7 +1269,7 @@ Partial Public Class J07045F画
                 TB1 = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
         If IsNumeric(J001227.Text) = False Then
@@ -1279,7 +1279,7 @@ Partial Public Class J07045F画
                 TB1 = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
         If IsNumeric(J001427.Text) = False Then
@@ -1289,7 +1289,7 @@ Partial Public Class J07045F画
                 TB1 = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
         If IsNumeric(J001527.Text) = False Then
@@ -1299,7 +1299,7 @@ Partial Public Class J07045F画
                 TB1 = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)
         If IsNumeric(J001128.Text) = False Then
@@ -1309,7 +1309,7 @@ Partial Public Class J07045F画
                 TB1 = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
         If IsNumeric(J001228.Text) = False Then
@@ -1319,7 +1319,7 @@ Partial Public Class J07045F画
                 TB1 = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
         If IsNumeric(J001428.Text) = False Then
@@ -1329,7 +1329,7 @@ Partial Public Class J07045F画
                 TB1 = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
         If IsNumeric(J001528.Text) = False Then
@@ -1339,7 +1339,7 @@ Partial Public Class J07045F画
                 TB1 = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)
         If IsNumeric(J001129.Text) = False Then
@@ -1349,7 +1349,7 @@ Partial Public Class J07045F画
                 TB1 = J001129
             End If
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
         If IsNumeric(J001229.Text) = False Then
@@ -1359,7 +1359,7 @@ Partial Public Class J07045F画
                 TB1 = J001229
             End If
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
         If IsNumeric(J001429.Text) = False Then
@@ -1369,7 +1369,7 @@ Partial Public Class J07045F画
                 TB1 = J001429
             End If
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
         If IsNumeric(J001529.Text) = False Then
@@ -1379,7 +1379,7 @@ Partial Public Class J07045F画
                 TB1 = J001529
             End If
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)
         If IsNumeric(J001130.Text) = False Then
@@ -1389,7 +1389,7 @@ Partial Public Class J07045F画
                 TB1 = J001130
             End If
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
         If IsNumeric(J001230.Text) = False Then
@@ -1399,7 +1399,7 @@ Partial Public Class J07045F画
                 TB1 = J001230
             End If
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
         If IsNumeric(J001430.Text) = False Then
@@ -1409,7 +1409,7 @@ Partial Public Class J07045F画
                 TB1 = J001430
             End If
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
         If IsNumeric(J001530.Text) = False Then
@@ -1419,7 +1419,7 @@ Partial Public Class J07045F画
                 TB1 = J001530
             End If
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)
         If IsNumeric(J001131.Text) = False Then
@@ -1429,7 +1429,7 @@ Partial Public Class J07045F画
                 TB1 = J001131
             End If
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
         If IsNumeric(J001231.Text) = False Then
@@ -1439,7 +1439,7 @@ Partial Public Class J07045F画
                 TB1 = J001231
             End If
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
         If IsNumeric(J001431.Text) = False Then
@@ -1449,7 +1449,7 @@ Partial Public Class J07045F画
                 TB1 = J001431
             End If
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
         If IsNumeric(J001531.Text) = False Then
@@ -1459,7 +1459,7 @@ Partial Public Class J07045F画
                 TB1 = J001531
             End If
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)
         If IsNumeric(J001132.Text) = False Then
@@ -1469,7 +1469,7 @@ Partial Public Class J07045F画
                 TB1 = J001132
             End If
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
         If IsNumeric(J001232.Text) = False Then
@@ -1479,7 +1479,7 @@ Partial Public Class J07045F画
                 TB1 = J001232
             End If
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
         If IsNumeric(J001432.Text) = False Then
@@ -1489,7 +1489,7 @@ Partial Public Class J07045F画
                 TB1 = J001432
             End If
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
         If IsNumeric(J001532.Text) = False Then
@@ -1499,7 +1499,7 @@ Partial Public Class J07045F画
                 TB1 = J001532
             End If
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)
         If IsNumeric(J001133.Text) = False Then
@@ -1509,7 +1509,7 @@ Partial Public Class J07045F画
                 TB1 = J001133
             End If
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
         If IsNumeric(J001233.Text) = False Then
@@ -1519,7 +1519,7 @@ Partial Public Class J07045F画
                 TB1 = J001233
             End If
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
         If IsNumeric(J001433.Text) = False Then
@@ -1529,7 +1529,7 @@ Partial Public Class J07045F画
                 TB1 = J001433
             End If
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
         If IsNumeric(J001533.Text) = False Then
@@ -1539,7 +1539,7 @@ Partial Public Class J07045F画
                 TB1 = J001533
             End If
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)
         If IsNumeric(J001134.Text) = False Then
@@ -1549,7 +1549,7 @@ Partial Public Class J07045F画
                 TB1 = J001134
             End If
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
         If IsNumeric(J001234.Text) = False Then
@@ -1559,7 +1559,7 @@ Partial Public Class J07045F画
                 TB1 = J001234
             End If
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
         If IsNumeric(J001434.Text) = False Then
@@ -1569,7 +1569,7 @@ Partial Public Class J07045F画
                 TB1 = J001434
             End If
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
         If IsNumeric(J001534.Text) = False Then
@@ -1579,7 +1579,7 @@ Partial Public Class J07045F画
                 TB1 = J001534
             End If
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)
         If IsNumeric(J001135.Text) = False Then
@@ -1589,7 +1589,7 @@ Partial Public Class J07045F画
                 TB1 = J001135
             End If
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
         If IsNumeric(J001235.Text) = False Then
@@ -1599,7 +1599,7 @@ Partial Public Class J07045F画
                 TB1 = J001235
             End If
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
         If IsNumeric(J001435.Text) = False Then
@@ -1609,7 +1609,7 @@ Partial Public Class J07045F画
                 TB1 = J001435
             End If
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
         If IsNumeric(J001535.Text) = False Then
@@ -1619,7 +1619,7 @@ Partial Public Class J07045F画
                 TB1 = J001535
             End If
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)
         If IsNumeric(J001136.Text) = False Then
@@ -1629,7 +1629,7 @@ Partial Public Class J07045F画
                 TB1 = J001136
             End If
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
         If IsNumeric(J001236.Text) = False Then
@@ -1639,7 +1639,7 @@ Partial Public Class J07045F画
                 TB1 = J001236
             End If
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
         If IsNumeric(J001436.Text) = False Then
@@ -1649,7 +1649,7 @@ Partial Public Class J07045F画
                 TB1 = J001436
             End If
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         ' This is the last field checked. If only this one is invalid, it is the one that gets the
         ' focus.
@@ -1661,7 +1661,7 @@ Partial Public Class J07045F画
                 TB1 = J001536
             End If
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
 
         ' This is reached only after every field has been normalized. The message is shown once,

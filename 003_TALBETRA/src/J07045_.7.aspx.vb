@@ -39,7 +39,7 @@ Partial Public Class J07045画
             ' makes zero print as "0" rather than an empty string. Digits beyond the pattern are
             ' still printed and grouped in threes. For example "1234567" becomes "1,234,567" and
             ' "-1234" becomes "-1,234".
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         '数値チェック(整数)
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow, 0)
@@ -53,7 +53,7 @@ Partial Public Class J07045画
                 objFocus = J0012
             End If
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         '数値チェック(整数)
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow, 0)
@@ -64,7 +64,7 @@ Partial Public Class J07045画
                 objFocus = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         '数値チェック(整数)
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow, 0)
@@ -75,7 +75,7 @@ Partial Public Class J07045画
                 objFocus = J0016
             End If
         Else
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         '数値チェック(整数)
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow, 0)
@@ -86,7 +86,7 @@ Partial Public Class J07045画
                 objFocus = J0017
             End If
         Else
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
         '数値チェック(整数)
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow, 0)
@@ -97,7 +97,7 @@ Partial Public Class J07045画
                 objFocus = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         '数値チェック(整数)
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow, 0)
@@ -108,7 +108,7 @@ Partial Public Class J07045画
                 objFocus = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         '数値チェック(整数)
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow, 0)
@@ -119,7 +119,7 @@ Partial Public Class J07045画
                 objFocus = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         '数値チェック(整数)
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow, 0)
@@ -130,7 +130,7 @@ Partial Public Class J07045画
                 objFocus = J0036
             End If
         Else
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         '数値チェック(整数)
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow, 0)
@@ -141,7 +141,7 @@ Partial Public Class J07045画
                 objFocus = J0037
             End If
         Else
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
         '数値チェック(整数)
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow, 0)
@@ -152,7 +152,7 @@ Partial Public Class J07045画
                 objFocus = J0051
             End If
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         '数値チェック(整数)
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow, 0)
@@ -163,7 +163,7 @@ Partial Public Class J07045画
                 objFocus = J0052
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         '数値チェック(整数)
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow, 0)
@@ -174,7 +174,7 @@ Partial Public Class J07045画
                 objFocus = J0055
             End If
         Else
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         '数値チェック(整数)
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow, 0)
@@ -185,7 +185,7 @@ Partial Public Class J07045画
                 objFocus = J0056
             End If
         Else
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         '数値チェック(整数)
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow, 0)
@@ -196,7 +196,7 @@ Partial Public Class J07045画
                 objFocus = J0057
             End If
         Else
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
         '数値チェック(整数)
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow, 0)
@@ -207,7 +207,7 @@ Partial Public Class J07045画
                 objFocus = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         '数値チェック(整数)
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow, 0)
@@ -218,7 +218,7 @@ Partial Public Class J07045画
                 objFocus = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         '数値チェック(整数)
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow, 0)
@@ -229,7 +229,7 @@ Partial Public Class J07045画
                 objFocus = J0075
             End If
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         '数値チェック(整数)
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow, 0)
@@ -240,7 +240,7 @@ Partial Public Class J07045画
                 objFocus = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         '数値チェック(整数)
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow, 0)
@@ -251,7 +251,7 @@ Partial Public Class J07045画
                 objFocus = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         '数値チェック(整数)
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)
@@ -262,7 +262,7 @@ Partial Public Class J07045画
                 objFocus = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         '数値チェック(整数)
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow, 0)
@@ -273,7 +273,7 @@ Partial Public Class J07045画
                 objFocus = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         '数値チェック(整数)
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow, 0)
@@ -284,7 +284,7 @@ Partial Public Class J07045画
                 objFocus = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         '数値チェック(整数)
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow, 0)
@@ -295,7 +295,7 @@ Partial Public Class J07045画
                 objFocus = J0111
             End If
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         '数値チェック(整数)
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow, 0)
@@ -306,7 +306,7 @@ Partial Public Class J07045画
                 objFocus = J0112
             End If
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         '数値チェック(整数)
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow, 0)
@@ -317,7 +317,7 @@ Partial Public Class J07045画
                 objFocus = J0115
             End If
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         '数値チェック(整数)
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow, 0)
@@ -328,7 +328,7 @@ Partial Public Class J07045画
                 objFocus = J0116
             End If
         Else
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
         '数値チェック(整数)
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow, 0)
@@ -339,7 +339,7 @@ Partial Public Class J07045画
                 objFocus = J0131
             End If
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         '数値チェック(整数)
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow, 0)
@@ -350,7 +350,7 @@ Partial Public Class J07045画
                 objFocus = J0132
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         '数値チェック(整数)
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow, 0)
@@ -361,7 +361,7 @@ Partial Public Class J07045画
                 objFocus = J0135
             End If
         Else
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         '数値チェック(整数)
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow, 0)
@@ -372,7 +372,7 @@ Partial Public Class J07045画
                 objFocus = J0136
             End If
         Else
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         '数値チェック(整数)
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow, 0)
@@ -383,7 +383,7 @@ Partial Public Class J07045画
                 objFocus = J0137
             End If
         Else
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         '数値チェック(整数)
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow, 0)
@@ -394,7 +394,7 @@ Partial Public Class J07045画
                 objFocus = J0141
             End If
         Else
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         '数値チェック(整数)
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow, 0)
@@ -405,7 +405,7 @@ Partial Public Class J07045画
                 objFocus = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         '数値チェック(整数)
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow, 0)
@@ -416,7 +416,7 @@ Partial Public Class J07045画
                 objFocus = J0145
             End If
         Else
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         '数値チェック(整数)
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow, 0)
@@ -427,7 +427,7 @@ Partial Public Class J07045画
                 objFocus = J0146
             End If
         Else
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         '数値チェック(整数)
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow, 0)
@@ -438,7 +438,7 @@ Partial Public Class J07045画
                 objFocus = J0147
             End If
         Else
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         '数値チェック(整数)
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow, 0)
@@ -449,7 +449,7 @@ Partial Public Class J07045画
                 objFocus = J0161
             End If
         Else
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         '数値チェック(整数)
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow, 0)
@@ -460,7 +460,7 @@ Partial Public Class J07045画
                 objFocus = J0162
             End If
         Else
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         '数値チェック(整数)
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow, 0)
@@ -471,7 +471,7 @@ Partial Public Class J07045画
                 objFocus = J0165
             End If
         Else
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         '数値チェック(整数)
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow, 0)
@@ -482,7 +482,7 @@ Partial Public Class J07045画
                 objFocus = J0166
             End If
         Else
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         '数値チェック(整数)
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow, 0)
@@ -493,7 +493,7 @@ Partial Public Class J07045画
                 objFocus = J0167
             End If
         Else
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         '数値チェック(整数)
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow, 0)
@@ -504,7 +504,7 @@ Partial Public Class J07045画
                 objFocus = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         '数値チェック(整数)
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow, 0)
@@ -515,7 +515,7 @@ Partial Public Class J07045画
                 objFocus = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         '数値チェック(整数)
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow, 0)
@@ -526,7 +526,7 @@ Partial Public Class J07045画
                 objFocus = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         '数値チェック(整数)
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow, 0)
@@ -537,7 +537,7 @@ Partial Public Class J07045画
                 objFocus = J0176
             End If
         Else
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         '数値チェック(整数)
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow, 0)
@@ -548,7 +548,7 @@ Partial Public Class J07045画
                 objFocus = J0177
             End If
         Else
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text))
         End If
 
         ' The warning is shown only once per call, however many boxes failed.

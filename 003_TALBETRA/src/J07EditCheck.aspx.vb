@@ -43,7 +43,7 @@ Partial Public Class J070211FZ画
             ' the pattern's width are still printed with grouping. Decimal.Parse accepts the
             ' separators written here, so a box formatted on an earlier pass parses back to the
             ' same value.
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
         ' Fields within a group are checked in name order, so J001201 gets focus only when J001101
         ' passed.
@@ -55,7 +55,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
         If IsNumeric(J001401.Text) = False Then
@@ -65,7 +65,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
         If IsNumeric(J001501.Text) = False Then
@@ -75,7 +75,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)
         If IsNumeric(J001601.Text) = False Then
@@ -85,7 +85,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
         ' Fields ending 02 are checked only after all five fields ending 01. A failure here takes
         ' focus only when that earlier group was clean.
@@ -97,7 +97,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
         If IsNumeric(J001202.Text) = False Then
@@ -107,7 +107,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
         If IsNumeric(J001402.Text) = False Then
@@ -117,7 +117,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
         If IsNumeric(J001502.Text) = False Then
@@ -127,7 +127,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
         If IsNumeric(J001602.Text) = False Then
@@ -137,7 +137,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
         ' Group 03 follows the same steps. Full-width "１，０００" is narrowed to "1,000" and parses to
         ' 1000, so it is shown as "1,000" again.
@@ -149,7 +149,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
         If IsNumeric(J001203.Text) = False Then
@@ -159,7 +159,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
         If IsNumeric(J001403.Text) = False Then
@@ -169,7 +169,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
         If IsNumeric(J001503.Text) = False Then
@@ -179,7 +179,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
         If IsNumeric(J001603.Text) = False Then
@@ -189,7 +189,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
         ' Group 04 is reached after fifteen earlier checks. A box with letters, such as "1a", is
         ' reset to "0" here even when an earlier field already failed.
@@ -201,7 +201,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
         If IsNumeric(J001204.Text) = False Then
@@ -211,7 +211,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
         If IsNumeric(J001404.Text) = False Then
@@ -221,7 +221,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
         If IsNumeric(J001504.Text) = False Then
@@ -231,7 +231,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
         If IsNumeric(J001604.Text) = False Then
@@ -241,7 +241,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
         ' Group 05 is checked in full even after a failure, so a valid "12.34" here is still
         ' rewritten as "12" before the function returns False.
@@ -253,7 +253,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
         If IsNumeric(J001205.Text) = False Then
@@ -263,7 +263,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
         If IsNumeric(J001405.Text) = False Then
@@ -273,7 +273,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
         If IsNumeric(J001505.Text) = False Then
@@ -283,7 +283,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
         If IsNumeric(J001605.Text) = False Then
@@ -293,7 +293,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
         ' For group 06, focus moves here only if all thirty fields ending 01 to 05 passed, because
         ' the first failure keeps the target.
@@ -305,7 +305,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
         If IsNumeric(J001206.Text) = False Then
@@ -315,7 +315,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
         If IsNumeric(J001406.Text) = False Then
@@ -325,7 +325,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
         If IsNumeric(J001506.Text) = False Then
@@ -335,7 +335,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
         If IsNumeric(J001606.Text) = False Then
@@ -345,7 +345,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
         ' Group 07 uses the same order: J0011, J0012, J0014, J0015, J0016. A grouped entry such as
         ' "-1,000" stays "-1,000".
@@ -357,7 +357,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
         If IsNumeric(J001207.Text) = False Then
@@ -367,7 +367,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
         If IsNumeric(J001407.Text) = False Then
@@ -377,7 +377,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
         If IsNumeric(J001507.Text) = False Then
@@ -387,7 +387,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
         If IsNumeric(J001607.Text) = False Then
@@ -397,7 +397,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
         ' In group 08, a blank box fails like any non-numeric text. It ends up showing "0", and
         ' the function returns False.
@@ -409,7 +409,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
         If IsNumeric(J001208.Text) = False Then
@@ -419,7 +419,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
         If IsNumeric(J001408.Text) = False Then
@@ -429,7 +429,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
         If IsNumeric(J001508.Text) = False Then
@@ -439,7 +439,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
         If IsNumeric(J001608.Text) = False Then
@@ -449,7 +449,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
         ' Group 09 rounds fractions away: "99999.7" becomes "100,000", and the separator is
         ' inserted after the value is rounded.
@@ -461,7 +461,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
         If IsNumeric(J001209.Text) = False Then
@@ -471,7 +471,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
         If IsNumeric(J001409.Text) = False Then
@@ -481,7 +481,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
         If IsNumeric(J001509.Text) = False Then
@@ -491,7 +491,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
         If IsNumeric(J001609.Text) = False Then
@@ -501,7 +501,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
         ' Group 10 is checked only after the fifty fields before it. Every box, valid or not, is
         ' rewritten before the warning.
@@ -513,7 +513,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
         If IsNumeric(J001210.Text) = False Then
@@ -523,7 +523,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
         If IsNumeric(J001410.Text) = False Then
@@ -533,7 +533,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
         If IsNumeric(J001510.Text) = False Then
@@ -543,7 +543,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
         If IsNumeric(J001610.Text) = False Then
@@ -553,7 +553,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
         ' In group 11, a failure here cannot take focus if any field ending 01 to 10 already
         ' failed, though the box is still set to "0".
@@ -565,7 +565,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
         If IsNumeric(J001211.Text) = False Then
@@ -575,7 +575,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
         If IsNumeric(J001411.Text) = False Then
@@ -585,7 +585,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
         If IsNumeric(J001511.Text) = False Then
@@ -595,7 +595,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
         If IsNumeric(J001611.Text) = False Then
@@ -605,7 +605,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
         ' For group 12, narrowing comes first, so full-width "５００" passes and is shown as "500".
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
@@ -616,7 +616,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
         If IsNumeric(J001212.Text) = False Then
@@ -626,7 +626,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
         If IsNumeric(J001412.Text) = False Then
@@ -636,7 +636,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
         If IsNumeric(J001512.Text) = False Then
@@ -646,7 +646,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
         If IsNumeric(J001612.Text) = False Then
@@ -656,7 +656,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
         ' Group 13 follows the same pattern. A value already shown as "2,500" from an earlier pass
         ' is parsed and written back unchanged.
@@ -668,7 +668,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
         If IsNumeric(J001213.Text) = False Then
@@ -678,7 +678,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
         If IsNumeric(J001413.Text) = False Then
@@ -688,7 +688,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
         If IsNumeric(J001513.Text) = False Then
@@ -698,7 +698,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
         If IsNumeric(J001613.Text) = False Then
@@ -708,7 +708,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
         ' In group 14, the text "0" set on an earlier failed pass is numeric now. A second call
         ' treats it as a valid zero rather than a failure.
@@ -720,7 +720,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
         If IsNumeric(J001214.Text) = False Then
@@ -730,7 +730,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
         If IsNumeric(J001414.Text) = False Then
@@ -740,7 +740,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
         If IsNumeric(J001514.Text) = False Then
@@ -750,7 +750,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
         If IsNumeric(J001614.Text) = False Then
@@ -760,7 +760,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
         ' Group 15 is checked after seventy fields. The focus target is fixed by whichever of them
         ' failed first, if any did.
@@ -772,7 +772,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
         If IsNumeric(J001215.Text) = False Then
@@ -782,7 +782,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
         If IsNumeric(J001415.Text) = False Then
@@ -792,7 +792,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
         If IsNumeric(J001515.Text) = False Then
@@ -802,7 +802,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
         If IsNumeric(J001615.Text) = False Then
@@ -812,7 +812,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
         ' In group 16, large amounts keep all their digits. For example, "1234567890123" is shown
         ' as "1,234,567,890,123".
@@ -824,7 +824,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
         If IsNumeric(J001216.Text) = False Then
@@ -834,7 +834,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
         If IsNumeric(J001416.Text) = False Then
@@ -844,7 +844,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
         If IsNumeric(J001516.Text) = False Then
@@ -854,7 +854,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
         If IsNumeric(J001616.Text) = False Then
@@ -864,7 +864,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
         ' Group 17 uses the same per-field steps: narrow, test, then either reset and flag or
         ' reformat.
@@ -876,7 +876,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
         If IsNumeric(J001217.Text) = False Then
@@ -886,7 +886,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
         If IsNumeric(J001417.Text) = False Then
@@ -896,7 +896,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
         If IsNumeric(J001517.Text) = False Then
@@ -906,7 +906,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
         If IsNumeric(J001617.Text) = False Then
@@ -916,7 +916,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
         ' In group 18, a fraction below one half, such as "7.2", is shown as "7". The box no
         ' longer holds the decimal part after this check.
@@ -928,7 +928,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
         If IsNumeric(J001218.Text) = False Then
@@ -938,7 +938,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
         If IsNumeric(J001418.Text) = False Then
@@ -948,7 +948,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
         If IsNumeric(J001518.Text) = False Then
@@ -958,7 +958,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
         If IsNumeric(J001618.Text) = False Then
@@ -968,7 +968,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
         ' Group 19 comes after ninety fields. Its five boxes are rewritten whether or not an
         ' earlier one failed.
@@ -980,7 +980,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
         If IsNumeric(J001219.Text) = False Then
@@ -990,7 +990,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
         If IsNumeric(J001419.Text) = False Then
@@ -1000,7 +1000,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
         If IsNumeric(J001519.Text) = False Then
@@ -1010,7 +1010,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
         J001619.Text = StrConv(J001619.Text, VbStrConv.Narrow)
         If IsNumeric(J001619.Text) = False Then
@@ -1020,7 +1020,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001619
             End If
         Else
-            J001619.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001619.Text))
+            J001619.Text = String.Format("{0:###,###,###,##0}", CDec(J001619.Text))
         End If
         ' Group 20 keeps the same field order, which sets the focus order when several boxes in
         ' the group are invalid.
@@ -1032,7 +1032,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
         If IsNumeric(J001220.Text) = False Then
@@ -1042,7 +1042,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
         If IsNumeric(J001420.Text) = False Then
@@ -1052,7 +1052,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
         If IsNumeric(J001520.Text) = False Then
@@ -1062,7 +1062,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         J001620.Text = StrConv(J001620.Text, VbStrConv.Narrow)
         If IsNumeric(J001620.Text) = False Then
@@ -1072,7 +1072,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001620
             End If
         Else
-            J001620.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001620.Text))
+            J001620.Text = String.Format("{0:###,###,###,##0}", CDec(J001620.Text))
         End If
         ' In group 21, a box containing only a separator or symbol is not numeric. It is reset to
         ' "0" and flagged if it is the first failure.
@@ -1084,7 +1084,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
         If IsNumeric(J001221.Text) = False Then
@@ -1094,7 +1094,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
         If IsNumeric(J001421.Text) = False Then
@@ -1104,7 +1104,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
         If IsNumeric(J001521.Text) = False Then
@@ -1114,7 +1114,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         J001621.Text = StrConv(J001621.Text, VbStrConv.Narrow)
         If IsNumeric(J001621.Text) = False Then
@@ -1124,7 +1124,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001621
             End If
         Else
-            J001621.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001621.Text))
+            J001621.Text = String.Format("{0:###,###,###,##0}", CDec(J001621.Text))
         End If
         ' Group 22 formats negatives with a leading minus, so "-12345" is shown as "-12,345".
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)
@@ -1135,7 +1135,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
         If IsNumeric(J001222.Text) = False Then
@@ -1145,7 +1145,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
         If IsNumeric(J001422.Text) = False Then
@@ -1155,7 +1155,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
         If IsNumeric(J001522.Text) = False Then
@@ -1165,7 +1165,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         J001622.Text = StrConv(J001622.Text, VbStrConv.Narrow)
         If IsNumeric(J001622.Text) = False Then
@@ -1175,7 +1175,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001622
             End If
         Else
-            J001622.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001622.Text))
+            J001622.Text = String.Format("{0:###,###,###,##0}", CDec(J001622.Text))
         End If
         ' For group 23, focus lands here only if all one hundred ten earlier fields passed and
         ' this field fails.
@@ -1187,7 +1187,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
         If IsNumeric(J001223.Text) = False Then
@@ -1197,7 +1197,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
         If IsNumeric(J001423.Text) = False Then
@@ -1207,7 +1207,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
         If IsNumeric(J001523.Text) = False Then
@@ -1217,7 +1217,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         J001623.Text = StrConv(J001623.Text, VbStrConv.Narrow)
         If IsNumeric(J001623.Text) = False Then
@@ -1227,7 +1227,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001623
             End If
         Else
-            J001623.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001623.Text))
+            J001623.Text = String.Format("{0:###,###,###,##0}", CDec(J001623.Text))
         End If
         ' Group 24 narrows before testing, so full-width input is never rejected just for its
         ' width.
@@ -1239,7 +1239,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
         If IsNumeric(J001224.Text) = False Then
@@ -1249,7 +1249,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
         If IsNumeric(J001424.Text) = False Then
@@ -1259,7 +1259,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
         If IsNumeric(J001524.Text) = False Then
@@ -1269,7 +1269,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         J001624.Text = StrConv(J001624.Text, VbStrConv.Narrow)
         If IsNumeric(J001624.Text) = False Then
@@ -1279,7 +1279,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001624
             End If
         Else
-            J001624.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001624.Text))
+            J001624.Text = String.Format("{0:###,###,###,##0}", CDec(J001624.Text))
         End If
         ' Group 25 follows the same rules. "0" and "0.0" both end up shown as "0".
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)
@@ -1290,7 +1290,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
         If IsNumeric(J001225.Text) = False Then
@@ -1300,7 +1300,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
         If IsNumeric(J001425.Text) = False Then
@@ -1310,7 +1310,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
         If IsNumeric(J001525.Text) = False Then
@@ -1320,7 +1320,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         J001625.Text = StrConv(J001625.Text, VbStrConv.Narrow)
         If IsNumeric(J001625.Text) = False Then
@@ -1330,7 +1330,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001625
             End If
         Else
-            J001625.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001625.Text))
+            J001625.Text = String.Format("{0:###,###,###,##0}", CDec(J001625.Text))
         End If
         ' Group 26 is checked after one hundred twenty-five fields, with the same reset-or-format
         ' outcome for each box.
@@ -1342,7 +1342,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
         If IsNumeric(J001226.Text) = False Then
@@ -1352,7 +1352,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
         If IsNumeric(J001426.Text) = False Then
@@ -1362,7 +1362,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
         If IsNumeric(J001526.Text) = False Then
@@ -1372,7 +1372,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         J001626.Text = StrConv(J001626.Text, VbStrConv.Narrow)
         If IsNumeric(J001626.Text) = False Then
@@ -1382,7 +1382,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001626
             End If
         Else
-            J001626.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001626.Text))
+            J001626.Text = String.Format("{0:###,###,###,##0}", CDec(J001626.Text))
         End If
         ' In group 27, each later failure keeps the first focus target. This group can only supply
         ' the target when every earlier field passed.
@@ -1394,7 +1394,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
         If IsNumeric(J001227.Text) = False Then
@@ -1404,7 +1404,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
         If IsNumeric(J001427.Text) = False Then
@@ -1414,7 +1414,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
         If IsNumeric(J001527.Text) = False Then
@@ -1424,7 +1424,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         J001627.Text = StrConv(J001627.Text, VbStrConv.Narrow)
         If IsNumeric(J001627.Text) = False Then
@@ -1434,7 +1434,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001627
             End If
         Else
-            J001627.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001627.Text))
+            J001627.Text = String.Format("{0:###,###,###,##0}", CDec(J001627.Text))
         End If
         ' Group 28 rewrites valid boxes as whole numbers, so "3000.5" is stored back as text with
         ' no fractional part.
@@ -1446,7 +1446,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
         If IsNumeric(J001228.Text) = False Then
@@ -1456,7 +1456,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
         If IsNumeric(J001428.Text) = False Then
@@ -1466,7 +1466,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
         If IsNumeric(J001528.Text) = False Then
@@ -1476,7 +1476,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
         J001628.Text = StrConv(J001628.Text, VbStrConv.Narrow)
         If IsNumeric(J001628.Text) = False Then
@@ -1486,7 +1486,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001628
             End If
         Else
-            J001628.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001628.Text))
+            J001628.Text = String.Format("{0:###,###,###,##0}", CDec(J001628.Text))
         End If
         ' Group 29 is the second to last group with a J0016 field. It uses the same order J0011,
         ' J0012, J0014, J0015, J0016.
@@ -1498,7 +1498,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001129
             End If
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
         If IsNumeric(J001229.Text) = False Then
@@ -1508,7 +1508,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001229
             End If
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
         If IsNumeric(J001429.Text) = False Then
@@ -1518,7 +1518,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001429
             End If
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
         If IsNumeric(J001529.Text) = False Then
@@ -1528,7 +1528,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001529
             End If
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
         J001629.Text = StrConv(J001629.Text, VbStrConv.Narrow)
         If IsNumeric(J001629.Text) = False Then
@@ -1538,7 +1538,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001629
             End If
         Else
-            J001629.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001629.Text))
+            J001629.Text = String.Format("{0:###,###,###,##0}", CDec(J001629.Text))
         End If
         ' Group 30 is the last group that includes a J0016 field. From the next group on, each
         ' group has four fields.
@@ -1550,7 +1550,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001130
             End If
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
         If IsNumeric(J001230.Text) = False Then
@@ -1560,7 +1560,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001230
             End If
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
         If IsNumeric(J001430.Text) = False Then
@@ -1570,7 +1570,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001430
             End If
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
         If IsNumeric(J001530.Text) = False Then
@@ -1580,7 +1580,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001530
             End If
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
         ' J001630 is the last J0016 field checked. After it, the order continues with J001131.
         J001630.Text = StrConv(J001630.Text, VbStrConv.Narrow)
@@ -1591,7 +1591,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001630
             End If
         Else
-            J001630.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001630.Text))
+            J001630.Text = String.Format("{0:###,###,###,##0}", CDec(J001630.Text))
         End If
         ' From group 31 to group 60, each group checks four fields in the order J0011, J0012,
         ' J0014, J0015.
@@ -1603,7 +1603,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001131
             End If
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
         If IsNumeric(J001231.Text) = False Then
@@ -1613,7 +1613,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001231
             End If
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
         If IsNumeric(J001431.Text) = False Then
@@ -1623,7 +1623,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001431
             End If
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
         If IsNumeric(J001531.Text) = False Then
@@ -1633,7 +1633,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001531
             End If
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
         ' Group 32 is reached after all one hundred fifty-four earlier fields. A failure here
         ' takes focus only if none of them failed.
@@ -1645,7 +1645,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001132
             End If
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
         If IsNumeric(J001232.Text) = False Then
@@ -1655,7 +1655,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001232
             End If
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
         If IsNumeric(J001432.Text) = False Then
@@ -1665,7 +1665,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001432
             End If
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
         If IsNumeric(J001532.Text) = False Then
@@ -1675,7 +1675,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001532
             End If
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
         ' Group 33 follows the same four-field order. Full-width "９９" is narrowed and shown as
         ' "99".
@@ -1687,7 +1687,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001133
             End If
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
         If IsNumeric(J001233.Text) = False Then
@@ -1697,7 +1697,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001233
             End If
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
         If IsNumeric(J001433.Text) = False Then
@@ -1707,7 +1707,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001433
             End If
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
         If IsNumeric(J001533.Text) = False Then
@@ -1717,7 +1717,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001533
             End If
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
         ' In group 34, a blank box is reset to "0" and counts toward the single warning shown at
         ' the end.
@@ -1729,7 +1729,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001134
             End If
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
         If IsNumeric(J001234.Text) = False Then
@@ -1739,7 +1739,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001234
             End If
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
         If IsNumeric(J001434.Text) = False Then
@@ -1749,7 +1749,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001434
             End If
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
         If IsNumeric(J001534.Text) = False Then
@@ -1759,7 +1759,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001534
             End If
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
         ' Group 35 rounds any fraction when formatting. For example, "45.9" is shown as "46".
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)
@@ -1770,7 +1770,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001135
             End If
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
         If IsNumeric(J001235.Text) = False Then
@@ -1780,7 +1780,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001235
             End If
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
         If IsNumeric(J001435.Text) = False Then
@@ -1790,7 +1790,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001435
             End If
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
         If IsNumeric(J001535.Text) = False Then
@@ -1800,7 +1800,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001535
             End If
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
         ' Group 36 keeps rewriting every box even after a failure, so the grid is fully normalised
         ' when False is returned.
@@ -1812,7 +1812,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001136
             End If
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
         If IsNumeric(J001236.Text) = False Then
@@ -1822,7 +1822,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001236
             End If
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
         If IsNumeric(J001436.Text) = False Then
@@ -1832,7 +1832,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001436
             End If
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)
         If IsNumeric(J001536.Text) = False Then
@@ -1842,7 +1842,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001536
             End If
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
         ' In group 37, text from an earlier pass such as "10,000" parses back to 10000 and is
         ' rewritten as "10,000".
@@ -1854,7 +1854,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001137
             End If
         Else
-            J001137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001137.Text))
+            J001137.Text = String.Format("{0:###,###,###,##0}", CDec(J001137.Text))
         End If
         J001237.Text = StrConv(J001237.Text, VbStrConv.Narrow)
         If IsNumeric(J001237.Text) = False Then
@@ -1864,7 +1864,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001237
             End If
         Else
-            J001237.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001237.Text))
+            J001237.Text = String.Format("{0:###,###,###,##0}", CDec(J001237.Text))
         End If
         J001437.Text = StrConv(J001437.Text, VbStrConv.Narrow)
         If IsNumeric(J001437.Text) = False Then
@@ -1874,7 +1874,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001437
             End If
         Else
-            J001437.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001437.Text))
+            J001437.Text = String.Format("{0:###,###,###,##0}", CDec(J001437.Text))
         End If
         J001537.Text = StrConv(J001537.Text, VbStrConv.Narrow)
         If IsNumeric(J001537.Text) = False Then
@@ -1884,7 +1884,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001537
             End If
         Else
-            J001537.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001537.Text))
+            J001537.Text = String.Format("{0:###,###,###,##0}", CDec(J001537.Text))
         End If
         ' Group 38 follows the same four-field order. Focus can come here only if every field
         ' checked before it passed.
@@ -1896,7 +1896,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001138
             End If
         Else
-            J001138.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001138.Text))
+            J001138.Text = String.Format("{0:###,###,###,##0}", CDec(J001138.Text))
         End If
         J001238.Text = StrConv(J001238.Text, VbStrConv.Narrow)
         If IsNumeric(J001238.Text) = False Then
@@ -1906,7 +1906,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001238
             End If
         Else
-            J001238.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001238.Text))
+            J001238.Text = String.Format("{0:###,###,###,##0}", CDec(J001238.Text))
         End If
         J001438.Text = StrConv(J001438.Text, VbStrConv.Narrow)
         If IsNumeric(J001438.Text) = False Then
@@ -1916,7 +1916,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001438
             End If
         Else
-            J001438.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001438.Text))
+            J001438.Text = String.Format("{0:###,###,###,##0}", CDec(J001438.Text))
         End If
         J001538.Text = StrConv(J001538.Text, VbStrConv.Narrow)
         If IsNumeric(J001538.Text) = False Then
@@ -1926,7 +1926,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001538
             End If
         Else
-            J001538.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001538.Text))
+            J001538.Text = String.Format("{0:###,###,###,##0}", CDec(J001538.Text))
         End If
         ' In group 39, non-numeric text is replaced, not kept. The user's original entry in a
         ' failing box is lost once it becomes "0".
@@ -1938,7 +1938,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001139
             End If
         Else
-            J001139.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001139.Text))
+            J001139.Text = String.Format("{0:###,###,###,##0}", CDec(J001139.Text))
         End If
         J001239.Text = StrConv(J001239.Text, VbStrConv.Narrow)
         If IsNumeric(J001239.Text) = False Then
@@ -1948,7 +1948,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001239
             End If
         Else
-            J001239.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001239.Text))
+            J001239.Text = String.Format("{0:###,###,###,##0}", CDec(J001239.Text))
         End If
         J001439.Text = StrConv(J001439.Text, VbStrConv.Narrow)
         If IsNumeric(J001439.Text) = False Then
@@ -1958,7 +1958,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001439
             End If
         Else
-            J001439.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001439.Text))
+            J001439.Text = String.Format("{0:###,###,###,##0}", CDec(J001439.Text))
         End If
         J001539.Text = StrConv(J001539.Text, VbStrConv.Narrow)
         If IsNumeric(J001539.Text) = False Then
@@ -1968,7 +1968,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001539
             End If
         Else
-            J001539.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001539.Text))
+            J001539.Text = String.Format("{0:###,###,###,##0}", CDec(J001539.Text))
         End If
         ' Group 40 uses the same steps. Negative "-7.8" is shown as "-8".
         J001140.Text = StrConv(J001140.Text, VbStrConv.Narrow)
@@ -1979,7 +1979,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001140
             End If
         Else
-            J001140.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001140.Text))
+            J001140.Text = String.Format("{0:###,###,###,##0}", CDec(J001140.Text))
         End If
         J001240.Text = StrConv(J001240.Text, VbStrConv.Narrow)
         If IsNumeric(J001240.Text) = False Then
@@ -1989,7 +1989,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001240
             End If
         Else
-            J001240.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001240.Text))
+            J001240.Text = String.Format("{0:###,###,###,##0}", CDec(J001240.Text))
         End If
         J001440.Text = StrConv(J001440.Text, VbStrConv.Narrow)
         If IsNumeric(J001440.Text) = False Then
@@ -1999,7 +1999,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001440
             End If
         Else
-            J001440.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001440.Text))
+            J001440.Text = String.Format("{0:###,###,###,##0}", CDec(J001440.Text))
         End If
         J001540.Text = StrConv(J001540.Text, VbStrConv.Narrow)
         If IsNumeric(J001540.Text) = False Then
@@ -2009,7 +2009,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001540
             End If
         Else
-            J001540.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001540.Text))
+            J001540.Text = String.Format("{0:###,###,###,##0}", CDec(J001540.Text))
         End If
         ' Group 41 is checked after two hundred fourteen fields. Its four boxes follow the
         ' reset-or-format rule independently of earlier results.
@@ -2021,7 +2021,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001141
             End If
         Else
-            J001141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001141.Text))
+            J001141.Text = String.Format("{0:###,###,###,##0}", CDec(J001141.Text))
         End If
         J001241.Text = StrConv(J001241.Text, VbStrConv.Narrow)
         If IsNumeric(J001241.Text) = False Then
@@ -2031,7 +2031,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001241
             End If
         Else
-            J001241.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001241.Text))
+            J001241.Text = String.Format("{0:###,###,###,##0}", CDec(J001241.Text))
         End If
         J001441.Text = StrConv(J001441.Text, VbStrConv.Narrow)
         If IsNumeric(J001441.Text) = False Then
@@ -2041,7 +2041,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001441
             End If
         Else
-            J001441.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001441.Text))
+            J001441.Text = String.Format("{0:###,###,###,##0}", CDec(J001441.Text))
         End If
         J001541.Text = StrConv(J001541.Text, VbStrConv.Narrow)
         If IsNumeric(J001541.Text) = False Then
@@ -2051,7 +2051,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001541
             End If
         Else
-            J001541.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001541.Text))
+            J001541.Text = String.Format("{0:###,###,###,##0}", CDec(J001541.Text))
         End If
         ' In group 42, narrowing runs even on boxes that later fail, though a failing box ends as
         ' "0" either way.
@@ -2063,7 +2063,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001142
             End If
         Else
-            J001142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001142.Text))
+            J001142.Text = String.Format("{0:###,###,###,##0}", CDec(J001142.Text))
         End If
         J001242.Text = StrConv(J001242.Text, VbStrConv.Narrow)
         If IsNumeric(J001242.Text) = False Then
@@ -2073,7 +2073,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001242
             End If
         Else
-            J001242.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001242.Text))
+            J001242.Text = String.Format("{0:###,###,###,##0}", CDec(J001242.Text))
         End If
         J001442.Text = StrConv(J001442.Text, VbStrConv.Narrow)
         If IsNumeric(J001442.Text) = False Then
@@ -2083,7 +2083,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001442
             End If
         Else
-            J001442.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001442.Text))
+            J001442.Text = String.Format("{0:###,###,###,##0}", CDec(J001442.Text))
         End If
         J001542.Text = StrConv(J001542.Text, VbStrConv.Narrow)
         If IsNumeric(J001542.Text) = False Then
@@ -2093,7 +2093,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001542
             End If
         Else
-            J001542.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001542.Text))
+            J001542.Text = String.Format("{0:###,###,###,##0}", CDec(J001542.Text))
         End If
         ' Group 43 follows the same four-field order, which is also the order in which this group
         ' can claim focus.
@@ -2105,7 +2105,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001143
             End If
         Else
-            J001143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001143.Text))
+            J001143.Text = String.Format("{0:###,###,###,##0}", CDec(J001143.Text))
         End If
         J001243.Text = StrConv(J001243.Text, VbStrConv.Narrow)
         If IsNumeric(J001243.Text) = False Then
@@ -2115,7 +2115,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001243
             End If
         Else
-            J001243.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001243.Text))
+            J001243.Text = String.Format("{0:###,###,###,##0}", CDec(J001243.Text))
         End If
         J001443.Text = StrConv(J001443.Text, VbStrConv.Narrow)
         If IsNumeric(J001443.Text) = False Then
@@ -2125,7 +2125,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001443
             End If
         Else
-            J001443.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001443.Text))
+            J001443.Text = String.Format("{0:###,###,###,##0}", CDec(J001443.Text))
         End If
         J001543.Text = StrConv(J001543.Text, VbStrConv.Narrow)
         If IsNumeric(J001543.Text) = False Then
@@ -2135,7 +2135,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001543
             End If
         Else
-            J001543.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001543.Text))
+            J001543.Text = String.Format("{0:###,###,###,##0}", CDec(J001543.Text))
         End If
         ' In group 44, a zero-valued entry like "000" is shown as "0".
         J001144.Text = StrConv(J001144.Text, VbStrConv.Narrow)
@@ -2146,7 +2146,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001144
             End If
         Else
-            J001144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001144.Text))
+            J001144.Text = String.Format("{0:###,###,###,##0}", CDec(J001144.Text))
         End If
         J001244.Text = StrConv(J001244.Text, VbStrConv.Narrow)
         If IsNumeric(J001244.Text) = False Then
@@ -2156,7 +2156,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001244
             End If
         Else
-            J001244.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001244.Text))
+            J001244.Text = String.Format("{0:###,###,###,##0}", CDec(J001244.Text))
         End If
         J001444.Text = StrConv(J001444.Text, VbStrConv.Narrow)
         If IsNumeric(J001444.Text) = False Then
@@ -2166,7 +2166,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001444
             End If
         Else
-            J001444.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001444.Text))
+            J001444.Text = String.Format("{0:###,###,###,##0}", CDec(J001444.Text))
         End If
         J001544.Text = StrConv(J001544.Text, VbStrConv.Narrow)
         If IsNumeric(J001544.Text) = False Then
@@ -2176,7 +2176,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001544
             End If
         Else
-            J001544.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001544.Text))
+            J001544.Text = String.Format("{0:###,###,###,##0}", CDec(J001544.Text))
         End If
         ' Group 45 uses the same rule. Only the first failure across the whole grid sets the focus
         ' target, and later ones here only reset.
@@ -2188,7 +2188,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001145
             End If
         Else
-            J001145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001145.Text))
+            J001145.Text = String.Format("{0:###,###,###,##0}", CDec(J001145.Text))
         End If
         J001245.Text = StrConv(J001245.Text, VbStrConv.Narrow)
         If IsNumeric(J001245.Text) = False Then
@@ -2198,7 +2198,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001245
             End If
         Else
-            J001245.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001245.Text))
+            J001245.Text = String.Format("{0:###,###,###,##0}", CDec(J001245.Text))
         End If
         J001445.Text = StrConv(J001445.Text, VbStrConv.Narrow)
         If IsNumeric(J001445.Text) = False Then
@@ -2208,7 +2208,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001445
             End If
         Else
-            J001445.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001445.Text))
+            J001445.Text = String.Format("{0:###,###,###,##0}", CDec(J001445.Text))
         End If
         J001545.Text = StrConv(J001545.Text, VbStrConv.Narrow)
         If IsNumeric(J001545.Text) = False Then
@@ -2218,7 +2218,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001545
             End If
         Else
-            J001545.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001545.Text))
+            J001545.Text = String.Format("{0:###,###,###,##0}", CDec(J001545.Text))
         End If
         ' In group 46, a long valid value such as "5000000" is shown as "5,000,000".
         J001146.Text = StrConv(J001146.Text, VbStrConv.Narrow)
@@ -2229,7 +2229,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001146
             End If
         Else
-            J001146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001146.Text))
+            J001146.Text = String.Format("{0:###,###,###,##0}", CDec(J001146.Text))
         End If
         J001246.Text = StrConv(J001246.Text, VbStrConv.Narrow)
         If IsNumeric(J001246.Text) = False Then
@@ -2239,7 +2239,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001246
             End If
         Else
-            J001246.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001246.Text))
+            J001246.Text = String.Format("{0:###,###,###,##0}", CDec(J001246.Text))
         End If
         J001446.Text = StrConv(J001446.Text, VbStrConv.Narrow)
         If IsNumeric(J001446.Text) = False Then
@@ -2249,7 +2249,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001446
             End If
         Else
-            J001446.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001446.Text))
+            J001446.Text = String.Format("{0:###,###,###,##0}", CDec(J001446.Text))
         End If
         J001546.Text = StrConv(J001546.Text, VbStrConv.Narrow)
         If IsNumeric(J001546.Text) = False Then
@@ -2259,7 +2259,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001546
             End If
         Else
-            J001546.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001546.Text))
+            J001546.Text = String.Format("{0:###,###,###,##0}", CDec(J001546.Text))
         End If
         ' Group 47 is checked in full whatever happened before. All fields are always visited.
         J001147.Text = StrConv(J001147.Text, VbStrConv.Narrow)
@@ -2270,7 +2270,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001147
             End If
         Else
-            J001147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001147.Text))
+            J001147.Text = String.Format("{0:###,###,###,##0}", CDec(J001147.Text))
         End If
         J001247.Text = StrConv(J001247.Text, VbStrConv.Narrow)
         If IsNumeric(J001247.Text) = False Then
@@ -2280,7 +2280,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001247
             End If
         Else
-            J001247.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001247.Text))
+            J001247.Text = String.Format("{0:###,###,###,##0}", CDec(J001247.Text))
         End If
         J001447.Text = StrConv(J001447.Text, VbStrConv.Narrow)
         If IsNumeric(J001447.Text) = False Then
@@ -2290,7 +2290,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001447
             End If
         Else
-            J001447.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001447.Text))
+            J001447.Text = String.Format("{0:###,###,###,##0}", CDec(J001447.Text))
         End If
         J001547.Text = StrConv(J001547.Text, VbStrConv.Narrow)
         If IsNumeric(J001547.Text) = False Then
@@ -2300,7 +2300,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001547
             End If
         Else
-            J001547.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001547.Text))
+            J001547.Text = String.Format("{0:###,###,###,##0}", CDec(J001547.Text))
         End If
         ' In group 48, full-width digits mixed with half-width ones, such as "１2３", are narrowed
         ' to "123" and pass.
@@ -2312,7 +2312,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001148
             End If
         Else
-            J001148.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001148.Text))
+            J001148.Text = String.Format("{0:###,###,###,##0}", CDec(J001148.Text))
         End If
         J001248.Text = StrConv(J001248.Text, VbStrConv.Narrow)
         If IsNumeric(J001248.Text) = False Then
@@ -2322,7 +2322,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001248
             End If
         Else
-            J001248.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001248.Text))
+            J001248.Text = String.Format("{0:###,###,###,##0}", CDec(J001248.Text))
         End If
         J001448.Text = StrConv(J001448.Text, VbStrConv.Narrow)
         If IsNumeric(J001448.Text) = False Then
@@ -2332,7 +2332,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001448
             End If
         Else
-            J001448.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001448.Text))
+            J001448.Text = String.Format("{0:###,###,###,##0}", CDec(J001448.Text))
         End If
         J001548.Text = StrConv(J001548.Text, VbStrConv.Narrow)
         If IsNumeric(J001548.Text) = False Then
@@ -2342,7 +2342,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001548
             End If
         Else
-            J001548.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001548.Text))
+            J001548.Text = String.Format("{0:###,###,###,##0}", CDec(J001548.Text))
         End If
         ' Group 49 follows the same four-field order. Focus reaches it only when all earlier
         ' fields passed and one of these fails.
@@ -2354,7 +2354,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001149
             End If
         Else
-            J001149.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001149.Text))
+            J001149.Text = String.Format("{0:###,###,###,##0}", CDec(J001149.Text))
         End If
         J001249.Text = StrConv(J001249.Text, VbStrConv.Narrow)
         If IsNumeric(J001249.Text) = False Then
@@ -2364,7 +2364,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001249
             End If
         Else
-            J001249.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001249.Text))
+            J001249.Text = String.Format("{0:###,###,###,##0}", CDec(J001249.Text))
         End If
         J001449.Text = StrConv(J001449.Text, VbStrConv.Narrow)
         If IsNumeric(J001449.Text) = False Then
@@ -2374,7 +2374,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001449
             End If
         Else
-            J001449.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001449.Text))
+            J001449.Text = String.Format("{0:###,###,###,##0}", CDec(J001449.Text))
         End If
         J001549.Text = StrConv(J001549.Text, VbStrConv.Narrow)
         If IsNumeric(J001549.Text) = False Then
@@ -2384,7 +2384,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001549
             End If
         Else
-            J001549.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001549.Text))
+            J001549.Text = String.Format("{0:###,###,###,##0}", CDec(J001549.Text))
         End If
         ' In group 50, the fraction is dropped from the displayed value. For example, "800.3" is
         ' shown as "800".
@@ -2396,7 +2396,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001150
             End If
         Else
-            J001150.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001150.Text))
+            J001150.Text = String.Format("{0:###,###,###,##0}", CDec(J001150.Text))
         End If
         J001250.Text = StrConv(J001250.Text, VbStrConv.Narrow)
         If IsNumeric(J001250.Text) = False Then
@@ -2406,7 +2406,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001250
             End If
         Else
-            J001250.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001250.Text))
+            J001250.Text = String.Format("{0:###,###,###,##0}", CDec(J001250.Text))
         End If
         J001450.Text = StrConv(J001450.Text, VbStrConv.Narrow)
         If IsNumeric(J001450.Text) = False Then
@@ -2416,7 +2416,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001450
             End If
         Else
-            J001450.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001450.Text))
+            J001450.Text = String.Format("{0:###,###,###,##0}", CDec(J001450.Text))
         End If
         J001550.Text = StrConv(J001550.Text, VbStrConv.Narrow)
         If IsNumeric(J001550.Text) = False Then
@@ -2426,7 +2426,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001550
             End If
         Else
-            J001550.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001550.Text))
+            J001550.Text = String.Format("{0:###,###,###,##0}", CDec(J001550.Text))
         End If
         ' Group 51 is reached after two hundred fifty-four fields. Each of its boxes is rewritten
         ' before the final result is decided.
@@ -2438,7 +2438,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001151
             End If
         Else
-            J001151.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001151.Text))
+            J001151.Text = String.Format("{0:###,###,###,##0}", CDec(J001151.Text))
         End If
         J001251.Text = StrConv(J001251.Text, VbStrConv.Narrow)
         If IsNumeric(J001251.Text) = False Then
@@ -2448,7 +2448,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001251
             End If
         Else
-            J001251.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001251.Text))
+            J001251.Text = String.Format("{0:###,###,###,##0}", CDec(J001251.Text))
         End If
         J001451.Text = StrConv(J001451.Text, VbStrConv.Narrow)
         If IsNumeric(J001451.Text) = False Then
@@ -2458,7 +2458,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001451
             End If
         Else
-            J001451.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001451.Text))
+            J001451.Text = String.Format("{0:###,###,###,##0}", CDec(J001451.Text))
         End If
         J001551.Text = StrConv(J001551.Text, VbStrConv.Narrow)
         If IsNumeric(J001551.Text) = False Then
@@ -2468,7 +2468,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001551
             End If
         Else
-            J001551.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001551.Text))
+            J001551.Text = String.Format("{0:###,###,###,##0}", CDec(J001551.Text))
         End If
         ' In group 52, a failing box shows "0" immediately. The warning and focus come only after
         ' the last field is checked.
@@ -2480,7 +2480,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001152
             End If
         Else
-            J001152.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001152.Text))
+            J001152.Text = String.Format("{0:###,###,###,##0}", CDec(J001152.Text))
         End If
         J001252.Text = StrConv(J001252.Text, VbStrConv.Narrow)
         If IsNumeric(J001252.Text) = False Then
@@ -2490,7 +2490,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001252
             End If
         Else
-            J001252.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001252.Text))
+            J001252.Text = String.Format("{0:###,###,###,##0}", CDec(J001252.Text))
         End If
         J001452.Text = StrConv(J001452.Text, VbStrConv.Narrow)
         If IsNumeric(J001452.Text) = False Then
@@ -2500,7 +2500,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001452
             End If
         Else
-            J001452.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001452.Text))
+            J001452.Text = String.Format("{0:###,###,###,##0}", CDec(J001452.Text))
         End If
         J001552.Text = StrConv(J001552.Text, VbStrConv.Narrow)
         If IsNumeric(J001552.Text) = False Then
@@ -2510,7 +2510,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001552
             End If
         Else
-            J001552.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001552.Text))
+            J001552.Text = String.Format("{0:###,###,###,##0}", CDec(J001552.Text))
         End If
         ' Group 53 uses the same steps. Grouped input "1,234,567" keeps the same value and layout.
         J001153.Text = StrConv(J001153.Text, VbStrConv.Narrow)
@@ -2521,7 +2521,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001153
             End If
         Else
-            J001153.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001153.Text))
+            J001153.Text = String.Format("{0:###,###,###,##0}", CDec(J001153.Text))
         End If
         J001253.Text = StrConv(J001253.Text, VbStrConv.Narrow)
         If IsNumeric(J001253.Text) = False Then
@@ -2531,7 +2531,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001253
             End If
         Else
-            J001253.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001253.Text))
+            J001253.Text = String.Format("{0:###,###,###,##0}", CDec(J001253.Text))
         End If
         J001453.Text = StrConv(J001453.Text, VbStrConv.Narrow)
         If IsNumeric(J001453.Text) = False Then
@@ -2541,7 +2541,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001453
             End If
         Else
-            J001453.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001453.Text))
+            J001453.Text = String.Format("{0:###,###,###,##0}", CDec(J001453.Text))
         End If
         J001553.Text = StrConv(J001553.Text, VbStrConv.Narrow)
         If IsNumeric(J001553.Text) = False Then
@@ -2551,7 +2551,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001553
             End If
         Else
-            J001553.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001553.Text))
+            J001553.Text = String.Format("{0:###,###,###,##0}", CDec(J001553.Text))
         End If
         ' In group 54, a blank entry is not treated as zero. It fails, so the function returns
         ' False even though the box ends as "0".
@@ -2563,7 +2563,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001154
             End If
         Else
-            J001154.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001154.Text))
+            J001154.Text = String.Format("{0:###,###,###,##0}", CDec(J001154.Text))
         End If
         J001254.Text = StrConv(J001254.Text, VbStrConv.Narrow)
         If IsNumeric(J001254.Text) = False Then
@@ -2573,7 +2573,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001254
             End If
         Else
-            J001254.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001254.Text))
+            J001254.Text = String.Format("{0:###,###,###,##0}", CDec(J001254.Text))
         End If
         J001454.Text = StrConv(J001454.Text, VbStrConv.Narrow)
         If IsNumeric(J001454.Text) = False Then
@@ -2583,7 +2583,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001454
             End If
         Else
-            J001454.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001454.Text))
+            J001454.Text = String.Format("{0:###,###,###,##0}", CDec(J001454.Text))
         End If
         J001554.Text = StrConv(J001554.Text, VbStrConv.Narrow)
         If IsNumeric(J001554.Text) = False Then
@@ -2593,7 +2593,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001554
             End If
         Else
-            J001554.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001554.Text))
+            J001554.Text = String.Format("{0:###,###,###,##0}", CDec(J001554.Text))
         End If
         ' Group 55 follows the same four-field order, which decides the focus order within the
         ' group.
@@ -2605,7 +2605,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001155
             End If
         Else
-            J001155.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001155.Text))
+            J001155.Text = String.Format("{0:###,###,###,##0}", CDec(J001155.Text))
         End If
         J001255.Text = StrConv(J001255.Text, VbStrConv.Narrow)
         If IsNumeric(J001255.Text) = False Then
@@ -2615,7 +2615,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001255
             End If
         Else
-            J001255.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001255.Text))
+            J001255.Text = String.Format("{0:###,###,###,##0}", CDec(J001255.Text))
         End If
         J001455.Text = StrConv(J001455.Text, VbStrConv.Narrow)
         If IsNumeric(J001455.Text) = False Then
@@ -2625,7 +2625,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001455
             End If
         Else
-            J001455.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001455.Text))
+            J001455.Text = String.Format("{0:###,###,###,##0}", CDec(J001455.Text))
         End If
         J001555.Text = StrConv(J001555.Text, VbStrConv.Narrow)
         If IsNumeric(J001555.Text) = False Then
@@ -2635,7 +2635,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001555
             End If
         Else
-            J001555.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001555.Text))
+            J001555.Text = String.Format("{0:###,###,###,##0}", CDec(J001555.Text))
         End If
         ' In group 56, a later failure cannot replace an earlier focus target. This box is only
         ' the target when nothing failed before it.
@@ -2647,7 +2647,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001156
             End If
         Else
-            J001156.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001156.Text))
+            J001156.Text = String.Format("{0:###,###,###,##0}", CDec(J001156.Text))
         End If
         J001256.Text = StrConv(J001256.Text, VbStrConv.Narrow)
         If IsNumeric(J001256.Text) = False Then
@@ -2657,7 +2657,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001256
             End If
         Else
-            J001256.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001256.Text))
+            J001256.Text = String.Format("{0:###,###,###,##0}", CDec(J001256.Text))
         End If
         J001456.Text = StrConv(J001456.Text, VbStrConv.Narrow)
         If IsNumeric(J001456.Text) = False Then
@@ -2667,7 +2667,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001456
             End If
         Else
-            J001456.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001456.Text))
+            J001456.Text = String.Format("{0:###,###,###,##0}", CDec(J001456.Text))
         End If
         J001556.Text = StrConv(J001556.Text, VbStrConv.Narrow)
         If IsNumeric(J001556.Text) = False Then
@@ -2677,7 +2677,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001556
             End If
         Else
-            J001556.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001556.Text))
+            J001556.Text = String.Format("{0:###,###,###,##0}", CDec(J001556.Text))
         End If
         ' Group 57 formats with the current culture's separator. Under a culture using commas,
         ' "60000" is shown as "60,000".
@@ -2689,7 +2689,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001157
             End If
         Else
-            J001157.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001157.Text))
+            J001157.Text = String.Format("{0:###,###,###,##0}", CDec(J001157.Text))
         End If
         J001257.Text = StrConv(J001257.Text, VbStrConv.Narrow)
         If IsNumeric(J001257.Text) = False Then
@@ -2699,7 +2699,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001257
             End If
         Else
-            J001257.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001257.Text))
+            J001257.Text = String.Format("{0:###,###,###,##0}", CDec(J001257.Text))
         End If
         J001457.Text = StrConv(J001457.Text, VbStrConv.Narrow)
         If IsNumeric(J001457.Text) = False Then
@@ -2709,7 +2709,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001457
             End If
         Else
-            J001457.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001457.Text))
+            J001457.Text = String.Format("{0:###,###,###,##0}", CDec(J001457.Text))
         End If
         J001557.Text = StrConv(J001557.Text, VbStrConv.Narrow)
         If IsNumeric(J001557.Text) = False Then
@@ -2719,7 +2719,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001557
             End If
         Else
-            J001557.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001557.Text))
+            J001557.Text = String.Format("{0:###,###,###,##0}", CDec(J001557.Text))
         End If
         ' In group 58, each box is narrowed, tested and rewritten, just like the first group.
         J001158.Text = StrConv(J001158.Text, VbStrConv.Narrow)
@@ -2730,7 +2730,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001158
             End If
         Else
-            J001158.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001158.Text))
+            J001158.Text = String.Format("{0:###,###,###,##0}", CDec(J001158.Text))
         End If
         J001258.Text = StrConv(J001258.Text, VbStrConv.Narrow)
         If IsNumeric(J001258.Text) = False Then
@@ -2740,7 +2740,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001258
             End If
         Else
-            J001258.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001258.Text))
+            J001258.Text = String.Format("{0:###,###,###,##0}", CDec(J001258.Text))
         End If
         J001458.Text = StrConv(J001458.Text, VbStrConv.Narrow)
         If IsNumeric(J001458.Text) = False Then
@@ -2750,7 +2750,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001458
             End If
         Else
-            J001458.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001458.Text))
+            J001458.Text = String.Format("{0:###,###,###,##0}", CDec(J001458.Text))
         End If
         J001558.Text = StrConv(J001558.Text, VbStrConv.Narrow)
         If IsNumeric(J001558.Text) = False Then
@@ -2760,7 +2760,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001558
             End If
         Else
-            J001558.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001558.Text))
+            J001558.Text = String.Format("{0:###,###,###,##0}", CDec(J001558.Text))
         End If
         ' Group 59 is the second to last group. A failure here takes focus only if all previous
         ' fields were numeric.
@@ -2772,7 +2772,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001159
             End If
         Else
-            J001159.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001159.Text))
+            J001159.Text = String.Format("{0:###,###,###,##0}", CDec(J001159.Text))
         End If
         J001259.Text = StrConv(J001259.Text, VbStrConv.Narrow)
         If IsNumeric(J001259.Text) = False Then
@@ -2782,7 +2782,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001259
             End If
         Else
-            J001259.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001259.Text))
+            J001259.Text = String.Format("{0:###,###,###,##0}", CDec(J001259.Text))
         End If
         J001459.Text = StrConv(J001459.Text, VbStrConv.Narrow)
         If IsNumeric(J001459.Text) = False Then
@@ -2792,7 +2792,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001459
             End If
         Else
-            J001459.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001459.Text))
+            J001459.Text = String.Format("{0:###,###,###,##0}", CDec(J001459.Text))
         End If
         J001559.Text = StrConv(J001559.Text, VbStrConv.Narrow)
         If IsNumeric(J001559.Text) = False Then
@@ -2802,7 +2802,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001559
             End If
         Else
-            J001559.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001559.Text))
+            J001559.Text = String.Format("{0:###,###,###,##0}", CDec(J001559.Text))
         End If
         ' Group 60 is the last group checked. J001560 is the final field, so its failure takes
         ' focus only when every other field passed.
@@ -2814,7 +2814,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001160
             End If
         Else
-            J001160.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001160.Text))
+            J001160.Text = String.Format("{0:###,###,###,##0}", CDec(J001160.Text))
         End If
         J001260.Text = StrConv(J001260.Text, VbStrConv.Narrow)
         If IsNumeric(J001260.Text) = False Then
@@ -2824,7 +2824,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001260
             End If
         Else
-            J001260.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001260.Text))
+            J001260.Text = String.Format("{0:###,###,###,##0}", CDec(J001260.Text))
         End If
         J001460.Text = StrConv(J001460.Text, VbStrConv.Narrow)
         If IsNumeric(J001460.Text) = False Then
@@ -2834,7 +2834,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001460
             End If
         Else
-            J001460.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001460.Text))
+            J001460.Text = String.Format("{0:###,###,###,##0}", CDec(J001460.Text))
         End If
         J001560.Text = StrConv(J001560.Text, VbStrConv.Narrow)
         If IsNumeric(J001560.Text) = False Then
@@ -2844,7 +2844,7 @@ Partial Public Class J070211FZ画
                 txtBoxB = J001560
             End If
         Else
-            J001560.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001560.Text))
+            J001560.Text = String.Format("{0:###,###,###,##0}", CDec(J001560.Text))
         End If
         ' Runs after every field has been rewritten, so the user sees all resets and reformatted
         ' values along with the warning.

@@ -53,7 +53,7 @@ Partial Public Class J0801F画
             ' digits than the pattern has placeholders are still printed in full, with grouping
             ' continued: "1234567890123" becomes "1,234,567,890,123". Negative values keep their
             ' sign, so "-1500" becomes "-1,500".
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
         ' Each field repeats the same steps on its own: narrow, test, then reset or format. A
         ' failure in one field does not stop the remaining fields from being narrowed and
@@ -66,7 +66,7 @@ Partial Public Class J0801F画
                 msg_focus = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001401.Text) Then
@@ -76,7 +76,7 @@ Partial Public Class J0801F画
                 msg_focus = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001501.Text) Then
@@ -86,7 +86,7 @@ Partial Public Class J0801F画
                 msg_focus = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001601.Text) Then
@@ -96,7 +96,7 @@ Partial Public Class J0801F画
                 msg_focus = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
         ' The blocks run through every field of one two-digit suffix before moving to the next
         ' suffix, in the order J0011, J0012, J0014, J0015, J0016. If both J001601 and J001102 are
@@ -110,7 +110,7 @@ Partial Public Class J0801F画
                 msg_focus = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001202.Text) Then
@@ -120,7 +120,7 @@ Partial Public Class J0801F画
                 msg_focus = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001402.Text) Then
@@ -130,7 +130,7 @@ Partial Public Class J0801F画
                 msg_focus = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001502.Text) Then
@@ -140,7 +140,7 @@ Partial Public Class J0801F画
                 msg_focus = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001602.Text) Then
@@ -150,7 +150,7 @@ Partial Public Class J0801F画
                 msg_focus = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001103.Text) Then
@@ -160,7 +160,7 @@ Partial Public Class J0801F画
                 msg_focus = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001203.Text) Then
@@ -170,7 +170,7 @@ Partial Public Class J0801F画
                 msg_focus = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001403.Text) Then
@@ -180,7 +180,7 @@ Partial Public Class J0801F画
                 msg_focus = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001503.Text) Then
@@ -190,7 +190,7 @@ Partial Public Class J0801F画
                 msg_focus = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001603.Text) Then
@@ -200,7 +200,7 @@ Partial Public Class J0801F画
                 msg_focus = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001104.Text) Then
@@ -210,7 +210,7 @@ Partial Public Class J0801F画
                 msg_focus = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001204.Text) Then
@@ -220,7 +220,7 @@ Partial Public Class J0801F画
                 msg_focus = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001404.Text) Then
@@ -230,7 +230,7 @@ Partial Public Class J0801F画
                 msg_focus = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001504.Text) Then
@@ -240,7 +240,7 @@ Partial Public Class J0801F画
                 msg_focus = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001604.Text) Then
@@ -250,7 +250,7 @@ Partial Public Class J0801F画
                 msg_focus = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001105.Text) Then
@@ -260,7 +260,7 @@ Partial Public Class J0801F画
                 msg_focus = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001205.Text) Then
@@ -270,7 +270,7 @@ Partial Public Class J0801F画
                 msg_focus = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001405.Text) Then
@@ -280,7 +280,7 @@ Partial Public Class J0801F画
                 msg_focus = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001505.Text) Then
@@ -290,7 +290,7 @@ Partial Public Class J0801F画
                 msg_focus = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001605.Text) Then
@@ -300,7 +300,7 @@ Partial Public Class J0801F画
                 msg_focus = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001106.Text) Then
@@ -310,7 +310,7 @@ Partial Public Class J0801F画
                 msg_focus = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001206.Text) Then
@@ -320,7 +320,7 @@ Partial Public Class J0801F画
                 msg_focus = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001406.Text) Then
@@ -330,7 +330,7 @@ Partial Public Class J0801F画
                 msg_focus = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001506.Text) Then
@@ -340,7 +340,7 @@ Partial Public Class J0801F画
                 msg_focus = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001606.Text) Then
@@ -350,7 +350,7 @@ Partial Public Class J0801F画
                 msg_focus = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001107.Text) Then
@@ -360,7 +360,7 @@ Partial Public Class J0801F画
                 msg_focus = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001207.Text) Then
@@ -370,7 +370,7 @@ Partial Public Class J0801F画
                 msg_focus = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001407.Text) Then
@@ -380,7 +380,7 @@ Partial Public Class J0801F画
                 msg_focus = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001507.Text) Then
@@ -390,7 +390,7 @@ Partial Public Class J0801F画
                 msg_focus = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001607.Text) Then
@@ -400,7 +400,7 @@ Partial Public Class J0801F画
                 msg_focus = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001108.Text) Then
@@ -410,7 +410,7 @@ Partial Public Class J0801F画
                 msg_focus = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001208.Text) Then
@@ -420,7 +420,7 @@ Partial Public Class J0801F画
                 msg_focus = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001408.Text) Then
@@ -430,7 +430,7 @@ Partial Public Class J0801F画
                 msg_focus = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001508.Text) Then
@@ -440,7 +440,7 @@ Partial Public Class J0801F画
                 msg_focus = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001608.Text) Then
@@ -450,7 +450,7 @@ Partial Public Class J0801F画
                 msg_focus = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001109.Text) Then
@@ -460,7 +460,7 @@ Partial Public Class J0801F画
                 msg_focus = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001209.Text) Then
@@ -470,7 +470,7 @@ Partial Public Class J0801F画
                 msg_focus = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001409.Text) Then
@@ -480,7 +480,7 @@ Partial Public Class J0801F画
                 msg_focus = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001509.Text) Then
@@ -490,7 +490,7 @@ Partial Public Class J0801F画
                 msg_focus = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001609.Text) Then
@@ -500,7 +500,7 @@ Partial Public Class J0801F画
                 msg_focus = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001110.Text) Then
@@ -510,7 +510,7 @@ Partial Public Class J0801F画
                 msg_focus = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001210.Text) Then
@@ -520,7 +520,7 @@ Partial Public Class J0801F画
                 msg_focus = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001410.Text) Then
@@ -530,7 +530,7 @@ Partial Public Class J0801F画
                 msg_focus = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001510.Text) Then
@@ -540,7 +540,7 @@ Partial Public Class J0801F画
                 msg_focus = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001610.Text) Then
@@ -550,7 +550,7 @@ Partial Public Class J0801F画
                 msg_focus = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001111.Text) Then
@@ -560,7 +560,7 @@ Partial Public Class J0801F画
                 msg_focus = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001211.Text) Then
@@ -570,7 +570,7 @@ Partial Public Class J0801F画
                 msg_focus = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001411.Text) Then
@@ -580,7 +580,7 @@ Partial Public Class J0801F画
                 msg_focus = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001511.Text) Then
@@ -590,7 +590,7 @@ Partial Public Class J0801F画
                 msg_focus = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001611.Text) Then
@@ -600,7 +600,7 @@ Partial Public Class J0801F画
                 msg_focus = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001112.Text) Then
@@ -610,7 +610,7 @@ Partial Public Class J0801F画
                 msg_focus = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001212.Text) Then
@@ -620,7 +620,7 @@ Partial Public Class J0801F画
                 msg_focus = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001412.Text) Then
@@ -630,7 +630,7 @@ Partial Public Class J0801F画
                 msg_focus = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001512.Text) Then
@@ -640,7 +640,7 @@ Partial Public Class J0801F画
                 msg_focus = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001612.Text) Then
@@ -650,7 +650,7 @@ Partial Public Class J0801F画
                 msg_focus = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001113.Text) Then
@@ -660,7 +660,7 @@ Partial Public Class J0801F画
                 msg_focus = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001213.Text) Then
@@ -670,7 +670,7 @@ Partial Public Class J0801F画
                 msg_focus = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001413.Text) Then
@@ -680,7 +680,7 @@ Partial Public Class J0801F画
                 msg_focus = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001513.Text) Then
@@ -690,7 +690,7 @@ Partial Public Class J0801F画
                 msg_focus = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001613.Text) Then
@@ -700,7 +700,7 @@ Partial Public Class J0801F画
                 msg_focus = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001114.Text) Then
@@ -710,7 +710,7 @@ Partial Public Class J0801F画
                 msg_focus = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001214.Text) Then
@@ -720,7 +720,7 @@ Partial Public Class J0801F画
                 msg_focus = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001414.Text) Then
@@ -730,7 +730,7 @@ Partial Public Class J0801F画
                 msg_focus = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001514.Text) Then
@@ -740,7 +740,7 @@ Partial Public Class J0801F画
                 msg_focus = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001614.Text) Then
@@ -750,7 +750,7 @@ Partial Public Class J0801F画
                 msg_focus = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001115.Text) Then
@@ -760,7 +760,7 @@ Partial Public Class J0801F画
                 msg_focus = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001215.Text) Then
@@ -770,7 +770,7 @@ Partial Public Class J0801F画
                 msg_focus = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001415.Text) Then
@@ -780,7 +780,7 @@ Partial Public Class J0801F画
                 msg_focus = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001515.Text) Then
@@ -790,7 +790,7 @@ Partial Public Class J0801F画
                 msg_focus = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001615.Text) Then
@@ -800,7 +800,7 @@ Partial Public Class J0801F画
                 msg_focus = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001116.Text) Then
@@ -810,7 +810,7 @@ Partial Public Class J0801F画
                 msg_focus = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001216.Text) Then
@@ -820,7 +820,7 @@ Partial Public Class J0801F画
                 msg_focus = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001416.Text) Then
@@ -830,7 +830,7 @@ Partial Public Class J0801F画
                 msg_focus = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001516.Text) Then
@@ -840,7 +840,7 @@ Partial Public Class J0801F画
                 msg_focus = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001616.Text) Then
@@ -850,7 +850,7 @@ Partial Public Class J0801F画
                 msg_focus = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001117.Text) Then
@@ -860,7 +860,7 @@ Partial Public Class J0801F画
                 msg_focus = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001217.Text) Then
@@ -870,7 +870,7 @@ Partial Public Class J0801F画
                 msg_focus = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001417.Text) Then
@@ -880,7 +880,7 @@ Partial Public Class J0801F画
                 msg_focus = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001517.Text) Then
@@ -890,7 +890,7 @@ Partial Public Class J0801F画
                 msg_focus = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001617.Text) Then
@@ -900,7 +900,7 @@ Partial Public Class J0801F画
                 msg_focus = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001118.Text) Then
@@ -910,7 +910,7 @@ Partial Public Class J0801F画
                 msg_focus = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001218.Text) Then
@@ -920,7 +920,7 @@ Partial Public Class J0801F画
                 msg_focus = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001418.Text) Then
@@ -930,7 +930,7 @@ Partial Public Class J0801F画
                 msg_focus = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001518.Text) Then
@@ -940,7 +940,7 @@ Partial Public Class J0801F画
                 msg_focus = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001618.Text) Then
@@ -950,7 +950,7 @@ Partial Public Class J0801F画
                 msg_focus = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001119.Text) Then
@@ -960,7 +960,7 @@ Partial Public Class J0801F画
                 msg_focus = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001219.Text) Then
@@ -970,7 +970,7 @@ Partial Public Class J0801F画
                 msg_focus = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001419.Text) Then
@@ -980,7 +980,7 @@ Partial Public Class J0801F画
                 msg_focus = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001519.Text) Then
@@ -990,7 +990,7 @@ Partial Public Class J0801F画
                 msg_focus = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
         ' From suffix 19 through 36 this method checks no J0016 field, so each of these suffixes
         ' has four blocks instead of five. A J0016 field added for one of these suffixes needs its
@@ -1003,7 +1003,7 @@ Partial Public Class J0801F画
                 msg_focus = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001220.Text) Then
@@ -1013,7 +1013,7 @@ Partial Public Class J0801F画
                 msg_focus = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001420.Text) Then
@@ -1023,7 +1023,7 @@ Partial Public Class J0801F画
                 msg_focus = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001520.Text) Then
@@ -1033,7 +1033,7 @@ Partial Public Class J0801F画
                 msg_focus = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001121.Text) Then
@@ -1043,7 +1043,7 @@ Partial Public Class J0801F画
                 msg_focus = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001221.Text) Then
@@ -1053,7 +1053,7 @@ Partial Public Class J0801F画
                 msg_focus = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001421.Text) Then
@@ -1063,7 +1063,7 @@ Partial Public Class J0801F画
                 msg_focus = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001521.Text) Then
@@ -1073,7 +1073,7 @@ Partial Public Class J0801F画
                 msg_focus = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001122.Text) Then
@@ -1083,7 +1083,7 @@ Partial Public Class J0801F画
                 msg_focus = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001222.Text) Then
@@ -1093,7 +1093,7 @@ Partial Public Class J0801F画
                 msg_focus = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001422.Text) Then
@@ -1103,7 +1103,7 @@ Partial Public Class J0801F画
                 msg_focus = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001522.Text) Then
@@ -1113,7 +1113,7 @@ Partial Public Class J0801F画
                 msg_focus = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001123.Text) Then
@@ -1123,7 +1123,7 @@ Partial Public Class J0801F画
                 msg_focus = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001223.Text) Then
@@ -1133,7 +1133,7 @@ Partial Public Class J0801F画
                 msg_focus = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001423.Text) Then
@@ -1143,7 +1143,7 @@ Partial Public Class J0801F画
                 msg_focus = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001523.Text) Then
@@ -1153,7 +1153,7 @@ Partial Public Class J0801F画
                 msg_focus = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001124.Text) Then
@@ -1163,7 +1163,7 @@ Partial Public Class J0801F画
                 msg_focus = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001224.Text) Then
@@ -1173,7 +1173,7 @@ Partial Public Class J0801F画
                 msg_focus = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001424.Text) Then
@@ -1183,7 +1183,7 @@ Partial Public Class J0801F画
                 msg_focus = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001524.Text) Then
@@ -1193,7 +1193,7 @@ Partial Public Class J0801F画
                 msg_focus = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001125.Text) Then
@@ -1203,7 +1203,7 @@ Partial Public Class J0801F画
                 msg_focus = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001225.Text) Then
@@ -1213,7 +1213,7 @@ Partial Public Class J0801F画
                 msg_focus = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001425.Text) Then
@@ -1223,7 +1223,7 @@ Partial Public Class J0801F画
                 msg_focus = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001525.Text) Then
@@ -1233,7 +1233,7 @@ Partial Public Class J0801F画
                 msg_focus = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001126.Text) Then
@@ -1243,7 +1243,7 @@ Partial Public Class J0801F画
                 msg_focus = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001226.Text) Then
@@ -1253,7 +1253,7 @@ Partial Public Class J0801F画
                 msg_focus = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001426.Text) Then
@@ -1263,7 +1263,7 @@ Partial Public Class J0801F画
                 msg_focus = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001526.Text) Then
@@ -1273,7 +1273,7 @@ Partial Public Class J0801F画
                 msg_focus = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001127.Text) Then
@@ -1283,7 +1283,7 @@ Partial Public Class J0801F画
                 msg_focus = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001227.Text) Then
@@ -1293,7 +1293,7 @@ Partial Public Class J0801F画
                 msg_focus = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001427.Text) Then
@@ -1303,7 +1303,7 @@ Partial Public Class J0801F画
                 msg_focus = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001527.Text) Then
@@ -1313,7 +1313,7 @@ Partial Public Class J0801F画
                 msg_focus = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001128.Text) Then
@@ -1323,7 +1323,7 @@ Partial Public Class J0801F画
                 msg_focus = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001228.Text) Then
@@ -1333,7 +1333,7 @@ Partial Public Class J0801F画
                 msg_focus = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001428.Text) Then
@@ -1343,7 +1343,7 @@ Partial Public Class J0801F画
                 msg_focus = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001528.Text) Then
@@ -1353,7 +1353,7 @@ Partial Public Class J0801F画
                 msg_focus = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001129.Text) Then
@@ -1363,7 +1363,7 @@ Partial Public Class J0801F画
                 msg_focus = J001129
             End If
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001229.Text) Then
@@ -1373,7 +1373,7 @@ Partial Public Class J0801F画
                 msg_focus = J001229
             End If
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001429.Text) Then
@@ -1383,7 +1383,7 @@ Partial Public Class J0801F画
                 msg_focus = J001429
             End If
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001529.Text) Then
@@ -1393,7 +1393,7 @@ Partial Public Class J0801F画
                 msg_focus = J001529
             End If
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001130.Text) Then
@@ -1403,7 +1403,7 @@ Partial Public Class J0801F画
                 msg_focus = J001130
             End If
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001230.Text) Then
@@ -1413,7 +1413,7 @@ Partial Public Class J0801F画
                 msg_focus = J001230
             End If
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001430.Text) Then
@@ -1423,7 +1423,7 @@ Partial Public Class J0801F画
                 msg_focus = J001430
             End If
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001530.Text) Then
@@ -1433,7 +1433,7 @@ Partial Public Class J0801F画
                 msg_focus = J001530
             End If
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001131.Text) Then
@@ -1443,7 +1443,7 @@ Partial Public Class J0801F画
                 msg_focus = J001131
             End If
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001231.Text) Then
@@ -1453,7 +1453,7 @@ Partial Public Class J0801F画
                 msg_focus = J001231
             End If
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001431.Text) Then
@@ -1463,7 +1463,7 @@ Partial Public Class J0801F画
                 msg_focus = J001431
             End If
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001531.Text) Then
@@ -1473,7 +1473,7 @@ Partial Public Class J0801F画
                 msg_focus = J001531
             End If
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001132.Text) Then
@@ -1483,7 +1483,7 @@ Partial Public Class J0801F画
                 msg_focus = J001132
             End If
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001232.Text) Then
@@ -1493,7 +1493,7 @@ Partial Public Class J0801F画
                 msg_focus = J001232
             End If
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001432.Text) Then
@@ -1503,7 +1503,7 @@ Partial Public Class J0801F画
                 msg_focus = J001432
             End If
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001532.Text) Then
@@ -1513,7 +1513,7 @@ Partial Public Class J0801F画
                 msg_focus = J001532
             End If
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001133.Text) Then
@@ -1523,7 +1523,7 @@ Partial Public Class J0801F画
                 msg_focus = J001133
             End If
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001233.Text) Then
@@ -1533,7 +1533,7 @@ Partial Public Class J0801F画
                 msg_focus = J001233
             End If
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001433.Text) Then
@@ -1543,7 +1543,7 @@ Partial Public Class J0801F画
                 msg_focus = J001433
             End If
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001533.Text) Then
@@ -1553,7 +1553,7 @@ Partial Public Class J0801F画
                 msg_focus = J001533
             End If
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001134.Text) Then
@@ -1563,7 +1563,7 @@ Partial Public Class J0801F画
                 msg_focus = J001134
             End If
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001234.Text) Then
@@ -1573,7 +1573,7 @@ Partial Public Class J0801F画
                 msg_focus = J001234
             End If
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001434.Text) Then
@@ -1583,7 +1583,7 @@ Partial Public Class J0801F画
                 msg_focus = J001434
             End If
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001534.Text) Then
@@ -1593,7 +1593,7 @@ Partial Public Class J0801F画
                 msg_focus = J001534
             End If
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001135.Text) Then
@@ -1603,7 +1603,7 @@ Partial Public Class J0801F画
                 msg_focus = J001135
             End If
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001235.Text) Then
@@ -1613,7 +1613,7 @@ Partial Public Class J0801F画
                 msg_focus = J001235
             End If
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001435.Text) Then
@@ -1623,7 +1623,7 @@ Partial Public Class J0801F画
                 msg_focus = J001435
             End If
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001535.Text) Then
@@ -1633,7 +1633,7 @@ Partial Public Class J0801F画
                 msg_focus = J001535
             End If
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001136.Text) Then
@@ -1643,7 +1643,7 @@ Partial Public Class J0801F画
                 msg_focus = J001136
             End If
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001236.Text) Then
@@ -1653,7 +1653,7 @@ Partial Public Class J0801F画
                 msg_focus = J001236
             End If
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
         If Not IsNumeric(J001436.Text) Then
@@ -1663,7 +1663,7 @@ Partial Public Class J0801F画
                 msg_focus = J001436
             End If
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         ' This is the last block. A field added after it is processed last and gets the focus only
         ' when every field above it is valid.
@@ -1675,7 +1675,7 @@ Partial Public Class J0801F画
                 msg_focus = J001536
             End If
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
 
         ' This point is reached only after every field has been rewritten, so the warning appears

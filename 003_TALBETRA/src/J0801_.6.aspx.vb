@@ -38,7 +38,7 @@ Partial Public Class J0801画
             ' comes from the current culture. The result still has its commas, and both IsNumeric
             ' and Decimal.Parse accept them, so a box that was formatted here passes again on the
             ' next check.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         '入金計　金額チェック
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)
@@ -54,7 +54,7 @@ Partial Public Class J0801画
         Else
             ' Keep this pattern the same as in the other blocks so that every amount box shows
             ' values in one style.
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         '入金計　金額チェック
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)
@@ -66,7 +66,7 @@ Partial Public Class J0801画
                 MoveChk = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         '入金計　金額チェック
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)
@@ -78,7 +78,7 @@ Partial Public Class J0801画
                 MoveChk = J0016
             End If
         Else
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         '入金計　金額チェック
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)
@@ -90,7 +90,7 @@ Partial Public Class J0801画
                 MoveChk = J0017
             End If
         Else
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
         '入金計　金額チェック
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)
@@ -102,7 +102,7 @@ Partial Public Class J0801画
                 MoveChk = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         '入金計　金額チェック
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)
@@ -115,7 +115,7 @@ Partial Public Class J0801画
                 MoveChk = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         '入金計　金額チェック
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)
@@ -127,7 +127,7 @@ Partial Public Class J0801画
                 MoveChk = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         '入金計　金額チェック
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)
@@ -139,7 +139,7 @@ Partial Public Class J0801画
                 MoveChk = J0036
             End If
         Else
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         '入金計　金額チェック
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)
@@ -151,7 +151,7 @@ Partial Public Class J0801画
                 MoveChk = J0037
             End If
         Else
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
         '入金計　金額チェック
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)
@@ -163,7 +163,7 @@ Partial Public Class J0801画
                 MoveChk = J0051
             End If
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         '入金計　金額チェック
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)
@@ -176,7 +176,7 @@ Partial Public Class J0801画
                 MoveChk = J0052
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         '入金計　金額チェック
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)
@@ -188,7 +188,7 @@ Partial Public Class J0801画
                 MoveChk = J0055
             End If
         Else
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         '入金計　金額チェック
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)
@@ -200,7 +200,7 @@ Partial Public Class J0801画
                 MoveChk = J0056
             End If
         Else
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         '入金計　金額チェック
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)
@@ -212,7 +212,7 @@ Partial Public Class J0801画
                 MoveChk = J0057
             End If
         Else
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
         '入金計　金額チェック
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)
@@ -224,7 +224,7 @@ Partial Public Class J0801画
                 MoveChk = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         '入金計　金額チェック
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)
@@ -238,7 +238,7 @@ Partial Public Class J0801画
                 MoveChk = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         '入金計　金額チェック
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)
@@ -250,7 +250,7 @@ Partial Public Class J0801画
                 MoveChk = J0075
             End If
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         '入金計　金額チェック
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)
@@ -262,7 +262,7 @@ Partial Public Class J0801画
                 MoveChk = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         '入金計　金額チェック
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)
@@ -274,7 +274,7 @@ Partial Public Class J0801画
                 MoveChk = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         '入金計　金額チェック
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)
@@ -286,7 +286,7 @@ Partial Public Class J0801画
                 MoveChk = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         '入金計　金額チェック
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)
@@ -298,7 +298,7 @@ Partial Public Class J0801画
                 MoveChk = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         '入金計　金額チェック
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)
@@ -310,7 +310,7 @@ Partial Public Class J0801画
                 MoveChk = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         '入金計　金額チェック
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)
@@ -322,7 +322,7 @@ Partial Public Class J0801画
                 MoveChk = J0111
             End If
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         '入金計　金額チェック
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)
@@ -334,7 +334,7 @@ Partial Public Class J0801画
                 MoveChk = J0112
             End If
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         '入金計　金額チェック
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)
@@ -346,7 +346,7 @@ Partial Public Class J0801画
                 MoveChk = J0115
             End If
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         '入金計　金額チェック
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)
@@ -358,7 +358,7 @@ Partial Public Class J0801画
                 MoveChk = J0116
             End If
         Else
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
         '入金計　金額チェック
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)
@@ -370,7 +370,7 @@ Partial Public Class J0801画
                 MoveChk = J0131
             End If
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         '入金計　金額チェック
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)
@@ -382,7 +382,7 @@ Partial Public Class J0801画
                 MoveChk = J0132
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         '入金計　金額チェック
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)
@@ -394,7 +394,7 @@ Partial Public Class J0801画
                 MoveChk = J0135
             End If
         Else
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         '入金計　金額チェック
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)
@@ -406,7 +406,7 @@ Partial Public Class J0801画
                 MoveChk = J0136
             End If
         Else
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         '入金計　金額チェック
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)
@@ -418,7 +418,7 @@ Partial Public Class J0801画
                 MoveChk = J0137
             End If
         Else
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         '入金計　金額チェック
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)
@@ -431,7 +431,7 @@ Partial Public Class J0801画
                 MoveChk = J0141
             End If
         Else
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         '入金計　金額チェック
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)
@@ -443,7 +443,7 @@ Partial Public Class J0801画
                 MoveChk = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         '入金計　金額チェック
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)
@@ -455,7 +455,7 @@ Partial Public Class J0801画
                 MoveChk = J0145
             End If
         Else
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         '入金計　金額チェック
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)
@@ -467,7 +467,7 @@ Partial Public Class J0801画
                 MoveChk = J0146
             End If
         Else
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         '入金計　金額チェック
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)
@@ -479,7 +479,7 @@ Partial Public Class J0801画
                 MoveChk = J0147
             End If
         Else
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         '入金計　金額チェック
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)
@@ -491,7 +491,7 @@ Partial Public Class J0801画
                 MoveChk = J0161
             End If
         Else
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         '入金計　金額チェック
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)
@@ -503,7 +503,7 @@ Partial Public Class J0801画
                 MoveChk = J0162
             End If
         Else
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         '入金計　金額チェック
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)
@@ -515,7 +515,7 @@ Partial Public Class J0801画
                 MoveChk = J0165
             End If
         Else
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         '入金計　金額チェック
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)
@@ -527,7 +527,7 @@ Partial Public Class J0801画
                 MoveChk = J0166
             End If
         Else
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         '入金計　金額チェック
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)
@@ -539,7 +539,7 @@ Partial Public Class J0801画
                 MoveChk = J0167
             End If
         Else
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         '入金計　金額チェック
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)
@@ -551,7 +551,7 @@ Partial Public Class J0801画
                 MoveChk = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         '入金計　金額チェック
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)
@@ -563,7 +563,7 @@ Partial Public Class J0801画
                 MoveChk = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         '入金計　金額チェック
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)
@@ -575,7 +575,7 @@ Partial Public Class J0801画
                 MoveChk = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         '入金計　金額チェック
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)
@@ -587,7 +587,7 @@ Partial Public Class J0801画
                 MoveChk = J0176
             End If
         Else
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         '入金計　金額チェック
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)
@@ -600,7 +600,7 @@ Partial Public Class J0801画
                 MoveChk = J0177
             End If
         Else
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text))
         End If
 
         ' This point is reached only after all 47 boxes have been handled. Every bad box already

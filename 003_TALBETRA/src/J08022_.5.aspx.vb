@@ -50,7 +50,7 @@ Partial Public Class J08022画
             ' a zero value as "0" rather than as empty text. A value wider than the pattern still
             ' shows every digit: "1234567890123" becomes "1,234,567,890,123". The separator
             ' character comes from the current culture as well.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))    'カンマ編集
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))    'カンマ編集
         End If
 
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -61,7 +61,7 @@ Partial Public Class J08022画
                 errfocus = J0012
             End If
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))    'カンマ編集
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))    'カンマ編集
         End If
 
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -72,7 +72,7 @@ Partial Public Class J08022画
                 errfocus = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))    'カンマ編集
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))    'カンマ編集
         End If
 
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -83,7 +83,7 @@ Partial Public Class J08022画
                 errfocus = J0016
             End If
         Else
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))    'カンマ編集
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))    'カンマ編集
         End If
 
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -94,7 +94,7 @@ Partial Public Class J08022画
                 errfocus = J0017
             End If
         Else
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))    'カンマ編集
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))    'カンマ編集
         End If
 
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -105,7 +105,7 @@ Partial Public Class J08022画
                 errfocus = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))    'カンマ編集
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))    'カンマ編集
         End If
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -116,7 +116,7 @@ Partial Public Class J08022画
                 errfocus = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))    'カンマ編集
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))    'カンマ編集
         End If
 
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -127,7 +127,7 @@ Partial Public Class J08022画
                 errfocus = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))    'カンマ編集
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))    'カンマ編集
         End If
 
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -138,7 +138,7 @@ Partial Public Class J08022画
                 errfocus = J0036
             End If
         Else
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))    'カンマ編集
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))    'カンマ編集
         End If
 
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -149,7 +149,7 @@ Partial Public Class J08022画
                 errfocus = J0037
             End If
         Else
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))    'カンマ編集
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))    'カンマ編集
         End If
 
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -160,7 +160,7 @@ Partial Public Class J08022画
                 errfocus = J0051
             End If
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))    'カンマ編集
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))    'カンマ編集
         End If
 
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -171,7 +171,7 @@ Partial Public Class J08022画
                 errfocus = J0052
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))    'カンマ編集
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))    'カンマ編集
         End If
 
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -182,7 +182,7 @@ Partial Public Class J08022画
                 errfocus = J0055
             End If
         Else
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))    'カンマ編集
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))    'カンマ編集
         End If
 
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -193,7 +193,7 @@ Partial Public Class J08022画
                 errfocus = J0056
             End If
         Else
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))    'カンマ編集
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))    'カンマ編集
         End If
 
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -204,7 +204,7 @@ Partial Public Class J08022画
                 errfocus = J0057
             End If
         Else
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))    'カンマ編集
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))    'カンマ編集
         End If
 
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -215,7 +215,7 @@ Partial Public Class J08022画
                 errfocus = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))    'カンマ編集
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))    'カンマ編集
         End If
 
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -226,7 +226,7 @@ Partial Public Class J08022画
                 errfocus = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))    'カンマ編集
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))    'カンマ編集
         End If
 
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -237,7 +237,7 @@ Partial Public Class J08022画
                 errfocus = J0075
             End If
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))    'カンマ編集
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))    'カンマ編集
         End If
 
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -248,7 +248,7 @@ Partial Public Class J08022画
                 errfocus = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))    'カンマ編集
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))    'カンマ編集
         End If
 
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -259,7 +259,7 @@ Partial Public Class J08022画
                 errfocus = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))    'カンマ編集
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))    'カンマ編集
         End If
 
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -270,7 +270,7 @@ Partial Public Class J08022画
                 errfocus = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))    'カンマ編集
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))    'カンマ編集
         End If
 
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -281,7 +281,7 @@ Partial Public Class J08022画
                 errfocus = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))    'カンマ編集
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))    'カンマ編集
         End If
 
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -292,7 +292,7 @@ Partial Public Class J08022画
                 errfocus = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))    'カンマ編集
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))    'カンマ編集
         End If
 
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -303,7 +303,7 @@ Partial Public Class J08022画
                 errfocus = J0111
             End If
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))    'カンマ編集
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))    'カンマ編集
         End If
 
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -314,7 +314,7 @@ Partial Public Class J08022画
                 errfocus = J0112
             End If
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))    'カンマ編集
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))    'カンマ編集
         End If
 
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -325,7 +325,7 @@ Partial Public Class J08022画
                 errfocus = J0115
             End If
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))    'カンマ編集
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))    'カンマ編集
         End If
 
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -336,7 +336,7 @@ Partial Public Class J08022画
                 errfocus = J0116
             End If
         Else
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
 
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -347,7 +347,7 @@ Partial Public Class J08022画
                 errfocus = J0131
             End If
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))    'カンマ編集
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))    'カンマ編集
         End If
 
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -358,7 +358,7 @@ Partial Public Class J08022画
                 errfocus = J0132
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))    'カンマ編集
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))    'カンマ編集
         End If
 
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -369,7 +369,7 @@ Partial Public Class J08022画
                 errfocus = J0135
             End If
         Else
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))    'カンマ編集
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))    'カンマ編集
         End If
 
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -380,7 +380,7 @@ Partial Public Class J08022画
                 errfocus = J0136
             End If
         Else
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))    'カンマ編集
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))    'カンマ編集
         End If
 
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -391,7 +391,7 @@ Partial Public Class J08022画
                 errfocus = J0137
             End If
         Else
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))    'カンマ編集
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))    'カンマ編集
         End If
 
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -402,7 +402,7 @@ Partial Public Class J08022画
                 errfocus = J0141
             End If
         Else
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))    'カンマ編集
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))    'カンマ編集
         End If
 
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -413,7 +413,7 @@ Partial Public Class J08022画
                 errfocus = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))    'カンマ編集
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))    'カンマ編集
         End If
 
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -424,7 +424,7 @@ Partial Public Class J08022画
                 errfocus = J0145
             End If
         Else
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))    'カンマ編集
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))    'カンマ編集
         End If
 
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -435,7 +435,7 @@ Partial Public Class J08022画
                 errfocus = J0146
             End If
         Else
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))    'カンマ編集
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))    'カンマ編集
         End If
 
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -446,7 +446,7 @@ Partial Public Class J08022画
                 errfocus = J0147
             End If
         Else
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))    'カンマ編集
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))    'カンマ編集
         End If
 
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -457,7 +457,7 @@ Partial Public Class J08022画
                 errfocus = J0161
             End If
         Else
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))    'カンマ編集
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))    'カンマ編集
         End If
 
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -468,7 +468,7 @@ Partial Public Class J08022画
                 errfocus = J0162
             End If
         Else
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))    'カンマ編集
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))    'カンマ編集
         End If
 
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -479,7 +479,7 @@ Partial Public Class J08022画
                 errfocus = J0165
             End If
         Else
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))    'カンマ編集
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))    'カンマ編集
         End If
 
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -490,7 +490,7 @@ Partial Public Class J08022画
                 errfocus = J0166
             End If
         Else
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))    'カンマ編集
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))    'カンマ編集
         End If
 
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -501,7 +501,7 @@ Partial Public Class J08022画
                 errfocus = J0167
             End If
         Else
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))    'カンマ編集
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))    'カンマ編集
         End If
 
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -512,7 +512,7 @@ Partial Public Class J08022画
                 errfocus = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))    'カンマ編集
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))    'カンマ編集
         End If
 
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -523,7 +523,7 @@ Partial Public Class J08022画
                 errfocus = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))    'カンマ編集
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))    'カンマ編集
         End If
 
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -534,7 +534,7 @@ Partial Public Class J08022画
                 errfocus = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))    'カンマ編集
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))    'カンマ編集
         End If
 
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -545,7 +545,7 @@ Partial Public Class J08022画
                 errfocus = J0176
             End If
         Else
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))    'カンマ編集
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))    'カンマ編集
         End If
 
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow)   'テキスト内を半角に変換
@@ -556,7 +556,7 @@ Partial Public Class J08022画
                 errfocus = J0177
             End If
         Else
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))    'カンマ編集
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text))    'カンマ編集
         End If
 
         If err = True Then

@@ -40,7 +40,7 @@ Partial Public Class J08031画
             ' lets this check run again on its own output. The format keeps no decimal places and
             ' groups thousands: 1234567 becomes "1,234,567", 1234.6 becomes "1,235", -1500 becomes
             ' "-1,500", and 0 stays "0" because of the final 0 placeholder.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
 
         ' 公用車等
@@ -53,7 +53,7 @@ Partial Public Class J08031画
                 ErrObj = J0012
             End If
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
 
         ' 走行通勤
@@ -65,7 +65,7 @@ Partial Public Class J08031画
                 ErrObj = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
 
         ' 集荷・配達
@@ -77,7 +77,7 @@ Partial Public Class J08031画
                 ErrObj = J0016
             End If
         Else
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
 
         ' 回送他
@@ -89,7 +89,7 @@ Partial Public Class J08031画
                 ErrObj = J0017
             End If
         Else
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
 
         ' 区間
@@ -105,7 +105,7 @@ Partial Public Class J08031画
         Else
             ' The rounding and grouping rules are the same as for J0011, so after a successful
             ' check every field shows a whole number with separators.
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
 
         ' 公用車等
@@ -117,7 +117,7 @@ Partial Public Class J08031画
                 ErrObj = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
 
         ' 走行通勤
@@ -129,7 +129,7 @@ Partial Public Class J08031画
                 ErrObj = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
 
         ' 集荷・配達
@@ -141,7 +141,7 @@ Partial Public Class J08031画
                 ErrObj = J0036
             End If
         Else
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
 
         ' 回送他
@@ -153,7 +153,7 @@ Partial Public Class J08031画
                 ErrObj = J0037
             End If
         Else
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
 
         ' 区間
@@ -167,7 +167,7 @@ Partial Public Class J08031画
                 ErrObj = J0051
             End If
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
 
         ' 公用車等
@@ -179,7 +179,7 @@ Partial Public Class J08031画
                 ErrObj = J0052
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
 
         ' 走行通勤
@@ -191,7 +191,7 @@ Partial Public Class J08031画
                 ErrObj = J0055
             End If
         Else
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
 
         ' 集荷・配達
@@ -203,7 +203,7 @@ Partial Public Class J08031画
                 ErrObj = J0056
             End If
         Else
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
 
         ' 回送他
@@ -215,7 +215,7 @@ Partial Public Class J08031画
                 ErrObj = J0057
             End If
         Else
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
 
         ' 区間
@@ -229,7 +229,7 @@ Partial Public Class J08031画
                 ErrObj = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
 
         ' 公用車等
@@ -241,7 +241,7 @@ Partial Public Class J08031画
                 ErrObj = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
 
         ' 走行通勤
@@ -253,7 +253,7 @@ Partial Public Class J08031画
                 ErrObj = J0075
             End If
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
 
         ' 集荷・配達
@@ -265,7 +265,7 @@ Partial Public Class J08031画
                 ErrObj = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
 
         ' 区間
@@ -278,7 +278,7 @@ Partial Public Class J08031画
                 ErrObj = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
 
         ' 公用車等
@@ -290,7 +290,7 @@ Partial Public Class J08031画
                 ErrObj = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
 
         ' 走行通勤
@@ -302,7 +302,7 @@ Partial Public Class J08031画
                 ErrObj = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
 
         ' 集荷・配達
@@ -314,7 +314,7 @@ Partial Public Class J08031画
                 ErrObj = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
 
         ' 区間
@@ -327,7 +327,7 @@ Partial Public Class J08031画
                 ErrObj = J0111
             End If
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
 
         ' 公用車等
@@ -339,7 +339,7 @@ Partial Public Class J08031画
                 ErrObj = J0112
             End If
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
 
         ' 走行通勤
@@ -351,7 +351,7 @@ Partial Public Class J08031画
                 ErrObj = J0115
             End If
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
 
         ' 集荷・配達
@@ -363,7 +363,7 @@ Partial Public Class J08031画
                 ErrObj = J0116
             End If
         Else
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
 
         ' 区間
@@ -376,7 +376,7 @@ Partial Public Class J08031画
                 ErrObj = J0131
             End If
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
 
         ' 公用車等
@@ -388,7 +388,7 @@ Partial Public Class J08031画
                 ErrObj = J0132
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
 
         ' 走行通勤
@@ -400,7 +400,7 @@ Partial Public Class J08031画
                 ErrObj = J0135
             End If
         Else
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
 
         ' 集荷・配達
@@ -412,7 +412,7 @@ Partial Public Class J08031画
                 ErrObj = J0136
             End If
         Else
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
 
         ' 回送他
@@ -424,7 +424,7 @@ Partial Public Class J08031画
                 ErrObj = J0137
             End If
         Else
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
 
 
@@ -439,7 +439,7 @@ Partial Public Class J08031画
                 ErrObj = J0141
             End If
         Else
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
 
         ' 公用車等
@@ -451,7 +451,7 @@ Partial Public Class J08031画
                 ErrObj = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
 
         ' 走行通勤
@@ -463,7 +463,7 @@ Partial Public Class J08031画
                 ErrObj = J0145
             End If
         Else
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
 
         ' 集荷・配達
@@ -475,7 +475,7 @@ Partial Public Class J08031画
                 ErrObj = J0146
             End If
         Else
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
 
         ' 回送他
@@ -487,7 +487,7 @@ Partial Public Class J08031画
                 ErrObj = J0147
             End If
         Else
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
 
 
@@ -502,7 +502,7 @@ Partial Public Class J08031画
                 ErrObj = J0161
             End If
         Else
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
 
         ' 公用車等
@@ -514,7 +514,7 @@ Partial Public Class J08031画
                 ErrObj = J0162
             End If
         Else
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
 
         ' 走行通勤
@@ -526,7 +526,7 @@ Partial Public Class J08031画
                 ErrObj = J0165
             End If
         Else
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
 
         ' 集荷・配達
@@ -538,7 +538,7 @@ Partial Public Class J08031画
                 ErrObj = J0166
             End If
         Else
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
 
         ' 回送他
@@ -550,7 +550,7 @@ Partial Public Class J08031画
                 ErrObj = J0167
             End If
         Else
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
 
         ' 区間
@@ -563,7 +563,7 @@ Partial Public Class J08031画
                 ErrObj = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
 
         ' 公用車等
@@ -575,7 +575,7 @@ Partial Public Class J08031画
                 ErrObj = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
 
         ' 走行通勤
@@ -587,7 +587,7 @@ Partial Public Class J08031画
                 ErrObj = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
 
         ' 集荷・配達
@@ -599,7 +599,7 @@ Partial Public Class J08031画
                 ErrObj = J0176
             End If
         Else
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
 
         ' 回送
@@ -612,7 +612,7 @@ Partial Public Class J08031画
                 ErrObj = J0177
             End If
         Else
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text))
         End If
 
         ' Reached only after every field has been rewritten. When the message appears, each bad

@@ -48,7 +48,7 @@ Partial Public Class J08032F画
             ' rounded to a whole number, e.g. "1234.4" becomes "1,234". Grouping repeats past the
             ' pattern's length, e.g. "1234567890123" becomes "1,234,567,890,123". A negative value
             ' keeps its sign, e.g. "-5" stays "-5".
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
         ' The fields are checked suffix by suffix, from 01 to 28. Within each suffix the order is
         ' J0011, J0012, J0014, J0015, then J0016. This order decides which field gets focus when
@@ -61,7 +61,7 @@ Partial Public Class J08032F画
                 focusTxt = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J001401.Text = StrConv(J001401.Text, 8)
         If Not IsNumeric(J001401.Text) Then
@@ -71,7 +71,7 @@ Partial Public Class J08032F画
                 focusTxt = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, 8)
         If Not IsNumeric(J001501.Text) Then
@@ -81,7 +81,7 @@ Partial Public Class J08032F画
                 focusTxt = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         J001601.Text = StrConv(J001601.Text, 8)
         If Not IsNumeric(J001601.Text) Then
@@ -91,7 +91,7 @@ Partial Public Class J08032F画
                 focusTxt = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
         J001102.Text = StrConv(J001102.Text, 8)
         If Not IsNumeric(J001102.Text) Then
@@ -101,7 +101,7 @@ Partial Public Class J08032F画
                 focusTxt = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, 8)
         If Not IsNumeric(J001202.Text) Then
@@ -111,7 +111,7 @@ Partial Public Class J08032F画
                 focusTxt = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J001402.Text = StrConv(J001402.Text, 8)
         If Not IsNumeric(J001402.Text) Then
@@ -121,7 +121,7 @@ Partial Public Class J08032F画
                 focusTxt = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
 
         J001502.Text = StrConv(J001502.Text, 8)
@@ -132,7 +132,7 @@ Partial Public Class J08032F画
                 focusTxt = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001602.Text = StrConv(J001602.Text, 8)
         If Not IsNumeric(J001602.Text) Then
@@ -142,7 +142,7 @@ Partial Public Class J08032F画
                 focusTxt = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
         J001103.Text = StrConv(J001103.Text, 8)
         If Not IsNumeric(J001103.Text) Then
@@ -152,7 +152,7 @@ Partial Public Class J08032F画
                 focusTxt = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, 8)
         If Not IsNumeric(J001203.Text) Then
@@ -162,7 +162,7 @@ Partial Public Class J08032F画
                 focusTxt = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J001403.Text = StrConv(J001403.Text, 8)
         If Not IsNumeric(J001403.Text) Then
@@ -172,7 +172,7 @@ Partial Public Class J08032F画
                 focusTxt = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, 8)
         If Not IsNumeric(J001503.Text) Then
@@ -182,7 +182,7 @@ Partial Public Class J08032F画
                 focusTxt = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001603.Text = StrConv(J001603.Text, 8)
         If Not IsNumeric(J001603.Text) Then
@@ -192,7 +192,7 @@ Partial Public Class J08032F画
                 focusTxt = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
         J001104.Text = StrConv(J001104.Text, 8)
         If Not IsNumeric(J001104.Text) Then
@@ -202,7 +202,7 @@ Partial Public Class J08032F画
                 focusTxt = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, 8)
         If Not IsNumeric(J001204.Text) Then
@@ -212,7 +212,7 @@ Partial Public Class J08032F画
                 focusTxt = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J001404.Text = StrConv(J001404.Text, 8)
         If Not IsNumeric(J001404.Text) Then
@@ -222,7 +222,7 @@ Partial Public Class J08032F画
                 focusTxt = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, 8)
         If Not IsNumeric(J001504.Text) Then
@@ -232,7 +232,7 @@ Partial Public Class J08032F画
                 focusTxt = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001604.Text = StrConv(J001604.Text, 8)
         If Not IsNumeric(J001604.Text) Then
@@ -242,7 +242,7 @@ Partial Public Class J08032F画
                 focusTxt = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
         J001105.Text = StrConv(J001105.Text, 8)
         If Not IsNumeric(J001105.Text) Then
@@ -252,7 +252,7 @@ Partial Public Class J08032F画
                 focusTxt = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, 8)
         If Not IsNumeric(J001205.Text) Then
@@ -262,7 +262,7 @@ Partial Public Class J08032F画
                 focusTxt = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J001405.Text = StrConv(J001405.Text, 8)
         If Not IsNumeric(J001405.Text) Then
@@ -272,7 +272,7 @@ Partial Public Class J08032F画
                 focusTxt = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, 8)
         If Not IsNumeric(J001505.Text) Then
@@ -282,7 +282,7 @@ Partial Public Class J08032F画
                 focusTxt = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001605.Text = StrConv(J001605.Text, 8)
         If Not IsNumeric(J001605.Text) Then
@@ -292,7 +292,7 @@ Partial Public Class J08032F画
                 focusTxt = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
         J001106.Text = StrConv(J001106.Text, 8)
         If Not IsNumeric(J001106.Text) Then
@@ -302,7 +302,7 @@ Partial Public Class J08032F画
                 focusTxt = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, 8)
         If Not IsNumeric(J001206.Text) Then
@@ -312,7 +312,7 @@ Partial Public Class J08032F画
                 focusTxt = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J001406.Text = StrConv(J001406.Text, 8)
         If Not IsNumeric(J001406.Text) Then
@@ -322,7 +322,7 @@ Partial Public Class J08032F画
                 focusTxt = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, 8)
         If Not IsNumeric(J001506.Text) Then
@@ -332,7 +332,7 @@ Partial Public Class J08032F画
                 focusTxt = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001606.Text = StrConv(J001606.Text, 8)
         If Not IsNumeric(J001606.Text) Then
@@ -342,7 +342,7 @@ Partial Public Class J08032F画
                 focusTxt = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
         J001107.Text = StrConv(J001107.Text, 8)
         If Not IsNumeric(J001107.Text) Then
@@ -352,7 +352,7 @@ Partial Public Class J08032F画
                 focusTxt = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, 8)
         If Not IsNumeric(J001207.Text) Then
@@ -362,7 +362,7 @@ Partial Public Class J08032F画
                 focusTxt = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J001407.Text = StrConv(J001407.Text, 8)
         If Not IsNumeric(J001407.Text) Then
@@ -372,7 +372,7 @@ Partial Public Class J08032F画
                 focusTxt = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, 8)
         If Not IsNumeric(J001507.Text) Then
@@ -382,7 +382,7 @@ Partial Public Class J08032F画
                 focusTxt = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001607.Text = StrConv(J001607.Text, 8)
         If Not IsNumeric(J001607.Text) Then
@@ -392,7 +392,7 @@ Partial Public Class J08032F画
                 focusTxt = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
         J001108.Text = StrConv(J001108.Text, 8)
         If Not IsNumeric(J001108.Text) Then
@@ -402,7 +402,7 @@ Partial Public Class J08032F画
                 focusTxt = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, 8)
         If Not IsNumeric(J001208.Text) Then
@@ -412,7 +412,7 @@ Partial Public Class J08032F画
                 focusTxt = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J001408.Text = StrConv(J001408.Text, 8)
         If Not IsNumeric(J001408.Text) Then
@@ -422,7 +422,7 @@ Partial Public Class J08032F画
                 focusTxt = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, 8)
         If Not IsNumeric(J001508.Text) Then
@@ -432,7 +432,7 @@ Partial Public Class J08032F画
                 focusTxt = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001608.Text = StrConv(J001608.Text, 8)
         If Not IsNumeric(J001608.Text) Then
@@ -442,7 +442,7 @@ Partial Public Class J08032F画
                 focusTxt = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
         J001109.Text = StrConv(J001109.Text, 8)
         If Not IsNumeric(J001109.Text) Then
@@ -452,7 +452,7 @@ Partial Public Class J08032F画
                 focusTxt = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, 8)
         If Not IsNumeric(J001209.Text) Then
@@ -462,7 +462,7 @@ Partial Public Class J08032F画
                 focusTxt = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J001409.Text = StrConv(J001409.Text, 8)
         If Not IsNumeric(J001409.Text) Then
@@ -472,7 +472,7 @@ Partial Public Class J08032F画
                 focusTxt = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, 8)
         If Not IsNumeric(J001509.Text) Then
@@ -482,7 +482,7 @@ Partial Public Class J08032F画
                 focusTxt = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         J001609.Text = StrConv(J001609.Text, 8)
         If Not IsNumeric(J001609.Text) Then
@@ -492,7 +492,7 @@ Partial Public Class J08032F画
                 focusTxt = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
         J001110.Text = StrConv(J001110.Text, 8)
         If Not IsNumeric(J001110.Text) Then
@@ -502,7 +502,7 @@ Partial Public Class J08032F画
                 focusTxt = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, 8)
         If Not IsNumeric(J001210.Text) Then
@@ -512,7 +512,7 @@ Partial Public Class J08032F画
                 focusTxt = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J001410.Text = StrConv(J001410.Text, 8)
         If Not IsNumeric(J001410.Text) Then
@@ -522,7 +522,7 @@ Partial Public Class J08032F画
                 focusTxt = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, 8)
         If Not IsNumeric(J001510.Text) Then
@@ -532,7 +532,7 @@ Partial Public Class J08032F画
                 focusTxt = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, 8)
         If Not IsNumeric(J001610.Text) Then
@@ -542,7 +542,7 @@ Partial Public Class J08032F画
                 focusTxt = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
         J001111.Text = StrConv(J001111.Text, 8)
         If Not IsNumeric(J001111.Text) Then
@@ -552,7 +552,7 @@ Partial Public Class J08032F画
                 focusTxt = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, 8)
         If Not IsNumeric(J001211.Text) Then
@@ -562,7 +562,7 @@ Partial Public Class J08032F画
                 focusTxt = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J001411.Text = StrConv(J001411.Text, 8)
         If Not IsNumeric(J001411.Text) Then
@@ -572,7 +572,7 @@ Partial Public Class J08032F画
                 focusTxt = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, 8)
         If Not IsNumeric(J001511.Text) Then
@@ -582,7 +582,7 @@ Partial Public Class J08032F画
                 focusTxt = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, 8)
         If Not IsNumeric(J001611.Text) Then
@@ -592,7 +592,7 @@ Partial Public Class J08032F画
                 focusTxt = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
         J001112.Text = StrConv(J001112.Text, 8)
         If Not IsNumeric(J001112.Text) Then
@@ -602,7 +602,7 @@ Partial Public Class J08032F画
                 focusTxt = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, 8)
         If Not IsNumeric(J001212.Text) Then
@@ -612,7 +612,7 @@ Partial Public Class J08032F画
                 focusTxt = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J001412.Text = StrConv(J001412.Text, 8)
         If Not IsNumeric(J001412.Text) Then
@@ -622,7 +622,7 @@ Partial Public Class J08032F画
                 focusTxt = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, 8)
         If Not IsNumeric(J001512.Text) Then
@@ -632,7 +632,7 @@ Partial Public Class J08032F画
                 focusTxt = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, 8)
         If Not IsNumeric(J001612.Text) Then
@@ -642,7 +642,7 @@ Partial Public Class J08032F画
                 focusTxt = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
         J001113.Text = StrConv(J001113.Text, 8)
         If Not IsNumeric(J001113.Text) Then
@@ -652,7 +652,7 @@ Partial Public Class J08032F画
                 focusTxt = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, 8)
         If Not IsNumeric(J001213.Text) Then
@@ -662,7 +662,7 @@ Partial Public Class J08032F画
                 focusTxt = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J001413.Text = StrConv(J001413.Text, 8)
         If Not IsNumeric(J001413.Text) Then
@@ -672,7 +672,7 @@ Partial Public Class J08032F画
                 focusTxt = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, 8)
         If Not IsNumeric(J001513.Text) Then
@@ -682,7 +682,7 @@ Partial Public Class J08032F画
                 focusTxt = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, 8)
         If Not IsNumeric(J001613.Text) Then
@@ -692,7 +692,7 @@ Partial Public Class J08032F画
                 focusTxt = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
         J001114.Text = StrConv(J001114.Text, 8)
         If Not IsNumeric(J001114.Text) Then
@@ -702,7 +702,7 @@ Partial Public Class J08032F画
                 focusTxt = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, 8)
         If Not IsNumeric(J001214.Text) Then
@@ -712,7 +712,7 @@ Partial Public Class J08032F画
                 focusTxt = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J001414.Text = StrConv(J001414.Text, 8)
         If Not IsNumeric(J001414.Text) Then
@@ -722,7 +722,7 @@ Partial Public Class J08032F画
                 focusTxt = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, 8)
         If Not IsNumeric(J001514.Text) Then
@@ -732,7 +732,7 @@ Partial Public Class J08032F画
                 focusTxt = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, 8)
         If Not IsNumeric(J001614.Text) Then
@@ -742,7 +742,7 @@ Partial Public Class J08032F画
                 focusTxt = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
         ' From suffix 15 on, only the J0011, J0012, J0014 and J0015 fields are checked. The J0016
         ' block last appears for suffix 14.
@@ -754,7 +754,7 @@ Partial Public Class J08032F画
                 focusTxt = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, 8)
         If Not IsNumeric(J001215.Text) Then
@@ -764,7 +764,7 @@ Partial Public Class J08032F画
                 focusTxt = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J001415.Text = StrConv(J001415.Text, 8)
         If Not IsNumeric(J001415.Text) Then
@@ -774,7 +774,7 @@ Partial Public Class J08032F画
                 focusTxt = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, 8)
         If Not IsNumeric(J001515.Text) Then
@@ -784,7 +784,7 @@ Partial Public Class J08032F画
                 focusTxt = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001116.Text = StrConv(J001116.Text, 8)
         If Not IsNumeric(J001116.Text) Then
@@ -794,7 +794,7 @@ Partial Public Class J08032F画
                 focusTxt = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, 8)
         If Not IsNumeric(J001216.Text) Then
@@ -804,7 +804,7 @@ Partial Public Class J08032F画
                 focusTxt = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J001416.Text = StrConv(J001416.Text, 8)
         If Not IsNumeric(J001416.Text) Then
@@ -814,7 +814,7 @@ Partial Public Class J08032F画
                 focusTxt = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, 8)
         If Not IsNumeric(J001516.Text) Then
@@ -824,7 +824,7 @@ Partial Public Class J08032F画
                 focusTxt = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001117.Text = StrConv(J001117.Text, 8)
         If Not IsNumeric(J001117.Text) Then
@@ -834,7 +834,7 @@ Partial Public Class J08032F画
                 focusTxt = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, 8)
         If Not IsNumeric(J001217.Text) Then
@@ -844,7 +844,7 @@ Partial Public Class J08032F画
                 focusTxt = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J001417.Text = StrConv(J001417.Text, 8)
         If Not IsNumeric(J001417.Text) Then
@@ -854,7 +854,7 @@ Partial Public Class J08032F画
                 focusTxt = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, 8)
         If Not IsNumeric(J001517.Text) Then
@@ -864,7 +864,7 @@ Partial Public Class J08032F画
                 focusTxt = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001118.Text = StrConv(J001118.Text, 8)
         If Not IsNumeric(J001118.Text) Then
@@ -874,7 +874,7 @@ Partial Public Class J08032F画
                 focusTxt = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, 8)
         If Not IsNumeric(J001218.Text) Then
@@ -884,7 +884,7 @@ Partial Public Class J08032F画
                 focusTxt = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J001418.Text = StrConv(J001418.Text, 8)
         If Not IsNumeric(J001418.Text) Then
@@ -894,7 +894,7 @@ Partial Public Class J08032F画
                 focusTxt = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, 8)
         If Not IsNumeric(J001518.Text) Then
@@ -904,7 +904,7 @@ Partial Public Class J08032F画
                 focusTxt = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001119.Text = StrConv(J001119.Text, 8)
         If Not IsNumeric(J001119.Text) Then
@@ -914,7 +914,7 @@ Partial Public Class J08032F画
                 focusTxt = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, 8)
         If Not IsNumeric(J001219.Text) Then
@@ -924,7 +924,7 @@ Partial Public Class J08032F画
                 focusTxt = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J001419.Text = StrConv(J001419.Text, 8)
         If Not IsNumeric(J001419.Text) Then
@@ -934,7 +934,7 @@ Partial Public Class J08032F画
                 focusTxt = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, 8)
         If Not IsNumeric(J001519.Text) Then
@@ -944,7 +944,7 @@ Partial Public Class J08032F画
                 focusTxt = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
         J001120.Text = StrConv(J001120.Text, 8)
         If Not IsNumeric(J001120.Text) Then
@@ -954,7 +954,7 @@ Partial Public Class J08032F画
                 focusTxt = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, 8)
         If Not IsNumeric(J001220.Text) Then
@@ -964,7 +964,7 @@ Partial Public Class J08032F画
                 focusTxt = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J001420.Text = StrConv(J001420.Text, 8)
         If Not IsNumeric(J001420.Text) Then
@@ -974,7 +974,7 @@ Partial Public Class J08032F画
                 focusTxt = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, 8)
         If Not IsNumeric(J001520.Text) Then
@@ -984,7 +984,7 @@ Partial Public Class J08032F画
                 focusTxt = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         J001121.Text = StrConv(J001121.Text, 8)
         If Not IsNumeric(J001121.Text) Then
@@ -994,7 +994,7 @@ Partial Public Class J08032F画
                 focusTxt = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, 8)
         If Not IsNumeric(J001221.Text) Then
@@ -1004,7 +1004,7 @@ Partial Public Class J08032F画
                 focusTxt = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J001421.Text = StrConv(J001421.Text, 8)
         If Not IsNumeric(J001421.Text) Then
@@ -1014,7 +1014,7 @@ Partial Public Class J08032F画
                 focusTxt = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, 8)
         If Not IsNumeric(J001521.Text) Then
@@ -1024,7 +1024,7 @@ Partial Public Class J08032F画
                 focusTxt = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         J001122.Text = StrConv(J001122.Text, 8)
         If Not IsNumeric(J001122.Text) Then
@@ -1034,7 +1034,7 @@ Partial Public Class J08032F画
                 focusTxt = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, 8)
         If Not IsNumeric(J001222.Text) Then
@@ -1044,7 +1044,7 @@ Partial Public Class J08032F画
                 focusTxt = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J001422.Text = StrConv(J001422.Text, 8)
         If Not IsNumeric(J001422.Text) Then
@@ -1054,7 +1054,7 @@ Partial Public Class J08032F画
                 focusTxt = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, 8)
         If Not IsNumeric(J001522.Text) Then
@@ -1064,7 +1064,7 @@ Partial Public Class J08032F画
                 focusTxt = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         J001123.Text = StrConv(J001123.Text, 8)
         If Not IsNumeric(J001123.Text) Then
@@ -1074,7 +1074,7 @@ Partial Public Class J08032F画
                 focusTxt = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, 8)
         If Not IsNumeric(J001223.Text) Then
@@ -1084,7 +1084,7 @@ Partial Public Class J08032F画
                 focusTxt = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J001423.Text = StrConv(J001423.Text, 8)
         If Not IsNumeric(J001423.Text) Then
@@ -1094,7 +1094,7 @@ Partial Public Class J08032F画
                 focusTxt = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, 8)
         If Not IsNumeric(J001523.Text) Then
@@ -1104,7 +1104,7 @@ Partial Public Class J08032F画
                 focusTxt = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         J001124.Text = StrConv(J001124.Text, 8)
         If Not IsNumeric(J001124.Text) Then
@@ -1114,7 +1114,7 @@ Partial Public Class J08032F画
                 focusTxt = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, 8)
         If Not IsNumeric(J001224.Text) Then
@@ -1124,7 +1124,7 @@ Partial Public Class J08032F画
                 focusTxt = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J001424.Text = StrConv(J001424.Text, 8)
         If Not IsNumeric(J001424.Text) Then
@@ -1134,7 +1134,7 @@ Partial Public Class J08032F画
                 focusTxt = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, 8)
         If Not IsNumeric(J001524.Text) Then
@@ -1144,7 +1144,7 @@ Partial Public Class J08032F画
                 focusTxt = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         J001125.Text = StrConv(J001125.Text, 8)
         If Not IsNumeric(J001125.Text) Then
@@ -1154,7 +1154,7 @@ Partial Public Class J08032F画
                 focusTxt = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, 8)
         If Not IsNumeric(J001225.Text) Then
@@ -1164,7 +1164,7 @@ Partial Public Class J08032F画
                 focusTxt = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J001425.Text = StrConv(J001425.Text, 8)
         If Not IsNumeric(J001425.Text) Then
@@ -1174,7 +1174,7 @@ Partial Public Class J08032F画
                 focusTxt = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, 8)
         If Not IsNumeric(J001525.Text) Then
@@ -1184,7 +1184,7 @@ Partial Public Class J08032F画
                 focusTxt = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         J001126.Text = StrConv(J001126.Text, 8)
         If Not IsNumeric(J001126.Text) Then
@@ -1194,7 +1194,7 @@ Partial Public Class J08032F画
                 focusTxt = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, 8)
         If Not IsNumeric(J001226.Text) Then
@@ -1204,7 +1204,7 @@ Partial Public Class J08032F画
                 focusTxt = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J001426.Text = StrConv(J001426.Text, 8)
         If Not IsNumeric(J001426.Text) Then
@@ -1214,7 +1214,7 @@ Partial Public Class J08032F画
                 focusTxt = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, 8)
         If Not IsNumeric(J001526.Text) Then
@@ -1224,7 +1224,7 @@ Partial Public Class J08032F画
                 focusTxt = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         J001127.Text = StrConv(J001127.Text, 8)
         If Not IsNumeric(J001127.Text) Then
@@ -1234,7 +1234,7 @@ Partial Public Class J08032F画
                 focusTxt = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, 8)
         If Not IsNumeric(J001227.Text) Then
@@ -1244,7 +1244,7 @@ Partial Public Class J08032F画
                 focusTxt = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J001427.Text = StrConv(J001427.Text, 8)
         If Not IsNumeric(J001427.Text) Then
@@ -1254,7 +1254,7 @@ Partial Public Class J08032F画
                 focusTxt = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, 8)
         If Not IsNumeric(J001527.Text) Then
@@ -1264,7 +1264,7 @@ Partial Public Class J08032F画
                 focusTxt = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         J001128.Text = StrConv(J001128.Text, 8)
         If Not IsNumeric(J001128.Text) Then
@@ -1274,7 +1274,7 @@ Partial Public Class J08032F画
                 focusTxt = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, 8)
         If Not IsNumeric(J001228.Text) Then
@@ -1284,7 +1284,7 @@ Partial Public Class J08032F画
                 focusTxt = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J001428.Text = StrConv(J001428.Text, 8)
         If Not IsNumeric(J001428.Text) Then
@@ -1294,7 +1294,7 @@ Partial Public Class J08032F画
                 focusTxt = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         ' This is the last field in check order, so it gets focus only when no earlier field was
         ' invalid.
@@ -1306,7 +1306,7 @@ Partial Public Class J08032F画
                 focusTxt = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
 
         ' This runs only after every field has been normalized. When the message appears, each

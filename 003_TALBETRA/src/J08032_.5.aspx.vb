@@ -41,7 +41,7 @@ Partial Public Class J08032画
             ' text: 1234567.4 becomes "1,234,567". Zero shows as "0" because of the last
             ' placeholder, and a negative keeps its minus sign, so -5000 becomes "-5,000". Parsing
             ' and formatting both follow the current culture's separators.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         ' Each block repeats the same steps for one field. A new field needs its own block, placed
         ' at the point where its focus priority should be.
@@ -53,7 +53,7 @@ Partial Public Class J08032画
                 wFocus = J0012
             End If
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0015.Text = StrConv(J0015.Text, vbNarrow) '全角→半角
         If IsNumeric(J0015.Text) = False Then
@@ -63,7 +63,7 @@ Partial Public Class J08032画
                 wFocus = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         J0016.Text = StrConv(J0016.Text, vbNarrow) '全角→半角
         If IsNumeric(J0016.Text) = False Then
@@ -73,7 +73,7 @@ Partial Public Class J08032画
                 wFocus = J0016
             End If
         Else
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         J0017.Text = StrConv(J0017.Text, vbNarrow) '全角→半角
         If IsNumeric(J0017.Text) = False Then
@@ -83,7 +83,7 @@ Partial Public Class J08032画
                 wFocus = J0017
             End If
         Else
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
         J0031.Text = StrConv(J0031.Text, vbNarrow) '全角→半角
         If IsNumeric(J0031.Text) = False Then
@@ -93,7 +93,7 @@ Partial Public Class J08032画
                 wFocus = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, vbNarrow) '全角→半角
         If IsNumeric(J0032.Text) = False Then
@@ -103,7 +103,7 @@ Partial Public Class J08032画
                 wFocus = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0035.Text = StrConv(J0035.Text, vbNarrow) '全角→半角
         If IsNumeric(J0035.Text) = False Then
@@ -113,7 +113,7 @@ Partial Public Class J08032画
                 wFocus = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         J0036.Text = StrConv(J0036.Text, vbNarrow) '全角→半角
         If IsNumeric(J0036.Text) = False Then
@@ -123,7 +123,7 @@ Partial Public Class J08032画
                 wFocus = J0036
             End If
         Else
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         J0037.Text = StrConv(J0037.Text, vbNarrow) '全角→半角
         If IsNumeric(J0037.Text) = False Then
@@ -133,7 +133,7 @@ Partial Public Class J08032画
                 wFocus = J0037
             End If
         Else
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
         J0051.Text = StrConv(J0051.Text, vbNarrow) '全角→半角
         If IsNumeric(J0051.Text) = False Then
@@ -143,7 +143,7 @@ Partial Public Class J08032画
                 wFocus = J0051
             End If
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, vbNarrow) '全角→半角
         If IsNumeric(J0052.Text) = False Then
@@ -153,7 +153,7 @@ Partial Public Class J08032画
                 wFocus = J0052
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0055.Text = StrConv(J0055.Text, vbNarrow) '全角→半角
         If IsNumeric(J0055.Text) = False Then
@@ -163,7 +163,7 @@ Partial Public Class J08032画
                 wFocus = J0055
             End If
         Else
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         J0056.Text = StrConv(J0056.Text, vbNarrow) '全角→半角
         If IsNumeric(J0056.Text) = False Then
@@ -173,7 +173,7 @@ Partial Public Class J08032画
                 wFocus = J0056
             End If
         Else
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         J0057.Text = StrConv(J0057.Text, vbNarrow) '全角→半角
         If IsNumeric(J0057.Text) = False Then
@@ -183,7 +183,7 @@ Partial Public Class J08032画
                 wFocus = J0057
             End If
         Else
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
         J0071.Text = StrConv(J0071.Text, vbNarrow) '全角→半角
         If IsNumeric(J0071.Text) = False Then
@@ -193,7 +193,7 @@ Partial Public Class J08032画
                 wFocus = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, vbNarrow) '全角→半角
         If IsNumeric(J0072.Text) = False Then
@@ -203,7 +203,7 @@ Partial Public Class J08032画
                 wFocus = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, vbNarrow) '全角→半角
         If IsNumeric(J0075.Text) = False Then
@@ -213,7 +213,7 @@ Partial Public Class J08032画
                 wFocus = J0075
             End If
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0076.Text = StrConv(J0076.Text, vbNarrow) '全角→半角
         If IsNumeric(J0076.Text) = False Then
@@ -223,7 +223,7 @@ Partial Public Class J08032画
                 wFocus = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         J0091.Text = StrConv(J0091.Text, vbNarrow) '全角→半角
         If IsNumeric(J0091.Text) = False Then
@@ -233,7 +233,7 @@ Partial Public Class J08032画
                 wFocus = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, vbNarrow) '全角→半角
         If IsNumeric(J0092.Text) = False Then
@@ -243,7 +243,7 @@ Partial Public Class J08032画
                 wFocus = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, vbNarrow) '全角→半角
         If IsNumeric(J0095.Text) = False Then
@@ -253,7 +253,7 @@ Partial Public Class J08032画
                 wFocus = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0096.Text = StrConv(J0096.Text, vbNarrow) '全角→半角
         If IsNumeric(J0096.Text) = False Then
@@ -263,7 +263,7 @@ Partial Public Class J08032画
                 wFocus = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         J0111.Text = StrConv(J0111.Text, vbNarrow) '全角→半角
         If IsNumeric(J0111.Text) = False Then
@@ -273,7 +273,7 @@ Partial Public Class J08032画
                 wFocus = J0111
             End If
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         J0112.Text = StrConv(J0112.Text, vbNarrow) '全角→半角
         If IsNumeric(J0112.Text) = False Then
@@ -283,7 +283,7 @@ Partial Public Class J08032画
                 wFocus = J0112
             End If
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         J0115.Text = StrConv(J0115.Text, vbNarrow) '全角→半角
         If IsNumeric(J0115.Text) = False Then
@@ -293,7 +293,7 @@ Partial Public Class J08032画
                 wFocus = J0115
             End If
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         J0116.Text = StrConv(J0116.Text, vbNarrow) '全角→半角
         If IsNumeric(J0116.Text) = False Then
@@ -303,7 +303,7 @@ Partial Public Class J08032画
                 wFocus = J0116
             End If
         Else
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
         J0131.Text = StrConv(J0131.Text, vbNarrow) '全角→半角
         If IsNumeric(J0131.Text) = False Then
@@ -313,7 +313,7 @@ Partial Public Class J08032画
                 wFocus = J0131
             End If
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, vbNarrow) '全角→半角
         If IsNumeric(J0132.Text) = False Then
@@ -323,7 +323,7 @@ Partial Public Class J08032画
                 wFocus = J0132
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, vbNarrow) '全角→半角
         If IsNumeric(J0135.Text) = False Then
@@ -333,7 +333,7 @@ Partial Public Class J08032画
                 wFocus = J0135
             End If
         Else
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0136.Text = StrConv(J0136.Text, vbNarrow) '全角→半角
         If IsNumeric(J0136.Text) = False Then
@@ -343,7 +343,7 @@ Partial Public Class J08032画
                 wFocus = J0136
             End If
         Else
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         J0137.Text = StrConv(J0137.Text, vbNarrow) '全角→半角
         If IsNumeric(J0137.Text) = False Then
@@ -353,7 +353,7 @@ Partial Public Class J08032画
                 wFocus = J0137
             End If
         Else
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         J0141.Text = StrConv(J0141.Text, vbNarrow) '全角→半角
         If IsNumeric(J0141.Text) = False Then
@@ -363,7 +363,7 @@ Partial Public Class J08032画
                 wFocus = J0141
             End If
         Else
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         J0142.Text = StrConv(J0142.Text, vbNarrow) '全角→半角
         If IsNumeric(J0142.Text) = False Then
@@ -373,7 +373,7 @@ Partial Public Class J08032画
                 wFocus = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         J0145.Text = StrConv(J0145.Text, vbNarrow) '全角→半角
         If IsNumeric(J0145.Text) = False Then
@@ -383,7 +383,7 @@ Partial Public Class J08032画
                 wFocus = J0145
             End If
         Else
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         J0146.Text = StrConv(J0146.Text, vbNarrow) '全角→半角
         If IsNumeric(J0146.Text) = False Then
@@ -393,7 +393,7 @@ Partial Public Class J08032画
                 wFocus = J0146
             End If
         Else
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         J0147.Text = StrConv(J0147.Text, vbNarrow) '全角→半角
         If IsNumeric(J0147.Text) = False Then
@@ -403,7 +403,7 @@ Partial Public Class J08032画
                 wFocus = J0147
             End If
         Else
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         J0161.Text = StrConv(J0161.Text, vbNarrow) '全角→半角
         If IsNumeric(J0161.Text) = False Then
@@ -413,7 +413,7 @@ Partial Public Class J08032画
                 wFocus = J0161
             End If
         Else
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         J0162.Text = StrConv(J0162.Text, vbNarrow) '全角→半角
         If IsNumeric(J0162.Text) = False Then
@@ -423,7 +423,7 @@ Partial Public Class J08032画
                 wFocus = J0162
             End If
         Else
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         J0165.Text = StrConv(J0165.Text, vbNarrow) '全角→半角
         If IsNumeric(J0165.Text) = False Then
@@ -433,7 +433,7 @@ Partial Public Class J08032画
                 wFocus = J0165
             End If
         Else
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         J0166.Text = StrConv(J0166.Text, vbNarrow) '全角→半角
         If IsNumeric(J0166.Text) = False Then
@@ -443,7 +443,7 @@ Partial Public Class J08032画
                 wFocus = J0166
             End If
         Else
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         J0167.Text = StrConv(J0167.Text, vbNarrow) '全角→半角
         If IsNumeric(J0167.Text) = False Then
@@ -453,7 +453,7 @@ Partial Public Class J08032画
                 wFocus = J0167
             End If
         Else
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         J0171.Text = StrConv(J0171.Text, vbNarrow) '全角→半角
         If IsNumeric(J0171.Text) = False Then
@@ -463,7 +463,7 @@ Partial Public Class J08032画
                 wFocus = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         J0172.Text = StrConv(J0172.Text, vbNarrow) '全角→半角
         If IsNumeric(J0172.Text) = False Then
@@ -473,7 +473,7 @@ Partial Public Class J08032画
                 wFocus = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         J0175.Text = StrConv(J0175.Text, vbNarrow) '全角→半角
         If IsNumeric(J0175.Text) = False Then
@@ -483,7 +483,7 @@ Partial Public Class J08032画
                 wFocus = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         J0176.Text = StrConv(J0176.Text, vbNarrow) '全角→半角
         If IsNumeric(J0176.Text) = False Then
@@ -493,7 +493,7 @@ Partial Public Class J08032画
                 wFocus = J0176
             End If
         Else
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         J0177.Text = StrConv(J0177.Text, vbNarrow) '全角→半角
         If IsNumeric(J0177.Text) = False Then
@@ -503,7 +503,7 @@ Partial Public Class J08032画
                 wFocus = J0177
             End If
         Else
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text))
         End If
 
         ' Every field has been checked and rewritten before this point, so when the message shows,

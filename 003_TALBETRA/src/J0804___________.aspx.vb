@@ -46,11 +46,11 @@ Partial Public Class J0804画
         Else
             ' Rounds away any fraction and adds group separators. For example, 1234567.6 gives
             ' "1,234,568", 0 gives "0" through the final 0 placeholder, and -1500 gives "-1,500".
-            ' Decimal.Parse accepts group separators, so a value already formatted by an earlier
-            ' call parses back to itself and this step can safely run again. Text that IsNumeric
-            ' accepts but Decimal cannot hold makes Decimal.Parse throw, and nothing in this
-            ' function catches it.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            ' CDec accepts group separators, so a value already formatted by an earlier call
+            ' parses back to itself and this step can safely run again. Text that IsNumeric
+            ' accepts but Decimal cannot hold makes CDec throw, and nothing in this function
+            ' catches it.
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         'STEP2008 入力内容が、半角に変換できるか
         J0012.Text = StrConv(J0012.Text, vbNarrow)
@@ -65,7 +65,7 @@ Partial Public Class J0804画
         Else
             ' The field keeps only the rounded whole number, so any fraction entered is gone from
             ' the text box after this call.
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         'STEP2009 入力内容が、半角に変換できるか
         J0015.Text = StrConv(J0015.Text, vbNarrow)
@@ -78,7 +78,7 @@ Partial Public Class J0804画
                 FocusObj = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         'STEP2010 入力内容が、半角に変換できるか
         J0016.Text = StrConv(J0016.Text, vbNarrow)
@@ -91,7 +91,7 @@ Partial Public Class J0804画
                 FocusObj = J0016
             End If
         Else
-            J0016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0016.Text))
+            J0016.Text = String.Format("{0:###,###,###,##0}", CDec(J0016.Text))
         End If
         'STEP2011 入力内容が、半角に変換できるか
         J0017.Text = StrConv(J0017.Text, vbNarrow)
@@ -104,7 +104,7 @@ Partial Public Class J0804画
                 FocusObj = J0017
             End If
         Else
-            J0017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0017.Text))
+            J0017.Text = String.Format("{0:###,###,###,##0}", CDec(J0017.Text))
         End If
         'STEP2012 入力内容が、半角に変換できるか
         J0031.Text = StrConv(J0031.Text, vbNarrow)
@@ -117,7 +117,7 @@ Partial Public Class J0804画
                 FocusObj = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         'STEP2013 入力内容が、半角に変換できるか
         J0032.Text = StrConv(J0032.Text, vbNarrow)
@@ -130,7 +130,7 @@ Partial Public Class J0804画
                 FocusObj = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         'STEP2014 入力内容が、半角に変換できるか
         J0035.Text = StrConv(J0035.Text, vbNarrow)
@@ -143,7 +143,7 @@ Partial Public Class J0804画
                 FocusObj = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
         'STEP2015 入力内容が、半角に変換できるか
         J0036.Text = StrConv(J0036.Text, vbNarrow)
@@ -156,7 +156,7 @@ Partial Public Class J0804画
                 FocusObj = J0036
             End If
         Else
-            J0036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0036.Text))
+            J0036.Text = String.Format("{0:###,###,###,##0}", CDec(J0036.Text))
         End If
         'STEP2016 入力内容が、半角に変換できるか
         J0037.Text = StrConv(J0037.Text, vbNarrow)
@@ -169,7 +169,7 @@ Partial Public Class J0804画
                 FocusObj = J0037
             End If
         Else
-            J0037.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0037.Text))
+            J0037.Text = String.Format("{0:###,###,###,##0}", CDec(J0037.Text))
         End If
         'STEP2017 入力内容が、半角に変換できるか
         J0051.Text = StrConv(J0051.Text, vbNarrow)
@@ -182,7 +182,7 @@ Partial Public Class J0804画
                 FocusObj = J0051
             End If
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         'STEP2018 入力内容が、半角に変換できるか
         J0052.Text = StrConv(J0052.Text, vbNarrow)
@@ -195,7 +195,7 @@ Partial Public Class J0804画
                 FocusObj = J0052
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         'STEP2051 入力内容が、半角に変換できるか
         J0055.Text = StrConv(J0055.Text, vbNarrow)
@@ -208,7 +208,7 @@ Partial Public Class J0804画
                 FocusObj = J0055
             End If
         Else
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
         'STEP2052 入力内容が、半角に変換できるか
         J0056.Text = StrConv(J0056.Text, vbNarrow)
@@ -221,7 +221,7 @@ Partial Public Class J0804画
                 FocusObj = J0056
             End If
         Else
-            J0056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0056.Text))
+            J0056.Text = String.Format("{0:###,###,###,##0}", CDec(J0056.Text))
         End If
         'STEP2053 入力内容が、半角に変換できるか
         J0057.Text = StrConv(J0057.Text, vbNarrow)
@@ -234,7 +234,7 @@ Partial Public Class J0804画
                 FocusObj = J0057
             End If
         Else
-            J0057.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0057.Text))
+            J0057.Text = String.Format("{0:###,###,###,##0}", CDec(J0057.Text))
         End If
         'STEP2071 入力内容が、半角に変換できるか
         J0071.Text = StrConv(J0071.Text, vbNarrow)
@@ -247,7 +247,7 @@ Partial Public Class J0804画
                 FocusObj = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         'STEP2072 入力内容が、半角に変換できるか
         J0072.Text = StrConv(J0072.Text, vbNarrow)
@@ -260,7 +260,7 @@ Partial Public Class J0804画
                 FocusObj = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         'STEP2075 入力内容が、半角に変換できるか
         J0075.Text = StrConv(J0075.Text, vbNarrow)
@@ -273,7 +273,7 @@ Partial Public Class J0804画
                 FocusObj = J0075
             End If
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         'STEP2076 入力内容が、半角に変換できるか
         J0076.Text = StrConv(J0076.Text, vbNarrow)
@@ -286,7 +286,7 @@ Partial Public Class J0804画
                 FocusObj = J0076
             End If
         Else
-            J0076.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0076.Text))
+            J0076.Text = String.Format("{0:###,###,###,##0}", CDec(J0076.Text))
         End If
         'STEP2091 入力内容が、半角に変換できるか
         J0091.Text = StrConv(J0091.Text, vbNarrow)
@@ -299,7 +299,7 @@ Partial Public Class J0804画
                 FocusObj = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         'STEP2092 入力内容が、半角に変換できるか
         J0092.Text = StrConv(J0092.Text, vbNarrow)
@@ -312,7 +312,7 @@ Partial Public Class J0804画
                 FocusObj = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         'STEP2095 入力内容が、半角に変換できるか
         J0095.Text = StrConv(J0095.Text, vbNarrow)
@@ -325,7 +325,7 @@ Partial Public Class J0804画
                 FocusObj = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         'STEP2096 入力内容が、半角に変換できるか
         J0096.Text = StrConv(J0096.Text, vbNarrow)
@@ -338,7 +338,7 @@ Partial Public Class J0804画
                 FocusObj = J0096
             End If
         Else
-            J0096.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0096.Text))
+            J0096.Text = String.Format("{0:###,###,###,##0}", CDec(J0096.Text))
         End If
         'STEP2111 入力内容が、半角に変換できるか
         J0111.Text = StrConv(J0111.Text, vbNarrow)
@@ -351,7 +351,7 @@ Partial Public Class J0804画
                 FocusObj = J0111
             End If
         Else
-            J0111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0111.Text))
+            J0111.Text = String.Format("{0:###,###,###,##0}", CDec(J0111.Text))
         End If
         'STEP2112 入力内容が、半角に変換できるか
         J0112.Text = StrConv(J0112.Text, vbNarrow)
@@ -364,7 +364,7 @@ Partial Public Class J0804画
                 FocusObj = J0112
             End If
         Else
-            J0112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0112.Text))
+            J0112.Text = String.Format("{0:###,###,###,##0}", CDec(J0112.Text))
         End If
         'STEP2115 入力内容が、半角に変換できるか
         J0115.Text = StrConv(J0115.Text, vbNarrow)
@@ -377,7 +377,7 @@ Partial Public Class J0804画
                 FocusObj = J0115
             End If
         Else
-            J0115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0115.Text))
+            J0115.Text = String.Format("{0:###,###,###,##0}", CDec(J0115.Text))
         End If
         'STEP2116 入力内容が、半角に変換できるか
         J0116.Text = StrConv(J0116.Text, vbNarrow)
@@ -390,7 +390,7 @@ Partial Public Class J0804画
                 FocusObj = J0116
             End If
         Else
-            J0116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0116.Text))
+            J0116.Text = String.Format("{0:###,###,###,##0}", CDec(J0116.Text))
         End If
         'STEP2131 入力内容が、半角に変換できるか
         J0131.Text = StrConv(J0131.Text, vbNarrow)
@@ -403,7 +403,7 @@ Partial Public Class J0804画
                 FocusObj = J0131
             End If
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         'STEP2132 入力内容が、半角に変換できるか
         J0132.Text = StrConv(J0132.Text, vbNarrow)
@@ -416,7 +416,7 @@ Partial Public Class J0804画
                 FocusObj = J0132
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         'STEP2135 入力内容が、半角に変換できるか
         J0135.Text = StrConv(J0135.Text, vbNarrow)
@@ -429,7 +429,7 @@ Partial Public Class J0804画
                 FocusObj = J0135
             End If
         Else
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         'STEP2136 入力内容が、半角に変換できるか
         J0136.Text = StrConv(J0136.Text, vbNarrow)
@@ -442,7 +442,7 @@ Partial Public Class J0804画
                 FocusObj = J0136
             End If
         Else
-            J0136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0136.Text))
+            J0136.Text = String.Format("{0:###,###,###,##0}", CDec(J0136.Text))
         End If
         'STEP2137 入力内容が、半角に変換できるか
         J0137.Text = StrConv(J0137.Text, vbNarrow)
@@ -455,7 +455,7 @@ Partial Public Class J0804画
                 FocusObj = J0137
             End If
         Else
-            J0137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0137.Text))
+            J0137.Text = String.Format("{0:###,###,###,##0}", CDec(J0137.Text))
         End If
         'STEP2141 入力内容が、半角に変換できるか
         J0141.Text = StrConv(J0141.Text, vbNarrow)
@@ -468,7 +468,7 @@ Partial Public Class J0804画
                 FocusObj = J0141
             End If
         Else
-            J0141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0141.Text))
+            J0141.Text = String.Format("{0:###,###,###,##0}", CDec(J0141.Text))
         End If
         'STEP2142 入力内容が、半角に変換できるか
         J0142.Text = StrConv(J0142.Text, vbNarrow)
@@ -481,7 +481,7 @@ Partial Public Class J0804画
                 FocusObj = J0142
             End If
         Else
-            J0142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0142.Text))
+            J0142.Text = String.Format("{0:###,###,###,##0}", CDec(J0142.Text))
         End If
         'STEP2145 入力内容が、半角に変換できるか
         J0145.Text = StrConv(J0145.Text, vbNarrow)
@@ -494,7 +494,7 @@ Partial Public Class J0804画
                 FocusObj = J0145
             End If
         Else
-            J0145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0145.Text))
+            J0145.Text = String.Format("{0:###,###,###,##0}", CDec(J0145.Text))
         End If
         'STEP2146 入力内容が、半角に変換できるか
         J0146.Text = StrConv(J0146.Text, vbNarrow)
@@ -507,7 +507,7 @@ Partial Public Class J0804画
                 FocusObj = J0146
             End If
         Else
-            J0146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0146.Text))
+            J0146.Text = String.Format("{0:###,###,###,##0}", CDec(J0146.Text))
         End If
         'STEP2147 入力内容が、半角に変換できるか
         J0147.Text = StrConv(J0147.Text, vbNarrow)
@@ -520,7 +520,7 @@ Partial Public Class J0804画
                 FocusObj = J0147
             End If
         Else
-            J0147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0147.Text))
+            J0147.Text = String.Format("{0:###,###,###,##0}", CDec(J0147.Text))
         End If
         'STEP2161 入力内容が、半角に変換できるか
         J0161.Text = StrConv(J0161.Text, vbNarrow)
@@ -533,7 +533,7 @@ Partial Public Class J0804画
                 FocusObj = J0161
             End If
         Else
-            J0161.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0161.Text))
+            J0161.Text = String.Format("{0:###,###,###,##0}", CDec(J0161.Text))
         End If
         'STEP2162 入力内容が、半角に変換できるか
         J0162.Text = StrConv(J0162.Text, vbNarrow)
@@ -546,7 +546,7 @@ Partial Public Class J0804画
                 FocusObj = J0162
             End If
         Else
-            J0162.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0162.Text))
+            J0162.Text = String.Format("{0:###,###,###,##0}", CDec(J0162.Text))
         End If
         'STEP2165 入力内容が、半角に変換できるか
         J0165.Text = StrConv(J0165.Text, vbNarrow)
@@ -559,7 +559,7 @@ Partial Public Class J0804画
                 FocusObj = J0165
             End If
         Else
-            J0165.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0165.Text))
+            J0165.Text = String.Format("{0:###,###,###,##0}", CDec(J0165.Text))
         End If
         'STEP2166 入力内容が、半角に変換できるか
         J0166.Text = StrConv(J0166.Text, vbNarrow)
@@ -572,7 +572,7 @@ Partial Public Class J0804画
                 FocusObj = J0166
             End If
         Else
-            J0166.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0166.Text))
+            J0166.Text = String.Format("{0:###,###,###,##0}", CDec(J0166.Text))
         End If
         'STEP2167 入力内容が、半角に変換できるか
         J0167.Text = StrConv(J0167.Text, vbNarrow)
@@ -585,7 +585,7 @@ Partial Public Class J0804画
                 FocusObj = J0167
             End If
         Else
-            J0167.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0167.Text))
+            J0167.Text = String.Format("{0:###,###,###,##0}", CDec(J0167.Text))
         End If
         'STEP2171 入力内容が、半角に変換できるか
         J0171.Text = StrConv(J0171.Text, vbNarrow)
@@ -598,7 +598,7 @@ Partial Public Class J0804画
                 FocusObj = J0171
             End If
         Else
-            J0171.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0171.Text))
+            J0171.Text = String.Format("{0:###,###,###,##0}", CDec(J0171.Text))
         End If
         'STEP2172 入力内容が、半角に変換できるか
         J0172.Text = StrConv(J0172.Text, vbNarrow)
@@ -611,7 +611,7 @@ Partial Public Class J0804画
                 FocusObj = J0172
             End If
         Else
-            J0172.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0172.Text))
+            J0172.Text = String.Format("{0:###,###,###,##0}", CDec(J0172.Text))
         End If
         'STEP2175 入力内容が、半角に変換できるか
         J0175.Text = StrConv(J0175.Text, vbNarrow)
@@ -624,7 +624,7 @@ Partial Public Class J0804画
                 FocusObj = J0175
             End If
         Else
-            J0175.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0175.Text))
+            J0175.Text = String.Format("{0:###,###,###,##0}", CDec(J0175.Text))
         End If
         'STEP2176 入力内容が、半角に変換できるか
         J0176.Text = StrConv(J0176.Text, vbNarrow)
@@ -637,7 +637,7 @@ Partial Public Class J0804画
                 FocusObj = J0176
             End If
         Else
-            J0176.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0176.Text))
+            J0176.Text = String.Format("{0:###,###,###,##0}", CDec(J0176.Text))
         End If
         'STEP2177 入力内容が、半角に変換できるか
         J0177.Text = StrConv(J0177.Text, vbNarrow)
@@ -650,7 +650,7 @@ Partial Public Class J0804画
                 FocusObj = J0177
             End If
         Else
-            J0177.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0177.Text))
+            J0177.Text = String.Format("{0:###,###,###,##0}", CDec(J0177.Text))
         End If
         'フォーカス設定
         If FocusChk = True Then

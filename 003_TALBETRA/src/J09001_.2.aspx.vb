@@ -714,7 +714,7 @@ Partial Public Class J09001画
         Else
             ' The value is shown with thousands separators, for example 1234567 as "1,234,567".
             ' Decimal.Parse in the UPDATE accepts the separators again.
-            J0081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0081.Text))
+            J0081.Text = String.Format("{0:###,###,###,##0}", CDec(J0081.Text))
         End If
 
         If wErr Then

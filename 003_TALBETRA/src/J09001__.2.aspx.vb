@@ -450,7 +450,7 @@ Public Class J09001公画
             End If
         Else
             ' Reformatting with separators matches how Gamen_Set displays amounts.
-            J0081.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(J0081.Text))
+            J0081.Text = String.Format("{0:###,###,###,###,##0}", CDec(J0081.Text))
         End If
 
         If errFlg Then

@@ -148,7 +148,7 @@ Public Class J09003画
             Dim t As TextBox = 欄(f)
             t.Text = StrConv(t.Text, VbStrConv.Narrow, 0)
             If IsNumeric(t.Text) Then
-                t.Text = String.Format(書式(f), Decimal.Parse(t.Text))
+                t.Text = String.Format(書式(f), CDec(t.Text))
             Else
                 t.Text = "0"
                 If wFocus Is Nothing Then wFocus = t

@@ -493,7 +493,7 @@ Public Class J112画
                 box = J0114
             End If
         Else
-            J0114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0114.Text))
+            J0114.Text = String.Format("{0:###,###,###,##0}", CDec(J0114.Text))
         End If
         J0184.Text = StrConv(J0184.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0184.Text) Then
@@ -503,7 +503,7 @@ Public Class J112画
                 box = J0184
             End If
         Else
-            J0184.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0184.Text))
+            J0184.Text = String.Format("{0:###,###,###,##0}", CDec(J0184.Text))
         End If
         J0144.Text = StrConv(J0144.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0144.Text) Then
@@ -513,7 +513,7 @@ Public Class J112画
                 box = J0144
             End If
         Else
-            J0144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0144.Text))
+            J0144.Text = String.Format("{0:###,###,###,##0}", CDec(J0144.Text))
         End If
         J0524.Text = StrConv(J0524.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J0524.Text) Then
@@ -523,7 +523,7 @@ Public Class J112画
                 box = J0524
             End If
         Else
-            J0524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0524.Text))
+            J0524.Text = String.Format("{0:###,###,###,##0}", CDec(J0524.Text))
         End If
 
         ' On any failure nothing is saved, and the rejected boxes now show 0.

@@ -35,7 +35,7 @@ Partial Public Class J11画
             ' The value is rounded to five decimals with grouping, for example "1234.567891"
             ' becomes "1,234.56789" and "0" becomes "0.00000". Decimal.Parse later accepts the
             ' group separators, so the saved value matches what is shown.
-            J0234.Text = String.Format("{0:#,###,##0.00000}", Decimal.Parse(J0234.Text))
+            J0234.Text = String.Format("{0:#,###,##0.00000}", CDec(J0234.Text))
         End If
 
         J0235.Text = StrConv(J0235.Text, VbStrConv.Narrow, 0) 'データチェック
@@ -46,7 +46,7 @@ Partial Public Class J11画
                 errCtl = J0235
             End If
         Else
-            J0235.Text = String.Format("{0:#,###,##0.00000}", Decimal.Parse(J0235.Text))
+            J0235.Text = String.Format("{0:#,###,##0.00000}", CDec(J0235.Text))
         End If
 
         J0224.Text = StrConv(J0224.Text, VbStrConv.Narrow, 0) 'データチェック
@@ -57,7 +57,7 @@ Partial Public Class J11画
                 errCtl = J0224
             End If
         Else
-            J0224.Text = String.Format("{0:#,###,##0.00000}", Decimal.Parse(J0224.Text))
+            J0224.Text = String.Format("{0:#,###,##0.00000}", CDec(J0224.Text))
         End If
 
         J0229.Text = StrConv(J0229.Text, VbStrConv.Narrow, 0) 'データチェック
@@ -68,7 +68,7 @@ Partial Public Class J11画
                 errCtl = J0229
             End If
         Else
-            J0229.Text = String.Format("{0:#,###,##0.00000}", Decimal.Parse(J0229.Text))
+            J0229.Text = String.Format("{0:#,###,##0.00000}", CDec(J0229.Text))
         End If
 
         J0230.Text = StrConv(J0230.Text, VbStrConv.Narrow, 0) 'データチェック
@@ -79,7 +79,7 @@ Partial Public Class J11画
                 errCtl = J0230
             End If
         Else
-            J0230.Text = String.Format("{0:#,###,##0.00000}", Decimal.Parse(J0230.Text))
+            J0230.Text = String.Format("{0:#,###,##0.00000}", CDec(J0230.Text))
         End If
 
         J0233.Text = StrConv(J0233.Text, VbStrConv.Narrow, 0) 'データチェック
@@ -90,7 +90,7 @@ Partial Public Class J11画
                 errCtl = J0233
             End If
         Else
-            J0233.Text = String.Format("{0:#,###,##0.00000}", Decimal.Parse(J0233.Text))
+            J0233.Text = String.Format("{0:#,###,##0.00000}", CDec(J0233.Text))
         End If
 
         J0236.Text = StrConv(J0236.Text, VbStrConv.Narrow, 0) 'データチェック
@@ -101,7 +101,7 @@ Partial Public Class J11画
                 errCtl = J0236
             End If
         Else
-            J0236.Text = String.Format("{0:#,###,##0.00000}", Decimal.Parse(J0236.Text))
+            J0236.Text = String.Format("{0:#,###,##0.00000}", CDec(J0236.Text))
         End If
 
         J0237.Text = StrConv(J0237.Text, VbStrConv.Narrow, 0) 'データチェック
@@ -112,7 +112,7 @@ Partial Public Class J11画
                 errCtl = J0237
             End If
         Else
-            J0237.Text = String.Format("{0:#,###,##0.00000}", Decimal.Parse(J0237.Text))
+            J0237.Text = String.Format("{0:#,###,##0.00000}", CDec(J0237.Text))
         End If
 
         J0238.Text = StrConv(J0238.Text, VbStrConv.Narrow, 0) 'データチェック
@@ -123,7 +123,7 @@ Partial Public Class J11画
                 errCtl = J0238
             End If
         Else
-            J0238.Text = String.Format("{0:#,###,##0.00000}", Decimal.Parse(J0238.Text))
+            J0238.Text = String.Format("{0:#,###,##0.00000}", CDec(J0238.Text))
         End If
 
 
@@ -135,7 +135,7 @@ Partial Public Class J11画
                 errCtl = J0807
             End If
         Else
-            J0807.Text = String.Format("{0:#,###,##0.00000}", Decimal.Parse(J0807.Text))
+            J0807.Text = String.Format("{0:#,###,##0.00000}", CDec(J0807.Text))
         End If
 
 
@@ -147,7 +147,7 @@ Partial Public Class J11画
                 errCtl = J0226
             End If
         Else
-            J0226.Text = String.Format("{0:#,###,##0.00000}", Decimal.Parse(J0226.Text))
+            J0226.Text = String.Format("{0:#,###,##0.00000}", CDec(J0226.Text))
         End If
 
         J0228.Text = StrConv(J0228.Text, VbStrConv.Narrow, 0) 'データチェック
@@ -158,7 +158,7 @@ Partial Public Class J11画
                 errCtl = J0228
             End If
         Else
-            J0228.Text = String.Format("{0:#,###,##0.00000}", Decimal.Parse(J0228.Text))
+            J0228.Text = String.Format("{0:#,###,##0.00000}", CDec(J0228.Text))
         End If
 
         J0239.Text = StrConv(J0239.Text, VbStrConv.Narrow, 0) 'データチェック
@@ -169,7 +169,7 @@ Partial Public Class J11画
                 errCtl = J0239
             End If
         Else
-            J0239.Text = String.Format("{0:#,###,##0.00000}", Decimal.Parse(J0239.Text))
+            J0239.Text = String.Format("{0:#,###,##0.00000}", CDec(J0239.Text))
         End If
 
         J0801.Text = StrConv(J0801.Text, VbStrConv.Narrow, 0) 'データチェック
@@ -180,7 +180,7 @@ Partial Public Class J11画
                 errCtl = J0801
             End If
         Else
-            J0801.Text = String.Format("{0:#,###,##0.00000}", Decimal.Parse(J0801.Text))
+            J0801.Text = String.Format("{0:#,###,##0.00000}", CDec(J0801.Text))
         End If
         J0804.Text = StrConv(J0804.Text, VbStrConv.Narrow, 0) 'データチェック
         If IsNumeric(J0804.Text) <> True Then
@@ -190,7 +190,7 @@ Partial Public Class J11画
                 errCtl = J0804
             End If
         Else
-            J0804.Text = String.Format("{0:#,###,##0.00000}", Decimal.Parse(J0804.Text))
+            J0804.Text = String.Format("{0:#,###,##0.00000}", CDec(J0804.Text))
         End If
 
         J0240.Text = StrConv(J0240.Text, VbStrConv.Narrow, 0) 'データチェック
@@ -201,7 +201,7 @@ Partial Public Class J11画
                 errCtl = J0240
             End If
         Else
-            J0240.Text = String.Format("{0:#,###,##0.00000}", Decimal.Parse(J0240.Text))
+            J0240.Text = String.Format("{0:#,###,##0.00000}", CDec(J0240.Text))
         End If
 
         J0064.Text = StrConv(J0064.Text, VbStrConv.Narrow, 0) 'データチェック
@@ -214,7 +214,7 @@ Partial Public Class J11画
         Else
             ' J0064 is kept as a whole number with grouping, for example "1234567.4" becomes
             ' "1,234,567".
-            J0064.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0064.Text))
+            J0064.Text = String.Format("{0:###,###,###,##0}", CDec(J0064.Text))
         End If
 
         J0073.Text = StrConv(J0073.Text, VbStrConv.Narrow, 0) 'データチェック
@@ -227,7 +227,7 @@ Partial Public Class J11画
         Else
             ' J0073 is rounded to a whole number without grouping, for example "12.6" becomes
             ' "13".
-            J0073.Text = String.Format("{0:#0}", Decimal.Parse(J0073.Text))
+            J0073.Text = String.Format("{0:#0}", CDec(J0073.Text))
         End If
 
         ' errCtl is only set when abort is set, so Focus is never called on Nothing here.

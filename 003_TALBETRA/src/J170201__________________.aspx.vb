@@ -49,7 +49,7 @@ Partial Public Class J070321F画
             ' separators come from the current culture, and Decimal.Parse accepts them by default,
             ' so running this check again on "12,345" leaves it as "12,345". Negative input keeps
             ' its sign: "-1500" becomes "-1,500".
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001201.Text) = False Then
@@ -59,7 +59,7 @@ Partial Public Class J070321F画
                 ErrControl = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001401.Text) = False Then
@@ -69,7 +69,7 @@ Partial Public Class J070321F画
                 ErrControl = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001501.Text) = False Then
@@ -79,7 +79,7 @@ Partial Public Class J070321F画
                 ErrControl = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001601.Text) = False Then
@@ -89,7 +89,7 @@ Partial Public Class J070321F画
                 ErrControl = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
         ' Row 02 covers fields 6 to 10 of 162. A bad entry here takes focus only if every row 01
         ' box is valid.
@@ -101,7 +101,7 @@ Partial Public Class J070321F画
                 ErrControl = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001202.Text) = False Then
@@ -111,7 +111,7 @@ Partial Public Class J070321F画
                 ErrControl = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001402.Text) = False Then
@@ -121,7 +121,7 @@ Partial Public Class J070321F画
                 ErrControl = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001502.Text) = False Then
@@ -131,7 +131,7 @@ Partial Public Class J070321F画
                 ErrControl = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001602.Text) = False Then
@@ -141,7 +141,7 @@ Partial Public Class J070321F画
                 ErrControl = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
         ' Row 03 covers fields 11 to 15. A failure takes focus only when fields 1 to 10 all
         ' passed.
@@ -153,7 +153,7 @@ Partial Public Class J070321F画
                 ErrControl = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001203.Text) = False Then
@@ -163,7 +163,7 @@ Partial Public Class J070321F画
                 ErrControl = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001403.Text) = False Then
@@ -173,7 +173,7 @@ Partial Public Class J070321F画
                 ErrControl = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001503.Text) = False Then
@@ -183,7 +183,7 @@ Partial Public Class J070321F画
                 ErrControl = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001603.Text) = False Then
@@ -193,7 +193,7 @@ Partial Public Class J070321F画
                 ErrControl = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
         ' Row 04 covers fields 16 to 20. A failure takes focus only when fields 1 to 15 all
         ' passed.
@@ -205,7 +205,7 @@ Partial Public Class J070321F画
                 ErrControl = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001204.Text) = False Then
@@ -215,7 +215,7 @@ Partial Public Class J070321F画
                 ErrControl = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001404.Text) = False Then
@@ -225,7 +225,7 @@ Partial Public Class J070321F画
                 ErrControl = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001504.Text) = False Then
@@ -235,7 +235,7 @@ Partial Public Class J070321F画
                 ErrControl = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001604.Text) = False Then
@@ -245,7 +245,7 @@ Partial Public Class J070321F画
                 ErrControl = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
         ' Row 05 covers fields 21 to 25. A failure takes focus only when fields 1 to 20 all
         ' passed.
@@ -257,7 +257,7 @@ Partial Public Class J070321F画
                 ErrControl = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001205.Text) = False Then
@@ -267,7 +267,7 @@ Partial Public Class J070321F画
                 ErrControl = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001405.Text) = False Then
@@ -277,7 +277,7 @@ Partial Public Class J070321F画
                 ErrControl = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001505.Text) = False Then
@@ -287,7 +287,7 @@ Partial Public Class J070321F画
                 ErrControl = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001605.Text) = False Then
@@ -297,7 +297,7 @@ Partial Public Class J070321F画
                 ErrControl = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
         ' Row 06 covers fields 26 to 30. A failure takes focus only when fields 1 to 25 all
         ' passed.
@@ -309,7 +309,7 @@ Partial Public Class J070321F画
                 ErrControl = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001206.Text) = False Then
@@ -319,7 +319,7 @@ Partial Public Class J070321F画
                 ErrControl = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001406.Text) = False Then
@@ -329,7 +329,7 @@ Partial Public Class J070321F画
                 ErrControl = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001506.Text) = False Then
@@ -339,7 +339,7 @@ Partial Public Class J070321F画
                 ErrControl = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001606.Text) = False Then
@@ -349,7 +349,7 @@ Partial Public Class J070321F画
                 ErrControl = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
         ' Row 07 covers fields 31 to 35. A failure takes focus only when fields 1 to 30 all
         ' passed.
@@ -361,7 +361,7 @@ Partial Public Class J070321F画
                 ErrControl = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001207.Text) = False Then
@@ -371,7 +371,7 @@ Partial Public Class J070321F画
                 ErrControl = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001407.Text) = False Then
@@ -381,7 +381,7 @@ Partial Public Class J070321F画
                 ErrControl = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001507.Text) = False Then
@@ -391,7 +391,7 @@ Partial Public Class J070321F画
                 ErrControl = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001607.Text) = False Then
@@ -401,7 +401,7 @@ Partial Public Class J070321F画
                 ErrControl = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
         ' Row 08 covers fields 36 to 40. A failure takes focus only when fields 1 to 35 all
         ' passed.
@@ -413,7 +413,7 @@ Partial Public Class J070321F画
                 ErrControl = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001208.Text) = False Then
@@ -423,7 +423,7 @@ Partial Public Class J070321F画
                 ErrControl = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001408.Text) = False Then
@@ -433,7 +433,7 @@ Partial Public Class J070321F画
                 ErrControl = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001508.Text) = False Then
@@ -443,7 +443,7 @@ Partial Public Class J070321F画
                 ErrControl = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001608.Text) = False Then
@@ -453,7 +453,7 @@ Partial Public Class J070321F画
                 ErrControl = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
         ' Row 09 covers fields 41 to 45. A failure takes focus only when fields 1 to 40 all
         ' passed.
@@ -465,7 +465,7 @@ Partial Public Class J070321F画
                 ErrControl = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001209.Text) = False Then
@@ -475,7 +475,7 @@ Partial Public Class J070321F画
                 ErrControl = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001409.Text) = False Then
@@ -485,7 +485,7 @@ Partial Public Class J070321F画
                 ErrControl = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001509.Text) = False Then
@@ -495,7 +495,7 @@ Partial Public Class J070321F画
                 ErrControl = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001609.Text) = False Then
@@ -505,7 +505,7 @@ Partial Public Class J070321F画
                 ErrControl = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
         ' Row 10 covers fields 46 to 50. A failure takes focus only when fields 1 to 45 all
         ' passed.
@@ -517,7 +517,7 @@ Partial Public Class J070321F画
                 ErrControl = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001210.Text) = False Then
@@ -527,7 +527,7 @@ Partial Public Class J070321F画
                 ErrControl = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001410.Text) = False Then
@@ -537,7 +537,7 @@ Partial Public Class J070321F画
                 ErrControl = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001510.Text) = False Then
@@ -547,7 +547,7 @@ Partial Public Class J070321F画
                 ErrControl = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001610.Text) = False Then
@@ -557,7 +557,7 @@ Partial Public Class J070321F画
                 ErrControl = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
         ' Row 11 covers fields 51 to 55. A failure takes focus only when fields 1 to 50 all
         ' passed.
@@ -569,7 +569,7 @@ Partial Public Class J070321F画
                 ErrControl = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001211.Text) = False Then
@@ -579,7 +579,7 @@ Partial Public Class J070321F画
                 ErrControl = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001411.Text) = False Then
@@ -589,7 +589,7 @@ Partial Public Class J070321F画
                 ErrControl = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001511.Text) = False Then
@@ -599,7 +599,7 @@ Partial Public Class J070321F画
                 ErrControl = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001611.Text) = False Then
@@ -609,7 +609,7 @@ Partial Public Class J070321F画
                 ErrControl = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
         ' Row 12 covers fields 56 to 60. A failure takes focus only when fields 1 to 55 all
         ' passed.
@@ -621,7 +621,7 @@ Partial Public Class J070321F画
                 ErrControl = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001212.Text) = False Then
@@ -631,7 +631,7 @@ Partial Public Class J070321F画
                 ErrControl = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001412.Text) = False Then
@@ -641,7 +641,7 @@ Partial Public Class J070321F画
                 ErrControl = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001512.Text) = False Then
@@ -651,7 +651,7 @@ Partial Public Class J070321F画
                 ErrControl = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001612.Text) = False Then
@@ -661,7 +661,7 @@ Partial Public Class J070321F画
                 ErrControl = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
         ' Row 13 covers fields 61 to 65. A failure takes focus only when fields 1 to 60 all
         ' passed.
@@ -673,7 +673,7 @@ Partial Public Class J070321F画
                 ErrControl = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001213.Text) = False Then
@@ -683,7 +683,7 @@ Partial Public Class J070321F画
                 ErrControl = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001413.Text) = False Then
@@ -693,7 +693,7 @@ Partial Public Class J070321F画
                 ErrControl = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001513.Text) = False Then
@@ -703,7 +703,7 @@ Partial Public Class J070321F画
                 ErrControl = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001613.Text) = False Then
@@ -713,7 +713,7 @@ Partial Public Class J070321F画
                 ErrControl = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
         ' Row 14 covers fields 66 to 70. A failure takes focus only when fields 1 to 65 all
         ' passed.
@@ -725,7 +725,7 @@ Partial Public Class J070321F画
                 ErrControl = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001214.Text) = False Then
@@ -735,7 +735,7 @@ Partial Public Class J070321F画
                 ErrControl = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001414.Text) = False Then
@@ -745,7 +745,7 @@ Partial Public Class J070321F画
                 ErrControl = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001514.Text) = False Then
@@ -755,7 +755,7 @@ Partial Public Class J070321F画
                 ErrControl = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001614.Text) = False Then
@@ -765,7 +765,7 @@ Partial Public Class J070321F画
                 ErrControl = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
         ' Row 15 covers fields 71 to 75. A failure takes focus only when fields 1 to 70 all
         ' passed.
@@ -777,7 +777,7 @@ Partial Public Class J070321F画
                 ErrControl = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001215.Text) = False Then
@@ -787,7 +787,7 @@ Partial Public Class J070321F画
                 ErrControl = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001415.Text) = False Then
@@ -797,7 +797,7 @@ Partial Public Class J070321F画
                 ErrControl = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001515.Text) = False Then
@@ -807,7 +807,7 @@ Partial Public Class J070321F画
                 ErrControl = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001615.Text) = False Then
@@ -817,7 +817,7 @@ Partial Public Class J070321F画
                 ErrControl = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
         ' Row 16 covers fields 76 to 80. A failure takes focus only when fields 1 to 75 all
         ' passed.
@@ -829,7 +829,7 @@ Partial Public Class J070321F画
                 ErrControl = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001216.Text) = False Then
@@ -839,7 +839,7 @@ Partial Public Class J070321F画
                 ErrControl = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001416.Text) = False Then
@@ -849,7 +849,7 @@ Partial Public Class J070321F画
                 ErrControl = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001516.Text) = False Then
@@ -859,7 +859,7 @@ Partial Public Class J070321F画
                 ErrControl = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001616.Text) = False Then
@@ -869,7 +869,7 @@ Partial Public Class J070321F画
                 ErrControl = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
         ' Row 17 covers fields 81 to 85. A failure takes focus only when fields 1 to 80 all
         ' passed.
@@ -881,7 +881,7 @@ Partial Public Class J070321F画
                 ErrControl = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001217.Text) = False Then
@@ -891,7 +891,7 @@ Partial Public Class J070321F画
                 ErrControl = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001417.Text) = False Then
@@ -901,7 +901,7 @@ Partial Public Class J070321F画
                 ErrControl = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001517.Text) = False Then
@@ -911,7 +911,7 @@ Partial Public Class J070321F画
                 ErrControl = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001617.Text) = False Then
@@ -921,7 +921,7 @@ Partial Public Class J070321F画
                 ErrControl = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
         ' Row 18 covers fields 86 to 90 and is the last row with a J0016 box.
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow, 0)
@@ -932,7 +932,7 @@ Partial Public Class J070321F画
                 ErrControl = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001218.Text) = False Then
@@ -942,7 +942,7 @@ Partial Public Class J070321F画
                 ErrControl = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001418.Text) = False Then
@@ -952,7 +952,7 @@ Partial Public Class J070321F画
                 ErrControl = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001518.Text) = False Then
@@ -962,7 +962,7 @@ Partial Public Class J070321F画
                 ErrControl = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         ' J001618 is the last J0016 box visited. Rows 19 to 36 have four boxes each in this pass.
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow, 0)
@@ -973,7 +973,7 @@ Partial Public Class J070321F画
                 ErrControl = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
         ' Row 19 covers fields 91 to 94. From here on there is no J0016 box, so each row adds four
         ' fields instead of five.
@@ -985,7 +985,7 @@ Partial Public Class J070321F画
                 ErrControl = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001219.Text) = False Then
@@ -995,7 +995,7 @@ Partial Public Class J070321F画
                 ErrControl = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001419.Text) = False Then
@@ -1005,7 +1005,7 @@ Partial Public Class J070321F画
                 ErrControl = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001519.Text) = False Then
@@ -1015,7 +1015,7 @@ Partial Public Class J070321F画
                 ErrControl = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
         ' Row 20 covers fields 95 to 98, four per row from 91 on. The first field of row n is
         ' 4n+15.
@@ -1027,7 +1027,7 @@ Partial Public Class J070321F画
                 ErrControl = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001220.Text) = False Then
@@ -1037,7 +1037,7 @@ Partial Public Class J070321F画
                 ErrControl = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001420.Text) = False Then
@@ -1047,7 +1047,7 @@ Partial Public Class J070321F画
                 ErrControl = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001520.Text) = False Then
@@ -1057,7 +1057,7 @@ Partial Public Class J070321F画
                 ErrControl = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         ' Row 21 covers fields 99 to 102. A failure takes focus only when fields 1 to 98 all
         ' passed.
@@ -1069,7 +1069,7 @@ Partial Public Class J070321F画
                 ErrControl = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001221.Text) = False Then
@@ -1079,7 +1079,7 @@ Partial Public Class J070321F画
                 ErrControl = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001421.Text) = False Then
@@ -1089,7 +1089,7 @@ Partial Public Class J070321F画
                 ErrControl = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001521.Text) = False Then
@@ -1099,7 +1099,7 @@ Partial Public Class J070321F画
                 ErrControl = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         ' Row 22 covers fields 103 to 106. A failure takes focus only when fields 1 to 102 all
         ' passed.
@@ -1111,7 +1111,7 @@ Partial Public Class J070321F画
                 ErrControl = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001222.Text) = False Then
@@ -1121,7 +1121,7 @@ Partial Public Class J070321F画
                 ErrControl = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001422.Text) = False Then
@@ -1131,7 +1131,7 @@ Partial Public Class J070321F画
                 ErrControl = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001522.Text) = False Then
@@ -1141,7 +1141,7 @@ Partial Public Class J070321F画
                 ErrControl = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         ' Row 23 covers fields 107 to 110. A failure takes focus only when fields 1 to 106 all
         ' passed.
@@ -1153,7 +1153,7 @@ Partial Public Class J070321F画
                 ErrControl = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001223.Text) = False Then
@@ -1163,7 +1163,7 @@ Partial Public Class J070321F画
                 ErrControl = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001423.Text) = False Then
@@ -1173,7 +1173,7 @@ Partial Public Class J070321F画
                 ErrControl = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001523.Text) = False Then
@@ -1183,7 +1183,7 @@ Partial Public Class J070321F画
                 ErrControl = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         ' Row 24 covers fields 111 to 114. A failure takes focus only when fields 1 to 110 all
         ' passed.
@@ -1195,7 +1195,7 @@ Partial Public Class J070321F画
                 ErrControl = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001224.Text) = False Then
@@ -1205,7 +1205,7 @@ Partial Public Class J070321F画
                 ErrControl = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001424.Text) = False Then
@@ -1215,7 +1215,7 @@ Partial Public Class J070321F画
                 ErrControl = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001524.Text) = False Then
@@ -1225,7 +1225,7 @@ Partial Public Class J070321F画
                 ErrControl = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         ' Row 25 covers fields 115 to 118. A failure takes focus only when fields 1 to 114 all
         ' passed.
@@ -1237,7 +1237,7 @@ Partial Public Class J070321F画
                 ErrControl = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001225.Text) = False Then
@@ -1247,7 +1247,7 @@ Partial Public Class J070321F画
                 ErrControl = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001425.Text) = False Then
@@ -1257,7 +1257,7 @@ Partial Public Class J070321F画
                 ErrControl = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001525.Text) = False Then
@@ -1267,7 +1267,7 @@ Partial Public Class J070321F画
                 ErrControl = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         ' Row 26 covers fields 119 to 122. A failure takes focus only when fields 1 to 118 all
         ' passed.
@@ -1279,7 +1279,7 @@ Partial Public Class J070321F画
                 ErrControl = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001226.Text) = False Then
@@ -1289,7 +1289,7 @@ Partial Public Class J070321F画
                 ErrControl = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001426.Text) = False Then
@@ -1299,7 +1299,7 @@ Partial Public Class J070321F画
                 ErrControl = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001526.Text) = False Then
@@ -1309,7 +1309,7 @@ Partial Public Class J070321F画
                 ErrControl = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         ' Row 27 covers fields 123 to 126. A failure takes focus only when fields 1 to 122 all
         ' passed.
@@ -1321,7 +1321,7 @@ Partial Public Class J070321F画
                 ErrControl = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001227.Text) = False Then
@@ -1331,7 +1331,7 @@ Partial Public Class J070321F画
                 ErrControl = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001427.Text) = False Then
@@ -1341,7 +1341,7 @@ Partial Public Class J070321F画
                 ErrControl = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001527.Text) = False Then
@@ -1351,7 +1351,7 @@ Partial Public Class J070321F画
                 ErrControl = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         ' Row 28 covers fields 127 to 130. A failure takes focus only when fields 1 to 126 all
         ' passed.
@@ -1363,7 +1363,7 @@ Partial Public Class J070321F画
                 ErrControl = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001228.Text) = False Then
@@ -1373,7 +1373,7 @@ Partial Public Class J070321F画
                 ErrControl = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001428.Text) = False Then
@@ -1383,7 +1383,7 @@ Partial Public Class J070321F画
                 ErrControl = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001528.Text) = False Then
@@ -1393,7 +1393,7 @@ Partial Public Class J070321F画
                 ErrControl = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
         ' Row 29 covers fields 131 to 134. A failure takes focus only when fields 1 to 130 all
         ' passed.
@@ -1405,7 +1405,7 @@ Partial Public Class J070321F画
                 ErrControl = J001129
             End If
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001229.Text) = False Then
@@ -1415,7 +1415,7 @@ Partial Public Class J070321F画
                 ErrControl = J001229
             End If
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001429.Text) = False Then
@@ -1425,7 +1425,7 @@ Partial Public Class J070321F画
                 ErrControl = J001429
             End If
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001529.Text) = False Then
@@ -1435,7 +1435,7 @@ Partial Public Class J070321F画
                 ErrControl = J001529
             End If
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
         ' Row 30 covers fields 135 to 138. A failure takes focus only when fields 1 to 134 all
         ' passed.
@@ -1447,7 +1447,7 @@ Partial Public Class J070321F画
                 ErrControl = J001130
             End If
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001230.Text) = False Then
@@ -1457,7 +1457,7 @@ Partial Public Class J070321F画
                 ErrControl = J001230
             End If
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001430.Text) = False Then
@@ -1467,7 +1467,7 @@ Partial Public Class J070321F画
                 ErrControl = J001430
             End If
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001530.Text) = False Then
@@ -1477,7 +1477,7 @@ Partial Public Class J070321F画
                 ErrControl = J001530
             End If
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
         ' Row 31 covers fields 139 to 142. A failure takes focus only when fields 1 to 138 all
         ' passed.
@@ -1489,7 +1489,7 @@ Partial Public Class J070321F画
                 ErrControl = J001131
             End If
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001231.Text) = False Then
@@ -1499,7 +1499,7 @@ Partial Public Class J070321F画
                 ErrControl = J001231
             End If
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001431.Text) = False Then
@@ -1509,7 +1509,7 @@ Partial Public Class J070321F画
                 ErrControl = J001431
             End If
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001531.Text) = False Then
@@ -1519,7 +1519,7 @@ Partial Public Class J070321F画
                 ErrControl = J001531
             End If
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
         ' Row 32 covers fields 143 to 146. A failure takes focus only when fields 1 to 142 all
         ' passed.
@@ -1531,7 +1531,7 @@ Partial Public Class J070321F画
                 ErrControl = J001132
             End If
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001232.Text) = False Then
@@ -1541,7 +1541,7 @@ Partial Public Class J070321F画
                 ErrControl = J001232
             End If
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001432.Text) = False Then
@@ -1551,7 +1551,7 @@ Partial Public Class J070321F画
                 ErrControl = J001432
             End If
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001532.Text) = False Then
@@ -1561,7 +1561,7 @@ Partial Public Class J070321F画
                 ErrControl = J001532
             End If
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
         ' Row 33 covers fields 147 to 150. A failure takes focus only when fields 1 to 146 all
         ' passed.
@@ -1573,7 +1573,7 @@ Partial Public Class J070321F画
                 ErrControl = J001133
             End If
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001233.Text) = False Then
@@ -1583,7 +1583,7 @@ Partial Public Class J070321F画
                 ErrControl = J001233
             End If
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001433.Text) = False Then
@@ -1593,7 +1593,7 @@ Partial Public Class J070321F画
                 ErrControl = J001433
             End If
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001533.Text) = False Then
@@ -1603,7 +1603,7 @@ Partial Public Class J070321F画
                 ErrControl = J001533
             End If
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
         ' Row 34 covers fields 151 to 154. A failure takes focus only when fields 1 to 150 all
         ' passed.
@@ -1615,7 +1615,7 @@ Partial Public Class J070321F画
                 ErrControl = J001134
             End If
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001234.Text) = False Then
@@ -1625,7 +1625,7 @@ Partial Public Class J070321F画
                 ErrControl = J001234
             End If
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001434.Text) = False Then
@@ -1635,7 +1635,7 @@ Partial Public Class J070321F画
                 ErrControl = J001434
             End If
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001534.Text) = False Then
@@ -1645,7 +1645,7 @@ Partial Public Class J070321F画
                 ErrControl = J001534
             End If
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
         ' Row 35 covers fields 155 to 158. A failure takes focus only when fields 1 to 154 all
         ' passed.
@@ -1657,7 +1657,7 @@ Partial Public Class J070321F画
                 ErrControl = J001135
             End If
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001235.Text) = False Then
@@ -1667,7 +1667,7 @@ Partial Public Class J070321F画
                 ErrControl = J001235
             End If
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001435.Text) = False Then
@@ -1677,7 +1677,7 @@ Partial Public Class J070321F画
                 ErrControl = J001435
             End If
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001535.Text) = False Then
@@ -1687,7 +1687,7 @@ Partial Public Class J070321F画
                 ErrControl = J001535
             End If
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
         ' Row 36 covers fields 159 to 162, the final row. A failure takes focus only when fields 1
         ' to 158 all passed.
@@ -1699,7 +1699,7 @@ Partial Public Class J070321F画
                 ErrControl = J001136
             End If
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001236.Text) = False Then
@@ -1709,7 +1709,7 @@ Partial Public Class J070321F画
                 ErrControl = J001236
             End If
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001436.Text) = False Then
@@ -1719,7 +1719,7 @@ Partial Public Class J070321F画
                 ErrControl = J001436
             End If
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         ' This is the last of the 162 boxes. A failure here gets focus only when all 161 earlier
         ' boxes are valid.
@@ -1731,7 +1731,7 @@ Partial Public Class J070321F画
                 ErrControl = J001536
             End If
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
 
         ' The message is shown once per call, however many boxes failed.

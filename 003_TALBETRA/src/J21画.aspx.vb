@@ -128,7 +128,7 @@ Public Class J21画
                 t.Text = "0"
                 If errBox Is Nothing Then errBox = t
             ElseIf Array.IndexOf(率, id) < 0 Then
-                t.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(t.Text))
+                t.Text = String.Format("{0:###,###,###,##0}", CDec(t.Text))
             End If
         Next
         If errBox IsNot Nothing Then

@@ -58,7 +58,7 @@ Partial Public Class J0804F画
             ' 1234567890123 gives "1,234,567,890,123". Decimal.Parse accepts the group separators
             ' this format writes, so amounts already formatted by an earlier postback go through
             ' this branch again and come out unchanged.
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001201.Text) Then
@@ -68,7 +68,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001401.Text) Then
@@ -78,7 +78,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001501.Text) Then
@@ -88,7 +88,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001601.Text) Then
@@ -98,7 +98,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001102.Text) Then
@@ -108,7 +108,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001202.Text) Then
@@ -118,7 +118,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001402.Text) Then
@@ -128,7 +128,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001502.Text) Then
@@ -138,7 +138,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001602.Text) Then
@@ -148,7 +148,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001103.Text) Then
@@ -158,7 +158,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001203.Text) Then
@@ -168,7 +168,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001403.Text) Then
@@ -178,7 +178,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001503.Text) Then
@@ -188,7 +188,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001603.Text) Then
@@ -198,7 +198,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001104.Text) Then
@@ -208,7 +208,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001204.Text) Then
@@ -218,7 +218,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001404.Text) Then
@@ -228,7 +228,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001504.Text) Then
@@ -238,7 +238,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001604.Text) Then
@@ -248,7 +248,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001105.Text) Then
@@ -258,7 +258,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001205.Text) Then
@@ -268,7 +268,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001405.Text) Then
@@ -278,7 +278,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001505.Text) Then
@@ -288,7 +288,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001605.Text) Then
@@ -298,7 +298,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001106.Text) Then
@@ -308,7 +308,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001206.Text) Then
@@ -318,7 +318,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001406.Text) Then
@@ -328,7 +328,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001506.Text) Then
@@ -338,7 +338,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001606.Text) Then
@@ -348,7 +348,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001107.Text) Then
@@ -358,7 +358,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001207.Text) Then
@@ -368,7 +368,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001407.Text) Then
@@ -378,7 +378,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001507.Text) Then
@@ -388,7 +388,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001607.Text) Then
@@ -398,7 +398,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001108.Text) Then
@@ -408,7 +408,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001208.Text) Then
@@ -418,7 +418,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001408.Text) Then
@@ -428,7 +428,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001508.Text) Then
@@ -438,7 +438,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001608.Text) Then
@@ -448,7 +448,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001109.Text) Then
@@ -458,7 +458,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001209.Text) Then
@@ -468,7 +468,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001409.Text) Then
@@ -478,7 +478,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001509.Text) Then
@@ -488,7 +488,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001609.Text) Then
@@ -498,7 +498,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001110.Text) Then
@@ -508,7 +508,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001210.Text) Then
@@ -518,7 +518,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001410.Text) Then
@@ -528,7 +528,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001510.Text) Then
@@ -538,7 +538,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001610.Text) Then
@@ -548,7 +548,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001111.Text) Then
@@ -558,7 +558,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001211.Text) Then
@@ -568,7 +568,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001411.Text) Then
@@ -578,7 +578,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001511.Text) Then
@@ -588,7 +588,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001611.Text) Then
@@ -598,7 +598,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001112.Text) Then
@@ -608,7 +608,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001212.Text) Then
@@ -618,7 +618,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001412.Text) Then
@@ -628,7 +628,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001512.Text) Then
@@ -638,7 +638,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         ' Row 12 is one of the rows 01 to 14 that also carry a J0016 field. Those rows have five
         ' checks, the later rows have four.
@@ -650,7 +650,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001113.Text) Then
@@ -660,7 +660,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001213.Text) Then
@@ -670,7 +670,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001413.Text) Then
@@ -680,7 +680,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001513.Text) Then
@@ -690,7 +690,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001613.Text) Then
@@ -700,7 +700,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001114.Text) Then
@@ -710,7 +710,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001214.Text) Then
@@ -720,7 +720,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001414.Text) Then
@@ -730,7 +730,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001514.Text) Then
@@ -740,7 +740,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001614.Text) Then
@@ -750,7 +750,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
         ' From row 15 onward, each row has only the J0011, J0012, J0014 and J0015 fields. No J0016
         ' field is checked for rows 15 to 28, and no J0013 field is checked in any row.
@@ -762,7 +762,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001215.Text) Then
@@ -772,7 +772,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001415.Text) Then
@@ -782,7 +782,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001515.Text) Then
@@ -792,7 +792,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001116.Text) Then
@@ -802,7 +802,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001216.Text) Then
@@ -812,7 +812,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001416.Text) Then
@@ -822,7 +822,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001516.Text) Then
@@ -832,7 +832,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001117.Text) Then
@@ -842,7 +842,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001217.Text) Then
@@ -852,7 +852,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001417.Text) Then
@@ -862,7 +862,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001517.Text) Then
@@ -872,7 +872,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001118.Text) Then
@@ -882,7 +882,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001218.Text) Then
@@ -892,7 +892,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001418.Text) Then
@@ -902,7 +902,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001518.Text) Then
@@ -912,7 +912,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001119.Text) Then
@@ -922,7 +922,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001219.Text) Then
@@ -932,7 +932,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001419.Text) Then
@@ -942,7 +942,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001519.Text) Then
@@ -952,7 +952,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001120.Text) Then
@@ -962,7 +962,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001220.Text) Then
@@ -972,7 +972,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001420.Text) Then
@@ -982,7 +982,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001520.Text) Then
@@ -992,7 +992,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001121.Text) Then
@@ -1002,7 +1002,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001221.Text) Then
@@ -1012,7 +1012,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001421.Text) Then
@@ -1022,7 +1022,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001521.Text) Then
@@ -1032,7 +1032,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001122.Text) Then
@@ -1042,7 +1042,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001222.Text) Then
@@ -1052,7 +1052,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001422.Text) Then
@@ -1062,7 +1062,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001522.Text) Then
@@ -1072,7 +1072,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001123.Text) Then
@@ -1082,7 +1082,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001223.Text) Then
@@ -1092,7 +1092,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001423.Text) Then
@@ -1102,7 +1102,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001523.Text) Then
@@ -1112,7 +1112,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001124.Text) Then
@@ -1122,7 +1122,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001224.Text) Then
@@ -1132,7 +1132,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001424.Text) Then
@@ -1142,7 +1142,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001524.Text) Then
@@ -1152,7 +1152,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001125.Text) Then
@@ -1162,7 +1162,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001225.Text) Then
@@ -1172,7 +1172,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001425.Text) Then
@@ -1182,7 +1182,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001525.Text) Then
@@ -1192,7 +1192,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001126.Text) Then
@@ -1202,7 +1202,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001226.Text) Then
@@ -1212,7 +1212,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001426.Text) Then
@@ -1222,7 +1222,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001526.Text) Then
@@ -1232,7 +1232,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001127.Text) Then
@@ -1242,7 +1242,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001227.Text) Then
@@ -1252,7 +1252,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001427.Text) Then
@@ -1262,7 +1262,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001527.Text) Then
@@ -1272,7 +1272,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001128.Text) Then
@@ -1282,7 +1282,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001228.Text) Then
@@ -1292,7 +1292,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J001428.Text) Then
@@ -1302,7 +1302,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         ' This is the last field checked. Rows end at suffix 28, so any row beyond that on the
         ' page is not validated by this method.
@@ -1314,7 +1314,7 @@ Partial Public Class J0804F画
                 ErrTxtBox = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
 
         ' Errflg is set only in the same step that assigns ErrTxtBox, so whenever this branch runs

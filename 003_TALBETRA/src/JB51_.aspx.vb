@@ -491,7 +491,7 @@ Public Class JB51画
             ' Reformatting with separators, for example "1234.6" → "1,235", still parses back.
             ' Decimal.Parse accepts thousands separators, so the next save and the update
             ' statement read it correctly.
-            JB0012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0012.Text))
+            JB0012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0012.Text))
         End If
 
         JB0013.Text = StrConv(JB0013.Text, VbStrConv.Narrow)
@@ -499,7 +499,7 @@ Public Class JB51画
             JB0013.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0013
         Else
-            JB0013.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0013.Text))
+            JB0013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0013.Text))
         End If
 
         JB0015.Text = StrConv(JB0015.Text, VbStrConv.Narrow)
@@ -507,7 +507,7 @@ Public Class JB51画
             JB0015.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0015
         Else
-            JB0015.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0015.Text))
+            JB0015.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0015.Text))
         End If
 
         JB0016.Text = StrConv(JB0016.Text, VbStrConv.Narrow)
@@ -515,7 +515,7 @@ Public Class JB51画
             JB0016.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0016
         Else
-            JB0016.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0016.Text))
+            JB0016.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0016.Text))
         End If
 
         JB0017.Text = StrConv(JB0017.Text, VbStrConv.Narrow)
@@ -523,7 +523,7 @@ Public Class JB51画
             JB0017.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0017
         Else
-            JB0017.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0017.Text))
+            JB0017.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0017.Text))
         End If
 
         JB0018.Text = StrConv(JB0018.Text, VbStrConv.Narrow)
@@ -531,7 +531,7 @@ Public Class JB51画
             JB0018.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0018
         Else
-            JB0018.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0018.Text))
+            JB0018.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0018.Text))
         End If
 
         JB0019.Text = StrConv(JB0019.Text, VbStrConv.Narrow)
@@ -539,7 +539,7 @@ Public Class JB51画
             JB0019.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0019
         Else
-            JB0019.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0019.Text))
+            JB0019.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0019.Text))
         End If
 
         JB0020.Text = StrConv(JB0020.Text, VbStrConv.Narrow)
@@ -547,7 +547,7 @@ Public Class JB51画
             JB0020.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0020
         Else
-            JB0020.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0020.Text))
+            JB0020.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0020.Text))
         End If
 
         JB0022.Text = StrConv(JB0022.Text, VbStrConv.Narrow)
@@ -555,7 +555,7 @@ Public Class JB51画
             JB0022.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0022
         Else
-            JB0022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0022.Text))
+            JB0022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0022.Text))
         End If
 
         JB0021.Text = StrConv(JB0021.Text, VbStrConv.Narrow)
@@ -563,7 +563,7 @@ Public Class JB51画
             JB0021.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0021
         Else
-            JB0021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0021.Text))
+            JB0021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0021.Text))
         End If
 
 
@@ -572,7 +572,7 @@ Public Class JB51画
             JB0052.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0052
         Else
-            JB0052.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0052.Text))
+            JB0052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0052.Text))
         End If
 
         JB0053.Text = StrConv(JB0053.Text, VbStrConv.Narrow)
@@ -580,7 +580,7 @@ Public Class JB51画
             JB0053.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0053
         Else
-            JB0053.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0053.Text))
+            JB0053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0053.Text))
         End If
 
         JB0055.Text = StrConv(JB0055.Text, VbStrConv.Narrow)
@@ -588,7 +588,7 @@ Public Class JB51画
             JB0055.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0055
         Else
-            JB0055.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0055.Text))
+            JB0055.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0055.Text))
         End If
 
         JB0056.Text = StrConv(JB0056.Text, VbStrConv.Narrow)
@@ -596,7 +596,7 @@ Public Class JB51画
             JB0056.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0056
         Else
-            JB0056.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0056.Text))
+            JB0056.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0056.Text))
         End If
 
         JB0057.Text = StrConv(JB0057.Text, VbStrConv.Narrow)
@@ -604,7 +604,7 @@ Public Class JB51画
             JB0057.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0057
         Else
-            JB0057.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0057.Text))
+            JB0057.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0057.Text))
         End If
 
         JB0058.Text = StrConv(JB0058.Text, VbStrConv.Narrow)
@@ -612,7 +612,7 @@ Public Class JB51画
             JB0058.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0058
         Else
-            JB0058.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0058.Text))
+            JB0058.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0058.Text))
         End If
 
         JB0059.Text = StrConv(JB0059.Text, VbStrConv.Narrow)
@@ -620,7 +620,7 @@ Public Class JB51画
             JB0059.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0059
         Else
-            JB0059.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0059.Text))
+            JB0059.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0059.Text))
         End If
 
         JB0060.Text = StrConv(JB0060.Text, VbStrConv.Narrow)
@@ -628,7 +628,7 @@ Public Class JB51画
             JB0060.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0060
         Else
-            JB0060.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0060.Text))
+            JB0060.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0060.Text))
         End If
 
         JB0062.Text = StrConv(JB0062.Text, VbStrConv.Narrow)
@@ -636,7 +636,7 @@ Public Class JB51画
             JB0062.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0062
         Else
-            JB0062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0062.Text))
+            JB0062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0062.Text))
         End If
 
         JB0063.Text = StrConv(JB0063.Text, VbStrConv.Narrow)
@@ -644,7 +644,7 @@ Public Class JB51画
             JB0063.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0063
         Else
-            JB0063.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0063.Text))
+            JB0063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0063.Text))
         End If
 
         JB0061.Text = StrConv(JB0061.Text, VbStrConv.Narrow)
@@ -652,7 +652,7 @@ Public Class JB51画
             JB0061.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0061
         Else
-            JB0061.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0061.Text))
+            JB0061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0061.Text))
         End If
 
         JB0132.Text = StrConv(JB0132.Text, VbStrConv.Narrow)
@@ -660,7 +660,7 @@ Public Class JB51画
             JB0132.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0132
         Else
-            JB0132.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0132.Text))
+            JB0132.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0132.Text))
         End If
 
         JB0133.Text = StrConv(JB0133.Text, VbStrConv.Narrow)
@@ -668,7 +668,7 @@ Public Class JB51画
             JB0133.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0133
         Else
-            JB0133.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0133.Text))
+            JB0133.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0133.Text))
         End If
 
         JB0135.Text = StrConv(JB0135.Text, VbStrConv.Narrow)
@@ -676,7 +676,7 @@ Public Class JB51画
             JB0135.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0135
         Else
-            JB0135.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0135.Text))
+            JB0135.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0135.Text))
         End If
 
         JB0136.Text = StrConv(JB0136.Text, VbStrConv.Narrow)
@@ -684,7 +684,7 @@ Public Class JB51画
             JB0136.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0136
         Else
-            JB0136.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0136.Text))
+            JB0136.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0136.Text))
         End If
 
         JB0137.Text = StrConv(JB0137.Text, VbStrConv.Narrow)
@@ -692,7 +692,7 @@ Public Class JB51画
             JB0137.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0137
         Else
-            JB0137.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0137.Text))
+            JB0137.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0137.Text))
         End If
 
         JB0141.Text = StrConv(JB0141.Text, VbStrConv.Narrow)
@@ -700,7 +700,7 @@ Public Class JB51画
             JB0141.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0141
         Else
-            JB0141.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0141.Text))
+            JB0141.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0141.Text))
         End If
 
         JB0072.Text = StrConv(JB0072.Text, VbStrConv.Narrow)
@@ -708,7 +708,7 @@ Public Class JB51画
             JB0072.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0072
         Else
-            JB0072.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0072.Text))
+            JB0072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0072.Text))
         End If
 
         JB0073.Text = StrConv(JB0073.Text, VbStrConv.Narrow)
@@ -716,7 +716,7 @@ Public Class JB51画
             JB0073.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0073
         Else
-            JB0073.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0073.Text))
+            JB0073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0073.Text))
         End If
 
         JB0075.Text = StrConv(JB0075.Text, VbStrConv.Narrow)
@@ -724,7 +724,7 @@ Public Class JB51画
             JB0075.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0075
         Else
-            JB0075.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0075.Text))
+            JB0075.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0075.Text))
         End If
 
         JB0076.Text = StrConv(JB0076.Text, VbStrConv.Narrow)
@@ -732,7 +732,7 @@ Public Class JB51画
             JB0076.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0076
         Else
-            JB0076.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0076.Text))
+            JB0076.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0076.Text))
         End If
 
         JB0077.Text = StrConv(JB0077.Text, VbStrConv.Narrow)
@@ -740,7 +740,7 @@ Public Class JB51画
             JB0077.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0077
         Else
-            JB0077.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0077.Text))
+            JB0077.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0077.Text))
         End If
 
         JB0078.Text = StrConv(JB0078.Text, VbStrConv.Narrow)
@@ -748,7 +748,7 @@ Public Class JB51画
             JB0078.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0078
         Else
-            JB0078.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0078.Text))
+            JB0078.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0078.Text))
         End If
 
         JB0079.Text = StrConv(JB0079.Text, VbStrConv.Narrow)
@@ -756,7 +756,7 @@ Public Class JB51画
             JB0079.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0079
         Else
-            JB0079.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0079.Text))
+            JB0079.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0079.Text))
         End If
 
         JB0080.Text = StrConv(JB0080.Text, VbStrConv.Narrow)
@@ -764,7 +764,7 @@ Public Class JB51画
             JB0080.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0080
         Else
-            JB0080.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0080.Text))
+            JB0080.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0080.Text))
         End If
 
         JB0082.Text = StrConv(JB0082.Text, VbStrConv.Narrow)
@@ -772,7 +772,7 @@ Public Class JB51画
             JB0082.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0082
         Else
-            JB0082.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0082.Text))
+            JB0082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0082.Text))
         End If
 
         JB0081.Text = StrConv(JB0081.Text, VbStrConv.Narrow)
@@ -780,7 +780,7 @@ Public Class JB51画
             JB0081.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0081
         Else
-            JB0081.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0081.Text))
+            JB0081.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0081.Text))
         End If
 
         JB0112.Text = StrConv(JB0112.Text, VbStrConv.Narrow)
@@ -788,7 +788,7 @@ Public Class JB51画
             JB0112.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0112
         Else
-            JB0112.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0112.Text))
+            JB0112.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0112.Text))
         End If
 
         JB0113.Text = StrConv(JB0113.Text, VbStrConv.Narrow)
@@ -796,7 +796,7 @@ Public Class JB51画
             JB0113.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0113
         Else
-            JB0113.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0113.Text))
+            JB0113.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0113.Text))
         End If
 
         JB0115.Text = StrConv(JB0115.Text, VbStrConv.Narrow)
@@ -804,7 +804,7 @@ Public Class JB51画
             JB0115.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0115
         Else
-            JB0115.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0115.Text))
+            JB0115.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0115.Text))
         End If
 
         JB0116.Text = StrConv(JB0116.Text, VbStrConv.Narrow)
@@ -812,7 +812,7 @@ Public Class JB51画
             JB0116.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0116
         Else
-            JB0116.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0116.Text))
+            JB0116.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0116.Text))
         End If
 
         JB0117.Text = StrConv(JB0117.Text, VbStrConv.Narrow)
@@ -820,7 +820,7 @@ Public Class JB51画
             JB0117.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0117
         Else
-            JB0117.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0117.Text))
+            JB0117.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0117.Text))
         End If
 
         JB0118.Text = StrConv(JB0118.Text, VbStrConv.Narrow)
@@ -828,7 +828,7 @@ Public Class JB51画
             JB0118.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0118
         Else
-            JB0118.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0118.Text))
+            JB0118.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0118.Text))
         End If
 
         JB0119.Text = StrConv(JB0119.Text, VbStrConv.Narrow)
@@ -836,7 +836,7 @@ Public Class JB51画
             JB0119.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0119
         Else
-            JB0119.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0119.Text))
+            JB0119.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0119.Text))
         End If
 
         JB0121.Text = StrConv(JB0121.Text, VbStrConv.Narrow)
@@ -844,7 +844,7 @@ Public Class JB51画
             JB0121.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0121
         Else
-            JB0121.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0121.Text))
+            JB0121.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0121.Text))
         End If
 
         JB0092.Text = StrConv(JB0092.Text, VbStrConv.Narrow)
@@ -852,7 +852,7 @@ Public Class JB51画
             JB0092.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0092
         Else
-            JB0092.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0092.Text))
+            JB0092.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0092.Text))
         End If
 
         JB0093.Text = StrConv(JB0093.Text, VbStrConv.Narrow)
@@ -860,7 +860,7 @@ Public Class JB51画
             JB0093.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0093
         Else
-            JB0093.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0093.Text))
+            JB0093.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0093.Text))
         End If
 
         JB0095.Text = StrConv(JB0095.Text, VbStrConv.Narrow)
@@ -868,7 +868,7 @@ Public Class JB51画
             JB0095.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0095
         Else
-            JB0095.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0095.Text))
+            JB0095.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0095.Text))
         End If
 
         JB0096.Text = StrConv(JB0096.Text, VbStrConv.Narrow)
@@ -876,7 +876,7 @@ Public Class JB51画
             JB0096.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0096
         Else
-            JB0096.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0096.Text))
+            JB0096.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0096.Text))
         End If
 
         JB0097.Text = StrConv(JB0097.Text, VbStrConv.Narrow)
@@ -884,7 +884,7 @@ Public Class JB51画
             JB0097.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0097
         Else
-            JB0097.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0097.Text))
+            JB0097.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0097.Text))
         End If
 
         JB0098.Text = StrConv(JB0098.Text, VbStrConv.Narrow)
@@ -892,7 +892,7 @@ Public Class JB51画
             JB0098.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0098
         Else
-            JB0098.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0098.Text))
+            JB0098.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0098.Text))
         End If
 
         JB0099.Text = StrConv(JB0099.Text, VbStrConv.Narrow)
@@ -900,7 +900,7 @@ Public Class JB51画
             JB0099.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0099
         Else
-            JB0099.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0099.Text))
+            JB0099.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0099.Text))
         End If
 
         JB0101.Text = StrConv(JB0101.Text, VbStrConv.Narrow)
@@ -908,7 +908,7 @@ Public Class JB51画
             JB0101.Text = 0
             If Not (err_flg) Then err_flg = True : err_obj = JB0101
         Else
-            JB0101.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0101.Text))
+            JB0101.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0101.Text))
         End If
 
 

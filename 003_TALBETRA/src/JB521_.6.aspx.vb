@@ -49,7 +49,7 @@ Partial Public Class JB521画
             ' is rounded half away from zero. For example, "1234567" becomes "1,234,567", "12.5"
             ' becomes "13", "12.4" becomes "12" and "-5" stays "-5". The final "0" placeholder
             ' makes a zero show as "0" instead of an empty string.
-            JB1012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1012.Text))
+            JB1012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1012.Text))
         End If
         ' Every box from here on repeats the same steps: convert to half-width, check, reset to
         ' "0" or reformat, and record the first failure.
@@ -61,7 +61,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1013
             End If
         Else
-            JB1013.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1013.Text))
+            JB1013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1013.Text))
         End If
         JB1015.Text = StrConv(JB1015.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1015.Text) = False Then
@@ -71,7 +71,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1015
             End If
         Else
-            JB1015.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1015.Text))
+            JB1015.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1015.Text))
         End If
         JB1016.Text = StrConv(JB1016.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1016.Text) = False Then
@@ -81,7 +81,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1016
             End If
         Else
-            JB1016.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1016.Text))
+            JB1016.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1016.Text))
         End If
         JB1017.Text = StrConv(JB1017.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1017.Text) = False Then
@@ -91,7 +91,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1017
             End If
         Else
-            JB1017.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1017.Text))
+            JB1017.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1017.Text))
         End If
         JB1018.Text = StrConv(JB1018.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1018.Text) = False Then
@@ -101,7 +101,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1018
             End If
         Else
-            JB1018.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1018.Text))
+            JB1018.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1018.Text))
         End If
         ' Like every box ending in 9, this box is checked and formatted, but it is left out of its
         ' row total and of the grand total JB1281. It counts only toward JB1289.
@@ -113,7 +113,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1019
             End If
         Else
-            JB1019.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1019.Text))
+            JB1019.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1019.Text))
         End If
         ' Row JB102x, summed into JB1021. A failure here takes focus only when every box in row
         ' JB101x passed.
@@ -125,7 +125,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1022
             End If
         Else
-            JB1022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1022.Text))
+            JB1022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1022.Text))
         End If
         JB1023.Text = StrConv(JB1023.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1023.Text) = False Then
@@ -135,7 +135,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1023
             End If
         Else
-            JB1023.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1023.Text))
+            JB1023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1023.Text))
         End If
         JB1025.Text = StrConv(JB1025.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1025.Text) = False Then
@@ -145,7 +145,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1025
             End If
         Else
-            JB1025.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1025.Text))
+            JB1025.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1025.Text))
         End If
         JB1026.Text = StrConv(JB1026.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1026.Text) = False Then
@@ -155,7 +155,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1026
             End If
         Else
-            JB1026.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1026.Text))
+            JB1026.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1026.Text))
         End If
         JB1027.Text = StrConv(JB1027.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1027.Text) = False Then
@@ -165,7 +165,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1027
             End If
         Else
-            JB1027.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1027.Text))
+            JB1027.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1027.Text))
         End If
         JB1028.Text = StrConv(JB1028.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1028.Text) = False Then
@@ -175,7 +175,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1028
             End If
         Else
-            JB1028.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1028.Text))
+            JB1028.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1028.Text))
         End If
         ' Column 9 box for row JB103x. It counts toward JB1289 only, not toward JB1031.
         JB1029.Text = StrConv(JB1029.Text, VbStrConv.Narrow)    '全角 →半角
@@ -186,7 +186,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1029
             End If
         Else
-            JB1029.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1029.Text))
+            JB1029.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1029.Text))
         End If
         ' Row JB103x, summed into JB1031.
         JB1032.Text = StrConv(JB1032.Text, VbStrConv.Narrow)    '全角 →半角
@@ -197,7 +197,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1032
             End If
         Else
-            JB1032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1032.Text))
+            JB1032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1032.Text))
         End If
         JB1033.Text = StrConv(JB1033.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1033.Text) = False Then
@@ -207,7 +207,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1033
             End If
         Else
-            JB1033.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1033.Text))
+            JB1033.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1033.Text))
         End If
         JB1035.Text = StrConv(JB1035.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1035.Text) = False Then
@@ -217,7 +217,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1035
             End If
         Else
-            JB1035.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1035.Text))
+            JB1035.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1035.Text))
         End If
         JB1036.Text = StrConv(JB1036.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1036.Text) = False Then
@@ -227,7 +227,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1036
             End If
         Else
-            JB1036.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1036.Text))
+            JB1036.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1036.Text))
         End If
         JB1037.Text = StrConv(JB1037.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1037.Text) = False Then
@@ -237,7 +237,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1037
             End If
         Else
-            JB1037.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1037.Text))
+            JB1037.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1037.Text))
         End If
         JB1038.Text = StrConv(JB1038.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1038.Text) = False Then
@@ -247,7 +247,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1038
             End If
         Else
-            JB1038.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1038.Text))
+            JB1038.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1038.Text))
         End If
         JB1039.Text = StrConv(JB1039.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1039.Text) = False Then
@@ -257,7 +257,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1039
             End If
         Else
-            JB1039.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1039.Text))
+            JB1039.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1039.Text))
         End If
         ' Row JB104x, summed into JB1041.
         JB1042.Text = StrConv(JB1042.Text, VbStrConv.Narrow)    '全角 →半角
@@ -268,7 +268,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1042
             End If
         Else
-            JB1042.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1042.Text))
+            JB1042.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1042.Text))
         End If
         JB1043.Text = StrConv(JB1043.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1043.Text) = False Then
@@ -278,7 +278,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1043
             End If
         Else
-            JB1043.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1043.Text))
+            JB1043.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1043.Text))
         End If
         JB1045.Text = StrConv(JB1045.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1045.Text) = False Then
@@ -288,7 +288,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1045
             End If
         Else
-            JB1045.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1045.Text))
+            JB1045.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1045.Text))
         End If
         JB1046.Text = StrConv(JB1046.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1046.Text) = False Then
@@ -298,7 +298,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1046
             End If
         Else
-            JB1046.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1046.Text))
+            JB1046.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1046.Text))
         End If
         JB1047.Text = StrConv(JB1047.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1047.Text) = False Then
@@ -308,7 +308,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1047
             End If
         Else
-            JB1047.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1047.Text))
+            JB1047.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1047.Text))
         End If
         JB1048.Text = StrConv(JB1048.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1048.Text) = False Then
@@ -318,7 +318,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1048
             End If
         Else
-            JB1048.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1048.Text))
+            JB1048.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1048.Text))
         End If
         JB1049.Text = StrConv(JB1049.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1049.Text) = False Then
@@ -328,7 +328,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1049
             End If
         Else
-            JB1049.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1049.Text))
+            JB1049.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1049.Text))
         End If
         ' Row JB105x, summed into JB1051.
         JB1052.Text = StrConv(JB1052.Text, VbStrConv.Narrow)    '全角 →半角
@@ -339,7 +339,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1052
             End If
         Else
-            JB1052.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1052.Text))
+            JB1052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1052.Text))
         End If
         JB1053.Text = StrConv(JB1053.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1053.Text) = False Then
@@ -349,7 +349,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1053
             End If
         Else
-            JB1053.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1053.Text))
+            JB1053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1053.Text))
         End If
         JB1055.Text = StrConv(JB1055.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1055.Text) = False Then
@@ -359,7 +359,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1055
             End If
         Else
-            JB1055.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1055.Text))
+            JB1055.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1055.Text))
         End If
         JB1056.Text = StrConv(JB1056.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1056.Text) = False Then
@@ -369,7 +369,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1056
             End If
         Else
-            JB1056.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1056.Text))
+            JB1056.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1056.Text))
         End If
         JB1057.Text = StrConv(JB1057.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1057.Text) = False Then
@@ -379,7 +379,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1057
             End If
         Else
-            JB1057.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1057.Text))
+            JB1057.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1057.Text))
         End If
         JB1058.Text = StrConv(JB1058.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1058.Text) = False Then
@@ -389,7 +389,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1058
             End If
         Else
-            JB1058.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1058.Text))
+            JB1058.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1058.Text))
         End If
         JB1059.Text = StrConv(JB1059.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1059.Text) = False Then
@@ -399,7 +399,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1059
             End If
         Else
-            JB1059.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1059.Text))
+            JB1059.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1059.Text))
         End If
         ' Row JB106x, summed into JB1061.
         JB1062.Text = StrConv(JB1062.Text, VbStrConv.Narrow)    '全角 →半角
@@ -410,7 +410,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1062
             End If
         Else
-            JB1062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1062.Text))
+            JB1062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1062.Text))
         End If
         JB1063.Text = StrConv(JB1063.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1063.Text) = False Then
@@ -420,7 +420,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1063
             End If
         Else
-            JB1063.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1063.Text))
+            JB1063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1063.Text))
         End If
         JB1065.Text = StrConv(JB1065.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1065.Text) = False Then
@@ -430,7 +430,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1065
             End If
         Else
-            JB1065.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1065.Text))
+            JB1065.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1065.Text))
         End If
         JB1066.Text = StrConv(JB1066.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1066.Text) = False Then
@@ -440,7 +440,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1066
             End If
         Else
-            JB1066.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1066.Text))
+            JB1066.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1066.Text))
         End If
         JB1067.Text = StrConv(JB1067.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1067.Text) = False Then
@@ -450,7 +450,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1067
             End If
         Else
-            JB1067.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1067.Text))
+            JB1067.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1067.Text))
         End If
         JB1068.Text = StrConv(JB1068.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1068.Text) = False Then
@@ -460,7 +460,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1068
             End If
         Else
-            JB1068.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1068.Text))
+            JB1068.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1068.Text))
         End If
         JB1069.Text = StrConv(JB1069.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1069.Text) = False Then
@@ -470,7 +470,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1069
             End If
         Else
-            JB1069.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1069.Text))
+            JB1069.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1069.Text))
         End If
         ' Row JB107x, summed into JB1071.
         JB1072.Text = StrConv(JB1072.Text, VbStrConv.Narrow)    '全角 →半角
@@ -481,7 +481,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1072
             End If
         Else
-            JB1072.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1072.Text))
+            JB1072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1072.Text))
         End If
         JB1073.Text = StrConv(JB1073.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1073.Text) = False Then
@@ -491,7 +491,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1073
             End If
         Else
-            JB1073.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1073.Text))
+            JB1073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1073.Text))
         End If
         JB1075.Text = StrConv(JB1075.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1075.Text) = False Then
@@ -501,7 +501,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1075
             End If
         Else
-            JB1075.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1075.Text))
+            JB1075.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1075.Text))
         End If
         JB1076.Text = StrConv(JB1076.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1076.Text) = False Then
@@ -511,7 +511,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1076
             End If
         Else
-            JB1076.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1076.Text))
+            JB1076.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1076.Text))
         End If
         JB1077.Text = StrConv(JB1077.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1077.Text) = False Then
@@ -521,7 +521,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1077
             End If
         Else
-            JB1077.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1077.Text))
+            JB1077.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1077.Text))
         End If
         JB1078.Text = StrConv(JB1078.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1078.Text) = False Then
@@ -531,7 +531,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1078
             End If
         Else
-            JB1078.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1078.Text))
+            JB1078.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1078.Text))
         End If
         JB1079.Text = StrConv(JB1079.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1079.Text) = False Then
@@ -541,7 +541,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1079
             End If
         Else
-            JB1079.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1079.Text))
+            JB1079.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1079.Text))
         End If
         ' Row JB108x, summed into JB1081.
         JB1082.Text = StrConv(JB1082.Text, VbStrConv.Narrow)    '全角 →半角
@@ -552,7 +552,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1082
             End If
         Else
-            JB1082.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1082.Text))
+            JB1082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1082.Text))
         End If
         JB1083.Text = StrConv(JB1083.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1083.Text) = False Then
@@ -562,7 +562,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1083
             End If
         Else
-            JB1083.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1083.Text))
+            JB1083.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1083.Text))
         End If
         JB1085.Text = StrConv(JB1085.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1085.Text) = False Then
@@ -572,7 +572,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1085
             End If
         Else
-            JB1085.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1085.Text))
+            JB1085.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1085.Text))
         End If
         JB1086.Text = StrConv(JB1086.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1086.Text) = False Then
@@ -582,7 +582,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1086
             End If
         Else
-            JB1086.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1086.Text))
+            JB1086.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1086.Text))
         End If
         JB1087.Text = StrConv(JB1087.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1087.Text) = False Then
@@ -592,7 +592,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1087
             End If
         Else
-            JB1087.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1087.Text))
+            JB1087.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1087.Text))
         End If
         JB1088.Text = StrConv(JB1088.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1088.Text) = False Then
@@ -602,7 +602,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1088
             End If
         Else
-            JB1088.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1088.Text))
+            JB1088.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1088.Text))
         End If
         JB1089.Text = StrConv(JB1089.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1089.Text) = False Then
@@ -612,7 +612,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1089
             End If
         Else
-            JB1089.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1089.Text))
+            JB1089.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1089.Text))
         End If
         ' Row JB109x, summed into JB1091.
         JB1092.Text = StrConv(JB1092.Text, VbStrConv.Narrow)    '全角 →半角
@@ -623,7 +623,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1092
             End If
         Else
-            JB1092.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1092.Text))
+            JB1092.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1092.Text))
         End If
         JB1093.Text = StrConv(JB1093.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1093.Text) = False Then
@@ -633,7 +633,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1093
             End If
         Else
-            JB1093.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1093.Text))
+            JB1093.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1093.Text))
         End If
         JB1095.Text = StrConv(JB1095.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1095.Text) = False Then
@@ -643,7 +643,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1095
             End If
         Else
-            JB1095.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1095.Text))
+            JB1095.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1095.Text))
         End If
         JB1096.Text = StrConv(JB1096.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1096.Text) = False Then
@@ -653,7 +653,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1096
             End If
         Else
-            JB1096.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1096.Text))
+            JB1096.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1096.Text))
         End If
         JB1097.Text = StrConv(JB1097.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1097.Text) = False Then
@@ -663,7 +663,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1097
             End If
         Else
-            JB1097.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1097.Text))
+            JB1097.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1097.Text))
         End If
         JB1098.Text = StrConv(JB1098.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1098.Text) = False Then
@@ -673,7 +673,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1098
             End If
         Else
-            JB1098.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1098.Text))
+            JB1098.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1098.Text))
         End If
         JB1099.Text = StrConv(JB1099.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1099.Text) = False Then
@@ -683,7 +683,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1099
             End If
         Else
-            JB1099.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1099.Text))
+            JB1099.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1099.Text))
         End If
         ' Row JB110x, summed into JB1101.
         JB1102.Text = StrConv(JB1102.Text, VbStrConv.Narrow)    '全角 →半角
@@ -694,7 +694,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1102
             End If
         Else
-            JB1102.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1102.Text))
+            JB1102.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1102.Text))
         End If
         JB1103.Text = StrConv(JB1103.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1103.Text) = False Then
@@ -704,7 +704,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1103
             End If
         Else
-            JB1103.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1103.Text))
+            JB1103.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1103.Text))
         End If
         JB1105.Text = StrConv(JB1105.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1105.Text) = False Then
@@ -714,7 +714,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1105
             End If
         Else
-            JB1105.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1105.Text))
+            JB1105.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1105.Text))
         End If
         JB1106.Text = StrConv(JB1106.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1106.Text) = False Then
@@ -724,7 +724,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1106
             End If
         Else
-            JB1106.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1106.Text))
+            JB1106.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1106.Text))
         End If
         JB1107.Text = StrConv(JB1107.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1107.Text) = False Then
@@ -734,7 +734,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1107
             End If
         Else
-            JB1107.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1107.Text))
+            JB1107.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1107.Text))
         End If
         JB1108.Text = StrConv(JB1108.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1108.Text) = False Then
@@ -744,7 +744,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1108
             End If
         Else
-            JB1108.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1108.Text))
+            JB1108.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1108.Text))
         End If
         JB1109.Text = StrConv(JB1109.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1109.Text) = False Then
@@ -754,7 +754,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1109
             End If
         Else
-            JB1109.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1109.Text))
+            JB1109.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1109.Text))
         End If
         ' Row JB111x, summed into JB1111.
         JB1112.Text = StrConv(JB1112.Text, VbStrConv.Narrow)    '全角 →半角
@@ -765,7 +765,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1112
             End If
         Else
-            JB1112.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1112.Text))
+            JB1112.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1112.Text))
         End If
         JB1113.Text = StrConv(JB1113.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1113.Text) = False Then
@@ -775,7 +775,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1113
             End If
         Else
-            JB1113.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1113.Text))
+            JB1113.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1113.Text))
         End If
         JB1115.Text = StrConv(JB1115.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1115.Text) = False Then
@@ -785,7 +785,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1115
             End If
         Else
-            JB1115.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1115.Text))
+            JB1115.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1115.Text))
         End If
         JB1116.Text = StrConv(JB1116.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1116.Text) = False Then
@@ -795,7 +795,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1116
             End If
         Else
-            JB1116.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1116.Text))
+            JB1116.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1116.Text))
         End If
         JB1117.Text = StrConv(JB1117.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1117.Text) = False Then
@@ -805,7 +805,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1117
             End If
         Else
-            JB1117.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1117.Text))
+            JB1117.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1117.Text))
         End If
         JB1118.Text = StrConv(JB1118.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1118.Text) = False Then
@@ -815,7 +815,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1118
             End If
         Else
-            JB1118.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1118.Text))
+            JB1118.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1118.Text))
         End If
         JB1119.Text = StrConv(JB1119.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1119.Text) = False Then
@@ -825,7 +825,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1119
             End If
         Else
-            JB1119.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1119.Text))
+            JB1119.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1119.Text))
         End If
         ' Row JB112x, summed into JB1121.
         JB1122.Text = StrConv(JB1122.Text, VbStrConv.Narrow)    '全角 →半角
@@ -836,7 +836,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1122
             End If
         Else
-            JB1122.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1122.Text))
+            JB1122.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1122.Text))
         End If
         JB1123.Text = StrConv(JB1123.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1123.Text) = False Then
@@ -846,7 +846,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1123
             End If
         Else
-            JB1123.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1123.Text))
+            JB1123.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1123.Text))
         End If
         JB1125.Text = StrConv(JB1125.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1125.Text) = False Then
@@ -856,7 +856,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1125
             End If
         Else
-            JB1125.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1125.Text))
+            JB1125.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1125.Text))
         End If
         JB1126.Text = StrConv(JB1126.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1126.Text) = False Then
@@ -866,7 +866,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1126
             End If
         Else
-            JB1126.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1126.Text))
+            JB1126.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1126.Text))
         End If
         JB1127.Text = StrConv(JB1127.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1127.Text) = False Then
@@ -876,7 +876,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1127
             End If
         Else
-            JB1127.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1127.Text))
+            JB1127.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1127.Text))
         End If
         JB1128.Text = StrConv(JB1128.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1128.Text) = False Then
@@ -886,7 +886,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1128
             End If
         Else
-            JB1128.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1128.Text))
+            JB1128.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1128.Text))
         End If
         JB1129.Text = StrConv(JB1129.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1129.Text) = False Then
@@ -896,7 +896,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1129
             End If
         Else
-            JB1129.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1129.Text))
+            JB1129.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1129.Text))
         End If
         ' Row JB113x, summed into JB1131.
         JB1132.Text = StrConv(JB1132.Text, VbStrConv.Narrow)    '全角 →半角
@@ -907,7 +907,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1132
             End If
         Else
-            JB1132.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1132.Text))
+            JB1132.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1132.Text))
         End If
         JB1133.Text = StrConv(JB1133.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1133.Text) = False Then
@@ -917,7 +917,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1133
             End If
         Else
-            JB1133.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1133.Text))
+            JB1133.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1133.Text))
         End If
         JB1135.Text = StrConv(JB1135.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1135.Text) = False Then
@@ -927,7 +927,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1135
             End If
         Else
-            JB1135.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1135.Text))
+            JB1135.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1135.Text))
         End If
         JB1136.Text = StrConv(JB1136.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1136.Text) = False Then
@@ -937,7 +937,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1136
             End If
         Else
-            JB1136.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1136.Text))
+            JB1136.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1136.Text))
         End If
         JB1137.Text = StrConv(JB1137.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1137.Text) = False Then
@@ -947,7 +947,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1137
             End If
         Else
-            JB1137.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1137.Text))
+            JB1137.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1137.Text))
         End If
         JB1138.Text = StrConv(JB1138.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1138.Text) = False Then
@@ -957,7 +957,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1138
             End If
         Else
-            JB1138.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1138.Text))
+            JB1138.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1138.Text))
         End If
         JB1139.Text = StrConv(JB1139.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1139.Text) = False Then
@@ -967,7 +967,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1139
             End If
         Else
-            JB1139.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1139.Text))
+            JB1139.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1139.Text))
         End If
         ' Row JB114x, summed into JB1141.
         JB1142.Text = StrConv(JB1142.Text, VbStrConv.Narrow)    '全角 →半角
@@ -978,7 +978,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1142
             End If
         Else
-            JB1142.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1142.Text))
+            JB1142.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1142.Text))
         End If
         JB1143.Text = StrConv(JB1143.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1143.Text) = False Then
@@ -988,7 +988,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1143
             End If
         Else
-            JB1143.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1143.Text))
+            JB1143.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1143.Text))
         End If
         JB1145.Text = StrConv(JB1145.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1145.Text) = False Then
@@ -998,7 +998,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1145
             End If
         Else
-            JB1145.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1145.Text))
+            JB1145.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1145.Text))
         End If
         JB1146.Text = StrConv(JB1146.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1146.Text) = False Then
@@ -1008,7 +1008,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1146
             End If
         Else
-            JB1146.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1146.Text))
+            JB1146.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1146.Text))
         End If
         JB1147.Text = StrConv(JB1147.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1147.Text) = False Then
@@ -1018,7 +1018,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1147
             End If
         Else
-            JB1147.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1147.Text))
+            JB1147.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1147.Text))
         End If
         JB1148.Text = StrConv(JB1148.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1148.Text) = False Then
@@ -1028,7 +1028,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1148
             End If
         Else
-            JB1148.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1148.Text))
+            JB1148.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1148.Text))
         End If
         JB1149.Text = StrConv(JB1149.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1149.Text) = False Then
@@ -1038,7 +1038,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1149
             End If
         Else
-            JB1149.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1149.Text))
+            JB1149.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1149.Text))
         End If
         ' Row JB115x, summed into JB1151.
         JB1152.Text = StrConv(JB1152.Text, VbStrConv.Narrow)    '全角 →半角
@@ -1049,7 +1049,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1152
             End If
         Else
-            JB1152.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1152.Text))
+            JB1152.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1152.Text))
         End If
         JB1153.Text = StrConv(JB1153.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1153.Text) = False Then
@@ -1059,7 +1059,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1153
             End If
         Else
-            JB1153.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1153.Text))
+            JB1153.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1153.Text))
         End If
         JB1155.Text = StrConv(JB1155.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1155.Text) = False Then
@@ -1069,7 +1069,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1155
             End If
         Else
-            JB1155.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1155.Text))
+            JB1155.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1155.Text))
         End If
         JB1156.Text = StrConv(JB1156.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1156.Text) = False Then
@@ -1079,7 +1079,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1156
             End If
         Else
-            JB1156.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1156.Text))
+            JB1156.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1156.Text))
         End If
         JB1157.Text = StrConv(JB1157.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1157.Text) = False Then
@@ -1089,7 +1089,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1157
             End If
         Else
-            JB1157.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1157.Text))
+            JB1157.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1157.Text))
         End If
         JB1158.Text = StrConv(JB1158.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1158.Text) = False Then
@@ -1099,7 +1099,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1158
             End If
         Else
-            JB1158.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1158.Text))
+            JB1158.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1158.Text))
         End If
         JB1159.Text = StrConv(JB1159.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1159.Text) = False Then
@@ -1109,7 +1109,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1159
             End If
         Else
-            JB1159.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1159.Text))
+            JB1159.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1159.Text))
         End If
         ' Row JB116x, summed into JB1161.
         JB1162.Text = StrConv(JB1162.Text, VbStrConv.Narrow)    '全角 →半角
@@ -1120,7 +1120,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1162
             End If
         Else
-            JB1162.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1162.Text))
+            JB1162.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1162.Text))
         End If
         JB1163.Text = StrConv(JB1163.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1163.Text) = False Then
@@ -1130,7 +1130,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1163
             End If
         Else
-            JB1163.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1163.Text))
+            JB1163.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1163.Text))
         End If
         JB1165.Text = StrConv(JB1165.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1165.Text) = False Then
@@ -1140,7 +1140,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1165
             End If
         Else
-            JB1165.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1165.Text))
+            JB1165.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1165.Text))
         End If
         JB1166.Text = StrConv(JB1166.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1166.Text) = False Then
@@ -1150,7 +1150,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1166
             End If
         Else
-            JB1166.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1166.Text))
+            JB1166.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1166.Text))
         End If
         JB1167.Text = StrConv(JB1167.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1167.Text) = False Then
@@ -1160,7 +1160,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1167
             End If
         Else
-            JB1167.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1167.Text))
+            JB1167.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1167.Text))
         End If
         JB1168.Text = StrConv(JB1168.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1168.Text) = False Then
@@ -1170,7 +1170,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1168
             End If
         Else
-            JB1168.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1168.Text))
+            JB1168.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1168.Text))
         End If
         JB1169.Text = StrConv(JB1169.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1169.Text) = False Then
@@ -1180,7 +1180,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1169
             End If
         Else
-            JB1169.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1169.Text))
+            JB1169.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1169.Text))
         End If
         ' Row JB117x is the last row, summed into JB1171. A failure here takes focus only when
         ' every earlier box passed.
@@ -1192,7 +1192,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1172
             End If
         Else
-            JB1172.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1172.Text))
+            JB1172.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1172.Text))
         End If
         JB1173.Text = StrConv(JB1173.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1173.Text) = False Then
@@ -1202,7 +1202,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1173
             End If
         Else
-            JB1173.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1173.Text))
+            JB1173.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1173.Text))
         End If
         JB1175.Text = StrConv(JB1175.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1175.Text) = False Then
@@ -1212,7 +1212,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1175
             End If
         Else
-            JB1175.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1175.Text))
+            JB1175.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1175.Text))
         End If
         JB1176.Text = StrConv(JB1176.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1176.Text) = False Then
@@ -1222,7 +1222,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1176
             End If
         Else
-            JB1176.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1176.Text))
+            JB1176.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1176.Text))
         End If
         JB1177.Text = StrConv(JB1177.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1177.Text) = False Then
@@ -1232,7 +1232,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1177
             End If
         Else
-            JB1177.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1177.Text))
+            JB1177.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1177.Text))
         End If
         JB1178.Text = StrConv(JB1178.Text, VbStrConv.Narrow)    '全角 →半角
         If IsNumeric(JB1178.Text) = False Then
@@ -1242,7 +1242,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1178
             End If
         Else
-            JB1178.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1178.Text))
+            JB1178.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1178.Text))
         End If
         ' This is the last checked box. From here on, every entry box holds either "0" or a number
         ' formatted by this method, and the Decimal.Parse calls below depend on that.
@@ -1254,7 +1254,7 @@ Partial Public Class JB521画
                 EB_ErrorOBJ = JB1179
             End If
         Else
-            JB1179.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1179.Text))
+            JB1179.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1179.Text))
         End If
         ' Row total = boxes ending in 2, 3, 5, 6, 7 and 8 of the same row. The box ending in 9 is
         ' not included, and no box ends in 4. For example, 1,000 + 250 + 0 + 30 + 5 + 15 gives

@@ -42,7 +42,7 @@ Partial Public Class JB522画
             ' fractional part that was typed is lost from the totals as well. Decimal.Parse with
             ' its default style accepts the group separators written here, and both steps use the
             ' current culture, so the round trip holds.
-            JB1012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1012.Text))
+            JB1012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1012.Text))
         End If
         JB1013.Text = StrConv(JB1013.Text, VbStrConv.Narrow, 0)
 
@@ -53,7 +53,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1013
             End If
         Else
-            JB1013.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1013.Text))
+            JB1013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1013.Text))
         End If
         JB1015.Text = StrConv(JB1015.Text, VbStrConv.Narrow, 0)
 
@@ -64,7 +64,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1015
             End If
         Else
-            JB1015.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1015.Text))
+            JB1015.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1015.Text))
         End If
         JB1016.Text = StrConv(JB1016.Text, VbStrConv.Narrow, 0)
 
@@ -75,7 +75,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1016
             End If
         Else
-            JB1016.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1016.Text))
+            JB1016.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1016.Text))
         End If
         JB1017.Text = StrConv(JB1017.Text, VbStrConv.Narrow, 0)
 
@@ -86,7 +86,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1017
             End If
         Else
-            JB1017.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1017.Text))
+            JB1017.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1017.Text))
         End If
         JB1018.Text = StrConv(JB1018.Text, VbStrConv.Narrow, 0)
 
@@ -97,7 +97,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1018
             End If
         Else
-            JB1018.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1018.Text))
+            JB1018.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1018.Text))
         End If
         ' Within a row the (xx+1)0 cell, here 1020, is checked before the xx9 cell, here 1019. If
         ' both are invalid, 1020 gets the focus.
@@ -110,7 +110,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1020
             End If
         Else
-            JB1020.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1020.Text))
+            JB1020.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1020.Text))
         End If
         ' The xx9 cells (1019, 1029 up to 1179) are checked and formatted like the others, but
         ' they are left out of their row's total. They feed only the column total JB1289.
@@ -123,7 +123,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1019
             End If
         Else
-            JB1019.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1019.Text))
+            JB1019.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1019.Text))
         End If
         ' Second row. The same pattern repeats for every row through 1172, with (xx+1)0 checked
         ' before xx9 each time.
@@ -136,7 +136,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1022
             End If
         Else
-            JB1022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1022.Text))
+            JB1022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1022.Text))
         End If
         JB1023.Text = StrConv(JB1023.Text, VbStrConv.Narrow, 0)
 
@@ -147,7 +147,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1023
             End If
         Else
-            JB1023.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1023.Text))
+            JB1023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1023.Text))
         End If
         JB1025.Text = StrConv(JB1025.Text, VbStrConv.Narrow, 0)
 
@@ -158,7 +158,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1025
             End If
         Else
-            JB1025.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1025.Text))
+            JB1025.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1025.Text))
         End If
         JB1026.Text = StrConv(JB1026.Text, VbStrConv.Narrow, 0)
 
@@ -169,7 +169,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1026
             End If
         Else
-            JB1026.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1026.Text))
+            JB1026.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1026.Text))
         End If
         JB1027.Text = StrConv(JB1027.Text, VbStrConv.Narrow, 0)
 
@@ -180,7 +180,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1027
             End If
         Else
-            JB1027.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1027.Text))
+            JB1027.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1027.Text))
         End If
         JB1028.Text = StrConv(JB1028.Text, VbStrConv.Narrow, 0)
 
@@ -191,7 +191,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1028
             End If
         Else
-            JB1028.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1028.Text))
+            JB1028.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1028.Text))
         End If
         JB1030.Text = StrConv(JB1030.Text, VbStrConv.Narrow, 0)
 
@@ -202,7 +202,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1030
             End If
         Else
-            JB1030.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1030.Text))
+            JB1030.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1030.Text))
         End If
         JB1029.Text = StrConv(JB1029.Text, VbStrConv.Narrow, 0)
 
@@ -213,7 +213,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1029
             End If
         Else
-            JB1029.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1029.Text))
+            JB1029.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1029.Text))
         End If
         JB1032.Text = StrConv(JB1032.Text, VbStrConv.Narrow, 0)
 
@@ -224,7 +224,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1032
             End If
         Else
-            JB1032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1032.Text))
+            JB1032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1032.Text))
         End If
         JB1033.Text = StrConv(JB1033.Text, VbStrConv.Narrow, 0)
 
@@ -235,7 +235,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1033
             End If
         Else
-            JB1033.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1033.Text))
+            JB1033.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1033.Text))
         End If
         JB1035.Text = StrConv(JB1035.Text, VbStrConv.Narrow, 0)
 
@@ -246,7 +246,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1035
             End If
         Else
-            JB1035.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1035.Text))
+            JB1035.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1035.Text))
         End If
         JB1036.Text = StrConv(JB1036.Text, VbStrConv.Narrow, 0)
 
@@ -257,7 +257,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1036
             End If
         Else
-            JB1036.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1036.Text))
+            JB1036.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1036.Text))
         End If
         JB1037.Text = StrConv(JB1037.Text, VbStrConv.Narrow, 0)
 
@@ -268,7 +268,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1037
             End If
         Else
-            JB1037.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1037.Text))
+            JB1037.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1037.Text))
         End If
         JB1038.Text = StrConv(JB1038.Text, VbStrConv.Narrow, 0)
 
@@ -279,7 +279,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1038
             End If
         Else
-            JB1038.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1038.Text))
+            JB1038.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1038.Text))
         End If
         JB1040.Text = StrConv(JB1040.Text, VbStrConv.Narrow, 0)
 
@@ -290,7 +290,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1040
             End If
         Else
-            JB1040.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1040.Text))
+            JB1040.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1040.Text))
         End If
         JB1039.Text = StrConv(JB1039.Text, VbStrConv.Narrow, 0)
 
@@ -301,7 +301,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1039
             End If
         Else
-            JB1039.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1039.Text))
+            JB1039.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1039.Text))
         End If
         JB1042.Text = StrConv(JB1042.Text, VbStrConv.Narrow, 0)
 
@@ -312,7 +312,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1042
             End If
         Else
-            JB1042.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1042.Text))
+            JB1042.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1042.Text))
         End If
         JB1043.Text = StrConv(JB1043.Text, VbStrConv.Narrow, 0)
 
@@ -323,7 +323,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1043
             End If
         Else
-            JB1043.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1043.Text))
+            JB1043.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1043.Text))
         End If
         JB1045.Text = StrConv(JB1045.Text, VbStrConv.Narrow, 0)
 
@@ -334,7 +334,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1045
             End If
         Else
-            JB1045.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1045.Text))
+            JB1045.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1045.Text))
         End If
         JB1046.Text = StrConv(JB1046.Text, VbStrConv.Narrow, 0)
 
@@ -345,7 +345,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1046
             End If
         Else
-            JB1046.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1046.Text))
+            JB1046.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1046.Text))
         End If
         JB1047.Text = StrConv(JB1047.Text, VbStrConv.Narrow, 0)
 
@@ -356,7 +356,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1047
             End If
         Else
-            JB1047.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1047.Text))
+            JB1047.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1047.Text))
         End If
         JB1048.Text = StrConv(JB1048.Text, VbStrConv.Narrow, 0)
 
@@ -367,7 +367,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1048
             End If
         Else
-            JB1048.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1048.Text))
+            JB1048.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1048.Text))
         End If
         JB1050.Text = StrConv(JB1050.Text, VbStrConv.Narrow, 0)
 
@@ -378,7 +378,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1050
             End If
         Else
-            JB1050.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1050.Text))
+            JB1050.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1050.Text))
         End If
         JB1049.Text = StrConv(JB1049.Text, VbStrConv.Narrow, 0)
 
@@ -389,7 +389,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1049
             End If
         Else
-            JB1049.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1049.Text))
+            JB1049.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1049.Text))
         End If
         JB1052.Text = StrConv(JB1052.Text, VbStrConv.Narrow, 0)
 
@@ -400,7 +400,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1052
             End If
         Else
-            JB1052.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1052.Text))
+            JB1052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1052.Text))
         End If
         JB1053.Text = StrConv(JB1053.Text, VbStrConv.Narrow, 0)
 
@@ -411,7 +411,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1053
             End If
         Else
-            JB1053.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1053.Text))
+            JB1053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1053.Text))
         End If
         JB1055.Text = StrConv(JB1055.Text, VbStrConv.Narrow, 0)
 
@@ -422,7 +422,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1055
             End If
         Else
-            JB1055.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1055.Text))
+            JB1055.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1055.Text))
         End If
         JB1056.Text = StrConv(JB1056.Text, VbStrConv.Narrow, 0)
 
@@ -433,7 +433,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1056
             End If
         Else
-            JB1056.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1056.Text))
+            JB1056.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1056.Text))
         End If
         JB1057.Text = StrConv(JB1057.Text, VbStrConv.Narrow, 0)
 
@@ -444,7 +444,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1057
             End If
         Else
-            JB1057.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1057.Text))
+            JB1057.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1057.Text))
         End If
         JB1058.Text = StrConv(JB1058.Text, VbStrConv.Narrow, 0)
 
@@ -455,7 +455,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1058
             End If
         Else
-            JB1058.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1058.Text))
+            JB1058.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1058.Text))
         End If
         JB1060.Text = StrConv(JB1060.Text, VbStrConv.Narrow, 0)
 
@@ -466,7 +466,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1060
             End If
         Else
-            JB1060.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1060.Text))
+            JB1060.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1060.Text))
         End If
         JB1059.Text = StrConv(JB1059.Text, VbStrConv.Narrow, 0)
 
@@ -477,7 +477,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1059
             End If
         Else
-            JB1059.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1059.Text))
+            JB1059.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1059.Text))
         End If
         JB1062.Text = StrConv(JB1062.Text, VbStrConv.Narrow, 0)
 
@@ -488,7 +488,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1062
             End If
         Else
-            JB1062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1062.Text))
+            JB1062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1062.Text))
         End If
         JB1063.Text = StrConv(JB1063.Text, VbStrConv.Narrow, 0)
 
@@ -499,7 +499,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1063
             End If
         Else
-            JB1063.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1063.Text))
+            JB1063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1063.Text))
         End If
         JB1065.Text = StrConv(JB1065.Text, VbStrConv.Narrow, 0)
 
@@ -510,7 +510,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1065
             End If
         Else
-            JB1065.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1065.Text))
+            JB1065.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1065.Text))
         End If
         JB1066.Text = StrConv(JB1066.Text, VbStrConv.Narrow, 0)
 
@@ -521,7 +521,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1066
             End If
         Else
-            JB1066.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1066.Text))
+            JB1066.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1066.Text))
         End If
         JB1067.Text = StrConv(JB1067.Text, VbStrConv.Narrow, 0)
 
@@ -532,7 +532,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1067
             End If
         Else
-            JB1067.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1067.Text))
+            JB1067.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1067.Text))
         End If
         JB1068.Text = StrConv(JB1068.Text, VbStrConv.Narrow, 0)
 
@@ -543,7 +543,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1068
             End If
         Else
-            JB1068.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1068.Text))
+            JB1068.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1068.Text))
         End If
         JB1070.Text = StrConv(JB1070.Text, VbStrConv.Narrow, 0)
 
@@ -554,7 +554,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1070
             End If
         Else
-            JB1070.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1070.Text))
+            JB1070.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1070.Text))
         End If
         JB1069.Text = StrConv(JB1069.Text, VbStrConv.Narrow, 0)
 
@@ -565,7 +565,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1069
             End If
         Else
-            JB1069.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1069.Text))
+            JB1069.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1069.Text))
         End If
         JB1072.Text = StrConv(JB1072.Text, VbStrConv.Narrow, 0)
 
@@ -576,7 +576,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1072
             End If
         Else
-            JB1072.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1072.Text))
+            JB1072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1072.Text))
         End If
         JB1073.Text = StrConv(JB1073.Text, VbStrConv.Narrow, 0)
 
@@ -587,7 +587,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1073
             End If
         Else
-            JB1073.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1073.Text))
+            JB1073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1073.Text))
         End If
         JB1075.Text = StrConv(JB1075.Text, VbStrConv.Narrow, 0)
 
@@ -598,7 +598,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1075
             End If
         Else
-            JB1075.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1075.Text))
+            JB1075.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1075.Text))
         End If
         JB1076.Text = StrConv(JB1076.Text, VbStrConv.Narrow, 0)
 
@@ -609,7 +609,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1076
             End If
         Else
-            JB1076.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1076.Text))
+            JB1076.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1076.Text))
         End If
         JB1077.Text = StrConv(JB1077.Text, VbStrConv.Narrow, 0)
 
@@ -620,7 +620,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1077
             End If
         Else
-            JB1077.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1077.Text))
+            JB1077.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1077.Text))
         End If
         JB1078.Text = StrConv(JB1078.Text, VbStrConv.Narrow, 0)
 
@@ -631,7 +631,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1078
             End If
         Else
-            JB1078.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1078.Text))
+            JB1078.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1078.Text))
         End If
         JB1080.Text = StrConv(JB1080.Text, VbStrConv.Narrow, 0)
 
@@ -642,7 +642,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1080
             End If
         Else
-            JB1080.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1080.Text))
+            JB1080.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1080.Text))
         End If
         JB1079.Text = StrConv(JB1079.Text, VbStrConv.Narrow, 0)
 
@@ -653,7 +653,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1079
             End If
         Else
-            JB1079.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1079.Text))
+            JB1079.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1079.Text))
         End If
         JB1082.Text = StrConv(JB1082.Text, VbStrConv.Narrow, 0)
 
@@ -664,7 +664,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1082
             End If
         Else
-            JB1082.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1082.Text))
+            JB1082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1082.Text))
         End If
         JB1083.Text = StrConv(JB1083.Text, VbStrConv.Narrow, 0)
 
@@ -675,7 +675,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1083
             End If
         Else
-            JB1083.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1083.Text))
+            JB1083.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1083.Text))
         End If
         JB1085.Text = StrConv(JB1085.Text, VbStrConv.Narrow, 0)
 
@@ -686,7 +686,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1085
             End If
         Else
-            JB1085.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1085.Text))
+            JB1085.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1085.Text))
         End If
         JB1086.Text = StrConv(JB1086.Text, VbStrConv.Narrow, 0)
 
@@ -697,7 +697,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1086
             End If
         Else
-            JB1086.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1086.Text))
+            JB1086.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1086.Text))
         End If
         JB1087.Text = StrConv(JB1087.Text, VbStrConv.Narrow, 0)
 
@@ -708,7 +708,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1087
             End If
         Else
-            JB1087.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1087.Text))
+            JB1087.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1087.Text))
         End If
         JB1088.Text = StrConv(JB1088.Text, VbStrConv.Narrow, 0)
 
@@ -719,7 +719,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1088
             End If
         Else
-            JB1088.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1088.Text))
+            JB1088.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1088.Text))
         End If
         JB1090.Text = StrConv(JB1090.Text, VbStrConv.Narrow, 0)
 
@@ -730,7 +730,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1090
             End If
         Else
-            JB1090.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1090.Text))
+            JB1090.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1090.Text))
         End If
         JB1089.Text = StrConv(JB1089.Text, VbStrConv.Narrow, 0)
 
@@ -741,7 +741,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1089
             End If
         Else
-            JB1089.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1089.Text))
+            JB1089.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1089.Text))
         End If
         JB1092.Text = StrConv(JB1092.Text, VbStrConv.Narrow, 0)
 
@@ -752,7 +752,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1092
             End If
         Else
-            JB1092.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1092.Text))
+            JB1092.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1092.Text))
         End If
         JB1093.Text = StrConv(JB1093.Text, VbStrConv.Narrow, 0)
 
@@ -763,7 +763,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1093
             End If
         Else
-            JB1093.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1093.Text))
+            JB1093.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1093.Text))
         End If
         JB1095.Text = StrConv(JB1095.Text, VbStrConv.Narrow, 0)
 
@@ -774,7 +774,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1095
             End If
         Else
-            JB1095.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1095.Text))
+            JB1095.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1095.Text))
         End If
         JB1096.Text = StrConv(JB1096.Text, VbStrConv.Narrow, 0)
 
@@ -785,7 +785,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1096
             End If
         Else
-            JB1096.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1096.Text))
+            JB1096.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1096.Text))
         End If
         JB1097.Text = StrConv(JB1097.Text, VbStrConv.Narrow, 0)
 
@@ -796,7 +796,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1097
             End If
         Else
-            JB1097.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1097.Text))
+            JB1097.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1097.Text))
         End If
         JB1098.Text = StrConv(JB1098.Text, VbStrConv.Narrow, 0)
 
@@ -807,7 +807,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1098
             End If
         Else
-            JB1098.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1098.Text))
+            JB1098.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1098.Text))
         End If
         JB1100.Text = StrConv(JB1100.Text, VbStrConv.Narrow, 0)
 
@@ -818,7 +818,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1100
             End If
         Else
-            JB1100.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1100.Text))
+            JB1100.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1100.Text))
         End If
         JB1099.Text = StrConv(JB1099.Text, VbStrConv.Narrow, 0)
 
@@ -829,7 +829,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1099
             End If
         Else
-            JB1099.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1099.Text))
+            JB1099.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1099.Text))
         End If
         JB1102.Text = StrConv(JB1102.Text, VbStrConv.Narrow, 0)
 
@@ -840,7 +840,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1102
             End If
         Else
-            JB1102.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1102.Text))
+            JB1102.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1102.Text))
         End If
         JB1103.Text = StrConv(JB1103.Text, VbStrConv.Narrow, 0)
 
@@ -851,7 +851,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1103
             End If
         Else
-            JB1103.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1103.Text))
+            JB1103.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1103.Text))
         End If
         JB1105.Text = StrConv(JB1105.Text, VbStrConv.Narrow, 0)
 
@@ -862,7 +862,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1105
             End If
         Else
-            JB1105.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1105.Text))
+            JB1105.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1105.Text))
         End If
         JB1106.Text = StrConv(JB1106.Text, VbStrConv.Narrow, 0)
 
@@ -873,7 +873,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1106
             End If
         Else
-            JB1106.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1106.Text))
+            JB1106.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1106.Text))
         End If
         JB1107.Text = StrConv(JB1107.Text, VbStrConv.Narrow, 0)
 
@@ -884,7 +884,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1107
             End If
         Else
-            JB1107.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1107.Text))
+            JB1107.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1107.Text))
         End If
         JB1108.Text = StrConv(JB1108.Text, VbStrConv.Narrow, 0)
 
@@ -895,7 +895,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1108
             End If
         Else
-            JB1108.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1108.Text))
+            JB1108.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1108.Text))
         End If
         JB1110.Text = StrConv(JB1110.Text, VbStrConv.Narrow, 0)
 
@@ -906,7 +906,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1110
             End If
         Else
-            JB1110.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1110.Text))
+            JB1110.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1110.Text))
         End If
         JB1109.Text = StrConv(JB1109.Text, VbStrConv.Narrow, 0)
 
@@ -917,7 +917,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1109
             End If
         Else
-            JB1109.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1109.Text))
+            JB1109.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1109.Text))
         End If
         JB1112.Text = StrConv(JB1112.Text, VbStrConv.Narrow, 0)
 
@@ -928,7 +928,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1112
             End If
         Else
-            JB1112.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1112.Text))
+            JB1112.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1112.Text))
         End If
         JB1113.Text = StrConv(JB1113.Text, VbStrConv.Narrow, 0)
 
@@ -939,7 +939,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1113
             End If
         Else
-            JB1113.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1113.Text))
+            JB1113.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1113.Text))
         End If
         JB1115.Text = StrConv(JB1115.Text, VbStrConv.Narrow, 0)
 
@@ -950,7 +950,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1115
             End If
         Else
-            JB1115.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1115.Text))
+            JB1115.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1115.Text))
         End If
         JB1116.Text = StrConv(JB1116.Text, VbStrConv.Narrow, 0)
 
@@ -961,7 +961,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1116
             End If
         Else
-            JB1116.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1116.Text))
+            JB1116.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1116.Text))
         End If
         JB1117.Text = StrConv(JB1117.Text, VbStrConv.Narrow, 0)
 
@@ -972,7 +972,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1117
             End If
         Else
-            JB1117.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1117.Text))
+            JB1117.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1117.Text))
         End If
         JB1118.Text = StrConv(JB1118.Text, VbStrConv.Narrow, 0)
 
@@ -983,7 +983,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1118
             End If
         Else
-            JB1118.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1118.Text))
+            JB1118.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1118.Text))
         End If
         JB1120.Text = StrConv(JB1120.Text, VbStrConv.Narrow, 0)
 
@@ -994,7 +994,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1120
             End If
         Else
-            JB1120.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1120.Text))
+            JB1120.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1120.Text))
         End If
         JB1119.Text = StrConv(JB1119.Text, VbStrConv.Narrow, 0)
 
@@ -1005,7 +1005,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1119
             End If
         Else
-            JB1119.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1119.Text))
+            JB1119.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1119.Text))
         End If
         JB1122.Text = StrConv(JB1122.Text, VbStrConv.Narrow, 0)
 
@@ -1016,7 +1016,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1122
             End If
         Else
-            JB1122.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1122.Text))
+            JB1122.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1122.Text))
         End If
         JB1123.Text = StrConv(JB1123.Text, VbStrConv.Narrow, 0)
 
@@ -1027,7 +1027,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1123
             End If
         Else
-            JB1123.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1123.Text))
+            JB1123.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1123.Text))
         End If
         JB1125.Text = StrConv(JB1125.Text, VbStrConv.Narrow, 0)
 
@@ -1038,7 +1038,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1125
             End If
         Else
-            JB1125.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1125.Text))
+            JB1125.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1125.Text))
         End If
         JB1126.Text = StrConv(JB1126.Text, VbStrConv.Narrow, 0)
 
@@ -1049,7 +1049,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1126
             End If
         Else
-            JB1126.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1126.Text))
+            JB1126.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1126.Text))
         End If
         JB1127.Text = StrConv(JB1127.Text, VbStrConv.Narrow, 0)
 
@@ -1060,7 +1060,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1127
             End If
         Else
-            JB1127.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1127.Text))
+            JB1127.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1127.Text))
         End If
         JB1128.Text = StrConv(JB1128.Text, VbStrConv.Narrow, 0)
 
@@ -1071,7 +1071,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1128
             End If
         Else
-            JB1128.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1128.Text))
+            JB1128.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1128.Text))
         End If
         JB1130.Text = StrConv(JB1130.Text, VbStrConv.Narrow, 0)
 
@@ -1082,7 +1082,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1130
             End If
         Else
-            JB1130.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1130.Text))
+            JB1130.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1130.Text))
         End If
         JB1129.Text = StrConv(JB1129.Text, VbStrConv.Narrow, 0)
 
@@ -1093,7 +1093,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1129
             End If
         Else
-            JB1129.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1129.Text))
+            JB1129.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1129.Text))
         End If
         JB1132.Text = StrConv(JB1132.Text, VbStrConv.Narrow, 0)
 
@@ -1104,7 +1104,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1132
             End If
         Else
-            JB1132.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1132.Text))
+            JB1132.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1132.Text))
         End If
         JB1133.Text = StrConv(JB1133.Text, VbStrConv.Narrow, 0)
 
@@ -1115,7 +1115,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1133
             End If
         Else
-            JB1133.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1133.Text))
+            JB1133.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1133.Text))
         End If
         JB1135.Text = StrConv(JB1135.Text, VbStrConv.Narrow, 0)
 
@@ -1126,7 +1126,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1135
             End If
         Else
-            JB1135.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1135.Text))
+            JB1135.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1135.Text))
         End If
         JB1136.Text = StrConv(JB1136.Text, VbStrConv.Narrow, 0)
 
@@ -1137,7 +1137,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1136
             End If
         Else
-            JB1136.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1136.Text))
+            JB1136.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1136.Text))
         End If
         JB1137.Text = StrConv(JB1137.Text, VbStrConv.Narrow, 0)
 
@@ -1148,7 +1148,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1137
             End If
         Else
-            JB1137.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1137.Text))
+            JB1137.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1137.Text))
         End If
         JB1138.Text = StrConv(JB1138.Text, VbStrConv.Narrow, 0)
 
@@ -1159,7 +1159,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1138
             End If
         Else
-            JB1138.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1138.Text))
+            JB1138.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1138.Text))
         End If
         JB1140.Text = StrConv(JB1140.Text, VbStrConv.Narrow, 0)
 
@@ -1170,7 +1170,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1140
             End If
         Else
-            JB1140.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1140.Text))
+            JB1140.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1140.Text))
         End If
         JB1139.Text = StrConv(JB1139.Text, VbStrConv.Narrow, 0)
 
@@ -1181,7 +1181,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1139
             End If
         Else
-            JB1139.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1139.Text))
+            JB1139.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1139.Text))
         End If
         JB1142.Text = StrConv(JB1142.Text, VbStrConv.Narrow, 0)
 
@@ -1192,7 +1192,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1142
             End If
         Else
-            JB1142.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1142.Text))
+            JB1142.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1142.Text))
         End If
         JB1143.Text = StrConv(JB1143.Text, VbStrConv.Narrow, 0)
 
@@ -1203,7 +1203,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1143
             End If
         Else
-            JB1143.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1143.Text))
+            JB1143.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1143.Text))
         End If
         JB1145.Text = StrConv(JB1145.Text, VbStrConv.Narrow, 0)
 
@@ -1214,7 +1214,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1145
             End If
         Else
-            JB1145.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1145.Text))
+            JB1145.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1145.Text))
         End If
         JB1146.Text = StrConv(JB1146.Text, VbStrConv.Narrow, 0)
 
@@ -1225,7 +1225,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1146
             End If
         Else
-            JB1146.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1146.Text))
+            JB1146.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1146.Text))
         End If
         JB1147.Text = StrConv(JB1147.Text, VbStrConv.Narrow, 0)
 
@@ -1236,7 +1236,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1147
             End If
         Else
-            JB1147.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1147.Text))
+            JB1147.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1147.Text))
         End If
         JB1148.Text = StrConv(JB1148.Text, VbStrConv.Narrow, 0)
 
@@ -1247,7 +1247,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1148
             End If
         Else
-            JB1148.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1148.Text))
+            JB1148.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1148.Text))
         End If
         JB1150.Text = StrConv(JB1150.Text, VbStrConv.Narrow, 0)
 
@@ -1258,7 +1258,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1150
             End If
         Else
-            JB1150.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1150.Text))
+            JB1150.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1150.Text))
         End If
         JB1149.Text = StrConv(JB1149.Text, VbStrConv.Narrow, 0)
 
@@ -1269,7 +1269,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1149
             End If
         Else
-            JB1149.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1149.Text))
+            JB1149.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1149.Text))
         End If
         JB1152.Text = StrConv(JB1152.Text, VbStrConv.Narrow, 0)
 
@@ -1280,7 +1280,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1152
             End If
         Else
-            JB1152.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1152.Text))
+            JB1152.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1152.Text))
         End If
         JB1153.Text = StrConv(JB1153.Text, VbStrConv.Narrow, 0)
 
@@ -1291,7 +1291,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1153
             End If
         Else
-            JB1153.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1153.Text))
+            JB1153.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1153.Text))
         End If
         JB1155.Text = StrConv(JB1155.Text, VbStrConv.Narrow, 0)
 
@@ -1302,7 +1302,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1155
             End If
         Else
-            JB1155.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1155.Text))
+            JB1155.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1155.Text))
         End If
         JB1156.Text = StrConv(JB1156.Text, VbStrConv.Narrow, 0)
 
@@ -1313,7 +1313,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1156
             End If
         Else
-            JB1156.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1156.Text))
+            JB1156.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1156.Text))
         End If
         JB1157.Text = StrConv(JB1157.Text, VbStrConv.Narrow, 0)
 
@@ -1324,7 +1324,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1157
             End If
         Else
-            JB1157.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1157.Text))
+            JB1157.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1157.Text))
         End If
         JB1158.Text = StrConv(JB1158.Text, VbStrConv.Narrow, 0)
 
@@ -1335,7 +1335,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1158
             End If
         Else
-            JB1158.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1158.Text))
+            JB1158.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1158.Text))
         End If
         JB1160.Text = StrConv(JB1160.Text, VbStrConv.Narrow, 0)
 
@@ -1346,7 +1346,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1160
             End If
         Else
-            JB1160.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1160.Text))
+            JB1160.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1160.Text))
         End If
         JB1159.Text = StrConv(JB1159.Text, VbStrConv.Narrow, 0)
 
@@ -1357,7 +1357,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1159
             End If
         Else
-            JB1159.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1159.Text))
+            JB1159.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1159.Text))
         End If
         JB1162.Text = StrConv(JB1162.Text, VbStrConv.Narrow, 0)
 
@@ -1368,7 +1368,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1162
             End If
         Else
-            JB1162.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1162.Text))
+            JB1162.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1162.Text))
         End If
         JB1163.Text = StrConv(JB1163.Text, VbStrConv.Narrow, 0)
 
@@ -1379,7 +1379,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1163
             End If
         Else
-            JB1163.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1163.Text))
+            JB1163.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1163.Text))
         End If
         JB1165.Text = StrConv(JB1165.Text, VbStrConv.Narrow, 0)
 
@@ -1390,7 +1390,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1165
             End If
         Else
-            JB1165.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1165.Text))
+            JB1165.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1165.Text))
         End If
         JB1166.Text = StrConv(JB1166.Text, VbStrConv.Narrow, 0)
 
@@ -1401,7 +1401,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1166
             End If
         Else
-            JB1166.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1166.Text))
+            JB1166.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1166.Text))
         End If
         JB1167.Text = StrConv(JB1167.Text, VbStrConv.Narrow, 0)
 
@@ -1412,7 +1412,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1167
             End If
         Else
-            JB1167.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1167.Text))
+            JB1167.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1167.Text))
         End If
         JB1168.Text = StrConv(JB1168.Text, VbStrConv.Narrow, 0)
 
@@ -1423,7 +1423,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1168
             End If
         Else
-            JB1168.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1168.Text))
+            JB1168.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1168.Text))
         End If
         JB1170.Text = StrConv(JB1170.Text, VbStrConv.Narrow, 0)
 
@@ -1434,7 +1434,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1170
             End If
         Else
-            JB1170.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1170.Text))
+            JB1170.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1170.Text))
         End If
         JB1169.Text = StrConv(JB1169.Text, VbStrConv.Narrow, 0)
 
@@ -1445,7 +1445,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1169
             End If
         Else
-            JB1169.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1169.Text))
+            JB1169.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1169.Text))
         End If
         JB1172.Text = StrConv(JB1172.Text, VbStrConv.Narrow, 0)
 
@@ -1456,7 +1456,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1172
             End If
         Else
-            JB1172.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1172.Text))
+            JB1172.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1172.Text))
         End If
         JB1173.Text = StrConv(JB1173.Text, VbStrConv.Narrow, 0)
 
@@ -1467,7 +1467,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1173
             End If
         Else
-            JB1173.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1173.Text))
+            JB1173.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1173.Text))
         End If
         JB1175.Text = StrConv(JB1175.Text, VbStrConv.Narrow, 0)
 
@@ -1478,7 +1478,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1175
             End If
         Else
-            JB1175.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1175.Text))
+            JB1175.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1175.Text))
         End If
         JB1176.Text = StrConv(JB1176.Text, VbStrConv.Narrow, 0)
 
@@ -1489,7 +1489,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1176
             End If
         Else
-            JB1176.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1176.Text))
+            JB1176.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1176.Text))
         End If
         JB1177.Text = StrConv(JB1177.Text, VbStrConv.Narrow, 0)
 
@@ -1500,7 +1500,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1177
             End If
         Else
-            JB1177.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1177.Text))
+            JB1177.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1177.Text))
         End If
         JB1178.Text = StrConv(JB1178.Text, VbStrConv.Narrow, 0)
 
@@ -1511,7 +1511,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1178
             End If
         Else
-            JB1178.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1178.Text))
+            JB1178.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1178.Text))
         End If
         JB1180.Text = StrConv(JB1180.Text, VbStrConv.Narrow, 0)
 
@@ -1522,7 +1522,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1180
             End If
         Else
-            JB1180.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1180.Text))
+            JB1180.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1180.Text))
         End If
         JB1179.Text = StrConv(JB1179.Text, VbStrConv.Narrow, 0)
 
@@ -1533,7 +1533,7 @@ Partial Public Class JB522画
                 ErrWK_TO = JB1179
             End If
         Else
-            JB1179.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1179.Text))
+            JB1179.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1179.Text))
         End If
         ' Row totals. Each JBxx1 sums seven cells of its row: xx2, xx3, xx5, xx6, xx7, xx8 and
         ' (xx+1)0, without xx9. Example: if 1012 to 1018 and 1020 each hold "100" and 1019 holds

@@ -45,7 +45,7 @@ Partial Public Class JB523画
             ' "1,234,567", 0 becomes "0" and 1234.6 becomes "1,235". Negative numbers keep their
             ' minus sign. The totals below reparse this text, so the rounded value is the one that
             ' gets summed.
-            JB1012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1012.Text))
+            JB1012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1012.Text))
         End If
         JB1013.Text = StrConv(JB1013.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1013.Text) Then
@@ -55,7 +55,7 @@ Partial Public Class JB523画
                 objControl = JB1013
             End If
         Else
-            JB1013.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1013.Text))
+            JB1013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1013.Text))
         End If
         JB1015.Text = StrConv(JB1015.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1015.Text) Then
@@ -65,7 +65,7 @@ Partial Public Class JB523画
                 objControl = JB1015
             End If
         Else
-            JB1015.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1015.Text))
+            JB1015.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1015.Text))
         End If
         JB1016.Text = StrConv(JB1016.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1016.Text) Then
@@ -75,7 +75,7 @@ Partial Public Class JB523画
                 objControl = JB1016
             End If
         Else
-            JB1016.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1016.Text))
+            JB1016.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1016.Text))
         End If
         ' Column 9 fields are checked and formatted like the others, but the row total JB1011
         ' leaves them out. They are summed only into JB1289.
@@ -87,7 +87,7 @@ Partial Public Class JB523画
                 objControl = JB1019
             End If
         Else
-            JB1019.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1019.Text))
+            JB1019.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1019.Text))
         End If
         ' Second row: JB1022, JB1023, JB1025 and JB1026 feed row total JB1021, while JB1029 feeds
         ' only JB1289.
@@ -99,7 +99,7 @@ Partial Public Class JB523画
                 objControl = JB1022
             End If
         Else
-            JB1022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1022.Text))
+            JB1022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1022.Text))
         End If
         JB1023.Text = StrConv(JB1023.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1023.Text) Then
@@ -109,7 +109,7 @@ Partial Public Class JB523画
                 objControl = JB1023
             End If
         Else
-            JB1023.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1023.Text))
+            JB1023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1023.Text))
         End If
         JB1025.Text = StrConv(JB1025.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1025.Text) Then
@@ -119,7 +119,7 @@ Partial Public Class JB523画
                 objControl = JB1025
             End If
         Else
-            JB1025.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1025.Text))
+            JB1025.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1025.Text))
         End If
         JB1026.Text = StrConv(JB1026.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1026.Text) Then
@@ -129,7 +129,7 @@ Partial Public Class JB523画
                 objControl = JB1026
             End If
         Else
-            JB1026.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1026.Text))
+            JB1026.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1026.Text))
         End If
         JB1029.Text = StrConv(JB1029.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1029.Text) Then
@@ -139,7 +139,7 @@ Partial Public Class JB523画
                 objControl = JB1029
             End If
         Else
-            JB1029.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1029.Text))
+            JB1029.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1029.Text))
         End If
         ' Third row: JB1032, JB1033, JB1035 and JB1036 feed row total JB1031, while JB1039 feeds
         ' only JB1289.
@@ -151,7 +151,7 @@ Partial Public Class JB523画
                 objControl = JB1032
             End If
         Else
-            JB1032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1032.Text))
+            JB1032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1032.Text))
         End If
         JB1033.Text = StrConv(JB1033.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1033.Text) Then
@@ -161,7 +161,7 @@ Partial Public Class JB523画
                 objControl = JB1033
             End If
         Else
-            JB1033.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1033.Text))
+            JB1033.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1033.Text))
         End If
         JB1035.Text = StrConv(JB1035.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1035.Text) Then
@@ -171,7 +171,7 @@ Partial Public Class JB523画
                 objControl = JB1035
             End If
         Else
-            JB1035.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1035.Text))
+            JB1035.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1035.Text))
         End If
         JB1036.Text = StrConv(JB1036.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1036.Text) Then
@@ -181,7 +181,7 @@ Partial Public Class JB523画
                 objControl = JB1036
             End If
         Else
-            JB1036.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1036.Text))
+            JB1036.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1036.Text))
         End If
         JB1039.Text = StrConv(JB1039.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1039.Text) Then
@@ -191,7 +191,7 @@ Partial Public Class JB523画
                 objControl = JB1039
             End If
         Else
-            JB1039.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1039.Text))
+            JB1039.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1039.Text))
         End If
         ' Fourth row: JB1042, JB1043, JB1045 and JB1046 feed row total JB1041, while JB1049 feeds
         ' only JB1289.
@@ -203,7 +203,7 @@ Partial Public Class JB523画
                 objControl = JB1042
             End If
         Else
-            JB1042.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1042.Text))
+            JB1042.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1042.Text))
         End If
         JB1043.Text = StrConv(JB1043.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1043.Text) Then
@@ -213,7 +213,7 @@ Partial Public Class JB523画
                 objControl = JB1043
             End If
         Else
-            JB1043.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1043.Text))
+            JB1043.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1043.Text))
         End If
         JB1045.Text = StrConv(JB1045.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1045.Text) Then
@@ -223,7 +223,7 @@ Partial Public Class JB523画
                 objControl = JB1045
             End If
         Else
-            JB1045.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1045.Text))
+            JB1045.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1045.Text))
         End If
         JB1046.Text = StrConv(JB1046.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1046.Text) Then
@@ -233,7 +233,7 @@ Partial Public Class JB523画
                 objControl = JB1046
             End If
         Else
-            JB1046.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1046.Text))
+            JB1046.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1046.Text))
         End If
         JB1049.Text = StrConv(JB1049.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1049.Text) Then
@@ -243,7 +243,7 @@ Partial Public Class JB523画
                 objControl = JB1049
             End If
         Else
-            JB1049.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1049.Text))
+            JB1049.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1049.Text))
         End If
         ' Fifth row: JB1052, JB1053, JB1055 and JB1056 feed row total JB1051, while JB1059 feeds
         ' only JB1289.
@@ -255,7 +255,7 @@ Partial Public Class JB523画
                 objControl = JB1052
             End If
         Else
-            JB1052.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1052.Text))
+            JB1052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1052.Text))
         End If
         JB1053.Text = StrConv(JB1053.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1053.Text) Then
@@ -265,7 +265,7 @@ Partial Public Class JB523画
                 objControl = JB1053
             End If
         Else
-            JB1053.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1053.Text))
+            JB1053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1053.Text))
         End If
         JB1055.Text = StrConv(JB1055.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1055.Text) Then
@@ -275,7 +275,7 @@ Partial Public Class JB523画
                 objControl = JB1055
             End If
         Else
-            JB1055.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1055.Text))
+            JB1055.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1055.Text))
         End If
         JB1056.Text = StrConv(JB1056.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1056.Text) Then
@@ -285,7 +285,7 @@ Partial Public Class JB523画
                 objControl = JB1056
             End If
         Else
-            JB1056.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1056.Text))
+            JB1056.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1056.Text))
         End If
         JB1059.Text = StrConv(JB1059.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1059.Text) Then
@@ -295,7 +295,7 @@ Partial Public Class JB523画
                 objControl = JB1059
             End If
         Else
-            JB1059.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1059.Text))
+            JB1059.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1059.Text))
         End If
         ' Sixth row: JB1062, JB1063, JB1065 and JB1066 feed row total JB1061, while JB1069 feeds
         ' only JB1289.
@@ -307,7 +307,7 @@ Partial Public Class JB523画
                 objControl = JB1062
             End If
         Else
-            JB1062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1062.Text))
+            JB1062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1062.Text))
         End If
         JB1063.Text = StrConv(JB1063.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1063.Text) Then
@@ -317,7 +317,7 @@ Partial Public Class JB523画
                 objControl = JB1063
             End If
         Else
-            JB1063.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1063.Text))
+            JB1063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1063.Text))
         End If
         JB1065.Text = StrConv(JB1065.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1065.Text) Then
@@ -327,7 +327,7 @@ Partial Public Class JB523画
                 objControl = JB1065
             End If
         Else
-            JB1065.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1065.Text))
+            JB1065.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1065.Text))
         End If
         JB1066.Text = StrConv(JB1066.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1066.Text) Then
@@ -337,7 +337,7 @@ Partial Public Class JB523画
                 objControl = JB1066
             End If
         Else
-            JB1066.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1066.Text))
+            JB1066.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1066.Text))
         End If
         JB1069.Text = StrConv(JB1069.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1069.Text) Then
@@ -347,7 +347,7 @@ Partial Public Class JB523画
                 objControl = JB1069
             End If
         Else
-            JB1069.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1069.Text))
+            JB1069.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1069.Text))
         End If
         ' Seventh row: JB1072, JB1073, JB1075 and JB1076 feed row total JB1071, while JB1079 feeds
         ' only JB1289.
@@ -359,7 +359,7 @@ Partial Public Class JB523画
                 objControl = JB1072
             End If
         Else
-            JB1072.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1072.Text))
+            JB1072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1072.Text))
         End If
         JB1073.Text = StrConv(JB1073.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1073.Text) Then
@@ -369,7 +369,7 @@ Partial Public Class JB523画
                 objControl = JB1073
             End If
         Else
-            JB1073.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1073.Text))
+            JB1073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1073.Text))
         End If
         JB1075.Text = StrConv(JB1075.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1075.Text) Then
@@ -379,7 +379,7 @@ Partial Public Class JB523画
                 objControl = JB1075
             End If
         Else
-            JB1075.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1075.Text))
+            JB1075.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1075.Text))
         End If
         JB1076.Text = StrConv(JB1076.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1076.Text) Then
@@ -389,7 +389,7 @@ Partial Public Class JB523画
                 objControl = JB1076
             End If
         Else
-            JB1076.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1076.Text))
+            JB1076.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1076.Text))
         End If
         JB1079.Text = StrConv(JB1079.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1079.Text) Then
@@ -399,7 +399,7 @@ Partial Public Class JB523画
                 objControl = JB1079
             End If
         Else
-            JB1079.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1079.Text))
+            JB1079.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1079.Text))
         End If
         ' Eighth row: JB1082, JB1083, JB1085 and JB1086 feed row total JB1081, while JB1089 feeds
         ' only JB1289.
@@ -411,7 +411,7 @@ Partial Public Class JB523画
                 objControl = JB1082
             End If
         Else
-            JB1082.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1082.Text))
+            JB1082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1082.Text))
         End If
         JB1083.Text = StrConv(JB1083.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1083.Text) Then
@@ -421,7 +421,7 @@ Partial Public Class JB523画
                 objControl = JB1083
             End If
         Else
-            JB1083.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1083.Text))
+            JB1083.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1083.Text))
         End If
         JB1085.Text = StrConv(JB1085.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1085.Text) Then
@@ -431,7 +431,7 @@ Partial Public Class JB523画
                 objControl = JB1085
             End If
         Else
-            JB1085.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1085.Text))
+            JB1085.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1085.Text))
         End If
         JB1086.Text = StrConv(JB1086.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1086.Text) Then
@@ -441,7 +441,7 @@ Partial Public Class JB523画
                 objControl = JB1086
             End If
         Else
-            JB1086.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1086.Text))
+            JB1086.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1086.Text))
         End If
         JB1089.Text = StrConv(JB1089.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1089.Text) Then
@@ -451,7 +451,7 @@ Partial Public Class JB523画
                 objControl = JB1089
             End If
         Else
-            JB1089.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1089.Text))
+            JB1089.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1089.Text))
         End If
         ' Ninth row: JB1092, JB1093, JB1095 and JB1096 feed row total JB1091, while JB1099 feeds
         ' only JB1289.
@@ -463,7 +463,7 @@ Partial Public Class JB523画
                 objControl = JB1092
             End If
         Else
-            JB1092.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1092.Text))
+            JB1092.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1092.Text))
         End If
         JB1093.Text = StrConv(JB1093.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1093.Text) Then
@@ -473,7 +473,7 @@ Partial Public Class JB523画
                 objControl = JB1093
             End If
         Else
-            JB1093.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1093.Text))
+            JB1093.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1093.Text))
         End If
         JB1095.Text = StrConv(JB1095.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1095.Text) Then
@@ -483,7 +483,7 @@ Partial Public Class JB523画
                 objControl = JB1095
             End If
         Else
-            JB1095.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1095.Text))
+            JB1095.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1095.Text))
         End If
         JB1096.Text = StrConv(JB1096.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1096.Text) Then
@@ -493,7 +493,7 @@ Partial Public Class JB523画
                 objControl = JB1096
             End If
         Else
-            JB1096.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1096.Text))
+            JB1096.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1096.Text))
         End If
         JB1099.Text = StrConv(JB1099.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1099.Text) Then
@@ -503,7 +503,7 @@ Partial Public Class JB523画
                 objControl = JB1099
             End If
         Else
-            JB1099.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1099.Text))
+            JB1099.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1099.Text))
         End If
         ' Tenth row: JB1102, JB1103, JB1105 and JB1106 feed row total JB1101, while JB1109 feeds
         ' only JB1289.
@@ -515,7 +515,7 @@ Partial Public Class JB523画
                 objControl = JB1102
             End If
         Else
-            JB1102.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1102.Text))
+            JB1102.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1102.Text))
         End If
         JB1103.Text = StrConv(JB1103.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1103.Text) Then
@@ -525,7 +525,7 @@ Partial Public Class JB523画
                 objControl = JB1103
             End If
         Else
-            JB1103.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1103.Text))
+            JB1103.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1103.Text))
         End If
         JB1105.Text = StrConv(JB1105.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1105.Text) Then
@@ -535,7 +535,7 @@ Partial Public Class JB523画
                 objControl = JB1105
             End If
         Else
-            JB1105.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1105.Text))
+            JB1105.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1105.Text))
         End If
         JB1106.Text = StrConv(JB1106.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1106.Text) Then
@@ -545,7 +545,7 @@ Partial Public Class JB523画
                 objControl = JB1106
             End If
         Else
-            JB1106.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1106.Text))
+            JB1106.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1106.Text))
         End If
         JB1109.Text = StrConv(JB1109.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1109.Text) Then
@@ -555,7 +555,7 @@ Partial Public Class JB523画
                 objControl = JB1109
             End If
         Else
-            JB1109.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1109.Text))
+            JB1109.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1109.Text))
         End If
         ' Eleventh row: JB1112, JB1113, JB1115 and JB1116 feed row total JB1111, while JB1119
         ' feeds only JB1289.
@@ -567,7 +567,7 @@ Partial Public Class JB523画
                 objControl = JB1112
             End If
         Else
-            JB1112.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1112.Text))
+            JB1112.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1112.Text))
         End If
         JB1113.Text = StrConv(JB1113.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1113.Text) Then
@@ -577,7 +577,7 @@ Partial Public Class JB523画
                 objControl = JB1113
             End If
         Else
-            JB1113.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1113.Text))
+            JB1113.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1113.Text))
         End If
         JB1115.Text = StrConv(JB1115.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1115.Text) Then
@@ -587,7 +587,7 @@ Partial Public Class JB523画
                 objControl = JB1115
             End If
         Else
-            JB1115.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1115.Text))
+            JB1115.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1115.Text))
         End If
         JB1116.Text = StrConv(JB1116.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1116.Text) Then
@@ -597,7 +597,7 @@ Partial Public Class JB523画
                 objControl = JB1116
             End If
         Else
-            JB1116.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1116.Text))
+            JB1116.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1116.Text))
         End If
         JB1119.Text = StrConv(JB1119.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1119.Text) Then
@@ -607,7 +607,7 @@ Partial Public Class JB523画
                 objControl = JB1119
             End If
         Else
-            JB1119.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1119.Text))
+            JB1119.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1119.Text))
         End If
         ' Twelfth row: JB1122, JB1123, JB1125 and JB1126 feed row total JB1121, while JB1129 feeds
         ' only JB1289.
@@ -619,7 +619,7 @@ Partial Public Class JB523画
                 objControl = JB1122
             End If
         Else
-            JB1122.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1122.Text))
+            JB1122.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1122.Text))
         End If
         JB1123.Text = StrConv(JB1123.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1123.Text) Then
@@ -629,7 +629,7 @@ Partial Public Class JB523画
                 objControl = JB1123
             End If
         Else
-            JB1123.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1123.Text))
+            JB1123.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1123.Text))
         End If
         JB1125.Text = StrConv(JB1125.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1125.Text) Then
@@ -639,7 +639,7 @@ Partial Public Class JB523画
                 objControl = JB1125
             End If
         Else
-            JB1125.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1125.Text))
+            JB1125.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1125.Text))
         End If
         JB1126.Text = StrConv(JB1126.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1126.Text) Then
@@ -649,7 +649,7 @@ Partial Public Class JB523画
                 objControl = JB1126
             End If
         Else
-            JB1126.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1126.Text))
+            JB1126.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1126.Text))
         End If
         JB1129.Text = StrConv(JB1129.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1129.Text) Then
@@ -659,7 +659,7 @@ Partial Public Class JB523画
                 objControl = JB1129
             End If
         Else
-            JB1129.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1129.Text))
+            JB1129.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1129.Text))
         End If
         ' Thirteenth row: JB1132, JB1133, JB1135 and JB1136 feed row total JB1131, while JB1139
         ' feeds only JB1289.
@@ -671,7 +671,7 @@ Partial Public Class JB523画
                 objControl = JB1132
             End If
         Else
-            JB1132.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1132.Text))
+            JB1132.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1132.Text))
         End If
         JB1133.Text = StrConv(JB1133.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1133.Text) Then
@@ -681,7 +681,7 @@ Partial Public Class JB523画
                 objControl = JB1133
             End If
         Else
-            JB1133.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1133.Text))
+            JB1133.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1133.Text))
         End If
         JB1135.Text = StrConv(JB1135.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1135.Text) Then
@@ -691,7 +691,7 @@ Partial Public Class JB523画
                 objControl = JB1135
             End If
         Else
-            JB1135.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1135.Text))
+            JB1135.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1135.Text))
         End If
         JB1136.Text = StrConv(JB1136.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1136.Text) Then
@@ -701,7 +701,7 @@ Partial Public Class JB523画
                 objControl = JB1136
             End If
         Else
-            JB1136.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1136.Text))
+            JB1136.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1136.Text))
         End If
         JB1139.Text = StrConv(JB1139.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1139.Text) Then
@@ -711,7 +711,7 @@ Partial Public Class JB523画
                 objControl = JB1139
             End If
         Else
-            JB1139.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1139.Text))
+            JB1139.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1139.Text))
         End If
         ' Fourteenth row: JB1142, JB1143, JB1145 and JB1146 feed row total JB1141, while JB1149
         ' feeds only JB1289.
@@ -723,7 +723,7 @@ Partial Public Class JB523画
                 objControl = JB1142
             End If
         Else
-            JB1142.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1142.Text))
+            JB1142.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1142.Text))
         End If
         JB1143.Text = StrConv(JB1143.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1143.Text) Then
@@ -733,7 +733,7 @@ Partial Public Class JB523画
                 objControl = JB1143
             End If
         Else
-            JB1143.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1143.Text))
+            JB1143.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1143.Text))
         End If
         JB1145.Text = StrConv(JB1145.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1145.Text) Then
@@ -743,7 +743,7 @@ Partial Public Class JB523画
                 objControl = JB1145
             End If
         Else
-            JB1145.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1145.Text))
+            JB1145.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1145.Text))
         End If
         JB1146.Text = StrConv(JB1146.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1146.Text) Then
@@ -753,7 +753,7 @@ Partial Public Class JB523画
                 objControl = JB1146
             End If
         Else
-            JB1146.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1146.Text))
+            JB1146.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1146.Text))
         End If
         JB1149.Text = StrConv(JB1149.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1149.Text) Then
@@ -763,7 +763,7 @@ Partial Public Class JB523画
                 objControl = JB1149
             End If
         Else
-            JB1149.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1149.Text))
+            JB1149.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1149.Text))
         End If
         ' Fifteenth row: JB1152, JB1153, JB1155 and JB1156 feed row total JB1151, while JB1159
         ' feeds only JB1289.
@@ -775,7 +775,7 @@ Partial Public Class JB523画
                 objControl = JB1152
             End If
         Else
-            JB1152.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1152.Text))
+            JB1152.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1152.Text))
         End If
         JB1153.Text = StrConv(JB1153.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1153.Text) Then
@@ -785,7 +785,7 @@ Partial Public Class JB523画
                 objControl = JB1153
             End If
         Else
-            JB1153.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1153.Text))
+            JB1153.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1153.Text))
         End If
         JB1155.Text = StrConv(JB1155.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1155.Text) Then
@@ -795,7 +795,7 @@ Partial Public Class JB523画
                 objControl = JB1155
             End If
         Else
-            JB1155.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1155.Text))
+            JB1155.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1155.Text))
         End If
         JB1156.Text = StrConv(JB1156.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1156.Text) Then
@@ -805,7 +805,7 @@ Partial Public Class JB523画
                 objControl = JB1156
             End If
         Else
-            JB1156.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1156.Text))
+            JB1156.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1156.Text))
         End If
         JB1159.Text = StrConv(JB1159.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1159.Text) Then
@@ -815,7 +815,7 @@ Partial Public Class JB523画
                 objControl = JB1159
             End If
         Else
-            JB1159.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1159.Text))
+            JB1159.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1159.Text))
         End If
         ' Sixteenth row: JB1162, JB1163, JB1165 and JB1166 feed row total JB1161, while JB1169
         ' feeds only JB1289.
@@ -827,7 +827,7 @@ Partial Public Class JB523画
                 objControl = JB1162
             End If
         Else
-            JB1162.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1162.Text))
+            JB1162.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1162.Text))
         End If
         JB1163.Text = StrConv(JB1163.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1163.Text) Then
@@ -837,7 +837,7 @@ Partial Public Class JB523画
                 objControl = JB1163
             End If
         Else
-            JB1163.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1163.Text))
+            JB1163.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1163.Text))
         End If
         JB1165.Text = StrConv(JB1165.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1165.Text) Then
@@ -847,7 +847,7 @@ Partial Public Class JB523画
                 objControl = JB1165
             End If
         Else
-            JB1165.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1165.Text))
+            JB1165.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1165.Text))
         End If
         JB1166.Text = StrConv(JB1166.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1166.Text) Then
@@ -857,7 +857,7 @@ Partial Public Class JB523画
                 objControl = JB1166
             End If
         Else
-            JB1166.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1166.Text))
+            JB1166.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1166.Text))
         End If
         JB1169.Text = StrConv(JB1169.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1169.Text) Then
@@ -867,7 +867,7 @@ Partial Public Class JB523画
                 objControl = JB1169
             End If
         Else
-            JB1169.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1169.Text))
+            JB1169.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1169.Text))
         End If
         ' Seventeenth and last row: JB1172, JB1173, JB1175 and JB1176 feed row total JB1171, while
         ' JB1179 feeds only JB1289. This is the last field checked, so it gets focus only when it
@@ -880,7 +880,7 @@ Partial Public Class JB523画
                 objControl = JB1172
             End If
         Else
-            JB1172.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1172.Text))
+            JB1172.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1172.Text))
         End If
         JB1173.Text = StrConv(JB1173.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1173.Text) Then
@@ -890,7 +890,7 @@ Partial Public Class JB523画
                 objControl = JB1173
             End If
         Else
-            JB1173.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1173.Text))
+            JB1173.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1173.Text))
         End If
         JB1175.Text = StrConv(JB1175.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1175.Text) Then
@@ -900,7 +900,7 @@ Partial Public Class JB523画
                 objControl = JB1175
             End If
         Else
-            JB1175.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1175.Text))
+            JB1175.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1175.Text))
         End If
         JB1176.Text = StrConv(JB1176.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1176.Text) Then
@@ -910,7 +910,7 @@ Partial Public Class JB523画
                 objControl = JB1176
             End If
         Else
-            JB1176.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1176.Text))
+            JB1176.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1176.Text))
         End If
         JB1179.Text = StrConv(JB1179.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB1179.Text) Then
@@ -920,7 +920,7 @@ Partial Public Class JB523画
                 objControl = JB1179
             End If
         Else
-            JB1179.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1179.Text))
+            JB1179.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1179.Text))
         End If
         ' The totals parse the Text that the checks above have just rewritten, so they must stay
         ' after every field's check. By this point each field holds either "0" or a grouped whole

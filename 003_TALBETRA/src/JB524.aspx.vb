@@ -48,7 +48,7 @@ Partial Public Class JB524画
             ' keeps its sign, so "-1500" becomes "-1,500". The number of # placeholders does not
             ' cap the digits; larger values print in full. Running the check again on text already
             ' in this form leaves it unchanged, because "1,235" parses back to 1235.
-            JB1012.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1012.text))
+            JB1012.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1012.text))
         End If
 
         ' Same steps as the field above. Each remaining input repeats them unchanged, and only the
@@ -61,7 +61,7 @@ Partial Public Class JB524画
                 objFoucs = JB1013
             End If
         Else
-            JB1013.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1013.text))
+            JB1013.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1013.text))
         End If
 
         ' This method reads no column 4 field in any row; after column 3 it goes straight to
@@ -74,7 +74,7 @@ Partial Public Class JB524画
                 objFoucs = JB1015
             End If
         Else
-            JB1015.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1015.text))
+            JB1015.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1015.text))
         End If
 
         JB1016.text = StrConv(JB1016.text, VbStrConv.Narrow, 0)
@@ -85,7 +85,7 @@ Partial Public Class JB524画
                 objFoucs = JB1016
             End If
         Else
-            JB1016.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1016.text))
+            JB1016.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1016.text))
         End If
 
         JB1017.text = StrConv(JB1017.text, VbStrConv.Narrow, 0)
@@ -96,7 +96,7 @@ Partial Public Class JB524画
                 objFoucs = JB1017
             End If
         Else
-            JB1017.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1017.text))
+            JB1017.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1017.text))
         End If
 
         JB1018.text = StrConv(JB1018.text, VbStrConv.Narrow, 0)
@@ -107,7 +107,7 @@ Partial Public Class JB524画
                 objFoucs = JB1018
             End If
         Else
-            JB1018.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1018.text))
+            JB1018.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1018.text))
         End If
 
         ' Column 9 is checked and formatted like the other inputs. However, the row total in
@@ -120,7 +120,7 @@ Partial Public Class JB524画
                 objFoucs = JB1019
             End If
         Else
-            JB1019.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1019.text))
+            JB1019.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1019.text))
         End If
 
         ' Row 02 starts here. Every row repeats the same seven inputs in the same column order as
@@ -133,7 +133,7 @@ Partial Public Class JB524画
                 objFoucs = JB1022
             End If
         Else
-            JB1022.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1022.text))
+            JB1022.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1022.text))
         End If
 
         JB1023.text = StrConv(JB1023.text, VbStrConv.Narrow, 0)
@@ -144,7 +144,7 @@ Partial Public Class JB524画
                 objFoucs = JB1023
             End If
         Else
-            JB1023.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1023.text))
+            JB1023.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1023.text))
         End If
 
         JB1025.text = StrConv(JB1025.text, VbStrConv.Narrow, 0)
@@ -155,7 +155,7 @@ Partial Public Class JB524画
                 objFoucs = JB1025
             End If
         Else
-            JB1025.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1025.text))
+            JB1025.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1025.text))
         End If
 
         JB1026.text = StrConv(JB1026.text, VbStrConv.Narrow, 0)
@@ -166,7 +166,7 @@ Partial Public Class JB524画
                 objFoucs = JB1026
             End If
         Else
-            JB1026.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1026.text))
+            JB1026.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1026.text))
         End If
 
         JB1027.text = StrConv(JB1027.text, VbStrConv.Narrow, 0)
@@ -177,7 +177,7 @@ Partial Public Class JB524画
                 objFoucs = JB1027
             End If
         Else
-            JB1027.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1027.text))
+            JB1027.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1027.text))
         End If
 
         JB1028.text = StrConv(JB1028.text, VbStrConv.Narrow, 0)
@@ -188,7 +188,7 @@ Partial Public Class JB524画
                 objFoucs = JB1028
             End If
         Else
-            JB1028.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1028.text))
+            JB1028.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1028.text))
         End If
 
         JB1029.text = StrConv(JB1029.text, VbStrConv.Narrow, 0)
@@ -199,7 +199,7 @@ Partial Public Class JB524画
                 objFoucs = JB1029
             End If
         Else
-            JB1029.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1029.text))
+            JB1029.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1029.text))
         End If
 
         JB1032.text = StrConv(JB1032.text, VbStrConv.Narrow, 0)
@@ -210,7 +210,7 @@ Partial Public Class JB524画
                 objFoucs = JB1032
             End If
         Else
-            JB1032.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1032.text))
+            JB1032.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1032.text))
         End If
 
         JB1033.text = StrConv(JB1033.text, VbStrConv.Narrow, 0)
@@ -221,7 +221,7 @@ Partial Public Class JB524画
                 objFoucs = JB1033
             End If
         Else
-            JB1033.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1033.text))
+            JB1033.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1033.text))
         End If
 
         JB1035.text = StrConv(JB1035.text, VbStrConv.Narrow, 0)
@@ -232,7 +232,7 @@ Partial Public Class JB524画
                 objFoucs = JB1035
             End If
         Else
-            JB1035.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1035.text))
+            JB1035.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1035.text))
         End If
 
         JB1036.text = StrConv(JB1036.text, VbStrConv.Narrow, 0)
@@ -243,7 +243,7 @@ Partial Public Class JB524画
                 objFoucs = JB1036
             End If
         Else
-            JB1036.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1036.text))
+            JB1036.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1036.text))
         End If
 
         JB1037.text = StrConv(JB1037.text, VbStrConv.Narrow, 0)
@@ -254,7 +254,7 @@ Partial Public Class JB524画
                 objFoucs = JB1037
             End If
         Else
-            JB1037.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1037.text))
+            JB1037.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1037.text))
         End If
 
         JB1038.text = StrConv(JB1038.text, VbStrConv.Narrow, 0)
@@ -265,7 +265,7 @@ Partial Public Class JB524画
                 objFoucs = JB1038
             End If
         Else
-            JB1038.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1038.text))
+            JB1038.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1038.text))
         End If
 
         JB1039.text = StrConv(JB1039.text, VbStrConv.Narrow, 0)
@@ -276,7 +276,7 @@ Partial Public Class JB524画
                 objFoucs = JB1039
             End If
         Else
-            JB1039.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1039.text))
+            JB1039.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1039.text))
         End If
 
         JB1042.text = StrConv(JB1042.text, VbStrConv.Narrow, 0)
@@ -287,7 +287,7 @@ Partial Public Class JB524画
                 objFoucs = JB1042
             End If
         Else
-            JB1042.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1042.text))
+            JB1042.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1042.text))
         End If
 
         JB1043.text = StrConv(JB1043.text, VbStrConv.Narrow, 0)
@@ -298,7 +298,7 @@ Partial Public Class JB524画
                 objFoucs = JB1043
             End If
         Else
-            JB1043.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1043.text))
+            JB1043.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1043.text))
         End If
 
         JB1045.text = StrConv(JB1045.text, VbStrConv.Narrow, 0)
@@ -309,7 +309,7 @@ Partial Public Class JB524画
                 objFoucs = JB1045
             End If
         Else
-            JB1045.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1045.text))
+            JB1045.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1045.text))
         End If
 
         JB1046.text = StrConv(JB1046.text, VbStrConv.Narrow, 0)
@@ -320,7 +320,7 @@ Partial Public Class JB524画
                 objFoucs = JB1046
             End If
         Else
-            JB1046.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1046.text))
+            JB1046.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1046.text))
         End If
 
         JB1047.text = StrConv(JB1047.text, VbStrConv.Narrow, 0)
@@ -331,7 +331,7 @@ Partial Public Class JB524画
                 objFoucs = JB1047
             End If
         Else
-            JB1047.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1047.text))
+            JB1047.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1047.text))
         End If
 
         JB1048.text = StrConv(JB1048.text, VbStrConv.Narrow, 0)
@@ -342,7 +342,7 @@ Partial Public Class JB524画
                 objFoucs = JB1048
             End If
         Else
-            JB1048.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1048.text))
+            JB1048.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1048.text))
         End If
 
         JB1049.text = StrConv(JB1049.text, VbStrConv.Narrow, 0)
@@ -353,7 +353,7 @@ Partial Public Class JB524画
                 objFoucs = JB1049
             End If
         Else
-            JB1049.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1049.text))
+            JB1049.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1049.text))
         End If
 
         JB1052.text = StrConv(JB1052.text, VbStrConv.Narrow, 0)
@@ -364,7 +364,7 @@ Partial Public Class JB524画
                 objFoucs = JB1052
             End If
         Else
-            JB1052.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1052.text))
+            JB1052.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1052.text))
         End If
 
         JB1053.text = StrConv(JB1053.text, VbStrConv.Narrow, 0)
@@ -375,7 +375,7 @@ Partial Public Class JB524画
                 objFoucs = JB1053
             End If
         Else
-            JB1053.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1053.text))
+            JB1053.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1053.text))
         End If
 
         JB1055.text = StrConv(JB1055.text, VbStrConv.Narrow, 0)
@@ -386,7 +386,7 @@ Partial Public Class JB524画
                 objFoucs = JB1055
             End If
         Else
-            JB1055.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1055.text))
+            JB1055.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1055.text))
         End If
 
         JB1056.text = StrConv(JB1056.text, VbStrConv.Narrow, 0)
@@ -397,7 +397,7 @@ Partial Public Class JB524画
                 objFoucs = JB1056
             End If
         Else
-            JB1056.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1056.text))
+            JB1056.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1056.text))
         End If
 
         JB1057.text = StrConv(JB1057.text, VbStrConv.Narrow, 0)
@@ -408,7 +408,7 @@ Partial Public Class JB524画
                 objFoucs = JB1057
             End If
         Else
-            JB1057.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1057.text))
+            JB1057.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1057.text))
         End If
 
         JB1058.text = StrConv(JB1058.text, VbStrConv.Narrow, 0)
@@ -419,7 +419,7 @@ Partial Public Class JB524画
                 objFoucs = JB1058
             End If
         Else
-            JB1058.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1058.text))
+            JB1058.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1058.text))
         End If
 
         JB1059.text = StrConv(JB1059.text, VbStrConv.Narrow, 0)
@@ -430,7 +430,7 @@ Partial Public Class JB524画
                 objFoucs = JB1059
             End If
         Else
-            JB1059.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1059.text))
+            JB1059.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1059.text))
         End If
 
         JB1062.text = StrConv(JB1062.text, VbStrConv.Narrow, 0)
@@ -441,7 +441,7 @@ Partial Public Class JB524画
                 objFoucs = JB1062
             End If
         Else
-            JB1062.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1062.text))
+            JB1062.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1062.text))
         End If
 
         JB1063.text = StrConv(JB1063.text, VbStrConv.Narrow, 0)
@@ -452,7 +452,7 @@ Partial Public Class JB524画
                 objFoucs = JB1063
             End If
         Else
-            JB1063.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1063.text))
+            JB1063.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1063.text))
         End If
 
         JB1065.text = StrConv(JB1065.text, VbStrConv.Narrow, 0)
@@ -463,7 +463,7 @@ Partial Public Class JB524画
                 objFoucs = JB1065
             End If
         Else
-            JB1065.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1065.text))
+            JB1065.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1065.text))
         End If
 
         JB1066.text = StrConv(JB1066.text, VbStrConv.Narrow, 0)
@@ -474,7 +474,7 @@ Partial Public Class JB524画
                 objFoucs = JB1066
             End If
         Else
-            JB1066.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1066.text))
+            JB1066.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1066.text))
         End If
 
         JB1067.text = StrConv(JB1067.text, VbStrConv.Narrow, 0)
@@ -485,7 +485,7 @@ Partial Public Class JB524画
                 objFoucs = JB1067
             End If
         Else
-            JB1067.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1067.text))
+            JB1067.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1067.text))
         End If
 
         JB1068.text = StrConv(JB1068.text, VbStrConv.Narrow, 0)
@@ -496,7 +496,7 @@ Partial Public Class JB524画
                 objFoucs = JB1068
             End If
         Else
-            JB1068.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1068.text))
+            JB1068.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1068.text))
         End If
 
         JB1069.text = StrConv(JB1069.text, VbStrConv.Narrow, 0)
@@ -507,7 +507,7 @@ Partial Public Class JB524画
                 objFoucs = JB1069
             End If
         Else
-            JB1069.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1069.text))
+            JB1069.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1069.text))
         End If
 
         JB1072.text = StrConv(JB1072.text, VbStrConv.Narrow, 0)
@@ -518,7 +518,7 @@ Partial Public Class JB524画
                 objFoucs = JB1072
             End If
         Else
-            JB1072.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1072.text))
+            JB1072.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1072.text))
         End If
 
         JB1073.text = StrConv(JB1073.text, VbStrConv.Narrow, 0)
@@ -529,7 +529,7 @@ Partial Public Class JB524画
                 objFoucs = JB1073
             End If
         Else
-            JB1073.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1073.text))
+            JB1073.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1073.text))
         End If
 
         JB1075.text = StrConv(JB1075.text, VbStrConv.Narrow, 0)
@@ -540,7 +540,7 @@ Partial Public Class JB524画
                 objFoucs = JB1075
             End If
         Else
-            JB1075.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1075.text))
+            JB1075.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1075.text))
         End If
 
         JB1076.text = StrConv(JB1076.text, VbStrConv.Narrow, 0)
@@ -551,7 +551,7 @@ Partial Public Class JB524画
                 objFoucs = JB1076
             End If
         Else
-            JB1076.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1076.text))
+            JB1076.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1076.text))
         End If
 
         JB1077.text = StrConv(JB1077.text, VbStrConv.Narrow, 0)
@@ -562,7 +562,7 @@ Partial Public Class JB524画
                 objFoucs = JB1077
             End If
         Else
-            JB1077.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1077.text))
+            JB1077.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1077.text))
         End If
 
         JB1078.text = StrConv(JB1078.text, VbStrConv.Narrow, 0)
@@ -573,7 +573,7 @@ Partial Public Class JB524画
                 objFoucs = JB1078
             End If
         Else
-            JB1078.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1078.text))
+            JB1078.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1078.text))
         End If
 
         JB1079.text = StrConv(JB1079.text, VbStrConv.Narrow, 0)
@@ -584,7 +584,7 @@ Partial Public Class JB524画
                 objFoucs = JB1079
             End If
         Else
-            JB1079.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1079.text))
+            JB1079.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1079.text))
         End If
 
         JB1082.text = StrConv(JB1082.text, VbStrConv.Narrow, 0)
@@ -595,7 +595,7 @@ Partial Public Class JB524画
                 objFoucs = JB1082
             End If
         Else
-            JB1082.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1082.text))
+            JB1082.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1082.text))
         End If
 
         JB1083.text = StrConv(JB1083.text, VbStrConv.Narrow, 0)
@@ -606,7 +606,7 @@ Partial Public Class JB524画
                 objFoucs = JB1083
             End If
         Else
-            JB1083.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1083.text))
+            JB1083.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1083.text))
         End If
 
         JB1085.text = StrConv(JB1085.text, VbStrConv.Narrow, 0)
@@ -617,7 +617,7 @@ Partial Public Class JB524画
                 objFoucs = JB1085
             End If
         Else
-            JB1085.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1085.text))
+            JB1085.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1085.text))
         End If
 
         JB1086.text = StrConv(JB1086.text, VbStrConv.Narrow, 0)
@@ -628,7 +628,7 @@ Partial Public Class JB524画
                 objFoucs = JB1086
             End If
         Else
-            JB1086.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1086.text))
+            JB1086.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1086.text))
         End If
 
         JB1087.text = StrConv(JB1087.text, VbStrConv.Narrow, 0)
@@ -639,7 +639,7 @@ Partial Public Class JB524画
                 objFoucs = JB1087
             End If
         Else
-            JB1087.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1087.text))
+            JB1087.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1087.text))
         End If
 
         JB1088.text = StrConv(JB1088.text, VbStrConv.Narrow, 0)
@@ -650,7 +650,7 @@ Partial Public Class JB524画
                 objFoucs = JB1088
             End If
         Else
-            JB1088.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1088.text))
+            JB1088.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1088.text))
         End If
 
         JB1089.text = StrConv(JB1089.text, VbStrConv.Narrow, 0)
@@ -661,7 +661,7 @@ Partial Public Class JB524画
                 objFoucs = JB1089
             End If
         Else
-            JB1089.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1089.text))
+            JB1089.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1089.text))
         End If
 
         JB1092.text = StrConv(JB1092.text, VbStrConv.Narrow, 0)
@@ -672,7 +672,7 @@ Partial Public Class JB524画
                 objFoucs = JB1092
             End If
         Else
-            JB1092.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1092.text))
+            JB1092.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1092.text))
         End If
 
         JB1093.text = StrConv(JB1093.text, VbStrConv.Narrow, 0)
@@ -683,7 +683,7 @@ Partial Public Class JB524画
                 objFoucs = JB1093
             End If
         Else
-            JB1093.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1093.text))
+            JB1093.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1093.text))
         End If
 
         JB1095.text = StrConv(JB1095.text, VbStrConv.Narrow, 0)
@@ -694,7 +694,7 @@ Partial Public Class JB524画
                 objFoucs = JB1095
             End If
         Else
-            JB1095.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1095.text))
+            JB1095.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1095.text))
         End If
 
         JB1096.text = StrConv(JB1096.text, VbStrConv.Narrow, 0)
@@ -705,7 +705,7 @@ Partial Public Class JB524画
                 objFoucs = JB1096
             End If
         Else
-            JB1096.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1096.text))
+            JB1096.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1096.text))
         End If
 
         JB1097.text = StrConv(JB1097.text, VbStrConv.Narrow, 0)
@@ -716,7 +716,7 @@ Partial Public Class JB524画
                 objFoucs = JB1097
             End If
         Else
-            JB1097.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1097.text))
+            JB1097.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1097.text))
         End If
 
         JB1098.text = StrConv(JB1098.text, VbStrConv.Narrow, 0)
@@ -727,7 +727,7 @@ Partial Public Class JB524画
                 objFoucs = JB1098
             End If
         Else
-            JB1098.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1098.text))
+            JB1098.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1098.text))
         End If
 
         JB1099.text = StrConv(JB1099.text, VbStrConv.Narrow, 0)
@@ -738,7 +738,7 @@ Partial Public Class JB524画
                 objFoucs = JB1099
             End If
         Else
-            JB1099.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1099.text))
+            JB1099.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1099.text))
         End If
 
         JB1102.text = StrConv(JB1102.text, VbStrConv.Narrow, 0)
@@ -749,7 +749,7 @@ Partial Public Class JB524画
                 objFoucs = JB1102
             End If
         Else
-            JB1102.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1102.text))
+            JB1102.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1102.text))
         End If
 
         JB1103.text = StrConv(JB1103.text, VbStrConv.Narrow, 0)
@@ -760,7 +760,7 @@ Partial Public Class JB524画
                 objFoucs = JB1103
             End If
         Else
-            JB1103.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1103.text))
+            JB1103.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1103.text))
         End If
 
         JB1105.text = StrConv(JB1105.text, VbStrConv.Narrow, 0)
@@ -771,7 +771,7 @@ Partial Public Class JB524画
                 objFoucs = JB1105
             End If
         Else
-            JB1105.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1105.text))
+            JB1105.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1105.text))
         End If
 
         JB1106.text = StrConv(JB1106.text, VbStrConv.Narrow, 0)
@@ -782,7 +782,7 @@ Partial Public Class JB524画
                 objFoucs = JB1106
             End If
         Else
-            JB1106.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1106.text))
+            JB1106.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1106.text))
         End If
 
         JB1107.text = StrConv(JB1107.text, VbStrConv.Narrow, 0)
@@ -793,7 +793,7 @@ Partial Public Class JB524画
                 objFoucs = JB1107
             End If
         Else
-            JB1107.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1107.text))
+            JB1107.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1107.text))
         End If
 
         JB1108.text = StrConv(JB1108.text, VbStrConv.Narrow, 0)
@@ -804,7 +804,7 @@ Partial Public Class JB524画
                 objFoucs = JB1108
             End If
         Else
-            JB1108.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1108.text))
+            JB1108.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1108.text))
         End If
 
         JB1109.text = StrConv(JB1109.text, VbStrConv.Narrow, 0)
@@ -815,7 +815,7 @@ Partial Public Class JB524画
                 objFoucs = JB1109
             End If
         Else
-            JB1109.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1109.text))
+            JB1109.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1109.text))
         End If
 
         JB1112.text = StrConv(JB1112.text, VbStrConv.Narrow, 0)
@@ -826,7 +826,7 @@ Partial Public Class JB524画
                 objFoucs = JB1112
             End If
         Else
-            JB1112.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1112.text))
+            JB1112.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1112.text))
         End If
 
         JB1113.text = StrConv(JB1113.text, VbStrConv.Narrow, 0)
@@ -837,7 +837,7 @@ Partial Public Class JB524画
                 objFoucs = JB1113
             End If
         Else
-            JB1113.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1113.text))
+            JB1113.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1113.text))
         End If
 
         JB1115.text = StrConv(JB1115.text, VbStrConv.Narrow, 0)
@@ -848,7 +848,7 @@ Partial Public Class JB524画
                 objFoucs = JB1115
             End If
         Else
-            JB1115.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1115.text))
+            JB1115.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1115.text))
         End If
 
         JB1116.text = StrConv(JB1116.text, VbStrConv.Narrow, 0)
@@ -859,7 +859,7 @@ Partial Public Class JB524画
                 objFoucs = JB1116
             End If
         Else
-            JB1116.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1116.text))
+            JB1116.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1116.text))
         End If
 
         JB1117.text = StrConv(JB1117.text, VbStrConv.Narrow, 0)
@@ -870,7 +870,7 @@ Partial Public Class JB524画
                 objFoucs = JB1117
             End If
         Else
-            JB1117.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1117.text))
+            JB1117.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1117.text))
         End If
 
         JB1118.text = StrConv(JB1118.text, VbStrConv.Narrow, 0)
@@ -881,7 +881,7 @@ Partial Public Class JB524画
                 objFoucs = JB1118
             End If
         Else
-            JB1118.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1118.text))
+            JB1118.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1118.text))
         End If
 
         JB1119.text = StrConv(JB1119.text, VbStrConv.Narrow, 0)
@@ -892,7 +892,7 @@ Partial Public Class JB524画
                 objFoucs = JB1119
             End If
         Else
-            JB1119.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1119.text))
+            JB1119.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1119.text))
         End If
 
         JB1122.text = StrConv(JB1122.text, VbStrConv.Narrow, 0)
@@ -903,7 +903,7 @@ Partial Public Class JB524画
                 objFoucs = JB1122
             End If
         Else
-            JB1122.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1122.text))
+            JB1122.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1122.text))
         End If
 
         JB1123.text = StrConv(JB1123.text, VbStrConv.Narrow, 0)
@@ -914,7 +914,7 @@ Partial Public Class JB524画
                 objFoucs = JB1123
             End If
         Else
-            JB1123.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1123.text))
+            JB1123.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1123.text))
         End If
 
         JB1125.text = StrConv(JB1125.text, VbStrConv.Narrow, 0)
@@ -925,7 +925,7 @@ Partial Public Class JB524画
                 objFoucs = JB1125
             End If
         Else
-            JB1125.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1125.text))
+            JB1125.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1125.text))
         End If
 
         JB1126.text = StrConv(JB1126.text, VbStrConv.Narrow, 0)
@@ -936,7 +936,7 @@ Partial Public Class JB524画
                 objFoucs = JB1126
             End If
         Else
-            JB1126.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1126.text))
+            JB1126.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1126.text))
         End If
 
         JB1127.text = StrConv(JB1127.text, VbStrConv.Narrow, 0)
@@ -947,7 +947,7 @@ Partial Public Class JB524画
                 objFoucs = JB1127
             End If
         Else
-            JB1127.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1127.text))
+            JB1127.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1127.text))
         End If
 
         JB1128.text = StrConv(JB1128.text, VbStrConv.Narrow, 0)
@@ -958,7 +958,7 @@ Partial Public Class JB524画
                 objFoucs = JB1128
             End If
         Else
-            JB1128.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1128.text))
+            JB1128.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1128.text))
         End If
 
         JB1129.text = StrConv(JB1129.text, VbStrConv.Narrow, 0)
@@ -969,7 +969,7 @@ Partial Public Class JB524画
                 objFoucs = JB1129
             End If
         Else
-            JB1129.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1129.text))
+            JB1129.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1129.text))
         End If
 
         JB1132.text = StrConv(JB1132.text, VbStrConv.Narrow, 0)
@@ -980,7 +980,7 @@ Partial Public Class JB524画
                 objFoucs = JB1132
             End If
         Else
-            JB1132.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1132.text))
+            JB1132.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1132.text))
         End If
 
         JB1133.text = StrConv(JB1133.text, VbStrConv.Narrow, 0)
@@ -991,7 +991,7 @@ Partial Public Class JB524画
                 objFoucs = JB1133
             End If
         Else
-            JB1133.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1133.text))
+            JB1133.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1133.text))
         End If
 
         JB1135.text = StrConv(JB1135.text, VbStrConv.Narrow, 0)
@@ -1002,7 +1002,7 @@ Partial Public Class JB524画
                 objFoucs = JB1135
             End If
         Else
-            JB1135.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1135.text))
+            JB1135.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1135.text))
         End If
 
         JB1136.text = StrConv(JB1136.text, VbStrConv.Narrow, 0)
@@ -1013,7 +1013,7 @@ Partial Public Class JB524画
                 objFoucs = JB1136
             End If
         Else
-            JB1136.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1136.text))
+            JB1136.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1136.text))
         End If
 
         JB1137.text = StrConv(JB1137.text, VbStrConv.Narrow, 0)
@@ -1024,7 +1024,7 @@ Partial Public Class JB524画
                 objFoucs = JB1137
             End If
         Else
-            JB1137.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1137.text))
+            JB1137.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1137.text))
         End If
 
         JB1138.text = StrConv(JB1138.text, VbStrConv.Narrow, 0)
@@ -1035,7 +1035,7 @@ Partial Public Class JB524画
                 objFoucs = JB1138
             End If
         Else
-            JB1138.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1138.text))
+            JB1138.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1138.text))
         End If
 
         JB1139.text = StrConv(JB1139.text, VbStrConv.Narrow, 0)
@@ -1046,7 +1046,7 @@ Partial Public Class JB524画
                 objFoucs = JB1139
             End If
         Else
-            JB1139.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1139.text))
+            JB1139.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1139.text))
         End If
 
         JB1142.text = StrConv(JB1142.text, VbStrConv.Narrow, 0)
@@ -1057,7 +1057,7 @@ Partial Public Class JB524画
                 objFoucs = JB1142
             End If
         Else
-            JB1142.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1142.text))
+            JB1142.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1142.text))
         End If
 
         JB1143.text = StrConv(JB1143.text, VbStrConv.Narrow, 0)
@@ -1068,7 +1068,7 @@ Partial Public Class JB524画
                 objFoucs = JB1143
             End If
         Else
-            JB1143.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1143.text))
+            JB1143.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1143.text))
         End If
 
         JB1145.text = StrConv(JB1145.text, VbStrConv.Narrow, 0)
@@ -1079,7 +1079,7 @@ Partial Public Class JB524画
                 objFoucs = JB1145
             End If
         Else
-            JB1145.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1145.text))
+            JB1145.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1145.text))
         End If
 
         JB1146.text = StrConv(JB1146.text, VbStrConv.Narrow, 0)
@@ -1090,7 +1090,7 @@ Partial Public Class JB524画
                 objFoucs = JB1146
             End If
         Else
-            JB1146.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1146.text))
+            JB1146.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1146.text))
         End If
 
         JB1147.text = StrConv(JB1147.text, VbStrConv.Narrow, 0)
@@ -1101,7 +1101,7 @@ Partial Public Class JB524画
                 objFoucs = JB1147
             End If
         Else
-            JB1147.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1147.text))
+            JB1147.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1147.text))
         End If
 
         JB1148.text = StrConv(JB1148.text, VbStrConv.Narrow, 0)
@@ -1112,7 +1112,7 @@ Partial Public Class JB524画
                 objFoucs = JB1148
             End If
         Else
-            JB1148.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1148.text))
+            JB1148.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1148.text))
         End If
 
         JB1149.text = StrConv(JB1149.text, VbStrConv.Narrow, 0)
@@ -1123,7 +1123,7 @@ Partial Public Class JB524画
                 objFoucs = JB1149
             End If
         Else
-            JB1149.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1149.text))
+            JB1149.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1149.text))
         End If
 
         JB1152.text = StrConv(JB1152.text, VbStrConv.Narrow, 0)
@@ -1134,7 +1134,7 @@ Partial Public Class JB524画
                 objFoucs = JB1152
             End If
         Else
-            JB1152.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1152.text))
+            JB1152.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1152.text))
         End If
 
         JB1153.text = StrConv(JB1153.text, VbStrConv.Narrow, 0)
@@ -1145,7 +1145,7 @@ Partial Public Class JB524画
                 objFoucs = JB1153
             End If
         Else
-            JB1153.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1153.text))
+            JB1153.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1153.text))
         End If
 
         JB1155.text = StrConv(JB1155.text, VbStrConv.Narrow, 0)
@@ -1156,7 +1156,7 @@ Partial Public Class JB524画
                 objFoucs = JB1155
             End If
         Else
-            JB1155.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1155.text))
+            JB1155.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1155.text))
         End If
 
         JB1156.text = StrConv(JB1156.text, VbStrConv.Narrow, 0)
@@ -1167,7 +1167,7 @@ Partial Public Class JB524画
                 objFoucs = JB1156
             End If
         Else
-            JB1156.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1156.text))
+            JB1156.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1156.text))
         End If
 
         JB1157.text = StrConv(JB1157.text, VbStrConv.Narrow, 0)
@@ -1178,7 +1178,7 @@ Partial Public Class JB524画
                 objFoucs = JB1157
             End If
         Else
-            JB1157.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1157.text))
+            JB1157.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1157.text))
         End If
 
         JB1158.text = StrConv(JB1158.text, VbStrConv.Narrow, 0)
@@ -1189,7 +1189,7 @@ Partial Public Class JB524画
                 objFoucs = JB1158
             End If
         Else
-            JB1158.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1158.text))
+            JB1158.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1158.text))
         End If
 
         JB1159.text = StrConv(JB1159.text, VbStrConv.Narrow, 0)
@@ -1200,7 +1200,7 @@ Partial Public Class JB524画
                 objFoucs = JB1159
             End If
         Else
-            JB1159.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1159.text))
+            JB1159.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1159.text))
         End If
 
         JB1162.text = StrConv(JB1162.text, VbStrConv.Narrow, 0)
@@ -1211,7 +1211,7 @@ Partial Public Class JB524画
                 objFoucs = JB1162
             End If
         Else
-            JB1162.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1162.text))
+            JB1162.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1162.text))
         End If
 
         JB1163.text = StrConv(JB1163.text, VbStrConv.Narrow, 0)
@@ -1222,7 +1222,7 @@ Partial Public Class JB524画
                 objFoucs = JB1163
             End If
         Else
-            JB1163.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1163.text))
+            JB1163.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1163.text))
         End If
 
         JB1165.text = StrConv(JB1165.text, VbStrConv.Narrow, 0)
@@ -1233,7 +1233,7 @@ Partial Public Class JB524画
                 objFoucs = JB1165
             End If
         Else
-            JB1165.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1165.text))
+            JB1165.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1165.text))
         End If
 
         JB1166.text = StrConv(JB1166.text, VbStrConv.Narrow, 0)
@@ -1244,7 +1244,7 @@ Partial Public Class JB524画
                 objFoucs = JB1166
             End If
         Else
-            JB1166.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1166.text))
+            JB1166.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1166.text))
         End If
 
         JB1167.text = StrConv(JB1167.text, VbStrConv.Narrow, 0)
@@ -1255,7 +1255,7 @@ Partial Public Class JB524画
                 objFoucs = JB1167
             End If
         Else
-            JB1167.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1167.text))
+            JB1167.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1167.text))
         End If
 
         JB1168.text = StrConv(JB1168.text, VbStrConv.Narrow, 0)
@@ -1266,7 +1266,7 @@ Partial Public Class JB524画
                 objFoucs = JB1168
             End If
         Else
-            JB1168.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1168.text))
+            JB1168.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1168.text))
         End If
 
         JB1169.text = StrConv(JB1169.text, VbStrConv.Narrow, 0)
@@ -1277,7 +1277,7 @@ Partial Public Class JB524画
                 objFoucs = JB1169
             End If
         Else
-            JB1169.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1169.text))
+            JB1169.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1169.text))
         End If
 
         ' Row 17 is the last checked row. Its row total is JB1171, and its values feed the column
@@ -1290,7 +1290,7 @@ Partial Public Class JB524画
                 objFoucs = JB1172
             End If
         Else
-            JB1172.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1172.text))
+            JB1172.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1172.text))
         End If
 
         JB1173.text = StrConv(JB1173.text, VbStrConv.Narrow, 0)
@@ -1301,7 +1301,7 @@ Partial Public Class JB524画
                 objFoucs = JB1173
             End If
         Else
-            JB1173.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1173.text))
+            JB1173.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1173.text))
         End If
 
         JB1175.text = StrConv(JB1175.text, VbStrConv.Narrow, 0)
@@ -1312,7 +1312,7 @@ Partial Public Class JB524画
                 objFoucs = JB1175
             End If
         Else
-            JB1175.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1175.text))
+            JB1175.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1175.text))
         End If
 
         JB1176.text = StrConv(JB1176.text, VbStrConv.Narrow, 0)
@@ -1323,7 +1323,7 @@ Partial Public Class JB524画
                 objFoucs = JB1176
             End If
         Else
-            JB1176.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1176.text))
+            JB1176.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1176.text))
         End If
 
         JB1177.text = StrConv(JB1177.text, VbStrConv.Narrow, 0)
@@ -1334,7 +1334,7 @@ Partial Public Class JB524画
                 objFoucs = JB1177
             End If
         Else
-            JB1177.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1177.text))
+            JB1177.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1177.text))
         End If
 
         JB1178.text = StrConv(JB1178.text, VbStrConv.Narrow, 0)
@@ -1345,7 +1345,7 @@ Partial Public Class JB524画
                 objFoucs = JB1178
             End If
         Else
-            JB1178.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1178.text))
+            JB1178.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1178.text))
         End If
 
         ' Last input field. From here on, every input holds either "0" or a grouped whole number.
@@ -1359,7 +1359,7 @@ Partial Public Class JB524画
                 objFoucs = JB1179
             End If
         Else
-            JB1179.text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1179.text))
+            JB1179.text = String.Format("{0:###,###,###,###,##0}", CDec(JB1179.text))
         End If
 
         ' Row totals, one per row, each the sum of columns 2, 3 and 5 to 8; column 9 is not

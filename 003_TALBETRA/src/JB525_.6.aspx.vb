@@ -42,7 +42,7 @@ Partial Public Class JB525画
             ' "12,345,678,901,234,567". IsNumeric and Decimal.Parse accept this output again. So
             ' running the check a second time on the same page leaves a formatted value unchanged,
             ' and the totals below can parse it.
-            JB1012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1012.Text))
+            JB1012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1012.Text))
         End If
         '半角変換⇒数字チェック
         JB1013.Text = StrConv(JB1013.Text, VbStrConv.Narrow)
@@ -50,7 +50,7 @@ Partial Public Class JB525画
             JB1013.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1013
         Else
-            JB1013.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1013.Text))
+            JB1013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1013.Text))
         End If
         '半角変換⇒数字チェック
         JB1015.Text = StrConv(JB1015.Text, VbStrConv.Narrow)
@@ -58,7 +58,7 @@ Partial Public Class JB525画
             JB1015.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1015
         Else
-            JB1015.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1015.Text))
+            JB1015.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1015.Text))
         End If
         '半角変換⇒数字チェック
         JB1016.Text = StrConv(JB1016.Text, VbStrConv.Narrow)
@@ -66,7 +66,7 @@ Partial Public Class JB525画
             JB1016.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1016
         Else
-            JB1016.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1016.Text))
+            JB1016.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1016.Text))
         End If
         '半角変換⇒数字チェック
         JB1017.Text = StrConv(JB1017.Text, VbStrConv.Narrow)
@@ -74,7 +74,7 @@ Partial Public Class JB525画
             JB1017.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1017
         Else
-            JB1017.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1017.Text))
+            JB1017.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1017.Text))
         End If
         '半角変換⇒数字チェック
         JB1019.Text = StrConv(JB1019.Text, VbStrConv.Narrow)
@@ -84,7 +84,7 @@ Partial Public Class JB525画
             JB1019.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1019
         Else
-            JB1019.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1019.Text))
+            JB1019.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1019.Text))
         End If
         '半角変換⇒数字チェック
         JB1022.Text = StrConv(JB1022.Text, VbStrConv.Narrow)
@@ -96,7 +96,7 @@ Partial Public Class JB525画
             JB1022.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1022
         Else
-            JB1022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1022.Text))
+            JB1022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1022.Text))
         End If
         '半角変換⇒数字チェック
         JB1023.Text = StrConv(JB1023.Text, VbStrConv.Narrow)
@@ -104,7 +104,7 @@ Partial Public Class JB525画
             JB1023.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1023
         Else
-            JB1023.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1023.Text))
+            JB1023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1023.Text))
         End If
         '半角変換⇒数字チェック
         JB1025.Text = StrConv(JB1025.Text, VbStrConv.Narrow)
@@ -112,7 +112,7 @@ Partial Public Class JB525画
             JB1025.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1025
         Else
-            JB1025.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1025.Text))
+            JB1025.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1025.Text))
         End If
         '半角変換⇒数字チェック
         JB1026.Text = StrConv(JB1026.Text, VbStrConv.Narrow)
@@ -120,7 +120,7 @@ Partial Public Class JB525画
             JB1026.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1026
         Else
-            JB1026.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1026.Text))
+            JB1026.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1026.Text))
         End If
         '半角変換⇒数字チェック
         JB1027.Text = StrConv(JB1027.Text, VbStrConv.Narrow)
@@ -128,7 +128,7 @@ Partial Public Class JB525画
             JB1027.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1027
         Else
-            JB1027.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1027.Text))
+            JB1027.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1027.Text))
         End If
         '半角変換⇒数字チェック
         JB1029.Text = StrConv(JB1029.Text, VbStrConv.Narrow)
@@ -136,7 +136,7 @@ Partial Public Class JB525画
             JB1029.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1029
         Else
-            JB1029.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1029.Text))
+            JB1029.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1029.Text))
         End If
         '半角変換⇒数字チェック
         JB1032.Text = StrConv(JB1032.Text, VbStrConv.Narrow)
@@ -144,7 +144,7 @@ Partial Public Class JB525画
             JB1032.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1032
         Else
-            JB1032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1032.Text))
+            JB1032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1032.Text))
         End If
         '半角変換⇒数字チェック
         JB1033.Text = StrConv(JB1033.Text, VbStrConv.Narrow)
@@ -152,7 +152,7 @@ Partial Public Class JB525画
             JB1033.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1033
         Else
-            JB1033.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1033.Text))
+            JB1033.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1033.Text))
         End If
         '半角変換⇒数字チェック
         JB1035.Text = StrConv(JB1035.Text, VbStrConv.Narrow)
@@ -160,7 +160,7 @@ Partial Public Class JB525画
             JB1035.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1035
         Else
-            JB1035.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1035.Text))
+            JB1035.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1035.Text))
         End If
         '半角変換⇒数字チェック
         JB1036.Text = StrConv(JB1036.Text, VbStrConv.Narrow)
@@ -168,7 +168,7 @@ Partial Public Class JB525画
             JB1036.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1036
         Else
-            JB1036.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1036.Text))
+            JB1036.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1036.Text))
         End If
         '半角変換⇒数字チェック
         JB1037.Text = StrConv(JB1037.Text, VbStrConv.Narrow)
@@ -176,7 +176,7 @@ Partial Public Class JB525画
             JB1037.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1037
         Else
-            JB1037.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1037.Text))
+            JB1037.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1037.Text))
         End If
         '半角変換⇒数字チェック
         JB1039.Text = StrConv(JB1039.Text, VbStrConv.Narrow)
@@ -184,7 +184,7 @@ Partial Public Class JB525画
             JB1039.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1039
         Else
-            JB1039.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1039.Text))
+            JB1039.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1039.Text))
         End If
         '半角変換⇒数字チェック
         JB1042.Text = StrConv(JB1042.Text, VbStrConv.Narrow)
@@ -192,7 +192,7 @@ Partial Public Class JB525画
             JB1042.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1042
         Else
-            JB1042.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1042.Text))
+            JB1042.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1042.Text))
         End If
         '半角変換⇒数字チェック
         JB1043.Text = StrConv(JB1043.Text, VbStrConv.Narrow)
@@ -200,7 +200,7 @@ Partial Public Class JB525画
             JB1043.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1043
         Else
-            JB1043.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1043.Text))
+            JB1043.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1043.Text))
         End If
         '半角変換⇒数字チェック
         JB1045.Text = StrConv(JB1045.Text, VbStrConv.Narrow)
@@ -208,7 +208,7 @@ Partial Public Class JB525画
             JB1045.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1045
         Else
-            JB1045.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1045.Text))
+            JB1045.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1045.Text))
         End If
         '半角変換⇒数字チェック
         JB1046.Text = StrConv(JB1046.Text, VbStrConv.Narrow)
@@ -216,7 +216,7 @@ Partial Public Class JB525画
             JB1046.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1046
         Else
-            JB1046.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1046.Text))
+            JB1046.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1046.Text))
         End If
         '半角変換⇒数字チェック
         JB1047.Text = StrConv(JB1047.Text, VbStrConv.Narrow)
@@ -224,7 +224,7 @@ Partial Public Class JB525画
             JB1047.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1047
         Else
-            JB1047.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1047.Text))
+            JB1047.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1047.Text))
         End If
         '半角変換⇒数字チェック
         JB1049.Text = StrConv(JB1049.Text, VbStrConv.Narrow)
@@ -232,7 +232,7 @@ Partial Public Class JB525画
             JB1049.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1049
         Else
-            JB1049.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1049.Text))
+            JB1049.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1049.Text))
         End If
         '半角変換⇒数字チェック
         JB1052.Text = StrConv(JB1052.Text, VbStrConv.Narrow)
@@ -240,7 +240,7 @@ Partial Public Class JB525画
             JB1052.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1052
         Else
-            JB1052.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1052.Text))
+            JB1052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1052.Text))
         End If
         '半角変換⇒数字チェック
         JB1053.Text = StrConv(JB1053.Text, VbStrConv.Narrow)
@@ -248,7 +248,7 @@ Partial Public Class JB525画
             JB1053.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1053
         Else
-            JB1053.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1053.Text))
+            JB1053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1053.Text))
         End If
         '半角変換⇒数字チェック
         JB1055.Text = StrConv(JB1055.Text, VbStrConv.Narrow)
@@ -256,7 +256,7 @@ Partial Public Class JB525画
             JB1055.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1055
         Else
-            JB1055.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1055.Text))
+            JB1055.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1055.Text))
         End If
         '半角変換⇒数字チェック
         JB1056.Text = StrConv(JB1056.Text, VbStrConv.Narrow)
@@ -264,7 +264,7 @@ Partial Public Class JB525画
             JB1056.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1056
         Else
-            JB1056.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1056.Text))
+            JB1056.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1056.Text))
         End If
         '半角変換⇒数字チェック
         JB1057.Text = StrConv(JB1057.Text, VbStrConv.Narrow)
@@ -272,7 +272,7 @@ Partial Public Class JB525画
             JB1057.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1057
         Else
-            JB1057.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1057.Text))
+            JB1057.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1057.Text))
         End If
         '半角変換⇒数字チェック
         JB1059.Text = StrConv(JB1059.Text, VbStrConv.Narrow)
@@ -280,7 +280,7 @@ Partial Public Class JB525画
             JB1059.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1059
         Else
-            JB1059.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1059.Text))
+            JB1059.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1059.Text))
         End If
         '半角変換⇒数字チェック
         JB1062.Text = StrConv(JB1062.Text, VbStrConv.Narrow)
@@ -288,7 +288,7 @@ Partial Public Class JB525画
             JB1062.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1062
         Else
-            JB1062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1062.Text))
+            JB1062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1062.Text))
         End If
         '半角変換⇒数字チェック
         JB1063.Text = StrConv(JB1063.Text, VbStrConv.Narrow)
@@ -296,7 +296,7 @@ Partial Public Class JB525画
             JB1063.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1063
         Else
-            JB1063.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1063.Text))
+            JB1063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1063.Text))
         End If
         '半角変換⇒数字チェック
         JB1065.Text = StrConv(JB1065.Text, VbStrConv.Narrow)
@@ -304,7 +304,7 @@ Partial Public Class JB525画
             JB1065.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1065
         Else
-            JB1065.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1065.Text))
+            JB1065.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1065.Text))
         End If
         '半角変換⇒数字チェック
         JB1066.Text = StrConv(JB1066.Text, VbStrConv.Narrow)
@@ -312,7 +312,7 @@ Partial Public Class JB525画
             JB1066.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1066
         Else
-            JB1066.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1066.Text))
+            JB1066.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1066.Text))
         End If
         '半角変換⇒数字チェック
         JB1067.Text = StrConv(JB1067.Text, VbStrConv.Narrow)
@@ -320,7 +320,7 @@ Partial Public Class JB525画
             JB1067.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1067
         Else
-            JB1067.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1067.Text))
+            JB1067.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1067.Text))
         End If
         '半角変換⇒数字チェック
         JB1069.Text = StrConv(JB1069.Text, VbStrConv.Narrow)
@@ -328,7 +328,7 @@ Partial Public Class JB525画
             JB1069.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1069
         Else
-            JB1069.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1069.Text))
+            JB1069.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1069.Text))
         End If
         '半角変換⇒数字チェック
         JB1072.Text = StrConv(JB1072.Text, VbStrConv.Narrow)
@@ -336,7 +336,7 @@ Partial Public Class JB525画
             JB1072.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1072
         Else
-            JB1072.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1072.Text))
+            JB1072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1072.Text))
         End If
         '半角変換⇒数字チェック
         JB1073.Text = StrConv(JB1073.Text, VbStrConv.Narrow)
@@ -344,7 +344,7 @@ Partial Public Class JB525画
             JB1073.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1073
         Else
-            JB1073.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1073.Text))
+            JB1073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1073.Text))
         End If
         '半角変換⇒数字チェック
         JB1075.Text = StrConv(JB1075.Text, VbStrConv.Narrow)
@@ -352,7 +352,7 @@ Partial Public Class JB525画
             JB1075.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1075
         Else
-            JB1075.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1075.Text))
+            JB1075.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1075.Text))
         End If
         '半角変換⇒数字チェック
         JB1076.Text = StrConv(JB1076.Text, VbStrConv.Narrow)
@@ -360,7 +360,7 @@ Partial Public Class JB525画
             JB1076.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1076
         Else
-            JB1076.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1076.Text))
+            JB1076.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1076.Text))
         End If
         '半角変換⇒数字チェック
         JB1077.Text = StrConv(JB1077.Text, VbStrConv.Narrow)
@@ -368,7 +368,7 @@ Partial Public Class JB525画
             JB1077.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1077
         Else
-            JB1077.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1077.Text))
+            JB1077.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1077.Text))
         End If
         '半角変換⇒数字チェック
         JB1079.Text = StrConv(JB1079.Text, VbStrConv.Narrow)
@@ -376,7 +376,7 @@ Partial Public Class JB525画
             JB1079.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1079
         Else
-            JB1079.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1079.Text))
+            JB1079.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1079.Text))
         End If
         '半角変換⇒数字チェック
         JB1082.Text = StrConv(JB1082.Text, VbStrConv.Narrow)
@@ -384,7 +384,7 @@ Partial Public Class JB525画
             JB1082.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1082
         Else
-            JB1082.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1082.Text))
+            JB1082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1082.Text))
         End If
         '半角変換⇒数字チェック
         JB1083.Text = StrConv(JB1083.Text, VbStrConv.Narrow)
@@ -392,7 +392,7 @@ Partial Public Class JB525画
             JB1083.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1083
         Else
-            JB1083.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1083.Text))
+            JB1083.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1083.Text))
         End If
         '半角変換⇒数字チェック
         JB1085.Text = StrConv(JB1085.Text, VbStrConv.Narrow)
@@ -400,7 +400,7 @@ Partial Public Class JB525画
             JB1085.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1085
         Else
-            JB1085.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1085.Text))
+            JB1085.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1085.Text))
         End If
         '半角変換⇒数字チェック
         JB1086.Text = StrConv(JB1086.Text, VbStrConv.Narrow)
@@ -408,7 +408,7 @@ Partial Public Class JB525画
             JB1086.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1086
         Else
-            JB1086.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1086.Text))
+            JB1086.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1086.Text))
         End If
         '半角変換⇒数字チェック
         JB1087.Text = StrConv(JB1087.Text, VbStrConv.Narrow)
@@ -416,7 +416,7 @@ Partial Public Class JB525画
             JB1087.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1087
         Else
-            JB1087.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1087.Text))
+            JB1087.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1087.Text))
         End If
         '半角変換⇒数字チェック
         JB1089.Text = StrConv(JB1089.Text, VbStrConv.Narrow)
@@ -424,7 +424,7 @@ Partial Public Class JB525画
             JB1089.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1089
         Else
-            JB1089.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1089.Text))
+            JB1089.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1089.Text))
         End If
         '半角変換⇒数字チェック
         JB1092.Text = StrConv(JB1092.Text, VbStrConv.Narrow)
@@ -432,7 +432,7 @@ Partial Public Class JB525画
             JB1092.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1092
         Else
-            JB1092.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1092.Text))
+            JB1092.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1092.Text))
         End If
         '半角変換⇒数字チェック
         JB1093.Text = StrConv(JB1093.Text, VbStrConv.Narrow)
@@ -440,7 +440,7 @@ Partial Public Class JB525画
             JB1093.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1093
         Else
-            JB1093.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1093.Text))
+            JB1093.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1093.Text))
         End If
         '半角変換⇒数字チェック
         JB1095.Text = StrConv(JB1095.Text, VbStrConv.Narrow)
@@ -448,7 +448,7 @@ Partial Public Class JB525画
             JB1095.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1095
         Else
-            JB1095.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1095.Text))
+            JB1095.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1095.Text))
         End If
         '半角変換⇒数字チェック
         JB1096.Text = StrConv(JB1096.Text, VbStrConv.Narrow)
@@ -456,7 +456,7 @@ Partial Public Class JB525画
             JB1096.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1096
         Else
-            JB1096.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1096.Text))
+            JB1096.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1096.Text))
         End If
         '半角変換⇒数字チェック
         JB1097.Text = StrConv(JB1097.Text, VbStrConv.Narrow)
@@ -464,7 +464,7 @@ Partial Public Class JB525画
             JB1097.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1097
         Else
-            JB1097.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1097.Text))
+            JB1097.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1097.Text))
         End If
         '半角変換⇒数字チェック
         JB1099.Text = StrConv(JB1099.Text, VbStrConv.Narrow)
@@ -472,7 +472,7 @@ Partial Public Class JB525画
             JB1099.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1099
         Else
-            JB1099.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1099.Text))
+            JB1099.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1099.Text))
         End If
         '半角変換⇒数字チェック
         JB1102.Text = StrConv(JB1102.Text, VbStrConv.Narrow)
@@ -480,7 +480,7 @@ Partial Public Class JB525画
             JB1102.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1102
         Else
-            JB1102.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1102.Text))
+            JB1102.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1102.Text))
         End If
         '半角変換⇒数字チェック
         JB1103.Text = StrConv(JB1103.Text, VbStrConv.Narrow)
@@ -488,7 +488,7 @@ Partial Public Class JB525画
             JB1103.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1103
         Else
-            JB1103.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1103.Text))
+            JB1103.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1103.Text))
         End If
         '半角変換⇒数字チェック
         JB1105.Text = StrConv(JB1105.Text, VbStrConv.Narrow)
@@ -496,7 +496,7 @@ Partial Public Class JB525画
             JB1105.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1105
         Else
-            JB1105.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1105.Text))
+            JB1105.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1105.Text))
         End If
         '半角変換⇒数字チェック
         JB1106.Text = StrConv(JB1106.Text, VbStrConv.Narrow)
@@ -504,7 +504,7 @@ Partial Public Class JB525画
             JB1106.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1106
         Else
-            JB1106.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1106.Text))
+            JB1106.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1106.Text))
         End If
         '半角変換⇒数字チェック
         JB1107.Text = StrConv(JB1107.Text, VbStrConv.Narrow)
@@ -512,7 +512,7 @@ Partial Public Class JB525画
             JB1107.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1107
         Else
-            JB1107.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1107.Text))
+            JB1107.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1107.Text))
         End If
         '半角変換⇒数字チェック
         JB1109.Text = StrConv(JB1109.Text, VbStrConv.Narrow)
@@ -520,7 +520,7 @@ Partial Public Class JB525画
             JB1109.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1109
         Else
-            JB1109.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1109.Text))
+            JB1109.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1109.Text))
         End If
         '半角変換⇒数字チェック
         JB1112.Text = StrConv(JB1112.Text, VbStrConv.Narrow)
@@ -528,7 +528,7 @@ Partial Public Class JB525画
             JB1112.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1112
         Else
-            JB1112.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1112.Text))
+            JB1112.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1112.Text))
         End If
         '半角変換⇒数字チェック
         JB1113.Text = StrConv(JB1113.Text, VbStrConv.Narrow)
@@ -536,7 +536,7 @@ Partial Public Class JB525画
             JB1113.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1113
         Else
-            JB1113.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1113.Text))
+            JB1113.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1113.Text))
         End If
         '半角変換⇒数字チェック
         JB1115.Text = StrConv(JB1115.Text, VbStrConv.Narrow)
@@ -544,7 +544,7 @@ Partial Public Class JB525画
             JB1115.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1115
         Else
-            JB1115.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1115.Text))
+            JB1115.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1115.Text))
         End If
         '半角変換⇒数字チェック
         JB1116.Text = StrConv(JB1116.Text, VbStrConv.Narrow)
@@ -552,7 +552,7 @@ Partial Public Class JB525画
             JB1116.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1116
         Else
-            JB1116.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1116.Text))
+            JB1116.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1116.Text))
         End If
         '半角変換⇒数字チェック
         JB1117.Text = StrConv(JB1117.Text, VbStrConv.Narrow)
@@ -560,7 +560,7 @@ Partial Public Class JB525画
             JB1117.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1117
         Else
-            JB1117.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1117.Text))
+            JB1117.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1117.Text))
         End If
         '半角変換⇒数字チェック
         JB1119.Text = StrConv(JB1119.Text, VbStrConv.Narrow)
@@ -568,7 +568,7 @@ Partial Public Class JB525画
             JB1119.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1119
         Else
-            JB1119.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1119.Text))
+            JB1119.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1119.Text))
         End If
         '半角変換⇒数字チェック
         JB1122.Text = StrConv(JB1122.Text, VbStrConv.Narrow)
@@ -576,7 +576,7 @@ Partial Public Class JB525画
             JB1122.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1122
         Else
-            JB1122.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1122.Text))
+            JB1122.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1122.Text))
         End If
         '半角変換⇒数字チェック
         JB1123.Text = StrConv(JB1123.Text, VbStrConv.Narrow)
@@ -584,7 +584,7 @@ Partial Public Class JB525画
             JB1123.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1123
         Else
-            JB1123.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1123.Text))
+            JB1123.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1123.Text))
         End If
         '半角変換⇒数字チェック
         JB1125.Text = StrConv(JB1125.Text, VbStrConv.Narrow)
@@ -592,7 +592,7 @@ Partial Public Class JB525画
             JB1125.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1125
         Else
-            JB1125.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1125.Text))
+            JB1125.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1125.Text))
         End If
         '半角変換⇒数字チェック
         JB1126.Text = StrConv(JB1126.Text, VbStrConv.Narrow)
@@ -600,7 +600,7 @@ Partial Public Class JB525画
             JB1126.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1126
         Else
-            JB1126.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1126.Text))
+            JB1126.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1126.Text))
         End If
         '半角変換⇒数字チェック
         JB1127.Text = StrConv(JB1127.Text, VbStrConv.Narrow)
@@ -608,7 +608,7 @@ Partial Public Class JB525画
             JB1127.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1127
         Else
-            JB1127.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1127.Text))
+            JB1127.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1127.Text))
         End If
         '半角変換⇒数字チェック
         JB1129.Text = StrConv(JB1129.Text, VbStrConv.Narrow)
@@ -616,7 +616,7 @@ Partial Public Class JB525画
             JB1129.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1129
         Else
-            JB1129.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1129.Text))
+            JB1129.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1129.Text))
         End If
         '半角変換⇒数字チェック
         JB1132.Text = StrConv(JB1132.Text, VbStrConv.Narrow)
@@ -624,7 +624,7 @@ Partial Public Class JB525画
             JB1132.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1132
         Else
-            JB1132.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1132.Text))
+            JB1132.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1132.Text))
         End If
         '半角変換⇒数字チェック
         JB1133.Text = StrConv(JB1133.Text, VbStrConv.Narrow)
@@ -632,7 +632,7 @@ Partial Public Class JB525画
             JB1133.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1133
         Else
-            JB1133.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1133.Text))
+            JB1133.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1133.Text))
         End If
         '半角変換⇒数字チェック
         JB1135.Text = StrConv(JB1135.Text, VbStrConv.Narrow)
@@ -640,7 +640,7 @@ Partial Public Class JB525画
             JB1135.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1135
         Else
-            JB1135.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1135.Text))
+            JB1135.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1135.Text))
         End If
         '半角変換⇒数字チェック
         JB1136.Text = StrConv(JB1136.Text, VbStrConv.Narrow)
@@ -648,7 +648,7 @@ Partial Public Class JB525画
             JB1136.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1136
         Else
-            JB1136.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1136.Text))
+            JB1136.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1136.Text))
         End If
         '半角変換⇒数字チェック
         JB1137.Text = StrConv(JB1137.Text, VbStrConv.Narrow)
@@ -656,7 +656,7 @@ Partial Public Class JB525画
             JB1137.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1137
         Else
-            JB1137.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1137.Text))
+            JB1137.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1137.Text))
         End If
         '半角変換⇒数字チェック
         JB1139.Text = StrConv(JB1139.Text, VbStrConv.Narrow)
@@ -664,7 +664,7 @@ Partial Public Class JB525画
             JB1139.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1139
         Else
-            JB1139.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1139.Text))
+            JB1139.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1139.Text))
         End If
         '半角変換⇒数字チェック
         JB1142.Text = StrConv(JB1142.Text, VbStrConv.Narrow)
@@ -672,7 +672,7 @@ Partial Public Class JB525画
             JB1142.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1142
         Else
-            JB1142.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1142.Text))
+            JB1142.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1142.Text))
         End If
         '半角変換⇒数字チェック
         JB1143.Text = StrConv(JB1143.Text, VbStrConv.Narrow)
@@ -680,7 +680,7 @@ Partial Public Class JB525画
             JB1143.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1143
         Else
-            JB1143.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1143.Text))
+            JB1143.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1143.Text))
         End If
         '半角変換⇒数字チェック
         JB1145.Text = StrConv(JB1145.Text, VbStrConv.Narrow)
@@ -688,7 +688,7 @@ Partial Public Class JB525画
             JB1145.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1145
         Else
-            JB1145.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1145.Text))
+            JB1145.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1145.Text))
         End If
         '半角変換⇒数字チェック
         JB1146.Text = StrConv(JB1146.Text, VbStrConv.Narrow)
@@ -696,7 +696,7 @@ Partial Public Class JB525画
             JB1146.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1146
         Else
-            JB1146.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1146.Text))
+            JB1146.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1146.Text))
         End If
         '半角変換⇒数字チェック
         JB1147.Text = StrConv(JB1147.Text, VbStrConv.Narrow)
@@ -704,7 +704,7 @@ Partial Public Class JB525画
             JB1147.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1147
         Else
-            JB1147.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1147.Text))
+            JB1147.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1147.Text))
         End If
         '半角変換⇒数字チェック
         JB1149.Text = StrConv(JB1149.Text, VbStrConv.Narrow)
@@ -712,7 +712,7 @@ Partial Public Class JB525画
             JB1149.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1149
         Else
-            JB1149.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1149.Text))
+            JB1149.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1149.Text))
         End If
         '半角変換⇒数字チェック
         JB1152.Text = StrConv(JB1152.Text, VbStrConv.Narrow)
@@ -720,7 +720,7 @@ Partial Public Class JB525画
             JB1152.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1152
         Else
-            JB1152.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1152.Text))
+            JB1152.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1152.Text))
         End If
         '半角変換⇒数字チェック
         JB1153.Text = StrConv(JB1153.Text, VbStrConv.Narrow)
@@ -728,7 +728,7 @@ Partial Public Class JB525画
             JB1153.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1153
         Else
-            JB1153.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1153.Text))
+            JB1153.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1153.Text))
         End If
         '半角変換⇒数字チェック
         JB1155.Text = StrConv(JB1155.Text, VbStrConv.Narrow)
@@ -736,7 +736,7 @@ Partial Public Class JB525画
             JB1155.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1155
         Else
-            JB1155.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1155.Text))
+            JB1155.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1155.Text))
         End If
         '半角変換⇒数字チェック
         JB1156.Text = StrConv(JB1156.Text, VbStrConv.Narrow)
@@ -744,7 +744,7 @@ Partial Public Class JB525画
             JB1156.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1156
         Else
-            JB1156.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1156.Text))
+            JB1156.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1156.Text))
         End If
         '半角変換⇒数字チェック
         JB1157.Text = StrConv(JB1157.Text, VbStrConv.Narrow)
@@ -752,7 +752,7 @@ Partial Public Class JB525画
             JB1157.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1157
         Else
-            JB1157.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1157.Text))
+            JB1157.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1157.Text))
         End If
         '半角変換⇒数字チェック
         JB1159.Text = StrConv(JB1159.Text, VbStrConv.Narrow)
@@ -760,7 +760,7 @@ Partial Public Class JB525画
             JB1159.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1159
         Else
-            JB1159.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1159.Text))
+            JB1159.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1159.Text))
         End If
         '半角変換⇒数字チェック
         JB1162.Text = StrConv(JB1162.Text, VbStrConv.Narrow)
@@ -768,7 +768,7 @@ Partial Public Class JB525画
             JB1162.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1162
         Else
-            JB1162.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1162.Text))
+            JB1162.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1162.Text))
         End If
         '半角変換⇒数字チェック
         JB1163.Text = StrConv(JB1163.Text, VbStrConv.Narrow)
@@ -776,7 +776,7 @@ Partial Public Class JB525画
             JB1163.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1163
         Else
-            JB1163.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1163.Text))
+            JB1163.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1163.Text))
         End If
         '半角変換⇒数字チェック
         JB1165.Text = StrConv(JB1165.Text, VbStrConv.Narrow)
@@ -784,7 +784,7 @@ Partial Public Class JB525画
             JB1165.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1165
         Else
-            JB1165.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1165.Text))
+            JB1165.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1165.Text))
         End If
         '半角変換⇒数字チェック
         JB1166.Text = StrConv(JB1166.Text, VbStrConv.Narrow)
@@ -792,7 +792,7 @@ Partial Public Class JB525画
             JB1166.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1166
         Else
-            JB1166.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1166.Text))
+            JB1166.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1166.Text))
         End If
         '半角変換⇒数字チェック
         JB1167.Text = StrConv(JB1167.Text, VbStrConv.Narrow)
@@ -800,7 +800,7 @@ Partial Public Class JB525画
             JB1167.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1167
         Else
-            JB1167.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1167.Text))
+            JB1167.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1167.Text))
         End If
         '半角変換⇒数字チェック
         JB1169.Text = StrConv(JB1169.Text, VbStrConv.Narrow)
@@ -808,7 +808,7 @@ Partial Public Class JB525画
             JB1169.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1169
         Else
-            JB1169.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1169.Text))
+            JB1169.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1169.Text))
         End If
         '半角変換⇒数字チェック
         JB1172.Text = StrConv(JB1172.Text, VbStrConv.Narrow)
@@ -816,7 +816,7 @@ Partial Public Class JB525画
             JB1172.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1172
         Else
-            JB1172.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1172.Text))
+            JB1172.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1172.Text))
         End If
         '半角変換⇒数字チェック
         JB1173.Text = StrConv(JB1173.Text, VbStrConv.Narrow)
@@ -824,7 +824,7 @@ Partial Public Class JB525画
             JB1173.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1173
         Else
-            JB1173.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1173.Text))
+            JB1173.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1173.Text))
         End If
         '半角変換⇒数字チェック
         JB1175.Text = StrConv(JB1175.Text, VbStrConv.Narrow)
@@ -832,7 +832,7 @@ Partial Public Class JB525画
             JB1175.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1175
         Else
-            JB1175.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1175.Text))
+            JB1175.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1175.Text))
         End If
         '半角変換⇒数字チェック
         JB1176.Text = StrConv(JB1176.Text, VbStrConv.Narrow)
@@ -840,7 +840,7 @@ Partial Public Class JB525画
             JB1176.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1176
         Else
-            JB1176.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1176.Text))
+            JB1176.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1176.Text))
         End If
         '半角変換⇒数字チェック
         JB1177.Text = StrConv(JB1177.Text, VbStrConv.Narrow)
@@ -848,7 +848,7 @@ Partial Public Class JB525画
             JB1177.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1177
         Else
-            JB1177.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1177.Text))
+            JB1177.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1177.Text))
         End If
         '半角変換⇒数字チェック
         JB1179.Text = StrConv(JB1179.Text, VbStrConv.Narrow)
@@ -859,7 +859,7 @@ Partial Public Class JB525画
             JB1179.Text = 0
             If KakuninFlg = False Then KakuninFlg = True : FirstItem = JB1179
         Else
-            JB1179.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1179.Text))
+            JB1179.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1179.Text))
         End If
 
         ' The totals run only after every field has been rewritten. Decimal.Parse needs each Text

@@ -46,7 +46,7 @@ Partial Public Class JB526画
             ' zero show as "0" instead of an empty string. Group separators come from the current
             ' culture, and Decimal.Parse reads them back under the same culture, which lets the
             ' totals below re-parse this text.
-            JB1012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1012.Text))
+            JB1012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1012.Text))
         End If
         JB1013.Text = StrConv(JB1013.Text, vbNarrow)
         If IsNumeric(JB1013.Text) = False Then
@@ -56,7 +56,7 @@ Partial Public Class JB526画
                 txtErrC = JB1013
             End If
         Else
-            JB1013.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1013.Text))
+            JB1013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1013.Text))
         End If
         JB1015.Text = StrConv(JB1015.Text, vbNarrow)
         If IsNumeric(JB1015.Text) = False Then
@@ -66,7 +66,7 @@ Partial Public Class JB526画
                 txtErrC = JB1015
             End If
         Else
-            JB1015.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1015.Text))
+            JB1015.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1015.Text))
         End If
         JB1016.Text = StrConv(JB1016.Text, vbNarrow)
         If IsNumeric(JB1016.Text) = False Then
@@ -76,7 +76,7 @@ Partial Public Class JB526画
                 txtErrC = JB1016
             End If
         Else
-            JB1016.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1016.Text))
+            JB1016.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1016.Text))
         End If
         JB1017.Text = StrConv(JB1017.Text, vbNarrow)
         If IsNumeric(JB1017.Text) = False Then
@@ -86,7 +86,7 @@ Partial Public Class JB526画
                 txtErrC = JB1017
             End If
         Else
-            JB1017.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1017.Text))
+            JB1017.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1017.Text))
         End If
         JB1019.Text = StrConv(JB1019.Text, vbNarrow)
         If IsNumeric(JB1019.Text) = False Then
@@ -96,7 +96,7 @@ Partial Public Class JB526画
                 txtErrC = JB1019
             End If
         Else
-            JB1019.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1019.Text))
+            JB1019.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1019.Text))
         End If
         JB1022.Text = StrConv(JB1022.Text, vbNarrow)
         If IsNumeric(JB1022.Text) = False Then
@@ -106,7 +106,7 @@ Partial Public Class JB526画
                 txtErrC = JB1022
             End If
         Else
-            JB1022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1022.Text))
+            JB1022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1022.Text))
         End If
         JB1023.Text = StrConv(JB1023.Text, vbNarrow)
         If IsNumeric(JB1023.Text) = False Then
@@ -116,7 +116,7 @@ Partial Public Class JB526画
                 txtErrC = JB1023
             End If
         Else
-            JB1023.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1023.Text))
+            JB1023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1023.Text))
         End If
         JB1025.Text = StrConv(JB1025.Text, vbNarrow)
         If IsNumeric(JB1025.Text) = False Then
@@ -126,7 +126,7 @@ Partial Public Class JB526画
                 txtErrC = JB1025
             End If
         Else
-            JB1025.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1025.Text))
+            JB1025.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1025.Text))
         End If
         JB1026.Text = StrConv(JB1026.Text, vbNarrow)
         If IsNumeric(JB1026.Text) = False Then
@@ -136,7 +136,7 @@ Partial Public Class JB526画
                 txtErrC = JB1026
             End If
         Else
-            JB1026.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1026.Text))
+            JB1026.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1026.Text))
         End If
         JB1027.Text = StrConv(JB1027.Text, vbNarrow)
         If IsNumeric(JB1027.Text) = False Then
@@ -146,7 +146,7 @@ Partial Public Class JB526画
                 txtErrC = JB1027
             End If
         Else
-            JB1027.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1027.Text))
+            JB1027.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1027.Text))
         End If
         JB1029.Text = StrConv(JB1029.Text, vbNarrow)
         If IsNumeric(JB1029.Text) = False Then
@@ -156,7 +156,7 @@ Partial Public Class JB526画
                 txtErrC = JB1029
             End If
         Else
-            JB1029.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1029.Text))
+            JB1029.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1029.Text))
         End If
         JB1032.Text = StrConv(JB1032.Text, vbNarrow)
         If IsNumeric(JB1032.Text) = False Then
@@ -166,7 +166,7 @@ Partial Public Class JB526画
                 txtErrC = JB1032
             End If
         Else
-            JB1032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1032.Text))
+            JB1032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1032.Text))
         End If
         JB1033.Text = StrConv(JB1033.Text, vbNarrow)
         If IsNumeric(JB1033.Text) = False Then
@@ -176,7 +176,7 @@ Partial Public Class JB526画
                 txtErrC = JB1033
             End If
         Else
-            JB1033.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1033.Text))
+            JB1033.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1033.Text))
         End If
         JB1035.Text = StrConv(JB1035.Text, vbNarrow)
         If IsNumeric(JB1035.Text) = False Then
@@ -186,7 +186,7 @@ Partial Public Class JB526画
                 txtErrC = JB1035
             End If
         Else
-            JB1035.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1035.Text))
+            JB1035.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1035.Text))
         End If
         JB1036.Text = StrConv(JB1036.Text, vbNarrow)
         If IsNumeric(JB1036.Text) = False Then
@@ -196,7 +196,7 @@ Partial Public Class JB526画
                 txtErrC = JB1036
             End If
         Else
-            JB1036.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1036.Text))
+            JB1036.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1036.Text))
         End If
         JB1037.Text = StrConv(JB1037.Text, vbNarrow)
         If IsNumeric(JB1037.Text) = False Then
@@ -206,7 +206,7 @@ Partial Public Class JB526画
                 txtErrC = JB1037
             End If
         Else
-            JB1037.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1037.Text))
+            JB1037.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1037.Text))
         End If
         JB1039.Text = StrConv(JB1039.Text, vbNarrow)
         If IsNumeric(JB1039.Text) = False Then
@@ -216,7 +216,7 @@ Partial Public Class JB526画
                 txtErrC = JB1039
             End If
         Else
-            JB1039.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1039.Text))
+            JB1039.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1039.Text))
         End If
         JB1042.Text = StrConv(JB1042.Text, vbNarrow)
         If IsNumeric(JB1042.Text) = False Then
@@ -226,7 +226,7 @@ Partial Public Class JB526画
                 txtErrC = JB1042
             End If
         Else
-            JB1042.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1042.Text))
+            JB1042.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1042.Text))
         End If
         JB1043.Text = StrConv(JB1043.Text, vbNarrow)
         If IsNumeric(JB1043.Text) = False Then
@@ -236,7 +236,7 @@ Partial Public Class JB526画
                 txtErrC = JB1043
             End If
         Else
-            JB1043.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1043.Text))
+            JB1043.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1043.Text))
         End If
         JB1045.Text = StrConv(JB1045.Text, vbNarrow)
         If IsNumeric(JB1045.Text) = False Then
@@ -246,7 +246,7 @@ Partial Public Class JB526画
                 txtErrC = JB1045
             End If
         Else
-            JB1045.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1045.Text))
+            JB1045.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1045.Text))
         End If
         JB1046.Text = StrConv(JB1046.Text, vbNarrow)
         If IsNumeric(JB1046.Text) = False Then
@@ -256,7 +256,7 @@ Partial Public Class JB526画
                 txtErrC = JB1046
             End If
         Else
-            JB1046.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1046.Text))
+            JB1046.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1046.Text))
         End If
         JB1047.Text = StrConv(JB1047.Text, vbNarrow)
         If IsNumeric(JB1047.Text) = False Then
@@ -266,7 +266,7 @@ Partial Public Class JB526画
                 txtErrC = JB1047
             End If
         Else
-            JB1047.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1047.Text))
+            JB1047.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1047.Text))
         End If
         JB1049.Text = StrConv(JB1049.Text, vbNarrow)
         If IsNumeric(JB1049.Text) = False Then
@@ -276,7 +276,7 @@ Partial Public Class JB526画
                 txtErrC = JB1049
             End If
         Else
-            JB1049.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1049.Text))
+            JB1049.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1049.Text))
         End If
         JB1052.Text = StrConv(JB1052.Text, vbNarrow)
         If IsNumeric(JB1052.Text) = False Then
@@ -286,7 +286,7 @@ Partial Public Class JB526画
                 txtErrC = JB1052
             End If
         Else
-            JB1052.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1052.Text))
+            JB1052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1052.Text))
         End If
         JB1053.Text = StrConv(JB1053.Text, vbNarrow)
         If IsNumeric(JB1053.Text) = False Then
@@ -296,7 +296,7 @@ Partial Public Class JB526画
                 txtErrC = JB1053
             End If
         Else
-            JB1053.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1053.Text))
+            JB1053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1053.Text))
         End If
         JB1055.Text = StrConv(JB1055.Text, vbNarrow)
         If IsNumeric(JB1055.Text) = False Then
@@ -306,7 +306,7 @@ Partial Public Class JB526画
                 txtErrC = JB1055
             End If
         Else
-            JB1055.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1055.Text))
+            JB1055.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1055.Text))
         End If
         JB1056.Text = StrConv(JB1056.Text, vbNarrow)
         If IsNumeric(JB1056.Text) = False Then
@@ -316,7 +316,7 @@ Partial Public Class JB526画
                 txtErrC = JB1056
             End If
         Else
-            JB1056.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1056.Text))
+            JB1056.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1056.Text))
         End If
         JB1057.Text = StrConv(JB1057.Text, vbNarrow)
         If IsNumeric(JB1057.Text) = False Then
@@ -326,7 +326,7 @@ Partial Public Class JB526画
                 txtErrC = JB1057
             End If
         Else
-            JB1057.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1057.Text))
+            JB1057.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1057.Text))
         End If
         JB1059.Text = StrConv(JB1059.Text, vbNarrow)
         If IsNumeric(JB1059.Text) = False Then
@@ -336,7 +336,7 @@ Partial Public Class JB526画
                 txtErrC = JB1059
             End If
         Else
-            JB1059.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1059.Text))
+            JB1059.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1059.Text))
         End If
         JB1062.Text = StrConv(JB1062.Text, vbNarrow)
         If IsNumeric(JB1062.Text) = False Then
@@ -346,7 +346,7 @@ Partial Public Class JB526画
                 txtErrC = JB1062
             End If
         Else
-            JB1062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1062.Text))
+            JB1062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1062.Text))
         End If
         JB1063.Text = StrConv(JB1063.Text, vbNarrow)
         If IsNumeric(JB1063.Text) = False Then
@@ -356,7 +356,7 @@ Partial Public Class JB526画
                 txtErrC = JB1063
             End If
         Else
-            JB1063.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1063.Text))
+            JB1063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1063.Text))
         End If
         JB1065.Text = StrConv(JB1065.Text, vbNarrow)
         If IsNumeric(JB1065.Text) = False Then
@@ -366,7 +366,7 @@ Partial Public Class JB526画
                 txtErrC = JB1065
             End If
         Else
-            JB1065.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1065.Text))
+            JB1065.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1065.Text))
         End If
         JB1066.Text = StrConv(JB1066.Text, vbNarrow)
         If IsNumeric(JB1066.Text) = False Then
@@ -376,7 +376,7 @@ Partial Public Class JB526画
                 txtErrC = JB1066
             End If
         Else
-            JB1066.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1066.Text))
+            JB1066.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1066.Text))
         End If
         JB1067.Text = StrConv(JB1067.Text, vbNarrow)
         If IsNumeric(JB1067.Text) = False Then
@@ -386,7 +386,7 @@ Partial Public Class JB526画
                 txtErrC = JB1067
             End If
         Else
-            JB1067.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1067.Text))
+            JB1067.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1067.Text))
         End If
         JB1069.Text = StrConv(JB1069.Text, vbNarrow)
         If IsNumeric(JB1069.Text) = False Then
@@ -396,7 +396,7 @@ Partial Public Class JB526画
                 txtErrC = JB1069
             End If
         Else
-            JB1069.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1069.Text))
+            JB1069.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1069.Text))
         End If
         JB1072.Text = StrConv(JB1072.Text, vbNarrow)
         If IsNumeric(JB1072.Text) = False Then
@@ -406,7 +406,7 @@ Partial Public Class JB526画
                 txtErrC = JB1072
             End If
         Else
-            JB1072.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1072.Text))
+            JB1072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1072.Text))
         End If
         JB1073.Text = StrConv(JB1073.Text, vbNarrow)
         If IsNumeric(JB1073.Text) = False Then
@@ -416,7 +416,7 @@ Partial Public Class JB526画
                 txtErrC = JB1073
             End If
         Else
-            JB1073.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1073.Text))
+            JB1073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1073.Text))
         End If
         JB1075.Text = StrConv(JB1075.Text, vbNarrow)
         If IsNumeric(JB1075.Text) = False Then
@@ -426,7 +426,7 @@ Partial Public Class JB526画
                 txtErrC = JB1075
             End If
         Else
-            JB1075.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1075.Text))
+            JB1075.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1075.Text))
         End If
         JB1076.Text = StrConv(JB1076.Text, vbNarrow)
         If IsNumeric(JB1076.Text) = False Then
@@ -436,7 +436,7 @@ Partial Public Class JB526画
                 txtErrC = JB1076
             End If
         Else
-            JB1076.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1076.Text))
+            JB1076.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1076.Text))
         End If
         JB1077.Text = StrConv(JB1077.Text, vbNarrow)
         If IsNumeric(JB1077.Text) = False Then
@@ -446,7 +446,7 @@ Partial Public Class JB526画
                 txtErrC = JB1077
             End If
         Else
-            JB1077.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1077.Text))
+            JB1077.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1077.Text))
         End If
         JB1079.Text = StrConv(JB1079.Text, vbNarrow)
         If IsNumeric(JB1079.Text) = False Then
@@ -456,7 +456,7 @@ Partial Public Class JB526画
                 txtErrC = JB1079
             End If
         Else
-            JB1079.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1079.Text))
+            JB1079.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1079.Text))
         End If
         JB1082.Text = StrConv(JB1082.Text, vbNarrow)
         If IsNumeric(JB1082.Text) = False Then
@@ -466,7 +466,7 @@ Partial Public Class JB526画
                 txtErrC = JB1082
             End If
         Else
-            JB1082.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1082.Text))
+            JB1082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1082.Text))
         End If
         JB1083.Text = StrConv(JB1083.Text, vbNarrow)
         If IsNumeric(JB1083.Text) = False Then
@@ -476,7 +476,7 @@ Partial Public Class JB526画
                 txtErrC = JB1083
             End If
         Else
-            JB1083.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1083.Text))
+            JB1083.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1083.Text))
         End If
         JB1085.Text = StrConv(JB1085.Text, vbNarrow)
         If IsNumeric(JB1085.Text) = False Then
@@ -486,7 +486,7 @@ Partial Public Class JB526画
                 txtErrC = JB1085
             End If
         Else
-            JB1085.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1085.Text))
+            JB1085.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1085.Text))
         End If
         JB1086.Text = StrConv(JB1086.Text, vbNarrow)
         If IsNumeric(JB1086.Text) = False Then
@@ -496,7 +496,7 @@ Partial Public Class JB526画
                 txtErrC = JB1086
             End If
         Else
-            JB1086.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1086.Text))
+            JB1086.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1086.Text))
         End If
         JB1087.Text = StrConv(JB1087.Text, vbNarrow)
         If IsNumeric(JB1087.Text) = False Then
@@ -506,7 +506,7 @@ Partial Public Class JB526画
                 txtErrC = JB1087
             End If
         Else
-            JB1087.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1087.Text))
+            JB1087.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1087.Text))
         End If
         JB1089.Text = StrConv(JB1089.Text, vbNarrow)
         If IsNumeric(JB1089.Text) = False Then
@@ -516,7 +516,7 @@ Partial Public Class JB526画
                 txtErrC = JB1089
             End If
         Else
-            JB1089.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1089.Text))
+            JB1089.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1089.Text))
         End If
         JB1092.Text = StrConv(JB1092.Text, vbNarrow)
         If IsNumeric(JB1092.Text) = False Then
@@ -526,7 +526,7 @@ Partial Public Class JB526画
                 txtErrC = JB1092
             End If
         Else
-            JB1092.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1092.Text))
+            JB1092.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1092.Text))
         End If
         JB1093.Text = StrConv(JB1093.Text, vbNarrow)
         If IsNumeric(JB1093.Text) = False Then
@@ -536,7 +536,7 @@ Partial Public Class JB526画
                 txtErrC = JB1093
             End If
         Else
-            JB1093.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1093.Text))
+            JB1093.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1093.Text))
         End If
         JB1095.Text = StrConv(JB1095.Text, vbNarrow)
         If IsNumeric(JB1095.Text) = False Then
@@ -546,7 +546,7 @@ Partial Public Class JB526画
                 txtErrC = JB1095
             End If
         Else
-            JB1095.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1095.Text))
+            JB1095.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1095.Text))
         End If
         JB1096.Text = StrConv(JB1096.Text, vbNarrow)
         If IsNumeric(JB1096.Text) = False Then
@@ -556,7 +556,7 @@ Partial Public Class JB526画
                 txtErrC = JB1096
             End If
         Else
-            JB1096.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1096.Text))
+            JB1096.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1096.Text))
         End If
         JB1097.Text = StrConv(JB1097.Text, vbNarrow)
         If IsNumeric(JB1097.Text) = False Then
@@ -566,7 +566,7 @@ Partial Public Class JB526画
                 txtErrC = JB1097
             End If
         Else
-            JB1097.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1097.Text))
+            JB1097.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1097.Text))
         End If
         JB1099.Text = StrConv(JB1099.Text, vbNarrow)
         If IsNumeric(JB1099.Text) = False Then
@@ -576,7 +576,7 @@ Partial Public Class JB526画
                 txtErrC = JB1099
             End If
         Else
-            JB1099.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1099.Text))
+            JB1099.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1099.Text))
         End If
         JB1102.Text = StrConv(JB1102.Text, vbNarrow)
         If IsNumeric(JB1102.Text) = False Then
@@ -586,7 +586,7 @@ Partial Public Class JB526画
                 txtErrC = JB1102
             End If
         Else
-            JB1102.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1102.Text))
+            JB1102.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1102.Text))
         End If
         JB1103.Text = StrConv(JB1103.Text, vbNarrow)
         If IsNumeric(JB1103.Text) = False Then
@@ -596,7 +596,7 @@ Partial Public Class JB526画
                 txtErrC = JB1103
             End If
         Else
-            JB1103.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1103.Text))
+            JB1103.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1103.Text))
         End If
         JB1105.Text = StrConv(JB1105.Text, vbNarrow)
         If IsNumeric(JB1105.Text) = False Then
@@ -606,7 +606,7 @@ Partial Public Class JB526画
                 txtErrC = JB1105
             End If
         Else
-            JB1105.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1105.Text))
+            JB1105.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1105.Text))
         End If
         JB1106.Text = StrConv(JB1106.Text, vbNarrow)
         If IsNumeric(JB1106.Text) = False Then
@@ -616,7 +616,7 @@ Partial Public Class JB526画
                 txtErrC = JB1106
             End If
         Else
-            JB1106.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1106.Text))
+            JB1106.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1106.Text))
         End If
         JB1107.Text = StrConv(JB1107.Text, vbNarrow)
         If IsNumeric(JB1107.Text) = False Then
@@ -626,7 +626,7 @@ Partial Public Class JB526画
                 txtErrC = JB1107
             End If
         Else
-            JB1107.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1107.Text))
+            JB1107.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1107.Text))
         End If
         JB1109.Text = StrConv(JB1109.Text, vbNarrow)
         If IsNumeric(JB1109.Text) = False Then
@@ -636,7 +636,7 @@ Partial Public Class JB526画
                 txtErrC = JB1109
             End If
         Else
-            JB1109.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1109.Text))
+            JB1109.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1109.Text))
         End If
         JB1112.Text = StrConv(JB1112.Text, vbNarrow)
         If IsNumeric(JB1112.Text) = False Then
@@ -646,7 +646,7 @@ Partial Public Class JB526画
                 txtErrC = JB1112
             End If
         Else
-            JB1112.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1112.Text))
+            JB1112.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1112.Text))
         End If
         JB1113.Text = StrConv(JB1113.Text, vbNarrow)
         If IsNumeric(JB1113.Text) = False Then
@@ -656,7 +656,7 @@ Partial Public Class JB526画
                 txtErrC = JB1113
             End If
         Else
-            JB1113.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1113.Text))
+            JB1113.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1113.Text))
         End If
         JB1115.Text = StrConv(JB1115.Text, vbNarrow)
         If IsNumeric(JB1115.Text) = False Then
@@ -666,7 +666,7 @@ Partial Public Class JB526画
                 txtErrC = JB1115
             End If
         Else
-            JB1115.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1115.Text))
+            JB1115.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1115.Text))
         End If
         JB1116.Text = StrConv(JB1116.Text, vbNarrow)
         If IsNumeric(JB1116.Text) = False Then
@@ -676,7 +676,7 @@ Partial Public Class JB526画
                 txtErrC = JB1116
             End If
         Else
-            JB1116.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1116.Text))
+            JB1116.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1116.Text))
         End If
         JB1117.Text = StrConv(JB1117.Text, vbNarrow)
         If IsNumeric(JB1117.Text) = False Then
@@ -686,7 +686,7 @@ Partial Public Class JB526画
                 txtErrC = JB1117
             End If
         Else
-            JB1117.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1117.Text))
+            JB1117.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1117.Text))
         End If
         JB1119.Text = StrConv(JB1119.Text, vbNarrow)
         If IsNumeric(JB1119.Text) = False Then
@@ -696,7 +696,7 @@ Partial Public Class JB526画
                 txtErrC = JB1119
             End If
         Else
-            JB1119.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1119.Text))
+            JB1119.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1119.Text))
         End If
         JB1122.Text = StrConv(JB1122.Text, vbNarrow)
         If IsNumeric(JB1122.Text) = False Then
@@ -706,7 +706,7 @@ Partial Public Class JB526画
                 txtErrC = JB1122
             End If
         Else
-            JB1122.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1122.Text))
+            JB1122.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1122.Text))
         End If
         JB1123.Text = StrConv(JB1123.Text, vbNarrow)
         If IsNumeric(JB1123.Text) = False Then
@@ -716,7 +716,7 @@ Partial Public Class JB526画
                 txtErrC = JB1123
             End If
         Else
-            JB1123.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1123.Text))
+            JB1123.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1123.Text))
         End If
         JB1125.Text = StrConv(JB1125.Text, vbNarrow)
         If IsNumeric(JB1125.Text) = False Then
@@ -726,7 +726,7 @@ Partial Public Class JB526画
                 txtErrC = JB1125
             End If
         Else
-            JB1125.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1125.Text))
+            JB1125.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1125.Text))
         End If
         JB1126.Text = StrConv(JB1126.Text, vbNarrow)
         If IsNumeric(JB1126.Text) = False Then
@@ -736,7 +736,7 @@ Partial Public Class JB526画
                 txtErrC = JB1126
             End If
         Else
-            JB1126.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1126.Text))
+            JB1126.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1126.Text))
         End If
         JB1127.Text = StrConv(JB1127.Text, vbNarrow)
         If IsNumeric(JB1127.Text) = False Then
@@ -746,7 +746,7 @@ Partial Public Class JB526画
                 txtErrC = JB1127
             End If
         Else
-            JB1127.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1127.Text))
+            JB1127.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1127.Text))
         End If
         JB1129.Text = StrConv(JB1129.Text, vbNarrow)
         If IsNumeric(JB1129.Text) = False Then
@@ -756,7 +756,7 @@ Partial Public Class JB526画
                 txtErrC = JB1129
             End If
         Else
-            JB1129.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1129.Text))
+            JB1129.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1129.Text))
         End If
         JB1132.Text = StrConv(JB1132.Text, vbNarrow)
         If IsNumeric(JB1132.Text) = False Then
@@ -766,7 +766,7 @@ Partial Public Class JB526画
                 txtErrC = JB1132
             End If
         Else
-            JB1132.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1132.Text))
+            JB1132.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1132.Text))
         End If
         JB1133.Text = StrConv(JB1133.Text, vbNarrow)
         If IsNumeric(JB1133.Text) = False Then
@@ -776,7 +776,7 @@ Partial Public Class JB526画
                 txtErrC = JB1133
             End If
         Else
-            JB1133.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1133.Text))
+            JB1133.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1133.Text))
         End If
         JB1135.Text = StrConv(JB1135.Text, vbNarrow)
         If IsNumeric(JB1135.Text) = False Then
@@ -786,7 +786,7 @@ Partial Public Class JB526画
                 txtErrC = JB1135
             End If
         Else
-            JB1135.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1135.Text))
+            JB1135.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1135.Text))
         End If
         JB1136.Text = StrConv(JB1136.Text, vbNarrow)
         If IsNumeric(JB1136.Text) = False Then
@@ -796,7 +796,7 @@ Partial Public Class JB526画
                 txtErrC = JB1136
             End If
         Else
-            JB1136.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1136.Text))
+            JB1136.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1136.Text))
         End If
         JB1137.Text = StrConv(JB1137.Text, vbNarrow)
         If IsNumeric(JB1137.Text) = False Then
@@ -806,7 +806,7 @@ Partial Public Class JB526画
                 txtErrC = JB1137
             End If
         Else
-            JB1137.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1137.Text))
+            JB1137.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1137.Text))
         End If
         JB1139.Text = StrConv(JB1139.Text, vbNarrow)
         If IsNumeric(JB1139.Text) = False Then
@@ -816,7 +816,7 @@ Partial Public Class JB526画
                 txtErrC = JB1139
             End If
         Else
-            JB1139.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1139.Text))
+            JB1139.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1139.Text))
         End If
         JB1142.Text = StrConv(JB1142.Text, vbNarrow)
         If IsNumeric(JB1142.Text) = False Then
@@ -826,7 +826,7 @@ Partial Public Class JB526画
                 txtErrC = JB1142
             End If
         Else
-            JB1142.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1142.Text))
+            JB1142.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1142.Text))
         End If
         JB1143.Text = StrConv(JB1143.Text, vbNarrow)
         If IsNumeric(JB1143.Text) = False Then
@@ -836,7 +836,7 @@ Partial Public Class JB526画
                 txtErrC = JB1143
             End If
         Else
-            JB1143.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1143.Text))
+            JB1143.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1143.Text))
         End If
         JB1145.Text = StrConv(JB1145.Text, vbNarrow)
         If IsNumeric(JB1145.Text) = False Then
@@ -846,7 +846,7 @@ Partial Public Class JB526画
                 txtErrC = JB1145
             End If
         Else
-            JB1145.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1145.Text))
+            JB1145.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1145.Text))
         End If
         JB1146.Text = StrConv(JB1146.Text, vbNarrow)
         If IsNumeric(JB1146.Text) = False Then
@@ -856,7 +856,7 @@ Partial Public Class JB526画
                 txtErrC = JB1146
             End If
         Else
-            JB1146.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1146.Text))
+            JB1146.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1146.Text))
         End If
         JB1147.Text = StrConv(JB1147.Text, vbNarrow)
         If IsNumeric(JB1147.Text) = False Then
@@ -866,7 +866,7 @@ Partial Public Class JB526画
                 txtErrC = JB1147
             End If
         Else
-            JB1147.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1147.Text))
+            JB1147.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1147.Text))
         End If
         JB1149.Text = StrConv(JB1149.Text, vbNarrow)
         If IsNumeric(JB1149.Text) = False Then
@@ -876,7 +876,7 @@ Partial Public Class JB526画
                 txtErrC = JB1149
             End If
         Else
-            JB1149.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1149.Text))
+            JB1149.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1149.Text))
         End If
         JB1152.Text = StrConv(JB1152.Text, vbNarrow)
         If IsNumeric(JB1152.Text) = False Then
@@ -886,7 +886,7 @@ Partial Public Class JB526画
                 txtErrC = JB1152
             End If
         Else
-            JB1152.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1152.Text))
+            JB1152.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1152.Text))
         End If
         JB1153.Text = StrConv(JB1153.Text, vbNarrow)
         If IsNumeric(JB1153.Text) = False Then
@@ -896,7 +896,7 @@ Partial Public Class JB526画
                 txtErrC = JB1153
             End If
         Else
-            JB1153.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1153.Text))
+            JB1153.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1153.Text))
         End If
         JB1155.Text = StrConv(JB1155.Text, vbNarrow)
         If IsNumeric(JB1155.Text) = False Then
@@ -906,7 +906,7 @@ Partial Public Class JB526画
                 txtErrC = JB1155
             End If
         Else
-            JB1155.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1155.Text))
+            JB1155.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1155.Text))
         End If
         JB1156.Text = StrConv(JB1156.Text, vbNarrow)
         If IsNumeric(JB1156.Text) = False Then
@@ -916,7 +916,7 @@ Partial Public Class JB526画
                 txtErrC = JB1156
             End If
         Else
-            JB1156.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1156.Text))
+            JB1156.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1156.Text))
         End If
         JB1157.Text = StrConv(JB1157.Text, vbNarrow)
         If IsNumeric(JB1157.Text) = False Then
@@ -926,7 +926,7 @@ Partial Public Class JB526画
                 txtErrC = JB1157
             End If
         Else
-            JB1157.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1157.Text))
+            JB1157.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1157.Text))
         End If
         JB1159.Text = StrConv(JB1159.Text, vbNarrow)
         If IsNumeric(JB1159.Text) = False Then
@@ -936,7 +936,7 @@ Partial Public Class JB526画
                 txtErrC = JB1159
             End If
         Else
-            JB1159.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1159.Text))
+            JB1159.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1159.Text))
         End If
         JB1162.Text = StrConv(JB1162.Text, vbNarrow)
         If IsNumeric(JB1162.Text) = False Then
@@ -946,7 +946,7 @@ Partial Public Class JB526画
                 txtErrC = JB1162
             End If
         Else
-            JB1162.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1162.Text))
+            JB1162.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1162.Text))
         End If
         JB1163.Text = StrConv(JB1163.Text, vbNarrow)
         If IsNumeric(JB1163.Text) = False Then
@@ -956,7 +956,7 @@ Partial Public Class JB526画
                 txtErrC = JB1163
             End If
         Else
-            JB1163.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1163.Text))
+            JB1163.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1163.Text))
         End If
         JB1165.Text = StrConv(JB1165.Text, vbNarrow)
         If IsNumeric(JB1165.Text) = False Then
@@ -966,7 +966,7 @@ Partial Public Class JB526画
                 txtErrC = JB1165
             End If
         Else
-            JB1165.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1165.Text))
+            JB1165.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1165.Text))
         End If
         JB1166.Text = StrConv(JB1166.Text, vbNarrow)
         If IsNumeric(JB1166.Text) = False Then
@@ -976,7 +976,7 @@ Partial Public Class JB526画
                 txtErrC = JB1166
             End If
         Else
-            JB1166.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1166.Text))
+            JB1166.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1166.Text))
         End If
         JB1167.Text = StrConv(JB1167.Text, vbNarrow)
         If IsNumeric(JB1167.Text) = False Then
@@ -986,7 +986,7 @@ Partial Public Class JB526画
                 txtErrC = JB1167
             End If
         Else
-            JB1167.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1167.Text))
+            JB1167.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1167.Text))
         End If
         JB1169.Text = StrConv(JB1169.Text, vbNarrow)
         If IsNumeric(JB1169.Text) = False Then
@@ -996,7 +996,7 @@ Partial Public Class JB526画
                 txtErrC = JB1169
             End If
         Else
-            JB1169.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1169.Text))
+            JB1169.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1169.Text))
         End If
         JB1172.Text = StrConv(JB1172.Text, vbNarrow)
         If IsNumeric(JB1172.Text) = False Then
@@ -1006,7 +1006,7 @@ Partial Public Class JB526画
                 txtErrC = JB1172
             End If
         Else
-            JB1172.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1172.Text))
+            JB1172.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1172.Text))
         End If
         JB1173.Text = StrConv(JB1173.Text, vbNarrow)
         If IsNumeric(JB1173.Text) = False Then
@@ -1016,7 +1016,7 @@ Partial Public Class JB526画
                 txtErrC = JB1173
             End If
         Else
-            JB1173.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1173.Text))
+            JB1173.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1173.Text))
         End If
         JB1175.Text = StrConv(JB1175.Text, vbNarrow)
         If IsNumeric(JB1175.Text) = False Then
@@ -1026,7 +1026,7 @@ Partial Public Class JB526画
                 txtErrC = JB1175
             End If
         Else
-            JB1175.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1175.Text))
+            JB1175.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1175.Text))
         End If
         JB1176.Text = StrConv(JB1176.Text, vbNarrow)
         If IsNumeric(JB1176.Text) = False Then
@@ -1036,7 +1036,7 @@ Partial Public Class JB526画
                 txtErrC = JB1176
             End If
         Else
-            JB1176.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1176.Text))
+            JB1176.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1176.Text))
         End If
         JB1177.Text = StrConv(JB1177.Text, vbNarrow)
         If IsNumeric(JB1177.Text) = False Then
@@ -1046,7 +1046,7 @@ Partial Public Class JB526画
                 txtErrC = JB1177
             End If
         Else
-            JB1177.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1177.Text))
+            JB1177.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1177.Text))
         End If
         JB1179.Text = StrConv(JB1179.Text, vbNarrow)
         If IsNumeric(JB1179.Text) = False Then
@@ -1056,7 +1056,7 @@ Partial Public Class JB526画
                 txtErrC = JB1179
             End If
         Else
-            JB1179.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1179.Text))
+            JB1179.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1179.Text))
         End If
 
         ' Each row total, the field ending in 1, sums the same row's fields ending in 2, 3, 5, 6

@@ -486,7 +486,7 @@ Public Class JB61画
             ' The value is rewritten in grouped form with no decimals. A typed 1.6 shows as "2",
             ' and that 2 is what is saved. Decimal.Parse accepts the commas, so the totals and the
             ' UPDATE can read this text back.
-            JB0011.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0011.Text))
+            JB0011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0011.Text))
         End If
         '全角を半角に変換
         JB0012.Text = StrConv(JB0012.Text, VbStrConv.Narrow, 0)
@@ -498,7 +498,7 @@ Public Class JB61画
                 textobj = JB0012
             End If
         Else
-            JB0012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0012.Text))
+            JB0012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0012.Text))
         End If
         '全角を半角に変換
         JB0013.Text = StrConv(JB0013.Text, VbStrConv.Narrow, 0)
@@ -510,7 +510,7 @@ Public Class JB61画
                 textobj = JB0013
             End If
         Else
-            JB0013.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0013.Text))
+            JB0013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0013.Text))
         End If
         '全角を半角に変換
         JB0021.Text = StrConv(JB0021.Text, VbStrConv.Narrow, 0)
@@ -522,7 +522,7 @@ Public Class JB61画
                 textobj = JB0021
             End If
         Else
-            JB0021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0021.Text))
+            JB0021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0021.Text))
         End If
         '全角を半角に変換
         JB0022.Text = StrConv(JB0022.Text, VbStrConv.Narrow, 0)
@@ -534,7 +534,7 @@ Public Class JB61画
                 textobj = JB0022
             End If
         Else
-            JB0022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0022.Text))
+            JB0022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0022.Text))
         End If
         '全角を半角に変換
         JB0023.Text = StrConv(JB0023.Text, VbStrConv.Narrow, 0)
@@ -546,7 +546,7 @@ Public Class JB61画
                 textobj = JB0023
             End If
         Else
-            JB0023.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0023.Text))
+            JB0023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0023.Text))
         End If
         '全角を半角に変換
         JB0024.Text = StrConv(JB0024.Text, VbStrConv.Narrow, 0)
@@ -558,7 +558,7 @@ Public Class JB61画
                 textobj = JB0024
             End If
         Else
-            JB0024.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0024.Text))
+            JB0024.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0024.Text))
         End If
         '全角を半角に変換
         JB0025.Text = StrConv(JB0025.Text, VbStrConv.Narrow, 0)
@@ -570,7 +570,7 @@ Public Class JB61画
                 textobj = JB0025
             End If
         Else
-            JB0025.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0025.Text))
+            JB0025.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0025.Text))
         End If
         '全角を半角に変換
         JB0026.Text = StrConv(JB0026.Text, VbStrConv.Narrow, 0)
@@ -582,7 +582,7 @@ Public Class JB61画
                 textobj = JB0026
             End If
         Else
-            JB0026.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0026.Text))
+            JB0026.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0026.Text))
         End If
         '全角を半角に変換
         JB0028.Text = StrConv(JB0028.Text, VbStrConv.Narrow, 0)
@@ -594,7 +594,7 @@ Public Class JB61画
                 textobj = JB0028
             End If
         Else
-            JB0028.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0028.Text))
+            JB0028.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0028.Text))
         End If
         '全角を半角に変換
         JB0043.Text = StrConv(JB0043.Text, VbStrConv.Narrow, 0)
@@ -606,7 +606,7 @@ Public Class JB61画
                 textobj = JB0043
             End If
         Else
-            JB0043.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0043.Text))
+            JB0043.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0043.Text))
         End If
         '全角を半角に変換
         JB0044.Text = StrConv(JB0044.Text, VbStrConv.Narrow, 0)
@@ -618,7 +618,7 @@ Public Class JB61画
                 textobj = JB0044
             End If
         Else
-            JB0044.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0044.Text))
+            JB0044.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0044.Text))
         End If
         '全角を半角に変換
         JB0045.Text = StrConv(JB0045.Text, VbStrConv.Narrow, 0)
@@ -630,7 +630,7 @@ Public Class JB61画
                 textobj = JB0045
             End If
         Else
-            JB0045.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0045.Text))
+            JB0045.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0045.Text))
         End If
         '全角を半角に変換
         JB0046.Text = StrConv(JB0046.Text, VbStrConv.Narrow, 0)
@@ -642,7 +642,7 @@ Public Class JB61画
                 textobj = JB0046
             End If
         Else
-            JB0046.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0046.Text))
+            JB0046.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0046.Text))
         End If
         '全角を半角に変換
         JB0047.Text = StrConv(JB0047.Text, VbStrConv.Narrow, 0)
@@ -654,7 +654,7 @@ Public Class JB61画
                 textobj = JB0047
             End If
         Else
-            JB0047.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0047.Text))
+            JB0047.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0047.Text))
         End If
         '全角を半角に変換
         JB0048.Text = StrConv(JB0048.Text, VbStrConv.Narrow, 0)
@@ -666,7 +666,7 @@ Public Class JB61画
                 textobj = JB0048
             End If
         Else
-            JB0048.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0048.Text))
+            JB0048.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0048.Text))
         End If
         '全角を半角に変換
         JB0051.Text = StrConv(JB0051.Text, VbStrConv.Narrow, 0)
@@ -678,7 +678,7 @@ Public Class JB61画
                 textobj = JB0051
             End If
         Else
-            JB0051.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0051.Text))
+            JB0051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0051.Text))
         End If
         '全角を半角に変換
         JB0052.Text = StrConv(JB0052.Text, VbStrConv.Narrow, 0)
@@ -690,7 +690,7 @@ Public Class JB61画
                 textobj = JB0052
             End If
         Else
-            JB0052.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0052.Text))
+            JB0052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0052.Text))
         End If
         '全角を半角に変換
         JB0053.Text = StrConv(JB0053.Text, VbStrConv.Narrow, 0)
@@ -702,7 +702,7 @@ Public Class JB61画
                 textobj = JB0053
             End If
         Else
-            JB0053.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0053.Text))
+            JB0053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0053.Text))
         End If
         '全角を半角に変換
         JB0054.Text = StrConv(JB0054.Text, VbStrConv.Narrow, 0)
@@ -714,7 +714,7 @@ Public Class JB61画
                 textobj = JB0054
             End If
         Else
-            JB0054.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0054.Text))
+            JB0054.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0054.Text))
         End If
         '全角を半角に変換
         JB0055.Text = StrConv(JB0055.Text, VbStrConv.Narrow, 0)
@@ -726,7 +726,7 @@ Public Class JB61画
                 textobj = JB0055
             End If
         Else
-            JB0055.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0055.Text))
+            JB0055.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0055.Text))
         End If
         '全角を半角に変換
         JB0056.Text = StrConv(JB0056.Text, VbStrConv.Narrow, 0)
@@ -738,7 +738,7 @@ Public Class JB61画
                 textobj = JB0056
             End If
         Else
-            JB0056.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0056.Text))
+            JB0056.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0056.Text))
         End If
         '全角を半角に変換
         JB0057.Text = StrConv(JB0057.Text, VbStrConv.Narrow, 0)
@@ -750,7 +750,7 @@ Public Class JB61画
                 textobj = JB0057
             End If
         Else
-            JB0057.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0057.Text))
+            JB0057.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0057.Text))
         End If
         '全角を半角に変換
         JB0058.Text = StrConv(JB0058.Text, VbStrConv.Narrow, 0)
@@ -762,7 +762,7 @@ Public Class JB61画
                 textobj = JB0058
             End If
         Else
-            JB0058.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0058.Text))
+            JB0058.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0058.Text))
         End If
         '計算項目設定
         '	JB0031 = JB0011 + JB0021 

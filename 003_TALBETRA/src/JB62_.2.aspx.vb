@@ -402,7 +402,7 @@ Partial Public Class JB62画
                 objFocus = CType(JB0014, TextBox)
             End If
         Else
-            JB0014.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0014.Text))
+            JB0014.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0014.Text))
         End If
 
 
@@ -414,7 +414,7 @@ Partial Public Class JB62画
                 objFocus = CType(JB0015, TextBox)
             End If
         Else
-            JB0015.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0015.Text))
+            JB0015.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0015.Text))
         End If
 
         JB0016.Text = StrConv(JB0016.Text, vbNarrow)
@@ -425,7 +425,7 @@ Partial Public Class JB62画
                 objFocus = CType(JB0016, TextBox)
             End If
         Else
-            JB0016.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0016.Text))
+            JB0016.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0016.Text))
         End If
 
 
@@ -437,7 +437,7 @@ Partial Public Class JB62画
                 objFocus = CType(JB0021, TextBox)
             End If
         Else
-            JB0021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0021.Text))
+            JB0021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0021.Text))
         End If
 
         JB0022.Text = StrConv(JB0022.Text, vbNarrow)
@@ -448,7 +448,7 @@ Partial Public Class JB62画
                 objFocus = CType(JB0022, TextBox)
             End If
         Else
-            JB0022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0022.Text))
+            JB0022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0022.Text))
         End If
 
         JB0024.Text = StrConv(JB0024.Text, vbNarrow)
@@ -459,7 +459,7 @@ Partial Public Class JB62画
                 objFocus = CType(JB0024, TextBox)
             End If
         Else
-            JB0024.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0024.Text))
+            JB0024.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0024.Text))
         End If
 
         JB0025.Text = StrConv(JB0025.Text, vbNarrow)
@@ -470,7 +470,7 @@ Partial Public Class JB62画
                 objFocus = CType(JB0025, TextBox)
             End If
         Else
-            JB0025.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0025.Text))
+            JB0025.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0025.Text))
         End If
 
         JB0026.Text = StrConv(JB0026.Text, vbNarrow)
@@ -481,7 +481,7 @@ Partial Public Class JB62画
                 objFocus = CType(JB0026, TextBox)
             End If
         Else
-            JB0026.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0026.Text))
+            JB0026.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0026.Text))
         End If
 
         JB0073.Text = StrConv(JB0073.Text, vbNarrow)
@@ -492,7 +492,7 @@ Partial Public Class JB62画
                 objFocus = CType(JB0073, TextBox)
             End If
         Else
-            JB0073.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0073.Text))
+            JB0073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0073.Text))
         End If
 
         JB0074.Text = StrConv(JB0074.Text, vbNarrow)
@@ -503,7 +503,7 @@ Partial Public Class JB62画
                 objFocus = CType(JB0074, TextBox)
             End If
         Else
-            JB0074.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0074.Text))
+            JB0074.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0074.Text))
         End If
 
         JB0075.Text = StrConv(JB0075.Text, vbNarrow)
@@ -514,7 +514,7 @@ Partial Public Class JB62画
                 objFocus = CType(JB0075, TextBox)
             End If
         Else
-            JB0075.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0075.Text))
+            JB0075.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0075.Text))
         End If
 
 
@@ -526,7 +526,7 @@ Partial Public Class JB62画
                 objFocus = CType(JB0081, TextBox)
             End If
         Else
-            JB0081.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0081.Text))
+            JB0081.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0081.Text))
         End If
 
         JB0083.Text = StrConv(JB0083.Text, vbNarrow)
@@ -537,7 +537,7 @@ Partial Public Class JB62画
                 objFocus = CType(JB0083, TextBox)
             End If
         Else
-            JB0083.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0083.Text))
+            JB0083.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0083.Text))
         End If
 
         JB0084.Text = StrConv(JB0084.Text, vbNarrow)
@@ -548,7 +548,7 @@ Partial Public Class JB62画
                 objFocus = CType(JB0084, TextBox)
             End If
         Else
-            JB0084.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0084.Text))
+            JB0084.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0084.Text))
         End If
 
 
@@ -560,7 +560,7 @@ Partial Public Class JB62画
                 objFocus = CType(JB0085, TextBox)
             End If
         Else
-            JB0085.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0085.Text))
+            JB0085.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0085.Text))
         End If
 
         JB0017.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0014.Text))

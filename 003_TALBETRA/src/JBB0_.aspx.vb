@@ -478,7 +478,7 @@ Partial Public Class JBB0画
             ' Reformats the value with grouping. Decimal.Parse accepts the commas this format
             ' produces, so the value survives the next parse. Any fraction is rounded off in the
             ' display, so 1234.4 shows as 1,234.
-            JB0011.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0011.Text))
+            JB0011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0011.Text))
         End If
         JB0012.Text = StrConv(JB0012.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0012.Text) = False Then
@@ -488,7 +488,7 @@ Partial Public Class JBB0画
                 txtERR = JB0012
             End If
         Else
-            JB0012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0012.Text))
+            JB0012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0012.Text))
         End If
         JB0013.Text = StrConv(JB0013.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0013.Text) = False Then
@@ -498,7 +498,7 @@ Partial Public Class JBB0画
                 txtERR = JB0013
             End If
         Else
-            JB0013.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0013.Text))
+            JB0013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0013.Text))
         End If
         JB0014.Text = StrConv(JB0014.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0014.Text) = False Then
@@ -508,7 +508,7 @@ Partial Public Class JBB0画
                 txtERR = JB0014
             End If
         Else
-            JB0014.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0014.Text))
+            JB0014.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0014.Text))
         End If
 
         JB0021.Text = StrConv(JB0021.Text, VbStrConv.Narrow, 0)
@@ -519,7 +519,7 @@ Partial Public Class JBB0画
                 txtERR = JB0021
             End If
         Else
-            JB0021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0021.Text))
+            JB0021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0021.Text))
         End If
         JB0022.Text = StrConv(JB0022.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0022.Text) = False Then
@@ -529,7 +529,7 @@ Partial Public Class JBB0画
                 txtERR = JB0022
             End If
         Else
-            JB0022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0022.Text))
+            JB0022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0022.Text))
         End If
         JB0023.Text = StrConv(JB0023.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0023.Text) = False Then
@@ -539,7 +539,7 @@ Partial Public Class JBB0画
                 txtERR = JB0023
             End If
         Else
-            JB0023.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0023.Text))
+            JB0023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0023.Text))
         End If
         JB0024.Text = StrConv(JB0024.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0024.Text) = False Then
@@ -549,7 +549,7 @@ Partial Public Class JBB0画
                 txtERR = JB0024
             End If
         Else
-            JB0024.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0024.Text))
+            JB0024.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0024.Text))
         End If
 
         JB0031.Text = StrConv(JB0031.Text, VbStrConv.Narrow, 0)
@@ -560,7 +560,7 @@ Partial Public Class JBB0画
                 txtERR = JB0031
             End If
         Else
-            JB0031.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0031.Text))
+            JB0031.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0031.Text))
         End If
         JB0032.Text = StrConv(JB0032.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0032.Text) = False Then
@@ -570,7 +570,7 @@ Partial Public Class JBB0画
                 txtERR = JB0032
             End If
         Else
-            JB0032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0032.Text))
+            JB0032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0032.Text))
         End If
         JB0033.Text = StrConv(JB0033.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0033.Text) = False Then
@@ -580,7 +580,7 @@ Partial Public Class JBB0画
                 txtERR = JB0033
             End If
         Else
-            JB0033.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0033.Text))
+            JB0033.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0033.Text))
         End If
         JB0034.Text = StrConv(JB0034.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0034.Text) = False Then
@@ -590,7 +590,7 @@ Partial Public Class JBB0画
                 txtERR = JB0034
             End If
         Else
-            JB0034.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0034.Text))
+            JB0034.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0034.Text))
         End If
 
         JB0091.Text = StrConv(JB0091.Text, VbStrConv.Narrow, 0)
@@ -601,7 +601,7 @@ Partial Public Class JBB0画
                 txtERR = JB0091
             End If
         Else
-            JB0091.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0091.Text))
+            JB0091.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0091.Text))
         End If
         JB0092.Text = StrConv(JB0092.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0092.Text) = False Then
@@ -611,7 +611,7 @@ Partial Public Class JBB0画
                 txtERR = JB0092
             End If
         Else
-            JB0092.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0092.Text))
+            JB0092.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0092.Text))
         End If
         JB0093.Text = StrConv(JB0093.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0093.Text) = False Then
@@ -621,7 +621,7 @@ Partial Public Class JBB0画
                 txtERR = JB0093
             End If
         Else
-            JB0093.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0093.Text))
+            JB0093.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0093.Text))
         End If
         JB0094.Text = StrConv(JB0094.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0094.Text) = False Then
@@ -631,7 +631,7 @@ Partial Public Class JBB0画
                 txtERR = JB0094
             End If
         Else
-            JB0094.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0094.Text))
+            JB0094.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0094.Text))
         End If
 
         JB0041.Text = StrConv(JB0041.Text, VbStrConv.Narrow, 0)
@@ -642,7 +642,7 @@ Partial Public Class JBB0画
                 txtERR = JB0041
             End If
         Else
-            JB0041.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0041.Text))
+            JB0041.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0041.Text))
         End If
         JB0042.Text = StrConv(JB0042.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0042.Text) = False Then
@@ -652,7 +652,7 @@ Partial Public Class JBB0画
                 txtERR = JB0042
             End If
         Else
-            JB0042.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0042.Text))
+            JB0042.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0042.Text))
         End If
         JB0043.Text = StrConv(JB0043.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0043.Text) = False Then
@@ -662,7 +662,7 @@ Partial Public Class JBB0画
                 txtERR = JB0043
             End If
         Else
-            JB0043.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0043.Text))
+            JB0043.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0043.Text))
         End If
         JB0044.Text = StrConv(JB0044.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0044.Text) = False Then
@@ -672,7 +672,7 @@ Partial Public Class JBB0画
                 txtERR = JB0044
             End If
         Else
-            JB0044.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0044.Text))
+            JB0044.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0044.Text))
         End If
 
         JB0051.Text = StrConv(JB0051.Text, VbStrConv.Narrow, 0)
@@ -683,7 +683,7 @@ Partial Public Class JBB0画
                 txtERR = JB0051
             End If
         Else
-            JB0051.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0051.Text))
+            JB0051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0051.Text))
         End If
         JB0052.Text = StrConv(JB0052.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0052.Text) = False Then
@@ -693,7 +693,7 @@ Partial Public Class JBB0画
                 txtERR = JB0052
             End If
         Else
-            JB0052.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0052.Text))
+            JB0052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0052.Text))
         End If
         JB0053.Text = StrConv(JB0053.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0053.Text) = False Then
@@ -703,7 +703,7 @@ Partial Public Class JBB0画
                 txtERR = JB0053
             End If
         Else
-            JB0053.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0053.Text))
+            JB0053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0053.Text))
         End If
         JB0054.Text = StrConv(JB0054.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0054.Text) = False Then
@@ -713,7 +713,7 @@ Partial Public Class JBB0画
                 txtERR = JB0054
             End If
         Else
-            JB0054.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0054.Text))
+            JB0054.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0054.Text))
         End If
 
         JB0061.Text = StrConv(JB0061.Text, VbStrConv.Narrow, 0)
@@ -724,7 +724,7 @@ Partial Public Class JBB0画
                 txtERR = JB0061
             End If
         Else
-            JB0061.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0061.Text))
+            JB0061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0061.Text))
         End If
         JB0062.Text = StrConv(JB0062.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0062.Text) = False Then
@@ -734,7 +734,7 @@ Partial Public Class JBB0画
                 txtERR = JB0062
             End If
         Else
-            JB0062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0062.Text))
+            JB0062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0062.Text))
         End If
         JB0063.Text = StrConv(JB0063.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0063.Text) = False Then
@@ -744,7 +744,7 @@ Partial Public Class JBB0画
                 txtERR = JB0063
             End If
         Else
-            JB0063.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0063.Text))
+            JB0063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0063.Text))
         End If
         JB0064.Text = StrConv(JB0064.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0064.Text) = False Then
@@ -754,7 +754,7 @@ Partial Public Class JBB0画
                 txtERR = JB0064
             End If
         Else
-            JB0064.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0064.Text))
+            JB0064.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0064.Text))
         End If
 
         JB0071.Text = StrConv(JB0071.Text, VbStrConv.Narrow, 0)
@@ -765,7 +765,7 @@ Partial Public Class JBB0画
                 txtERR = JB0071
             End If
         Else
-            JB0071.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0071.Text))
+            JB0071.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0071.Text))
         End If
         JB0072.Text = StrConv(JB0072.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0072.Text) = False Then
@@ -775,7 +775,7 @@ Partial Public Class JBB0画
                 txtERR = JB0072
             End If
         Else
-            JB0072.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0072.Text))
+            JB0072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0072.Text))
         End If
         JB0073.Text = StrConv(JB0073.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0073.Text) = False Then
@@ -785,7 +785,7 @@ Partial Public Class JBB0画
                 txtERR = JB0073
             End If
         Else
-            JB0073.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0073.Text))
+            JB0073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0073.Text))
         End If
         JB0074.Text = StrConv(JB0074.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0074.Text) = False Then
@@ -795,7 +795,7 @@ Partial Public Class JBB0画
                 txtERR = JB0074
             End If
         Else
-            JB0074.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0074.Text))
+            JB0074.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0074.Text))
         End If
 
         JB0101.Text = StrConv(JB0101.Text, VbStrConv.Narrow, 0)
@@ -806,7 +806,7 @@ Partial Public Class JBB0画
                 txtERR = JB0101
             End If
         Else
-            JB0101.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0101.Text))
+            JB0101.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0101.Text))
         End If
         JB0102.Text = StrConv(JB0102.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0102.Text) = False Then
@@ -816,7 +816,7 @@ Partial Public Class JBB0画
                 txtERR = JB0102
             End If
         Else
-            JB0102.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0102.Text))
+            JB0102.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0102.Text))
         End If
         JB0103.Text = StrConv(JB0103.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0103.Text) = False Then
@@ -826,7 +826,7 @@ Partial Public Class JBB0画
                 txtERR = JB0103
             End If
         Else
-            JB0103.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0103.Text))
+            JB0103.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0103.Text))
         End If
         JB0104.Text = StrConv(JB0104.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0104.Text) = False Then
@@ -836,7 +836,7 @@ Partial Public Class JBB0画
                 txtERR = JB0104
             End If
         Else
-            JB0104.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0104.Text))
+            JB0104.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0104.Text))
         End If
 
         JB0081.Text = StrConv(JB0081.Text, VbStrConv.Narrow, 0)
@@ -847,7 +847,7 @@ Partial Public Class JBB0画
                 txtERR = JB0081
             End If
         Else
-            JB0081.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0081.Text))
+            JB0081.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0081.Text))
         End If
         JB0082.Text = StrConv(JB0082.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0082.Text) = False Then
@@ -857,7 +857,7 @@ Partial Public Class JBB0画
                 txtERR = JB0082
             End If
         Else
-            JB0082.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0082.Text))
+            JB0082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0082.Text))
         End If
         JB0083.Text = StrConv(JB0083.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0083.Text) = False Then
@@ -867,7 +867,7 @@ Partial Public Class JBB0画
                 txtERR = JB0083
             End If
         Else
-            JB0083.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0083.Text))
+            JB0083.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0083.Text))
         End If
         JB0084.Text = StrConv(JB0084.Text, VbStrConv.Narrow, 0)
         If IsNumeric(JB0084.Text) = False Then
@@ -877,7 +877,7 @@ Partial Public Class JBB0画
                 txtERR = JB0084
             End If
         Else
-            JB0084.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB0084.Text))
+            JB0084.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB0084.Text))
         End If
 
         ' Each row total is column 1 minus column 2 plus columns 3 and 4. For example, 1,000 - 200

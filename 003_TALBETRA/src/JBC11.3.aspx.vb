@@ -51,7 +51,7 @@ Partial Public Class JBC11画
             ' box that already reads "1,234,567" on the next postback passes the check again
             ' unchanged. String.Format and Decimal.Parse both use the current culture, so the
             ' separator written here is the one read back below.
-            JB1011.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1011.Text))
+            JB1011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1011.Text))
 
         End If
         JB1012.Text = StrConv(JB1012.Text, VbStrConv.Narrow)
@@ -62,7 +62,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1012
             End If
         Else
-            JB1012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1012.Text))
+            JB1012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1012.Text))
 
         End If
         JB1016.Text = StrConv(JB1016.Text, VbStrConv.Narrow)
@@ -73,7 +73,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1016
             End If
         Else
-            JB1016.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1016.Text))
+            JB1016.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1016.Text))
 
         End If
         JB1021.Text = StrConv(JB1021.Text, VbStrConv.Narrow)
@@ -84,7 +84,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1021
             End If
         Else
-            JB1021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1021.Text))
+            JB1021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1021.Text))
 
         End If
         JB1022.Text = StrConv(JB1022.Text, VbStrConv.Narrow)
@@ -95,7 +95,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1022
             End If
         Else
-            JB1022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1022.Text))
+            JB1022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1022.Text))
 
         End If
         JB1026.Text = StrConv(JB1026.Text, VbStrConv.Narrow)
@@ -106,7 +106,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1026
             End If
         Else
-            JB1026.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1026.Text))
+            JB1026.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1026.Text))
 
         End If
         ' Row 03 has no column-1 box. Only 1032 and 1036 are entered, and 1033 is derived from
@@ -119,7 +119,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1032
             End If
         Else
-            JB1032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1032.Text))
+            JB1032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1032.Text))
 
         End If
         JB1036.Text = StrConv(JB1036.Text, VbStrConv.Narrow)
@@ -130,7 +130,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1036
             End If
         Else
-            JB1036.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1036.Text))
+            JB1036.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1036.Text))
 
         End If
         JB1041.Text = StrConv(JB1041.Text, VbStrConv.Narrow)
@@ -141,7 +141,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1041
             End If
         Else
-            JB1041.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1041.Text))
+            JB1041.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1041.Text))
 
         End If
         JB1042.Text = StrConv(JB1042.Text, VbStrConv.Narrow)
@@ -152,7 +152,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1042
             End If
         Else
-            JB1042.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1042.Text))
+            JB1042.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1042.Text))
 
         End If
         JB1046.Text = StrConv(JB1046.Text, VbStrConv.Narrow)
@@ -163,7 +163,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1046
             End If
         Else
-            JB1046.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1046.Text))
+            JB1046.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1046.Text))
 
         End If
         ' The 110x to 113x rows are checked between 104x and 105x. Together with those two rows
@@ -176,7 +176,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1101
             End If
         Else
-            JB1101.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1101.Text))
+            JB1101.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1101.Text))
 
         End If
         JB1102.Text = StrConv(JB1102.Text, VbStrConv.Narrow)
@@ -187,7 +187,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1102
             End If
         Else
-            JB1102.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1102.Text))
+            JB1102.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1102.Text))
 
         End If
         JB1106.Text = StrConv(JB1106.Text, VbStrConv.Narrow)
@@ -198,7 +198,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1106
             End If
         Else
-            JB1106.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1106.Text))
+            JB1106.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1106.Text))
 
         End If
         JB1111.Text = StrConv(JB1111.Text, VbStrConv.Narrow)
@@ -209,7 +209,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1111
             End If
         Else
-            JB1111.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1111.Text))
+            JB1111.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1111.Text))
 
         End If
         JB1112.Text = StrConv(JB1112.Text, VbStrConv.Narrow)
@@ -220,7 +220,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1112
             End If
         Else
-            JB1112.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1112.Text))
+            JB1112.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1112.Text))
 
         End If
         JB1116.Text = StrConv(JB1116.Text, VbStrConv.Narrow)
@@ -231,7 +231,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1116
             End If
         Else
-            JB1116.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1116.Text))
+            JB1116.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1116.Text))
 
         End If
         JB1121.Text = StrConv(JB1121.Text, VbStrConv.Narrow)
@@ -242,7 +242,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1121
             End If
         Else
-            JB1121.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1121.Text))
+            JB1121.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1121.Text))
 
         End If
         JB1122.Text = StrConv(JB1122.Text, VbStrConv.Narrow)
@@ -253,7 +253,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1122
             End If
         Else
-            JB1122.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1122.Text))
+            JB1122.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1122.Text))
 
         End If
         JB1126.Text = StrConv(JB1126.Text, VbStrConv.Narrow)
@@ -264,7 +264,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1126
             End If
         Else
-            JB1126.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1126.Text))
+            JB1126.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1126.Text))
 
         End If
         JB1131.Text = StrConv(JB1131.Text, VbStrConv.Narrow)
@@ -275,7 +275,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1131
             End If
         Else
-            JB1131.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1131.Text))
+            JB1131.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1131.Text))
 
         End If
         JB1132.Text = StrConv(JB1132.Text, VbStrConv.Narrow)
@@ -286,7 +286,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1132
             End If
         Else
-            JB1132.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1132.Text))
+            JB1132.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1132.Text))
 
         End If
         JB1136.Text = StrConv(JB1136.Text, VbStrConv.Narrow)
@@ -297,7 +297,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1136
             End If
         Else
-            JB1136.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1136.Text))
+            JB1136.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1136.Text))
 
         End If
         ' Row 105x is the last of the six rows summed into 106x. It is checked here, after 113x,
@@ -310,7 +310,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1051
             End If
         Else
-            JB1051.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1051.Text))
+            JB1051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1051.Text))
 
         End If
         JB1052.Text = StrConv(JB1052.Text, VbStrConv.Narrow)
@@ -321,7 +321,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1052
             End If
         Else
-            JB1052.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1052.Text))
+            JB1052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1052.Text))
 
         End If
         JB1056.Text = StrConv(JB1056.Text, VbStrConv.Narrow)
@@ -332,7 +332,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1056
             End If
         Else
-            JB1056.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1056.Text))
+            JB1056.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1056.Text))
 
         End If
         ' Row 108x is the last typed row of section 1. It has its own difference 1083 and goes
@@ -345,7 +345,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1081
             End If
         Else
-            JB1081.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1081.Text))
+            JB1081.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1081.Text))
 
         End If
         JB1082.Text = StrConv(JB1082.Text, VbStrConv.Narrow)
@@ -356,7 +356,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1082
             End If
         Else
-            JB1082.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1082.Text))
+            JB1082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1082.Text))
 
         End If
         JB1086.Text = StrConv(JB1086.Text, VbStrConv.Narrow)
@@ -367,7 +367,7 @@ Partial Public Class JBC11画
                 firstctrl = JB1086
             End If
         Else
-            JB1086.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1086.Text))
+            JB1086.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1086.Text))
 
         End If
         ' Section 6 and every section after it have no 104x to 113x rows. Their row 06 is typed in
@@ -381,7 +381,7 @@ Partial Public Class JBC11画
                 firstctrl = JB6011
             End If
         Else
-            JB6011.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6011.Text))
+            JB6011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6011.Text))
 
         End If
         JB6012.Text = StrConv(JB6012.Text, VbStrConv.Narrow)
@@ -392,7 +392,7 @@ Partial Public Class JBC11画
                 firstctrl = JB6012
             End If
         Else
-            JB6012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6012.Text))
+            JB6012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6012.Text))
 
         End If
         JB6016.Text = StrConv(JB6016.Text, VbStrConv.Narrow)
@@ -403,7 +403,7 @@ Partial Public Class JBC11画
                 firstctrl = JB6016
             End If
         Else
-            JB6016.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6016.Text))
+            JB6016.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6016.Text))
 
         End If
         JB6021.Text = StrConv(JB6021.Text, VbStrConv.Narrow)
@@ -414,7 +414,7 @@ Partial Public Class JBC11画
                 firstctrl = JB6021
             End If
         Else
-            JB6021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6021.Text))
+            JB6021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6021.Text))
 
         End If
         JB6022.Text = StrConv(JB6022.Text, VbStrConv.Narrow)
@@ -425,7 +425,7 @@ Partial Public Class JBC11画
                 firstctrl = JB6022
             End If
         Else
-            JB6022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6022.Text))
+            JB6022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6022.Text))
 
         End If
         JB6026.Text = StrConv(JB6026.Text, VbStrConv.Narrow)
@@ -436,7 +436,7 @@ Partial Public Class JBC11画
                 firstctrl = JB6026
             End If
         Else
-            JB6026.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6026.Text))
+            JB6026.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6026.Text))
 
         End If
         JB6032.Text = StrConv(JB6032.Text, VbStrConv.Narrow)
@@ -447,7 +447,7 @@ Partial Public Class JBC11画
                 firstctrl = JB6032
             End If
         Else
-            JB6032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6032.Text))
+            JB6032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6032.Text))
 
         End If
         JB6036.Text = StrConv(JB6036.Text, VbStrConv.Narrow)
@@ -458,7 +458,7 @@ Partial Public Class JBC11画
                 firstctrl = JB6036
             End If
         Else
-            JB6036.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6036.Text))
+            JB6036.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6036.Text))
 
         End If
         JB6061.Text = StrConv(JB6061.Text, VbStrConv.Narrow)
@@ -469,7 +469,7 @@ Partial Public Class JBC11画
                 firstctrl = JB6061
             End If
         Else
-            JB6061.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6061.Text))
+            JB6061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6061.Text))
 
         End If
         JB6062.Text = StrConv(JB6062.Text, VbStrConv.Narrow)
@@ -480,7 +480,7 @@ Partial Public Class JBC11画
                 firstctrl = JB6062
             End If
         Else
-            JB6062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6062.Text))
+            JB6062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6062.Text))
 
         End If
         JB6066.Text = StrConv(JB6066.Text, VbStrConv.Narrow)
@@ -491,7 +491,7 @@ Partial Public Class JBC11画
                 firstctrl = JB6066
             End If
         Else
-            JB6066.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6066.Text))
+            JB6066.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6066.Text))
 
         End If
         JB6081.Text = StrConv(JB6081.Text, VbStrConv.Narrow)
@@ -502,7 +502,7 @@ Partial Public Class JBC11画
                 firstctrl = JB6081
             End If
         Else
-            JB6081.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6081.Text))
+            JB6081.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6081.Text))
 
         End If
         JB6082.Text = StrConv(JB6082.Text, VbStrConv.Narrow)
@@ -513,7 +513,7 @@ Partial Public Class JBC11画
                 firstctrl = JB6082
             End If
         Else
-            JB6082.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6082.Text))
+            JB6082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6082.Text))
 
         End If
         JB6086.Text = StrConv(JB6086.Text, VbStrConv.Narrow)
@@ -524,7 +524,7 @@ Partial Public Class JBC11画
                 firstctrl = JB6086
             End If
         Else
-            JB6086.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6086.Text))
+            JB6086.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6086.Text))
 
         End If
         JB2011.Text = StrConv(JB2011.Text, VbStrConv.Narrow)
@@ -535,7 +535,7 @@ Partial Public Class JBC11画
                 firstctrl = JB2011
             End If
         Else
-            JB2011.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2011.Text))
+            JB2011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2011.Text))
 
         End If
         JB2012.Text = StrConv(JB2012.Text, VbStrConv.Narrow)
@@ -546,7 +546,7 @@ Partial Public Class JBC11画
                 firstctrl = JB2012
             End If
         Else
-            JB2012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2012.Text))
+            JB2012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2012.Text))
 
         End If
         JB2016.Text = StrConv(JB2016.Text, VbStrConv.Narrow)
@@ -557,7 +557,7 @@ Partial Public Class JBC11画
                 firstctrl = JB2016
             End If
         Else
-            JB2016.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2016.Text))
+            JB2016.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2016.Text))
 
         End If
         JB2021.Text = StrConv(JB2021.Text, VbStrConv.Narrow)
@@ -568,7 +568,7 @@ Partial Public Class JBC11画
                 firstctrl = JB2021
             End If
         Else
-            JB2021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2021.Text))
+            JB2021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2021.Text))
 
         End If
         JB2022.Text = StrConv(JB2022.Text, VbStrConv.Narrow)
@@ -579,7 +579,7 @@ Partial Public Class JBC11画
                 firstctrl = JB2022
             End If
         Else
-            JB2022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2022.Text))
+            JB2022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2022.Text))
 
         End If
         JB2026.Text = StrConv(JB2026.Text, VbStrConv.Narrow)
@@ -590,7 +590,7 @@ Partial Public Class JBC11画
                 firstctrl = JB2026
             End If
         Else
-            JB2026.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2026.Text))
+            JB2026.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2026.Text))
 
         End If
         JB2032.Text = StrConv(JB2032.Text, VbStrConv.Narrow)
@@ -601,7 +601,7 @@ Partial Public Class JBC11画
                 firstctrl = JB2032
             End If
         Else
-            JB2032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2032.Text))
+            JB2032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2032.Text))
 
         End If
         JB2036.Text = StrConv(JB2036.Text, VbStrConv.Narrow)
@@ -612,7 +612,7 @@ Partial Public Class JBC11画
                 firstctrl = JB2036
             End If
         Else
-            JB2036.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2036.Text))
+            JB2036.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2036.Text))
 
         End If
         JB2061.Text = StrConv(JB2061.Text, VbStrConv.Narrow)
@@ -623,7 +623,7 @@ Partial Public Class JBC11画
                 firstctrl = JB2061
             End If
         Else
-            JB2061.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2061.Text))
+            JB2061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2061.Text))
 
         End If
         JB2062.Text = StrConv(JB2062.Text, VbStrConv.Narrow)
@@ -634,7 +634,7 @@ Partial Public Class JBC11画
                 firstctrl = JB2062
             End If
         Else
-            JB2062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2062.Text))
+            JB2062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2062.Text))
 
         End If
         JB2066.Text = StrConv(JB2066.Text, VbStrConv.Narrow)
@@ -645,7 +645,7 @@ Partial Public Class JBC11画
                 firstctrl = JB2066
             End If
         Else
-            JB2066.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2066.Text))
+            JB2066.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2066.Text))
 
         End If
         JB2081.Text = StrConv(JB2081.Text, VbStrConv.Narrow)
@@ -656,7 +656,7 @@ Partial Public Class JBC11画
                 firstctrl = JB2081
             End If
         Else
-            JB2081.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2081.Text))
+            JB2081.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2081.Text))
 
         End If
         JB2082.Text = StrConv(JB2082.Text, VbStrConv.Narrow)
@@ -667,7 +667,7 @@ Partial Public Class JBC11画
                 firstctrl = JB2082
             End If
         Else
-            JB2082.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2082.Text))
+            JB2082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2082.Text))
 
         End If
         JB2086.Text = StrConv(JB2086.Text, VbStrConv.Narrow)
@@ -678,7 +678,7 @@ Partial Public Class JBC11画
                 firstctrl = JB2086
             End If
         Else
-            JB2086.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2086.Text))
+            JB2086.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2086.Text))
 
         End If
         JB7011.Text = StrConv(JB7011.Text, VbStrConv.Narrow)
@@ -689,7 +689,7 @@ Partial Public Class JBC11画
                 firstctrl = JB7011
             End If
         Else
-            JB7011.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7011.Text))
+            JB7011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7011.Text))
 
         End If
         JB7012.Text = StrConv(JB7012.Text, VbStrConv.Narrow)
@@ -700,7 +700,7 @@ Partial Public Class JBC11画
                 firstctrl = JB7012
             End If
         Else
-            JB7012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7012.Text))
+            JB7012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7012.Text))
 
         End If
         JB7016.Text = StrConv(JB7016.Text, VbStrConv.Narrow)
@@ -711,7 +711,7 @@ Partial Public Class JBC11画
                 firstctrl = JB7016
             End If
         Else
-            JB7016.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7016.Text))
+            JB7016.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7016.Text))
 
         End If
         JB7021.Text = StrConv(JB7021.Text, VbStrConv.Narrow)
@@ -722,7 +722,7 @@ Partial Public Class JBC11画
                 firstctrl = JB7021
             End If
         Else
-            JB7021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7021.Text))
+            JB7021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7021.Text))
 
         End If
         JB7022.Text = StrConv(JB7022.Text, VbStrConv.Narrow)
@@ -733,7 +733,7 @@ Partial Public Class JBC11画
                 firstctrl = JB7022
             End If
         Else
-            JB7022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7022.Text))
+            JB7022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7022.Text))
 
         End If
         JB7026.Text = StrConv(JB7026.Text, VbStrConv.Narrow)
@@ -744,7 +744,7 @@ Partial Public Class JBC11画
                 firstctrl = JB7026
             End If
         Else
-            JB7026.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7026.Text))
+            JB7026.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7026.Text))
 
         End If
         JB7032.Text = StrConv(JB7032.Text, VbStrConv.Narrow)
@@ -755,7 +755,7 @@ Partial Public Class JBC11画
                 firstctrl = JB7032
             End If
         Else
-            JB7032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7032.Text))
+            JB7032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7032.Text))
 
         End If
         JB7036.Text = StrConv(JB7036.Text, VbStrConv.Narrow)
@@ -766,7 +766,7 @@ Partial Public Class JBC11画
                 firstctrl = JB7036
             End If
         Else
-            JB7036.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7036.Text))
+            JB7036.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7036.Text))
 
         End If
         JB7061.Text = StrConv(JB7061.Text, VbStrConv.Narrow)
@@ -777,7 +777,7 @@ Partial Public Class JBC11画
                 firstctrl = JB7061
             End If
         Else
-            JB7061.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7061.Text))
+            JB7061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7061.Text))
 
         End If
         JB7062.Text = StrConv(JB7062.Text, VbStrConv.Narrow)
@@ -788,7 +788,7 @@ Partial Public Class JBC11画
                 firstctrl = JB7062
             End If
         Else
-            JB7062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7062.Text))
+            JB7062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7062.Text))
 
         End If
         JB7066.Text = StrConv(JB7066.Text, VbStrConv.Narrow)
@@ -799,7 +799,7 @@ Partial Public Class JBC11画
                 firstctrl = JB7066
             End If
         Else
-            JB7066.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7066.Text))
+            JB7066.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7066.Text))
 
         End If
         JB7081.Text = StrConv(JB7081.Text, VbStrConv.Narrow)
@@ -810,7 +810,7 @@ Partial Public Class JBC11画
                 firstctrl = JB7081
             End If
         Else
-            JB7081.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7081.Text))
+            JB7081.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7081.Text))
 
         End If
         JB7082.Text = StrConv(JB7082.Text, VbStrConv.Narrow)
@@ -821,7 +821,7 @@ Partial Public Class JBC11画
                 firstctrl = JB7082
             End If
         Else
-            JB7082.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7082.Text))
+            JB7082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7082.Text))
 
         End If
         JB7086.Text = StrConv(JB7086.Text, VbStrConv.Narrow)
@@ -832,7 +832,7 @@ Partial Public Class JBC11画
                 firstctrl = JB7086
             End If
         Else
-            JB7086.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7086.Text))
+            JB7086.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7086.Text))
 
         End If
         JB3011.Text = StrConv(JB3011.Text, VbStrConv.Narrow)
@@ -843,7 +843,7 @@ Partial Public Class JBC11画
                 firstctrl = JB3011
             End If
         Else
-            JB3011.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3011.Text))
+            JB3011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3011.Text))
 
         End If
         JB3012.Text = StrConv(JB3012.Text, VbStrConv.Narrow)
@@ -854,7 +854,7 @@ Partial Public Class JBC11画
                 firstctrl = JB3012
             End If
         Else
-            JB3012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3012.Text))
+            JB3012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3012.Text))
 
         End If
         JB3016.Text = StrConv(JB3016.Text, VbStrConv.Narrow)
@@ -865,7 +865,7 @@ Partial Public Class JBC11画
                 firstctrl = JB3016
             End If
         Else
-            JB3016.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3016.Text))
+            JB3016.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3016.Text))
 
         End If
         JB3021.Text = StrConv(JB3021.Text, VbStrConv.Narrow)
@@ -876,7 +876,7 @@ Partial Public Class JBC11画
                 firstctrl = JB3021
             End If
         Else
-            JB3021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3021.Text))
+            JB3021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3021.Text))
 
         End If
         JB3022.Text = StrConv(JB3022.Text, VbStrConv.Narrow)
@@ -887,7 +887,7 @@ Partial Public Class JBC11画
                 firstctrl = JB3022
             End If
         Else
-            JB3022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3022.Text))
+            JB3022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3022.Text))
 
         End If
         JB3026.Text = StrConv(JB3026.Text, VbStrConv.Narrow)
@@ -898,7 +898,7 @@ Partial Public Class JBC11画
                 firstctrl = JB3026
             End If
         Else
-            JB3026.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3026.Text))
+            JB3026.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3026.Text))
 
         End If
         JB3032.Text = StrConv(JB3032.Text, VbStrConv.Narrow)
@@ -909,7 +909,7 @@ Partial Public Class JBC11画
                 firstctrl = JB3032
             End If
         Else
-            JB3032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3032.Text))
+            JB3032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3032.Text))
 
         End If
         JB3036.Text = StrConv(JB3036.Text, VbStrConv.Narrow)
@@ -920,7 +920,7 @@ Partial Public Class JBC11画
                 firstctrl = JB3036
             End If
         Else
-            JB3036.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3036.Text))
+            JB3036.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3036.Text))
 
         End If
         JB3061.Text = StrConv(JB3061.Text, VbStrConv.Narrow)
@@ -931,7 +931,7 @@ Partial Public Class JBC11画
                 firstctrl = JB3061
             End If
         Else
-            JB3061.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3061.Text))
+            JB3061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3061.Text))
 
         End If
         JB3062.Text = StrConv(JB3062.Text, VbStrConv.Narrow)
@@ -942,7 +942,7 @@ Partial Public Class JBC11画
                 firstctrl = JB3062
             End If
         Else
-            JB3062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3062.Text))
+            JB3062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3062.Text))
 
         End If
         JB3066.Text = StrConv(JB3066.Text, VbStrConv.Narrow)
@@ -953,7 +953,7 @@ Partial Public Class JBC11画
                 firstctrl = JB3066
             End If
         Else
-            JB3066.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3066.Text))
+            JB3066.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3066.Text))
 
         End If
         JB3081.Text = StrConv(JB3081.Text, VbStrConv.Narrow)
@@ -964,7 +964,7 @@ Partial Public Class JBC11画
                 firstctrl = JB3081
             End If
         Else
-            JB3081.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3081.Text))
+            JB3081.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3081.Text))
 
         End If
         JB3082.Text = StrConv(JB3082.Text, VbStrConv.Narrow)
@@ -975,7 +975,7 @@ Partial Public Class JBC11画
                 firstctrl = JB3082
             End If
         Else
-            JB3082.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3082.Text))
+            JB3082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3082.Text))
 
         End If
         JB3086.Text = StrConv(JB3086.Text, VbStrConv.Narrow)
@@ -986,7 +986,7 @@ Partial Public Class JBC11画
                 firstctrl = JB3086
             End If
         Else
-            JB3086.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3086.Text))
+            JB3086.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3086.Text))
 
         End If
         JB5011.Text = StrConv(JB5011.Text, VbStrConv.Narrow)
@@ -997,7 +997,7 @@ Partial Public Class JBC11画
                 firstctrl = JB5011
             End If
         Else
-            JB5011.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5011.Text))
+            JB5011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5011.Text))
 
         End If
         JB5012.Text = StrConv(JB5012.Text, VbStrConv.Narrow)
@@ -1008,7 +1008,7 @@ Partial Public Class JBC11画
                 firstctrl = JB5012
             End If
         Else
-            JB5012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5012.Text))
+            JB5012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5012.Text))
 
         End If
         JB5016.Text = StrConv(JB5016.Text, VbStrConv.Narrow)
@@ -1019,7 +1019,7 @@ Partial Public Class JBC11画
                 firstctrl = JB5016
             End If
         Else
-            JB5016.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5016.Text))
+            JB5016.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5016.Text))
 
         End If
         JB5021.Text = StrConv(JB5021.Text, VbStrConv.Narrow)
@@ -1030,7 +1030,7 @@ Partial Public Class JBC11画
                 firstctrl = JB5021
             End If
         Else
-            JB5021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5021.Text))
+            JB5021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5021.Text))
 
         End If
         JB5022.Text = StrConv(JB5022.Text, VbStrConv.Narrow)
@@ -1041,7 +1041,7 @@ Partial Public Class JBC11画
                 firstctrl = JB5022
             End If
         Else
-            JB5022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5022.Text))
+            JB5022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5022.Text))
 
         End If
         JB5026.Text = StrConv(JB5026.Text, VbStrConv.Narrow)
@@ -1052,7 +1052,7 @@ Partial Public Class JBC11画
                 firstctrl = JB5026
             End If
         Else
-            JB5026.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5026.Text))
+            JB5026.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5026.Text))
 
         End If
         JB5032.Text = StrConv(JB5032.Text, VbStrConv.Narrow)
@@ -1063,7 +1063,7 @@ Partial Public Class JBC11画
                 firstctrl = JB5032
             End If
         Else
-            JB5032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5032.Text))
+            JB5032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5032.Text))
 
         End If
         JB5036.Text = StrConv(JB5036.Text, VbStrConv.Narrow)
@@ -1074,7 +1074,7 @@ Partial Public Class JBC11画
                 firstctrl = JB5036
             End If
         Else
-            JB5036.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5036.Text))
+            JB5036.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5036.Text))
 
         End If
         JB5061.Text = StrConv(JB5061.Text, VbStrConv.Narrow)
@@ -1085,7 +1085,7 @@ Partial Public Class JBC11画
                 firstctrl = JB5061
             End If
         Else
-            JB5061.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5061.Text))
+            JB5061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5061.Text))
 
         End If
         JB5062.Text = StrConv(JB5062.Text, VbStrConv.Narrow)
@@ -1096,7 +1096,7 @@ Partial Public Class JBC11画
                 firstctrl = JB5062
             End If
         Else
-            JB5062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5062.Text))
+            JB5062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5062.Text))
 
         End If
         JB5066.Text = StrConv(JB5066.Text, VbStrConv.Narrow)
@@ -1107,7 +1107,7 @@ Partial Public Class JBC11画
                 firstctrl = JB5066
             End If
         Else
-            JB5066.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5066.Text))
+            JB5066.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5066.Text))
 
         End If
         JB5081.Text = StrConv(JB5081.Text, VbStrConv.Narrow)
@@ -1118,7 +1118,7 @@ Partial Public Class JBC11画
                 firstctrl = JB5081
             End If
         Else
-            JB5081.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5081.Text))
+            JB5081.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5081.Text))
 
         End If
         JB5082.Text = StrConv(JB5082.Text, VbStrConv.Narrow)
@@ -1129,7 +1129,7 @@ Partial Public Class JBC11画
                 firstctrl = JB5082
             End If
         Else
-            JB5082.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5082.Text))
+            JB5082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5082.Text))
 
         End If
         JB5086.Text = StrConv(JB5086.Text, VbStrConv.Narrow)
@@ -1140,7 +1140,7 @@ Partial Public Class JBC11画
                 firstctrl = JB5086
             End If
         Else
-            JB5086.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5086.Text))
+            JB5086.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5086.Text))
 
         End If
         JB4011.Text = StrConv(JB4011.Text, VbStrConv.Narrow)
@@ -1151,7 +1151,7 @@ Partial Public Class JBC11画
                 firstctrl = JB4011
             End If
         Else
-            JB4011.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4011.Text))
+            JB4011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4011.Text))
 
         End If
         JB4012.Text = StrConv(JB4012.Text, VbStrConv.Narrow)
@@ -1162,7 +1162,7 @@ Partial Public Class JBC11画
                 firstctrl = JB4012
             End If
         Else
-            JB4012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4012.Text))
+            JB4012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4012.Text))
 
         End If
         JB4016.Text = StrConv(JB4016.Text, VbStrConv.Narrow)
@@ -1173,7 +1173,7 @@ Partial Public Class JBC11画
                 firstctrl = JB4016
             End If
         Else
-            JB4016.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4016.Text))
+            JB4016.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4016.Text))
 
         End If
         JB4021.Text = StrConv(JB4021.Text, VbStrConv.Narrow)
@@ -1184,7 +1184,7 @@ Partial Public Class JBC11画
                 firstctrl = JB4021
             End If
         Else
-            JB4021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4021.Text))
+            JB4021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4021.Text))
 
         End If
         JB4022.Text = StrConv(JB4022.Text, VbStrConv.Narrow)
@@ -1195,7 +1195,7 @@ Partial Public Class JBC11画
                 firstctrl = JB4022
             End If
         Else
-            JB4022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4022.Text))
+            JB4022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4022.Text))
 
         End If
         JB4026.Text = StrConv(JB4026.Text, VbStrConv.Narrow)
@@ -1206,7 +1206,7 @@ Partial Public Class JBC11画
                 firstctrl = JB4026
             End If
         Else
-            JB4026.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4026.Text))
+            JB4026.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4026.Text))
 
         End If
         JB4032.Text = StrConv(JB4032.Text, VbStrConv.Narrow)
@@ -1217,7 +1217,7 @@ Partial Public Class JBC11画
                 firstctrl = JB4032
             End If
         Else
-            JB4032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4032.Text))
+            JB4032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4032.Text))
 
         End If
         JB4036.Text = StrConv(JB4036.Text, VbStrConv.Narrow)
@@ -1228,7 +1228,7 @@ Partial Public Class JBC11画
                 firstctrl = JB4036
             End If
         Else
-            JB4036.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4036.Text))
+            JB4036.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4036.Text))
 
         End If
         JB4061.Text = StrConv(JB4061.Text, VbStrConv.Narrow)
@@ -1239,7 +1239,7 @@ Partial Public Class JBC11画
                 firstctrl = JB4061
             End If
         Else
-            JB4061.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4061.Text))
+            JB4061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4061.Text))
 
         End If
         JB4062.Text = StrConv(JB4062.Text, VbStrConv.Narrow)
@@ -1250,7 +1250,7 @@ Partial Public Class JBC11画
                 firstctrl = JB4062
             End If
         Else
-            JB4062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4062.Text))
+            JB4062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4062.Text))
 
         End If
         JB4066.Text = StrConv(JB4066.Text, VbStrConv.Narrow)
@@ -1261,7 +1261,7 @@ Partial Public Class JBC11画
                 firstctrl = JB4066
             End If
         Else
-            JB4066.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4066.Text))
+            JB4066.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4066.Text))
 
         End If
         JB4081.Text = StrConv(JB4081.Text, VbStrConv.Narrow)
@@ -1272,7 +1272,7 @@ Partial Public Class JBC11画
                 firstctrl = JB4081
             End If
         Else
-            JB4081.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4081.Text))
+            JB4081.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4081.Text))
 
         End If
         JB4082.Text = StrConv(JB4082.Text, VbStrConv.Narrow)
@@ -1283,7 +1283,7 @@ Partial Public Class JBC11画
                 firstctrl = JB4082
             End If
         Else
-            JB4082.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4082.Text))
+            JB4082.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4082.Text))
 
         End If
         JB4086.Text = StrConv(JB4086.Text, VbStrConv.Narrow)
@@ -1294,7 +1294,7 @@ Partial Public Class JBC11画
                 firstctrl = JB4086
             End If
         Else
-            JB4086.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4086.Text))
+            JB4086.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4086.Text))
 
         End If
         ' Derived rows start here. They must run only after every input box above holds a number

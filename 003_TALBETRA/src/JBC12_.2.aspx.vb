@@ -456,7 +456,7 @@ Public Class JBC12画
             ' Decimal.Parse accepts the thousands separators this format writes back, so a value
             ' reformatted on an earlier postback parses again. The format has no decimal places:
             ' 12.6 is shown and later saved as 13.
-            JB1014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB1014.Text))
+            JB1014.Text = String.Format("{0:###,###,###,##0}", CDec(JB1014.Text))
         End If
 
         JB1015.Text = StrConv(JB1015.Text, VbStrConv.Narrow, 0)
@@ -467,7 +467,7 @@ Public Class JBC12画
                 WW_ErrObj = JB1015
             End If
         Else
-            JB1015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB1015.Text))
+            JB1015.Text = String.Format("{0:###,###,###,##0}", CDec(JB1015.Text))
         End If
 
         JB1016.Text = StrConv(JB1016.Text, VbStrConv.Narrow, 0)
@@ -478,7 +478,7 @@ Public Class JBC12画
                 WW_ErrObj = JB1016
             End If
         Else
-            JB1016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB1016.Text))
+            JB1016.Text = String.Format("{0:###,###,###,##0}", CDec(JB1016.Text))
         End If
 
         JB1017.Text = StrConv(JB1017.Text, VbStrConv.Narrow, 0)
@@ -489,7 +489,7 @@ Public Class JBC12画
                 WW_ErrObj = JB1017
             End If
         Else
-            JB1017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB1017.Text))
+            JB1017.Text = String.Format("{0:###,###,###,##0}", CDec(JB1017.Text))
         End If
 
         JB1040.Text = StrConv(JB1040.Text, VbStrConv.Narrow, 0)
@@ -500,7 +500,7 @@ Public Class JBC12画
                 WW_ErrObj = JB1040
             End If
         Else
-            JB1040.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB1040.Text))
+            JB1040.Text = String.Format("{0:###,###,###,##0}", CDec(JB1040.Text))
         End If
 
         JB1018.Text = StrConv(JB1018.Text, VbStrConv.Narrow, 0)
@@ -511,7 +511,7 @@ Public Class JBC12画
                 WW_ErrObj = JB1018
             End If
         Else
-            JB1018.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB1018.Text))
+            JB1018.Text = String.Format("{0:###,###,###,##0}", CDec(JB1018.Text))
         End If
 
         JB1041.Text = StrConv(JB1041.Text, VbStrConv.Narrow, 0)
@@ -522,7 +522,7 @@ Public Class JBC12画
                 WW_ErrObj = JB1041
             End If
         Else
-            JB1041.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB1041.Text))
+            JB1041.Text = String.Format("{0:###,###,###,##0}", CDec(JB1041.Text))
         End If
 
         JB1042.Text = StrConv(JB1042.Text, VbStrConv.Narrow, 0)
@@ -533,7 +533,7 @@ Public Class JBC12画
                 WW_ErrObj = JB1042
             End If
         Else
-            JB1042.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB1042.Text))
+            JB1042.Text = String.Format("{0:###,###,###,##0}", CDec(JB1042.Text))
         End If
 
         JB6014.Text = StrConv(JB6014.Text, VbStrConv.Narrow, 0)
@@ -544,7 +544,7 @@ Public Class JBC12画
                 WW_ErrObj = JB6014
             End If
         Else
-            JB6014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB6014.Text))
+            JB6014.Text = String.Format("{0:###,###,###,##0}", CDec(JB6014.Text))
         End If
 
         JB6015.Text = StrConv(JB6015.Text, VbStrConv.Narrow, 0)
@@ -555,7 +555,7 @@ Public Class JBC12画
                 WW_ErrObj = JB6015
             End If
         Else
-            JB6015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB6015.Text))
+            JB6015.Text = String.Format("{0:###,###,###,##0}", CDec(JB6015.Text))
         End If
 
         JB6016.Text = StrConv(JB6016.Text, VbStrConv.Narrow, 0)
@@ -566,7 +566,7 @@ Public Class JBC12画
                 WW_ErrObj = JB6016
             End If
         Else
-            JB6016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB6016.Text))
+            JB6016.Text = String.Format("{0:###,###,###,##0}", CDec(JB6016.Text))
         End If
 
         JB6017.Text = StrConv(JB6017.Text, VbStrConv.Narrow, 0)
@@ -577,7 +577,7 @@ Public Class JBC12画
                 WW_ErrObj = JB6017
             End If
         Else
-            JB6017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB6017.Text))
+            JB6017.Text = String.Format("{0:###,###,###,##0}", CDec(JB6017.Text))
         End If
 
         JB6040.Text = StrConv(JB6040.Text, VbStrConv.Narrow, 0)
@@ -588,7 +588,7 @@ Public Class JBC12画
                 WW_ErrObj = JB6040
             End If
         Else
-            JB6040.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB6040.Text))
+            JB6040.Text = String.Format("{0:###,###,###,##0}", CDec(JB6040.Text))
         End If
 
         JB6018.Text = StrConv(JB6018.Text, VbStrConv.Narrow, 0)
@@ -599,7 +599,7 @@ Public Class JBC12画
                 WW_ErrObj = JB6018
             End If
         Else
-            JB6018.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB6018.Text))
+            JB6018.Text = String.Format("{0:###,###,###,##0}", CDec(JB6018.Text))
         End If
 
         JB6041.Text = StrConv(JB6041.Text, VbStrConv.Narrow, 0)
@@ -610,7 +610,7 @@ Public Class JBC12画
                 WW_ErrObj = JB6041
             End If
         Else
-            JB6041.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB6041.Text))
+            JB6041.Text = String.Format("{0:###,###,###,##0}", CDec(JB6041.Text))
         End If
 
         JB2014.Text = StrConv(JB2014.Text, VbStrConv.Narrow, 0)
@@ -621,7 +621,7 @@ Public Class JBC12画
                 WW_ErrObj = JB2014
             End If
         Else
-            JB2014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB2014.Text))
+            JB2014.Text = String.Format("{0:###,###,###,##0}", CDec(JB2014.Text))
         End If
 
         JB2015.Text = StrConv(JB2015.Text, VbStrConv.Narrow, 0)
@@ -632,7 +632,7 @@ Public Class JBC12画
                 WW_ErrObj = JB2015
             End If
         Else
-            JB2015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB2015.Text))
+            JB2015.Text = String.Format("{0:###,###,###,##0}", CDec(JB2015.Text))
         End If
 
         JB2016.Text = StrConv(JB2016.Text, VbStrConv.Narrow, 0)
@@ -643,7 +643,7 @@ Public Class JBC12画
                 WW_ErrObj = JB2016
             End If
         Else
-            JB2016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB2016.Text))
+            JB2016.Text = String.Format("{0:###,###,###,##0}", CDec(JB2016.Text))
         End If
 
         JB2017.Text = StrConv(JB2017.Text, VbStrConv.Narrow, 0)
@@ -654,7 +654,7 @@ Public Class JBC12画
                 WW_ErrObj = JB2017
             End If
         Else
-            JB2017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB2017.Text))
+            JB2017.Text = String.Format("{0:###,###,###,##0}", CDec(JB2017.Text))
         End If
 
         JB2040.Text = StrConv(JB2040.Text, VbStrConv.Narrow, 0)
@@ -665,7 +665,7 @@ Public Class JBC12画
                 WW_ErrObj = JB2040
             End If
         Else
-            JB2040.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB2040.Text))
+            JB2040.Text = String.Format("{0:###,###,###,##0}", CDec(JB2040.Text))
         End If
 
         JB2018.Text = StrConv(JB2018.Text, VbStrConv.Narrow, 0)
@@ -676,7 +676,7 @@ Public Class JBC12画
                 WW_ErrObj = JB2018
             End If
         Else
-            JB2018.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB2018.Text))
+            JB2018.Text = String.Format("{0:###,###,###,##0}", CDec(JB2018.Text))
         End If
 
         JB2041.Text = StrConv(JB2041.Text, VbStrConv.Narrow, 0)
@@ -687,7 +687,7 @@ Public Class JBC12画
                 WW_ErrObj = JB2041
             End If
         Else
-            JB2041.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB2041.Text))
+            JB2041.Text = String.Format("{0:###,###,###,##0}", CDec(JB2041.Text))
         End If
 
         JB3014.Text = StrConv(JB3014.Text, VbStrConv.Narrow, 0)
@@ -698,7 +698,7 @@ Public Class JBC12画
                 WW_ErrObj = JB3014
             End If
         Else
-            JB3014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB3014.Text))
+            JB3014.Text = String.Format("{0:###,###,###,##0}", CDec(JB3014.Text))
         End If
 
         JB3015.Text = StrConv(JB3015.Text, VbStrConv.Narrow, 0)
@@ -709,7 +709,7 @@ Public Class JBC12画
                 WW_ErrObj = JB3015
             End If
         Else
-            JB3015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB3015.Text))
+            JB3015.Text = String.Format("{0:###,###,###,##0}", CDec(JB3015.Text))
         End If
 
         JB3016.Text = StrConv(JB3016.Text, VbStrConv.Narrow, 0)
@@ -720,7 +720,7 @@ Public Class JBC12画
                 WW_ErrObj = JB3016
             End If
         Else
-            JB3016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB3016.Text))
+            JB3016.Text = String.Format("{0:###,###,###,##0}", CDec(JB3016.Text))
         End If
 
         JB3017.Text = StrConv(JB3017.Text, VbStrConv.Narrow, 0)
@@ -731,7 +731,7 @@ Public Class JBC12画
                 WW_ErrObj = JB3017
             End If
         Else
-            JB3017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB3017.Text))
+            JB3017.Text = String.Format("{0:###,###,###,##0}", CDec(JB3017.Text))
         End If
 
         JB3040.Text = StrConv(JB3040.Text, VbStrConv.Narrow, 0)
@@ -742,7 +742,7 @@ Public Class JBC12画
                 WW_ErrObj = JB3040
             End If
         Else
-            JB3040.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB3040.Text))
+            JB3040.Text = String.Format("{0:###,###,###,##0}", CDec(JB3040.Text))
         End If
 
         JB3018.Text = StrConv(JB3018.Text, VbStrConv.Narrow, 0)
@@ -753,7 +753,7 @@ Public Class JBC12画
                 WW_ErrObj = JB3018
             End If
         Else
-            JB3018.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB3018.Text))
+            JB3018.Text = String.Format("{0:###,###,###,##0}", CDec(JB3018.Text))
         End If
 
         JB3041.Text = StrConv(JB3041.Text, VbStrConv.Narrow, 0)
@@ -764,7 +764,7 @@ Public Class JBC12画
                 WW_ErrObj = JB3041
             End If
         Else
-            JB3041.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB3041.Text))
+            JB3041.Text = String.Format("{0:###,###,###,##0}", CDec(JB3041.Text))
         End If
 
         JB4014.Text = StrConv(JB4014.Text, VbStrConv.Narrow, 0)
@@ -775,7 +775,7 @@ Public Class JBC12画
                 WW_ErrObj = JB4014
             End If
         Else
-            JB4014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB4014.Text))
+            JB4014.Text = String.Format("{0:###,###,###,##0}", CDec(JB4014.Text))
         End If
 
         JB4015.Text = StrConv(JB4015.Text, VbStrConv.Narrow, 0)
@@ -786,7 +786,7 @@ Public Class JBC12画
                 WW_ErrObj = JB4015
             End If
         Else
-            JB4015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB4015.Text))
+            JB4015.Text = String.Format("{0:###,###,###,##0}", CDec(JB4015.Text))
         End If
 
         JB4016.Text = StrConv(JB4016.Text, VbStrConv.Narrow, 0)
@@ -797,7 +797,7 @@ Public Class JBC12画
                 WW_ErrObj = JB4016
             End If
         Else
-            JB4016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB4016.Text))
+            JB4016.Text = String.Format("{0:###,###,###,##0}", CDec(JB4016.Text))
         End If
 
         JB4017.Text = StrConv(JB4017.Text, VbStrConv.Narrow, 0)
@@ -808,7 +808,7 @@ Public Class JBC12画
                 WW_ErrObj = JB4017
             End If
         Else
-            JB4017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB4017.Text))
+            JB4017.Text = String.Format("{0:###,###,###,##0}", CDec(JB4017.Text))
         End If
 
         JB4040.Text = StrConv(JB4040.Text, VbStrConv.Narrow, 0)
@@ -819,7 +819,7 @@ Public Class JBC12画
                 WW_ErrObj = JB4040
             End If
         Else
-            JB4040.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB4040.Text))
+            JB4040.Text = String.Format("{0:###,###,###,##0}", CDec(JB4040.Text))
         End If
 
         JB4018.Text = StrConv(JB4018.Text, VbStrConv.Narrow, 0)
@@ -830,7 +830,7 @@ Public Class JBC12画
                 WW_ErrObj = JB4018
             End If
         Else
-            JB4018.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB4018.Text))
+            JB4018.Text = String.Format("{0:###,###,###,##0}", CDec(JB4018.Text))
         End If
 
         JB4041.Text = StrConv(JB4041.Text, VbStrConv.Narrow, 0)
@@ -841,7 +841,7 @@ Public Class JBC12画
                 WW_ErrObj = JB4041
             End If
         Else
-            JB4041.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB4041.Text))
+            JB4041.Text = String.Format("{0:###,###,###,##0}", CDec(JB4041.Text))
         End If
 
         JB7014.Text = StrConv(JB7014.Text, VbStrConv.Narrow, 0)
@@ -852,7 +852,7 @@ Public Class JBC12画
                 WW_ErrObj = JB7014
             End If
         Else
-            JB7014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(JB7014.Text))
+            JB7014.Text = String.Format("{0:###,###,###,##0}", CDec(JB7014.Text))
         End If
 
         ' The totals are recomputed even when a field failed the check. Failed fields were reset

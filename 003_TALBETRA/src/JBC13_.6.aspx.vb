@@ -44,7 +44,7 @@ Partial Public Class JBC13画
             ' dropped by rounding, so 1234.6 is shown as "1,235". Longer values are still printed
             ' in full with the same grouping. Text already formatted, such as "1,234", passes the
             ' test and parses to the same value, so a second run leaves the cell unchanged.
-            JB1011.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1011.Text))
+            JB1011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1011.Text))
         End If
         ' Same steps as JB1011. Because the cell is reformatted without decimals, two cells
         ' holding 0.4 each show "0", and the totals add those zeros rather than 0.8.
@@ -56,7 +56,7 @@ Partial Public Class JBC13画
                 NcCtl = JB1012
             End If
         Else
-            JB1012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1012.Text))
+            JB1012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1012.Text))
         End If
         JB1013.Text = StrConv(JB1013.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB1013.Text) Then
@@ -66,7 +66,7 @@ Partial Public Class JBC13画
                 NcCtl = JB1013
             End If
         Else
-            JB1013.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1013.Text))
+            JB1013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1013.Text))
         End If
 
         JB1021.Text = StrConv(JB1021.Text, VbStrConv.Narrow)
@@ -77,7 +77,7 @@ Partial Public Class JBC13画
                 NcCtl = JB1021
             End If
         Else
-            JB1021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1021.Text))
+            JB1021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1021.Text))
         End If
         JB1022.Text = StrConv(JB1022.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB1022.Text) Then
@@ -87,7 +87,7 @@ Partial Public Class JBC13画
                 NcCtl = JB1022
             End If
         Else
-            JB1022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1022.Text))
+            JB1022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1022.Text))
         End If
         JB1023.Text = StrConv(JB1023.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB1023.Text) Then
@@ -97,7 +97,7 @@ Partial Public Class JBC13画
                 NcCtl = JB1023
             End If
         Else
-            JB1023.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1023.Text))
+            JB1023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1023.Text))
         End If
 
         JB1031.Text = StrConv(JB1031.Text, VbStrConv.Narrow)
@@ -108,7 +108,7 @@ Partial Public Class JBC13画
                 NcCtl = JB1031
             End If
         Else
-            JB1031.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1031.Text))
+            JB1031.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1031.Text))
         End If
         JB1032.Text = StrConv(JB1032.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB1032.Text) Then
@@ -118,7 +118,7 @@ Partial Public Class JBC13画
                 NcCtl = JB1032
             End If
         Else
-            JB1032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1032.Text))
+            JB1032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1032.Text))
         End If
         JB1033.Text = StrConv(JB1033.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB1033.Text) Then
@@ -128,7 +128,7 @@ Partial Public Class JBC13画
                 NcCtl = JB1033
             End If
         Else
-            JB1033.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1033.Text))
+            JB1033.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1033.Text))
         End If
 
         JB1051.Text = StrConv(JB1051.Text, VbStrConv.Narrow)
@@ -139,7 +139,7 @@ Partial Public Class JBC13画
                 NcCtl = JB1051
             End If
         Else
-            JB1051.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1051.Text))
+            JB1051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1051.Text))
         End If
         JB1052.Text = StrConv(JB1052.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB1052.Text) Then
@@ -149,7 +149,7 @@ Partial Public Class JBC13画
                 NcCtl = JB1052
             End If
         Else
-            JB1052.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1052.Text))
+            JB1052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1052.Text))
         End If
         JB1053.Text = StrConv(JB1053.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB1053.Text) Then
@@ -159,7 +159,7 @@ Partial Public Class JBC13画
                 NcCtl = JB1053
             End If
         Else
-            JB1053.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1053.Text))
+            JB1053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1053.Text))
         End If
 
         JB1061.Text = StrConv(JB1061.Text, VbStrConv.Narrow)
@@ -170,7 +170,7 @@ Partial Public Class JBC13画
                 NcCtl = JB1061
             End If
         Else
-            JB1061.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1061.Text))
+            JB1061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1061.Text))
         End If
         JB1062.Text = StrConv(JB1062.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB1062.Text) Then
@@ -180,7 +180,7 @@ Partial Public Class JBC13画
                 NcCtl = JB1062
             End If
         Else
-            JB1062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1062.Text))
+            JB1062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1062.Text))
         End If
         JB1063.Text = StrConv(JB1063.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB1063.Text) Then
@@ -190,7 +190,7 @@ Partial Public Class JBC13画
                 NcCtl = JB1063
             End If
         Else
-            JB1063.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1063.Text))
+            JB1063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1063.Text))
         End If
 
         JB1071.Text = StrConv(JB1071.Text, VbStrConv.Narrow)
@@ -201,7 +201,7 @@ Partial Public Class JBC13画
                 NcCtl = JB1071
             End If
         Else
-            JB1071.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1071.Text))
+            JB1071.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1071.Text))
         End If
         JB1072.Text = StrConv(JB1072.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB1072.Text) Then
@@ -211,7 +211,7 @@ Partial Public Class JBC13画
                 NcCtl = JB1072
             End If
         Else
-            JB1072.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1072.Text))
+            JB1072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1072.Text))
         End If
         JB1073.Text = StrConv(JB1073.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB1073.Text) Then
@@ -221,7 +221,7 @@ Partial Public Class JBC13画
                 NcCtl = JB1073
             End If
         Else
-            JB1073.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB1073.Text))
+            JB1073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB1073.Text))
         End If
 
         ' Group 6 is checked right after group 1, so a bad cell here takes focus ahead of any bad
@@ -234,7 +234,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6011
             End If
         Else
-            JB6011.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6011.Text))
+            JB6011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6011.Text))
         End If
         JB6012.Text = StrConv(JB6012.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB6012.Text) Then
@@ -244,7 +244,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6012
             End If
         Else
-            JB6012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6012.Text))
+            JB6012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6012.Text))
         End If
         JB6013.Text = StrConv(JB6013.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB6013.Text) Then
@@ -254,7 +254,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6013
             End If
         Else
-            JB6013.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6013.Text))
+            JB6013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6013.Text))
         End If
 
         JB6021.Text = StrConv(JB6021.Text, VbStrConv.Narrow)
@@ -265,7 +265,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6021
             End If
         Else
-            JB6021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6021.Text))
+            JB6021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6021.Text))
         End If
         JB6022.Text = StrConv(JB6022.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB6022.Text) Then
@@ -275,7 +275,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6022
             End If
         Else
-            JB6022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6022.Text))
+            JB6022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6022.Text))
         End If
         JB6023.Text = StrConv(JB6023.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB6023.Text) Then
@@ -285,7 +285,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6023
             End If
         Else
-            JB6023.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6023.Text))
+            JB6023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6023.Text))
         End If
 
         JB6031.Text = StrConv(JB6031.Text, VbStrConv.Narrow)
@@ -296,7 +296,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6031
             End If
         Else
-            JB6031.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6031.Text))
+            JB6031.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6031.Text))
         End If
         JB6032.Text = StrConv(JB6032.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB6032.Text) Then
@@ -306,7 +306,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6032
             End If
         Else
-            JB6032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6032.Text))
+            JB6032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6032.Text))
         End If
         JB6033.Text = StrConv(JB6033.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB6033.Text) Then
@@ -316,7 +316,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6033
             End If
         Else
-            JB6033.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6033.Text))
+            JB6033.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6033.Text))
         End If
 
         JB6051.Text = StrConv(JB6051.Text, VbStrConv.Narrow)
@@ -327,7 +327,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6051
             End If
         Else
-            JB6051.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6051.Text))
+            JB6051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6051.Text))
         End If
         JB6052.Text = StrConv(JB6052.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB6052.Text) Then
@@ -337,7 +337,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6052
             End If
         Else
-            JB6052.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6052.Text))
+            JB6052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6052.Text))
         End If
         JB6053.Text = StrConv(JB6053.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB6053.Text) Then
@@ -347,7 +347,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6053
             End If
         Else
-            JB6053.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6053.Text))
+            JB6053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6053.Text))
         End If
 
         JB6061.Text = StrConv(JB6061.Text, VbStrConv.Narrow)
@@ -358,7 +358,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6061
             End If
         Else
-            JB6061.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6061.Text))
+            JB6061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6061.Text))
         End If
         JB6062.Text = StrConv(JB6062.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB6062.Text) Then
@@ -368,7 +368,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6062
             End If
         Else
-            JB6062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6062.Text))
+            JB6062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6062.Text))
         End If
         JB6063.Text = StrConv(JB6063.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB6063.Text) Then
@@ -378,7 +378,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6063
             End If
         Else
-            JB6063.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6063.Text))
+            JB6063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6063.Text))
         End If
 
         JB6071.Text = StrConv(JB6071.Text, VbStrConv.Narrow)
@@ -389,7 +389,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6071
             End If
         Else
-            JB6071.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6071.Text))
+            JB6071.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6071.Text))
         End If
         JB6072.Text = StrConv(JB6072.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB6072.Text) Then
@@ -399,7 +399,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6072
             End If
         Else
-            JB6072.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6072.Text))
+            JB6072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6072.Text))
         End If
         JB6073.Text = StrConv(JB6073.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB6073.Text) Then
@@ -409,7 +409,7 @@ Partial Public Class JBC13画
                 NcCtl = JB6073
             End If
         Else
-            JB6073.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB6073.Text))
+            JB6073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB6073.Text))
         End If
 
         ' Group 2 comes third in the focus order. The groups share no state except NfFlg and
@@ -422,7 +422,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2011
             End If
         Else
-            JB2011.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2011.Text))
+            JB2011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2011.Text))
         End If
         JB2012.Text = StrConv(JB2012.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB2012.Text) Then
@@ -432,7 +432,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2012
             End If
         Else
-            JB2012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2012.Text))
+            JB2012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2012.Text))
         End If
         JB2013.Text = StrConv(JB2013.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB2013.Text) Then
@@ -442,7 +442,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2013
             End If
         Else
-            JB2013.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2013.Text))
+            JB2013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2013.Text))
         End If
 
         JB2021.Text = StrConv(JB2021.Text, VbStrConv.Narrow)
@@ -453,7 +453,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2021
             End If
         Else
-            JB2021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2021.Text))
+            JB2021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2021.Text))
         End If
         JB2022.Text = StrConv(JB2022.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB2022.Text) Then
@@ -463,7 +463,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2022
             End If
         Else
-            JB2022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2022.Text))
+            JB2022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2022.Text))
         End If
         JB2023.Text = StrConv(JB2023.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB2023.Text) Then
@@ -473,7 +473,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2023
             End If
         Else
-            JB2023.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2023.Text))
+            JB2023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2023.Text))
         End If
 
         JB2031.Text = StrConv(JB2031.Text, VbStrConv.Narrow)
@@ -484,7 +484,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2031
             End If
         Else
-            JB2031.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2031.Text))
+            JB2031.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2031.Text))
         End If
         JB2032.Text = StrConv(JB2032.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB2032.Text) Then
@@ -494,7 +494,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2032
             End If
         Else
-            JB2032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2032.Text))
+            JB2032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2032.Text))
         End If
         JB2033.Text = StrConv(JB2033.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB2033.Text) Then
@@ -504,7 +504,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2033
             End If
         Else
-            JB2033.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2033.Text))
+            JB2033.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2033.Text))
         End If
 
         JB2051.Text = StrConv(JB2051.Text, VbStrConv.Narrow)
@@ -515,7 +515,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2051
             End If
         Else
-            JB2051.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2051.Text))
+            JB2051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2051.Text))
         End If
         JB2052.Text = StrConv(JB2052.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB2052.Text) Then
@@ -525,7 +525,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2052
             End If
         Else
-            JB2052.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2052.Text))
+            JB2052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2052.Text))
         End If
         JB2053.Text = StrConv(JB2053.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB2053.Text) Then
@@ -535,7 +535,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2053
             End If
         Else
-            JB2053.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2053.Text))
+            JB2053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2053.Text))
         End If
 
         JB2061.Text = StrConv(JB2061.Text, VbStrConv.Narrow)
@@ -546,7 +546,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2061
             End If
         Else
-            JB2061.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2061.Text))
+            JB2061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2061.Text))
         End If
         JB2062.Text = StrConv(JB2062.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB2062.Text) Then
@@ -556,7 +556,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2062
             End If
         Else
-            JB2062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2062.Text))
+            JB2062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2062.Text))
         End If
         JB2063.Text = StrConv(JB2063.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB2063.Text) Then
@@ -566,7 +566,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2063
             End If
         Else
-            JB2063.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2063.Text))
+            JB2063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2063.Text))
         End If
 
         JB2071.Text = StrConv(JB2071.Text, VbStrConv.Narrow)
@@ -577,7 +577,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2071
             End If
         Else
-            JB2071.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2071.Text))
+            JB2071.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2071.Text))
         End If
         JB2072.Text = StrConv(JB2072.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB2072.Text) Then
@@ -587,7 +587,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2072
             End If
         Else
-            JB2072.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2072.Text))
+            JB2072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2072.Text))
         End If
         JB2073.Text = StrConv(JB2073.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB2073.Text) Then
@@ -597,7 +597,7 @@ Partial Public Class JBC13画
                 NcCtl = JB2073
             End If
         Else
-            JB2073.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB2073.Text))
+            JB2073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB2073.Text))
         End If
 
         ' Group 7 comes fourth in the focus order; its steps match group 1.
@@ -609,7 +609,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7011
             End If
         Else
-            JB7011.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7011.Text))
+            JB7011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7011.Text))
         End If
         JB7012.Text = StrConv(JB7012.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB7012.Text) Then
@@ -619,7 +619,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7012
             End If
         Else
-            JB7012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7012.Text))
+            JB7012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7012.Text))
         End If
         JB7013.Text = StrConv(JB7013.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB7013.Text) Then
@@ -629,7 +629,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7013
             End If
         Else
-            JB7013.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7013.Text))
+            JB7013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7013.Text))
         End If
 
         JB7021.Text = StrConv(JB7021.Text, VbStrConv.Narrow)
@@ -640,7 +640,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7021
             End If
         Else
-            JB7021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7021.Text))
+            JB7021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7021.Text))
         End If
         JB7022.Text = StrConv(JB7022.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB7022.Text) Then
@@ -650,7 +650,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7022
             End If
         Else
-            JB7022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7022.Text))
+            JB7022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7022.Text))
         End If
         JB7023.Text = StrConv(JB7023.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB7023.Text) Then
@@ -660,7 +660,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7023
             End If
         Else
-            JB7023.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7023.Text))
+            JB7023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7023.Text))
         End If
 
         JB7031.Text = StrConv(JB7031.Text, VbStrConv.Narrow)
@@ -671,7 +671,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7031
             End If
         Else
-            JB7031.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7031.Text))
+            JB7031.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7031.Text))
         End If
         JB7032.Text = StrConv(JB7032.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB7032.Text) Then
@@ -681,7 +681,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7032
             End If
         Else
-            JB7032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7032.Text))
+            JB7032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7032.Text))
         End If
         JB7033.Text = StrConv(JB7033.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB7033.Text) Then
@@ -691,7 +691,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7033
             End If
         Else
-            JB7033.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7033.Text))
+            JB7033.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7033.Text))
         End If
 
         JB7051.Text = StrConv(JB7051.Text, VbStrConv.Narrow)
@@ -702,7 +702,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7051
             End If
         Else
-            JB7051.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7051.Text))
+            JB7051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7051.Text))
         End If
         JB7052.Text = StrConv(JB7052.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB7052.Text) Then
@@ -712,7 +712,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7052
             End If
         Else
-            JB7052.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7052.Text))
+            JB7052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7052.Text))
         End If
         JB7053.Text = StrConv(JB7053.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB7053.Text) Then
@@ -722,7 +722,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7053
             End If
         Else
-            JB7053.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7053.Text))
+            JB7053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7053.Text))
         End If
 
         JB7061.Text = StrConv(JB7061.Text, VbStrConv.Narrow)
@@ -733,7 +733,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7061
             End If
         Else
-            JB7061.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7061.Text))
+            JB7061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7061.Text))
         End If
         JB7062.Text = StrConv(JB7062.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB7062.Text) Then
@@ -743,7 +743,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7062
             End If
         Else
-            JB7062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7062.Text))
+            JB7062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7062.Text))
         End If
         JB7063.Text = StrConv(JB7063.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB7063.Text) Then
@@ -753,7 +753,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7063
             End If
         Else
-            JB7063.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7063.Text))
+            JB7063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7063.Text))
         End If
 
         JB7071.Text = StrConv(JB7071.Text, VbStrConv.Narrow)
@@ -764,7 +764,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7071
             End If
         Else
-            JB7071.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7071.Text))
+            JB7071.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7071.Text))
         End If
         JB7072.Text = StrConv(JB7072.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB7072.Text) Then
@@ -774,7 +774,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7072
             End If
         Else
-            JB7072.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7072.Text))
+            JB7072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7072.Text))
         End If
         JB7073.Text = StrConv(JB7073.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB7073.Text) Then
@@ -784,7 +784,7 @@ Partial Public Class JBC13画
                 NcCtl = JB7073
             End If
         Else
-            JB7073.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB7073.Text))
+            JB7073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB7073.Text))
         End If
 
         ' Group 3 comes fifth in the focus order; its steps match group 1.
@@ -796,7 +796,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3011
             End If
         Else
-            JB3011.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3011.Text))
+            JB3011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3011.Text))
         End If
         JB3012.Text = StrConv(JB3012.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB3012.Text) Then
@@ -806,7 +806,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3012
             End If
         Else
-            JB3012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3012.Text))
+            JB3012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3012.Text))
         End If
         JB3013.Text = StrConv(JB3013.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB3013.Text) Then
@@ -816,7 +816,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3013
             End If
         Else
-            JB3013.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3013.Text))
+            JB3013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3013.Text))
         End If
 
         JB3021.Text = StrConv(JB3021.Text, VbStrConv.Narrow)
@@ -827,7 +827,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3021
             End If
         Else
-            JB3021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3021.Text))
+            JB3021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3021.Text))
         End If
         JB3022.Text = StrConv(JB3022.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB3022.Text) Then
@@ -837,7 +837,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3022
             End If
         Else
-            JB3022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3022.Text))
+            JB3022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3022.Text))
         End If
         JB3023.Text = StrConv(JB3023.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB3023.Text) Then
@@ -847,7 +847,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3023
             End If
         Else
-            JB3023.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3023.Text))
+            JB3023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3023.Text))
         End If
 
         JB3031.Text = StrConv(JB3031.Text, VbStrConv.Narrow)
@@ -858,7 +858,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3031
             End If
         Else
-            JB3031.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3031.Text))
+            JB3031.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3031.Text))
         End If
         JB3032.Text = StrConv(JB3032.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB3032.Text) Then
@@ -868,7 +868,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3032
             End If
         Else
-            JB3032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3032.Text))
+            JB3032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3032.Text))
         End If
         JB3033.Text = StrConv(JB3033.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB3033.Text) Then
@@ -878,7 +878,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3033
             End If
         Else
-            JB3033.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3033.Text))
+            JB3033.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3033.Text))
         End If
 
         JB3051.Text = StrConv(JB3051.Text, VbStrConv.Narrow)
@@ -889,7 +889,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3051
             End If
         Else
-            JB3051.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3051.Text))
+            JB3051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3051.Text))
         End If
         JB3052.Text = StrConv(JB3052.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB3052.Text) Then
@@ -899,7 +899,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3052
             End If
         Else
-            JB3052.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3052.Text))
+            JB3052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3052.Text))
         End If
         JB3053.Text = StrConv(JB3053.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB3053.Text) Then
@@ -909,7 +909,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3053
             End If
         Else
-            JB3053.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3053.Text))
+            JB3053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3053.Text))
         End If
 
         JB3061.Text = StrConv(JB3061.Text, VbStrConv.Narrow)
@@ -920,7 +920,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3061
             End If
         Else
-            JB3061.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3061.Text))
+            JB3061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3061.Text))
         End If
         JB3062.Text = StrConv(JB3062.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB3062.Text) Then
@@ -930,7 +930,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3062
             End If
         Else
-            JB3062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3062.Text))
+            JB3062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3062.Text))
         End If
         JB3063.Text = StrConv(JB3063.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB3063.Text) Then
@@ -940,7 +940,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3063
             End If
         Else
-            JB3063.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3063.Text))
+            JB3063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3063.Text))
         End If
 
         JB3071.Text = StrConv(JB3071.Text, VbStrConv.Narrow)
@@ -951,7 +951,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3071
             End If
         Else
-            JB3071.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3071.Text))
+            JB3071.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3071.Text))
         End If
         JB3072.Text = StrConv(JB3072.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB3072.Text) Then
@@ -961,7 +961,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3072
             End If
         Else
-            JB3072.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3072.Text))
+            JB3072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3072.Text))
         End If
         JB3073.Text = StrConv(JB3073.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB3073.Text) Then
@@ -971,7 +971,7 @@ Partial Public Class JBC13画
                 NcCtl = JB3073
             End If
         Else
-            JB3073.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB3073.Text))
+            JB3073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB3073.Text))
         End If
 
         ' Group 5 comes sixth in the focus order; its steps match group 1.
@@ -983,7 +983,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5011
             End If
         Else
-            JB5011.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5011.Text))
+            JB5011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5011.Text))
         End If
         JB5012.Text = StrConv(JB5012.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB5012.Text) Then
@@ -993,7 +993,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5012
             End If
         Else
-            JB5012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5012.Text))
+            JB5012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5012.Text))
         End If
         JB5013.Text = StrConv(JB5013.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB5013.Text) Then
@@ -1003,7 +1003,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5013
             End If
         Else
-            JB5013.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5013.Text))
+            JB5013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5013.Text))
         End If
 
         JB5021.Text = StrConv(JB5021.Text, VbStrConv.Narrow)
@@ -1014,7 +1014,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5021
             End If
         Else
-            JB5021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5021.Text))
+            JB5021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5021.Text))
         End If
         JB5022.Text = StrConv(JB5022.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB5022.Text) Then
@@ -1024,7 +1024,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5022
             End If
         Else
-            JB5022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5022.Text))
+            JB5022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5022.Text))
         End If
         JB5023.Text = StrConv(JB5023.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB5023.Text) Then
@@ -1034,7 +1034,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5023
             End If
         Else
-            JB5023.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5023.Text))
+            JB5023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5023.Text))
         End If
 
         JB5031.Text = StrConv(JB5031.Text, VbStrConv.Narrow)
@@ -1045,7 +1045,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5031
             End If
         Else
-            JB5031.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5031.Text))
+            JB5031.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5031.Text))
         End If
         JB5032.Text = StrConv(JB5032.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB5032.Text) Then
@@ -1055,7 +1055,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5032
             End If
         Else
-            JB5032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5032.Text))
+            JB5032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5032.Text))
         End If
         JB5033.Text = StrConv(JB5033.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB5033.Text) Then
@@ -1065,7 +1065,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5033
             End If
         Else
-            JB5033.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5033.Text))
+            JB5033.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5033.Text))
         End If
 
         JB5051.Text = StrConv(JB5051.Text, VbStrConv.Narrow)
@@ -1076,7 +1076,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5051
             End If
         Else
-            JB5051.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5051.Text))
+            JB5051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5051.Text))
         End If
         JB5052.Text = StrConv(JB5052.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB5052.Text) Then
@@ -1086,7 +1086,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5052
             End If
         Else
-            JB5052.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5052.Text))
+            JB5052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5052.Text))
         End If
         JB5053.Text = StrConv(JB5053.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB5053.Text) Then
@@ -1096,7 +1096,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5053
             End If
         Else
-            JB5053.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5053.Text))
+            JB5053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5053.Text))
         End If
 
         JB5061.Text = StrConv(JB5061.Text, VbStrConv.Narrow)
@@ -1107,7 +1107,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5061
             End If
         Else
-            JB5061.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5061.Text))
+            JB5061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5061.Text))
         End If
         JB5062.Text = StrConv(JB5062.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB5062.Text) Then
@@ -1117,7 +1117,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5062
             End If
         Else
-            JB5062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5062.Text))
+            JB5062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5062.Text))
         End If
         JB5063.Text = StrConv(JB5063.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB5063.Text) Then
@@ -1127,7 +1127,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5063
             End If
         Else
-            JB5063.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5063.Text))
+            JB5063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5063.Text))
         End If
 
         JB5071.Text = StrConv(JB5071.Text, VbStrConv.Narrow)
@@ -1138,7 +1138,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5071
             End If
         Else
-            JB5071.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5071.Text))
+            JB5071.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5071.Text))
         End If
         JB5072.Text = StrConv(JB5072.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB5072.Text) Then
@@ -1148,7 +1148,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5072
             End If
         Else
-            JB5072.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5072.Text))
+            JB5072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5072.Text))
         End If
         JB5073.Text = StrConv(JB5073.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB5073.Text) Then
@@ -1158,7 +1158,7 @@ Partial Public Class JBC13画
                 NcCtl = JB5073
             End If
         Else
-            JB5073.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB5073.Text))
+            JB5073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB5073.Text))
         End If
 
         ' Group 4 is checked last, so one of its cells gets focus only when every other group
@@ -1171,7 +1171,7 @@ Partial Public Class JBC13画
                 NcCtl = JB4011
             End If
         Else
-            JB4011.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4011.Text))
+            JB4011.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4011.Text))
         End If
         JB4012.Text = StrConv(JB4012.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB4012.Text) Then
@@ -1181,7 +1181,7 @@ Partial Public Class JBC13画
                 NcCtl = JB4012
             End If
         Else
-            JB4012.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4012.Text))
+            JB4012.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4012.Text))
         End If
         JB4013.Text = StrConv(JB4013.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB4013.Text) Then
@@ -1191,7 +1191,7 @@ Partial Public Class JBC13画
                 NcCtl = JB4013
             End If
         Else
-            JB4013.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4013.Text))
+            JB4013.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4013.Text))
         End If
 
         JB4021.Text = StrConv(JB4021.Text, VbStrConv.Narrow)
@@ -1202,7 +1202,7 @@ Partial Public Class JBC13画
                 NcCtl = JB4021
             End If
         Else
-            JB4021.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4021.Text))
+            JB4021.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4021.Text))
         End If
         JB4022.Text = StrConv(JB4022.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB4022.Text) Then
@@ -1212,7 +1212,7 @@ Partial Public Class JBC13画
                 NcCtl = JB4022
             End If
         Else
-            JB4022.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4022.Text))
+            JB4022.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4022.Text))
         End If
         JB4023.Text = StrConv(JB4023.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB4023.Text) Then
@@ -1222,7 +1222,7 @@ Partial Public Class JBC13画
                 NcCtl = JB4023
             End If
         Else
-            JB4023.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4023.Text))
+            JB4023.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4023.Text))
         End If
 
         JB4031.Text = StrConv(JB4031.Text, VbStrConv.Narrow)
@@ -1233,7 +1233,7 @@ Partial Public Class JBC13画
                 NcCtl = JB4031
             End If
         Else
-            JB4031.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4031.Text))
+            JB4031.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4031.Text))
         End If
         JB4032.Text = StrConv(JB4032.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB4032.Text) Then
@@ -1243,7 +1243,7 @@ Partial Public Class JBC13画
                 NcCtl = JB4032
             End If
         Else
-            JB4032.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4032.Text))
+            JB4032.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4032.Text))
         End If
         JB4033.Text = StrConv(JB4033.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB4033.Text) Then
@@ -1253,7 +1253,7 @@ Partial Public Class JBC13画
                 NcCtl = JB4033
             End If
         Else
-            JB4033.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4033.Text))
+            JB4033.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4033.Text))
         End If
 
         JB4051.Text = StrConv(JB4051.Text, VbStrConv.Narrow)
@@ -1264,7 +1264,7 @@ Partial Public Class JBC13画
                 NcCtl = JB4051
             End If
         Else
-            JB4051.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4051.Text))
+            JB4051.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4051.Text))
         End If
         JB4052.Text = StrConv(JB4052.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB4052.Text) Then
@@ -1274,7 +1274,7 @@ Partial Public Class JBC13画
                 NcCtl = JB4052
             End If
         Else
-            JB4052.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4052.Text))
+            JB4052.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4052.Text))
         End If
         JB4053.Text = StrConv(JB4053.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB4053.Text) Then
@@ -1284,7 +1284,7 @@ Partial Public Class JBC13画
                 NcCtl = JB4053
             End If
         Else
-            JB4053.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4053.Text))
+            JB4053.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4053.Text))
         End If
 
         JB4061.Text = StrConv(JB4061.Text, VbStrConv.Narrow)
@@ -1295,7 +1295,7 @@ Partial Public Class JBC13画
                 NcCtl = JB4061
             End If
         Else
-            JB4061.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4061.Text))
+            JB4061.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4061.Text))
         End If
         JB4062.Text = StrConv(JB4062.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB4062.Text) Then
@@ -1305,7 +1305,7 @@ Partial Public Class JBC13画
                 NcCtl = JB4062
             End If
         Else
-            JB4062.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4062.Text))
+            JB4062.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4062.Text))
         End If
         JB4063.Text = StrConv(JB4063.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB4063.Text) Then
@@ -1315,7 +1315,7 @@ Partial Public Class JBC13画
                 NcCtl = JB4063
             End If
         Else
-            JB4063.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4063.Text))
+            JB4063.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4063.Text))
         End If
 
         JB4071.Text = StrConv(JB4071.Text, VbStrConv.Narrow)
@@ -1326,7 +1326,7 @@ Partial Public Class JBC13画
                 NcCtl = JB4071
             End If
         Else
-            JB4071.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4071.Text))
+            JB4071.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4071.Text))
         End If
         JB4072.Text = StrConv(JB4072.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB4072.Text) Then
@@ -1336,7 +1336,7 @@ Partial Public Class JBC13画
                 NcCtl = JB4072
             End If
         Else
-            JB4072.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4072.Text))
+            JB4072.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4072.Text))
         End If
         JB4073.Text = StrConv(JB4073.Text, VbStrConv.Narrow)
         If Not IsNumeric(JB4073.Text) Then
@@ -1348,7 +1348,7 @@ Partial Public Class JBC13画
         Else
             ' After this point every input cell holds either "0" or separator-formatted
             ' whole-number text, which the totals below rely on.
-            JB4073.Text = String.Format("{0:###,###,###,###,##0}", Decimal.Parse(JB4073.Text))
+            JB4073.Text = String.Format("{0:###,###,###,###,##0}", CDec(JB4073.Text))
         End If
 
         ''//行の合計計算

@@ -365,7 +365,7 @@ Public Class JBC2画
         Else
             ' The value is reformatted with thousands separators. Decimal.Parse accepts these
             ' separators when the totals and the UPDATE read the text back.
-            JB0011.Text = String.Format("{0:#,###,###,###,##0}", Decimal.Parse(JB0011.Text))
+            JB0011.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0011.Text))
         End If
         JB0012.Text = StrConv(JB0012.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB0012.Text) = True Then
@@ -375,7 +375,7 @@ Public Class JBC2画
                 ctlError = JB0012
             End If
         Else
-            JB0012.Text = String.Format("{0:#,###,###,###,##0}", Decimal.Parse(JB0012.Text))
+            JB0012.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0012.Text))
         End If
         JB0013.Text = StrConv(JB0013.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB0013.Text) = True Then
@@ -385,7 +385,7 @@ Public Class JBC2画
                 ctlError = JB0013
             End If
         Else
-            JB0013.Text = String.Format("{0:#,###,###,###,##0}", Decimal.Parse(JB0013.Text))
+            JB0013.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0013.Text))
         End If
         JB0014.Text = StrConv(JB0014.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB0014.Text) = True Then
@@ -395,7 +395,7 @@ Public Class JBC2画
                 ctlError = JB0014
             End If
         Else
-            JB0014.Text = String.Format("{0:#,###,###,###,##0}", Decimal.Parse(JB0014.Text))
+            JB0014.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0014.Text))
         End If
 
         JB0021.Text = StrConv(JB0021.Text, VbStrConv.Narrow, 0)
@@ -406,7 +406,7 @@ Public Class JBC2画
                 ctlError = JB0021
             End If
         Else
-            JB0021.Text = String.Format("{0:#,###,###,###,##0}", Decimal.Parse(JB0021.Text))
+            JB0021.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0021.Text))
         End If
         JB0022.Text = StrConv(JB0022.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB0022.Text) = True Then
@@ -416,7 +416,7 @@ Public Class JBC2画
                 ctlError = JB0022
             End If
         Else
-            JB0022.Text = String.Format("{0:#,###,###,###,##0}", Decimal.Parse(JB0022.Text))
+            JB0022.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0022.Text))
         End If
         JB0023.Text = StrConv(JB0023.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB0023.Text) = True Then
@@ -426,7 +426,7 @@ Public Class JBC2画
                 ctlError = JB0023
             End If
         Else
-            JB0023.Text = String.Format("{0:#,###,###,###,##0}", Decimal.Parse(JB0023.Text))
+            JB0023.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0023.Text))
         End If
         JB0024.Text = StrConv(JB0024.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB0024.Text) = True Then
@@ -436,7 +436,7 @@ Public Class JBC2画
                 ctlError = JB0024
             End If
         Else
-            JB0024.Text = String.Format("{0:#,###,###,###,##0}", Decimal.Parse(JB0024.Text))
+            JB0024.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0024.Text))
         End If
 
 
@@ -448,7 +448,7 @@ Public Class JBC2画
                 ctlError = JB0031
             End If
         Else
-            JB0031.Text = String.Format("{0:#,###,###,###,##0}", Decimal.Parse(JB0031.Text))
+            JB0031.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0031.Text))
         End If
         JB0032.Text = StrConv(JB0032.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB0032.Text) = True Then
@@ -458,7 +458,7 @@ Public Class JBC2画
                 ctlError = JB0032
             End If
         Else
-            JB0032.Text = String.Format("{0:#,###,###,###,##0}", Decimal.Parse(JB0032.Text))
+            JB0032.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0032.Text))
         End If
         JB0034.Text = StrConv(JB0034.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB0034.Text) = True Then
@@ -468,7 +468,7 @@ Public Class JBC2画
                 ctlError = JB0034
             End If
         Else
-            JB0034.Text = String.Format("{0:#,###,###,###,##0}", Decimal.Parse(JB0034.Text))
+            JB0034.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0034.Text))
         End If
         JB0035.Text = StrConv(JB0035.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB0035.Text) = True Then
@@ -478,7 +478,7 @@ Public Class JBC2画
                 ctlError = JB0035
             End If
         Else
-            JB0035.Text = String.Format("{0:#,###,###,###,##0}", Decimal.Parse(JB0035.Text))
+            JB0035.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0035.Text))
         End If
         JB0041.Text = StrConv(JB0041.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB0041.Text) = True Then
@@ -488,7 +488,7 @@ Public Class JBC2画
                 ctlError = JB0041
             End If
         Else
-            JB0041.Text = String.Format("{0:#,###,###,###,##0}", Decimal.Parse(JB0041.Text))
+            JB0041.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0041.Text))
         End If
         JB0042.Text = StrConv(JB0042.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB0042.Text) = True Then
@@ -498,7 +498,7 @@ Public Class JBC2画
                 ctlError = JB0042
             End If
         Else
-            JB0042.Text = String.Format("{0:#,###,###,###,##0}", Decimal.Parse(JB0042.Text))
+            JB0042.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0042.Text))
         End If
         JB0044.Text = StrConv(JB0044.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB0044.Text) = True Then
@@ -508,7 +508,7 @@ Public Class JBC2画
                 ctlError = JB0044
             End If
         Else
-            JB0044.Text = String.Format("{0:#,###,###,###,##0}", Decimal.Parse(JB0044.Text))
+            JB0044.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0044.Text))
         End If
         JB0045.Text = StrConv(JB0045.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(JB0045.Text) = True Then
@@ -518,7 +518,7 @@ Public Class JBC2画
                 ctlError = JB0045
             End If
         Else
-            JB0045.Text = String.Format("{0:#,###,###,###,##0}", Decimal.Parse(JB0045.Text))
+            JB0045.Text = String.Format("{0:#,###,###,###,##0}", CDec(JB0045.Text))
         End If
 
         ' Computed fields are rebuilt from the entered ones. For example, JB0015 = 1,000 - 200 +

@@ -125,7 +125,7 @@ Public Class JK44B画
                 t.Text = "0"
                 If errBox Is Nothing Then errBox = t
             Else
-                t.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(t.Text))
+                t.Text = String.Format("{0:###,###,###,##0}", CDec(t.Text))
             End If
         Next
         If errBox IsNot Nothing Then

@@ -340,7 +340,7 @@ Public Class JK45B画
                 erow = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
 
         J0061.Text = StrConv(J0061.Text, vbNarrow, 0)
@@ -351,7 +351,7 @@ Public Class JK45B画
                 erow = J0061
             End If
         Else
-            J0061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0061.Text))
+            J0061.Text = String.Format("{0:###,###,###,##0}", CDec(J0061.Text))
         End If
 
         J0121.Text = StrConv(J0121.Text, vbNarrow, 0)
@@ -362,7 +362,7 @@ Public Class JK45B画
                 erow = J0121
             End If
         Else
-            J0121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0121.Text))
+            J0121.Text = String.Format("{0:###,###,###,##0}", CDec(J0121.Text))
         End If
 
         If flg = True Then

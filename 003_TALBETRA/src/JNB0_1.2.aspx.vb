@@ -511,7 +511,7 @@ Public Class JNB0画1
         Else
             ' The pattern has no decimals, so fractions are rounded: 1234.5 shows "1,235" and
             ' 1234.4 shows "1,234". The stored value is this rounded number.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
 
         ''//J0012
@@ -523,7 +523,7 @@ Public Class JNB0画1
                 FocusControl = J0012
             End If
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
 
         ''//J0013
@@ -535,7 +535,7 @@ Public Class JNB0画1
                 FocusControl = J0013
             End If
         Else
-            J0013.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0013.Text))
+            J0013.Text = String.Format("{0:###,###,###,##0}", CDec(J0013.Text))
         End If
 
         ''//J0014
@@ -547,7 +547,7 @@ Public Class JNB0画1
                 FocusControl = J0014
             End If
         Else
-            J0014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0014.Text))
+            J0014.Text = String.Format("{0:###,###,###,##0}", CDec(J0014.Text))
         End If
 
         ''//J0015
@@ -559,7 +559,7 @@ Public Class JNB0画1
                 FocusControl = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
 
         ''//J0021
@@ -571,7 +571,7 @@ Public Class JNB0画1
                 FocusControl = J0021
             End If
         Else
-            J0021.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0021.Text))
+            J0021.Text = String.Format("{0:###,###,###,##0}", CDec(J0021.Text))
         End If
 
         ''//J0022
@@ -583,7 +583,7 @@ Public Class JNB0画1
                 FocusControl = J0022
             End If
         Else
-            J0022.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0022.Text))
+            J0022.Text = String.Format("{0:###,###,###,##0}", CDec(J0022.Text))
         End If
 
         ''//J0023
@@ -595,7 +595,7 @@ Public Class JNB0画1
                 FocusControl = J0023
             End If
         Else
-            J0023.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0023.Text))
+            J0023.Text = String.Format("{0:###,###,###,##0}", CDec(J0023.Text))
         End If
 
         ''//J0024
@@ -607,7 +607,7 @@ Public Class JNB0画1
                 FocusControl = J0024
             End If
         Else
-            J0024.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0024.Text))
+            J0024.Text = String.Format("{0:###,###,###,##0}", CDec(J0024.Text))
         End If
 
         ''//J0025
@@ -619,7 +619,7 @@ Public Class JNB0画1
                 FocusControl = J0025
             End If
         Else
-            J0025.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0025.Text))
+            J0025.Text = String.Format("{0:###,###,###,##0}", CDec(J0025.Text))
         End If
 
         ''//J0031
@@ -631,7 +631,7 @@ Public Class JNB0画1
                 FocusControl = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
 
         ''//J0032
@@ -643,7 +643,7 @@ Public Class JNB0画1
                 FocusControl = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
 
         ''//J0033
@@ -655,7 +655,7 @@ Public Class JNB0画1
                 FocusControl = J0033
             End If
         Else
-            J0033.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0033.Text))
+            J0033.Text = String.Format("{0:###,###,###,##0}", CDec(J0033.Text))
         End If
 
         ''//J0034
@@ -667,7 +667,7 @@ Public Class JNB0画1
                 FocusControl = J0034
             End If
         Else
-            J0034.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0034.Text))
+            J0034.Text = String.Format("{0:###,###,###,##0}", CDec(J0034.Text))
         End If
 
         ''//J0035
@@ -679,7 +679,7 @@ Public Class JNB0画1
                 FocusControl = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
 
         ''//J0091
@@ -691,7 +691,7 @@ Public Class JNB0画1
                 FocusControl = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
 
         ''//J0092
@@ -703,7 +703,7 @@ Public Class JNB0画1
                 FocusControl = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
 
         ''//J0093
@@ -715,7 +715,7 @@ Public Class JNB0画1
                 FocusControl = J0093
             End If
         Else
-            J0093.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0093.Text))
+            J0093.Text = String.Format("{0:###,###,###,##0}", CDec(J0093.Text))
         End If
 
         ''//J0094
@@ -727,7 +727,7 @@ Public Class JNB0画1
                 FocusControl = J0094
             End If
         Else
-            J0094.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0094.Text))
+            J0094.Text = String.Format("{0:###,###,###,##0}", CDec(J0094.Text))
         End If
 
         ''//J0095
@@ -739,7 +739,7 @@ Public Class JNB0画1
                 FocusControl = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
 
         ''//J0041
@@ -751,7 +751,7 @@ Public Class JNB0画1
                 FocusControl = J0041
             End If
         Else
-            J0041.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0041.Text))
+            J0041.Text = String.Format("{0:###,###,###,##0}", CDec(J0041.Text))
         End If
 
         ''//J0042
@@ -763,7 +763,7 @@ Public Class JNB0画1
                 FocusControl = J0042
             End If
         Else
-            J0042.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0042.Text))
+            J0042.Text = String.Format("{0:###,###,###,##0}", CDec(J0042.Text))
         End If
 
         ''//J0043
@@ -775,7 +775,7 @@ Public Class JNB0画1
                 FocusControl = J0043
             End If
         Else
-            J0043.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0043.Text))
+            J0043.Text = String.Format("{0:###,###,###,##0}", CDec(J0043.Text))
         End If
 
         ''//J0044
@@ -787,7 +787,7 @@ Public Class JNB0画1
                 FocusControl = J0044
             End If
         Else
-            J0044.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0044.Text))
+            J0044.Text = String.Format("{0:###,###,###,##0}", CDec(J0044.Text))
         End If
 
         ''//J0045
@@ -799,7 +799,7 @@ Public Class JNB0画1
                 FocusControl = J0045
             End If
         Else
-            J0045.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0045.Text))
+            J0045.Text = String.Format("{0:###,###,###,##0}", CDec(J0045.Text))
         End If
 
         ' FocusControl is set whenever errFlg is True, so Focus is never called on Nothing.

@@ -594,7 +594,7 @@ Public Class JNB0画2
         Else
             ' The format has no decimals, so fractions are rounded for display, e.g. 12.6 becomes
             ' "13". The UPDATE parses this displayed text, so 13 is what gets stored.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J0012.Text) = False Then
@@ -604,7 +604,7 @@ Public Class JNB0画2
                 FocusCtl = J0012
             End If
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0013.Text = StrConv(J0013.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J0013.Text) = False Then
@@ -614,7 +614,7 @@ Public Class JNB0画2
                 FocusCtl = J0013
             End If
         Else
-            J0013.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0013.Text))
+            J0013.Text = String.Format("{0:###,###,###,##0}", CDec(J0013.Text))
         End If
         J0014.Text = StrConv(J0014.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J0014.Text) = False Then
@@ -624,7 +624,7 @@ Public Class JNB0画2
                 FocusCtl = J0014
             End If
         Else
-            J0014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0014.Text))
+            J0014.Text = String.Format("{0:###,###,###,##0}", CDec(J0014.Text))
         End If
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J0015.Text) = False Then
@@ -634,7 +634,7 @@ Public Class JNB0画2
                 FocusCtl = J0015
             End If
         Else
-            J0015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0015.Text))
+            J0015.Text = String.Format("{0:###,###,###,##0}", CDec(J0015.Text))
         End If
         '2
         J0021.Text = StrConv(J0021.Text, VbStrConv.Narrow, 0)
@@ -645,7 +645,7 @@ Public Class JNB0画2
                 FocusCtl = J0021
             End If
         Else
-            J0021.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0021.Text))
+            J0021.Text = String.Format("{0:###,###,###,##0}", CDec(J0021.Text))
         End If
         J0022.Text = StrConv(J0022.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J0022.Text) = False Then
@@ -655,7 +655,7 @@ Public Class JNB0画2
                 FocusCtl = J0022
             End If
         Else
-            J0022.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0022.Text))
+            J0022.Text = String.Format("{0:###,###,###,##0}", CDec(J0022.Text))
         End If
         J0023.Text = StrConv(J0023.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J0023.Text) = False Then
@@ -665,7 +665,7 @@ Public Class JNB0画2
                 FocusCtl = J0023
             End If
         Else
-            J0023.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0023.Text))
+            J0023.Text = String.Format("{0:###,###,###,##0}", CDec(J0023.Text))
         End If
         J0024.Text = StrConv(J0024.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J0024.Text) = False Then
@@ -675,7 +675,7 @@ Public Class JNB0画2
                 FocusCtl = J0024
             End If
         Else
-            J0024.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0024.Text))
+            J0024.Text = String.Format("{0:###,###,###,##0}", CDec(J0024.Text))
         End If
         J0025.Text = StrConv(J0025.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J0025.Text) = False Then
@@ -685,7 +685,7 @@ Public Class JNB0画2
                 FocusCtl = J0025
             End If
         Else
-            J0025.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0025.Text))
+            J0025.Text = String.Format("{0:###,###,###,##0}", CDec(J0025.Text))
         End If
         '3
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow, 0)
@@ -696,7 +696,7 @@ Public Class JNB0画2
                 FocusCtl = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J0032.Text) = False Then
@@ -706,7 +706,7 @@ Public Class JNB0画2
                 FocusCtl = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0033.Text = StrConv(J0033.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J0033.Text) = False Then
@@ -716,7 +716,7 @@ Public Class JNB0画2
                 FocusCtl = J0033
             End If
         Else
-            J0033.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0033.Text))
+            J0033.Text = String.Format("{0:###,###,###,##0}", CDec(J0033.Text))
         End If
         J0034.Text = StrConv(J0034.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J0034.Text) = False Then
@@ -726,7 +726,7 @@ Public Class JNB0画2
                 FocusCtl = J0034
             End If
         Else
-            J0034.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0034.Text))
+            J0034.Text = String.Format("{0:###,###,###,##0}", CDec(J0034.Text))
         End If
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J0035.Text) = False Then
@@ -736,7 +736,7 @@ Public Class JNB0画2
                 FocusCtl = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
 
         '9.1
@@ -748,7 +748,7 @@ Public Class JNB0画2
                 FocusCtl = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         '9.2
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)
@@ -759,7 +759,7 @@ Public Class JNB0画2
                 FocusCtl = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         '9.3
         J0093.Text = StrConv(J0093.Text, VbStrConv.Narrow, 0)
@@ -770,7 +770,7 @@ Public Class JNB0画2
                 FocusCtl = J0093
             End If
         Else
-            J0093.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0093.Text))
+            J0093.Text = String.Format("{0:###,###,###,##0}", CDec(J0093.Text))
         End If
         '9.4
         J0094.Text = StrConv(J0094.Text, VbStrConv.Narrow, 0)
@@ -781,7 +781,7 @@ Public Class JNB0画2
                 FocusCtl = J0094
             End If
         Else
-            J0094.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0094.Text))
+            J0094.Text = String.Format("{0:###,###,###,##0}", CDec(J0094.Text))
         End If
         '9.5
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow, 0)
@@ -792,7 +792,7 @@ Public Class JNB0画2
                 FocusCtl = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
 
 
@@ -806,7 +806,7 @@ Public Class JNB0画2
                 FocusCtl = J0041
             End If
         Else
-            J0041.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0041.Text))
+            J0041.Text = String.Format("{0:###,###,###,##0}", CDec(J0041.Text))
         End If
         '4.2
         J0042.Text = StrConv(J0042.Text, VbStrConv.Narrow, 0)
@@ -817,7 +817,7 @@ Public Class JNB0画2
                 FocusCtl = J0042
             End If
         Else
-            J0042.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0042.Text))
+            J0042.Text = String.Format("{0:###,###,###,##0}", CDec(J0042.Text))
         End If
         '4.3
         J0043.Text = StrConv(J0043.Text, VbStrConv.Narrow, 0)
@@ -828,7 +828,7 @@ Public Class JNB0画2
                 FocusCtl = J0043
             End If
         Else
-            J0043.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0043.Text))
+            J0043.Text = String.Format("{0:###,###,###,##0}", CDec(J0043.Text))
         End If
         '4.4
         J0044.Text = StrConv(J0044.Text, VbStrConv.Narrow, 0)
@@ -839,7 +839,7 @@ Public Class JNB0画2
                 FocusCtl = J0044
             End If
         Else
-            J0044.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0044.Text))
+            J0044.Text = String.Format("{0:###,###,###,##0}", CDec(J0044.Text))
         End If
         '4.5
         J0045.Text = StrConv(J0045.Text, VbStrConv.Narrow, 0)
@@ -850,7 +850,7 @@ Public Class JNB0画2
                 FocusCtl = J0045
             End If
         Else
-            J0045.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0045.Text))
+            J0045.Text = String.Format("{0:###,###,###,##0}", CDec(J0045.Text))
         End If
 
         '5.1
@@ -862,7 +862,7 @@ Public Class JNB0画2
                 FocusCtl = J0051
             End If
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         '5.2
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow, 0)
@@ -873,7 +873,7 @@ Public Class JNB0画2
                 FocusCtl = J0052
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         '5.3
         J0053.Text = StrConv(J0053.Text, VbStrConv.Narrow, 0)
@@ -884,7 +884,7 @@ Public Class JNB0画2
                 FocusCtl = J0053
             End If
         Else
-            J0053.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0053.Text))
+            J0053.Text = String.Format("{0:###,###,###,##0}", CDec(J0053.Text))
         End If
         '5.4
         J0054.Text = StrConv(J0054.Text, VbStrConv.Narrow, 0)
@@ -895,7 +895,7 @@ Public Class JNB0画2
                 FocusCtl = J0054
             End If
         Else
-            J0054.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0054.Text))
+            J0054.Text = String.Format("{0:###,###,###,##0}", CDec(J0054.Text))
         End If
         '5.5
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow, 0)
@@ -906,7 +906,7 @@ Public Class JNB0画2
                 FocusCtl = J0055
             End If
         Else
-            J0055.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0055.Text))
+            J0055.Text = String.Format("{0:###,###,###,##0}", CDec(J0055.Text))
         End If
 
         '6.1
@@ -918,7 +918,7 @@ Public Class JNB0画2
                 FocusCtl = J0061
             End If
         Else
-            J0061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0061.Text))
+            J0061.Text = String.Format("{0:###,###,###,##0}", CDec(J0061.Text))
         End If
         '6.2
         J0062.Text = StrConv(J0062.Text, VbStrConv.Narrow, 0)
@@ -929,7 +929,7 @@ Public Class JNB0画2
                 FocusCtl = J0062
             End If
         Else
-            J0062.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0062.Text))
+            J0062.Text = String.Format("{0:###,###,###,##0}", CDec(J0062.Text))
         End If
         '6.3
         J0063.Text = StrConv(J0063.Text, VbStrConv.Narrow, 0)
@@ -940,7 +940,7 @@ Public Class JNB0画2
                 FocusCtl = J0063
             End If
         Else
-            J0063.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0063.Text))
+            J0063.Text = String.Format("{0:###,###,###,##0}", CDec(J0063.Text))
         End If
         '6.4
         J0064.Text = StrConv(J0064.Text, VbStrConv.Narrow, 0)
@@ -951,7 +951,7 @@ Public Class JNB0画2
                 FocusCtl = J0064
             End If
         Else
-            J0064.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0064.Text))
+            J0064.Text = String.Format("{0:###,###,###,##0}", CDec(J0064.Text))
         End If
         '6.5
         J0065.Text = StrConv(J0065.Text, VbStrConv.Narrow, 0)
@@ -962,7 +962,7 @@ Public Class JNB0画2
                 FocusCtl = J0065
             End If
         Else
-            J0065.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0065.Text))
+            J0065.Text = String.Format("{0:###,###,###,##0}", CDec(J0065.Text))
         End If
 
         '7.1
@@ -974,7 +974,7 @@ Public Class JNB0画2
                 FocusCtl = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         '7.2
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow, 0)
@@ -985,7 +985,7 @@ Public Class JNB0画2
                 FocusCtl = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         '7.3
         J0073.Text = StrConv(J0073.Text, VbStrConv.Narrow, 0)
@@ -996,7 +996,7 @@ Public Class JNB0画2
                 FocusCtl = J0073
             End If
         Else
-            J0073.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0073.Text))
+            J0073.Text = String.Format("{0:###,###,###,##0}", CDec(J0073.Text))
         End If
         '7.4
         J0074.Text = StrConv(J0074.Text, VbStrConv.Narrow, 0)
@@ -1007,7 +1007,7 @@ Public Class JNB0画2
                 FocusCtl = J0074
             End If
         Else
-            J0074.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0074.Text))
+            J0074.Text = String.Format("{0:###,###,###,##0}", CDec(J0074.Text))
         End If
         '7.5
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow, 0)
@@ -1018,7 +1018,7 @@ Public Class JNB0画2
                 FocusCtl = J0075
             End If
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
 
         '10.1
@@ -1030,7 +1030,7 @@ Public Class JNB0画2
                 FocusCtl = J0101
             End If
         Else
-            J0101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0101.Text))
+            J0101.Text = String.Format("{0:###,###,###,##0}", CDec(J0101.Text))
         End If
         '10.2
         J0102.Text = StrConv(J0102.Text, VbStrConv.Narrow, 0)
@@ -1041,7 +1041,7 @@ Public Class JNB0画2
                 FocusCtl = J0102
             End If
         Else
-            J0102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0102.Text))
+            J0102.Text = String.Format("{0:###,###,###,##0}", CDec(J0102.Text))
         End If
         '10.3
         J0103.Text = StrConv(J0103.Text, VbStrConv.Narrow, 0)
@@ -1052,7 +1052,7 @@ Public Class JNB0画2
                 FocusCtl = J0103
             End If
         Else
-            J0103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0103.Text))
+            J0103.Text = String.Format("{0:###,###,###,##0}", CDec(J0103.Text))
         End If
         '10.4
         J0104.Text = StrConv(J0104.Text, VbStrConv.Narrow, 0)
@@ -1063,7 +1063,7 @@ Public Class JNB0画2
                 FocusCtl = J0104
             End If
         Else
-            J0104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0104.Text))
+            J0104.Text = String.Format("{0:###,###,###,##0}", CDec(J0104.Text))
         End If
         '10.5
         J0105.Text = StrConv(J0105.Text, VbStrConv.Narrow, 0)
@@ -1074,7 +1074,7 @@ Public Class JNB0画2
                 FocusCtl = J0105
             End If
         Else
-            J0105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0105.Text))
+            J0105.Text = String.Format("{0:###,###,###,##0}", CDec(J0105.Text))
         End If
 
 
@@ -1087,7 +1087,7 @@ Public Class JNB0画2
                 FocusCtl = J0081
             End If
         Else
-            J0081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0081.Text))
+            J0081.Text = String.Format("{0:###,###,###,##0}", CDec(J0081.Text))
         End If
         '8.2
         J0082.Text = StrConv(J0082.Text, VbStrConv.Narrow, 0)
@@ -1098,7 +1098,7 @@ Public Class JNB0画2
                 FocusCtl = J0082
             End If
         Else
-            J0082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0082.Text))
+            J0082.Text = String.Format("{0:###,###,###,##0}", CDec(J0082.Text))
         End If
         '8.3
         J0083.Text = StrConv(J0083.Text, VbStrConv.Narrow, 0)
@@ -1109,7 +1109,7 @@ Public Class JNB0画2
                 FocusCtl = J0083
             End If
         Else
-            J0083.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0083.Text))
+            J0083.Text = String.Format("{0:###,###,###,##0}", CDec(J0083.Text))
         End If
         '8.4
         J0084.Text = StrConv(J0084.Text, VbStrConv.Narrow, 0)
@@ -1120,7 +1120,7 @@ Public Class JNB0画2
                 FocusCtl = J0084
             End If
         Else
-            J0084.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0084.Text))
+            J0084.Text = String.Format("{0:###,###,###,##0}", CDec(J0084.Text))
         End If
         '8.5
         J0085.Text = StrConv(J0085.Text, VbStrConv.Narrow, 0)
@@ -1131,7 +1131,7 @@ Public Class JNB0画2
                 FocusCtl = J0085
             End If
         Else
-            J0085.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0085.Text))
+            J0085.Text = String.Format("{0:###,###,###,##0}", CDec(J0085.Text))
         End If
 
 

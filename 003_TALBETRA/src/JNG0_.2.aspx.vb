@@ -640,7 +640,7 @@ Public Class JNG0画
         Else
             ' The text is rewritten in display form. Decimal.Parse accepts the thousands
             ' separators again when Sql_Update_Set_01 reads it: "1,234" is parsed as 1234.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
         J0012.Text = StrConv(J0012.Text, vbNarrow, 0)
         If Not IsNumeric(J0012.Text) Then
@@ -650,7 +650,7 @@ Public Class JNG0画
                 obj = J0012
             End If
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
         J0013.Text = StrConv(J0013.Text, vbNarrow, 0)
         If Not IsNumeric(J0013.Text) Then
@@ -660,7 +660,7 @@ Public Class JNG0画
                 obj = J0013
             End If
         Else
-            J0013.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0013.Text))
+            J0013.Text = String.Format("{0:###,###,###,##0}", CDec(J0013.Text))
         End If
         J0014.Text = StrConv(J0014.Text, vbNarrow, 0)
         If Not IsNumeric(J0014.Text) Then
@@ -670,7 +670,7 @@ Public Class JNG0画
                 obj = J0014
             End If
         Else
-            J0014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0014.Text))
+            J0014.Text = String.Format("{0:###,###,###,##0}", CDec(J0014.Text))
         End If
         J0021.Text = StrConv(J0021.Text, vbNarrow, 0)
         If Not IsNumeric(J0021.Text) Then
@@ -680,7 +680,7 @@ Public Class JNG0画
                 obj = J0021
             End If
         Else
-            J0021.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0021.Text))
+            J0021.Text = String.Format("{0:###,###,###,##0}", CDec(J0021.Text))
         End If
         J0022.Text = StrConv(J0022.Text, vbNarrow, 0)
         If Not IsNumeric(J0022.Text) Then
@@ -690,7 +690,7 @@ Public Class JNG0画
                 obj = J0022
             End If
         Else
-            J0022.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0022.Text))
+            J0022.Text = String.Format("{0:###,###,###,##0}", CDec(J0022.Text))
         End If
         J0023.Text = StrConv(J0023.Text, vbNarrow, 0)
         If Not IsNumeric(J0023.Text) Then
@@ -700,7 +700,7 @@ Public Class JNG0画
                 obj = J0023
             End If
         Else
-            J0023.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0023.Text))
+            J0023.Text = String.Format("{0:###,###,###,##0}", CDec(J0023.Text))
         End If
         J0024.Text = StrConv(J0024.Text, vbNarrow, 0)
         If Not IsNumeric(J0024.Text) Then
@@ -710,7 +710,7 @@ Public Class JNG0画
                 obj = J0024
             End If
         Else
-            J0024.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0024.Text))
+            J0024.Text = String.Format("{0:###,###,###,##0}", CDec(J0024.Text))
         End If
         J0031.Text = StrConv(J0031.Text, vbNarrow, 0)
         If Not IsNumeric(J0031.Text) Then
@@ -720,7 +720,7 @@ Public Class JNG0画
                 obj = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
         J0032.Text = StrConv(J0032.Text, vbNarrow, 0)
         If Not IsNumeric(J0032.Text) Then
@@ -730,7 +730,7 @@ Public Class JNG0画
                 obj = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
         J0033.Text = StrConv(J0033.Text, vbNarrow, 0)
         If Not IsNumeric(J0033.Text) Then
@@ -740,7 +740,7 @@ Public Class JNG0画
                 obj = J0033
             End If
         Else
-            J0033.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0033.Text))
+            J0033.Text = String.Format("{0:###,###,###,##0}", CDec(J0033.Text))
         End If
         J0034.Text = StrConv(J0034.Text, vbNarrow, 0)
         If Not IsNumeric(J0034.Text) Then
@@ -750,7 +750,7 @@ Public Class JNG0画
                 obj = J0034
             End If
         Else
-            J0034.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0034.Text))
+            J0034.Text = String.Format("{0:###,###,###,##0}", CDec(J0034.Text))
         End If
         J0041.Text = StrConv(J0041.Text, vbNarrow, 0)
         If Not IsNumeric(J0041.Text) Then
@@ -760,7 +760,7 @@ Public Class JNG0画
                 obj = J0041
             End If
         Else
-            J0041.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0041.Text))
+            J0041.Text = String.Format("{0:###,###,###,##0}", CDec(J0041.Text))
         End If
         J0042.Text = StrConv(J0042.Text, vbNarrow, 0)
         If Not IsNumeric(J0042.Text) Then
@@ -770,7 +770,7 @@ Public Class JNG0画
                 obj = J0042
             End If
         Else
-            J0042.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0042.Text))
+            J0042.Text = String.Format("{0:###,###,###,##0}", CDec(J0042.Text))
         End If
         J0043.Text = StrConv(J0043.Text, vbNarrow, 0)
         If Not IsNumeric(J0043.Text) Then
@@ -780,7 +780,7 @@ Public Class JNG0画
                 obj = J0043
             End If
         Else
-            J0043.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0043.Text))
+            J0043.Text = String.Format("{0:###,###,###,##0}", CDec(J0043.Text))
         End If
         J0044.Text = StrConv(J0044.Text, vbNarrow, 0)
         If Not IsNumeric(J0044.Text) Then
@@ -790,7 +790,7 @@ Public Class JNG0画
                 obj = J0044
             End If
         Else
-            J0044.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0044.Text))
+            J0044.Text = String.Format("{0:###,###,###,##0}", CDec(J0044.Text))
         End If
         J0051.Text = StrConv(J0051.Text, vbNarrow, 0)
         If Not IsNumeric(J0051.Text) Then
@@ -800,7 +800,7 @@ Public Class JNG0画
                 obj = J0051
             End If
         Else
-            J0051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0051.Text))
+            J0051.Text = String.Format("{0:###,###,###,##0}", CDec(J0051.Text))
         End If
         J0052.Text = StrConv(J0052.Text, vbNarrow, 0)
         If Not IsNumeric(J0052.Text) Then
@@ -810,7 +810,7 @@ Public Class JNG0画
                 obj = J0052
             End If
         Else
-            J0052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0052.Text))
+            J0052.Text = String.Format("{0:###,###,###,##0}", CDec(J0052.Text))
         End If
         J0053.Text = StrConv(J0053.Text, vbNarrow, 0)
         If Not IsNumeric(J0053.Text) Then
@@ -820,7 +820,7 @@ Public Class JNG0画
                 obj = J0053
             End If
         Else
-            J0053.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0053.Text))
+            J0053.Text = String.Format("{0:###,###,###,##0}", CDec(J0053.Text))
         End If
         J0054.Text = StrConv(J0054.Text, vbNarrow, 0)
         If Not IsNumeric(J0054.Text) Then
@@ -830,7 +830,7 @@ Public Class JNG0画
                 obj = J0054
             End If
         Else
-            J0054.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0054.Text))
+            J0054.Text = String.Format("{0:###,###,###,##0}", CDec(J0054.Text))
         End If
         J0061.Text = StrConv(J0061.Text, vbNarrow, 0)
         If Not IsNumeric(J0061.Text) Then
@@ -840,7 +840,7 @@ Public Class JNG0画
                 obj = J0061
             End If
         Else
-            J0061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0061.Text))
+            J0061.Text = String.Format("{0:###,###,###,##0}", CDec(J0061.Text))
         End If
         J0062.Text = StrConv(J0062.Text, vbNarrow, 0)
         If Not IsNumeric(J0062.Text) Then
@@ -850,7 +850,7 @@ Public Class JNG0画
                 obj = J0062
             End If
         Else
-            J0062.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0062.Text))
+            J0062.Text = String.Format("{0:###,###,###,##0}", CDec(J0062.Text))
         End If
         J0063.Text = StrConv(J0063.Text, vbNarrow, 0)
         If Not IsNumeric(J0063.Text) Then
@@ -860,7 +860,7 @@ Public Class JNG0画
                 obj = J0063
             End If
         Else
-            J0063.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0063.Text))
+            J0063.Text = String.Format("{0:###,###,###,##0}", CDec(J0063.Text))
         End If
         J0064.Text = StrConv(J0064.Text, vbNarrow, 0)
         If Not IsNumeric(J0064.Text) Then
@@ -870,7 +870,7 @@ Public Class JNG0画
                 obj = J0064
             End If
         Else
-            J0064.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0064.Text))
+            J0064.Text = String.Format("{0:###,###,###,##0}", CDec(J0064.Text))
         End If
         J0071.Text = StrConv(J0071.Text, vbNarrow, 0)
         If Not IsNumeric(J0071.Text) Then
@@ -880,7 +880,7 @@ Public Class JNG0画
                 obj = J0071
             End If
         Else
-            J0071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0071.Text))
+            J0071.Text = String.Format("{0:###,###,###,##0}", CDec(J0071.Text))
         End If
         J0072.Text = StrConv(J0072.Text, vbNarrow, 0)
         If Not IsNumeric(J0072.Text) Then
@@ -890,7 +890,7 @@ Public Class JNG0画
                 obj = J0072
             End If
         Else
-            J0072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0072.Text))
+            J0072.Text = String.Format("{0:###,###,###,##0}", CDec(J0072.Text))
         End If
         J0075.Text = StrConv(J0075.Text, vbNarrow, 0)
         If Not IsNumeric(J0075.Text) Then
@@ -900,7 +900,7 @@ Public Class JNG0画
                 obj = J0075
             End If
         Else
-            J0075.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0075.Text))
+            J0075.Text = String.Format("{0:###,###,###,##0}", CDec(J0075.Text))
         End If
         J0131.Text = StrConv(J0131.Text, vbNarrow, 0)
         If Not IsNumeric(J0131.Text) Then
@@ -910,7 +910,7 @@ Public Class JNG0画
                 obj = J0131
             End If
         Else
-            J0131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0131.Text))
+            J0131.Text = String.Format("{0:###,###,###,##0}", CDec(J0131.Text))
         End If
         J0132.Text = StrConv(J0132.Text, vbNarrow, 0)
         If Not IsNumeric(J0132.Text) Then
@@ -920,7 +920,7 @@ Public Class JNG0画
                 obj = J0132
             End If
         Else
-            J0132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0132.Text))
+            J0132.Text = String.Format("{0:###,###,###,##0}", CDec(J0132.Text))
         End If
         J0135.Text = StrConv(J0135.Text, vbNarrow, 0)
         If Not IsNumeric(J0135.Text) Then
@@ -930,7 +930,7 @@ Public Class JNG0画
                 obj = J0135
             End If
         Else
-            J0135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0135.Text))
+            J0135.Text = String.Format("{0:###,###,###,##0}", CDec(J0135.Text))
         End If
         J0082.Text = StrConv(J0082.Text, vbNarrow, 0)
         If Not IsNumeric(J0082.Text) Then
@@ -940,7 +940,7 @@ Public Class JNG0画
                 obj = J0082
             End If
         Else
-            J0082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0082.Text))
+            J0082.Text = String.Format("{0:###,###,###,##0}", CDec(J0082.Text))
         End If
         J0085.Text = StrConv(J0085.Text, vbNarrow, 0)
         If Not IsNumeric(J0085.Text) Then
@@ -950,7 +950,7 @@ Public Class JNG0画
                 obj = J0085
             End If
         Else
-            J0085.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0085.Text))
+            J0085.Text = String.Format("{0:###,###,###,##0}", CDec(J0085.Text))
         End If
         J0091.Text = StrConv(J0091.Text, vbNarrow, 0)
         If Not IsNumeric(J0091.Text) Then
@@ -960,7 +960,7 @@ Public Class JNG0画
                 obj = J0091
             End If
         Else
-            J0091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0091.Text))
+            J0091.Text = String.Format("{0:###,###,###,##0}", CDec(J0091.Text))
         End If
         J0092.Text = StrConv(J0092.Text, vbNarrow, 0)
         If Not IsNumeric(J0092.Text) Then
@@ -970,7 +970,7 @@ Public Class JNG0画
                 obj = J0092
             End If
         Else
-            J0092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0092.Text))
+            J0092.Text = String.Format("{0:###,###,###,##0}", CDec(J0092.Text))
         End If
         J0095.Text = StrConv(J0095.Text, vbNarrow, 0)
         If Not IsNumeric(J0095.Text) Then
@@ -980,7 +980,7 @@ Public Class JNG0画
                 obj = J0095
             End If
         Else
-            J0095.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0095.Text))
+            J0095.Text = String.Format("{0:###,###,###,##0}", CDec(J0095.Text))
         End If
         J0121.Text = StrConv(J0121.Text, vbNarrow, 0)
         If Not IsNumeric(J0121.Text) Then
@@ -990,7 +990,7 @@ Public Class JNG0画
                 obj = J0121
             End If
         Else
-            J0121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0121.Text))
+            J0121.Text = String.Format("{0:###,###,###,##0}", CDec(J0121.Text))
         End If
         J0122.Text = StrConv(J0122.Text, vbNarrow, 0)
         If Not IsNumeric(J0122.Text) Then
@@ -1000,7 +1000,7 @@ Public Class JNG0画
                 obj = J0122
             End If
         Else
-            J0122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0122.Text))
+            J0122.Text = String.Format("{0:###,###,###,##0}", CDec(J0122.Text))
         End If
         J0125.Text = StrConv(J0125.Text, vbNarrow, 0)
         If Not IsNumeric(J0125.Text) Then
@@ -1010,7 +1010,7 @@ Public Class JNG0画
                 obj = J0125
             End If
         Else
-            J0125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0125.Text))
+            J0125.Text = String.Format("{0:###,###,###,##0}", CDec(J0125.Text))
         End If
         J0101.Text = StrConv(J0101.Text, vbNarrow, 0)
         If Not IsNumeric(J0101.Text) Then
@@ -1020,7 +1020,7 @@ Public Class JNG0画
                 obj = J0101
             End If
         Else
-            J0101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0101.Text))
+            J0101.Text = String.Format("{0:###,###,###,##0}", CDec(J0101.Text))
         End If
         J0102.Text = StrConv(J0102.Text, vbNarrow, 0)
         If Not IsNumeric(J0102.Text) Then
@@ -1030,7 +1030,7 @@ Public Class JNG0画
                 obj = J0102
             End If
         Else
-            J0102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0102.Text))
+            J0102.Text = String.Format("{0:###,###,###,##0}", CDec(J0102.Text))
         End If
         J0105.Text = StrConv(J0105.Text, vbNarrow, 0)
         If Not IsNumeric(J0105.Text) Then
@@ -1040,7 +1040,7 @@ Public Class JNG0画
                 obj = J0105
             End If
         Else
-            J0105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0105.Text))
+            J0105.Text = String.Format("{0:###,###,###,##0}", CDec(J0105.Text))
         End If
 
         If er Then

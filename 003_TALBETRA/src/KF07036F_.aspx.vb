@@ -46,7 +46,7 @@ Partial Public Class J07036F画
             ' shown as "12,345". The leading # signs only set the grouping, so longer numbers
             ' still get a separator every three digits. The final 0 makes a zero value show as "0"
             ' rather than an empty string.
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
         ' Within each numbered group the fields follow in this order: J001101, J001201, J001401,
         ' J001501, then J001601. The same pattern holds for the other numbers. This order decides
@@ -59,7 +59,7 @@ Partial Public Class J07036F画
                 v_tex = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
         J001401.Text = StrConv(J001401.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001401.Text) = False Then        '数値でなければエラー
@@ -69,7 +69,7 @@ Partial Public Class J07036F画
                 v_tex = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
         J001501.Text = StrConv(J001501.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001501.Text) = False Then        '数値でなければエラー
@@ -79,7 +79,7 @@ Partial Public Class J07036F画
                 v_tex = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
         J001601.Text = StrConv(J001601.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001601.Text) = False Then        '数値でなければエラー
@@ -89,7 +89,7 @@ Partial Public Class J07036F画
                 v_tex = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
 
         J001102.Text = StrConv(J001102.Text, vbNarrow) '数値を半角に変換
@@ -100,7 +100,7 @@ Partial Public Class J07036F画
                 v_tex = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
         J001202.Text = StrConv(J001202.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001202.Text) = False Then        '数値でなければエラー
@@ -110,7 +110,7 @@ Partial Public Class J07036F画
                 v_tex = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
         J001402.Text = StrConv(J001402.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001402.Text) = False Then        '数値でなければエラー
@@ -120,7 +120,7 @@ Partial Public Class J07036F画
                 v_tex = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
         J001502.Text = StrConv(J001502.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001502.Text) = False Then        '数値でなければエラー
@@ -130,7 +130,7 @@ Partial Public Class J07036F画
                 v_tex = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
         J001602.Text = StrConv(J001602.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001602.Text) = False Then        '数値でなければエラー
@@ -140,7 +140,7 @@ Partial Public Class J07036F画
                 v_tex = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
 
         J001103.Text = StrConv(J001103.Text, vbNarrow) '数値を半角に変換
@@ -151,7 +151,7 @@ Partial Public Class J07036F画
                 v_tex = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
         J001203.Text = StrConv(J001203.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001203.Text) = False Then        '数値でなければエラー
@@ -161,7 +161,7 @@ Partial Public Class J07036F画
                 v_tex = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
         J001403.Text = StrConv(J001403.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001403.Text) = False Then        '数値でなければエラー
@@ -171,7 +171,7 @@ Partial Public Class J07036F画
                 v_tex = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
         J001503.Text = StrConv(J001503.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001503.Text) = False Then        '数値でなければエラー
@@ -181,7 +181,7 @@ Partial Public Class J07036F画
                 v_tex = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
         J001603.Text = StrConv(J001603.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001603.Text) = False Then        '数値でなければエラー
@@ -191,7 +191,7 @@ Partial Public Class J07036F画
                 v_tex = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
 
         J001104.Text = StrConv(J001104.Text, vbNarrow) '数値を半角に変換
@@ -202,7 +202,7 @@ Partial Public Class J07036F画
                 v_tex = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
         J001204.Text = StrConv(J001204.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001204.Text) = False Then        '数値でなければエラー
@@ -212,7 +212,7 @@ Partial Public Class J07036F画
                 v_tex = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
         J001404.Text = StrConv(J001404.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001404.Text) = False Then        '数値でなければエラー
@@ -222,7 +222,7 @@ Partial Public Class J07036F画
                 v_tex = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
         J001504.Text = StrConv(J001504.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001504.Text) = False Then        '数値でなければエラー
@@ -232,7 +232,7 @@ Partial Public Class J07036F画
                 v_tex = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
         J001604.Text = StrConv(J001604.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001604.Text) = False Then        '数値でなければエラー
@@ -242,7 +242,7 @@ Partial Public Class J07036F画
                 v_tex = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
 
         J001105.Text = StrConv(J001105.Text, vbNarrow) '数値を半角に変換
@@ -253,7 +253,7 @@ Partial Public Class J07036F画
                 v_tex = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
         J001205.Text = StrConv(J001205.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001205.Text) = False Then        '数値でなければエラー
@@ -263,7 +263,7 @@ Partial Public Class J07036F画
                 v_tex = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
         J001405.Text = StrConv(J001405.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001405.Text) = False Then        '数値でなければエラー
@@ -273,7 +273,7 @@ Partial Public Class J07036F画
                 v_tex = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
         J001505.Text = StrConv(J001505.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001505.Text) = False Then        '数値でなければエラー
@@ -283,7 +283,7 @@ Partial Public Class J07036F画
                 v_tex = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
         J001605.Text = StrConv(J001605.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001605.Text) = False Then        '数値でなければエラー
@@ -293,7 +293,7 @@ Partial Public Class J07036F画
                 v_tex = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
 
         J001106.Text = StrConv(J001106.Text, vbNarrow) '数値を半角に変換
@@ -304,7 +304,7 @@ Partial Public Class J07036F画
                 v_tex = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
         J001206.Text = StrConv(J001206.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001206.Text) = False Then        '数値でなければエラー
@@ -314,7 +314,7 @@ Partial Public Class J07036F画
                 v_tex = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
         J001406.Text = StrConv(J001406.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001406.Text) = False Then        '数値でなければエラー
@@ -324,7 +324,7 @@ Partial Public Class J07036F画
                 v_tex = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
         J001506.Text = StrConv(J001506.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001506.Text) = False Then        '数値でなければエラー
@@ -334,7 +334,7 @@ Partial Public Class J07036F画
                 v_tex = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
         J001606.Text = StrConv(J001606.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001606.Text) = False Then        '数値でなければエラー
@@ -344,7 +344,7 @@ Partial Public Class J07036F画
                 v_tex = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
 
         J001107.Text = StrConv(J001107.Text, vbNarrow) '数値を半角に変換
@@ -355,7 +355,7 @@ Partial Public Class J07036F画
                 v_tex = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
         J001207.Text = StrConv(J001207.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001207.Text) = False Then        '数値でなければエラー
@@ -365,7 +365,7 @@ Partial Public Class J07036F画
                 v_tex = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
         J001407.Text = StrConv(J001407.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001407.Text) = False Then        '数値でなければエラー
@@ -375,7 +375,7 @@ Partial Public Class J07036F画
                 v_tex = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
         J001507.Text = StrConv(J001507.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001507.Text) = False Then        '数値でなければエラー
@@ -385,7 +385,7 @@ Partial Public Class J07036F画
                 v_tex = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
         J001607.Text = StrConv(J001607.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001607.Text) = False Then        '数値でなければエラー
@@ -395,7 +395,7 @@ Partial Public Class J07036F画
                 v_tex = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
 
         J001108.Text = StrConv(J001108.Text, vbNarrow) '数値を半角に変換
@@ -406,7 +406,7 @@ Partial Public Class J07036F画
                 v_tex = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
         J001208.Text = StrConv(J001208.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001208.Text) = False Then        '数値でなければエラー
@@ -416,7 +416,7 @@ Partial Public Class J07036F画
                 v_tex = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
         J001408.Text = StrConv(J001408.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001408.Text) = False Then        '数値でなければエラー
@@ -426,7 +426,7 @@ Partial Public Class J07036F画
                 v_tex = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
         J001508.Text = StrConv(J001508.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001508.Text) = False Then        '数値でなければエラー
@@ -436,7 +436,7 @@ Partial Public Class J07036F画
                 v_tex = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
         J001608.Text = StrConv(J001608.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001608.Text) = False Then        '数値でなければエラー
@@ -446,7 +446,7 @@ Partial Public Class J07036F画
                 v_tex = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
 
         J001109.Text = StrConv(J001109.Text, vbNarrow) '数値を半角に変換
@@ -457,7 +457,7 @@ Partial Public Class J07036F画
                 v_tex = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
         J001209.Text = StrConv(J001209.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001209.Text) = False Then        '数値でなければエラー
@@ -467,7 +467,7 @@ Partial Public Class J07036F画
                 v_tex = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
         J001409.Text = StrConv(J001409.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001409.Text) = False Then        '数値でなければエラー
@@ -477,7 +477,7 @@ Partial Public Class J07036F画
                 v_tex = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
         J001509.Text = StrConv(J001509.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001509.Text) = False Then        '数値でなければエラー
@@ -487,7 +487,7 @@ Partial Public Class J07036F画
                 v_tex = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
         J001609.Text = StrConv(J001609.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001609.Text) = False Then        '数値でなければエラー
@@ -497,7 +497,7 @@ Partial Public Class J07036F画
                 v_tex = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
 
         J001110.Text = StrConv(J001110.Text, vbNarrow) '数値を半角に変換
@@ -508,7 +508,7 @@ Partial Public Class J07036F画
                 v_tex = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
         J001210.Text = StrConv(J001210.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001210.Text) = False Then        '数値でなければエラー
@@ -518,7 +518,7 @@ Partial Public Class J07036F画
                 v_tex = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
         J001410.Text = StrConv(J001410.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001410.Text) = False Then        '数値でなければエラー
@@ -528,7 +528,7 @@ Partial Public Class J07036F画
                 v_tex = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
         J001510.Text = StrConv(J001510.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001510.Text) = False Then        '数値でなければエラー
@@ -538,7 +538,7 @@ Partial Public Class J07036F画
                 v_tex = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
         J001610.Text = StrConv(J001610.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001610.Text) = False Then        '数値でなければエラー
@@ -548,7 +548,7 @@ Partial Public Class J07036F画
                 v_tex = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
 
         J001111.Text = StrConv(J001111.Text, vbNarrow) '数値を半角に変換
@@ -559,7 +559,7 @@ Partial Public Class J07036F画
                 v_tex = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
         J001211.Text = StrConv(J001211.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001211.Text) = False Then        '数値でなければエラー
@@ -569,7 +569,7 @@ Partial Public Class J07036F画
                 v_tex = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
         J001411.Text = StrConv(J001411.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001411.Text) = False Then        '数値でなければエラー
@@ -579,7 +579,7 @@ Partial Public Class J07036F画
                 v_tex = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
         J001511.Text = StrConv(J001511.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001511.Text) = False Then        '数値でなければエラー
@@ -589,7 +589,7 @@ Partial Public Class J07036F画
                 v_tex = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
         J001611.Text = StrConv(J001611.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001611.Text) = False Then        '数値でなければエラー
@@ -599,7 +599,7 @@ Partial Public Class J07036F画
                 v_tex = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
 
         J001112.Text = StrConv(J001112.Text, vbNarrow) '数値を半角に変換
@@ -610,7 +610,7 @@ Partial Public Class J07036F画
                 v_tex = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
         J001212.Text = StrConv(J001212.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001212.Text) = False Then        '数値でなければエラー
@@ -620,7 +620,7 @@ Partial Public Class J07036F画
                 v_tex = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
         J001412.Text = StrConv(J001412.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001412.Text) = False Then        '数値でなければエラー
@@ -630,7 +630,7 @@ Partial Public Class J07036F画
                 v_tex = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
         J001512.Text = StrConv(J001512.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001512.Text) = False Then        '数値でなければエラー
@@ -640,7 +640,7 @@ Partial Public Class J07036F画
                 v_tex = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
         J001612.Text = StrConv(J001612.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001612.Text) = False Then        '数値でなければエラー
@@ -650,7 +650,7 @@ Partial Public Class J07036F画
                 v_tex = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
 
         J001113.Text = StrConv(J001113.Text, vbNarrow) '数値を半角に変換
@@ -661,7 +661,7 @@ Partial Public Class J07036F画
                 v_tex = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
         J001213.Text = StrConv(J001213.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001213.Text) = False Then        '数値でなければエラー
@@ -671,7 +671,7 @@ Partial Public Class J07036F画
                 v_tex = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
         J001413.Text = StrConv(J001413.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001413.Text) = False Then        '数値でなければエラー
@@ -681,7 +681,7 @@ Partial Public Class J07036F画
                 v_tex = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
         J001513.Text = StrConv(J001513.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001513.Text) = False Then        '数値でなければエラー
@@ -691,7 +691,7 @@ Partial Public Class J07036F画
                 v_tex = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
         J001613.Text = StrConv(J001613.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001613.Text) = False Then        '数値でなければエラー
@@ -701,7 +701,7 @@ Partial Public Class J07036F画
                 v_tex = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
 
         J001114.Text = StrConv(J001114.Text, vbNarrow) '数値を半角に変換
@@ -712,7 +712,7 @@ Partial Public Class J07036F画
                 v_tex = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
         J001214.Text = StrConv(J001214.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001214.Text) = False Then        '数値でなければエラー
@@ -722,7 +722,7 @@ Partial Public Class J07036F画
                 v_tex = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
         J001414.Text = StrConv(J001414.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001414.Text) = False Then        '数値でなければエラー
@@ -732,7 +732,7 @@ Partial Public Class J07036F画
                 v_tex = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
         J001514.Text = StrConv(J001514.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001514.Text) = False Then        '数値でなければエラー
@@ -742,7 +742,7 @@ Partial Public Class J07036F画
                 v_tex = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
         J001614.Text = StrConv(J001614.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001614.Text) = False Then        '数値でなければエラー
@@ -752,7 +752,7 @@ Partial Public Class J07036F画
                 v_tex = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
 
         J001115.Text = StrConv(J001115.Text, vbNarrow) '数値を半角に変換
@@ -763,7 +763,7 @@ Partial Public Class J07036F画
                 v_tex = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
         J001215.Text = StrConv(J001215.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001215.Text) = False Then        '数値でなければエラー
@@ -773,7 +773,7 @@ Partial Public Class J07036F画
                 v_tex = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
         J001415.Text = StrConv(J001415.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001415.Text) = False Then        '数値でなければエラー
@@ -783,7 +783,7 @@ Partial Public Class J07036F画
                 v_tex = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
         J001515.Text = StrConv(J001515.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001515.Text) = False Then        '数値でなければエラー
@@ -793,7 +793,7 @@ Partial Public Class J07036F画
                 v_tex = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
         J001615.Text = StrConv(J001615.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001615.Text) = False Then        '数値でなければエラー
@@ -803,7 +803,7 @@ Partial Public Class J07036F画
                 v_tex = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
 
         J001116.Text = StrConv(J001116.Text, vbNarrow) '数値を半角に変換
@@ -814,7 +814,7 @@ Partial Public Class J07036F画
                 v_tex = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
         J001216.Text = StrConv(J001216.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001216.Text) = False Then        '数値でなければエラー
@@ -824,7 +824,7 @@ Partial Public Class J07036F画
                 v_tex = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
         J001416.Text = StrConv(J001416.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001416.Text) = False Then        '数値でなければエラー
@@ -834,7 +834,7 @@ Partial Public Class J07036F画
                 v_tex = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
         J001516.Text = StrConv(J001516.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001516.Text) = False Then        '数値でなければエラー
@@ -844,7 +844,7 @@ Partial Public Class J07036F画
                 v_tex = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
         J001616.Text = StrConv(J001616.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001616.Text) = False Then        '数値でなければエラー
@@ -854,7 +854,7 @@ Partial Public Class J07036F画
                 v_tex = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
 
         J001117.Text = StrConv(J001117.Text, vbNarrow) '数値を半角に変換
@@ -865,7 +865,7 @@ Partial Public Class J07036F画
                 v_tex = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
         J001217.Text = StrConv(J001217.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001217.Text) = False Then        '数値でなければエラー
@@ -875,7 +875,7 @@ Partial Public Class J07036F画
                 v_tex = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
         J001417.Text = StrConv(J001417.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001417.Text) = False Then        '数値でなければエラー
@@ -885,7 +885,7 @@ Partial Public Class J07036F画
                 v_tex = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
         J001517.Text = StrConv(J001517.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001517.Text) = False Then        '数値でなければエラー
@@ -895,7 +895,7 @@ Partial Public Class J07036F画
                 v_tex = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
         J001617.Text = StrConv(J001617.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001617.Text) = False Then        '数値でなければエラー
@@ -905,7 +905,7 @@ Partial Public Class J07036F画
                 v_tex = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
 
         J001118.Text = StrConv(J001118.Text, vbNarrow) '数値を半角に変換
@@ -916,7 +916,7 @@ Partial Public Class J07036F画
                 v_tex = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
         J001218.Text = StrConv(J001218.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001218.Text) = False Then        '数値でなければエラー
@@ -926,7 +926,7 @@ Partial Public Class J07036F画
                 v_tex = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
         J001418.Text = StrConv(J001418.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001418.Text) = False Then        '数値でなければエラー
@@ -936,7 +936,7 @@ Partial Public Class J07036F画
                 v_tex = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
         J001518.Text = StrConv(J001518.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001518.Text) = False Then        '数値でなければエラー
@@ -946,7 +946,7 @@ Partial Public Class J07036F画
                 v_tex = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
         J001618.Text = StrConv(J001618.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001618.Text) = False Then        '数値でなければエラー
@@ -956,7 +956,7 @@ Partial Public Class J07036F画
                 v_tex = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
 
         ' From this group to the last, each group checks four fields, such as J001119, J001219,
@@ -970,7 +970,7 @@ Partial Public Class J07036F画
                 v_tex = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
         J001219.Text = StrConv(J001219.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001219.Text) = False Then        '数値でなければエラー
@@ -980,7 +980,7 @@ Partial Public Class J07036F画
                 v_tex = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
         J001419.Text = StrConv(J001419.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001419.Text) = False Then        '数値でなければエラー
@@ -990,7 +990,7 @@ Partial Public Class J07036F画
                 v_tex = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
         J001519.Text = StrConv(J001519.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001519.Text) = False Then        '数値でなければエラー
@@ -1000,7 +1000,7 @@ Partial Public Class J07036F画
                 v_tex = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
 
         J001120.Text = StrConv(J001120.Text, vbNarrow) '数値を半角に変換
@@ -1011,7 +1011,7 @@ Partial Public Class J07036F画
                 v_tex = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
         J001220.Text = StrConv(J001220.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001220.Text) = False Then        '数値でなければエラー
@@ -1021,7 +1021,7 @@ Partial Public Class J07036F画
                 v_tex = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
         J001420.Text = StrConv(J001420.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001420.Text) = False Then        '数値でなければエラー
@@ -1031,7 +1031,7 @@ Partial Public Class J07036F画
                 v_tex = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
         J001520.Text = StrConv(J001520.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001520.Text) = False Then        '数値でなければエラー
@@ -1041,7 +1041,7 @@ Partial Public Class J07036F画
                 v_tex = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
 
         J001121.Text = StrConv(J001121.Text, vbNarrow) '数値を半角に変換
@@ -1052,7 +1052,7 @@ Partial Public Class J07036F画
                 v_tex = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
         J001221.Text = StrConv(J001221.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001221.Text) = False Then        '数値でなければエラー
@@ -1062,7 +1062,7 @@ Partial Public Class J07036F画
                 v_tex = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
         J001421.Text = StrConv(J001421.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001421.Text) = False Then        '数値でなければエラー
@@ -1072,7 +1072,7 @@ Partial Public Class J07036F画
                 v_tex = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
         J001521.Text = StrConv(J001521.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001521.Text) = False Then        '数値でなければエラー
@@ -1082,7 +1082,7 @@ Partial Public Class J07036F画
                 v_tex = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
 
         J001122.Text = StrConv(J001122.Text, vbNarrow) '数値を半角に変換
@@ -1093,7 +1093,7 @@ Partial Public Class J07036F画
                 v_tex = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
         J001222.Text = StrConv(J001222.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001222.Text) = False Then        '数値でなければエラー
@@ -1103,7 +1103,7 @@ Partial Public Class J07036F画
                 v_tex = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
         J001422.Text = StrConv(J001422.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001422.Text) = False Then        '数値でなければエラー
@@ -1113,7 +1113,7 @@ Partial Public Class J07036F画
                 v_tex = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
         J001522.Text = StrConv(J001522.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001522.Text) = False Then        '数値でなければエラー
@@ -1123,7 +1123,7 @@ Partial Public Class J07036F画
                 v_tex = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
 
         J001123.Text = StrConv(J001123.Text, vbNarrow) '数値を半角に変換
@@ -1134,7 +1134,7 @@ Partial Public Class J07036F画
                 v_tex = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
         J001223.Text = StrConv(J001223.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001223.Text) = False Then        '数値でなければエラー
@@ -1144,7 +1144,7 @@ Partial Public Class J07036F画
                 v_tex = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
         J001423.Text = StrConv(J001423.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001423.Text) = False Then        '数値でなければエラー
@@ -1154,7 +1154,7 @@ Partial Public Class J07036F画
                 v_tex = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
         J001523.Text = StrConv(J001523.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001523.Text) = False Then        '数値でなければエラー
@@ -1164,7 +1164,7 @@ Partial Public Class J07036F画
                 v_tex = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
 
         J001124.Text = StrConv(J001124.Text, vbNarrow) '数値を半角に変換
@@ -1175,7 +1175,7 @@ Partial Public Class J07036F画
                 v_tex = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
         J001224.Text = StrConv(J001224.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001224.Text) = False Then        '数値でなければエラー
@@ -1185,7 +1185,7 @@ Partial Public Class J07036F画
                 v_tex = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
         J001424.Text = StrConv(J001424.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001424.Text) = False Then        '数値でなければエラー
@@ -1195,7 +1195,7 @@ Partial Public Class J07036F画
                 v_tex = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
         J001524.Text = StrConv(J001524.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001524.Text) = False Then        '数値でなければエラー
@@ -1205,7 +1205,7 @@ Partial Public Class J07036F画
                 v_tex = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
 
         J001125.Text = StrConv(J001125.Text, vbNarrow) '数値を半角に変換
@@ -1216,7 +1216,7 @@ Partial Public Class J07036F画
                 v_tex = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
         J001225.Text = StrConv(J001225.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001225.Text) = False Then        '数値でなければエラー
@@ -1226,7 +1226,7 @@ Partial Public Class J07036F画
                 v_tex = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
         J001425.Text = StrConv(J001425.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001425.Text) = False Then        '数値でなければエラー
@@ -1236,7 +1236,7 @@ Partial Public Class J07036F画
                 v_tex = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
         J001525.Text = StrConv(J001525.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001525.Text) = False Then        '数値でなければエラー
@@ -1246,7 +1246,7 @@ Partial Public Class J07036F画
                 v_tex = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
 
         J001126.Text = StrConv(J001126.Text, vbNarrow) '数値を半角に変換
@@ -1257,7 +1257,7 @@ Partial Public Class J07036F画
                 v_tex = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
         J001226.Text = StrConv(J001226.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001226.Text) = False Then        '数値でなければエラー
@@ -1267,7 +1267,7 @@ Partial Public Class J07036F画
                 v_tex = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
         J001426.Text = StrConv(J001426.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001426.Text) = False Then        '数値でなければエラー
@@ -1277,7 +1277,7 @@ Partial Public Class J07036F画
                 v_tex = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
         J001526.Text = StrConv(J001526.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001526.Text) = False Then        '数値でなければエラー
@@ -1287,7 +1287,7 @@ Partial Public Class J07036F画
                 v_tex = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
 
         J001127.Text = StrConv(J001127.Text, vbNarrow) '数値を半角に変換
@@ -1298,7 +1298,7 @@ Partial Public Class J07036F画
                 v_tex = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
         J001227.Text = StrConv(J001227.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001227.Text) = False Then        '数値でなければエラー
@@ -1308,7 +1308,7 @@ Partial Public Class J07036F画
                 v_tex = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
         J001427.Text = StrConv(J001427.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001427.Text) = False Then        '数値でなければエラー
@@ -1318,7 +1318,7 @@ Partial Public Class J07036F画
                 v_tex = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
         J001527.Text = StrConv(J001527.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001527.Text) = False Then        '数値でなければエラー
@@ -1328,7 +1328,7 @@ Partial Public Class J07036F画
                 v_tex = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
 
         J001128.Text = StrConv(J001128.Text, vbNarrow) '数値を半角に変換
@@ -1339,7 +1339,7 @@ Partial Public Class J07036F画
                 v_tex = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
         J001228.Text = StrConv(J001228.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001228.Text) = False Then        '数値でなければエラー
@@ -1349,7 +1349,7 @@ Partial Public Class J07036F画
                 v_tex = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
         J001428.Text = StrConv(J001428.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001428.Text) = False Then        '数値でなければエラー
@@ -1359,7 +1359,7 @@ Partial Public Class J07036F画
                 v_tex = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
         J001528.Text = StrConv(J001528.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001528.Text) = False Then        '数値でなければエラー
@@ -1369,7 +1369,7 @@ Partial Public Class J07036F画
                 v_tex = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
 
         J001129.Text = StrConv(J001129.Text, vbNarrow) '数値を半角に変換
@@ -1380,7 +1380,7 @@ Partial Public Class J07036F画
                 v_tex = J001129
             End If
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
         J001229.Text = StrConv(J001229.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001229.Text) = False Then        '数値でなければエラー
@@ -1390,7 +1390,7 @@ Partial Public Class J07036F画
                 v_tex = J001229
             End If
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
         J001429.Text = StrConv(J001429.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001429.Text) = False Then        '数値でなければエラー
@@ -1400,7 +1400,7 @@ Partial Public Class J07036F画
                 v_tex = J001429
             End If
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
         J001529.Text = StrConv(J001529.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001529.Text) = False Then        '数値でなければエラー
@@ -1410,7 +1410,7 @@ Partial Public Class J07036F画
                 v_tex = J001529
             End If
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
 
         J001130.Text = StrConv(J001130.Text, vbNarrow) '数値を半角に変換
@@ -1421,7 +1421,7 @@ Partial Public Class J07036F画
                 v_tex = J001130
             End If
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
         J001230.Text = StrConv(J001230.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001230.Text) = False Then        '数値でなければエラー
@@ -1431,7 +1431,7 @@ Partial Public Class J07036F画
                 v_tex = J001230
             End If
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
         J001430.Text = StrConv(J001430.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001430.Text) = False Then        '数値でなければエラー
@@ -1441,7 +1441,7 @@ Partial Public Class J07036F画
                 v_tex = J001430
             End If
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
         J001530.Text = StrConv(J001530.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001530.Text) = False Then        '数値でなければエラー
@@ -1451,7 +1451,7 @@ Partial Public Class J07036F画
                 v_tex = J001530
             End If
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
 
         J001131.Text = StrConv(J001131.Text, vbNarrow) '数値を半角に変換
@@ -1462,7 +1462,7 @@ Partial Public Class J07036F画
                 v_tex = J001131
             End If
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
         J001231.Text = StrConv(J001231.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001231.Text) = False Then        '数値でなければエラー
@@ -1472,7 +1472,7 @@ Partial Public Class J07036F画
                 v_tex = J001231
             End If
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
         J001431.Text = StrConv(J001431.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001431.Text) = False Then        '数値でなければエラー
@@ -1482,7 +1482,7 @@ Partial Public Class J07036F画
                 v_tex = J001431
             End If
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
         J001531.Text = StrConv(J001531.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001531.Text) = False Then        '数値でなければエラー
@@ -1492,7 +1492,7 @@ Partial Public Class J07036F画
                 v_tex = J001531
             End If
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
 
         J001132.Text = StrConv(J001132.Text, vbNarrow) '数値を半角に変換
@@ -1503,7 +1503,7 @@ Partial Public Class J07036F画
                 v_tex = J001132
             End If
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
         J001232.Text = StrConv(J001232.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001232.Text) = False Then        '数値でなければエラー
@@ -1513,7 +1513,7 @@ Partial Public Class J07036F画
                 v_tex = J001232
             End If
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
         J001432.Text = StrConv(J001432.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001432.Text) = False Then        '数値でなければエラー
@@ -1523,7 +1523,7 @@ Partial Public Class J07036F画
                 v_tex = J001432
             End If
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
         J001532.Text = StrConv(J001532.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001532.Text) = False Then        '数値でなければエラー
@@ -1533,7 +1533,7 @@ Partial Public Class J07036F画
                 v_tex = J001532
             End If
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
 
         J001133.Text = StrConv(J001133.Text, vbNarrow) '数値を半角に変換
@@ -1544,7 +1544,7 @@ Partial Public Class J07036F画
                 v_tex = J001133
             End If
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
         J001233.Text = StrConv(J001233.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001233.Text) = False Then        '数値でなければエラー
@@ -1554,7 +1554,7 @@ Partial Public Class J07036F画
                 v_tex = J001233
             End If
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
         J001433.Text = StrConv(J001433.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001433.Text) = False Then        '数値でなければエラー
@@ -1564,7 +1564,7 @@ Partial Public Class J07036F画
                 v_tex = J001433
             End If
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
         J001533.Text = StrConv(J001533.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001533.Text) = False Then        '数値でなければエラー
@@ -1574,7 +1574,7 @@ Partial Public Class J07036F画
                 v_tex = J001533
             End If
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
 
         J001134.Text = StrConv(J001134.Text, vbNarrow) '数値を半角に変換
@@ -1585,7 +1585,7 @@ Partial Public Class J07036F画
                 v_tex = J001134
             End If
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
         J001234.Text = StrConv(J001234.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001234.Text) = False Then        '数値でなければエラー
@@ -1595,7 +1595,7 @@ Partial Public Class J07036F画
                 v_tex = J001234
             End If
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
         J001434.Text = StrConv(J001434.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001434.Text) = False Then        '数値でなければエラー
@@ -1605,7 +1605,7 @@ Partial Public Class J07036F画
                 v_tex = J001434
             End If
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
         J001534.Text = StrConv(J001534.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001534.Text) = False Then        '数値でなければエラー
@@ -1615,7 +1615,7 @@ Partial Public Class J07036F画
                 v_tex = J001534
             End If
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
 
         J001135.Text = StrConv(J001135.Text, vbNarrow) '数値を半角に変換
@@ -1626,7 +1626,7 @@ Partial Public Class J07036F画
                 v_tex = J001135
             End If
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
         J001235.Text = StrConv(J001235.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001235.Text) = False Then        '数値でなければエラー
@@ -1636,7 +1636,7 @@ Partial Public Class J07036F画
                 v_tex = J001235
             End If
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
         J001435.Text = StrConv(J001435.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001435.Text) = False Then        '数値でなければエラー
@@ -1646,7 +1646,7 @@ Partial Public Class J07036F画
                 v_tex = J001435
             End If
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
         J001535.Text = StrConv(J001535.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001535.Text) = False Then        '数値でなければエラー
@@ -1656,7 +1656,7 @@ Partial Public Class J07036F画
                 v_tex = J001535
             End If
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
 
         J001136.Text = StrConv(J001136.Text, vbNarrow) '数値を半角に変換
@@ -1667,7 +1667,7 @@ Partial Public Class J07036F画
                 v_tex = J001136
             End If
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
         J001236.Text = StrConv(J001236.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001236.Text) = False Then        '数値でなければエラー
@@ -1677,7 +1677,7 @@ Partial Public Class J07036F画
                 v_tex = J001236
             End If
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
         J001436.Text = StrConv(J001436.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001436.Text) = False Then        '数値でなければエラー
@@ -1687,7 +1687,7 @@ Partial Public Class J07036F画
                 v_tex = J001436
             End If
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
         J001536.Text = StrConv(J001536.Text, vbNarrow) '数値を半角に変換
         If IsNumeric(J001536.Text) = False Then        '数値でなければエラー
@@ -1699,7 +1699,7 @@ Partial Public Class J07036F画
         Else
             ' This is the last field checked. By the time it finishes, any failure anywhere in the
             ' grid has been recorded in v_error and v_tex.
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
 
         ' This point is reached only after every field has been rewritten. On a False result, the

@@ -36,7 +36,7 @@ Partial Public Class J070411F画
             ' "-1,500", 0 stays "0", and 1234.6 shows as "1,235". Decimal.Parse accepts group
             ' separators, so a field already formatted by an earlier call passes again
             ' unchanged.
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         Else
             ' The integer 0 becomes the text "0", which passes this same check on the next
             ' call, so a reset field does not keep failing.
@@ -54,7 +54,7 @@ Partial Public Class J070411F画
 
         J001201.Text = StrConv(J001201.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001201.Text) = True Then
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         Else
             J001201.Text = 0
             If erro = False Then
@@ -65,7 +65,7 @@ Partial Public Class J070411F画
 
         J001401.Text = StrConv(J001401.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001401.Text) = True Then
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         Else
             J001401.Text = 0
             If erro = False Then
@@ -76,7 +76,7 @@ Partial Public Class J070411F画
 
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001501.Text) = True Then
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         Else
             J001501.Text = 0
             If erro = False Then
@@ -87,7 +87,7 @@ Partial Public Class J070411F画
 
         J001601.Text = StrConv(J001601.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001601.Text) = True Then
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         Else
             J001601.Text = 0
             If erro = False Then
@@ -101,7 +101,7 @@ Partial Public Class J070411F画
         ' record the first failure.
         J001102.Text = StrConv(J001102.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001102.Text) = True Then
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         Else
             J001102.Text = 0
             If erro = False Then
@@ -112,7 +112,7 @@ Partial Public Class J070411F画
 
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001202.Text) = True Then
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         Else
             J001202.Text = 0
             If erro = False Then
@@ -123,7 +123,7 @@ Partial Public Class J070411F画
 
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001402.Text) = True Then
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         Else
             J001402.Text = 0
             If erro = False Then
@@ -134,7 +134,7 @@ Partial Public Class J070411F画
 
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001502.Text) = True Then
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         Else
             J001502.Text = 0
             If erro = False Then
@@ -145,7 +145,7 @@ Partial Public Class J070411F画
 
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001602.Text) = True Then
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         Else
             J001602.Text = 0
             If erro = False Then
@@ -156,7 +156,7 @@ Partial Public Class J070411F画
 
         J001103.Text = StrConv(J001103.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001103.Text) = True Then
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         Else
             J001103.Text = 0
             If erro = False Then
@@ -167,7 +167,7 @@ Partial Public Class J070411F画
 
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001203.Text) = True Then
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         Else
             J001203.Text = 0
             If erro = False Then
@@ -178,7 +178,7 @@ Partial Public Class J070411F画
 
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001403.Text) = True Then
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         Else
             J001403.Text = 0
             If erro = False Then
@@ -189,7 +189,7 @@ Partial Public Class J070411F画
 
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001503.Text) = True Then
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         Else
             J001503.Text = 0
             If erro = False Then
@@ -200,7 +200,7 @@ Partial Public Class J070411F画
 
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001603.Text) = True Then
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         Else
             J001603.Text = 0
             If erro = False Then
@@ -211,7 +211,7 @@ Partial Public Class J070411F画
 
         J001104.Text = StrConv(J001104.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001104.Text) = True Then
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         Else
             J001104.Text = 0
             If erro = False Then
@@ -222,7 +222,7 @@ Partial Public Class J070411F画
 
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001204.Text) = True Then
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         Else
             J001204.Text = 0
             If erro = False Then
@@ -233,7 +233,7 @@ Partial Public Class J070411F画
 
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001404.Text) = True Then
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         Else
             J001404.Text = 0
             If erro = False Then
@@ -244,7 +244,7 @@ Partial Public Class J070411F画
 
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001504.Text) = True Then
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         Else
             J001504.Text = 0
             If erro = False Then
@@ -255,7 +255,7 @@ Partial Public Class J070411F画
 
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001604.Text) = True Then
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         Else
             J001604.Text = 0
             If erro = False Then
@@ -266,7 +266,7 @@ Partial Public Class J070411F画
 
         J001105.Text = StrConv(J001105.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001105.Text) = True Then
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         Else
             J001105.Text = 0
             If erro = False Then
@@ -277,7 +277,7 @@ Partial Public Class J070411F画
 
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001205.Text) = True Then
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         Else
             J001205.Text = 0
             If erro = False Then
@@ -288,7 +288,7 @@ Partial Public Class J070411F画
 
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001405.Text) = True Then
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         Else
             J001405.Text = 0
             If erro = False Then
@@ -299,7 +299,7 @@ Partial Public Class J070411F画
 
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001505.Text) = True Then
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         Else
             J001505.Text = 0
             If erro = False Then
@@ -310,7 +310,7 @@ Partial Public Class J070411F画
 
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001605.Text) = True Then
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         Else
             J001605.Text = 0
             If erro = False Then
@@ -321,7 +321,7 @@ Partial Public Class J070411F画
 
         J001106.Text = StrConv(J001106.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001106.Text) = True Then
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         Else
             J001106.Text = 0
             If erro = False Then
@@ -332,7 +332,7 @@ Partial Public Class J070411F画
 
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001206.Text) = True Then
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         Else
             J001206.Text = 0
             If erro = False Then
@@ -343,7 +343,7 @@ Partial Public Class J070411F画
 
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001406.Text) = True Then
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         Else
             J001406.Text = 0
             If erro = False Then
@@ -354,7 +354,7 @@ Partial Public Class J070411F画
 
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001506.Text) = True Then
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         Else
             J001506.Text = 0
             If erro = False Then
@@ -365,7 +365,7 @@ Partial Public Class J070411F画
 
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001606.Text) = True Then
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         Else
             J001606.Text = 0
             If erro = False Then
@@ -376,7 +376,7 @@ Partial Public Class J070411F画
 
         J001107.Text = StrConv(J001107.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001107.Text) = True Then
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         Else
             J001107.Text = 0
             If erro = False Then
@@ -387,7 +387,7 @@ Partial Public Class J070411F画
 
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001207.Text) = True Then
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         Else
             J001207.Text = 0
             If erro = False Then
@@ -398,7 +398,7 @@ Partial Public Class J070411F画
 
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001407.Text) = True Then
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         Else
             J001407.Text = 0
             If erro = False Then
@@ -409,7 +409,7 @@ Partial Public Class J070411F画
 
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001507.Text) = True Then
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         Else
             J001507.Text = 0
             If erro = False Then
@@ -420,7 +420,7 @@ Partial Public Class J070411F画
 
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001607.Text) = True Then
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         Else
             J001607.Text = 0
             If erro = False Then
@@ -431,7 +431,7 @@ Partial Public Class J070411F画
 
         J001108.Text = StrConv(J001108.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001108.Text) = True Then
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         Else
             J001108.Text = 0
             If erro = False Then
@@ -442,7 +442,7 @@ Partial Public Class J070411F画
 
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001208.Text) = True Then
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         Else
             J001208.Text = 0
             If erro = False Then
@@ -453,7 +453,7 @@ Partial Public Class J070411F画
 
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001408.Text) = True Then
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         Else
             J001408.Text = 0
             If erro = False Then
@@ -464,7 +464,7 @@ Partial Public Class J070411F画
 
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001508.Text) = True Then
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         Else
             J001508.Text = 0
             If erro = False Then
@@ -475,7 +475,7 @@ Partial Public Class J070411F画
 
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001608.Text) = True Then
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         Else
             J001608.Text = 0
             If erro = False Then
@@ -486,7 +486,7 @@ Partial Public Class J070411F画
 
         J001109.Text = StrConv(J001109.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001109.Text) = True Then
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         Else
             J001109.Text = 0
             If erro = False Then
@@ -497,7 +497,7 @@ Partial Public Class J070411F画
 
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001209.Text) = True Then
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         Else
             J001209.Text = 0
             If erro = False Then
@@ -508,7 +508,7 @@ Partial Public Class J070411F画
 
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001409.Text) = True Then
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         Else
             J001409.Text = 0
             If erro = False Then
@@ -519,7 +519,7 @@ Partial Public Class J070411F画
 
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001509.Text) = True Then
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         Else
             J001509.Text = 0
             If erro = False Then
@@ -530,7 +530,7 @@ Partial Public Class J070411F画
 
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001609.Text) = True Then
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         Else
             J001609.Text = 0
             If erro = False Then
@@ -541,7 +541,7 @@ Partial Public Class J070411F画
 
         J001110.Text = StrConv(J001110.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001110.Text) = True Then
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         Else
             J001110.Text = 0
             If erro = False Then
@@ -552,7 +552,7 @@ Partial Public Class J070411F画
 
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001210.Text) = True Then
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         Else
             J001210.Text = 0
             If erro = False Then
@@ -563,7 +563,7 @@ Partial Public Class J070411F画
 
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001410.Text) = True Then
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         Else
             J001410.Text = 0
             If erro = False Then
@@ -574,7 +574,7 @@ Partial Public Class J070411F画
 
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001510.Text) = True Then
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         Else
             J001510.Text = 0
             If erro = False Then
@@ -585,7 +585,7 @@ Partial Public Class J070411F画
 
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001610.Text) = True Then
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         Else
             J001610.Text = 0
             If erro = False Then
@@ -596,7 +596,7 @@ Partial Public Class J070411F画
 
         J001111.Text = StrConv(J001111.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001111.Text) = True Then
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         Else
             J001111.Text = 0
             If erro = False Then
@@ -607,7 +607,7 @@ Partial Public Class J070411F画
 
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001211.Text) = True Then
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         Else
             J001211.Text = 0
             If erro = False Then
@@ -618,7 +618,7 @@ Partial Public Class J070411F画
 
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001411.Text) = True Then
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         Else
             J001411.Text = 0
             If erro = False Then
@@ -629,7 +629,7 @@ Partial Public Class J070411F画
 
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001511.Text) = True Then
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         Else
             J001511.Text = 0
             If erro = False Then
@@ -640,7 +640,7 @@ Partial Public Class J070411F画
 
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001611.Text) = True Then
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         Else
             J001611.Text = 0
             If erro = False Then
@@ -651,7 +651,7 @@ Partial Public Class J070411F画
 
         J001112.Text = StrConv(J001112.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001112.Text) = True Then
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         Else
             J001112.Text = 0
             If erro = False Then
@@ -662,7 +662,7 @@ Partial Public Class J070411F画
 
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001212.Text) = True Then
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         Else
             J001212.Text = 0
             If erro = False Then
@@ -673,7 +673,7 @@ Partial Public Class J070411F画
 
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001412.Text) = True Then
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         Else
             J001412.Text = 0
             If erro = False Then
@@ -684,7 +684,7 @@ Partial Public Class J070411F画
 
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001512.Text) = True Then
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         Else
             J001512.Text = 0
             If erro = False Then
@@ -695,7 +695,7 @@ Partial Public Class J070411F画
 
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001612.Text) = True Then
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         Else
             J001612.Text = 0
             If erro = False Then
@@ -706,7 +706,7 @@ Partial Public Class J070411F画
 
         J001113.Text = StrConv(J001113.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001113.Text) = True Then
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         Else
             J001113.Text = 0
             If erro = False Then
@@ -717,7 +717,7 @@ Partial Public Class J070411F画
 
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001213.Text) = True Then
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         Else
             J001213.Text = 0
             If erro = False Then
@@ -728,7 +728,7 @@ Partial Public Class J070411F画
 
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001413.Text) = True Then
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         Else
             J001413.Text = 0
             If erro = False Then
@@ -739,7 +739,7 @@ Partial Public Class J070411F画
 
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001513.Text) = True Then
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         Else
             J001513.Text = 0
             If erro = False Then
@@ -750,7 +750,7 @@ Partial Public Class J070411F画
 
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001613.Text) = True Then
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         Else
             J001613.Text = 0
             If erro = False Then
@@ -761,7 +761,7 @@ Partial Public Class J070411F画
 
         J001114.Text = StrConv(J001114.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001114.Text) = True Then
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         Else
             J001114.Text = 0
             If erro = False Then
@@ -772,7 +772,7 @@ Partial Public Class J070411F画
 
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001214.Text) = True Then
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         Else
             J001214.Text = 0
             If erro = False Then
@@ -783,7 +783,7 @@ Partial Public Class J070411F画
 
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001414.Text) = True Then
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         Else
             J001414.Text = 0
             If erro = False Then
@@ -794,7 +794,7 @@ Partial Public Class J070411F画
 
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001514.Text) = True Then
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         Else
             J001514.Text = 0
             If erro = False Then
@@ -805,7 +805,7 @@ Partial Public Class J070411F画
 
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001614.Text) = True Then
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         Else
             J001614.Text = 0
             If erro = False Then
@@ -816,7 +816,7 @@ Partial Public Class J070411F画
 
         J001115.Text = StrConv(J001115.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001115.Text) = True Then
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         Else
             J001115.Text = 0
             If erro = False Then
@@ -827,7 +827,7 @@ Partial Public Class J070411F画
 
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001215.Text) = True Then
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         Else
             J001215.Text = 0
             If erro = False Then
@@ -838,7 +838,7 @@ Partial Public Class J070411F画
 
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001415.Text) = True Then
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         Else
             J001415.Text = 0
             If erro = False Then
@@ -849,7 +849,7 @@ Partial Public Class J070411F画
 
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001515.Text) = True Then
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         Else
             J001515.Text = 0
             If erro = False Then
@@ -860,7 +860,7 @@ Partial Public Class J070411F画
 
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001615.Text) = True Then
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         Else
             J001615.Text = 0
             If erro = False Then
@@ -871,7 +871,7 @@ Partial Public Class J070411F画
 
         J001116.Text = StrConv(J001116.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001116.Text) = True Then
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         Else
             J001116.Text = 0
             If erro = False Then
@@ -882,7 +882,7 @@ Partial Public Class J070411F画
 
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001216.Text) = True Then
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         Else
             J001216.Text = 0
             If erro = False Then
@@ -893,7 +893,7 @@ Partial Public Class J070411F画
 
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001416.Text) = True Then
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         Else
             J001416.Text = 0
             If erro = False Then
@@ -904,7 +904,7 @@ Partial Public Class J070411F画
 
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001516.Text) = True Then
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         Else
             J001516.Text = 0
             If erro = False Then
@@ -915,7 +915,7 @@ Partial Public Class J070411F画
 
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001616.Text) = True Then
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         Else
             J001616.Text = 0
             If erro = False Then
@@ -926,7 +926,7 @@ Partial Public Class J070411F画
 
         J001117.Text = StrConv(J001117.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001117.Text) = True Then
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         Else
             J001117.Text = 0
             If erro = False Then
@@ -937,7 +937,7 @@ Partial Public Class J070411F画
 
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001217.Text) = True Then
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         Else
             J001217.Text = 0
             If erro = False Then
@@ -948,7 +948,7 @@ Partial Public Class J070411F画
 
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001417.Text) = True Then
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         Else
             J001417.Text = 0
             If erro = False Then
@@ -959,7 +959,7 @@ Partial Public Class J070411F画
 
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001517.Text) = True Then
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         Else
             J001517.Text = 0
             If erro = False Then
@@ -970,7 +970,7 @@ Partial Public Class J070411F画
 
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001617.Text) = True Then
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         Else
             J001617.Text = 0
             If erro = False Then
@@ -981,7 +981,7 @@ Partial Public Class J070411F画
 
         J001118.Text = StrConv(J001118.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001118.Text) = True Then
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         Else
             J001118.Text = 0
             If erro = False Then
@@ -992,7 +992,7 @@ Partial Public Class J070411F画
 
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001218.Text) = True Then
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         Else
             J001218.Text = 0
             If erro = False Then
@@ -1003,7 +1003,7 @@ Partial Public Class J070411F画
 
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001418.Text) = True Then
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         Else
             J001418.Text = 0
             If erro = False Then
@@ -1014,7 +1014,7 @@ Partial Public Class J070411F画
 
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001518.Text) = True Then
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         Else
             J001518.Text = 0
             If erro = False Then
@@ -1025,7 +1025,7 @@ Partial Public Class J070411F画
 
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001618.Text) = True Then
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         Else
             J001618.Text = 0
             If erro = False Then
@@ -1038,7 +1038,7 @@ Partial Public Class J070411F画
         ' is checked after J001618.
         J001119.Text = StrConv(J001119.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001119.Text) = True Then
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         Else
             J001119.Text = 0
             If erro = False Then
@@ -1049,7 +1049,7 @@ Partial Public Class J070411F画
 
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001219.Text) = True Then
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         Else
             J001219.Text = 0
             If erro = False Then
@@ -1060,7 +1060,7 @@ Partial Public Class J070411F画
 
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001419.Text) = True Then
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         Else
             J001419.Text = 0
             If erro = False Then
@@ -1071,7 +1071,7 @@ Partial Public Class J070411F画
 
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001519.Text) = True Then
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         Else
             J001519.Text = 0
             If erro = False Then
@@ -1082,7 +1082,7 @@ Partial Public Class J070411F画
 
         J001120.Text = StrConv(J001120.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001120.Text) = True Then
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         Else
             J001120.Text = 0
             If erro = False Then
@@ -1093,7 +1093,7 @@ Partial Public Class J070411F画
 
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001220.Text) = True Then
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         Else
             J001220.Text = 0
             If erro = False Then
@@ -1104,7 +1104,7 @@ Partial Public Class J070411F画
 
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001420.Text) = True Then
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         Else
             J001420.Text = 0
             If erro = False Then
@@ -1115,7 +1115,7 @@ Partial Public Class J070411F画
 
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001520.Text) = True Then
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         Else
             J001520.Text = 0
             If erro = False Then
@@ -1126,7 +1126,7 @@ Partial Public Class J070411F画
 
         J001121.Text = StrConv(J001121.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001121.Text) = True Then
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         Else
             J001121.Text = 0
             If erro = False Then
@@ -1137,7 +1137,7 @@ Partial Public Class J070411F画
 
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001221.Text) = True Then
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         Else
             J001221.Text = 0
             If erro = False Then
@@ -1148,7 +1148,7 @@ Partial Public Class J070411F画
 
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001421.Text) = True Then
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         Else
             J001421.Text = 0
             If erro = False Then
@@ -1159,7 +1159,7 @@ Partial Public Class J070411F画
 
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001521.Text) = True Then
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         Else
             J001521.Text = 0
             If erro = False Then
@@ -1170,7 +1170,7 @@ Partial Public Class J070411F画
 
         J001122.Text = StrConv(J001122.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001122.Text) = True Then
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         Else
             J001122.Text = 0
             If erro = False Then
@@ -1181,7 +1181,7 @@ Partial Public Class J070411F画
 
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001222.Text) = True Then
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         Else
             J001222.Text = 0
             If erro = False Then
@@ -1192,7 +1192,7 @@ Partial Public Class J070411F画
 
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001422.Text) = True Then
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         Else
             J001422.Text = 0
             If erro = False Then
@@ -1203,7 +1203,7 @@ Partial Public Class J070411F画
 
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001522.Text) = True Then
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         Else
             J001522.Text = 0
             If erro = False Then
@@ -1214,7 +1214,7 @@ Partial Public Class J070411F画
 
         J001123.Text = StrConv(J001123.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001123.Text) = True Then
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         Else
             J001123.Text = 0
             If erro = False Then
@@ -1225,7 +1225,7 @@ Partial Public Class J070411F画
 
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001223.Text) = True Then
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         Else
             J001223.Text = 0
             If erro = False Then
@@ -1236,7 +1236,7 @@ Partial Public Class J070411F画
 
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001423.Text) = True Then
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         Else
             J001423.Text = 0
             If erro = False Then
@@ -1247,7 +1247,7 @@ Partial Public Class J070411F画
 
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001523.Text) = True Then
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         Else
             J001523.Text = 0
             If erro = False Then
@@ -1258,7 +1258,7 @@ Partial Public Class J070411F画
 
         J001124.Text = StrConv(J001124.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001124.Text) = True Then
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         Else
             J001124.Text = 0
             If erro = False Then
@@ -1269,7 +1269,7 @@ Partial Public Class J070411F画
 
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001224.Text) = True Then
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         Else
             J001224.Text = 0
             If erro = False Then
@@ -1280,7 +1280,7 @@ Partial Public Class J070411F画
 
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001424.Text) = True Then
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         Else
             J001424.Text = 0
             If erro = False Then
@@ -1291,7 +1291,7 @@ Partial Public Class J070411F画
 
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001524.Text) = True Then
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         Else
             J001524.Text = 0
             If erro = False Then
@@ -1302,7 +1302,7 @@ Partial Public Class J070411F画
 
         J001125.Text = StrConv(J001125.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001125.Text) = True Then
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         Else
             J001125.Text = 0
             If erro = False Then
@@ -1313,7 +1313,7 @@ Partial Public Class J070411F画
 
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001225.Text) = True Then
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         Else
             J001225.Text = 0
             If erro = False Then
@@ -1324,7 +1324,7 @@ Partial Public Class J070411F画
 
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001425.Text) = True Then
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         Else
             J001425.Text = 0
             If erro = False Then
@@ -1335,7 +1335,7 @@ Partial Public Class J070411F画
 
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001525.Text) = True Then
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         Else
             J001525.Text = 0
             If erro = False Then
@@ -1346,7 +1346,7 @@ Partial Public Class J070411F画
 
         J001126.Text = StrConv(J001126.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001126.Text) = True Then
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         Else
             J001126.Text = 0
             If erro = False Then
@@ -1357,7 +1357,7 @@ Partial Public Class J070411F画
 
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001226.Text) = True Then
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         Else
             J001226.Text = 0
             If erro = False Then
@@ -1368,7 +1368,7 @@ Partial Public Class J070411F画
 
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001426.Text) = True Then
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         Else
             J001426.Text = 0
             If erro = False Then
@@ -1379,7 +1379,7 @@ Partial Public Class J070411F画
 
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001526.Text) = True Then
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         Else
             J001526.Text = 0
             If erro = False Then
@@ -1390,7 +1390,7 @@ Partial Public Class J070411F画
 
         J001127.Text = StrConv(J001127.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001127.Text) = True Then
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         Else
             J001127.Text = 0
             If erro = False Then
@@ -1401,7 +1401,7 @@ Partial Public Class J070411F画
 
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001227.Text) = True Then
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         Else
             J001227.Text = 0
             If erro = False Then
@@ -1412,7 +1412,7 @@ Partial Public Class J070411F画
 
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001427.Text) = True Then
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         Else
             J001427.Text = 0
             If erro = False Then
@@ -1423,7 +1423,7 @@ Partial Public Class J070411F画
 
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001527.Text) = True Then
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         Else
             J001527.Text = 0
             If erro = False Then
@@ -1434,7 +1434,7 @@ Partial Public Class J070411F画
 
         J001128.Text = StrConv(J001128.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001128.Text) = True Then
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         Else
             J001128.Text = 0
             If erro = False Then
@@ -1445,7 +1445,7 @@ Partial Public Class J070411F画
 
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001228.Text) = True Then
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         Else
             J001228.Text = 0
             If erro = False Then
@@ -1456,7 +1456,7 @@ Partial Public Class J070411F画
 
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001428.Text) = True Then
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         Else
             J001428.Text = 0
             If erro = False Then
@@ -1467,7 +1467,7 @@ Partial Public Class J070411F画
 
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001528.Text) = True Then
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         Else
             J001528.Text = 0
             If erro = False Then
@@ -1478,7 +1478,7 @@ Partial Public Class J070411F画
 
         J001129.Text = StrConv(J001129.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001129.Text) = True Then
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         Else
             J001129.Text = 0
             If erro = False Then
@@ -1489,7 +1489,7 @@ Partial Public Class J070411F画
 
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001229.Text) = True Then
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         Else
             J001229.Text = 0
             If erro = False Then
@@ -1500,7 +1500,7 @@ Partial Public Class J070411F画
 
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001429.Text) = True Then
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         Else
             J001429.Text = 0
             If erro = False Then
@@ -1511,7 +1511,7 @@ Partial Public Class J070411F画
 
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001529.Text) = True Then
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         Else
             J001529.Text = 0
             If erro = False Then
@@ -1522,7 +1522,7 @@ Partial Public Class J070411F画
 
         J001130.Text = StrConv(J001130.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001130.Text) = True Then
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         Else
             J001130.Text = 0
             If erro = False Then
@@ -1533,7 +1533,7 @@ Partial Public Class J070411F画
 
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001230.Text) = True Then
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         Else
             J001230.Text = 0
             If erro = False Then
@@ -1544,7 +1544,7 @@ Partial Public Class J070411F画
 
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001430.Text) = True Then
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         Else
             J001430.Text = 0
             If erro = False Then
@@ -1555,7 +1555,7 @@ Partial Public Class J070411F画
 
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001530.Text) = True Then
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         Else
             J001530.Text = 0
             If erro = False Then
@@ -1566,7 +1566,7 @@ Partial Public Class J070411F画
 
         J001131.Text = StrConv(J001131.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001131.Text) = True Then
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         Else
             J001131.Text = 0
             If erro = False Then
@@ -1577,7 +1577,7 @@ Partial Public Class J070411F画
 
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001231.Text) = True Then
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         Else
             J001231.Text = 0
             If erro = False Then
@@ -1588,7 +1588,7 @@ Partial Public Class J070411F画
 
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001431.Text) = True Then
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         Else
             J001431.Text = 0
             If erro = False Then
@@ -1599,7 +1599,7 @@ Partial Public Class J070411F画
 
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001531.Text) = True Then
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         Else
             J001531.Text = 0
             If erro = False Then
@@ -1610,7 +1610,7 @@ Partial Public Class J070411F画
 
         J001132.Text = StrConv(J001132.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001132.Text) = True Then
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         Else
             J001132.Text = 0
             If erro = False Then
@@ -1621,7 +1621,7 @@ Partial Public Class J070411F画
 
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001232.Text) = True Then
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         Else
             J001232.Text = 0
             If erro = False Then
@@ -1632,7 +1632,7 @@ Partial Public Class J070411F画
 
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001432.Text) = True Then
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         Else
             J001432.Text = 0
             If erro = False Then
@@ -1643,7 +1643,7 @@ Partial Public Class J070411F画
 
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001532.Text) = True Then
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         Else
             J001532.Text = 0
             If erro = False Then
@@ -1654,7 +1654,7 @@ Partial Public Class J070411F画
 
         J001133.Text = StrConv(J001133.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001133.Text) = True Then
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         Else
             J001133.Text = 0
             If erro = False Then
@@ -1665,7 +1665,7 @@ Partial Public Class J070411F画
 
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001233.Text) = True Then
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         Else
             J001233.Text = 0
             If erro = False Then
@@ -1676,7 +1676,7 @@ Partial Public Class J070411F画
 
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001433.Text) = True Then
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         Else
             J001433.Text = 0
             If erro = False Then
@@ -1687,7 +1687,7 @@ Partial Public Class J070411F画
 
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001533.Text) = True Then
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         Else
             J001533.Text = 0
             If erro = False Then
@@ -1698,7 +1698,7 @@ Partial Public Class J070411F画
 
         J001134.Text = StrConv(J001134.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001134.Text) = True Then
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         Else
             J001134.Text = 0
             If erro = False Then
@@ -1709,7 +1709,7 @@ Partial Public Class J070411F画
 
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001234.Text) = True Then
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         Else
             J001234.Text = 0
             If erro = False Then
@@ -1720,7 +1720,7 @@ Partial Public Class J070411F画
 
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001434.Text) = True Then
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         Else
             J001434.Text = 0
             If erro = False Then
@@ -1731,7 +1731,7 @@ Partial Public Class J070411F画
 
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001534.Text) = True Then
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         Else
             J001534.Text = 0
             If erro = False Then
@@ -1742,7 +1742,7 @@ Partial Public Class J070411F画
 
         J001135.Text = StrConv(J001135.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001135.Text) = True Then
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         Else
             J001135.Text = 0
             If erro = False Then
@@ -1753,7 +1753,7 @@ Partial Public Class J070411F画
 
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001235.Text) = True Then
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         Else
             J001235.Text = 0
             If erro = False Then
@@ -1764,7 +1764,7 @@ Partial Public Class J070411F画
 
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001435.Text) = True Then
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         Else
             J001435.Text = 0
             If erro = False Then
@@ -1775,7 +1775,7 @@ Partial Public Class J070411F画
 
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001535.Text) = True Then
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         Else
             J001535.Text = 0
             If erro = False Then
@@ -1786,7 +1786,7 @@ Partial Public Class J070411F画
 
         J001136.Text = StrConv(J001136.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001136.Text) = True Then
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         Else
             J001136.Text = 0
             If erro = False Then
@@ -1797,7 +1797,7 @@ Partial Public Class J070411F画
 
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001236.Text) = True Then
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         Else
             J001236.Text = 0
             If erro = False Then
@@ -1808,7 +1808,7 @@ Partial Public Class J070411F画
 
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001436.Text) = True Then
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         Else
             J001436.Text = 0
             If erro = False Then
@@ -1819,7 +1819,7 @@ Partial Public Class J070411F画
 
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow, 0)
         If IsNumeric(J001536.Text) = True Then
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         Else
             J001536.Text = 0
             If erro = False Then

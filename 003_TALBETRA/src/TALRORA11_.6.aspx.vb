@@ -49,7 +49,7 @@ Partial Public Class TALRORA11画
             ' instead of empty text. A leading minus survives, so "-5000" becomes "-5,000". Digits
             ' beyond the placeholders still print with grouping, so "12345678901234" becomes
             ' "12,345,678,901,234".
-            J1011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1011.Text))
+            J1011.Text = String.Format("{0:###,###,###,##0}", CDec(J1011.Text))
         End If
         J1012.Text = StrConv(J1012.Text, VbStrConv.Narrow)
         If IsNumeric(J1012.Text) = False Then
@@ -59,7 +59,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1012
             End If
         Else
-            J1012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1012.Text))
+            J1012.Text = String.Format("{0:###,###,###,##0}", CDec(J1012.Text))
         End If
         J1016.Text = StrConv(J1016.Text, VbStrConv.Narrow)
         If IsNumeric(J1016.Text) = False Then
@@ -69,7 +69,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1016
             End If
         Else
-            J1016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1016.Text))
+            J1016.Text = String.Format("{0:###,###,###,##0}", CDec(J1016.Text))
         End If
         J1021.Text = StrConv(J1021.Text, VbStrConv.Narrow)
         If IsNumeric(J1021.Text) = False Then
@@ -79,7 +79,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1021
             End If
         Else
-            J1021.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1021.Text))
+            J1021.Text = String.Format("{0:###,###,###,##0}", CDec(J1021.Text))
         End If
         J1022.Text = StrConv(J1022.Text, VbStrConv.Narrow)
         If IsNumeric(J1022.Text) = False Then
@@ -89,7 +89,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1022
             End If
         Else
-            J1022.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1022.Text))
+            J1022.Text = String.Format("{0:###,###,###,##0}", CDec(J1022.Text))
         End If
         J1026.Text = StrConv(J1026.Text, VbStrConv.Narrow)
         If IsNumeric(J1026.Text) = False Then
@@ -99,7 +99,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1026
             End If
         Else
-            J1026.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1026.Text))
+            J1026.Text = String.Format("{0:###,###,###,##0}", CDec(J1026.Text))
         End If
         J1032.Text = StrConv(J1032.Text, VbStrConv.Narrow)
         If IsNumeric(J1032.Text) = False Then
@@ -109,7 +109,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1032
             End If
         Else
-            J1032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1032.Text))
+            J1032.Text = String.Format("{0:###,###,###,##0}", CDec(J1032.Text))
         End If
         J1036.Text = StrConv(J1036.Text, VbStrConv.Narrow)
         If IsNumeric(J1036.Text) = False Then
@@ -119,7 +119,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1036
             End If
         Else
-            J1036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1036.Text))
+            J1036.Text = String.Format("{0:###,###,###,##0}", CDec(J1036.Text))
         End If
         J1041.Text = StrConv(J1041.Text, VbStrConv.Narrow)
         If IsNumeric(J1041.Text) = False Then
@@ -129,7 +129,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1041
             End If
         Else
-            J1041.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1041.Text))
+            J1041.Text = String.Format("{0:###,###,###,##0}", CDec(J1041.Text))
         End If
         J1042.Text = StrConv(J1042.Text, VbStrConv.Narrow)
         If IsNumeric(J1042.Text) = False Then
@@ -139,7 +139,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1042
             End If
         Else
-            J1042.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1042.Text))
+            J1042.Text = String.Format("{0:###,###,###,##0}", CDec(J1042.Text))
         End If
         J1046.Text = StrConv(J1046.Text, VbStrConv.Narrow)
         If IsNumeric(J1046.Text) = False Then
@@ -149,7 +149,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1046
             End If
         Else
-            J1046.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1046.Text))
+            J1046.Text = String.Format("{0:###,###,###,##0}", CDec(J1046.Text))
         End If
         ' After J1046 the J11xx boxes come next, and J1051 to J1086 only come after J1136. A
         ' failure in J1101 therefore takes focus ahead of a failure in J1051.
@@ -161,7 +161,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1101
             End If
         Else
-            J1101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1101.Text))
+            J1101.Text = String.Format("{0:###,###,###,##0}", CDec(J1101.Text))
         End If
         J1102.Text = StrConv(J1102.Text, VbStrConv.Narrow)
         If IsNumeric(J1102.Text) = False Then
@@ -171,7 +171,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1102
             End If
         Else
-            J1102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1102.Text))
+            J1102.Text = String.Format("{0:###,###,###,##0}", CDec(J1102.Text))
         End If
         J1106.Text = StrConv(J1106.Text, VbStrConv.Narrow)
         If IsNumeric(J1106.Text) = False Then
@@ -181,7 +181,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1106
             End If
         Else
-            J1106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1106.Text))
+            J1106.Text = String.Format("{0:###,###,###,##0}", CDec(J1106.Text))
         End If
         J1111.Text = StrConv(J1111.Text, VbStrConv.Narrow)
         If IsNumeric(J1111.Text) = False Then
@@ -191,7 +191,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1111
             End If
         Else
-            J1111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1111.Text))
+            J1111.Text = String.Format("{0:###,###,###,##0}", CDec(J1111.Text))
         End If
         J1112.Text = StrConv(J1112.Text, VbStrConv.Narrow)
         If IsNumeric(J1112.Text) = False Then
@@ -201,7 +201,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1112
             End If
         Else
-            J1112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1112.Text))
+            J1112.Text = String.Format("{0:###,###,###,##0}", CDec(J1112.Text))
         End If
         J1116.Text = StrConv(J1116.Text, VbStrConv.Narrow)
         If IsNumeric(J1116.Text) = False Then
@@ -211,7 +211,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1116
             End If
         Else
-            J1116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1116.Text))
+            J1116.Text = String.Format("{0:###,###,###,##0}", CDec(J1116.Text))
         End If
         J1121.Text = StrConv(J1121.Text, VbStrConv.Narrow)
         If IsNumeric(J1121.Text) = False Then
@@ -221,7 +221,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1121
             End If
         Else
-            J1121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1121.Text))
+            J1121.Text = String.Format("{0:###,###,###,##0}", CDec(J1121.Text))
         End If
         J1122.Text = StrConv(J1122.Text, VbStrConv.Narrow)
         If IsNumeric(J1122.Text) = False Then
@@ -231,7 +231,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1122
             End If
         Else
-            J1122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1122.Text))
+            J1122.Text = String.Format("{0:###,###,###,##0}", CDec(J1122.Text))
         End If
         J1126.Text = StrConv(J1126.Text, VbStrConv.Narrow)
         If IsNumeric(J1126.Text) = False Then
@@ -241,7 +241,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1126
             End If
         Else
-            J1126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1126.Text))
+            J1126.Text = String.Format("{0:###,###,###,##0}", CDec(J1126.Text))
         End If
         J1131.Text = StrConv(J1131.Text, VbStrConv.Narrow)
         If IsNumeric(J1131.Text) = False Then
@@ -251,7 +251,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1131
             End If
         Else
-            J1131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1131.Text))
+            J1131.Text = String.Format("{0:###,###,###,##0}", CDec(J1131.Text))
         End If
         J1132.Text = StrConv(J1132.Text, VbStrConv.Narrow)
         If IsNumeric(J1132.Text) = False Then
@@ -261,7 +261,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1132
             End If
         Else
-            J1132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1132.Text))
+            J1132.Text = String.Format("{0:###,###,###,##0}", CDec(J1132.Text))
         End If
         J1136.Text = StrConv(J1136.Text, VbStrConv.Narrow)
         If IsNumeric(J1136.Text) = False Then
@@ -271,7 +271,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1136
             End If
         Else
-            J1136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1136.Text))
+            J1136.Text = String.Format("{0:###,###,###,##0}", CDec(J1136.Text))
         End If
         J1051.Text = StrConv(J1051.Text, VbStrConv.Narrow)
         If IsNumeric(J1051.Text) = False Then
@@ -281,7 +281,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1051
             End If
         Else
-            J1051.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1051.Text))
+            J1051.Text = String.Format("{0:###,###,###,##0}", CDec(J1051.Text))
         End If
         J1052.Text = StrConv(J1052.Text, VbStrConv.Narrow)
         If IsNumeric(J1052.Text) = False Then
@@ -291,7 +291,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1052
             End If
         Else
-            J1052.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1052.Text))
+            J1052.Text = String.Format("{0:###,###,###,##0}", CDec(J1052.Text))
         End If
         J1056.Text = StrConv(J1056.Text, VbStrConv.Narrow)
         If IsNumeric(J1056.Text) = False Then
@@ -301,7 +301,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1056
             End If
         Else
-            J1056.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1056.Text))
+            J1056.Text = String.Format("{0:###,###,###,##0}", CDec(J1056.Text))
         End If
         J1081.Text = StrConv(J1081.Text, VbStrConv.Narrow)
         If IsNumeric(J1081.Text) = False Then
@@ -311,7 +311,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1081
             End If
         Else
-            J1081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1081.Text))
+            J1081.Text = String.Format("{0:###,###,###,##0}", CDec(J1081.Text))
         End If
         J1082.Text = StrConv(J1082.Text, VbStrConv.Narrow)
         If IsNumeric(J1082.Text) = False Then
@@ -321,7 +321,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1082
             End If
         Else
-            J1082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1082.Text))
+            J1082.Text = String.Format("{0:###,###,###,##0}", CDec(J1082.Text))
         End If
         J1086.Text = StrConv(J1086.Text, VbStrConv.Narrow)
         If IsNumeric(J1086.Text) = False Then
@@ -331,7 +331,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J1086
             End If
         Else
-            J1086.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1086.Text))
+            J1086.Text = String.Format("{0:###,###,###,##0}", CDec(J1086.Text))
         End If
         ' The remaining groups follow in the order J6, J2, J7, J3, J5, J4. Each group has the same
         ' fourteen boxes, ending in 11, 12, 16, 21, 22, 26, 32, 36, 61, 62, 66, 81, 82 and 86.
@@ -344,7 +344,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J6011
             End If
         Else
-            J6011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6011.Text))
+            J6011.Text = String.Format("{0:###,###,###,##0}", CDec(J6011.Text))
         End If
         J6012.Text = StrConv(J6012.Text, VbStrConv.Narrow)
         If IsNumeric(J6012.Text) = False Then
@@ -354,7 +354,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J6012
             End If
         Else
-            J6012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6012.Text))
+            J6012.Text = String.Format("{0:###,###,###,##0}", CDec(J6012.Text))
         End If
         J6016.Text = StrConv(J6016.Text, VbStrConv.Narrow)
         If IsNumeric(J6016.Text) = False Then
@@ -364,7 +364,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J6016
             End If
         Else
-            J6016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6016.Text))
+            J6016.Text = String.Format("{0:###,###,###,##0}", CDec(J6016.Text))
         End If
         J6021.Text = StrConv(J6021.Text, VbStrConv.Narrow)
         If IsNumeric(J6021.Text) = False Then
@@ -374,7 +374,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J6021
             End If
         Else
-            J6021.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6021.Text))
+            J6021.Text = String.Format("{0:###,###,###,##0}", CDec(J6021.Text))
         End If
         J6022.Text = StrConv(J6022.Text, VbStrConv.Narrow)
         If IsNumeric(J6022.Text) = False Then
@@ -384,7 +384,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J6022
             End If
         Else
-            J6022.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6022.Text))
+            J6022.Text = String.Format("{0:###,###,###,##0}", CDec(J6022.Text))
         End If
         J6026.Text = StrConv(J6026.Text, VbStrConv.Narrow)
         If IsNumeric(J6026.Text) = False Then
@@ -394,7 +394,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J6026
             End If
         Else
-            J6026.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6026.Text))
+            J6026.Text = String.Format("{0:###,###,###,##0}", CDec(J6026.Text))
         End If
         J6032.Text = StrConv(J6032.Text, VbStrConv.Narrow)
         If IsNumeric(J6032.Text) = False Then
@@ -404,7 +404,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J6032
             End If
         Else
-            J6032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6032.Text))
+            J6032.Text = String.Format("{0:###,###,###,##0}", CDec(J6032.Text))
         End If
         J6036.Text = StrConv(J6036.Text, VbStrConv.Narrow)
         If IsNumeric(J6036.Text) = False Then
@@ -414,7 +414,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J6036
             End If
         Else
-            J6036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6036.Text))
+            J6036.Text = String.Format("{0:###,###,###,##0}", CDec(J6036.Text))
         End If
         J6061.Text = StrConv(J6061.Text, VbStrConv.Narrow)
         If IsNumeric(J6061.Text) = False Then
@@ -424,7 +424,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J6061
             End If
         Else
-            J6061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6061.Text))
+            J6061.Text = String.Format("{0:###,###,###,##0}", CDec(J6061.Text))
         End If
         J6062.Text = StrConv(J6062.Text, VbStrConv.Narrow)
         If IsNumeric(J6062.Text) = False Then
@@ -434,7 +434,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J6062
             End If
         Else
-            J6062.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6062.Text))
+            J6062.Text = String.Format("{0:###,###,###,##0}", CDec(J6062.Text))
         End If
         J6066.Text = StrConv(J6066.Text, VbStrConv.Narrow)
         If IsNumeric(J6066.Text) = False Then
@@ -444,7 +444,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J6066
             End If
         Else
-            J6066.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6066.Text))
+            J6066.Text = String.Format("{0:###,###,###,##0}", CDec(J6066.Text))
         End If
         J6081.Text = StrConv(J6081.Text, VbStrConv.Narrow)
         If IsNumeric(J6081.Text) = False Then
@@ -454,7 +454,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J6081
             End If
         Else
-            J6081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6081.Text))
+            J6081.Text = String.Format("{0:###,###,###,##0}", CDec(J6081.Text))
         End If
         J6082.Text = StrConv(J6082.Text, VbStrConv.Narrow)
         If IsNumeric(J6082.Text) = False Then
@@ -464,7 +464,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J6082
             End If
         Else
-            J6082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6082.Text))
+            J6082.Text = String.Format("{0:###,###,###,##0}", CDec(J6082.Text))
         End If
         J6086.Text = StrConv(J6086.Text, VbStrConv.Narrow)
         If IsNumeric(J6086.Text) = False Then
@@ -474,7 +474,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J6086
             End If
         Else
-            J6086.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6086.Text))
+            J6086.Text = String.Format("{0:###,###,###,##0}", CDec(J6086.Text))
         End If
         J2011.Text = StrConv(J2011.Text, VbStrConv.Narrow)
         If IsNumeric(J2011.Text) = False Then
@@ -484,7 +484,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J2011
             End If
         Else
-            J2011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2011.Text))
+            J2011.Text = String.Format("{0:###,###,###,##0}", CDec(J2011.Text))
         End If
         J2012.Text = StrConv(J2012.Text, VbStrConv.Narrow)
         If IsNumeric(J2012.Text) = False Then
@@ -494,7 +494,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J2012
             End If
         Else
-            J2012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2012.Text))
+            J2012.Text = String.Format("{0:###,###,###,##0}", CDec(J2012.Text))
         End If
         J2016.Text = StrConv(J2016.Text, VbStrConv.Narrow)
         If IsNumeric(J2016.Text) = False Then
@@ -504,7 +504,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J2016
             End If
         Else
-            J2016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2016.Text))
+            J2016.Text = String.Format("{0:###,###,###,##0}", CDec(J2016.Text))
         End If
         J2021.Text = StrConv(J2021.Text, VbStrConv.Narrow)
         If IsNumeric(J2021.Text) = False Then
@@ -514,7 +514,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J2021
             End If
         Else
-            J2021.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2021.Text))
+            J2021.Text = String.Format("{0:###,###,###,##0}", CDec(J2021.Text))
         End If
         J2022.Text = StrConv(J2022.Text, VbStrConv.Narrow)
         If IsNumeric(J2022.Text) = False Then
@@ -524,7 +524,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J2022
             End If
         Else
-            J2022.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2022.Text))
+            J2022.Text = String.Format("{0:###,###,###,##0}", CDec(J2022.Text))
         End If
         J2026.Text = StrConv(J2026.Text, VbStrConv.Narrow)
         If IsNumeric(J2026.Text) = False Then
@@ -534,7 +534,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J2026
             End If
         Else
-            J2026.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2026.Text))
+            J2026.Text = String.Format("{0:###,###,###,##0}", CDec(J2026.Text))
         End If
         J2032.Text = StrConv(J2032.Text, VbStrConv.Narrow)
         If IsNumeric(J2032.Text) = False Then
@@ -544,7 +544,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J2032
             End If
         Else
-            J2032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2032.Text))
+            J2032.Text = String.Format("{0:###,###,###,##0}", CDec(J2032.Text))
         End If
         J2036.Text = StrConv(J2036.Text, VbStrConv.Narrow)
         If IsNumeric(J2036.Text) = False Then
@@ -554,7 +554,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J2036
             End If
         Else
-            J2036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2036.Text))
+            J2036.Text = String.Format("{0:###,###,###,##0}", CDec(J2036.Text))
         End If
         J2061.Text = StrConv(J2061.Text, VbStrConv.Narrow)
         If IsNumeric(J2061.Text) = False Then
@@ -564,7 +564,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J2061
             End If
         Else
-            J2061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2061.Text))
+            J2061.Text = String.Format("{0:###,###,###,##0}", CDec(J2061.Text))
         End If
         J2062.Text = StrConv(J2062.Text, VbStrConv.Narrow)
         If IsNumeric(J2062.Text) = False Then
@@ -574,7 +574,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J2062
             End If
         Else
-            J2062.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2062.Text))
+            J2062.Text = String.Format("{0:###,###,###,##0}", CDec(J2062.Text))
         End If
         J2066.Text = StrConv(J2066.Text, VbStrConv.Narrow)
         If IsNumeric(J2066.Text) = False Then
@@ -584,7 +584,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J2066
             End If
         Else
-            J2066.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2066.Text))
+            J2066.Text = String.Format("{0:###,###,###,##0}", CDec(J2066.Text))
         End If
         J2081.Text = StrConv(J2081.Text, VbStrConv.Narrow)
         If IsNumeric(J2081.Text) = False Then
@@ -594,7 +594,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J2081
             End If
         Else
-            J2081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2081.Text))
+            J2081.Text = String.Format("{0:###,###,###,##0}", CDec(J2081.Text))
         End If
         J2082.Text = StrConv(J2082.Text, VbStrConv.Narrow)
         If IsNumeric(J2082.Text) = False Then
@@ -604,7 +604,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J2082
             End If
         Else
-            J2082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2082.Text))
+            J2082.Text = String.Format("{0:###,###,###,##0}", CDec(J2082.Text))
         End If
         J2086.Text = StrConv(J2086.Text, VbStrConv.Narrow)
         If IsNumeric(J2086.Text) = False Then
@@ -614,7 +614,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J2086
             End If
         Else
-            J2086.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2086.Text))
+            J2086.Text = String.Format("{0:###,###,###,##0}", CDec(J2086.Text))
         End If
         J7011.Text = StrConv(J7011.Text, VbStrConv.Narrow)
         If IsNumeric(J7011.Text) = False Then
@@ -624,7 +624,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J7011
             End If
         Else
-            J7011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J7011.Text))
+            J7011.Text = String.Format("{0:###,###,###,##0}", CDec(J7011.Text))
         End If
         J7012.Text = StrConv(J7012.Text, VbStrConv.Narrow)
         If IsNumeric(J7012.Text) = False Then
@@ -634,7 +634,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J7012
             End If
         Else
-            J7012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J7012.Text))
+            J7012.Text = String.Format("{0:###,###,###,##0}", CDec(J7012.Text))
         End If
         J7016.Text = StrConv(J7016.Text, VbStrConv.Narrow)
         If IsNumeric(J7016.Text) = False Then
@@ -644,7 +644,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J7016
             End If
         Else
-            J7016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J7016.Text))
+            J7016.Text = String.Format("{0:###,###,###,##0}", CDec(J7016.Text))
         End If
         J7021.Text = StrConv(J7021.Text, VbStrConv.Narrow)
         If IsNumeric(J7021.Text) = False Then
@@ -654,7 +654,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J7021
             End If
         Else
-            J7021.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J7021.Text))
+            J7021.Text = String.Format("{0:###,###,###,##0}", CDec(J7021.Text))
         End If
         J7022.Text = StrConv(J7022.Text, VbStrConv.Narrow)
         If IsNumeric(J7022.Text) = False Then
@@ -664,7 +664,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J7022
             End If
         Else
-            J7022.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J7022.Text))
+            J7022.Text = String.Format("{0:###,###,###,##0}", CDec(J7022.Text))
         End If
         J7026.Text = StrConv(J7026.Text, VbStrConv.Narrow)
         If IsNumeric(J7026.Text) = False Then
@@ -674,7 +674,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J7026
             End If
         Else
-            J7026.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J7026.Text))
+            J7026.Text = String.Format("{0:###,###,###,##0}", CDec(J7026.Text))
         End If
         J7032.Text = StrConv(J7032.Text, VbStrConv.Narrow)
         If IsNumeric(J7032.Text) = False Then
@@ -684,7 +684,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J7032
             End If
         Else
-            J7032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J7032.Text))
+            J7032.Text = String.Format("{0:###,###,###,##0}", CDec(J7032.Text))
         End If
         J7036.Text = StrConv(J7036.Text, VbStrConv.Narrow)
         If IsNumeric(J7036.Text) = False Then
@@ -694,7 +694,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J7036
             End If
         Else
-            J7036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J7036.Text))
+            J7036.Text = String.Format("{0:###,###,###,##0}", CDec(J7036.Text))
         End If
         J7061.Text = StrConv(J7061.Text, VbStrConv.Narrow)
         If IsNumeric(J7061.Text) = False Then
@@ -704,7 +704,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J7061
             End If
         Else
-            J7061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J7061.Text))
+            J7061.Text = String.Format("{0:###,###,###,##0}", CDec(J7061.Text))
         End If
         J7062.Text = StrConv(J7062.Text, VbStrConv.Narrow)
         If IsNumeric(J7062.Text) = False Then
@@ -714,7 +714,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J7062
             End If
         Else
-            J7062.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J7062.Text))
+            J7062.Text = String.Format("{0:###,###,###,##0}", CDec(J7062.Text))
         End If
         J7066.Text = StrConv(J7066.Text, VbStrConv.Narrow)
         If IsNumeric(J7066.Text) = False Then
@@ -724,7 +724,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J7066
             End If
         Else
-            J7066.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J7066.Text))
+            J7066.Text = String.Format("{0:###,###,###,##0}", CDec(J7066.Text))
         End If
         J7081.Text = StrConv(J7081.Text, VbStrConv.Narrow)
         If IsNumeric(J7081.Text) = False Then
@@ -734,7 +734,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J7081
             End If
         Else
-            J7081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J7081.Text))
+            J7081.Text = String.Format("{0:###,###,###,##0}", CDec(J7081.Text))
         End If
         J7082.Text = StrConv(J7082.Text, VbStrConv.Narrow)
         If IsNumeric(J7082.Text) = False Then
@@ -744,7 +744,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J7082
             End If
         Else
-            J7082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J7082.Text))
+            J7082.Text = String.Format("{0:###,###,###,##0}", CDec(J7082.Text))
         End If
         J7086.Text = StrConv(J7086.Text, VbStrConv.Narrow)
         If IsNumeric(J7086.Text) = False Then
@@ -754,7 +754,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J7086
             End If
         Else
-            J7086.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J7086.Text))
+            J7086.Text = String.Format("{0:###,###,###,##0}", CDec(J7086.Text))
         End If
         J3011.Text = StrConv(J3011.Text, VbStrConv.Narrow)
         If IsNumeric(J3011.Text) = False Then
@@ -764,7 +764,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J3011
             End If
         Else
-            J3011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3011.Text))
+            J3011.Text = String.Format("{0:###,###,###,##0}", CDec(J3011.Text))
         End If
         J3012.Text = StrConv(J3012.Text, VbStrConv.Narrow)
         If IsNumeric(J3012.Text) = False Then
@@ -774,7 +774,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J3012
             End If
         Else
-            J3012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3012.Text))
+            J3012.Text = String.Format("{0:###,###,###,##0}", CDec(J3012.Text))
         End If
         J3016.Text = StrConv(J3016.Text, VbStrConv.Narrow)
         If IsNumeric(J3016.Text) = False Then
@@ -784,7 +784,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J3016
             End If
         Else
-            J3016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3016.Text))
+            J3016.Text = String.Format("{0:###,###,###,##0}", CDec(J3016.Text))
         End If
         J3021.Text = StrConv(J3021.Text, VbStrConv.Narrow)
         If IsNumeric(J3021.Text) = False Then
@@ -794,7 +794,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J3021
             End If
         Else
-            J3021.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3021.Text))
+            J3021.Text = String.Format("{0:###,###,###,##0}", CDec(J3021.Text))
         End If
         J3022.Text = StrConv(J3022.Text, VbStrConv.Narrow)
         If IsNumeric(J3022.Text) = False Then
@@ -804,7 +804,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J3022
             End If
         Else
-            J3022.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3022.Text))
+            J3022.Text = String.Format("{0:###,###,###,##0}", CDec(J3022.Text))
         End If
         J3026.Text = StrConv(J3026.Text, VbStrConv.Narrow)
         If IsNumeric(J3026.Text) = False Then
@@ -814,7 +814,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J3026
             End If
         Else
-            J3026.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3026.Text))
+            J3026.Text = String.Format("{0:###,###,###,##0}", CDec(J3026.Text))
         End If
         J3032.Text = StrConv(J3032.Text, VbStrConv.Narrow)
         If IsNumeric(J3032.Text) = False Then
@@ -824,7 +824,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J3032
             End If
         Else
-            J3032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3032.Text))
+            J3032.Text = String.Format("{0:###,###,###,##0}", CDec(J3032.Text))
         End If
         J3036.Text = StrConv(J3036.Text, VbStrConv.Narrow)
         If IsNumeric(J3036.Text) = False Then
@@ -834,7 +834,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J3036
             End If
         Else
-            J3036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3036.Text))
+            J3036.Text = String.Format("{0:###,###,###,##0}", CDec(J3036.Text))
         End If
         J3061.Text = StrConv(J3061.Text, VbStrConv.Narrow)
         If IsNumeric(J3061.Text) = False Then
@@ -844,7 +844,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J3061
             End If
         Else
-            J3061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3061.Text))
+            J3061.Text = String.Format("{0:###,###,###,##0}", CDec(J3061.Text))
         End If
         J3062.Text = StrConv(J3062.Text, VbStrConv.Narrow)
         If IsNumeric(J3062.Text) = False Then
@@ -854,7 +854,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J3062
             End If
         Else
-            J3062.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3062.Text))
+            J3062.Text = String.Format("{0:###,###,###,##0}", CDec(J3062.Text))
         End If
         J3066.Text = StrConv(J3066.Text, VbStrConv.Narrow)
         If IsNumeric(J3066.Text) = False Then
@@ -864,7 +864,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J3066
             End If
         Else
-            J3066.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3066.Text))
+            J3066.Text = String.Format("{0:###,###,###,##0}", CDec(J3066.Text))
         End If
         J3081.Text = StrConv(J3081.Text, VbStrConv.Narrow)
         If IsNumeric(J3081.Text) = False Then
@@ -874,7 +874,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J3081
             End If
         Else
-            J3081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3081.Text))
+            J3081.Text = String.Format("{0:###,###,###,##0}", CDec(J3081.Text))
         End If
         J3082.Text = StrConv(J3082.Text, VbStrConv.Narrow)
         If IsNumeric(J3082.Text) = False Then
@@ -884,7 +884,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J3082
             End If
         Else
-            J3082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3082.Text))
+            J3082.Text = String.Format("{0:###,###,###,##0}", CDec(J3082.Text))
         End If
         J3086.Text = StrConv(J3086.Text, VbStrConv.Narrow)
         If IsNumeric(J3086.Text) = False Then
@@ -894,7 +894,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J3086
             End If
         Else
-            J3086.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3086.Text))
+            J3086.Text = String.Format("{0:###,###,###,##0}", CDec(J3086.Text))
         End If
         J5011.Text = StrConv(J5011.Text, VbStrConv.Narrow)
         If IsNumeric(J5011.Text) = False Then
@@ -904,7 +904,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J5011
             End If
         Else
-            J5011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5011.Text))
+            J5011.Text = String.Format("{0:###,###,###,##0}", CDec(J5011.Text))
         End If
         J5012.Text = StrConv(J5012.Text, VbStrConv.Narrow)
         If IsNumeric(J5012.Text) = False Then
@@ -914,7 +914,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J5012
             End If
         Else
-            J5012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5012.Text))
+            J5012.Text = String.Format("{0:###,###,###,##0}", CDec(J5012.Text))
         End If
         J5016.Text = StrConv(J5016.Text, VbStrConv.Narrow)
         If IsNumeric(J5016.Text) = False Then
@@ -924,7 +924,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J5016
             End If
         Else
-            J5016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5016.Text))
+            J5016.Text = String.Format("{0:###,###,###,##0}", CDec(J5016.Text))
         End If
         J5021.Text = StrConv(J5021.Text, VbStrConv.Narrow)
         If IsNumeric(J5021.Text) = False Then
@@ -934,7 +934,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J5021
             End If
         Else
-            J5021.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5021.Text))
+            J5021.Text = String.Format("{0:###,###,###,##0}", CDec(J5021.Text))
         End If
         J5022.Text = StrConv(J5022.Text, VbStrConv.Narrow)
         If IsNumeric(J5022.Text) = False Then
@@ -944,7 +944,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J5022
             End If
         Else
-            J5022.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5022.Text))
+            J5022.Text = String.Format("{0:###,###,###,##0}", CDec(J5022.Text))
         End If
         J5026.Text = StrConv(J5026.Text, VbStrConv.Narrow)
         If IsNumeric(J5026.Text) = False Then
@@ -954,7 +954,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J5026
             End If
         Else
-            J5026.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5026.Text))
+            J5026.Text = String.Format("{0:###,###,###,##0}", CDec(J5026.Text))
         End If
         J5032.Text = StrConv(J5032.Text, VbStrConv.Narrow)
         If IsNumeric(J5032.Text) = False Then
@@ -964,7 +964,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J5032
             End If
         Else
-            J5032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5032.Text))
+            J5032.Text = String.Format("{0:###,###,###,##0}", CDec(J5032.Text))
         End If
         J5036.Text = StrConv(J5036.Text, VbStrConv.Narrow)
         If IsNumeric(J5036.Text) = False Then
@@ -974,7 +974,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J5036
             End If
         Else
-            J5036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5036.Text))
+            J5036.Text = String.Format("{0:###,###,###,##0}", CDec(J5036.Text))
         End If
         J5061.Text = StrConv(J5061.Text, VbStrConv.Narrow)
         If IsNumeric(J5061.Text) = False Then
@@ -984,7 +984,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J5061
             End If
         Else
-            J5061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5061.Text))
+            J5061.Text = String.Format("{0:###,###,###,##0}", CDec(J5061.Text))
         End If
         J5062.Text = StrConv(J5062.Text, VbStrConv.Narrow)
         If IsNumeric(J5062.Text) = False Then
@@ -994,7 +994,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J5062
             End If
         Else
-            J5062.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5062.Text))
+            J5062.Text = String.Format("{0:###,###,###,##0}", CDec(J5062.Text))
         End If
         J5066.Text = StrConv(J5066.Text, VbStrConv.Narrow)
         If IsNumeric(J5066.Text) = False Then
@@ -1004,7 +1004,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J5066
             End If
         Else
-            J5066.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5066.Text))
+            J5066.Text = String.Format("{0:###,###,###,##0}", CDec(J5066.Text))
         End If
         J5081.Text = StrConv(J5081.Text, VbStrConv.Narrow)
         If IsNumeric(J5081.Text) = False Then
@@ -1014,7 +1014,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J5081
             End If
         Else
-            J5081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5081.Text))
+            J5081.Text = String.Format("{0:###,###,###,##0}", CDec(J5081.Text))
         End If
         J5082.Text = StrConv(J5082.Text, VbStrConv.Narrow)
         If IsNumeric(J5082.Text) = False Then
@@ -1024,7 +1024,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J5082
             End If
         Else
-            J5082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5082.Text))
+            J5082.Text = String.Format("{0:###,###,###,##0}", CDec(J5082.Text))
         End If
         J5086.Text = StrConv(J5086.Text, VbStrConv.Narrow)
         If IsNumeric(J5086.Text) = False Then
@@ -1034,7 +1034,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J5086
             End If
         Else
-            J5086.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J5086.Text))
+            J5086.Text = String.Format("{0:###,###,###,##0}", CDec(J5086.Text))
         End If
         ' The J4 boxes are checked last, so one of them gets focus only when every box above it
         ' passed.
@@ -1046,7 +1046,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J4011
             End If
         Else
-            J4011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4011.Text))
+            J4011.Text = String.Format("{0:###,###,###,##0}", CDec(J4011.Text))
         End If
         J4012.Text = StrConv(J4012.Text, VbStrConv.Narrow)
         If IsNumeric(J4012.Text) = False Then
@@ -1056,7 +1056,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J4012
             End If
         Else
-            J4012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4012.Text))
+            J4012.Text = String.Format("{0:###,###,###,##0}", CDec(J4012.Text))
         End If
         J4016.Text = StrConv(J4016.Text, VbStrConv.Narrow)
         If IsNumeric(J4016.Text) = False Then
@@ -1066,7 +1066,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J4016
             End If
         Else
-            J4016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4016.Text))
+            J4016.Text = String.Format("{0:###,###,###,##0}", CDec(J4016.Text))
         End If
         J4021.Text = StrConv(J4021.Text, VbStrConv.Narrow)
         If IsNumeric(J4021.Text) = False Then
@@ -1076,7 +1076,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J4021
             End If
         Else
-            J4021.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4021.Text))
+            J4021.Text = String.Format("{0:###,###,###,##0}", CDec(J4021.Text))
         End If
         J4022.Text = StrConv(J4022.Text, VbStrConv.Narrow)
         If IsNumeric(J4022.Text) = False Then
@@ -1086,7 +1086,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J4022
             End If
         Else
-            J4022.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4022.Text))
+            J4022.Text = String.Format("{0:###,###,###,##0}", CDec(J4022.Text))
         End If
         J4026.Text = StrConv(J4026.Text, VbStrConv.Narrow)
         If IsNumeric(J4026.Text) = False Then
@@ -1096,7 +1096,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J4026
             End If
         Else
-            J4026.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4026.Text))
+            J4026.Text = String.Format("{0:###,###,###,##0}", CDec(J4026.Text))
         End If
         J4032.Text = StrConv(J4032.Text, VbStrConv.Narrow)
         If IsNumeric(J4032.Text) = False Then
@@ -1106,7 +1106,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J4032
             End If
         Else
-            J4032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4032.Text))
+            J4032.Text = String.Format("{0:###,###,###,##0}", CDec(J4032.Text))
         End If
         J4036.Text = StrConv(J4036.Text, VbStrConv.Narrow)
         If IsNumeric(J4036.Text) = False Then
@@ -1116,7 +1116,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J4036
             End If
         Else
-            J4036.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4036.Text))
+            J4036.Text = String.Format("{0:###,###,###,##0}", CDec(J4036.Text))
         End If
         J4061.Text = StrConv(J4061.Text, VbStrConv.Narrow)
         If IsNumeric(J4061.Text) = False Then
@@ -1126,7 +1126,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J4061
             End If
         Else
-            J4061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4061.Text))
+            J4061.Text = String.Format("{0:###,###,###,##0}", CDec(J4061.Text))
         End If
         J4062.Text = StrConv(J4062.Text, VbStrConv.Narrow)
         If IsNumeric(J4062.Text) = False Then
@@ -1136,7 +1136,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J4062
             End If
         Else
-            J4062.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4062.Text))
+            J4062.Text = String.Format("{0:###,###,###,##0}", CDec(J4062.Text))
         End If
         J4066.Text = StrConv(J4066.Text, VbStrConv.Narrow)
         If IsNumeric(J4066.Text) = False Then
@@ -1146,7 +1146,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J4066
             End If
         Else
-            J4066.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4066.Text))
+            J4066.Text = String.Format("{0:###,###,###,##0}", CDec(J4066.Text))
         End If
         J4081.Text = StrConv(J4081.Text, VbStrConv.Narrow)
         If IsNumeric(J4081.Text) = False Then
@@ -1156,7 +1156,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J4081
             End If
         Else
-            J4081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4081.Text))
+            J4081.Text = String.Format("{0:###,###,###,##0}", CDec(J4081.Text))
         End If
         J4082.Text = StrConv(J4082.Text, VbStrConv.Narrow)
         If IsNumeric(J4082.Text) = False Then
@@ -1166,7 +1166,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J4082
             End If
         Else
-            J4082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4082.Text))
+            J4082.Text = String.Format("{0:###,###,###,##0}", CDec(J4082.Text))
         End If
         J4086.Text = StrConv(J4086.Text, VbStrConv.Narrow)
         If IsNumeric(J4086.Text) = False Then
@@ -1176,7 +1176,7 @@ Partial Public Class TALRORA11画
                 ErrFocus = J4086
             End If
         Else
-            J4086.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4086.Text))
+            J4086.Text = String.Format("{0:###,###,###,##0}", CDec(J4086.Text))
         End If
 
         ' Reached only after all 113 boxes are processed. One message covers any number of

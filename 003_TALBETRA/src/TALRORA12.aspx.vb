@@ -492,7 +492,7 @@ Public Class TALRORA12画
                 fcSTxt = J1014
             End If
         Else
-            J1014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1014.Text))
+            J1014.Text = String.Format("{0:###,###,###,##0}", CDec(J1014.Text))
         End If
         J1015.Text = StrConv(J1015.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J1015.Text) Then
@@ -502,7 +502,7 @@ Public Class TALRORA12画
                 fcSTxt = J1015
             End If
         Else
-            J1015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1015.Text))
+            J1015.Text = String.Format("{0:###,###,###,##0}", CDec(J1015.Text))
         End If
         J1016.Text = StrConv(J1016.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J1016.Text) Then
@@ -512,7 +512,7 @@ Public Class TALRORA12画
                 fcSTxt = J1016
             End If
         Else
-            J1016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1016.Text))
+            J1016.Text = String.Format("{0:###,###,###,##0}", CDec(J1016.Text))
         End If
         J1017.Text = StrConv(J1017.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J1017.Text) Then
@@ -522,7 +522,7 @@ Public Class TALRORA12画
                 fcSTxt = J1017
             End If
         Else
-            J1017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1017.Text))
+            J1017.Text = String.Format("{0:###,###,###,##0}", CDec(J1017.Text))
         End If
         J1040.Text = StrConv(J1040.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J1040.Text) Then
@@ -532,7 +532,7 @@ Public Class TALRORA12画
                 fcSTxt = J1040
             End If
         Else
-            J1040.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1040.Text))
+            J1040.Text = String.Format("{0:###,###,###,##0}", CDec(J1040.Text))
         End If
         J1018.Text = StrConv(J1018.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J1018.Text) Then
@@ -542,7 +542,7 @@ Public Class TALRORA12画
                 fcSTxt = J1018
             End If
         Else
-            J1018.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1018.Text))
+            J1018.Text = String.Format("{0:###,###,###,##0}", CDec(J1018.Text))
         End If
         J1041.Text = StrConv(J1041.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J1041.Text) Then
@@ -552,7 +552,7 @@ Public Class TALRORA12画
                 fcSTxt = J1041
             End If
         Else
-            J1041.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1041.Text))
+            J1041.Text = String.Format("{0:###,###,###,##0}", CDec(J1041.Text))
         End If
         J1042.Text = StrConv(J1042.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J1042.Text) Then
@@ -562,7 +562,7 @@ Public Class TALRORA12画
                 fcSTxt = J1042
             End If
         Else
-            J1042.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1042.Text))
+            J1042.Text = String.Format("{0:###,###,###,##0}", CDec(J1042.Text))
         End If
         J6014.Text = StrConv(J6014.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J6014.Text) Then
@@ -572,7 +572,7 @@ Public Class TALRORA12画
                 fcSTxt = J6014
             End If
         Else
-            J6014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6014.Text))
+            J6014.Text = String.Format("{0:###,###,###,##0}", CDec(J6014.Text))
         End If
         J6015.Text = StrConv(J6015.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J6015.Text) Then
@@ -582,7 +582,7 @@ Public Class TALRORA12画
                 fcSTxt = J6015
             End If
         Else
-            J6015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6015.Text))
+            J6015.Text = String.Format("{0:###,###,###,##0}", CDec(J6015.Text))
         End If
         J6016.Text = StrConv(J6016.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J6016.Text) Then
@@ -592,7 +592,7 @@ Public Class TALRORA12画
                 fcSTxt = J6016
             End If
         Else
-            J6016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6016.Text))
+            J6016.Text = String.Format("{0:###,###,###,##0}", CDec(J6016.Text))
         End If
         J6017.Text = StrConv(J6017.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J6017.Text) Then
@@ -602,7 +602,7 @@ Public Class TALRORA12画
                 fcSTxt = J6017
             End If
         Else
-            J6017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6017.Text))
+            J6017.Text = String.Format("{0:###,###,###,##0}", CDec(J6017.Text))
         End If
         J6040.Text = StrConv(J6040.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J6040.Text) Then
@@ -612,7 +612,7 @@ Public Class TALRORA12画
                 fcSTxt = J6040
             End If
         Else
-            J6040.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6040.Text))
+            J6040.Text = String.Format("{0:###,###,###,##0}", CDec(J6040.Text))
         End If
         J6018.Text = StrConv(J6018.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J6018.Text) Then
@@ -622,7 +622,7 @@ Public Class TALRORA12画
                 fcSTxt = J6018
             End If
         Else
-            J6018.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6018.Text))
+            J6018.Text = String.Format("{0:###,###,###,##0}", CDec(J6018.Text))
         End If
         J6041.Text = StrConv(J6041.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J6041.Text) Then
@@ -632,7 +632,7 @@ Public Class TALRORA12画
                 fcSTxt = J6041
             End If
         Else
-            J6041.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J6041.Text))
+            J6041.Text = String.Format("{0:###,###,###,##0}", CDec(J6041.Text))
         End If
         J2014.Text = StrConv(J2014.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J2014.Text) Then
@@ -642,7 +642,7 @@ Public Class TALRORA12画
                 fcSTxt = J2014
             End If
         Else
-            J2014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2014.Text))
+            J2014.Text = String.Format("{0:###,###,###,##0}", CDec(J2014.Text))
         End If
         J2015.Text = StrConv(J2015.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J2015.Text) Then
@@ -652,7 +652,7 @@ Public Class TALRORA12画
                 fcSTxt = J2015
             End If
         Else
-            J2015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2015.Text))
+            J2015.Text = String.Format("{0:###,###,###,##0}", CDec(J2015.Text))
         End If
         J2016.Text = StrConv(J2016.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J2016.Text) Then
@@ -662,7 +662,7 @@ Public Class TALRORA12画
                 fcSTxt = J2016
             End If
         Else
-            J2016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2016.Text))
+            J2016.Text = String.Format("{0:###,###,###,##0}", CDec(J2016.Text))
         End If
         J2017.Text = StrConv(J2017.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J2017.Text) Then
@@ -672,7 +672,7 @@ Public Class TALRORA12画
                 fcSTxt = J2017
             End If
         Else
-            J2017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2017.Text))
+            J2017.Text = String.Format("{0:###,###,###,##0}", CDec(J2017.Text))
         End If
         J2040.Text = StrConv(J2040.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J2040.Text) Then
@@ -682,7 +682,7 @@ Public Class TALRORA12画
                 fcSTxt = J2040
             End If
         Else
-            J2040.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2040.Text))
+            J2040.Text = String.Format("{0:###,###,###,##0}", CDec(J2040.Text))
         End If
         J2018.Text = StrConv(J2018.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J2018.Text) Then
@@ -692,7 +692,7 @@ Public Class TALRORA12画
                 fcSTxt = J2018
             End If
         Else
-            J2018.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2018.Text))
+            J2018.Text = String.Format("{0:###,###,###,##0}", CDec(J2018.Text))
         End If
         J2041.Text = StrConv(J2041.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J2041.Text) Then
@@ -702,7 +702,7 @@ Public Class TALRORA12画
                 fcSTxt = J2041
             End If
         Else
-            J2041.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2041.Text))
+            J2041.Text = String.Format("{0:###,###,###,##0}", CDec(J2041.Text))
         End If
         J3014.Text = StrConv(J3014.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J3014.Text) Then
@@ -712,7 +712,7 @@ Public Class TALRORA12画
                 fcSTxt = J3014
             End If
         Else
-            J3014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3014.Text))
+            J3014.Text = String.Format("{0:###,###,###,##0}", CDec(J3014.Text))
         End If
         J3015.Text = StrConv(J3015.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J3015.Text) Then
@@ -722,7 +722,7 @@ Public Class TALRORA12画
                 fcSTxt = J3015
             End If
         Else
-            J3015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3015.Text))
+            J3015.Text = String.Format("{0:###,###,###,##0}", CDec(J3015.Text))
         End If
         J3016.Text = StrConv(J3016.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J3016.Text) Then
@@ -732,7 +732,7 @@ Public Class TALRORA12画
                 fcSTxt = J3016
             End If
         Else
-            J3016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3016.Text))
+            J3016.Text = String.Format("{0:###,###,###,##0}", CDec(J3016.Text))
         End If
         J3017.Text = StrConv(J3017.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J3017.Text) Then
@@ -742,7 +742,7 @@ Public Class TALRORA12画
                 fcSTxt = J3017
             End If
         Else
-            J3017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3017.Text))
+            J3017.Text = String.Format("{0:###,###,###,##0}", CDec(J3017.Text))
         End If
         J3040.Text = StrConv(J3040.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J3040.Text) Then
@@ -752,7 +752,7 @@ Public Class TALRORA12画
                 fcSTxt = J3040
             End If
         Else
-            J3040.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3040.Text))
+            J3040.Text = String.Format("{0:###,###,###,##0}", CDec(J3040.Text))
         End If
         J3018.Text = StrConv(J3018.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J3018.Text) Then
@@ -762,7 +762,7 @@ Public Class TALRORA12画
                 fcSTxt = J3018
             End If
         Else
-            J3018.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3018.Text))
+            J3018.Text = String.Format("{0:###,###,###,##0}", CDec(J3018.Text))
         End If
         J3041.Text = StrConv(J3041.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J3041.Text) Then
@@ -772,7 +772,7 @@ Public Class TALRORA12画
                 fcSTxt = J3041
             End If
         Else
-            J3041.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3041.Text))
+            J3041.Text = String.Format("{0:###,###,###,##0}", CDec(J3041.Text))
         End If
         J4014.Text = StrConv(J4014.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J4014.Text) Then
@@ -782,7 +782,7 @@ Public Class TALRORA12画
                 fcSTxt = J4014
             End If
         Else
-            J4014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4014.Text))
+            J4014.Text = String.Format("{0:###,###,###,##0}", CDec(J4014.Text))
         End If
         J4015.Text = StrConv(J4015.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J4015.Text) Then
@@ -792,7 +792,7 @@ Public Class TALRORA12画
                 fcSTxt = J4015
             End If
         Else
-            J4015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4015.Text))
+            J4015.Text = String.Format("{0:###,###,###,##0}", CDec(J4015.Text))
         End If
         J4016.Text = StrConv(J4016.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J4016.Text) Then
@@ -802,7 +802,7 @@ Public Class TALRORA12画
                 fcSTxt = J4016
             End If
         Else
-            J4016.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4016.Text))
+            J4016.Text = String.Format("{0:###,###,###,##0}", CDec(J4016.Text))
         End If
         J4017.Text = StrConv(J4017.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J4017.Text) Then
@@ -812,7 +812,7 @@ Public Class TALRORA12画
                 fcSTxt = J4017
             End If
         Else
-            J4017.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4017.Text))
+            J4017.Text = String.Format("{0:###,###,###,##0}", CDec(J4017.Text))
         End If
         J4040.Text = StrConv(J4040.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J4040.Text) Then
@@ -822,7 +822,7 @@ Public Class TALRORA12画
                 fcSTxt = J4040
             End If
         Else
-            J4040.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4040.Text))
+            J4040.Text = String.Format("{0:###,###,###,##0}", CDec(J4040.Text))
         End If
         J4018.Text = StrConv(J4018.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J4018.Text) Then
@@ -832,7 +832,7 @@ Public Class TALRORA12画
                 fcSTxt = J4018
             End If
         Else
-            J4018.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4018.Text))
+            J4018.Text = String.Format("{0:###,###,###,##0}", CDec(J4018.Text))
         End If
         J4041.Text = StrConv(J4041.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J4041.Text) Then
@@ -842,7 +842,7 @@ Public Class TALRORA12画
                 fcSTxt = J4041
             End If
         Else
-            J4041.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4041.Text))
+            J4041.Text = String.Format("{0:###,###,###,##0}", CDec(J4041.Text))
         End If
         J7014.Text = StrConv(J7014.Text, VbStrConv.Narrow, 0)
         If Not IsNumeric(J7014.Text) Then
@@ -852,7 +852,7 @@ Public Class TALRORA12画
                 fcSTxt = J7014
             End If
         Else
-            J7014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J7014.Text))
+            J7014.Text = String.Format("{0:###,###,###,##0}", CDec(J7014.Text))
         End If
 
         If ErrFlg = True Then

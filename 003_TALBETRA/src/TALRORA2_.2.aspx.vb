@@ -487,7 +487,7 @@ Public Class TALRORA2画
         Else
             ' Numbers are redisplayed with separators, e.g. "1234567" becomes "1,234,567". The
             ' trailing 0 in the pattern keeps zero as "0" rather than an empty string.
-            J0011.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0011.Text))
+            J0011.Text = String.Format("{0:###,###,###,##0}", CDec(J0011.Text))
         End If
 
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow, 0)
@@ -498,7 +498,7 @@ Public Class TALRORA2画
                 objErr = J0012
             End If
         Else
-            J0012.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0012.Text))
+            J0012.Text = String.Format("{0:###,###,###,##0}", CDec(J0012.Text))
         End If
 
         J0013.Text = StrConv(J0013.Text, VbStrConv.Narrow, 0)
@@ -509,7 +509,7 @@ Public Class TALRORA2画
                 objErr = J0013
             End If
         Else
-            J0013.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0013.Text))
+            J0013.Text = String.Format("{0:###,###,###,##0}", CDec(J0013.Text))
         End If
 
         J0014.Text = StrConv(J0014.Text, VbStrConv.Narrow, 0)
@@ -520,7 +520,7 @@ Public Class TALRORA2画
                 objErr = J0014
             End If
         Else
-            J0014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0014.Text))
+            J0014.Text = String.Format("{0:###,###,###,##0}", CDec(J0014.Text))
         End If
 
         '【ＣＬＳ−２】
@@ -532,7 +532,7 @@ Public Class TALRORA2画
                 objErr = J0021
             End If
         Else
-            J0021.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0021.Text))
+            J0021.Text = String.Format("{0:###,###,###,##0}", CDec(J0021.Text))
         End If
 
         J0022.Text = StrConv(J0022.Text, VbStrConv.Narrow, 0)
@@ -543,7 +543,7 @@ Public Class TALRORA2画
                 objErr = J0022
             End If
         Else
-            J0022.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0022.Text))
+            J0022.Text = String.Format("{0:###,###,###,##0}", CDec(J0022.Text))
         End If
 
         J0023.Text = StrConv(J0023.Text, VbStrConv.Narrow, 0)
@@ -554,7 +554,7 @@ Public Class TALRORA2画
                 objErr = J0023
             End If
         Else
-            J0023.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0023.Text))
+            J0023.Text = String.Format("{0:###,###,###,##0}", CDec(J0023.Text))
         End If
 
         J0024.Text = StrConv(J0024.Text, VbStrConv.Narrow, 0)
@@ -565,7 +565,7 @@ Public Class TALRORA2画
                 objErr = J0024
             End If
         Else
-            J0024.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0024.Text))
+            J0024.Text = String.Format("{0:###,###,###,##0}", CDec(J0024.Text))
         End If
 
         '【ＣＬＳ−３】
@@ -577,7 +577,7 @@ Public Class TALRORA2画
                 objErr = J0031
             End If
         Else
-            J0031.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0031.Text))
+            J0031.Text = String.Format("{0:###,###,###,##0}", CDec(J0031.Text))
         End If
 
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow, 0)
@@ -588,7 +588,7 @@ Public Class TALRORA2画
                 objErr = J0032
             End If
         Else
-            J0032.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0032.Text))
+            J0032.Text = String.Format("{0:###,###,###,##0}", CDec(J0032.Text))
         End If
 
         J0034.Text = StrConv(J0034.Text, VbStrConv.Narrow, 0)
@@ -599,7 +599,7 @@ Public Class TALRORA2画
                 objErr = J0034
             End If
         Else
-            J0034.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0034.Text))
+            J0034.Text = String.Format("{0:###,###,###,##0}", CDec(J0034.Text))
         End If
 
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow, 0)
@@ -610,7 +610,7 @@ Public Class TALRORA2画
                 objErr = J0035
             End If
         Else
-            J0035.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0035.Text))
+            J0035.Text = String.Format("{0:###,###,###,##0}", CDec(J0035.Text))
         End If
 
         '【ＣＬＳ−４】
@@ -622,7 +622,7 @@ Public Class TALRORA2画
                 objErr = J0041
             End If
         Else
-            J0041.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0041.Text))
+            J0041.Text = String.Format("{0:###,###,###,##0}", CDec(J0041.Text))
         End If
 
         J0042.Text = StrConv(J0042.Text, VbStrConv.Narrow, 0)
@@ -633,7 +633,7 @@ Public Class TALRORA2画
                 objErr = J0042
             End If
         Else
-            J0042.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0042.Text))
+            J0042.Text = String.Format("{0:###,###,###,##0}", CDec(J0042.Text))
         End If
 
         J0044.Text = StrConv(J0044.Text, VbStrConv.Narrow, 0)
@@ -644,7 +644,7 @@ Public Class TALRORA2画
                 objErr = J0044
             End If
         Else
-            J0044.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0044.Text))
+            J0044.Text = String.Format("{0:###,###,###,##0}", CDec(J0044.Text))
         End If
 
         J0045.Text = StrConv(J0045.Text, VbStrConv.Narrow, 0)
@@ -655,7 +655,7 @@ Public Class TALRORA2画
                 objErr = J0045
             End If
         Else
-            J0045.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J0045.Text))
+            J0045.Text = String.Format("{0:###,###,###,##0}", CDec(J0045.Text))
         End If
 
         'エラー判定

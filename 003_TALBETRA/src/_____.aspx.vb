@@ -43,7 +43,7 @@ Partial Public Class J07016F画
             ' and grouped, for example 1234567890123 becomes "1,234,567,890,123". Parsing and
             ' formatting both use the current culture. The grouped text parses again on the next
             ' check, so running this check twice leaves a good value unchanged.
-            J001101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001101.Text))
+            J001101.Text = String.Format("{0:###,###,###,##0}", CDec(J001101.Text))
         End If
 
         ' This box comes second in the suffix 01 group. It receives focus only when J001101
@@ -56,7 +56,7 @@ Partial Public Class J07016F画
                 objErr = J001201
             End If
         Else
-            J001201.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001201.Text))
+            J001201.Text = String.Format("{0:###,###,###,##0}", CDec(J001201.Text))
         End If
 
         ' Within each six-box group the J0161 box is checked between J0012 and J0014. Focus
@@ -69,7 +69,7 @@ Partial Public Class J07016F画
                 objErr = J016101
             End If
         Else
-            J016101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016101.Text))
+            J016101.Text = String.Format("{0:###,###,###,##0}", CDec(J016101.Text))
         End If
 
         ' J001401 receives focus only when the three boxes above it in this method all passed.
@@ -81,7 +81,7 @@ Partial Public Class J07016F画
                 objErr = J001401
             End If
         Else
-            J001401.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001401.Text))
+            J001401.Text = String.Format("{0:###,###,###,##0}", CDec(J001401.Text))
         End If
 
         J001501.Text = StrConv(J001501.Text, VbStrConv.Narrow)
@@ -92,7 +92,7 @@ Partial Public Class J07016F画
                 objErr = J001501
             End If
         Else
-            J001501.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001501.Text))
+            J001501.Text = String.Format("{0:###,###,###,##0}", CDec(J001501.Text))
         End If
 
         ' J001601 is the last box of the suffix 01 group. A failure here is reported only if
@@ -105,7 +105,7 @@ Partial Public Class J07016F画
                 objErr = J001601
             End If
         Else
-            J001601.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001601.Text))
+            J001601.Text = String.Format("{0:###,###,###,##0}", CDec(J001601.Text))
         End If
 
         ' Suffix 02 group, checked in the order J001102, J001202, J016102, J001402, J001502,
@@ -118,7 +118,7 @@ Partial Public Class J07016F画
                 objErr = J001102
             End If
         Else
-            J001102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001102.Text))
+            J001102.Text = String.Format("{0:###,###,###,##0}", CDec(J001102.Text))
         End If
 
         J001202.Text = StrConv(J001202.Text, VbStrConv.Narrow)
@@ -129,7 +129,7 @@ Partial Public Class J07016F画
                 objErr = J001202
             End If
         Else
-            J001202.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001202.Text))
+            J001202.Text = String.Format("{0:###,###,###,##0}", CDec(J001202.Text))
         End If
 
         J016102.Text = StrConv(J016102.Text, VbStrConv.Narrow)
@@ -140,7 +140,7 @@ Partial Public Class J07016F画
                 objErr = J016102
             End If
         Else
-            J016102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016102.Text))
+            J016102.Text = String.Format("{0:###,###,###,##0}", CDec(J016102.Text))
         End If
 
         J001402.Text = StrConv(J001402.Text, VbStrConv.Narrow)
@@ -151,7 +151,7 @@ Partial Public Class J07016F画
                 objErr = J001402
             End If
         Else
-            J001402.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001402.Text))
+            J001402.Text = String.Format("{0:###,###,###,##0}", CDec(J001402.Text))
         End If
 
         J001502.Text = StrConv(J001502.Text, VbStrConv.Narrow)
@@ -162,7 +162,7 @@ Partial Public Class J07016F画
                 objErr = J001502
             End If
         Else
-            J001502.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001502.Text))
+            J001502.Text = String.Format("{0:###,###,###,##0}", CDec(J001502.Text))
         End If
 
         J001602.Text = StrConv(J001602.Text, VbStrConv.Narrow)
@@ -173,7 +173,7 @@ Partial Public Class J07016F画
                 objErr = J001602
             End If
         Else
-            J001602.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001602.Text))
+            J001602.Text = String.Format("{0:###,###,###,##0}", CDec(J001602.Text))
         End If
 
         ' Suffix 03 group. Its boxes can take focus only when the suffix 01 and 02 groups held
@@ -186,7 +186,7 @@ Partial Public Class J07016F画
                 objErr = J001103
             End If
         Else
-            J001103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001103.Text))
+            J001103.Text = String.Format("{0:###,###,###,##0}", CDec(J001103.Text))
         End If
 
         J001203.Text = StrConv(J001203.Text, VbStrConv.Narrow)
@@ -197,7 +197,7 @@ Partial Public Class J07016F画
                 objErr = J001203
             End If
         Else
-            J001203.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001203.Text))
+            J001203.Text = String.Format("{0:###,###,###,##0}", CDec(J001203.Text))
         End If
 
         J016103.Text = StrConv(J016103.Text, VbStrConv.Narrow)
@@ -208,7 +208,7 @@ Partial Public Class J07016F画
                 objErr = J016103
             End If
         Else
-            J016103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016103.Text))
+            J016103.Text = String.Format("{0:###,###,###,##0}", CDec(J016103.Text))
         End If
 
         J001403.Text = StrConv(J001403.Text, VbStrConv.Narrow)
@@ -219,7 +219,7 @@ Partial Public Class J07016F画
                 objErr = J001403
             End If
         Else
-            J001403.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001403.Text))
+            J001403.Text = String.Format("{0:###,###,###,##0}", CDec(J001403.Text))
         End If
 
         J001503.Text = StrConv(J001503.Text, VbStrConv.Narrow)
@@ -230,7 +230,7 @@ Partial Public Class J07016F画
                 objErr = J001503
             End If
         Else
-            J001503.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001503.Text))
+            J001503.Text = String.Format("{0:###,###,###,##0}", CDec(J001503.Text))
         End If
 
         J001603.Text = StrConv(J001603.Text, VbStrConv.Narrow)
@@ -241,7 +241,7 @@ Partial Public Class J07016F画
                 objErr = J001603
             End If
         Else
-            J001603.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001603.Text))
+            J001603.Text = String.Format("{0:###,###,###,##0}", CDec(J001603.Text))
         End If
 
         ' Suffix 04 group, same six-box pattern. A bad box here is rewritten to "0" even when an
@@ -254,7 +254,7 @@ Partial Public Class J07016F画
                 objErr = J001104
             End If
         Else
-            J001104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001104.Text))
+            J001104.Text = String.Format("{0:###,###,###,##0}", CDec(J001104.Text))
         End If
 
         J001204.Text = StrConv(J001204.Text, VbStrConv.Narrow)
@@ -265,7 +265,7 @@ Partial Public Class J07016F画
                 objErr = J001204
             End If
         Else
-            J001204.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001204.Text))
+            J001204.Text = String.Format("{0:###,###,###,##0}", CDec(J001204.Text))
         End If
 
         J016104.Text = StrConv(J016104.Text, VbStrConv.Narrow)
@@ -276,7 +276,7 @@ Partial Public Class J07016F画
                 objErr = J016104
             End If
         Else
-            J016104.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016104.Text))
+            J016104.Text = String.Format("{0:###,###,###,##0}", CDec(J016104.Text))
         End If
 
         J001404.Text = StrConv(J001404.Text, VbStrConv.Narrow)
@@ -287,7 +287,7 @@ Partial Public Class J07016F画
                 objErr = J001404
             End If
         Else
-            J001404.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001404.Text))
+            J001404.Text = String.Format("{0:###,###,###,##0}", CDec(J001404.Text))
         End If
 
         J001504.Text = StrConv(J001504.Text, VbStrConv.Narrow)
@@ -298,7 +298,7 @@ Partial Public Class J07016F画
                 objErr = J001504
             End If
         Else
-            J001504.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001504.Text))
+            J001504.Text = String.Format("{0:###,###,###,##0}", CDec(J001504.Text))
         End If
 
         J001604.Text = StrConv(J001604.Text, VbStrConv.Narrow)
@@ -309,7 +309,7 @@ Partial Public Class J07016F画
                 objErr = J001604
             End If
         Else
-            J001604.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001604.Text))
+            J001604.Text = String.Format("{0:###,###,###,##0}", CDec(J001604.Text))
         End If
 
         ' Suffix 05 group. It follows the same check order, with J016105 sitting between J001205
@@ -322,7 +322,7 @@ Partial Public Class J07016F画
                 objErr = J001105
             End If
         Else
-            J001105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001105.Text))
+            J001105.Text = String.Format("{0:###,###,###,##0}", CDec(J001105.Text))
         End If
 
         J001205.Text = StrConv(J001205.Text, VbStrConv.Narrow)
@@ -333,7 +333,7 @@ Partial Public Class J07016F画
                 objErr = J001205
             End If
         Else
-            J001205.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001205.Text))
+            J001205.Text = String.Format("{0:###,###,###,##0}", CDec(J001205.Text))
         End If
 
         J016105.Text = StrConv(J016105.Text, VbStrConv.Narrow)
@@ -344,7 +344,7 @@ Partial Public Class J07016F画
                 objErr = J016105
             End If
         Else
-            J016105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016105.Text))
+            J016105.Text = String.Format("{0:###,###,###,##0}", CDec(J016105.Text))
         End If
 
         J001405.Text = StrConv(J001405.Text, VbStrConv.Narrow)
@@ -355,7 +355,7 @@ Partial Public Class J07016F画
                 objErr = J001405
             End If
         Else
-            J001405.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001405.Text))
+            J001405.Text = String.Format("{0:###,###,###,##0}", CDec(J001405.Text))
         End If
 
         J001505.Text = StrConv(J001505.Text, VbStrConv.Narrow)
@@ -366,7 +366,7 @@ Partial Public Class J07016F画
                 objErr = J001505
             End If
         Else
-            J001505.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001505.Text))
+            J001505.Text = String.Format("{0:###,###,###,##0}", CDec(J001505.Text))
         End If
 
         J001605.Text = StrConv(J001605.Text, VbStrConv.Narrow)
@@ -377,7 +377,7 @@ Partial Public Class J07016F画
                 objErr = J001605
             End If
         Else
-            J001605.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001605.Text))
+            J001605.Text = String.Format("{0:###,###,###,##0}", CDec(J001605.Text))
         End If
 
         ' Suffix 06 group. This is the first point where focus can land only if thirty boxes
@@ -390,7 +390,7 @@ Partial Public Class J07016F画
                 objErr = J001106
             End If
         Else
-            J001106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001106.Text))
+            J001106.Text = String.Format("{0:###,###,###,##0}", CDec(J001106.Text))
         End If
 
         J001206.Text = StrConv(J001206.Text, VbStrConv.Narrow)
@@ -401,7 +401,7 @@ Partial Public Class J07016F画
                 objErr = J001206
             End If
         Else
-            J001206.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001206.Text))
+            J001206.Text = String.Format("{0:###,###,###,##0}", CDec(J001206.Text))
         End If
 
         J016106.Text = StrConv(J016106.Text, VbStrConv.Narrow)
@@ -412,7 +412,7 @@ Partial Public Class J07016F画
                 objErr = J016106
             End If
         Else
-            J016106.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016106.Text))
+            J016106.Text = String.Format("{0:###,###,###,##0}", CDec(J016106.Text))
         End If
 
         J001406.Text = StrConv(J001406.Text, VbStrConv.Narrow)
@@ -423,7 +423,7 @@ Partial Public Class J07016F画
                 objErr = J001406
             End If
         Else
-            J001406.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001406.Text))
+            J001406.Text = String.Format("{0:###,###,###,##0}", CDec(J001406.Text))
         End If
 
         J001506.Text = StrConv(J001506.Text, VbStrConv.Narrow)
@@ -434,7 +434,7 @@ Partial Public Class J07016F画
                 objErr = J001506
             End If
         Else
-            J001506.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001506.Text))
+            J001506.Text = String.Format("{0:###,###,###,##0}", CDec(J001506.Text))
         End If
 
         J001606.Text = StrConv(J001606.Text, VbStrConv.Narrow)
@@ -445,7 +445,7 @@ Partial Public Class J07016F画
                 objErr = J001606
             End If
         Else
-            J001606.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001606.Text))
+            J001606.Text = String.Format("{0:###,###,###,##0}", CDec(J001606.Text))
         End If
 
         ' Suffix 07 group, same sequence of six boxes. Blank boxes here become "0" and are counted
@@ -458,7 +458,7 @@ Partial Public Class J07016F画
                 objErr = J001107
             End If
         Else
-            J001107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001107.Text))
+            J001107.Text = String.Format("{0:###,###,###,##0}", CDec(J001107.Text))
         End If
 
         J001207.Text = StrConv(J001207.Text, VbStrConv.Narrow)
@@ -469,7 +469,7 @@ Partial Public Class J07016F画
                 objErr = J001207
             End If
         Else
-            J001207.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001207.Text))
+            J001207.Text = String.Format("{0:###,###,###,##0}", CDec(J001207.Text))
         End If
 
         J016107.Text = StrConv(J016107.Text, VbStrConv.Narrow)
@@ -480,7 +480,7 @@ Partial Public Class J07016F画
                 objErr = J016107
             End If
         Else
-            J016107.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016107.Text))
+            J016107.Text = String.Format("{0:###,###,###,##0}", CDec(J016107.Text))
         End If
 
         J001407.Text = StrConv(J001407.Text, VbStrConv.Narrow)
@@ -491,7 +491,7 @@ Partial Public Class J07016F画
                 objErr = J001407
             End If
         Else
-            J001407.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001407.Text))
+            J001407.Text = String.Format("{0:###,###,###,##0}", CDec(J001407.Text))
         End If
 
         J001507.Text = StrConv(J001507.Text, VbStrConv.Narrow)
@@ -502,7 +502,7 @@ Partial Public Class J07016F画
                 objErr = J001507
             End If
         Else
-            J001507.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001507.Text))
+            J001507.Text = String.Format("{0:###,###,###,##0}", CDec(J001507.Text))
         End If
 
         J001607.Text = StrConv(J001607.Text, VbStrConv.Narrow)
@@ -513,7 +513,7 @@ Partial Public Class J07016F画
                 objErr = J001607
             End If
         Else
-            J001607.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001607.Text))
+            J001607.Text = String.Format("{0:###,###,###,##0}", CDec(J001607.Text))
         End If
 
         ' Suffix 08 group. Each box is narrowed, tested, then either reset to "0" or regrouped
@@ -526,7 +526,7 @@ Partial Public Class J07016F画
                 objErr = J001108
             End If
         Else
-            J001108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001108.Text))
+            J001108.Text = String.Format("{0:###,###,###,##0}", CDec(J001108.Text))
         End If
 
         J001208.Text = StrConv(J001208.Text, VbStrConv.Narrow)
@@ -537,7 +537,7 @@ Partial Public Class J07016F画
                 objErr = J001208
             End If
         Else
-            J001208.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001208.Text))
+            J001208.Text = String.Format("{0:###,###,###,##0}", CDec(J001208.Text))
         End If
 
         J016108.Text = StrConv(J016108.Text, VbStrConv.Narrow)
@@ -548,7 +548,7 @@ Partial Public Class J07016F画
                 objErr = J016108
             End If
         Else
-            J016108.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016108.Text))
+            J016108.Text = String.Format("{0:###,###,###,##0}", CDec(J016108.Text))
         End If
 
         J001408.Text = StrConv(J001408.Text, VbStrConv.Narrow)
@@ -559,7 +559,7 @@ Partial Public Class J07016F画
                 objErr = J001408
             End If
         Else
-            J001408.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001408.Text))
+            J001408.Text = String.Format("{0:###,###,###,##0}", CDec(J001408.Text))
         End If
 
         J001508.Text = StrConv(J001508.Text, VbStrConv.Narrow)
@@ -570,7 +570,7 @@ Partial Public Class J07016F画
                 objErr = J001508
             End If
         Else
-            J001508.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001508.Text))
+            J001508.Text = String.Format("{0:###,###,###,##0}", CDec(J001508.Text))
         End If
 
         J001608.Text = StrConv(J001608.Text, VbStrConv.Narrow)
@@ -581,7 +581,7 @@ Partial Public Class J07016F画
                 objErr = J001608
             End If
         Else
-            J001608.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001608.Text))
+            J001608.Text = String.Format("{0:###,###,###,##0}", CDec(J001608.Text))
         End If
 
         ' Suffix 09 group. Focus can reach these boxes only when every earlier group was numeric.
@@ -593,7 +593,7 @@ Partial Public Class J07016F画
                 objErr = J001109
             End If
         Else
-            J001109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001109.Text))
+            J001109.Text = String.Format("{0:###,###,###,##0}", CDec(J001109.Text))
         End If
 
         J001209.Text = StrConv(J001209.Text, VbStrConv.Narrow)
@@ -604,7 +604,7 @@ Partial Public Class J07016F画
                 objErr = J001209
             End If
         Else
-            J001209.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001209.Text))
+            J001209.Text = String.Format("{0:###,###,###,##0}", CDec(J001209.Text))
         End If
 
         J016109.Text = StrConv(J016109.Text, VbStrConv.Narrow)
@@ -615,7 +615,7 @@ Partial Public Class J07016F画
                 objErr = J016109
             End If
         Else
-            J016109.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016109.Text))
+            J016109.Text = String.Format("{0:###,###,###,##0}", CDec(J016109.Text))
         End If
 
         J001409.Text = StrConv(J001409.Text, VbStrConv.Narrow)
@@ -626,7 +626,7 @@ Partial Public Class J07016F画
                 objErr = J001409
             End If
         Else
-            J001409.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001409.Text))
+            J001409.Text = String.Format("{0:###,###,###,##0}", CDec(J001409.Text))
         End If
 
         J001509.Text = StrConv(J001509.Text, VbStrConv.Narrow)
@@ -637,7 +637,7 @@ Partial Public Class J07016F画
                 objErr = J001509
             End If
         Else
-            J001509.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001509.Text))
+            J001509.Text = String.Format("{0:###,###,###,##0}", CDec(J001509.Text))
         End If
 
         J001609.Text = StrConv(J001609.Text, VbStrConv.Narrow)
@@ -648,7 +648,7 @@ Partial Public Class J07016F画
                 objErr = J001609
             End If
         Else
-            J001609.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001609.Text))
+            J001609.Text = String.Format("{0:###,###,###,##0}", CDec(J001609.Text))
         End If
 
         ' Suffix 10 group, six boxes in the order J0011, J0012, J0161, J0014, J0015, J0016.
@@ -660,7 +660,7 @@ Partial Public Class J07016F画
                 objErr = J001110
             End If
         Else
-            J001110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001110.Text))
+            J001110.Text = String.Format("{0:###,###,###,##0}", CDec(J001110.Text))
         End If
 
         J001210.Text = StrConv(J001210.Text, VbStrConv.Narrow)
@@ -671,7 +671,7 @@ Partial Public Class J07016F画
                 objErr = J001210
             End If
         Else
-            J001210.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001210.Text))
+            J001210.Text = String.Format("{0:###,###,###,##0}", CDec(J001210.Text))
         End If
 
         J016110.Text = StrConv(J016110.Text, VbStrConv.Narrow)
@@ -682,7 +682,7 @@ Partial Public Class J07016F画
                 objErr = J016110
             End If
         Else
-            J016110.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016110.Text))
+            J016110.Text = String.Format("{0:###,###,###,##0}", CDec(J016110.Text))
         End If
 
         J001410.Text = StrConv(J001410.Text, VbStrConv.Narrow)
@@ -693,7 +693,7 @@ Partial Public Class J07016F画
                 objErr = J001410
             End If
         Else
-            J001410.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001410.Text))
+            J001410.Text = String.Format("{0:###,###,###,##0}", CDec(J001410.Text))
         End If
 
         J001510.Text = StrConv(J001510.Text, VbStrConv.Narrow)
@@ -704,7 +704,7 @@ Partial Public Class J07016F画
                 objErr = J001510
             End If
         Else
-            J001510.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001510.Text))
+            J001510.Text = String.Format("{0:###,###,###,##0}", CDec(J001510.Text))
         End If
 
         J001610.Text = StrConv(J001610.Text, VbStrConv.Narrow)
@@ -715,7 +715,7 @@ Partial Public Class J07016F画
                 objErr = J001610
             End If
         Else
-            J001610.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001610.Text))
+            J001610.Text = String.Format("{0:###,###,###,##0}", CDec(J001610.Text))
         End If
 
         ' Suffix 11 group. Earlier failures do not stop these boxes from being normalised.
@@ -727,7 +727,7 @@ Partial Public Class J07016F画
                 objErr = J001111
             End If
         Else
-            J001111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001111.Text))
+            J001111.Text = String.Format("{0:###,###,###,##0}", CDec(J001111.Text))
         End If
 
         J001211.Text = StrConv(J001211.Text, VbStrConv.Narrow)
@@ -738,7 +738,7 @@ Partial Public Class J07016F画
                 objErr = J001211
             End If
         Else
-            J001211.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001211.Text))
+            J001211.Text = String.Format("{0:###,###,###,##0}", CDec(J001211.Text))
         End If
 
         J016111.Text = StrConv(J016111.Text, VbStrConv.Narrow)
@@ -749,7 +749,7 @@ Partial Public Class J07016F画
                 objErr = J016111
             End If
         Else
-            J016111.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016111.Text))
+            J016111.Text = String.Format("{0:###,###,###,##0}", CDec(J016111.Text))
         End If
 
         J001411.Text = StrConv(J001411.Text, VbStrConv.Narrow)
@@ -760,7 +760,7 @@ Partial Public Class J07016F画
                 objErr = J001411
             End If
         Else
-            J001411.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001411.Text))
+            J001411.Text = String.Format("{0:###,###,###,##0}", CDec(J001411.Text))
         End If
 
         J001511.Text = StrConv(J001511.Text, VbStrConv.Narrow)
@@ -771,7 +771,7 @@ Partial Public Class J07016F画
                 objErr = J001511
             End If
         Else
-            J001511.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001511.Text))
+            J001511.Text = String.Format("{0:###,###,###,##0}", CDec(J001511.Text))
         End If
 
         J001611.Text = StrConv(J001611.Text, VbStrConv.Narrow)
@@ -782,7 +782,7 @@ Partial Public Class J07016F画
                 objErr = J001611
             End If
         Else
-            J001611.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001611.Text))
+            J001611.Text = String.Format("{0:###,###,###,##0}", CDec(J001611.Text))
         End If
 
         ' Suffix 12 group. A value already shown as "1,234" from an earlier pass passes again here
@@ -795,7 +795,7 @@ Partial Public Class J07016F画
                 objErr = J001112
             End If
         Else
-            J001112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001112.Text))
+            J001112.Text = String.Format("{0:###,###,###,##0}", CDec(J001112.Text))
         End If
 
         J001212.Text = StrConv(J001212.Text, VbStrConv.Narrow)
@@ -806,7 +806,7 @@ Partial Public Class J07016F画
                 objErr = J001212
             End If
         Else
-            J001212.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001212.Text))
+            J001212.Text = String.Format("{0:###,###,###,##0}", CDec(J001212.Text))
         End If
 
         J016112.Text = StrConv(J016112.Text, VbStrConv.Narrow)
@@ -817,7 +817,7 @@ Partial Public Class J07016F画
                 objErr = J016112
             End If
         Else
-            J016112.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016112.Text))
+            J016112.Text = String.Format("{0:###,###,###,##0}", CDec(J016112.Text))
         End If
 
         J001412.Text = StrConv(J001412.Text, VbStrConv.Narrow)
@@ -828,7 +828,7 @@ Partial Public Class J07016F画
                 objErr = J001412
             End If
         Else
-            J001412.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001412.Text))
+            J001412.Text = String.Format("{0:###,###,###,##0}", CDec(J001412.Text))
         End If
 
         J001512.Text = StrConv(J001512.Text, VbStrConv.Narrow)
@@ -839,7 +839,7 @@ Partial Public Class J07016F画
                 objErr = J001512
             End If
         Else
-            J001512.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001512.Text))
+            J001512.Text = String.Format("{0:###,###,###,##0}", CDec(J001512.Text))
         End If
 
         J001612.Text = StrConv(J001612.Text, VbStrConv.Narrow)
@@ -850,7 +850,7 @@ Partial Public Class J07016F画
                 objErr = J001612
             End If
         Else
-            J001612.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001612.Text))
+            J001612.Text = String.Format("{0:###,###,###,##0}", CDec(J001612.Text))
         End If
 
         ' Suffix 13 group, same six-box pattern and check order.
@@ -862,7 +862,7 @@ Partial Public Class J07016F画
                 objErr = J001113
             End If
         Else
-            J001113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001113.Text))
+            J001113.Text = String.Format("{0:###,###,###,##0}", CDec(J001113.Text))
         End If
 
         J001213.Text = StrConv(J001213.Text, VbStrConv.Narrow)
@@ -873,7 +873,7 @@ Partial Public Class J07016F画
                 objErr = J001213
             End If
         Else
-            J001213.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001213.Text))
+            J001213.Text = String.Format("{0:###,###,###,##0}", CDec(J001213.Text))
         End If
 
         J016113.Text = StrConv(J016113.Text, VbStrConv.Narrow)
@@ -884,7 +884,7 @@ Partial Public Class J07016F画
                 objErr = J016113
             End If
         Else
-            J016113.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016113.Text))
+            J016113.Text = String.Format("{0:###,###,###,##0}", CDec(J016113.Text))
         End If
 
         J001413.Text = StrConv(J001413.Text, VbStrConv.Narrow)
@@ -895,7 +895,7 @@ Partial Public Class J07016F画
                 objErr = J001413
             End If
         Else
-            J001413.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001413.Text))
+            J001413.Text = String.Format("{0:###,###,###,##0}", CDec(J001413.Text))
         End If
 
         J001513.Text = StrConv(J001513.Text, VbStrConv.Narrow)
@@ -906,7 +906,7 @@ Partial Public Class J07016F画
                 objErr = J001513
             End If
         Else
-            J001513.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001513.Text))
+            J001513.Text = String.Format("{0:###,###,###,##0}", CDec(J001513.Text))
         End If
 
         J001613.Text = StrConv(J001613.Text, VbStrConv.Narrow)
@@ -917,7 +917,7 @@ Partial Public Class J07016F画
                 objErr = J001613
             End If
         Else
-            J001613.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001613.Text))
+            J001613.Text = String.Format("{0:###,###,###,##0}", CDec(J001613.Text))
         End If
 
         ' Suffix 14 group. A box holding only full-width digits passes here after narrowing.
@@ -929,7 +929,7 @@ Partial Public Class J07016F画
                 objErr = J001114
             End If
         Else
-            J001114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001114.Text))
+            J001114.Text = String.Format("{0:###,###,###,##0}", CDec(J001114.Text))
         End If
 
         J001214.Text = StrConv(J001214.Text, VbStrConv.Narrow)
@@ -940,7 +940,7 @@ Partial Public Class J07016F画
                 objErr = J001214
             End If
         Else
-            J001214.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001214.Text))
+            J001214.Text = String.Format("{0:###,###,###,##0}", CDec(J001214.Text))
         End If
 
         J016114.Text = StrConv(J016114.Text, VbStrConv.Narrow)
@@ -951,7 +951,7 @@ Partial Public Class J07016F画
                 objErr = J016114
             End If
         Else
-            J016114.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016114.Text))
+            J016114.Text = String.Format("{0:###,###,###,##0}", CDec(J016114.Text))
         End If
 
         J001414.Text = StrConv(J001414.Text, VbStrConv.Narrow)
@@ -962,7 +962,7 @@ Partial Public Class J07016F画
                 objErr = J001414
             End If
         Else
-            J001414.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001414.Text))
+            J001414.Text = String.Format("{0:###,###,###,##0}", CDec(J001414.Text))
         End If
 
         J001514.Text = StrConv(J001514.Text, VbStrConv.Narrow)
@@ -973,7 +973,7 @@ Partial Public Class J07016F画
                 objErr = J001514
             End If
         Else
-            J001514.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001514.Text))
+            J001514.Text = String.Format("{0:###,###,###,##0}", CDec(J001514.Text))
         End If
 
         J001614.Text = StrConv(J001614.Text, VbStrConv.Narrow)
@@ -984,7 +984,7 @@ Partial Public Class J07016F画
                 objErr = J001614
             End If
         Else
-            J001614.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001614.Text))
+            J001614.Text = String.Format("{0:###,###,###,##0}", CDec(J001614.Text))
         End If
 
         ' Suffix 15 group. The halfway point of the six-box groups. Focus lands here only if the
@@ -997,7 +997,7 @@ Partial Public Class J07016F画
                 objErr = J001115
             End If
         Else
-            J001115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001115.Text))
+            J001115.Text = String.Format("{0:###,###,###,##0}", CDec(J001115.Text))
         End If
 
         J001215.Text = StrConv(J001215.Text, VbStrConv.Narrow)
@@ -1008,7 +1008,7 @@ Partial Public Class J07016F画
                 objErr = J001215
             End If
         Else
-            J001215.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001215.Text))
+            J001215.Text = String.Format("{0:###,###,###,##0}", CDec(J001215.Text))
         End If
 
         J016115.Text = StrConv(J016115.Text, VbStrConv.Narrow)
@@ -1019,7 +1019,7 @@ Partial Public Class J07016F画
                 objErr = J016115
             End If
         Else
-            J016115.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016115.Text))
+            J016115.Text = String.Format("{0:###,###,###,##0}", CDec(J016115.Text))
         End If
 
         J001415.Text = StrConv(J001415.Text, VbStrConv.Narrow)
@@ -1030,7 +1030,7 @@ Partial Public Class J07016F画
                 objErr = J001415
             End If
         Else
-            J001415.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001415.Text))
+            J001415.Text = String.Format("{0:###,###,###,##0}", CDec(J001415.Text))
         End If
 
         J001515.Text = StrConv(J001515.Text, VbStrConv.Narrow)
@@ -1041,7 +1041,7 @@ Partial Public Class J07016F画
                 objErr = J001515
             End If
         Else
-            J001515.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001515.Text))
+            J001515.Text = String.Format("{0:###,###,###,##0}", CDec(J001515.Text))
         End If
 
         J001615.Text = StrConv(J001615.Text, VbStrConv.Narrow)
@@ -1052,7 +1052,7 @@ Partial Public Class J07016F画
                 objErr = J001615
             End If
         Else
-            J001615.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001615.Text))
+            J001615.Text = String.Format("{0:###,###,###,##0}", CDec(J001615.Text))
         End If
 
         ' Suffix 16 group, six boxes, same steps as suffix 01.
@@ -1064,7 +1064,7 @@ Partial Public Class J07016F画
                 objErr = J001116
             End If
         Else
-            J001116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001116.Text))
+            J001116.Text = String.Format("{0:###,###,###,##0}", CDec(J001116.Text))
         End If
 
         J001216.Text = StrConv(J001216.Text, VbStrConv.Narrow)
@@ -1075,7 +1075,7 @@ Partial Public Class J07016F画
                 objErr = J001216
             End If
         Else
-            J001216.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001216.Text))
+            J001216.Text = String.Format("{0:###,###,###,##0}", CDec(J001216.Text))
         End If
 
         J016116.Text = StrConv(J016116.Text, VbStrConv.Narrow)
@@ -1086,7 +1086,7 @@ Partial Public Class J07016F画
                 objErr = J016116
             End If
         Else
-            J016116.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016116.Text))
+            J016116.Text = String.Format("{0:###,###,###,##0}", CDec(J016116.Text))
         End If
 
         J001416.Text = StrConv(J001416.Text, VbStrConv.Narrow)
@@ -1097,7 +1097,7 @@ Partial Public Class J07016F画
                 objErr = J001416
             End If
         Else
-            J001416.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001416.Text))
+            J001416.Text = String.Format("{0:###,###,###,##0}", CDec(J001416.Text))
         End If
 
         J001516.Text = StrConv(J001516.Text, VbStrConv.Narrow)
@@ -1108,7 +1108,7 @@ Partial Public Class J07016F画
                 objErr = J001516
             End If
         Else
-            J001516.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001516.Text))
+            J001516.Text = String.Format("{0:###,###,###,##0}", CDec(J001516.Text))
         End If
 
         J001616.Text = StrConv(J001616.Text, VbStrConv.Narrow)
@@ -1119,7 +1119,7 @@ Partial Public Class J07016F画
                 objErr = J001616
             End If
         Else
-            J001616.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001616.Text))
+            J001616.Text = String.Format("{0:###,###,###,##0}", CDec(J001616.Text))
         End If
 
         ' Suffix 17 group. Any fraction typed here is rounded away in the displayed text when the
@@ -1132,7 +1132,7 @@ Partial Public Class J07016F画
                 objErr = J001117
             End If
         Else
-            J001117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001117.Text))
+            J001117.Text = String.Format("{0:###,###,###,##0}", CDec(J001117.Text))
         End If
 
         J001217.Text = StrConv(J001217.Text, VbStrConv.Narrow)
@@ -1143,7 +1143,7 @@ Partial Public Class J07016F画
                 objErr = J001217
             End If
         Else
-            J001217.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001217.Text))
+            J001217.Text = String.Format("{0:###,###,###,##0}", CDec(J001217.Text))
         End If
 
         J016117.Text = StrConv(J016117.Text, VbStrConv.Narrow)
@@ -1154,7 +1154,7 @@ Partial Public Class J07016F画
                 objErr = J016117
             End If
         Else
-            J016117.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016117.Text))
+            J016117.Text = String.Format("{0:###,###,###,##0}", CDec(J016117.Text))
         End If
 
         J001417.Text = StrConv(J001417.Text, VbStrConv.Narrow)
@@ -1165,7 +1165,7 @@ Partial Public Class J07016F画
                 objErr = J001417
             End If
         Else
-            J001417.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001417.Text))
+            J001417.Text = String.Format("{0:###,###,###,##0}", CDec(J001417.Text))
         End If
 
         J001517.Text = StrConv(J001517.Text, VbStrConv.Narrow)
@@ -1176,7 +1176,7 @@ Partial Public Class J07016F画
                 objErr = J001517
             End If
         Else
-            J001517.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001517.Text))
+            J001517.Text = String.Format("{0:###,###,###,##0}", CDec(J001517.Text))
         End If
 
         J001617.Text = StrConv(J001617.Text, VbStrConv.Narrow)
@@ -1187,7 +1187,7 @@ Partial Public Class J07016F画
                 objErr = J001617
             End If
         Else
-            J001617.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001617.Text))
+            J001617.Text = String.Format("{0:###,###,###,##0}", CDec(J001617.Text))
         End If
 
         ' Suffix 18 group, checked J001118, J001218, J016118, J001418, J001518, J001618.
@@ -1199,7 +1199,7 @@ Partial Public Class J07016F画
                 objErr = J001118
             End If
         Else
-            J001118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001118.Text))
+            J001118.Text = String.Format("{0:###,###,###,##0}", CDec(J001118.Text))
         End If
 
         J001218.Text = StrConv(J001218.Text, VbStrConv.Narrow)
@@ -1210,7 +1210,7 @@ Partial Public Class J07016F画
                 objErr = J001218
             End If
         Else
-            J001218.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001218.Text))
+            J001218.Text = String.Format("{0:###,###,###,##0}", CDec(J001218.Text))
         End If
 
         J016118.Text = StrConv(J016118.Text, VbStrConv.Narrow)
@@ -1221,7 +1221,7 @@ Partial Public Class J07016F画
                 objErr = J016118
             End If
         Else
-            J016118.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016118.Text))
+            J016118.Text = String.Format("{0:###,###,###,##0}", CDec(J016118.Text))
         End If
 
         J001418.Text = StrConv(J001418.Text, VbStrConv.Narrow)
@@ -1232,7 +1232,7 @@ Partial Public Class J07016F画
                 objErr = J001418
             End If
         Else
-            J001418.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001418.Text))
+            J001418.Text = String.Format("{0:###,###,###,##0}", CDec(J001418.Text))
         End If
 
         J001518.Text = StrConv(J001518.Text, VbStrConv.Narrow)
@@ -1243,7 +1243,7 @@ Partial Public Class J07016F画
                 objErr = J001518
             End If
         Else
-            J001518.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001518.Text))
+            J001518.Text = String.Format("{0:###,###,###,##0}", CDec(J001518.Text))
         End If
 
         J001618.Text = StrConv(J001618.Text, VbStrConv.Narrow)
@@ -1254,7 +1254,7 @@ Partial Public Class J07016F画
                 objErr = J001618
             End If
         Else
-            J001618.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001618.Text))
+            J001618.Text = String.Format("{0:###,###,###,##0}", CDec(J001618.Text))
         End If
 
         ' Suffix 19 group. A bad box here becomes "0" whether or not it is the one that receives
@@ -1267,7 +1267,7 @@ Partial Public Class J07016F画
                 objErr = J001119
             End If
         Else
-            J001119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001119.Text))
+            J001119.Text = String.Format("{0:###,###,###,##0}", CDec(J001119.Text))
         End If
 
         J001219.Text = StrConv(J001219.Text, VbStrConv.Narrow)
@@ -1278,7 +1278,7 @@ Partial Public Class J07016F画
                 objErr = J001219
             End If
         Else
-            J001219.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001219.Text))
+            J001219.Text = String.Format("{0:###,###,###,##0}", CDec(J001219.Text))
         End If
 
         J016119.Text = StrConv(J016119.Text, VbStrConv.Narrow)
@@ -1289,7 +1289,7 @@ Partial Public Class J07016F画
                 objErr = J016119
             End If
         Else
-            J016119.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016119.Text))
+            J016119.Text = String.Format("{0:###,###,###,##0}", CDec(J016119.Text))
         End If
 
         J001419.Text = StrConv(J001419.Text, VbStrConv.Narrow)
@@ -1300,7 +1300,7 @@ Partial Public Class J07016F画
                 objErr = J001419
             End If
         Else
-            J001419.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001419.Text))
+            J001419.Text = String.Format("{0:###,###,###,##0}", CDec(J001419.Text))
         End If
 
         J001519.Text = StrConv(J001519.Text, VbStrConv.Narrow)
@@ -1311,7 +1311,7 @@ Partial Public Class J07016F画
                 objErr = J001519
             End If
         Else
-            J001519.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001519.Text))
+            J001519.Text = String.Format("{0:###,###,###,##0}", CDec(J001519.Text))
         End If
 
         J001619.Text = StrConv(J001619.Text, VbStrConv.Narrow)
@@ -1322,7 +1322,7 @@ Partial Public Class J07016F画
                 objErr = J001619
             End If
         Else
-            J001619.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001619.Text))
+            J001619.Text = String.Format("{0:###,###,###,##0}", CDec(J001619.Text))
         End If
 
         ' Suffix 20 group, same six-box sequence.
@@ -1334,7 +1334,7 @@ Partial Public Class J07016F画
                 objErr = J001120
             End If
         Else
-            J001120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001120.Text))
+            J001120.Text = String.Format("{0:###,###,###,##0}", CDec(J001120.Text))
         End If
 
         J001220.Text = StrConv(J001220.Text, VbStrConv.Narrow)
@@ -1345,7 +1345,7 @@ Partial Public Class J07016F画
                 objErr = J001220
             End If
         Else
-            J001220.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001220.Text))
+            J001220.Text = String.Format("{0:###,###,###,##0}", CDec(J001220.Text))
         End If
 
         J016120.Text = StrConv(J016120.Text, VbStrConv.Narrow)
@@ -1356,7 +1356,7 @@ Partial Public Class J07016F画
                 objErr = J016120
             End If
         Else
-            J016120.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016120.Text))
+            J016120.Text = String.Format("{0:###,###,###,##0}", CDec(J016120.Text))
         End If
 
         J001420.Text = StrConv(J001420.Text, VbStrConv.Narrow)
@@ -1367,7 +1367,7 @@ Partial Public Class J07016F画
                 objErr = J001420
             End If
         Else
-            J001420.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001420.Text))
+            J001420.Text = String.Format("{0:###,###,###,##0}", CDec(J001420.Text))
         End If
 
         J001520.Text = StrConv(J001520.Text, VbStrConv.Narrow)
@@ -1378,7 +1378,7 @@ Partial Public Class J07016F画
                 objErr = J001520
             End If
         Else
-            J001520.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001520.Text))
+            J001520.Text = String.Format("{0:###,###,###,##0}", CDec(J001520.Text))
         End If
 
         J001620.Text = StrConv(J001620.Text, VbStrConv.Narrow)
@@ -1389,7 +1389,7 @@ Partial Public Class J07016F画
                 objErr = J001620
             End If
         Else
-            J001620.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001620.Text))
+            J001620.Text = String.Format("{0:###,###,###,##0}", CDec(J001620.Text))
         End If
 
         ' Suffix 21 group. Its boxes are behind all one hundred and twenty earlier boxes in focus
@@ -1402,7 +1402,7 @@ Partial Public Class J07016F画
                 objErr = J001121
             End If
         Else
-            J001121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001121.Text))
+            J001121.Text = String.Format("{0:###,###,###,##0}", CDec(J001121.Text))
         End If
 
         J001221.Text = StrConv(J001221.Text, VbStrConv.Narrow)
@@ -1413,7 +1413,7 @@ Partial Public Class J07016F画
                 objErr = J001221
             End If
         Else
-            J001221.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001221.Text))
+            J001221.Text = String.Format("{0:###,###,###,##0}", CDec(J001221.Text))
         End If
 
         J016121.Text = StrConv(J016121.Text, VbStrConv.Narrow)
@@ -1424,7 +1424,7 @@ Partial Public Class J07016F画
                 objErr = J016121
             End If
         Else
-            J016121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016121.Text))
+            J016121.Text = String.Format("{0:###,###,###,##0}", CDec(J016121.Text))
         End If
 
         J001421.Text = StrConv(J001421.Text, VbStrConv.Narrow)
@@ -1435,7 +1435,7 @@ Partial Public Class J07016F画
                 objErr = J001421
             End If
         Else
-            J001421.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001421.Text))
+            J001421.Text = String.Format("{0:###,###,###,##0}", CDec(J001421.Text))
         End If
 
         J001521.Text = StrConv(J001521.Text, VbStrConv.Narrow)
@@ -1446,7 +1446,7 @@ Partial Public Class J07016F画
                 objErr = J001521
             End If
         Else
-            J001521.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001521.Text))
+            J001521.Text = String.Format("{0:###,###,###,##0}", CDec(J001521.Text))
         End If
 
         J001621.Text = StrConv(J001621.Text, VbStrConv.Narrow)
@@ -1457,7 +1457,7 @@ Partial Public Class J07016F画
                 objErr = J001621
             End If
         Else
-            J001621.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001621.Text))
+            J001621.Text = String.Format("{0:###,###,###,##0}", CDec(J001621.Text))
         End If
 
         ' Suffix 22 group, same check order, J0161 box third.
@@ -1469,7 +1469,7 @@ Partial Public Class J07016F画
                 objErr = J001122
             End If
         Else
-            J001122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001122.Text))
+            J001122.Text = String.Format("{0:###,###,###,##0}", CDec(J001122.Text))
         End If
 
         J001222.Text = StrConv(J001222.Text, VbStrConv.Narrow)
@@ -1480,7 +1480,7 @@ Partial Public Class J07016F画
                 objErr = J001222
             End If
         Else
-            J001222.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001222.Text))
+            J001222.Text = String.Format("{0:###,###,###,##0}", CDec(J001222.Text))
         End If
 
         J016122.Text = StrConv(J016122.Text, VbStrConv.Narrow)
@@ -1491,7 +1491,7 @@ Partial Public Class J07016F画
                 objErr = J016122
             End If
         Else
-            J016122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016122.Text))
+            J016122.Text = String.Format("{0:###,###,###,##0}", CDec(J016122.Text))
         End If
 
         J001422.Text = StrConv(J001422.Text, VbStrConv.Narrow)
@@ -1502,7 +1502,7 @@ Partial Public Class J07016F画
                 objErr = J001422
             End If
         Else
-            J001422.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001422.Text))
+            J001422.Text = String.Format("{0:###,###,###,##0}", CDec(J001422.Text))
         End If
 
         J001522.Text = StrConv(J001522.Text, VbStrConv.Narrow)
@@ -1513,7 +1513,7 @@ Partial Public Class J07016F画
                 objErr = J001522
             End If
         Else
-            J001522.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001522.Text))
+            J001522.Text = String.Format("{0:###,###,###,##0}", CDec(J001522.Text))
         End If
 
         J001622.Text = StrConv(J001622.Text, VbStrConv.Narrow)
@@ -1524,7 +1524,7 @@ Partial Public Class J07016F画
                 objErr = J001622
             End If
         Else
-            J001622.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001622.Text))
+            J001622.Text = String.Format("{0:###,###,###,##0}", CDec(J001622.Text))
         End If
 
         ' Suffix 23 group. A blank J016123 or J001623 is treated the same as any other blank and
@@ -1537,7 +1537,7 @@ Partial Public Class J07016F画
                 objErr = J001123
             End If
         Else
-            J001123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001123.Text))
+            J001123.Text = String.Format("{0:###,###,###,##0}", CDec(J001123.Text))
         End If
 
         J001223.Text = StrConv(J001223.Text, VbStrConv.Narrow)
@@ -1548,7 +1548,7 @@ Partial Public Class J07016F画
                 objErr = J001223
             End If
         Else
-            J001223.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001223.Text))
+            J001223.Text = String.Format("{0:###,###,###,##0}", CDec(J001223.Text))
         End If
 
         J016123.Text = StrConv(J016123.Text, VbStrConv.Narrow)
@@ -1559,7 +1559,7 @@ Partial Public Class J07016F画
                 objErr = J016123
             End If
         Else
-            J016123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016123.Text))
+            J016123.Text = String.Format("{0:###,###,###,##0}", CDec(J016123.Text))
         End If
 
         J001423.Text = StrConv(J001423.Text, VbStrConv.Narrow)
@@ -1570,7 +1570,7 @@ Partial Public Class J07016F画
                 objErr = J001423
             End If
         Else
-            J001423.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001423.Text))
+            J001423.Text = String.Format("{0:###,###,###,##0}", CDec(J001423.Text))
         End If
 
         J001523.Text = StrConv(J001523.Text, VbStrConv.Narrow)
@@ -1581,7 +1581,7 @@ Partial Public Class J07016F画
                 objErr = J001523
             End If
         Else
-            J001523.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001523.Text))
+            J001523.Text = String.Format("{0:###,###,###,##0}", CDec(J001523.Text))
         End If
 
         J001623.Text = StrConv(J001623.Text, VbStrConv.Narrow)
@@ -1592,7 +1592,7 @@ Partial Public Class J07016F画
                 objErr = J001623
             End If
         Else
-            J001623.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001623.Text))
+            J001623.Text = String.Format("{0:###,###,###,##0}", CDec(J001623.Text))
         End If
 
         ' Suffix 24 group, six boxes, normalised in the usual way.
@@ -1604,7 +1604,7 @@ Partial Public Class J07016F画
                 objErr = J001124
             End If
         Else
-            J001124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001124.Text))
+            J001124.Text = String.Format("{0:###,###,###,##0}", CDec(J001124.Text))
         End If
 
         J001224.Text = StrConv(J001224.Text, VbStrConv.Narrow)
@@ -1615,7 +1615,7 @@ Partial Public Class J07016F画
                 objErr = J001224
             End If
         Else
-            J001224.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001224.Text))
+            J001224.Text = String.Format("{0:###,###,###,##0}", CDec(J001224.Text))
         End If
 
         J016124.Text = StrConv(J016124.Text, VbStrConv.Narrow)
@@ -1626,7 +1626,7 @@ Partial Public Class J07016F画
                 objErr = J016124
             End If
         Else
-            J016124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016124.Text))
+            J016124.Text = String.Format("{0:###,###,###,##0}", CDec(J016124.Text))
         End If
 
         J001424.Text = StrConv(J001424.Text, VbStrConv.Narrow)
@@ -1637,7 +1637,7 @@ Partial Public Class J07016F画
                 objErr = J001424
             End If
         Else
-            J001424.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001424.Text))
+            J001424.Text = String.Format("{0:###,###,###,##0}", CDec(J001424.Text))
         End If
 
         J001524.Text = StrConv(J001524.Text, VbStrConv.Narrow)
@@ -1648,7 +1648,7 @@ Partial Public Class J07016F画
                 objErr = J001524
             End If
         Else
-            J001524.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001524.Text))
+            J001524.Text = String.Format("{0:###,###,###,##0}", CDec(J001524.Text))
         End If
 
         J001624.Text = StrConv(J001624.Text, VbStrConv.Narrow)
@@ -1659,7 +1659,7 @@ Partial Public Class J07016F画
                 objErr = J001624
             End If
         Else
-            J001624.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001624.Text))
+            J001624.Text = String.Format("{0:###,###,###,##0}", CDec(J001624.Text))
         End If
 
         ' Suffix 25 group. Each passing value is rewritten, so a value typed without separators
@@ -1672,7 +1672,7 @@ Partial Public Class J07016F画
                 objErr = J001125
             End If
         Else
-            J001125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001125.Text))
+            J001125.Text = String.Format("{0:###,###,###,##0}", CDec(J001125.Text))
         End If
 
         J001225.Text = StrConv(J001225.Text, VbStrConv.Narrow)
@@ -1683,7 +1683,7 @@ Partial Public Class J07016F画
                 objErr = J001225
             End If
         Else
-            J001225.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001225.Text))
+            J001225.Text = String.Format("{0:###,###,###,##0}", CDec(J001225.Text))
         End If
 
         J016125.Text = StrConv(J016125.Text, VbStrConv.Narrow)
@@ -1694,7 +1694,7 @@ Partial Public Class J07016F画
                 objErr = J016125
             End If
         Else
-            J016125.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016125.Text))
+            J016125.Text = String.Format("{0:###,###,###,##0}", CDec(J016125.Text))
         End If
 
         J001425.Text = StrConv(J001425.Text, VbStrConv.Narrow)
@@ -1705,7 +1705,7 @@ Partial Public Class J07016F画
                 objErr = J001425
             End If
         Else
-            J001425.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001425.Text))
+            J001425.Text = String.Format("{0:###,###,###,##0}", CDec(J001425.Text))
         End If
 
         J001525.Text = StrConv(J001525.Text, VbStrConv.Narrow)
@@ -1716,7 +1716,7 @@ Partial Public Class J07016F画
                 objErr = J001525
             End If
         Else
-            J001525.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001525.Text))
+            J001525.Text = String.Format("{0:###,###,###,##0}", CDec(J001525.Text))
         End If
 
         J001625.Text = StrConv(J001625.Text, VbStrConv.Narrow)
@@ -1727,7 +1727,7 @@ Partial Public Class J07016F画
                 objErr = J001625
             End If
         Else
-            J001625.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001625.Text))
+            J001625.Text = String.Format("{0:###,###,###,##0}", CDec(J001625.Text))
         End If
 
         ' Suffix 26 group, same six steps per box.
@@ -1739,7 +1739,7 @@ Partial Public Class J07016F画
                 objErr = J001126
             End If
         Else
-            J001126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001126.Text))
+            J001126.Text = String.Format("{0:###,###,###,##0}", CDec(J001126.Text))
         End If
 
         J001226.Text = StrConv(J001226.Text, VbStrConv.Narrow)
@@ -1750,7 +1750,7 @@ Partial Public Class J07016F画
                 objErr = J001226
             End If
         Else
-            J001226.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001226.Text))
+            J001226.Text = String.Format("{0:###,###,###,##0}", CDec(J001226.Text))
         End If
 
         J016126.Text = StrConv(J016126.Text, VbStrConv.Narrow)
@@ -1761,7 +1761,7 @@ Partial Public Class J07016F画
                 objErr = J016126
             End If
         Else
-            J016126.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016126.Text))
+            J016126.Text = String.Format("{0:###,###,###,##0}", CDec(J016126.Text))
         End If
 
         J001426.Text = StrConv(J001426.Text, VbStrConv.Narrow)
@@ -1772,7 +1772,7 @@ Partial Public Class J07016F画
                 objErr = J001426
             End If
         Else
-            J001426.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001426.Text))
+            J001426.Text = String.Format("{0:###,###,###,##0}", CDec(J001426.Text))
         End If
 
         J001526.Text = StrConv(J001526.Text, VbStrConv.Narrow)
@@ -1783,7 +1783,7 @@ Partial Public Class J07016F画
                 objErr = J001526
             End If
         Else
-            J001526.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001526.Text))
+            J001526.Text = String.Format("{0:###,###,###,##0}", CDec(J001526.Text))
         End If
 
         J001626.Text = StrConv(J001626.Text, VbStrConv.Narrow)
@@ -1794,7 +1794,7 @@ Partial Public Class J07016F画
                 objErr = J001626
             End If
         Else
-            J001626.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001626.Text))
+            J001626.Text = String.Format("{0:###,###,###,##0}", CDec(J001626.Text))
         End If
 
         ' Suffix 27 group. The first failure here is kept only when no earlier box failed.
@@ -1806,7 +1806,7 @@ Partial Public Class J07016F画
                 objErr = J001127
             End If
         Else
-            J001127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001127.Text))
+            J001127.Text = String.Format("{0:###,###,###,##0}", CDec(J001127.Text))
         End If
 
         J001227.Text = StrConv(J001227.Text, VbStrConv.Narrow)
@@ -1817,7 +1817,7 @@ Partial Public Class J07016F画
                 objErr = J001227
             End If
         Else
-            J001227.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001227.Text))
+            J001227.Text = String.Format("{0:###,###,###,##0}", CDec(J001227.Text))
         End If
 
         J016127.Text = StrConv(J016127.Text, VbStrConv.Narrow)
@@ -1828,7 +1828,7 @@ Partial Public Class J07016F画
                 objErr = J016127
             End If
         Else
-            J016127.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016127.Text))
+            J016127.Text = String.Format("{0:###,###,###,##0}", CDec(J016127.Text))
         End If
 
         J001427.Text = StrConv(J001427.Text, VbStrConv.Narrow)
@@ -1839,7 +1839,7 @@ Partial Public Class J07016F画
                 objErr = J001427
             End If
         Else
-            J001427.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001427.Text))
+            J001427.Text = String.Format("{0:###,###,###,##0}", CDec(J001427.Text))
         End If
 
         J001527.Text = StrConv(J001527.Text, VbStrConv.Narrow)
@@ -1850,7 +1850,7 @@ Partial Public Class J07016F画
                 objErr = J001527
             End If
         Else
-            J001527.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001527.Text))
+            J001527.Text = String.Format("{0:###,###,###,##0}", CDec(J001527.Text))
         End If
 
         J001627.Text = StrConv(J001627.Text, VbStrConv.Narrow)
@@ -1861,7 +1861,7 @@ Partial Public Class J07016F画
                 objErr = J001627
             End If
         Else
-            J001627.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001627.Text))
+            J001627.Text = String.Format("{0:###,###,###,##0}", CDec(J001627.Text))
         End If
 
         ' Suffix 28 group, checked in the order J0011, J0012, J0161, J0014, J0015, J0016.
@@ -1873,7 +1873,7 @@ Partial Public Class J07016F画
                 objErr = J001128
             End If
         Else
-            J001128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001128.Text))
+            J001128.Text = String.Format("{0:###,###,###,##0}", CDec(J001128.Text))
         End If
 
         J001228.Text = StrConv(J001228.Text, VbStrConv.Narrow)
@@ -1884,7 +1884,7 @@ Partial Public Class J07016F画
                 objErr = J001228
             End If
         Else
-            J001228.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001228.Text))
+            J001228.Text = String.Format("{0:###,###,###,##0}", CDec(J001228.Text))
         End If
 
         J016128.Text = StrConv(J016128.Text, VbStrConv.Narrow)
@@ -1895,7 +1895,7 @@ Partial Public Class J07016F画
                 objErr = J016128
             End If
         Else
-            J016128.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016128.Text))
+            J016128.Text = String.Format("{0:###,###,###,##0}", CDec(J016128.Text))
         End If
 
         J001428.Text = StrConv(J001428.Text, VbStrConv.Narrow)
@@ -1906,7 +1906,7 @@ Partial Public Class J07016F画
                 objErr = J001428
             End If
         Else
-            J001428.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001428.Text))
+            J001428.Text = String.Format("{0:###,###,###,##0}", CDec(J001428.Text))
         End If
 
         J001528.Text = StrConv(J001528.Text, VbStrConv.Narrow)
@@ -1917,7 +1917,7 @@ Partial Public Class J07016F画
                 objErr = J001528
             End If
         Else
-            J001528.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001528.Text))
+            J001528.Text = String.Format("{0:###,###,###,##0}", CDec(J001528.Text))
         End If
 
         J001628.Text = StrConv(J001628.Text, VbStrConv.Narrow)
@@ -1928,7 +1928,7 @@ Partial Public Class J07016F画
                 objErr = J001628
             End If
         Else
-            J001628.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001628.Text))
+            J001628.Text = String.Format("{0:###,###,###,##0}", CDec(J001628.Text))
         End If
 
         ' Suffix 29 group, same pattern.
@@ -1940,7 +1940,7 @@ Partial Public Class J07016F画
                 objErr = J001129
             End If
         Else
-            J001129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001129.Text))
+            J001129.Text = String.Format("{0:###,###,###,##0}", CDec(J001129.Text))
         End If
 
         J001229.Text = StrConv(J001229.Text, VbStrConv.Narrow)
@@ -1951,7 +1951,7 @@ Partial Public Class J07016F画
                 objErr = J001229
             End If
         Else
-            J001229.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001229.Text))
+            J001229.Text = String.Format("{0:###,###,###,##0}", CDec(J001229.Text))
         End If
 
         J016129.Text = StrConv(J016129.Text, VbStrConv.Narrow)
@@ -1962,7 +1962,7 @@ Partial Public Class J07016F画
                 objErr = J016129
             End If
         Else
-            J016129.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016129.Text))
+            J016129.Text = String.Format("{0:###,###,###,##0}", CDec(J016129.Text))
         End If
 
         J001429.Text = StrConv(J001429.Text, VbStrConv.Narrow)
@@ -1973,7 +1973,7 @@ Partial Public Class J07016F画
                 objErr = J001429
             End If
         Else
-            J001429.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001429.Text))
+            J001429.Text = String.Format("{0:###,###,###,##0}", CDec(J001429.Text))
         End If
 
         J001529.Text = StrConv(J001529.Text, VbStrConv.Narrow)
@@ -1984,7 +1984,7 @@ Partial Public Class J07016F画
                 objErr = J001529
             End If
         Else
-            J001529.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001529.Text))
+            J001529.Text = String.Format("{0:###,###,###,##0}", CDec(J001529.Text))
         End If
 
         J001629.Text = StrConv(J001629.Text, VbStrConv.Narrow)
@@ -1995,7 +1995,7 @@ Partial Public Class J07016F画
                 objErr = J001629
             End If
         Else
-            J001629.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001629.Text))
+            J001629.Text = String.Format("{0:###,###,###,##0}", CDec(J001629.Text))
         End If
 
         ' Suffix 30 group. This is the last group that includes J0161 and J0016 boxes. J016130 and
@@ -2008,7 +2008,7 @@ Partial Public Class J07016F画
                 objErr = J001130
             End If
         Else
-            J001130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001130.Text))
+            J001130.Text = String.Format("{0:###,###,###,##0}", CDec(J001130.Text))
         End If
 
         J001230.Text = StrConv(J001230.Text, VbStrConv.Narrow)
@@ -2019,7 +2019,7 @@ Partial Public Class J07016F画
                 objErr = J001230
             End If
         Else
-            J001230.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001230.Text))
+            J001230.Text = String.Format("{0:###,###,###,##0}", CDec(J001230.Text))
         End If
 
         J016130.Text = StrConv(J016130.Text, VbStrConv.Narrow)
@@ -2030,7 +2030,7 @@ Partial Public Class J07016F画
                 objErr = J016130
             End If
         Else
-            J016130.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J016130.Text))
+            J016130.Text = String.Format("{0:###,###,###,##0}", CDec(J016130.Text))
         End If
 
         J001430.Text = StrConv(J001430.Text, VbStrConv.Narrow)
@@ -2041,7 +2041,7 @@ Partial Public Class J07016F画
                 objErr = J001430
             End If
         Else
-            J001430.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001430.Text))
+            J001430.Text = String.Format("{0:###,###,###,##0}", CDec(J001430.Text))
         End If
 
         J001530.Text = StrConv(J001530.Text, VbStrConv.Narrow)
@@ -2052,7 +2052,7 @@ Partial Public Class J07016F画
                 objErr = J001530
             End If
         Else
-            J001530.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001530.Text))
+            J001530.Text = String.Format("{0:###,###,###,##0}", CDec(J001530.Text))
         End If
 
         J001630.Text = StrConv(J001630.Text, VbStrConv.Narrow)
@@ -2063,7 +2063,7 @@ Partial Public Class J07016F画
                 objErr = J001630
             End If
         Else
-            J001630.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001630.Text))
+            J001630.Text = String.Format("{0:###,###,###,##0}", CDec(J001630.Text))
         End If
 
         ' Suffix 31 group. From here on each group has only four boxes: J0011, J0012, J0014 and
@@ -2077,7 +2077,7 @@ Partial Public Class J07016F画
                 objErr = J001131
             End If
         Else
-            J001131.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001131.Text))
+            J001131.Text = String.Format("{0:###,###,###,##0}", CDec(J001131.Text))
         End If
 
         J001231.Text = StrConv(J001231.Text, VbStrConv.Narrow)
@@ -2088,7 +2088,7 @@ Partial Public Class J07016F画
                 objErr = J001231
             End If
         Else
-            J001231.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001231.Text))
+            J001231.Text = String.Format("{0:###,###,###,##0}", CDec(J001231.Text))
         End If
 
         J001431.Text = StrConv(J001431.Text, VbStrConv.Narrow)
@@ -2099,7 +2099,7 @@ Partial Public Class J07016F画
                 objErr = J001431
             End If
         Else
-            J001431.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001431.Text))
+            J001431.Text = String.Format("{0:###,###,###,##0}", CDec(J001431.Text))
         End If
 
         J001531.Text = StrConv(J001531.Text, VbStrConv.Narrow)
@@ -2110,7 +2110,7 @@ Partial Public Class J07016F画
                 objErr = J001531
             End If
         Else
-            J001531.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001531.Text))
+            J001531.Text = String.Format("{0:###,###,###,##0}", CDec(J001531.Text))
         End If
 
         ' Suffix 32 group, four boxes in the order J001132, J001232, J001432, J001532.
@@ -2122,7 +2122,7 @@ Partial Public Class J07016F画
                 objErr = J001132
             End If
         Else
-            J001132.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001132.Text))
+            J001132.Text = String.Format("{0:###,###,###,##0}", CDec(J001132.Text))
         End If
 
         J001232.Text = StrConv(J001232.Text, VbStrConv.Narrow)
@@ -2133,7 +2133,7 @@ Partial Public Class J07016F画
                 objErr = J001232
             End If
         Else
-            J001232.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001232.Text))
+            J001232.Text = String.Format("{0:###,###,###,##0}", CDec(J001232.Text))
         End If
 
         J001432.Text = StrConv(J001432.Text, VbStrConv.Narrow)
@@ -2144,7 +2144,7 @@ Partial Public Class J07016F画
                 objErr = J001432
             End If
         Else
-            J001432.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001432.Text))
+            J001432.Text = String.Format("{0:###,###,###,##0}", CDec(J001432.Text))
         End If
 
         J001532.Text = StrConv(J001532.Text, VbStrConv.Narrow)
@@ -2155,7 +2155,7 @@ Partial Public Class J07016F画
                 objErr = J001532
             End If
         Else
-            J001532.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001532.Text))
+            J001532.Text = String.Format("{0:###,###,###,##0}", CDec(J001532.Text))
         End If
 
         ' Suffix 33 group, same four-box pattern.
@@ -2167,7 +2167,7 @@ Partial Public Class J07016F画
                 objErr = J001133
             End If
         Else
-            J001133.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001133.Text))
+            J001133.Text = String.Format("{0:###,###,###,##0}", CDec(J001133.Text))
         End If
 
         J001233.Text = StrConv(J001233.Text, VbStrConv.Narrow)
@@ -2178,7 +2178,7 @@ Partial Public Class J07016F画
                 objErr = J001233
             End If
         Else
-            J001233.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001233.Text))
+            J001233.Text = String.Format("{0:###,###,###,##0}", CDec(J001233.Text))
         End If
 
         J001433.Text = StrConv(J001433.Text, VbStrConv.Narrow)
@@ -2189,7 +2189,7 @@ Partial Public Class J07016F画
                 objErr = J001433
             End If
         Else
-            J001433.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001433.Text))
+            J001433.Text = String.Format("{0:###,###,###,##0}", CDec(J001433.Text))
         End If
 
         J001533.Text = StrConv(J001533.Text, VbStrConv.Narrow)
@@ -2200,7 +2200,7 @@ Partial Public Class J07016F画
                 objErr = J001533
             End If
         Else
-            J001533.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001533.Text))
+            J001533.Text = String.Format("{0:###,###,###,##0}", CDec(J001533.Text))
         End If
 
         ' Suffix 34 group. Each box still goes through narrowing, the numeric test, and a reset or
@@ -2213,7 +2213,7 @@ Partial Public Class J07016F画
                 objErr = J001134
             End If
         Else
-            J001134.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001134.Text))
+            J001134.Text = String.Format("{0:###,###,###,##0}", CDec(J001134.Text))
         End If
 
         J001234.Text = StrConv(J001234.Text, VbStrConv.Narrow)
@@ -2224,7 +2224,7 @@ Partial Public Class J07016F画
                 objErr = J001234
             End If
         Else
-            J001234.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001234.Text))
+            J001234.Text = String.Format("{0:###,###,###,##0}", CDec(J001234.Text))
         End If
 
         J001434.Text = StrConv(J001434.Text, VbStrConv.Narrow)
@@ -2235,7 +2235,7 @@ Partial Public Class J07016F画
                 objErr = J001434
             End If
         Else
-            J001434.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001434.Text))
+            J001434.Text = String.Format("{0:###,###,###,##0}", CDec(J001434.Text))
         End If
 
         J001534.Text = StrConv(J001534.Text, VbStrConv.Narrow)
@@ -2246,7 +2246,7 @@ Partial Public Class J07016F画
                 objErr = J001534
             End If
         Else
-            J001534.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001534.Text))
+            J001534.Text = String.Format("{0:###,###,###,##0}", CDec(J001534.Text))
         End If
 
         ' Suffix 35 group, four boxes. Focus reaches them only when every earlier box passed.
@@ -2258,7 +2258,7 @@ Partial Public Class J07016F画
                 objErr = J001135
             End If
         Else
-            J001135.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001135.Text))
+            J001135.Text = String.Format("{0:###,###,###,##0}", CDec(J001135.Text))
         End If
 
         J001235.Text = StrConv(J001235.Text, VbStrConv.Narrow)
@@ -2269,7 +2269,7 @@ Partial Public Class J07016F画
                 objErr = J001235
             End If
         Else
-            J001235.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001235.Text))
+            J001235.Text = String.Format("{0:###,###,###,##0}", CDec(J001235.Text))
         End If
 
         J001435.Text = StrConv(J001435.Text, VbStrConv.Narrow)
@@ -2280,7 +2280,7 @@ Partial Public Class J07016F画
                 objErr = J001435
             End If
         Else
-            J001435.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001435.Text))
+            J001435.Text = String.Format("{0:###,###,###,##0}", CDec(J001435.Text))
         End If
 
         J001535.Text = StrConv(J001535.Text, VbStrConv.Narrow)
@@ -2291,7 +2291,7 @@ Partial Public Class J07016F画
                 objErr = J001535
             End If
         Else
-            J001535.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001535.Text))
+            J001535.Text = String.Format("{0:###,###,###,##0}", CDec(J001535.Text))
         End If
 
         ' Suffix 36 group, same order: J0011, J0012, J0014, J0015.
@@ -2303,7 +2303,7 @@ Partial Public Class J07016F画
                 objErr = J001136
             End If
         Else
-            J001136.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001136.Text))
+            J001136.Text = String.Format("{0:###,###,###,##0}", CDec(J001136.Text))
         End If
 
         J001236.Text = StrConv(J001236.Text, VbStrConv.Narrow)
@@ -2314,7 +2314,7 @@ Partial Public Class J07016F画
                 objErr = J001236
             End If
         Else
-            J001236.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001236.Text))
+            J001236.Text = String.Format("{0:###,###,###,##0}", CDec(J001236.Text))
         End If
 
         J001436.Text = StrConv(J001436.Text, VbStrConv.Narrow)
@@ -2325,7 +2325,7 @@ Partial Public Class J07016F画
                 objErr = J001436
             End If
         Else
-            J001436.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001436.Text))
+            J001436.Text = String.Format("{0:###,###,###,##0}", CDec(J001436.Text))
         End If
 
         J001536.Text = StrConv(J001536.Text, VbStrConv.Narrow)
@@ -2336,7 +2336,7 @@ Partial Public Class J07016F画
                 objErr = J001536
             End If
         Else
-            J001536.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001536.Text))
+            J001536.Text = String.Format("{0:###,###,###,##0}", CDec(J001536.Text))
         End If
 
         ' Suffix 37 group. Blank boxes are reset to "0" and flagged like any other non-number.
@@ -2348,7 +2348,7 @@ Partial Public Class J07016F画
                 objErr = J001137
             End If
         Else
-            J001137.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001137.Text))
+            J001137.Text = String.Format("{0:###,###,###,##0}", CDec(J001137.Text))
         End If
 
         J001237.Text = StrConv(J001237.Text, VbStrConv.Narrow)
@@ -2359,7 +2359,7 @@ Partial Public Class J07016F画
                 objErr = J001237
             End If
         Else
-            J001237.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001237.Text))
+            J001237.Text = String.Format("{0:###,###,###,##0}", CDec(J001237.Text))
         End If
 
         J001437.Text = StrConv(J001437.Text, VbStrConv.Narrow)
@@ -2370,7 +2370,7 @@ Partial Public Class J07016F画
                 objErr = J001437
             End If
         Else
-            J001437.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001437.Text))
+            J001437.Text = String.Format("{0:###,###,###,##0}", CDec(J001437.Text))
         End If
 
         J001537.Text = StrConv(J001537.Text, VbStrConv.Narrow)
@@ -2381,7 +2381,7 @@ Partial Public Class J07016F画
                 objErr = J001537
             End If
         Else
-            J001537.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001537.Text))
+            J001537.Text = String.Format("{0:###,###,###,##0}", CDec(J001537.Text))
         End If
 
         ' Suffix 38 group, four boxes, same steps.
@@ -2393,7 +2393,7 @@ Partial Public Class J07016F画
                 objErr = J001138
             End If
         Else
-            J001138.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001138.Text))
+            J001138.Text = String.Format("{0:###,###,###,##0}", CDec(J001138.Text))
         End If
 
         J001238.Text = StrConv(J001238.Text, VbStrConv.Narrow)
@@ -2404,7 +2404,7 @@ Partial Public Class J07016F画
                 objErr = J001238
             End If
         Else
-            J001238.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001238.Text))
+            J001238.Text = String.Format("{0:###,###,###,##0}", CDec(J001238.Text))
         End If
 
         J001438.Text = StrConv(J001438.Text, VbStrConv.Narrow)
@@ -2415,7 +2415,7 @@ Partial Public Class J07016F画
                 objErr = J001438
             End If
         Else
-            J001438.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001438.Text))
+            J001438.Text = String.Format("{0:###,###,###,##0}", CDec(J001438.Text))
         End If
 
         J001538.Text = StrConv(J001538.Text, VbStrConv.Narrow)
@@ -2426,7 +2426,7 @@ Partial Public Class J07016F画
                 objErr = J001538
             End If
         Else
-            J001538.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001538.Text))
+            J001538.Text = String.Format("{0:###,###,###,##0}", CDec(J001538.Text))
         End If
 
         ' Suffix 39 group. Earlier errors do not skip normalisation here.
@@ -2438,7 +2438,7 @@ Partial Public Class J07016F画
                 objErr = J001139
             End If
         Else
-            J001139.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001139.Text))
+            J001139.Text = String.Format("{0:###,###,###,##0}", CDec(J001139.Text))
         End If
 
         J001239.Text = StrConv(J001239.Text, VbStrConv.Narrow)
@@ -2449,7 +2449,7 @@ Partial Public Class J07016F画
                 objErr = J001239
             End If
         Else
-            J001239.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001239.Text))
+            J001239.Text = String.Format("{0:###,###,###,##0}", CDec(J001239.Text))
         End If
 
         J001439.Text = StrConv(J001439.Text, VbStrConv.Narrow)
@@ -2460,7 +2460,7 @@ Partial Public Class J07016F画
                 objErr = J001439
             End If
         Else
-            J001439.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001439.Text))
+            J001439.Text = String.Format("{0:###,###,###,##0}", CDec(J001439.Text))
         End If
 
         J001539.Text = StrConv(J001539.Text, VbStrConv.Narrow)
@@ -2471,7 +2471,7 @@ Partial Public Class J07016F画
                 objErr = J001539
             End If
         Else
-            J001539.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001539.Text))
+            J001539.Text = String.Format("{0:###,###,###,##0}", CDec(J001539.Text))
         End If
 
         ' Suffix 40 group, four boxes in the usual order.
@@ -2483,7 +2483,7 @@ Partial Public Class J07016F画
                 objErr = J001140
             End If
         Else
-            J001140.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001140.Text))
+            J001140.Text = String.Format("{0:###,###,###,##0}", CDec(J001140.Text))
         End If
 
         J001240.Text = StrConv(J001240.Text, VbStrConv.Narrow)
@@ -2494,7 +2494,7 @@ Partial Public Class J07016F画
                 objErr = J001240
             End If
         Else
-            J001240.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001240.Text))
+            J001240.Text = String.Format("{0:###,###,###,##0}", CDec(J001240.Text))
         End If
 
         J001440.Text = StrConv(J001440.Text, VbStrConv.Narrow)
@@ -2505,7 +2505,7 @@ Partial Public Class J07016F画
                 objErr = J001440
             End If
         Else
-            J001440.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001440.Text))
+            J001440.Text = String.Format("{0:###,###,###,##0}", CDec(J001440.Text))
         End If
 
         J001540.Text = StrConv(J001540.Text, VbStrConv.Narrow)
@@ -2516,7 +2516,7 @@ Partial Public Class J07016F画
                 objErr = J001540
             End If
         Else
-            J001540.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001540.Text))
+            J001540.Text = String.Format("{0:###,###,###,##0}", CDec(J001540.Text))
         End If
 
         ' Suffix 41 group. A passing value keeps its grouped form on any later check.
@@ -2528,7 +2528,7 @@ Partial Public Class J07016F画
                 objErr = J001141
             End If
         Else
-            J001141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001141.Text))
+            J001141.Text = String.Format("{0:###,###,###,##0}", CDec(J001141.Text))
         End If
 
         J001241.Text = StrConv(J001241.Text, VbStrConv.Narrow)
@@ -2539,7 +2539,7 @@ Partial Public Class J07016F画
                 objErr = J001241
             End If
         Else
-            J001241.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001241.Text))
+            J001241.Text = String.Format("{0:###,###,###,##0}", CDec(J001241.Text))
         End If
 
         J001441.Text = StrConv(J001441.Text, VbStrConv.Narrow)
@@ -2550,7 +2550,7 @@ Partial Public Class J07016F画
                 objErr = J001441
             End If
         Else
-            J001441.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001441.Text))
+            J001441.Text = String.Format("{0:###,###,###,##0}", CDec(J001441.Text))
         End If
 
         J001541.Text = StrConv(J001541.Text, VbStrConv.Narrow)
@@ -2561,7 +2561,7 @@ Partial Public Class J07016F画
                 objErr = J001541
             End If
         Else
-            J001541.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001541.Text))
+            J001541.Text = String.Format("{0:###,###,###,##0}", CDec(J001541.Text))
         End If
 
         ' Suffix 42 group, same four-box sequence.
@@ -2573,7 +2573,7 @@ Partial Public Class J07016F画
                 objErr = J001142
             End If
         Else
-            J001142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001142.Text))
+            J001142.Text = String.Format("{0:###,###,###,##0}", CDec(J001142.Text))
         End If
 
         J001242.Text = StrConv(J001242.Text, VbStrConv.Narrow)
@@ -2584,7 +2584,7 @@ Partial Public Class J07016F画
                 objErr = J001242
             End If
         Else
-            J001242.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001242.Text))
+            J001242.Text = String.Format("{0:###,###,###,##0}", CDec(J001242.Text))
         End If
 
         J001442.Text = StrConv(J001442.Text, VbStrConv.Narrow)
@@ -2595,7 +2595,7 @@ Partial Public Class J07016F画
                 objErr = J001442
             End If
         Else
-            J001442.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001442.Text))
+            J001442.Text = String.Format("{0:###,###,###,##0}", CDec(J001442.Text))
         End If
 
         J001542.Text = StrConv(J001542.Text, VbStrConv.Narrow)
@@ -2606,7 +2606,7 @@ Partial Public Class J07016F画
                 objErr = J001542
             End If
         Else
-            J001542.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001542.Text))
+            J001542.Text = String.Format("{0:###,###,###,##0}", CDec(J001542.Text))
         End If
 
         ' Suffix 43 group. Full-width input here is narrowed before the test, like everywhere
@@ -2619,7 +2619,7 @@ Partial Public Class J07016F画
                 objErr = J001143
             End If
         Else
-            J001143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001143.Text))
+            J001143.Text = String.Format("{0:###,###,###,##0}", CDec(J001143.Text))
         End If
 
         J001243.Text = StrConv(J001243.Text, VbStrConv.Narrow)
@@ -2630,7 +2630,7 @@ Partial Public Class J07016F画
                 objErr = J001243
             End If
         Else
-            J001243.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001243.Text))
+            J001243.Text = String.Format("{0:###,###,###,##0}", CDec(J001243.Text))
         End If
 
         J001443.Text = StrConv(J001443.Text, VbStrConv.Narrow)
@@ -2641,7 +2641,7 @@ Partial Public Class J07016F画
                 objErr = J001443
             End If
         Else
-            J001443.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001443.Text))
+            J001443.Text = String.Format("{0:###,###,###,##0}", CDec(J001443.Text))
         End If
 
         J001543.Text = StrConv(J001543.Text, VbStrConv.Narrow)
@@ -2652,7 +2652,7 @@ Partial Public Class J07016F画
                 objErr = J001543
             End If
         Else
-            J001543.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001543.Text))
+            J001543.Text = String.Format("{0:###,###,###,##0}", CDec(J001543.Text))
         End If
 
         ' Suffix 44 group, four boxes.
@@ -2664,7 +2664,7 @@ Partial Public Class J07016F画
                 objErr = J001144
             End If
         Else
-            J001144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001144.Text))
+            J001144.Text = String.Format("{0:###,###,###,##0}", CDec(J001144.Text))
         End If
 
         J001244.Text = StrConv(J001244.Text, VbStrConv.Narrow)
@@ -2675,7 +2675,7 @@ Partial Public Class J07016F画
                 objErr = J001244
             End If
         Else
-            J001244.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001244.Text))
+            J001244.Text = String.Format("{0:###,###,###,##0}", CDec(J001244.Text))
         End If
 
         J001444.Text = StrConv(J001444.Text, VbStrConv.Narrow)
@@ -2686,7 +2686,7 @@ Partial Public Class J07016F画
                 objErr = J001444
             End If
         Else
-            J001444.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001444.Text))
+            J001444.Text = String.Format("{0:###,###,###,##0}", CDec(J001444.Text))
         End If
 
         J001544.Text = StrConv(J001544.Text, VbStrConv.Narrow)
@@ -2697,7 +2697,7 @@ Partial Public Class J07016F画
                 objErr = J001544
             End If
         Else
-            J001544.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001544.Text))
+            J001544.Text = String.Format("{0:###,###,###,##0}", CDec(J001544.Text))
         End If
 
         ' Suffix 45 group. The halfway point of the four-box groups.
@@ -2709,7 +2709,7 @@ Partial Public Class J07016F画
                 objErr = J001145
             End If
         Else
-            J001145.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001145.Text))
+            J001145.Text = String.Format("{0:###,###,###,##0}", CDec(J001145.Text))
         End If
 
         J001245.Text = StrConv(J001245.Text, VbStrConv.Narrow)
@@ -2720,7 +2720,7 @@ Partial Public Class J07016F画
                 objErr = J001245
             End If
         Else
-            J001245.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001245.Text))
+            J001245.Text = String.Format("{0:###,###,###,##0}", CDec(J001245.Text))
         End If
 
         J001445.Text = StrConv(J001445.Text, VbStrConv.Narrow)
@@ -2731,7 +2731,7 @@ Partial Public Class J07016F画
                 objErr = J001445
             End If
         Else
-            J001445.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001445.Text))
+            J001445.Text = String.Format("{0:###,###,###,##0}", CDec(J001445.Text))
         End If
 
         J001545.Text = StrConv(J001545.Text, VbStrConv.Narrow)
@@ -2742,7 +2742,7 @@ Partial Public Class J07016F画
                 objErr = J001545
             End If
         Else
-            J001545.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001545.Text))
+            J001545.Text = String.Format("{0:###,###,###,##0}", CDec(J001545.Text))
         End If
 
         ' Suffix 46 group, same order and steps.
@@ -2754,7 +2754,7 @@ Partial Public Class J07016F画
                 objErr = J001146
             End If
         Else
-            J001146.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001146.Text))
+            J001146.Text = String.Format("{0:###,###,###,##0}", CDec(J001146.Text))
         End If
 
         J001246.Text = StrConv(J001246.Text, VbStrConv.Narrow)
@@ -2765,7 +2765,7 @@ Partial Public Class J07016F画
                 objErr = J001246
             End If
         Else
-            J001246.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001246.Text))
+            J001246.Text = String.Format("{0:###,###,###,##0}", CDec(J001246.Text))
         End If
 
         J001446.Text = StrConv(J001446.Text, VbStrConv.Narrow)
@@ -2776,7 +2776,7 @@ Partial Public Class J07016F画
                 objErr = J001446
             End If
         Else
-            J001446.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001446.Text))
+            J001446.Text = String.Format("{0:###,###,###,##0}", CDec(J001446.Text))
         End If
 
         J001546.Text = StrConv(J001546.Text, VbStrConv.Narrow)
@@ -2787,7 +2787,7 @@ Partial Public Class J07016F画
                 objErr = J001546
             End If
         Else
-            J001546.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001546.Text))
+            J001546.Text = String.Format("{0:###,###,###,##0}", CDec(J001546.Text))
         End If
 
         ' Suffix 47 group. Fractions are rounded to whole numbers in the shown text when a box
@@ -2800,7 +2800,7 @@ Partial Public Class J07016F画
                 objErr = J001147
             End If
         Else
-            J001147.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001147.Text))
+            J001147.Text = String.Format("{0:###,###,###,##0}", CDec(J001147.Text))
         End If
 
         J001247.Text = StrConv(J001247.Text, VbStrConv.Narrow)
@@ -2811,7 +2811,7 @@ Partial Public Class J07016F画
                 objErr = J001247
             End If
         Else
-            J001247.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001247.Text))
+            J001247.Text = String.Format("{0:###,###,###,##0}", CDec(J001247.Text))
         End If
 
         J001447.Text = StrConv(J001447.Text, VbStrConv.Narrow)
@@ -2822,7 +2822,7 @@ Partial Public Class J07016F画
                 objErr = J001447
             End If
         Else
-            J001447.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001447.Text))
+            J001447.Text = String.Format("{0:###,###,###,##0}", CDec(J001447.Text))
         End If
 
         J001547.Text = StrConv(J001547.Text, VbStrConv.Narrow)
@@ -2833,7 +2833,7 @@ Partial Public Class J07016F画
                 objErr = J001547
             End If
         Else
-            J001547.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001547.Text))
+            J001547.Text = String.Format("{0:###,###,###,##0}", CDec(J001547.Text))
         End If
 
         ' Suffix 48 group, four boxes.
@@ -2845,7 +2845,7 @@ Partial Public Class J07016F画
                 objErr = J001148
             End If
         Else
-            J001148.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001148.Text))
+            J001148.Text = String.Format("{0:###,###,###,##0}", CDec(J001148.Text))
         End If
 
         J001248.Text = StrConv(J001248.Text, VbStrConv.Narrow)
@@ -2856,7 +2856,7 @@ Partial Public Class J07016F画
                 objErr = J001248
             End If
         Else
-            J001248.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001248.Text))
+            J001248.Text = String.Format("{0:###,###,###,##0}", CDec(J001248.Text))
         End If
 
         J001448.Text = StrConv(J001448.Text, VbStrConv.Narrow)
@@ -2867,7 +2867,7 @@ Partial Public Class J07016F画
                 objErr = J001448
             End If
         Else
-            J001448.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001448.Text))
+            J001448.Text = String.Format("{0:###,###,###,##0}", CDec(J001448.Text))
         End If
 
         J001548.Text = StrConv(J001548.Text, VbStrConv.Narrow)
@@ -2878,7 +2878,7 @@ Partial Public Class J07016F画
                 objErr = J001548
             End If
         Else
-            J001548.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001548.Text))
+            J001548.Text = String.Format("{0:###,###,###,##0}", CDec(J001548.Text))
         End If
 
         ' Suffix 49 group. A failure here becomes the focus target only if nothing earlier failed.
@@ -2890,7 +2890,7 @@ Partial Public Class J07016F画
                 objErr = J001149
             End If
         Else
-            J001149.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001149.Text))
+            J001149.Text = String.Format("{0:###,###,###,##0}", CDec(J001149.Text))
         End If
 
         J001249.Text = StrConv(J001249.Text, VbStrConv.Narrow)
@@ -2901,7 +2901,7 @@ Partial Public Class J07016F画
                 objErr = J001249
             End If
         Else
-            J001249.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001249.Text))
+            J001249.Text = String.Format("{0:###,###,###,##0}", CDec(J001249.Text))
         End If
 
         J001449.Text = StrConv(J001449.Text, VbStrConv.Narrow)
@@ -2912,7 +2912,7 @@ Partial Public Class J07016F画
                 objErr = J001449
             End If
         Else
-            J001449.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001449.Text))
+            J001449.Text = String.Format("{0:###,###,###,##0}", CDec(J001449.Text))
         End If
 
         J001549.Text = StrConv(J001549.Text, VbStrConv.Narrow)
@@ -2923,7 +2923,7 @@ Partial Public Class J07016F画
                 objErr = J001549
             End If
         Else
-            J001549.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001549.Text))
+            J001549.Text = String.Format("{0:###,###,###,##0}", CDec(J001549.Text))
         End If
 
         ' Suffix 50 group, same four-box pattern.
@@ -2935,7 +2935,7 @@ Partial Public Class J07016F画
                 objErr = J001150
             End If
         Else
-            J001150.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001150.Text))
+            J001150.Text = String.Format("{0:###,###,###,##0}", CDec(J001150.Text))
         End If
 
         J001250.Text = StrConv(J001250.Text, VbStrConv.Narrow)
@@ -2946,7 +2946,7 @@ Partial Public Class J07016F画
                 objErr = J001250
             End If
         Else
-            J001250.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001250.Text))
+            J001250.Text = String.Format("{0:###,###,###,##0}", CDec(J001250.Text))
         End If
 
         J001450.Text = StrConv(J001450.Text, VbStrConv.Narrow)
@@ -2957,7 +2957,7 @@ Partial Public Class J07016F画
                 objErr = J001450
             End If
         Else
-            J001450.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001450.Text))
+            J001450.Text = String.Format("{0:###,###,###,##0}", CDec(J001450.Text))
         End If
 
         J001550.Text = StrConv(J001550.Text, VbStrConv.Narrow)
@@ -2968,7 +2968,7 @@ Partial Public Class J07016F画
                 objErr = J001550
             End If
         Else
-            J001550.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001550.Text))
+            J001550.Text = String.Format("{0:###,###,###,##0}", CDec(J001550.Text))
         End If
 
         ' Suffix 51 group, checked J001151, J001251, J001451, J001551.
@@ -2980,7 +2980,7 @@ Partial Public Class J07016F画
                 objErr = J001151
             End If
         Else
-            J001151.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001151.Text))
+            J001151.Text = String.Format("{0:###,###,###,##0}", CDec(J001151.Text))
         End If
 
         J001251.Text = StrConv(J001251.Text, VbStrConv.Narrow)
@@ -2991,7 +2991,7 @@ Partial Public Class J07016F画
                 objErr = J001251
             End If
         Else
-            J001251.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001251.Text))
+            J001251.Text = String.Format("{0:###,###,###,##0}", CDec(J001251.Text))
         End If
 
         J001451.Text = StrConv(J001451.Text, VbStrConv.Narrow)
@@ -3002,7 +3002,7 @@ Partial Public Class J07016F画
                 objErr = J001451
             End If
         Else
-            J001451.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001451.Text))
+            J001451.Text = String.Format("{0:###,###,###,##0}", CDec(J001451.Text))
         End If
 
         J001551.Text = StrConv(J001551.Text, VbStrConv.Narrow)
@@ -3013,7 +3013,7 @@ Partial Public Class J07016F画
                 objErr = J001551
             End If
         Else
-            J001551.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001551.Text))
+            J001551.Text = String.Format("{0:###,###,###,##0}", CDec(J001551.Text))
         End If
 
         ' Suffix 52 group, four boxes.
@@ -3025,7 +3025,7 @@ Partial Public Class J07016F画
                 objErr = J001152
             End If
         Else
-            J001152.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001152.Text))
+            J001152.Text = String.Format("{0:###,###,###,##0}", CDec(J001152.Text))
         End If
 
         J001252.Text = StrConv(J001252.Text, VbStrConv.Narrow)
@@ -3036,7 +3036,7 @@ Partial Public Class J07016F画
                 objErr = J001252
             End If
         Else
-            J001252.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001252.Text))
+            J001252.Text = String.Format("{0:###,###,###,##0}", CDec(J001252.Text))
         End If
 
         J001452.Text = StrConv(J001452.Text, VbStrConv.Narrow)
@@ -3047,7 +3047,7 @@ Partial Public Class J07016F画
                 objErr = J001452
             End If
         Else
-            J001452.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001452.Text))
+            J001452.Text = String.Format("{0:###,###,###,##0}", CDec(J001452.Text))
         End If
 
         J001552.Text = StrConv(J001552.Text, VbStrConv.Narrow)
@@ -3058,7 +3058,7 @@ Partial Public Class J07016F画
                 objErr = J001552
             End If
         Else
-            J001552.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001552.Text))
+            J001552.Text = String.Format("{0:###,###,###,##0}", CDec(J001552.Text))
         End If
 
         ' Suffix 53 group. Each bad box is reset to "0" regardless of the focus target.
@@ -3070,7 +3070,7 @@ Partial Public Class J07016F画
                 objErr = J001153
             End If
         Else
-            J001153.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001153.Text))
+            J001153.Text = String.Format("{0:###,###,###,##0}", CDec(J001153.Text))
         End If
 
         J001253.Text = StrConv(J001253.Text, VbStrConv.Narrow)
@@ -3081,7 +3081,7 @@ Partial Public Class J07016F画
                 objErr = J001253
             End If
         Else
-            J001253.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001253.Text))
+            J001253.Text = String.Format("{0:###,###,###,##0}", CDec(J001253.Text))
         End If
 
         J001453.Text = StrConv(J001453.Text, VbStrConv.Narrow)
@@ -3092,7 +3092,7 @@ Partial Public Class J07016F画
                 objErr = J001453
             End If
         Else
-            J001453.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001453.Text))
+            J001453.Text = String.Format("{0:###,###,###,##0}", CDec(J001453.Text))
         End If
 
         J001553.Text = StrConv(J001553.Text, VbStrConv.Narrow)
@@ -3103,7 +3103,7 @@ Partial Public Class J07016F画
                 objErr = J001553
             End If
         Else
-            J001553.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001553.Text))
+            J001553.Text = String.Format("{0:###,###,###,##0}", CDec(J001553.Text))
         End If
 
         ' Suffix 54 group, same sequence.
@@ -3115,7 +3115,7 @@ Partial Public Class J07016F画
                 objErr = J001154
             End If
         Else
-            J001154.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001154.Text))
+            J001154.Text = String.Format("{0:###,###,###,##0}", CDec(J001154.Text))
         End If
 
         J001254.Text = StrConv(J001254.Text, VbStrConv.Narrow)
@@ -3126,7 +3126,7 @@ Partial Public Class J07016F画
                 objErr = J001254
             End If
         Else
-            J001254.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001254.Text))
+            J001254.Text = String.Format("{0:###,###,###,##0}", CDec(J001254.Text))
         End If
 
         J001454.Text = StrConv(J001454.Text, VbStrConv.Narrow)
@@ -3137,7 +3137,7 @@ Partial Public Class J07016F画
                 objErr = J001454
             End If
         Else
-            J001454.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001454.Text))
+            J001454.Text = String.Format("{0:###,###,###,##0}", CDec(J001454.Text))
         End If
 
         J001554.Text = StrConv(J001554.Text, VbStrConv.Narrow)
@@ -3148,7 +3148,7 @@ Partial Public Class J07016F画
                 objErr = J001554
             End If
         Else
-            J001554.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001554.Text))
+            J001554.Text = String.Format("{0:###,###,###,##0}", CDec(J001554.Text))
         End If
 
         ' Suffix 55 group, four boxes.
@@ -3160,7 +3160,7 @@ Partial Public Class J07016F画
                 objErr = J001155
             End If
         Else
-            J001155.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001155.Text))
+            J001155.Text = String.Format("{0:###,###,###,##0}", CDec(J001155.Text))
         End If
 
         J001255.Text = StrConv(J001255.Text, VbStrConv.Narrow)
@@ -3171,7 +3171,7 @@ Partial Public Class J07016F画
                 objErr = J001255
             End If
         Else
-            J001255.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001255.Text))
+            J001255.Text = String.Format("{0:###,###,###,##0}", CDec(J001255.Text))
         End If
 
         J001455.Text = StrConv(J001455.Text, VbStrConv.Narrow)
@@ -3182,7 +3182,7 @@ Partial Public Class J07016F画
                 objErr = J001455
             End If
         Else
-            J001455.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001455.Text))
+            J001455.Text = String.Format("{0:###,###,###,##0}", CDec(J001455.Text))
         End If
 
         J001555.Text = StrConv(J001555.Text, VbStrConv.Narrow)
@@ -3193,7 +3193,7 @@ Partial Public Class J07016F画
                 objErr = J001555
             End If
         Else
-            J001555.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001555.Text))
+            J001555.Text = String.Format("{0:###,###,###,##0}", CDec(J001555.Text))
         End If
 
         ' Suffix 56 group. Its boxes are behind almost every other box in focus priority.
@@ -3205,7 +3205,7 @@ Partial Public Class J07016F画
                 objErr = J001156
             End If
         Else
-            J001156.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001156.Text))
+            J001156.Text = String.Format("{0:###,###,###,##0}", CDec(J001156.Text))
         End If
 
         J001256.Text = StrConv(J001256.Text, VbStrConv.Narrow)
@@ -3216,7 +3216,7 @@ Partial Public Class J07016F画
                 objErr = J001256
             End If
         Else
-            J001256.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001256.Text))
+            J001256.Text = String.Format("{0:###,###,###,##0}", CDec(J001256.Text))
         End If
 
         J001456.Text = StrConv(J001456.Text, VbStrConv.Narrow)
@@ -3227,7 +3227,7 @@ Partial Public Class J07016F画
                 objErr = J001456
             End If
         Else
-            J001456.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001456.Text))
+            J001456.Text = String.Format("{0:###,###,###,##0}", CDec(J001456.Text))
         End If
 
         J001556.Text = StrConv(J001556.Text, VbStrConv.Narrow)
@@ -3238,7 +3238,7 @@ Partial Public Class J07016F画
                 objErr = J001556
             End If
         Else
-            J001556.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001556.Text))
+            J001556.Text = String.Format("{0:###,###,###,##0}", CDec(J001556.Text))
         End If
 
         ' Suffix 57 group, same four-box order.
@@ -3250,7 +3250,7 @@ Partial Public Class J07016F画
                 objErr = J001157
             End If
         Else
-            J001157.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001157.Text))
+            J001157.Text = String.Format("{0:###,###,###,##0}", CDec(J001157.Text))
         End If
 
         J001257.Text = StrConv(J001257.Text, VbStrConv.Narrow)
@@ -3261,7 +3261,7 @@ Partial Public Class J07016F画
                 objErr = J001257
             End If
         Else
-            J001257.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001257.Text))
+            J001257.Text = String.Format("{0:###,###,###,##0}", CDec(J001257.Text))
         End If
 
         J001457.Text = StrConv(J001457.Text, VbStrConv.Narrow)
@@ -3272,7 +3272,7 @@ Partial Public Class J07016F画
                 objErr = J001457
             End If
         Else
-            J001457.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001457.Text))
+            J001457.Text = String.Format("{0:###,###,###,##0}", CDec(J001457.Text))
         End If
 
         J001557.Text = StrConv(J001557.Text, VbStrConv.Narrow)
@@ -3283,7 +3283,7 @@ Partial Public Class J07016F画
                 objErr = J001557
             End If
         Else
-            J001557.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001557.Text))
+            J001557.Text = String.Format("{0:###,###,###,##0}", CDec(J001557.Text))
         End If
 
         ' Suffix 58 group, four boxes.
@@ -3295,7 +3295,7 @@ Partial Public Class J07016F画
                 objErr = J001158
             End If
         Else
-            J001158.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001158.Text))
+            J001158.Text = String.Format("{0:###,###,###,##0}", CDec(J001158.Text))
         End If
 
         J001258.Text = StrConv(J001258.Text, VbStrConv.Narrow)
@@ -3306,7 +3306,7 @@ Partial Public Class J07016F画
                 objErr = J001258
             End If
         Else
-            J001258.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001258.Text))
+            J001258.Text = String.Format("{0:###,###,###,##0}", CDec(J001258.Text))
         End If
 
         J001458.Text = StrConv(J001458.Text, VbStrConv.Narrow)
@@ -3317,7 +3317,7 @@ Partial Public Class J07016F画
                 objErr = J001458
             End If
         Else
-            J001458.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001458.Text))
+            J001458.Text = String.Format("{0:###,###,###,##0}", CDec(J001458.Text))
         End If
 
         J001558.Text = StrConv(J001558.Text, VbStrConv.Narrow)
@@ -3328,7 +3328,7 @@ Partial Public Class J07016F画
                 objErr = J001558
             End If
         Else
-            J001558.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001558.Text))
+            J001558.Text = String.Format("{0:###,###,###,##0}", CDec(J001558.Text))
         End If
 
         ' Suffix 59 group, same steps.
@@ -3340,7 +3340,7 @@ Partial Public Class J07016F画
                 objErr = J001159
             End If
         Else
-            J001159.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001159.Text))
+            J001159.Text = String.Format("{0:###,###,###,##0}", CDec(J001159.Text))
         End If
 
         J001259.Text = StrConv(J001259.Text, VbStrConv.Narrow)
@@ -3351,7 +3351,7 @@ Partial Public Class J07016F画
                 objErr = J001259
             End If
         Else
-            J001259.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001259.Text))
+            J001259.Text = String.Format("{0:###,###,###,##0}", CDec(J001259.Text))
         End If
 
         J001459.Text = StrConv(J001459.Text, VbStrConv.Narrow)
@@ -3362,7 +3362,7 @@ Partial Public Class J07016F画
                 objErr = J001459
             End If
         Else
-            J001459.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001459.Text))
+            J001459.Text = String.Format("{0:###,###,###,##0}", CDec(J001459.Text))
         End If
 
         J001559.Text = StrConv(J001559.Text, VbStrConv.Narrow)
@@ -3373,7 +3373,7 @@ Partial Public Class J07016F画
                 objErr = J001559
             End If
         Else
-            J001559.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001559.Text))
+            J001559.Text = String.Format("{0:###,###,###,##0}", CDec(J001559.Text))
         End If
 
         ' Suffix 60 group, the last one checked. J001560 is the lowest-priority focus target on
@@ -3386,7 +3386,7 @@ Partial Public Class J07016F画
                 objErr = J001160
             End If
         Else
-            J001160.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001160.Text))
+            J001160.Text = String.Format("{0:###,###,###,##0}", CDec(J001160.Text))
         End If
 
         J001260.Text = StrConv(J001260.Text, VbStrConv.Narrow)
@@ -3397,7 +3397,7 @@ Partial Public Class J07016F画
                 objErr = J001260
             End If
         Else
-            J001260.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001260.Text))
+            J001260.Text = String.Format("{0:###,###,###,##0}", CDec(J001260.Text))
         End If
 
         J001460.Text = StrConv(J001460.Text, VbStrConv.Narrow)
@@ -3408,7 +3408,7 @@ Partial Public Class J07016F画
                 objErr = J001460
             End If
         Else
-            J001460.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001460.Text))
+            J001460.Text = String.Format("{0:###,###,###,##0}", CDec(J001460.Text))
         End If
 
         J001560.Text = StrConv(J001560.Text, VbStrConv.Narrow)
@@ -3419,7 +3419,7 @@ Partial Public Class J07016F画
                 objErr = J001560
             End If
         Else
-            J001560.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001560.Text))
+            J001560.Text = String.Format("{0:###,###,###,##0}", CDec(J001560.Text))
         End If
 
         ' By this point every box has been rewritten. Only one message is raised and one box

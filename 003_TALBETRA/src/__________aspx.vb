@@ -20,7 +20,7 @@ Partial Public Class J060114画
         Else
             ' The pattern has no decimal places, so the value is rounded to a whole number with
             ' group separators. For example, 1234567.6 becomes "1,234,568".
-            J1191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J1191.Text))
+            J1191.Text = String.Format("{0:###,###,###,##0}", CDec(J1191.Text))
         End If
         J2191.Text = StrConv(J2191.Text, VbStrConv.Narrow)
         If Not IsNumeric(J2191.Text) Then
@@ -30,7 +30,7 @@ Partial Public Class J060114画
                 ErrCtrl = J2191
             End If
         Else
-            J2191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J2191.Text))
+            J2191.Text = String.Format("{0:###,###,###,##0}", CDec(J2191.Text))
         End If
         J3191.Text = StrConv(J3191.Text, VbStrConv.Narrow)
         If Not IsNumeric(J3191.Text) Then
@@ -40,7 +40,7 @@ Partial Public Class J060114画
                 ErrCtrl = J3191
             End If
         Else
-            J3191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J3191.Text))
+            J3191.Text = String.Format("{0:###,###,###,##0}", CDec(J3191.Text))
         End If
         J4191.Text = StrConv(J4191.Text, VbStrConv.Narrow)
         If Not IsNumeric(J4191.Text) Then
@@ -50,7 +50,7 @@ Partial Public Class J060114画
                 ErrCtrl = J4191
             End If
         Else
-            J4191.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J4191.Text))
+            J4191.Text = String.Format("{0:###,###,###,##0}", CDec(J4191.Text))
         End If
         'エラーがあったか調べる
         If ChkSw Then
