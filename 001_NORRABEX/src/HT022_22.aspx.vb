@@ -268,14 +268,9 @@ Partial Public Class HT022印22
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim strScript As String
         strScript = "<script language=javascript>"
-        strScript += "alert('" & JsText(pMsg1) & "\n" & JsText(pMsg2) & "');"
+        strScript += "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         strScript += "<" & "/script>"
         Response.Write(strScript)
     End Sub
-
-    Private Function JsText(ByVal pText As String) As String
-        If pText Is Nothing Then Return ""
-        Return pText.Replace("\", "\\").Replace("'", "\'").Replace(vbCr, "\r").Replace(vbLf, "\n").Replace("<", "\x3C")
-    End Function
 
 End Class

@@ -471,10 +471,6 @@ Public Class JT02画6
 
         Return True
     End Function
-    Private Function IsDecimalText(ByVal s As String) As Boolean
-        Dim d As Decimal
-        Return Decimal.TryParse(s, d)
-    End Function
     Private Function Gamen_Check() As Boolean
 
         ' The function returns True through this assignment unless the error branch below returns
@@ -488,13 +484,13 @@ Public Class JT02画6
         lErr = False
         firstTextBox = Nothing
 
-        ' Narrow turns full-width input into half-width, so "１２３" becomes "123". IsDecimalText and
+        ' Narrow turns full-width input into half-width, so "１２３" becomes "123". IsNumeric and
         ' Decimal.Parse both accept thousands separators, so reformatted text like "1,234" passes
         ' again on the next save.
         J004.Text = StrConv(J004.Text, VbStrConv.Narrow)
         ' Empty or non-numeric input is replaced by 0, and only the first failing box is kept for
         ' focus. Every box is still normalised so the whole screen shows consistent values.
-        If Not IsDecimalText(J004.Text) Then
+        If Not IsNumeric(J004.Text) Then
             J004.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -503,337 +499,337 @@ Public Class JT02画6
         Else
             ' The format rounds to a whole number with group separators. For example, 1234567.6 is
             ' shown as "1,234,568", and that rounded text is what Sql_Update_Set_01 saves.
-            J004.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J004.Text))
+            J004.Text = String.Format("{0:###,###,###,##0}", CDec(J004.Text))
         End If
         J014.Text = StrConv(J014.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J014.Text) Then
+        If Not IsNumeric(J014.Text) Then
             J014.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J014
             End If
         Else
-            J014.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J014.Text))
+            J014.Text = String.Format("{0:###,###,###,##0}", CDec(J014.Text))
         End If
         J101.Text = StrConv(J101.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J101.Text) Then
+        If Not IsNumeric(J101.Text) Then
             J101.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J101
             End If
         Else
-            J101.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J101.Text))
+            J101.Text = String.Format("{0:###,###,###,##0}", CDec(J101.Text))
         End If
         J105.Text = StrConv(J105.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J105.Text) Then
+        If Not IsNumeric(J105.Text) Then
             J105.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J105
             End If
         Else
-            J105.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J105.Text))
+            J105.Text = String.Format("{0:###,###,###,##0}", CDec(J105.Text))
         End If
         J102.Text = StrConv(J102.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J102.Text) Then
+        If Not IsNumeric(J102.Text) Then
             J102.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J102
             End If
         Else
-            J102.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J102.Text))
+            J102.Text = String.Format("{0:###,###,###,##0}", CDec(J102.Text))
         End If
         J103.Text = StrConv(J103.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J103.Text) Then
+        If Not IsNumeric(J103.Text) Then
             J103.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J103
             End If
         Else
-            J103.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J103.Text))
+            J103.Text = String.Format("{0:###,###,###,##0}", CDec(J103.Text))
         End If
         J294.Text = StrConv(J294.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J294.Text) Then
+        If Not IsNumeric(J294.Text) Then
             J294.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J294
             End If
         Else
-            J294.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J294.Text))
+            J294.Text = String.Format("{0:###,###,###,##0}", CDec(J294.Text))
         End If
         J005.Text = StrConv(J005.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J005.Text) Then
+        If Not IsNumeric(J005.Text) Then
             J005.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J005
             End If
         Else
-            J005.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J005.Text))
+            J005.Text = String.Format("{0:###,###,###,##0}", CDec(J005.Text))
         End If
         J015.Text = StrConv(J015.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J015.Text) Then
+        If Not IsNumeric(J015.Text) Then
             J015.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J015
             End If
         Else
-            J015.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J015.Text))
+            J015.Text = String.Format("{0:###,###,###,##0}", CDec(J015.Text))
         End If
         J121.Text = StrConv(J121.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J121.Text) Then
+        If Not IsNumeric(J121.Text) Then
             J121.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J121
             End If
         Else
-            J121.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J121.Text))
+            J121.Text = String.Format("{0:###,###,###,##0}", CDec(J121.Text))
         End If
         J122.Text = StrConv(J122.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J122.Text) Then
+        If Not IsNumeric(J122.Text) Then
             J122.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J122
             End If
         Else
-            J122.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J122.Text))
+            J122.Text = String.Format("{0:###,###,###,##0}", CDec(J122.Text))
         End If
         J123.Text = StrConv(J123.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J123.Text) Then
+        If Not IsNumeric(J123.Text) Then
             J123.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J123
             End If
         Else
-            J123.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J123.Text))
+            J123.Text = String.Format("{0:###,###,###,##0}", CDec(J123.Text))
         End If
         J124.Text = StrConv(J124.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J124.Text) Then
+        If Not IsNumeric(J124.Text) Then
             J124.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J124
             End If
         Else
-            J124.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J124.Text))
+            J124.Text = String.Format("{0:###,###,###,##0}", CDec(J124.Text))
         End If
         J295.Text = StrConv(J295.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J295.Text) Then
+        If Not IsNumeric(J295.Text) Then
             J295.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J295
             End If
         Else
-            J295.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J295.Text))
+            J295.Text = String.Format("{0:###,###,###,##0}", CDec(J295.Text))
         End If
         J061.Text = StrConv(J061.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J061.Text) Then
+        If Not IsNumeric(J061.Text) Then
             J061.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J061
             End If
         Else
-            J061.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J061.Text))
+            J061.Text = String.Format("{0:###,###,###,##0}", CDec(J061.Text))
         End If
         J062.Text = StrConv(J062.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J062.Text) Then
+        If Not IsNumeric(J062.Text) Then
             J062.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J062
             End If
         Else
-            J062.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J062.Text))
+            J062.Text = String.Format("{0:###,###,###,##0}", CDec(J062.Text))
         End If
         J063.Text = StrConv(J063.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J063.Text) Then
+        If Not IsNumeric(J063.Text) Then
             J063.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J063
             End If
         Else
-            J063.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J063.Text))
+            J063.Text = String.Format("{0:###,###,###,##0}", CDec(J063.Text))
         End If
         J064.Text = StrConv(J064.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J064.Text) Then
+        If Not IsNumeric(J064.Text) Then
             J064.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J064
             End If
         Else
-            J064.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J064.Text))
+            J064.Text = String.Format("{0:###,###,###,##0}", CDec(J064.Text))
         End If
         J071.Text = StrConv(J071.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J071.Text) Then
+        If Not IsNumeric(J071.Text) Then
             J071.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J071
             End If
         Else
-            J071.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J071.Text))
+            J071.Text = String.Format("{0:###,###,###,##0}", CDec(J071.Text))
         End If
         J072.Text = StrConv(J072.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J072.Text) Then
+        If Not IsNumeric(J072.Text) Then
             J072.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J072
             End If
         Else
-            J072.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J072.Text))
+            J072.Text = String.Format("{0:###,###,###,##0}", CDec(J072.Text))
         End If
         J073.Text = StrConv(J073.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J073.Text) Then
+        If Not IsNumeric(J073.Text) Then
             J073.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J073
             End If
         Else
-            J073.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J073.Text))
+            J073.Text = String.Format("{0:###,###,###,##0}", CDec(J073.Text))
         End If
         J074.Text = StrConv(J074.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J074.Text) Then
+        If Not IsNumeric(J074.Text) Then
             J074.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J074
             End If
         Else
-            J074.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J074.Text))
+            J074.Text = String.Format("{0:###,###,###,##0}", CDec(J074.Text))
         End If
         J081.Text = StrConv(J081.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J081.Text) Then
+        If Not IsNumeric(J081.Text) Then
             J081.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J081
             End If
         Else
-            J081.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J081.Text))
+            J081.Text = String.Format("{0:###,###,###,##0}", CDec(J081.Text))
         End If
         J082.Text = StrConv(J082.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J082.Text) Then
+        If Not IsNumeric(J082.Text) Then
             J082.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J082
             End If
         Else
-            J082.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J082.Text))
+            J082.Text = String.Format("{0:###,###,###,##0}", CDec(J082.Text))
         End If
         J083.Text = StrConv(J083.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J083.Text) Then
+        If Not IsNumeric(J083.Text) Then
             J083.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J083
             End If
         Else
-            J083.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J083.Text))
+            J083.Text = String.Format("{0:###,###,###,##0}", CDec(J083.Text))
         End If
         J084.Text = StrConv(J084.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J084.Text) Then
+        If Not IsNumeric(J084.Text) Then
             J084.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J084
             End If
         Else
-            J084.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J084.Text))
+            J084.Text = String.Format("{0:###,###,###,##0}", CDec(J084.Text))
         End If
         J141.Text = StrConv(J141.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J141.Text) Then
+        If Not IsNumeric(J141.Text) Then
             J141.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J141
             End If
         Else
-            J141.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J141.Text))
+            J141.Text = String.Format("{0:###,###,###,##0}", CDec(J141.Text))
         End If
         J142.Text = StrConv(J142.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J142.Text) Then
+        If Not IsNumeric(J142.Text) Then
             J142.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J142
             End If
         Else
-            J142.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J142.Text))
+            J142.Text = String.Format("{0:###,###,###,##0}", CDec(J142.Text))
         End If
         J143.Text = StrConv(J143.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J143.Text) Then
+        If Not IsNumeric(J143.Text) Then
             J143.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J143
             End If
         Else
-            J143.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J143.Text))
+            J143.Text = String.Format("{0:###,###,###,##0}", CDec(J143.Text))
         End If
         J144.Text = StrConv(J144.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J144.Text) Then
+        If Not IsNumeric(J144.Text) Then
             J144.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J144
             End If
         Else
-            J144.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J144.Text))
+            J144.Text = String.Format("{0:###,###,###,##0}", CDec(J144.Text))
         End If
         J091.Text = StrConv(J091.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J091.Text) Then
+        If Not IsNumeric(J091.Text) Then
             J091.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J091
             End If
         Else
-            J091.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J091.Text))
+            J091.Text = String.Format("{0:###,###,###,##0}", CDec(J091.Text))
         End If
         J092.Text = StrConv(J092.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J092.Text) Then
+        If Not IsNumeric(J092.Text) Then
             J092.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J092
             End If
         Else
-            J092.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J092.Text))
+            J092.Text = String.Format("{0:###,###,###,##0}", CDec(J092.Text))
         End If
         J093.Text = StrConv(J093.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J093.Text) Then
+        If Not IsNumeric(J093.Text) Then
             J093.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J093
             End If
         Else
-            J093.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J093.Text))
+            J093.Text = String.Format("{0:###,###,###,##0}", CDec(J093.Text))
         End If
         J094.Text = StrConv(J094.Text, VbStrConv.Narrow)
-        If Not IsDecimalText(J094.Text) Then
+        If Not IsNumeric(J094.Text) Then
             J094.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
                 firstTextBox = J094
             End If
         Else
-            J094.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J094.Text))
+            J094.Text = String.Format("{0:###,###,###,##0}", CDec(J094.Text))
         End If
 
         ' Each subtotal is first minus second plus third plus fourth. For example, 1,000 − 200 +

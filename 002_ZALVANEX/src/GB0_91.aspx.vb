@@ -312,15 +312,10 @@ Public Class GB0印91
         wScript = "<script language=javascript>"
         ' "\n" is written for the JavaScript string, so the alert shows the two messages on
         ' separate lines.
-        wScript = wScript + "alert('" & JsEsc(pMsg1) & "\n" & JsEsc(pMsg2) & "');"
+        wScript = wScript + "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         wScript = wScript + "</script>"
         Response.Write(wScript)
 
     End Sub
-
-    Private Function JsEsc(ByVal s As String) As String
-        If s Is Nothing Then Return ""
-        Return s.Replace("\", "\\").Replace("'", "\'").Replace(vbCr, "\r").Replace(vbLf, "\n").Replace("<", "\x3C")
-    End Function
 
 End Class

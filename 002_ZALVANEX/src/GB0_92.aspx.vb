@@ -292,14 +292,8 @@ Public Partial Class GB0印92
         Dim wMsg As String = "<script language=javascript>"
         ' "\n" here is passed through as text and becomes a line break inside the JavaScript
         ' string.
-        wMsg = wMsg + "alert('" & JsEsc(pMsg1) & "\n" & JsEsc(pMsg2) & "');"
+        wMsg = wMsg + "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         wMsg = wMsg + "</script>"
         Response.Write(wMsg)
     End Sub
-
-    Private Function JsEsc(ByVal s As String) As String
-        If s Is Nothing Then Return ""
-        Return s.Replace("\", "\\").Replace("'", "\'").Replace(vbCr, "\r").Replace(vbLf, "\n") _
-                .Replace("<", "\x3c").Replace(ChrW(&H2028), "\u2028").Replace(ChrW(&H2029), "\u2029")
-    End Function
 End Class

@@ -182,16 +182,11 @@ Public Class GNERR印2
 
         '入力された値をスクリプトに生成. 
         msg = "<script language=javascript>"
-        msg = msg & "alert('" & JsEsc(pMsg1) & "\n" & JsEsc(pMsg2) & "');"
+        msg = msg & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         msg = msg & "<" & "/script>"
 
         Response.Write(msg)
     End Sub
-
-    Private Function JsEsc(ByVal s As String) As String
-        If s Is Nothing Then Return ""
-        Return s.Replace("\", "\\").Replace("'", "\'").Replace(vbCr, "\r").Replace(vbLf, "\n").Replace("<", "\x3C")
-    End Function
 
 
 End Class

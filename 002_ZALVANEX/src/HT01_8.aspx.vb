@@ -202,13 +202,8 @@ Public Class HT01印8
 
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim mErr As String = "<script language=javascript>"
-        mErr = mErr & "alert('" & JsEsc(pMsg1) & "\n" & JsEsc(pMsg2) & "');"
+        mErr = mErr & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         mErr = mErr & "</script>"
         Response.Write(mErr)
     End Sub
-
-    Private Function JsEsc(ByVal s As String) As String
-        If s Is Nothing Then Return ""
-        Return s.Replace("\", "\\").Replace("'", "\'").Replace(vbCr, "\r").Replace(vbLf, "\n").Replace("<", "\x3C")
-    End Function
 End Class

@@ -219,15 +219,10 @@ Public Class HT01印9
 
     Private Sub JMsgBox(ByVal pMsg1 As String, ByVal pMsg2 As String)
         Dim script As String = "<script language=javascript>"
-        script = script & "alert('" & JsEsc(pMsg1) & "\n" & JsEsc(pMsg2) & "');"
+        script = script & "alert('" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) & "\n" & System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) & "');"
         script = script & "</script>"
         Response.Write(script)
     End Sub
-
-    Private Function JsEsc(ByVal s As String) As String
-        If s Is Nothing Then Return ""
-        Return s.Replace("\", "\\").Replace("'", "\'").Replace(vbCr, "\r").Replace(vbLf, "\n").Replace("<", "\x3C")
-    End Function
 #End Region
 
 

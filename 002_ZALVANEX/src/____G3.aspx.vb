@@ -260,15 +260,10 @@ Partial Public Class 進行状況G3
         ' Msgboxの表示
         Dim MsgScript As String
         MsgScript = "<script language=javascript>"
-        MsgScript = MsgScript + "alert('" + JsEsc(pMsg1) + "\n" + JsEsc(pMsg2) + "');"
+        MsgScript = MsgScript + "alert('" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg1) + "\n" + System.Web.HttpUtility.JavaScriptStringEncode(pMsg2) + "');"
         MsgScript = MsgScript + "</script>"
         Response.Write(MsgScript)
     End Sub
-
-    Private Function JsEsc(ByVal s As String) As String
-        If s Is Nothing Then Return ""
-        Return s.Replace("\", "\\").Replace("'", "\'").Replace(vbCr, "\r").Replace(vbLf, "\n").Replace("<", "\x3C")
-    End Function
 
     '*********************************
     'エラーログファイルへの書き込み     *
