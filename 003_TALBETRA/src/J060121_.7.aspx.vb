@@ -343,7 +343,6 @@ Partial Public Class J060121画
                 db_DBAccess.BeginTransaction()
 
                 Data_Update(db_DBAccess)
-                戻るボタン.OnClientClick = ""
 
                 Dim dbCheck As New ClsKousin(db_DBAccess) With {
                     .gﾈﾝﾄﾞ = gﾈﾝﾄﾞ,
@@ -356,6 +355,7 @@ Partial Public Class J060121画
                 Data_Set(db_DBAccess)
 
                 db_DBAccess.CommitTransaction()
+                戻るボタン.OnClientClick = ""
 
                 JMsgBox("データ登録", "入力したデータを登録しました。")
 
@@ -445,9 +445,12 @@ Partial Public Class J060121画
             ' other value keeps them.
             If journal = 0 Then
                 dbAccess.Connect("kokuho", "kokuho", "<db-password>", -1)
-                dbAccess.ExecuteSql5(SQLText, -1)
-                dbAccess.Disconnect()
-                dbAccess.Dispose()
+                Try
+                    dbAccess.ExecuteSql5(SQLText, -1)
+                Finally
+                    dbAccess.Disconnect()
+                    dbAccess.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６－１（２－１）（キャンセル）", "")
