@@ -418,12 +418,14 @@ Partial Public Class J060122画
         Dim dr As OdbcDataReader = Nothing
         Dim strSQL As String = ""
         Dim cn As OdbcDbIf = New OdbcDbIf
+        Dim bConnected As Boolean = False
         Data_Set = False
 
         strSQL = Sql_Select_Set()
 
         Try
             cn.Connect("kokuho", "kokuho", "kokuho", -1)
+            bConnected = True
 
             dr = cn.ExecuteSql2(strSQL, -1)
 
@@ -431,11 +433,12 @@ Partial Public Class J060122画
                 dr.Read()
                 Gamen_Set(dr)
             End If
-            cn.Disconnect()
-            dr.Dispose()
             Data_Set = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If Not dr Is Nothing Then dr.Dispose()
+            If bConnected Then cn.Disconnect()
         End Try
     End Function
     ''' <summary>
