@@ -366,7 +366,6 @@ Partial Public Class J060122画
             ' back all.
             Call Data_Update(db)
 
-            戻るボタン.OnClientClick = ""
             Dim out As New ClsKousin(db)
             out.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             out.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -377,6 +376,7 @@ Partial Public Class J060122画
 
             'コミット
             db.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
