@@ -456,17 +456,15 @@ Partial Public Class J060123画
                 Call Gamen_Set(dw)
             End If
 
-            'CLOSE
-            cn.Disconnect()
-
-            'READER破棄
-            dw.Dispose()
-
             Data_Set = True
 
         Catch ex As Exception
             Call JMsgBox("Data_Set", ex.Message)
         Finally
+            'READER破棄
+            If Not dw Is Nothing Then dw.Dispose()
+            'CLOSE
+            cn.Disconnect()
         End Try
 
     End Function
