@@ -257,12 +257,13 @@ Public Class J06012画
                 Rd.Read()
                 Gamen_Set(Rd)
             End If
-            db_bunseki.Disconnect()
-            Rd.Dispose()
             rtn = True
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            db_bunseki.Disconnect()
+            If Rd IsNot Nothing Then Rd.Dispose()
         End Try
 
         Return rtn
@@ -882,9 +883,12 @@ Public Class J06012画
 
             If cm.Refer2("実績有無表", "FLG78", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 db.Connect("kokuho", "kokuho", "kokuho", -1)
-                db.ExecuteSql5(csql, -1)
-                db.Disconnect()
-                db.Dispose()
+                Try
+                    db.ExecuteSql5(csql, -1)
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６－１（２）（キャンセル）", "")
