@@ -252,6 +252,10 @@ Public Class J06021Z画
             bln = True
 
         Catch ex As Exception
+            If Not RdJS06 Is Nothing Then
+                RdJS06.Dispose()
+            End If
+            cn.Disconnect()
             '呼び出し元ptn４
             Call JMsgBox("Data_Set", ex.Message)
         End Try
@@ -738,10 +742,6 @@ Public Class J06021Z画
             ' On zero rows or any error, Data_Update(cn) logs and rethrows. Control then jumps to
             ' the rollback below, and the key and Data_Set steps never run.
             Call Data_Update(cn)
-            ' An empty OnClientClick marks the data as registered. 戻るボタン_Click reads this to
-            ' choose between keeping and deleting the row. The property is kept in view state, so
-            ' the mark survives later postbacks.
-            Me.戻るボタン.OnClientClick = ""
 
             '更新キーのセット処理
             Dim ClsJk001 As New ClsKousin(cn)
@@ -755,6 +755,10 @@ Public Class J06021Z画
             Call Data_Set(cn)
 
             cn.CommitTransaction()
+            ' An empty OnClientClick marks the data as registered. 戻るボタン_Click reads this to
+            ' choose between keeping and deleting the row. The property is kept in view state, so
+            ' the mark survives later postbacks.
+            Me.戻るボタン.OnClientClick = ""
 
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
 
