@@ -251,15 +251,15 @@ Public Class J06022画
                 '画面セット
                 Gamen_Set(Rd)
             End If
-            '切断
-            db.Disconnect()
-            'インスタンス開放
-            Rd.Dispose()
-
             blnReturn = True
 
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            'インスタンス開放
+            If Rd IsNot Nothing Then Rd.Dispose()
+            '切断
+            db.Disconnect()
         End Try
 
         Return blnReturn
