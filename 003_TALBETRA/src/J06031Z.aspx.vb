@@ -483,7 +483,6 @@ Partial Public Class J06031Z画
                 ' The row must be written before the recalculation below so that it works from the
                 ' values just entered.
                 Call Data_Update(ADb)
-                戻るボタン.OnClientClick = ""
                 Dim cKS As New ClsKousin(ADb) With {
                     .gﾈﾝﾄﾞ = gﾈﾝﾄﾞ,
                     .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ,
@@ -500,6 +499,7 @@ Partial Public Class J06031Z画
                 ' The commit comes only after Data_Set, so a failure while reloading also undoes
                 ' the save.
                 ADb.CommitTransaction()
+                戻るボタン.OnClientClick = ""
 
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
@@ -584,10 +584,12 @@ Partial Public Class J06031Z画
                 ADb.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)
 
                 ' This DELETE runs outside any transaction, so it takes effect immediately.
-                ADb.ExecuteSql5(sql, -1)
-
-                ADb.Disconnect()
-                ADb.Dispose()
+                Try
+                    ADb.ExecuteSql5(sql, -1)
+                Finally
+                    ADb.Disconnect()
+                    ADb.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６－３（１）続紙（キャンセル）", "")
 
