@@ -248,6 +248,7 @@ Partial Public Class J06031Z画
 
         Dim strSQL As String = ""
         Dim db As New OdbcDbIf
+        Dim db_fl As Boolean = False
 
 
         Data_Set = False
@@ -258,6 +259,7 @@ Partial Public Class J06031Z画
         Try
             'データベース・オープン
             db.Connect("kokuho", "kokuho", "kokuho", -1)
+            db_fl = True
 
             'SELECTの実行
             dr = db.ExecuteSql2(strSQL, -1)
@@ -272,6 +274,8 @@ Partial Public Class J06031Z画
             dr.Dispose()
             Return True
         Catch ex As Exception
+            If Not dr Is Nothing Then dr.Dispose()
+            If db_fl = True Then db.Disconnect()
             JMsgBox("Data_Set", ex.Message)    'エラーの場合、メッセージを表示
             Exit Function
         End Try
