@@ -657,6 +657,11 @@ Partial Public Class J06031画
             ' The error is shown to the user instead of being thrown, and the function returns
             ' False.
             JMsgBox("Data_Set", ex.Message)
+            Try
+                If Not OdbcReader Is Nothing Then OdbcReader.Dispose()
+                cndb.Disconnect()
+            Catch
+            End Try
             Exit Function
         End Try
     End Function
