@@ -1334,6 +1334,15 @@ Partial Public Class J06031画
         Return True
 
     End Function
+
+    ''' <summary>
+    ''' Within this page, a field counts as numeric only when Decimal.Parse can read it, so the
+    ''' reformat step in Gamen_Check never receives text it cannot parse.
+    ''' </summary>
+    Private Function IsNumeric(ByVal value As String) As Boolean
+        Dim d As Decimal
+        Return Decimal.TryParse(value, d)
+    End Function
 #End Region
 
 End Class
