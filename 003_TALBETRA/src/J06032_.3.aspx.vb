@@ -336,9 +336,11 @@ Partial Public Class J06032画
         Dim sql As String = ""
         Dim cn As OdbcDbIf = New OdbcDbIf()
         Dim ret As Boolean = False
+        Dim connected As Boolean = False
         sql = Sql_Select_Set()
         Try
             cn.Connect("kokuho", "kokuho", "DB_PASSWORD_PLACEHOLDER", -1)
+            connected = True
             dr = cn.ExecuteSql2(sql, -1)
             ' Only the first row is read; any further rows are ignored.
             If dr.HasRows Then
@@ -346,11 +348,14 @@ Partial Public Class J06032画
                 Gamen_Set(dr)
             End If
             cn.Disconnect()
+            connected = False
             ' The reader is disposed after Disconnect, so nothing may read from it past this
             ' point.
             dr.Dispose()
             ret = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
+            If connected Then cn.Disconnect()
             JMsgBox("Data_Set", ex.Message)
         End Try
         Return ret
