@@ -41,7 +41,7 @@ Partial Public Class J06032画
         ' Full-width characters typed through a Japanese IME are turned half-width first, so "１２３"
         ' is checked as "123". An empty or blank box is not numeric, so it counts as an error, not
         ' as zero.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' The Integer 0 becomes the string "0" by implicit conversion. The rejected entry is
             ' replaced, not kept for the user to correct.
             J0011.Text = 0
@@ -60,7 +60,7 @@ Partial Public Class J06032画
 
         '  入力タイミング　2019/04/01　正誤表No.217　ADD START
         J0019.Text = StrConv(J0019.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0019.Text) Then
+        If Not Decimal.TryParse(J0019.Text, Nothing) Then
             J0019.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J0019 : End If
         Else
@@ -72,7 +72,7 @@ Partial Public Class J06032画
         '  入力タイミング　2019/04/01　正誤表No.217　ADD E N D
 
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J0015 : End If
         Else
@@ -80,7 +80,7 @@ Partial Public Class J06032画
         End If
 
         J0020.Text = StrConv(J0020.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0020.Text) Then
+        If Not Decimal.TryParse(J0020.Text, Nothing) Then
             J0020.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J0020 : End If
         Else
@@ -90,7 +90,7 @@ Partial Public Class J06032画
         End If
 
         J0024.Text = StrConv(J0024.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J0024.Text) Then
+        If Not Decimal.TryParse(J0024.Text, Nothing) Then
             J0024.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J0024 : End If
         Else
@@ -100,7 +100,7 @@ Partial Public Class J06032画
         ' ************************************************************************
         ' ************************************************************************
         J1212.Text = StrConv(J1212.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J1212.Text) Then
+        If Not Decimal.TryParse(J1212.Text, Nothing) Then
             J1212.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J1212 : End If
         Else
@@ -108,7 +108,7 @@ Partial Public Class J06032画
         End If
 
         J1217.Text = StrConv(J1217.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J1217.Text) Then
+        If Not Decimal.TryParse(J1217.Text, Nothing) Then
             J1217.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J1217 : End If
         Else
@@ -116,7 +116,7 @@ Partial Public Class J06032画
         End If
 
         J1218.Text = StrConv(J1218.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J1218.Text) Then
+        If Not Decimal.TryParse(J1218.Text, Nothing) Then
             J1218.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J1218 : End If
         Else
@@ -124,7 +124,7 @@ Partial Public Class J06032画
         End If
 
         J204201.Text = StrConv(J204201.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204201.Text) Then
+        If Not Decimal.TryParse(J204201.Text, Nothing) Then
             J204201.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204201 : End If
         Else
@@ -132,7 +132,7 @@ Partial Public Class J06032画
         End If
 
         J204701.Text = StrConv(J204701.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204701.Text) Then
+        If Not Decimal.TryParse(J204701.Text, Nothing) Then
             J204701.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204701 : End If
         Else
@@ -140,7 +140,7 @@ Partial Public Class J06032画
         End If
 
         J204801.Text = StrConv(J204801.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204801.Text) Then
+        If Not Decimal.TryParse(J204801.Text, Nothing) Then
             J204801.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204801 : End If
         Else
@@ -148,7 +148,7 @@ Partial Public Class J06032画
         End If
 
         J204202.Text = StrConv(J204202.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204202.Text) Then
+        If Not Decimal.TryParse(J204202.Text, Nothing) Then
             J204202.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204202 : End If
         Else
@@ -156,7 +156,7 @@ Partial Public Class J06032画
         End If
 
         J204702.Text = StrConv(J204702.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204702.Text) Then
+        If Not Decimal.TryParse(J204702.Text, Nothing) Then
             J204702.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204702 : End If
         Else
@@ -164,7 +164,7 @@ Partial Public Class J06032画
         End If
 
         J204802.Text = StrConv(J204802.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204802.Text) Then
+        If Not Decimal.TryParse(J204802.Text, Nothing) Then
             J204802.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204802 : End If
         Else
@@ -172,7 +172,7 @@ Partial Public Class J06032画
         End If
 
         J204203.Text = StrConv(J204203.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204203.Text) Then
+        If Not Decimal.TryParse(J204203.Text, Nothing) Then
             J204203.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204203 : End If
         Else
@@ -180,7 +180,7 @@ Partial Public Class J06032画
         End If
 
         J204703.Text = StrConv(J204703.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204703.Text) Then
+        If Not Decimal.TryParse(J204703.Text, Nothing) Then
             J204703.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204703 : End If
         Else
@@ -188,7 +188,7 @@ Partial Public Class J06032画
         End If
 
         J204803.Text = StrConv(J204803.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204803.Text) Then
+        If Not Decimal.TryParse(J204803.Text, Nothing) Then
             J204803.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204803 : End If
         Else
@@ -196,7 +196,7 @@ Partial Public Class J06032画
         End If
 
         J204204.Text = StrConv(J204204.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204204.Text) Then
+        If Not Decimal.TryParse(J204204.Text, Nothing) Then
             J204204.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204204 : End If
         Else
@@ -204,7 +204,7 @@ Partial Public Class J06032画
         End If
 
         J204704.Text = StrConv(J204704.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204704.Text) Then
+        If Not Decimal.TryParse(J204704.Text, Nothing) Then
             J204704.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204704 : End If
         Else
@@ -212,7 +212,7 @@ Partial Public Class J06032画
         End If
 
         J204804.Text = StrConv(J204804.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204804.Text) Then
+        If Not Decimal.TryParse(J204804.Text, Nothing) Then
             J204804.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204804 : End If
         Else
@@ -220,7 +220,7 @@ Partial Public Class J06032画
         End If
 
         J204205.Text = StrConv(J204205.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204205.Text) Then
+        If Not Decimal.TryParse(J204205.Text, Nothing) Then
             J204205.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204205 : End If
         Else
@@ -228,7 +228,7 @@ Partial Public Class J06032画
         End If
 
         J204705.Text = StrConv(J204705.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204705.Text) Then
+        If Not Decimal.TryParse(J204705.Text, Nothing) Then
             J204705.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204705 : End If
         Else
@@ -236,7 +236,7 @@ Partial Public Class J06032画
         End If
 
         J204805.Text = StrConv(J204805.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204805.Text) Then
+        If Not Decimal.TryParse(J204805.Text, Nothing) Then
             J204805.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204805 : End If
         Else
@@ -244,7 +244,7 @@ Partial Public Class J06032画
         End If
 
         J204206.Text = StrConv(J204206.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204206.Text) Then
+        If Not Decimal.TryParse(J204206.Text, Nothing) Then
             J204206.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204206 : End If
         Else
@@ -252,7 +252,7 @@ Partial Public Class J06032画
         End If
 
         J204706.Text = StrConv(J204706.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204706.Text) Then
+        If Not Decimal.TryParse(J204706.Text, Nothing) Then
             J204706.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204706 : End If
         Else
@@ -260,7 +260,7 @@ Partial Public Class J06032画
         End If
 
         J204806.Text = StrConv(J204806.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204806.Text) Then
+        If Not Decimal.TryParse(J204806.Text, Nothing) Then
             J204806.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204806 : End If
         Else
@@ -268,7 +268,7 @@ Partial Public Class J06032画
         End If
 
         J204207.Text = StrConv(J204207.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204207.Text) Then
+        If Not Decimal.TryParse(J204207.Text, Nothing) Then
             J204207.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204207 : End If
         Else
@@ -276,7 +276,7 @@ Partial Public Class J06032画
         End If
 
         J204707.Text = StrConv(J204707.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204707.Text) Then
+        If Not Decimal.TryParse(J204707.Text, Nothing) Then
             J204707.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204707 : End If
         Else
@@ -284,7 +284,7 @@ Partial Public Class J06032画
         End If
 
         J204807.Text = StrConv(J204807.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J204807.Text) Then
+        If Not Decimal.TryParse(J204807.Text, Nothing) Then
             J204807.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J204807 : End If
         Else
@@ -296,7 +296,7 @@ Partial Public Class J06032画
         ' The blocks from here on follow the same steps: narrow, check, then reset or format. A
         ' block's place in this list decides whether its box takes the focus when more than one
         ' field fails.
-        If Not IsNumeric(J2212.Text) Then
+        If Not Decimal.TryParse(J2212.Text, Nothing) Then
             J2212.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J2212 : End If
         Else
@@ -304,7 +304,7 @@ Partial Public Class J06032画
         End If
 
         J2217.Text = StrConv(J2217.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J2217.Text) Then
+        If Not Decimal.TryParse(J2217.Text, Nothing) Then
             J2217.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J2217 : End If
         Else
@@ -312,7 +312,7 @@ Partial Public Class J06032画
         End If
 
         J2218.Text = StrConv(J2218.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J2218.Text) Then
+        If Not Decimal.TryParse(J2218.Text, Nothing) Then
             J2218.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J2218 : End If
         Else
@@ -320,7 +320,7 @@ Partial Public Class J06032画
         End If
 
         J304201.Text = StrConv(J304201.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304201.Text) Then
+        If Not Decimal.TryParse(J304201.Text, Nothing) Then
             J304201.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304201 : End If
         Else
@@ -328,7 +328,7 @@ Partial Public Class J06032画
         End If
 
         J304701.Text = StrConv(J304701.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304701.Text) Then
+        If Not Decimal.TryParse(J304701.Text, Nothing) Then
             J304701.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304701 : End If
         Else
@@ -336,7 +336,7 @@ Partial Public Class J06032画
         End If
 
         J304801.Text = StrConv(J304801.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304801.Text) Then
+        If Not Decimal.TryParse(J304801.Text, Nothing) Then
             J304801.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304801 : End If
         Else
@@ -344,7 +344,7 @@ Partial Public Class J06032画
         End If
 
         J304202.Text = StrConv(J304202.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304202.Text) Then
+        If Not Decimal.TryParse(J304202.Text, Nothing) Then
             J304202.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304202 : End If
         Else
@@ -352,7 +352,7 @@ Partial Public Class J06032画
         End If
 
         J304702.Text = StrConv(J304702.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304702.Text) Then
+        If Not Decimal.TryParse(J304702.Text, Nothing) Then
             J304702.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304702 : End If
         Else
@@ -360,7 +360,7 @@ Partial Public Class J06032画
         End If
 
         J304802.Text = StrConv(J304802.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304802.Text) Then
+        If Not Decimal.TryParse(J304802.Text, Nothing) Then
             J304802.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304802 : End If
         Else
@@ -368,7 +368,7 @@ Partial Public Class J06032画
         End If
 
         J304203.Text = StrConv(J304203.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304203.Text) Then
+        If Not Decimal.TryParse(J304203.Text, Nothing) Then
             J304203.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304203 : End If
         Else
@@ -376,7 +376,7 @@ Partial Public Class J06032画
         End If
 
         J304703.Text = StrConv(J304703.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304703.Text) Then
+        If Not Decimal.TryParse(J304703.Text, Nothing) Then
             J304703.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304703 : End If
         Else
@@ -384,7 +384,7 @@ Partial Public Class J06032画
         End If
 
         J304803.Text = StrConv(J304803.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304803.Text) Then
+        If Not Decimal.TryParse(J304803.Text, Nothing) Then
             J304803.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304803 : End If
         Else
@@ -392,7 +392,7 @@ Partial Public Class J06032画
         End If
 
         J304204.Text = StrConv(J304204.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304204.Text) Then
+        If Not Decimal.TryParse(J304204.Text, Nothing) Then
             J304204.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304204 : End If
         Else
@@ -400,7 +400,7 @@ Partial Public Class J06032画
         End If
 
         J304704.Text = StrConv(J304704.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304704.Text) Then
+        If Not Decimal.TryParse(J304704.Text, Nothing) Then
             J304704.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304704 : End If
         Else
@@ -408,7 +408,7 @@ Partial Public Class J06032画
         End If
 
         J304804.Text = StrConv(J304804.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304804.Text) Then
+        If Not Decimal.TryParse(J304804.Text, Nothing) Then
             J304804.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304804 : End If
         Else
@@ -416,7 +416,7 @@ Partial Public Class J06032画
         End If
 
         J304205.Text = StrConv(J304205.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304205.Text) Then
+        If Not Decimal.TryParse(J304205.Text, Nothing) Then
             J304205.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304205 : End If
         Else
@@ -424,7 +424,7 @@ Partial Public Class J06032画
         End If
 
         J304705.Text = StrConv(J304705.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304705.Text) Then
+        If Not Decimal.TryParse(J304705.Text, Nothing) Then
             J304705.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304705 : End If
         Else
@@ -432,7 +432,7 @@ Partial Public Class J06032画
         End If
 
         J304805.Text = StrConv(J304805.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304805.Text) Then
+        If Not Decimal.TryParse(J304805.Text, Nothing) Then
             J304805.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304805 : End If
         Else
@@ -440,7 +440,7 @@ Partial Public Class J06032画
         End If
 
         J304206.Text = StrConv(J304206.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304206.Text) Then
+        If Not Decimal.TryParse(J304206.Text, Nothing) Then
             J304206.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304206 : End If
         Else
@@ -448,7 +448,7 @@ Partial Public Class J06032画
         End If
 
         J304706.Text = StrConv(J304706.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304706.Text) Then
+        If Not Decimal.TryParse(J304706.Text, Nothing) Then
             J304706.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304706 : End If
         Else
@@ -456,7 +456,7 @@ Partial Public Class J06032画
         End If
 
         J304806.Text = StrConv(J304806.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304806.Text) Then
+        If Not Decimal.TryParse(J304806.Text, Nothing) Then
             J304806.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304806 : End If
         Else
@@ -464,7 +464,7 @@ Partial Public Class J06032画
         End If
 
         J304207.Text = StrConv(J304207.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304207.Text) Then
+        If Not Decimal.TryParse(J304207.Text, Nothing) Then
             J304207.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304207 : End If
         Else
@@ -472,7 +472,7 @@ Partial Public Class J06032画
         End If
 
         J304707.Text = StrConv(J304707.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304707.Text) Then
+        If Not Decimal.TryParse(J304707.Text, Nothing) Then
             J304707.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304707 : End If
         Else
@@ -480,7 +480,7 @@ Partial Public Class J06032画
         End If
 
         J304807.Text = StrConv(J304807.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J304807.Text) Then
+        If Not Decimal.TryParse(J304807.Text, Nothing) Then
             J304807.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J304807 : End If
         Else
@@ -490,7 +490,7 @@ Partial Public Class J06032画
         ' ************************************************************************
         ' ************************************************************************
         J3212.Text = StrConv(J3212.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J3212.Text) Then
+        If Not Decimal.TryParse(J3212.Text, Nothing) Then
             J3212.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J3212 : End If
         Else
@@ -498,7 +498,7 @@ Partial Public Class J06032画
         End If
 
         J3217.Text = StrConv(J3217.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J3217.Text) Then
+        If Not Decimal.TryParse(J3217.Text, Nothing) Then
             J3217.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J3217 : End If
         Else
@@ -506,7 +506,7 @@ Partial Public Class J06032画
         End If
 
         J3218.Text = StrConv(J3218.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J3218.Text) Then
+        If Not Decimal.TryParse(J3218.Text, Nothing) Then
             J3218.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J3218 : End If
         Else
@@ -515,7 +515,7 @@ Partial Public Class J06032画
         ' ************************************************************************
         ' ************************************************************************
         J4212.Text = StrConv(J4212.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J4212.Text) Then
+        If Not Decimal.TryParse(J4212.Text, Nothing) Then
             J4212.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J4212 : End If
         Else
@@ -523,7 +523,7 @@ Partial Public Class J06032画
         End If
 
         J4217.Text = StrConv(J4217.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J4217.Text) Then
+        If Not Decimal.TryParse(J4217.Text, Nothing) Then
             J4217.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J4217 : End If
         Else
@@ -531,7 +531,7 @@ Partial Public Class J06032画
         End If
 
         J4218.Text = StrConv(J4218.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(J4218.Text) Then
+        If Not Decimal.TryParse(J4218.Text, Nothing) Then
             J4218.Text = 0
             If Not errFlg Then : errFlg = True : errObj = J4218 : End If
         Else
