@@ -288,9 +288,12 @@ Partial Public Class J06032画
             sql_execute = sql_execute & "Delete From JISY07032 Where NENDO ='" & gﾈﾝﾄﾞ & "' And DIV = 01  And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
             If cm.Refer2("実績有無表", "FLG80", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 odbc.Connect("kokuho", "kokuho", "kokuho", -1)
-                odbc.ExecuteSql5(sql_execute, -1)
-                odbc.Disconnect()
-                odbc.Dispose()
+                Try
+                    odbc.ExecuteSql5(sql_execute, -1)
+                Finally
+                    odbc.Disconnect()
+                    odbc.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式６－３（２）（キャンセル）", "")
         End If
