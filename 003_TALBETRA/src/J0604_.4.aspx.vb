@@ -228,18 +228,23 @@ Partial Public Class J0604画
         'データベースアクセスとデータ取得
         Try
             db.Connect("kokuho", "kokuho", "kokuho", -1)
-            dbRead = db.ExecuteSql2(sqlSTRING, -1)
-            ' With no row the fields are left as they are, and the function still returns True.
-            If dbRead.HasRows Then
+            Try
+                dbRead = db.ExecuteSql2(sqlSTRING, -1)
+                ' With no row the fields are left as they are, and the function still returns True.
+                If dbRead.HasRows Then
 
-                ' Only the first row is read; any further matching rows are ignored.
-                Call dbRead.Read()
+                    ' Only the first row is read; any further matching rows are ignored.
+                    Call dbRead.Read()
 
-                Gamen_Set(dbRead)
+                    Gamen_Set(dbRead)
 
-            End If
-            db.Disconnect()
-            dbRead.Dispose()
+                End If
+            Finally
+                db.Disconnect()
+                If dbRead IsNot Nothing Then
+                    dbRead.Dispose()
+                End If
+            End Try
 
             funcOK = True
         Catch ex As Exception
