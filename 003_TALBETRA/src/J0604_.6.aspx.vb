@@ -25,7 +25,7 @@ Partial Public Class J0604画
         ' StrConv with vbNarrow turns full-width digits and signs into half-width before IsNumeric
         ' sees them. A failing field is reset to 0, and focusobj records only the first failing
         ' field in the order checked here.
-        If Not IsNumeric(J5251.Text) Then
+        If Not IsDecimalText(J5251.Text) Then
             J5251.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -39,7 +39,7 @@ Partial Public Class J0604画
         End If
         '
         J5252.Text = StrConv(J5252.Text, vbNarrow, 0)
-        If Not IsNumeric(J5252.Text) Then
+        If Not IsDecimalText(J5252.Text) Then
             J5252.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -50,7 +50,7 @@ Partial Public Class J0604画
         End If
         '
         J5291.Text = StrConv(J5291.Text, vbNarrow, 0)
-        If Not IsNumeric(J5291.Text) Then
+        If Not IsDecimalText(J5291.Text) Then
             J5291.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -61,7 +61,7 @@ Partial Public Class J0604画
         End If
         '
         J5292.Text = StrConv(J5292.Text, vbNarrow, 0)
-        If Not IsNumeric(J5292.Text) Then
+        If Not IsDecimalText(J5292.Text) Then
             J5292.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -72,7 +72,7 @@ Partial Public Class J0604画
         End If
         '
         J5331.Text = StrConv(J5331.Text, vbNarrow, 0)
-        If Not IsNumeric(J5331.Text) Then
+        If Not IsDecimalText(J5331.Text) Then
             J5331.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -83,7 +83,7 @@ Partial Public Class J0604画
         End If
         '
         J5332.Text = StrConv(J5332.Text, vbNarrow, 0)
-        If Not IsNumeric(J5332.Text) Then
+        If Not IsDecimalText(J5332.Text) Then
             J5332.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -94,7 +94,7 @@ Partial Public Class J0604画
         End If
         '
         J5441.Text = StrConv(J5441.Text, vbNarrow, 0)
-        If Not IsNumeric(J5441.Text) Then
+        If Not IsDecimalText(J5441.Text) Then
             J5441.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -105,7 +105,7 @@ Partial Public Class J0604画
         End If
         '
         J5442.Text = StrConv(J5442.Text, vbNarrow, 0)
-        If Not IsNumeric(J5442.Text) Then
+        If Not IsDecimalText(J5442.Text) Then
             J5442.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -116,7 +116,7 @@ Partial Public Class J0604画
         End If
         '
         J5242.Text = StrConv(J5242.Text, vbNarrow, 0)
-        If Not IsNumeric(J5242.Text) Then
+        If Not IsDecimalText(J5242.Text) Then
             J5242.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -127,7 +127,7 @@ Partial Public Class J0604画
         End If
         '
         J5321.Text = StrConv(J5321.Text, vbNarrow, 0)
-        If Not IsNumeric(J5321.Text) Then
+        If Not IsDecimalText(J5321.Text) Then
             J5321.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -138,7 +138,7 @@ Partial Public Class J0604画
         End If
         '
         J5322.Text = StrConv(J5322.Text, vbNarrow, 0)
-        If Not IsNumeric(J5322.Text) Then
+        If Not IsDecimalText(J5322.Text) Then
             J5322.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -149,7 +149,7 @@ Partial Public Class J0604画
         End If
         '
         J5281.Text = StrConv(J5281.Text, vbNarrow, 0)
-        If Not IsNumeric(J5281.Text) Then
+        If Not IsDecimalText(J5281.Text) Then
             J5281.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -160,7 +160,7 @@ Partial Public Class J0604画
         End If
         '
         J5282.Text = StrConv(J5282.Text, vbNarrow, 0)
-        If Not IsNumeric(J5282.Text) Then
+        If Not IsDecimalText(J5282.Text) Then
             J5282.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -171,7 +171,7 @@ Partial Public Class J0604画
         End If
         '
         J5391.Text = StrConv(J5391.Text, vbNarrow, 0)
-        If Not IsNumeric(J5391.Text) Then
+        If Not IsDecimalText(J5391.Text) Then
             J5391.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -182,7 +182,7 @@ Partial Public Class J0604画
         End If
         '
         J5392.Text = StrConv(J5392.Text, vbNarrow, 0)
-        If Not IsNumeric(J5392.Text) Then
+        If Not IsDecimalText(J5392.Text) Then
             J5392.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -193,7 +193,7 @@ Partial Public Class J0604画
         End If
         '
         J5421.Text = StrConv(J5421.Text, vbNarrow, 0)
-        If Not IsNumeric(J5421.Text) Then
+        If Not IsDecimalText(J5421.Text) Then
             J5421.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -204,7 +204,7 @@ Partial Public Class J0604画
         End If
         '
         J5422.Text = StrConv(J5422.Text, vbNarrow, 0)
-        If Not IsNumeric(J5422.Text) Then
+        If Not IsDecimalText(J5422.Text) Then
             J5422.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -215,7 +215,7 @@ Partial Public Class J0604画
         End If
         '
         J5521.Text = StrConv(J5521.Text, vbNarrow, 0)
-        If Not IsNumeric(J5521.Text) Then
+        If Not IsDecimalText(J5521.Text) Then
             J5521.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -226,7 +226,7 @@ Partial Public Class J0604画
         End If
         '
         J5431.Text = StrConv(J5431.Text, vbNarrow, 0)
-        If Not IsNumeric(J5431.Text) Then
+        If Not IsDecimalText(J5431.Text) Then
             J5431.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -237,7 +237,7 @@ Partial Public Class J0604画
         End If
         '
         J5432.Text = StrConv(J5432.Text, vbNarrow, 0)
-        If Not IsNumeric(J5432.Text) Then
+        If Not IsDecimalText(J5432.Text) Then
             J5432.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -248,7 +248,7 @@ Partial Public Class J0604画
         End If
         '
         J5531.Text = StrConv(J5531.Text, vbNarrow, 0)
-        If Not IsNumeric(J5531.Text) Then
+        If Not IsDecimalText(J5531.Text) Then
             J5531.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -259,7 +259,7 @@ Partial Public Class J0604画
         End If
         '
         J5532.Text = StrConv(J5532.Text, vbNarrow, 0)
-        If Not IsNumeric(J5532.Text) Then
+        If Not IsDecimalText(J5532.Text) Then
             J5532.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -270,7 +270,7 @@ Partial Public Class J0604画
         End If
         '
         J5533.Text = StrConv(J5533.Text, vbNarrow, 0)
-        If Not IsNumeric(J5533.Text) Then
+        If Not IsDecimalText(J5533.Text) Then
             J5533.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -283,7 +283,7 @@ Partial Public Class J0604画
         End If
         '
         J5561.Text = StrConv(J5561.Text, vbNarrow, 0)
-        If Not IsNumeric(J5561.Text) Then
+        If Not IsDecimalText(J5561.Text) Then
             J5561.Text = CStr(0)
             If warnflg = False Then
                 warnflg = True
@@ -305,6 +305,11 @@ Partial Public Class J0604画
 
         Return rtn
 
+    End Function
+
+    Private Function IsDecimalText(pText As String) As Boolean
+        Dim wk As Decimal
+        Return IsNumeric(pText) AndAlso Decimal.TryParse(pText, wk)
     End Function
 
     ''' <summary>
@@ -432,7 +437,6 @@ Partial Public Class J0604画
             ' Data_Update runs before 戻るボタン.OnClientClick is cleared, so an exception from it
             ' leaves the back button on its cancel path.
             Call Data_Update(db1)
-            戻るボタン.OnClientClick = ""
             Dim jk04 As ClsKousin = New ClsKousin(db1)
             jk04.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             jk04.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -444,6 +448,7 @@ Partial Public Class J0604画
             ' Commit comes only after Data_Set has read the record back; an exception in any step
             ' above skips it and reaches the rollback.
             db1.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
 
@@ -459,7 +464,7 @@ Partial Public Class J0604画
             Dim reqinfo As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim brwsinfo As String = Request.Browser.Browser + Request.Browser.Version
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, reqinfo, brwsinfo, guserid, "J0604画", method, ex.Source, ex.Message))
-            MsgBox(method, CInt(ex.Message))
+            JMsgBox(method, ex.Message)
         Finally
             '切断
             db1.Disconnect()
@@ -518,10 +523,13 @@ Partial Public Class J0604画
             ' The row is deleted only when cm.Refer2 returns 0 for FLG62 of 実績有無表 under the same
             ' key; any other result leaves it in place and only the cancel log is written.
             If cm.Refer2("実績有無表", "FLG62", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
-                db1.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                db1.ExecuteSql5(sqlstr, -1)
-                db1.Disconnect()
-                db1.Dispose()
+                Try
+                    db1.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
+                    db1.ExecuteSql5(sqlstr, -1)
+                Finally
+                    db1.Disconnect()
+                    db1.Dispose()
+                End Try
             End If
 
             Call cm.Log_Put(
