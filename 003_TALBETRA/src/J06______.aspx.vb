@@ -42,7 +42,6 @@ Partial Public Class J06031画
                 Gamen_Set(dr)
             End If
 
-            dr.Dispose()
             bRtn = True
         Catch ex As Exception
             'エラーログ
@@ -60,6 +59,10 @@ Partial Public Class J06031画
                         ex.Message))
             ' The failure is logged here, then rethrown for the caller to handle.
             Throw ex
+        Finally
+            If dr IsNot Nothing Then
+                dr.Dispose()
+            End If
         End Try
 
         ' Only True can come back here, because every failure is logged and rethrown.
@@ -285,6 +288,7 @@ Partial Public Class J06031画
             J1211MK.Text = ""
             J1212MK.Text = ""
             J1217MK.Text = ""
+            J1218MK.Text = ""
             J2021MK.Text = ""
             J2031MK.Text = ""
             J2042MK.Text = ""
@@ -320,6 +324,7 @@ Partial Public Class J06031画
             J2211MK.Text = ""
             J2212MK.Text = ""
             J2217MK.Text = ""
+            J2218MK.Text = ""
             J3021MK.Text = ""
             J3031MK.Text = ""
             J3042MK.Text = ""
@@ -349,6 +354,7 @@ Partial Public Class J06031画
             J3211MK.Text = ""
             J3212MK.Text = ""
             J3217MK.Text = ""
+            J3218MK.Text = ""
             J4021MK.Text = ""
             J4031MK.Text = ""
             J4042MK.Text = ""
@@ -378,6 +384,7 @@ Partial Public Class J06031画
             J4211MK.Text = ""
             J4212MK.Text = ""
             J4217MK.Text = ""
+            J4218MK.Text = ""
             J5212MK.Text = ""
             J5217MK.Text = ""
             J5219MK.Text = ""
