@@ -301,8 +301,6 @@ Partial Public Class J07022画
                 ' 排他制御クリア
                 ' UPDCHK項目を更新チェック用変数にセット
                 Call Data_Update(da)
-                ''ポップアップ化に伴い追加
-                戻るボタン.OnClientClick = ""
                 ' ClsKousin is given the same da, so J07022更 works inside this transaction. If it
                 ' or Data_Set throws, the rollback also undoes the Data_Update already issued.
                 Dim cln As ClsKousin = New ClsKousin(da) With {
@@ -317,6 +315,8 @@ Partial Public Class J07022画
                 ' without an exception.
                 Call Data_Set(da)
                 da.CommitTransaction()
+                ''ポップアップ化に伴い追加
+                戻るボタン.OnClientClick = ""
                 ' The success message is queued only after CommitTransaction returns, so it never
                 ' appears for a rolled-back save.
                 Call JMsgBox("データ登録", "入力したデータを登録しました。")
@@ -404,9 +404,12 @@ Partial Public Class J07022画
                 odbc.Connect("kokuho", "kokuho", "YOUR_PASSWORD", -1)
                 ' The connection is opened only when a delete is needed, and is disconnected and
                 ' disposed right after the single statement.
-                odbc.ExecuteSql5(strSql, -1)
-                odbc.Disconnect()
-                odbc.Dispose()
+                Try
+                    odbc.ExecuteSql5(strSql, -1)
+                Finally
+                    odbc.Disconnect()
+                    odbc.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－２（２）（キャンセル）", "")
         End If
