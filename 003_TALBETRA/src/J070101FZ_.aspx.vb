@@ -85,6 +85,7 @@ Partial Public Class J07011FZ画
         bkUpdChk(0) = String.Empty
         bkUpdChk(1) = String.Empty
         bkUpdChk(2) = String.Empty
+        Dim bkClick As String = 戻るボタン.OnClientClick
 
         Dim METHOD_NAME As String = System.Reflection.MethodBase.GetCurrentMethod.Name
 
@@ -113,8 +114,8 @@ Partial Public Class J07011FZ画
                 'すべての試算表を更新する
                 Dim kh As ClsKousin = New ClsKousin(cn)
                 ' Clearing 戻るボタン.OnClientClick just above marks the data as saved, and 戻る reads
-                ' that mark. The Catch block does not restore it, so after a failed save 戻る skips
-                ' deleting the draft rows.
+                ' that mark. The Catch block restores it, so after a failed save 戻る still
+                ' deletes the draft rows.
                 kh.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ                           '処理年度
                 kh.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ    '導入都道府県番号
                 kh.gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ        '保健者番号
@@ -143,6 +144,7 @@ Partial Public Class J07011FZ画
                 gupdchk(1) = bkUpdChk(1)
                 gupdchk(2) = bkUpdChk(2)
                 Session("UpdChk") = gupdchk
+                戻るボタン.OnClientClick = bkClick
 
                 'ROLLBACK
                 cn.RollbackTransaction()
@@ -202,10 +204,13 @@ Partial Public Class J07011FZ画
             sSele &= "Delete From JISY08F122Z Where NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
             If cm.Refer2("実績有無表", "FLG314", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 '実績報告フラグが0の場合は集計テーブルを削除する（実績報告フラグは全部を更新した後に立つため） 
-                ConI.Connect("kokuho", "kokuho", "kokuho", -1)
-                ConI.ExecuteSql5(sSele, -1)
-                ConI.Disconnect()
-                ConI.Dispose()
+                Try
+                    ConI.Connect("kokuho", "kokuho", "kokuho", -1)
+                    ConI.ExecuteSql5(sSele, -1)
+                Finally
+                    ConI.Disconnect()
+                    ConI.Dispose()
+                End Try
             End If
 
             ' The cancel log is written even when the flag is set and nothing was deleted.
