@@ -215,7 +215,6 @@ Partial Public Class J07015画
             odbc.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)
             odbc.BeginTransaction()
             Data_Update(odbc)
-            戻るボタン.OnClientClick = ""
             ' ClsKousin gets the same connection, so its work is part of this transaction.
             Dim kousin As New ClsKousin(odbc)
             kousin.gﾈﾝﾄﾞ = Me.gﾈﾝﾄﾞ
@@ -225,6 +224,7 @@ Partial Public Class J07015画
             ' Runs before the commit on the same transaction.
             Data_Set(odbc)
             odbc.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
 
