@@ -227,10 +227,12 @@ Partial Public Class J07016F画
                 ' deleted on cancel.
                 cn.Connect("kokuho", "kokuho", "kokuho", -1)
 
-                cn.ExecuteSql5(sql, -1)
-
-                cn.Disconnect()
-                cn.Dispose()
+                Try
+                    cn.ExecuteSql5(sql, -1)
+                Finally
+                    cn.Disconnect()
+                    cn.Dispose()
+                End Try
 
             End If
             'LOG出力
