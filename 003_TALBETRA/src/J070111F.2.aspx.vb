@@ -3168,4 +3168,10 @@ Partial Public Class J070111F画
         Return True
 
     End Function
+
+    ' Numeric test for the amount fields. It accepts exactly the text that Decimal.Parse accepts.
+    Private Function IsNumeric(ByVal value As String) As Boolean
+        Dim d As Decimal
+        Return Decimal.TryParse(value, d)
+    End Function
 End Class
