@@ -28,12 +28,14 @@ Partial Public Class J070111F画
         Dim dr As OdbcDataReader = Nothing
         Dim strSQL As String = ""
         Dim odbc As New OdbcDbIf
+        Dim connect_flg As Boolean = False
         Data_Set = False
 
         strSQL = Sql_Select_Set() 'SQL取得
 
         Try
             odbc.Connect("kokuho", "kokuho", "kokuho", -1)
+            connect_flg = True
             dr = odbc.ExecuteSql2(strSQL, -1)
             ' With no row, the screen keeps whatever it held before and the function still returns
             ' True.
@@ -47,6 +49,12 @@ Partial Public Class J070111F画
             dr.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If dr IsNot Nothing Then
+                dr.Dispose()
+            End If
+            If connect_flg = True Then
+                odbc.Disconnect()
+            End If
             JMsgBox("Data_Set", ex.Message)
         End Try
     End Function
@@ -565,12 +573,12 @@ Partial Public Class J070111F画
             Next i
 
             ' This warning pass runs after the error pass and writes the same two controls, so a
-            ' day that has both an error and a warning ends up showing CHK instead of ERR.
+            ' day that also has an error is skipped here and keeps ERR.
             Tuki_wk = gﾈﾝﾄﾞ
             For i = 1 To 60
                 Dim Tuki_wk2 As DateTime = DateAdd("d", i, Tuki_wk)
                 'KEYチェック
-                If cCheck.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '" & "△" & "' And TUKI ='" & Tuki_wk2 & "'") Then
+                If cCheck.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '" & "△" & "' And TUKI ='" & Tuki_wk2 & "'") AndAlso Not cCheck.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '" & "×" & "' And TUKI ='" & Tuki_wk2 & "'") Then
                     '画面にワーニングがあればワーニングマークをセット
                     Select Case i
                         Case 1
