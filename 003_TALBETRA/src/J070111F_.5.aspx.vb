@@ -106,7 +106,6 @@ Inherits System.Web.UI.Page
                 '実績報告テーブル更新
                 Data_Update(dbAccess)
 
-                戻るボタン.OnClientClick = ""
                 ' KSec is built on the same dbAccess and gets the same year, prefecture and
                 ' insurer keys. It runs after Data_Update, which is what this order relies on.
                 Dim KSec As New ClsKousin(dbAccess)
@@ -120,6 +119,8 @@ Inherits System.Web.UI.Page
                 Data_Set(dbAccess)
 
                 dbAccess.CommitTransaction()
+
+                戻るボタン.OnClientClick = ""
 
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
@@ -197,10 +198,13 @@ Inherits System.Web.UI.Page
             Dim ls_Delete As String = "Delete From JISY08KF711 Where NENDO ='" & gﾈﾝﾄﾞ & "' " & "And KBN ='7111' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
             ls_Delete += "Delete From JISY08KF712 Where NENDO ='" & gﾈﾝﾄﾞ & "' " & "And KBN ='7111' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
             If cm.Refer2("実績有無表", "FLG219", "NENDO ='" & gﾈﾝﾄﾞ & "' " & "And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
-                dbAccess.Connect("kokuho", "kokuho", "<DB_PASSWORD>", -1)
-                dbAccess.ExecuteSql5(ls_Delete, -1)
-                dbAccess.Disconnect()
-                dbAccess.Dispose()
+                Try
+                    dbAccess.Connect("kokuho", "kokuho", "<DB_PASSWORD>", -1)
+                    dbAccess.ExecuteSql5(ls_Delete, -1)
+                Finally
+                    dbAccess.Disconnect()
+                    dbAccess.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－１（１－１）附表（キャンセル）", "")
