@@ -311,6 +311,7 @@ Partial Public Class J070111画
         Dim objReader As OdbcDataReader = Nothing       'DBReaderオブジェクト
         Dim strSQL As String = ""                       'SQL文編集領域
         Dim objDbCls As New OdbcDbIf                    'DB操作クラスのインスタンス作成
+        Dim blnConn As Boolean = False
 
         ' Returns True once the query has run without an exception, even when it returned no rows.
         Data_Set = False
@@ -322,6 +323,7 @@ Partial Public Class J070111画
 
         Try
             objDbCls.Connect("kokuho", "kokuho", "<db-password>", -1)              'DB接続
+            blnConn = True
             objReader = objDbCls.ExecuteSql2(strSQL, -1)            'データ取得依頼
             '読込んだデータを画面にセットする
             If objReader.HasRows Then
@@ -337,6 +339,8 @@ Partial Public Class J070111画
 
         Catch ex As Exception
             '例外が発生した時の処理
+            If objReader IsNot Nothing Then objReader.Dispose()
+            If blnConn Then objDbCls.Disconnect()
             Call JMsgBox("Data_Set", ex.Message)
         End Try
 
@@ -380,6 +384,7 @@ Partial Public Class J070111画
             ' The error is logged and then rethrown. The caller decides whether to roll back, and
             ' no message box is shown here.
             cm.LogWrite(String.Format(cm.ErrorLogMessageFormat, strPath, strBrowser, guserid, "J070111画", strMethod, ex.Source, ex.Message))
+            If objReader IsNot Nothing Then objReader.Dispose()
             Throw ex '例外をスロー
         End Try
     End Function
