@@ -35,6 +35,7 @@ Partial Public Class J070111画
         Try
             ' Marker texts are kept across postbacks. They are blanked first so that a field
             ' corrected since the last check no longer shows CHK or ERR.
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0013MK.Text = ""
 
