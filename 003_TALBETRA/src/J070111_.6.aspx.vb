@@ -190,8 +190,6 @@ Partial Public Class J070111画
 
             Call Data_Update(Upd)
 
-            戻るボタン.OnClientClick = ""
-
             ' J070111更 is handed the same Upd, so its writes share the transaction with
             ' Data_Update and Data_Set. An exception in any of the three rolls all of them back.
             Dim csK As ClsKousin = New ClsKousin(Upd) With {
@@ -205,6 +203,8 @@ Partial Public Class J070111画
 
             ' Commit happens only after all three steps have succeeded.
             Upd.CommitTransaction()
+
+            戻るボタン.OnClientClick = ""
 
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
 
