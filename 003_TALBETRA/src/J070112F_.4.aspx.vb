@@ -26,6 +26,7 @@ Partial Public Class J070112F画
         Dim sSqlstring As String = ""
         'DB設定
         Dim db As New OdbcDbIf
+        Dim bConnected As Boolean = False
 
 
         'SQL文生成
@@ -33,6 +34,7 @@ Partial Public Class J070112F画
         Try
 
             db.Connect("kokuho", "kokuho", "kokuho", -1)
+            bConnected = True
             'データリーダー取得
             dtrSet = db.ExecuteSql2(sSqlstring, -1)
 
@@ -57,6 +59,8 @@ Partial Public Class J070112F画
             ' leaves the result False after the message is shown.
             Data_Set = True
         Catch ex As Exception
+            If dtrSet IsNot Nothing Then dtrSet.Dispose()
+            If bConnected = True Then db.Disconnect()
             Call JMsgBox("Data_Set", ex.Message)
         End Try
     End Function
