@@ -103,7 +103,6 @@ Partial Public Class J070112F画
 
             Data_Update(odbcDB)
 
-            戻るボタン.OnClientClick = ""
 
             ' Given the same connection, after Data_Update and before Data_Set, so its updates see
             ' the new figures and roll back with them on failure.
@@ -119,6 +118,7 @@ Partial Public Class J070112F画
 
             'トランザクション終了（コミット）
             odbcDB.CommitTransaction()
+            戻るボタン.OnClientClick = ""
 
 
             JMsgBox("データ登録", "入力したデータを登録しました。")
@@ -204,7 +204,7 @@ Partial Public Class J070112F画
                 Flg = ""
         End Select
 
-        ' An empty OnClientClick is set only after Data_Update in 登録ボタン_Click, so this branch
+        ' An empty OnClientClick is set only after the commit in 登録ボタン_Click, so this branch
         ' means the data was saved and nothing is deleted.
         If 戻るボタン.OnClientClick = "" Then
             Dim jan As New ClsJan
@@ -226,9 +226,12 @@ Partial Public Class J070112F画
             ' for this year, code, insurer and KBN, with no HCD range or DIV filter.
             If r = 0 Then
                 odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
-                odbcDB.ExecuteSql5(deleteStr, -1)
-                odbcDB.Disconnect()
-                odbcDB.Dispose()
+                Try
+                    odbcDB.ExecuteSql5(deleteStr, -1)
+                Finally
+                    odbcDB.Disconnect()
+                    odbcDB.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", StrLog & "（キャンセル）", "")
         End If
