@@ -354,6 +354,7 @@ Partial Public Class J070112画
         Dim strSQL As String = ""
         Dim db As New OdbcDbIf
         Dim sts As Boolean = False
+        Dim chk As Boolean = False
 
         '')Sqlセット
         strSQL = Sql_Select_Set()                                  ''Select文取得
@@ -362,6 +363,7 @@ Partial Public Class J070112画
         Try
 
             db.Connect("kokuho", "kokuho", "kokuho")
+            chk = True
             MyReader = db.ExecuteSql2(strSQL)
             If MyReader.HasRows Then
                 MyReader.Read()
@@ -369,9 +371,12 @@ Partial Public Class J070112画
             Else
             End If
             db.Disconnect()
+            chk = False
             MyReader.Dispose()
             sts = True
         Catch ex As Exception
+            If Not IsNothing(MyReader) Then MyReader.Dispose()
+            If chk = True Then db.Disconnect()
             JMsgBox("Data_Set", ex.Message)
 
         End Try
