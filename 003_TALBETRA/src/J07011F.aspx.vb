@@ -26,6 +26,7 @@ Partial Public Class J07011F画
         Dim dr As OdbcDataReader = Nothing
         Dim strSQL As String = ""
         Dim db1 As New OdbcDbIf
+        Dim connFlg As Boolean = False
         Dim retSts As Boolean = False
 
 
@@ -33,6 +34,7 @@ Partial Public Class J07011F画
 
         Try
             db1.Connect("kokuho", "kokuho", "kokuho")
+            connFlg = True
 
             dr = db1.ExecuteSql2(strSQL)
 
@@ -46,11 +48,18 @@ Partial Public Class J07011F画
             End If
 
             db1.Disconnect()
+            connFlg = False
             dr.Dispose()
 
             retSts = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then
+                dr.Dispose()
+            End If
+            If connFlg = True Then
+                db1.Disconnect()
+            End If
             JMsgBox("Data_Set", ex.Message)
         End Try
 
