@@ -2484,6 +2484,12 @@ Partial Public Class J07011FZ画
 
     End Function
 
+    ' Accepts only text that Decimal.Parse can read, so the format step never throws.
+    Private Function IsNumeric(ByVal text As String) As Boolean
+        Dim value As Decimal
+        Return Decimal.TryParse(text, value)
+    End Function
+
 #End Region
 
 
