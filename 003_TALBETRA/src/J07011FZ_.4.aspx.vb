@@ -14,10 +14,12 @@ Partial Public Class J07011FZ画
         ' connection.
         Dim objDbIf As New OdbcDbIf
         Dim WRET As Boolean = False
+        Dim isConnect As Boolean = False
 
         SQLcmd = Sql_Select_Set()
         Try
             objDbIf.Connect("kokuho", "kokuho", "kokuho", -1)
+            isConnect = True
 
             '・データ取得
             rs = objDbIf.ExecuteSql2(SQLcmd, -1)
@@ -34,9 +36,12 @@ Partial Public Class J07011FZ画
 
             'DBのクローズ
             objDbIf.Disconnect()
+            isConnect = False
             rs.Dispose()
             WRET = True
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Dispose()
+            If isConnect = True Then objDbIf.Disconnect()
             ' The error is shown to the user and False is returned. The exception does not reach
             ' the caller.
             Call JMsgBox("Data_Set", ex.Message)
