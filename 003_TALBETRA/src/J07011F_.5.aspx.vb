@@ -163,11 +163,11 @@ Partial Public Class J07011F画
                     ' DateAdd moves the year back by one, e.g. 2024-04-01 becomes 2023-04-01.
                     ' Refer returns "" when there is no previous-year row, so these text columns
                     ' are then blanked.
-                    wSql_Up_Chk &= " J0001 =  " & "'" & Refer("JISY08F121", "J0001", "NENDO = '" & DateAdd("yyyy", -1, (dbReader("tb1_NENDO"))) & "' And TCD = " & dbReader("tb1_TCD") & " And " & "HCD" & " = " & dbReader("tb1_HCD") & " And " & "DIV" & " = " & dbReader("tb1_DIV"), dbChk) & "'"
-                    wSql_Up_Chk &= ",J0002 =  " & "'" & Refer("JISY08F121", "J0002", "NENDO = '" & DateAdd("yyyy", -1, (dbReader("tb1_NENDO"))) & "' And TCD = " & dbReader("tb1_TCD") & " And " & "HCD" & " = " & dbReader("tb1_HCD") & " And " & "DIV" & " = " & dbReader("tb1_DIV"), dbChk) & "'"
-                    wSql_Up_Chk &= ",J0003 =  " & "'" & Refer("JISY08F121", "J0003", "NENDO = '" & DateAdd("yyyy", -1, (dbReader("tb1_NENDO"))) & "' And TCD = " & dbReader("tb1_TCD") & " And " & "HCD" & " = " & dbReader("tb1_HCD") & " And " & "DIV" & " = " & dbReader("tb1_DIV"), dbChk) & "'"
-                    wSql_Up_Chk &= ",J0004 =  " & "'" & Refer("JISY08F121", "J0004", "NENDO = '" & DateAdd("yyyy", -1, (dbReader("tb1_NENDO"))) & "' And TCD = " & dbReader("tb1_TCD") & " And " & "HCD" & " = " & dbReader("tb1_HCD") & " And " & "DIV" & " = " & dbReader("tb1_DIV"), dbChk) & "'"
-                    wSql_Up_Chk &= ",J0010 =  " & "'" & Refer("JISY08F121", "J0010", "NENDO = '" & DateAdd("yyyy", -1, (dbReader("tb1_NENDO"))) & "' And TCD = " & dbReader("tb1_TCD") & " And " & "HCD" & " = " & dbReader("tb1_HCD") & " And " & "DIV" & " = " & dbReader("tb1_DIV"), dbChk) & "'"
+                    wSql_Up_Chk &= " J0001 =  " & "'" & Refer("JISY08F121", "J0001", "NENDO = '" & DateAdd("yyyy", -1, (dbReader("tb1_NENDO"))) & "' And TCD = " & dbReader("tb1_TCD") & " And " & "HCD" & " = " & dbReader("tb1_HCD") & " And " & "DIV" & " = " & dbReader("tb1_DIV"), dbChk).Replace("'", "''") & "'"
+                    wSql_Up_Chk &= ",J0002 =  " & "'" & Refer("JISY08F121", "J0002", "NENDO = '" & DateAdd("yyyy", -1, (dbReader("tb1_NENDO"))) & "' And TCD = " & dbReader("tb1_TCD") & " And " & "HCD" & " = " & dbReader("tb1_HCD") & " And " & "DIV" & " = " & dbReader("tb1_DIV"), dbChk).Replace("'", "''") & "'"
+                    wSql_Up_Chk &= ",J0003 =  " & "'" & Refer("JISY08F121", "J0003", "NENDO = '" & DateAdd("yyyy", -1, (dbReader("tb1_NENDO"))) & "' And TCD = " & dbReader("tb1_TCD") & " And " & "HCD" & " = " & dbReader("tb1_HCD") & " And " & "DIV" & " = " & dbReader("tb1_DIV"), dbChk).Replace("'", "''") & "'"
+                    wSql_Up_Chk &= ",J0004 =  " & "'" & Refer("JISY08F121", "J0004", "NENDO = '" & DateAdd("yyyy", -1, (dbReader("tb1_NENDO"))) & "' And TCD = " & dbReader("tb1_TCD") & " And " & "HCD" & " = " & dbReader("tb1_HCD") & " And " & "DIV" & " = " & dbReader("tb1_DIV"), dbChk).Replace("'", "''") & "'"
+                    wSql_Up_Chk &= ",J0010 =  " & "'" & Refer("JISY08F121", "J0010", "NENDO = '" & DateAdd("yyyy", -1, (dbReader("tb1_NENDO"))) & "' And TCD = " & dbReader("tb1_TCD") & " And " & "HCD" & " = " & dbReader("tb1_HCD") & " And " & "DIV" & " = " & dbReader("tb1_DIV"), dbChk).Replace("'", "''") & "'"
                     ' Refer2 returns 0 when there is no previous-year row, so J0017 is written
                     ' unquoted as 0.
                     wSql_Up_Chk &= ",J0017 =  " & Refer2("JISY08F121", "J0017", "NENDO = '" & DateAdd("yyyy", -1, (dbReader("tb1_NENDO"))) & "' And TCD = " & dbReader("tb1_TCD") & " And " & "HCD" & " = " & dbReader("tb1_HCD") & " And " & "DIV" & " = " & dbReader("tb1_DIV"), dbChk)
@@ -227,7 +227,7 @@ Partial Public Class J07011F画
 
             If dbReader.HasRows Then
                 dbReader.Read()
-                value = dbReader(0)
+                If Not dbReader.IsDBNull(0) Then value = dbReader(0)
             End If
 
             dbReader.Dispose()
@@ -306,7 +306,6 @@ Partial Public Class J07011F画
 
                 '画面データをDBへ転記
                 Call Data_Update(dbKoushin)
-                戻るボタン.OnClientClick = ""
 
                 Dim KosheckClass As New ClsKousin(dbKoushin)
                 KosheckClass.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -321,6 +320,7 @@ Partial Public Class J07011F画
                 ' Commit only after the follow-up updates and the reload into the form have all
                 ' succeeded.
                 dbKoushin.CommitTransaction()
+                戻るボタン.OnClientClick = ""
 
 
                 JMsgBox("データ登録", "入力したデータを登録しました。")
