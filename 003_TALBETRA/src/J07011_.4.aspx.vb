@@ -34,6 +34,7 @@ Partial Public Class J07011画
         Try
 
             ''エラー個所色表示初期化
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""
@@ -232,7 +233,7 @@ Partial Public Class J07011画
             '「×」エラーメッセージをセット
             If wCheck.Exist(1, "EJ71101", "HJERR", "ERRCD", "正誤 = '×' ") = True Then
                 ' The '×' blocks run after all '△' blocks, so a field flagged both ways ends up
-                ' showing "ERR". J0001MK is only ever set in this block.
+                ' showing "ERR". J0001MK is only ever marked in this block.
                 J0001MK.Text = "ERR"
             End If
             If wCheck.Exist(1, "EJ71159", "HJERR", "ERRCD", "正誤 = '×' ") = True Then
