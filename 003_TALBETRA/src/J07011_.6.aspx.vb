@@ -210,8 +210,6 @@ Partial Public Class J07011画
                     ' データ更新
                     Data_Update(dbClass)
 
-                    戻るボタン.OnClientClick = ""
-
                     Dim Kst2 As New ClsKousin(dbClass)
 
                     Kst2.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -228,6 +226,8 @@ Partial Public Class J07011画
                     ' The commit is reached only if the update, J07011更 and Data_Set all finished
                     ' without an exception.
                     .CommitTransaction()
+
+                    戻るボタン.OnClientClick = ""
                 End With
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
