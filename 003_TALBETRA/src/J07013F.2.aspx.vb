@@ -18,6 +18,7 @@ Partial Public Class J07013F画
         Dim myReader As OdbcDataReader = Nothing
         Dim strSQL As String = ""
         Dim OdbcDbIf As New OdbcDbIf        'DbAccessクラスのインスタンス
+        Dim bf As Boolean = False
 
         '----- 戻り値 -----
         Data_Set = False
@@ -28,6 +29,7 @@ Partial Public Class J07013F画
         Try
             'ＤＢのオープン
             OdbcDbIf.Connect("kokuho", "kokuho", "<DB_PASSWORD>", -1)
+            bf = True
 
             'データ取得
             myReader = OdbcDbIf.ExecuteSql2(strSQL, -1)
@@ -46,6 +48,8 @@ Partial Public Class J07013F画
 
             Data_Set = True
         Catch ex As Exception
+            If myReader IsNot Nothing Then myReader.Dispose()
+            If bf = True Then OdbcDbIf.Disconnect()
             JMsgBox("Data_Set", ex.Message)
             Exit Function
         End Try
@@ -75,6 +79,7 @@ Partial Public Class J07013F画
       myReader.Dispose()
       Data_Set = True
     Catch ex As Exception
+      If myReader IsNot Nothing Then myReader.Dispose()
       Dim sIP As String = System.Web.HttpContext.Current.Request.UserHostAddress
       Dim sBrws As String = Request.Browser.Browser & Request.Browser.Version
       LogWrite(String.Format(ErrorLogMessageFormat, sIP, sBrws,
@@ -313,6 +318,13 @@ Partial Public Class J07013F画
             J4131MK.Text = ""          'うつ　　　２項目
             J4141MK.Text = ""          'その他　　１項目
             J4151MK.Text = ""          '今年度チェック
+
+            J1139MK.Text = ""
+            J1149MK.Text = ""
+            J1159MK.Text = ""
+            J2139MK.Text = ""
+            J2149MK.Text = ""
+            J2159MK.Text = ""
 
             'エラーテーブルデリート
             mycls.HJERR削()
