@@ -153,7 +153,9 @@ Partial Public Class J07013F画
     Try
       'データ更新
       strSQL = Sql_Update_Set_01()
-      If db.ExecuteSql5(strSQL, -1) = 0 Then
+      ' The count sums all 60 statements and only DIV 1 tests the stamp, so the DIV 1 row must now hold this save's stamp.
+      db.ExecuteSql5(strSQL, -1)
+      If db.ExecuteParam("Select DIV From JISY08F11C Where NENDO = ? And TCD = ? And HCD = ? And DIV = 1 And UPDCHK = ?", gﾈﾝﾄﾞ, gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, gupdchk(0)).Rows.Count = 0 Then
         Throw New Exception("他のユーザが処理しました。メニューに戻ってください。")
       End If
 
