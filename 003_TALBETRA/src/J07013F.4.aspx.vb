@@ -204,9 +204,12 @@ Partial Public Class J07013F画
             ' insurer.
             If wFlg201 = 0 Then
                 mdb.Connect("kokuho", "kokuho", "DB_PASSWORD_PLACEHOLDER", -1)
-                mdb.ExecuteSql5(wSql, -1)
-                mdb.Disconnect()
-                mdb.Dispose()
+                Try
+                    mdb.ExecuteSql5(wSql, -1)
+                Finally
+                    mdb.Disconnect()
+                    mdb.Dispose()
+                End Try
             End If
 
             'ログ出力
