@@ -2120,6 +2120,19 @@ Partial Public Class J07013F画
         End If
 
         '●表示Text変換１コマ
+        J001632.Text = StrConv(J001632.Text, vbNarrow)
+
+        If Not IsNumeric(J001632.Text) Then
+            J001632.Text = 0
+            If Not sErr Then
+                sErr = True
+                oFocTtargetSet = J001632
+            End If
+        Else
+            J001632.Text = String.Format("{0:###,###,###,##0}", Decimal.Parse(J001632.Text))
+        End If
+
+        '●表示Text変換１コマ
         J001133.Text = StrConv(J001133.Text, vbNarrow)
 
         ' From suffix 33 onward each set has only four boxes, J0011, J0012, J0014 and J0015. No
@@ -3603,6 +3616,13 @@ Partial Public Class J07013F画
         ' here whatever the result.
         Return Ret
 
+    End Function
+
+    ' Within this page a box counts as numeric only when Decimal.Parse can read it with the
+    ' current culture, so every amount accepted by the checks above can be reformatted.
+    Private Function IsNumeric(ByVal Expression As String) As Boolean
+        Dim d As Decimal
+        Return Decimal.TryParse(Expression, d)
     End Function
 
 End Class
