@@ -21,6 +21,7 @@ Partial Public Class J07013画
         Try
 
             '===PG独自==='
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""
