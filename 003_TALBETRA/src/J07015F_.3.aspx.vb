@@ -20,10 +20,12 @@ Partial Public Class J07015F画
         Dim SqlString As String = ""
         Dim odbcDB As OdbcDbIf = New OdbcDbIf
         Dim RtCd As Boolean = False                 ' 戻り値
+        Dim connected As Boolean = False
 
         SqlString = Sql_Select_Set()
         Try
             odbcDB.Connect("kokuho", "kokuho", "<password>", -1)
+            connected = True
             'SqL実行
             myReader = odbcDB.ExecuteSql2(SqlString, -1)
             '項目へセット
@@ -41,6 +43,8 @@ Partial Public Class J07015F画
             RtCd = True
 
         Catch ex As Exception
+            If myReader IsNot Nothing Then myReader.Dispose()
+            If connected Then odbcDB.Disconnect()
             JMsgBox(FNC_NAME, ex.Message)
         End Try
 
@@ -104,8 +108,8 @@ Partial Public Class J07015F画
         ' 更新日時保存
         Dim NOW As DateTime = DateTime.Now
         ' The first 19 characters are the date and time to the second, and Millisecond is appended
-        ' without zero padding, so it adds 1 to 3 digits.
-        gupdchk(0) = NOW.ToString("yyyy/MM/dd HH:mm:ss") & NOW.Millisecond
+        ' padded to 3 digits.
+        gupdchk(0) = NOW.ToString("yyyy/MM/dd HH:mm:ss") & NOW.Millisecond.ToString("000")
         ' 更新日時(ミリ秒３桁目以降は "0" とする)
         gupdchk(0) = gupdchk(0).Substring(0, 20)
         Try
@@ -172,7 +176,7 @@ Partial Public Class J07015F画
 
         ' 更新日時保存
         Dim NOW As DateTime = DateTime.Now
-        gupdchk(0) = NOW.ToString("yyyy/MM/dd HH:mm:ss") & NOW.Millisecond
+        gupdchk(0) = NOW.ToString("yyyy/MM/dd HH:mm:ss") & NOW.Millisecond.ToString("000")
         ' 更新日時(ミリ秒３桁目以降は "0" とする)
         gupdchk(0) = gupdchk(0).Substring(0, 20)
 
