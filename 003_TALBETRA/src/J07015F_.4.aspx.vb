@@ -2767,4 +2767,13 @@ Partial Public Class J07015F画
             Gamen_Check = True
         End If
     End Function
+
+    ''' <summary>
+    ''' Numeric test used by Gamen_Check. Passes only text that Decimal.Parse accepts with the
+    ''' current culture, so every field that passes can be formatted.
+    ''' </summary>
+    Private Function IsNumeric(ByVal value As String) As Boolean
+        Dim parsed As Decimal
+        Return Decimal.TryParse(value, parsed)
+    End Function
 End Class
