@@ -120,8 +120,6 @@ Partial Public Class J07015F画
 
             Call Data_Update(objDb)
 
-            戻るボタン.OnClientClick = ""
-
             Dim Kousin As New ClsKousin(objDb) With {
                 .gﾈﾝﾄﾞ = gﾈﾝﾄﾞ,
                 .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ,
@@ -136,6 +134,8 @@ Partial Public Class J07015F画
             Call Data_Set(objDb)
 
             Call objDb.CommitTransaction()
+
+            戻るボタン.OnClientClick = ""
 
             Call JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
