@@ -317,8 +317,8 @@ Partial Public Class J07015画
 
     ''' <summary>
     ''' Only the first row is read into the screen. With no rows, the controls keep their markup
-    ''' values and the function still returns True. On an exception, the message is shown and the
-    ''' function returns False, skipping Disconnect and Dispose.
+    ''' values and the function still returns True. On an exception, the reader is disposed, the
+    ''' connection is closed, the message is shown and the function returns False.
     ''' </summary>
     Private Function Data_Set() As Boolean
 
@@ -326,12 +326,14 @@ Partial Public Class J07015画
 
         Dim sql As String = ""
         Dim cn As New OdbcDbIf
+        Dim connected As Boolean = False
         Data_Set = False
 
         sql = Sql_Select_Set()
 
         Try
             cn.Connect("kokuho", "kokuho", "<PASSWORD>", -1)
+            connected = True
             dr = cn.ExecuteSql2(sql, -1)
             ' HasRows is checked before Read, so an empty result never reaches Gamen_Set.
             If dr.HasRows Then
@@ -339,11 +341,15 @@ Partial Public Class J07015画
                 Gamen_Set(dr)
             End If
             cn.Disconnect()
+            connected = False
             dr.Dispose()
+            dr = Nothing
 
             Data_Set = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
+            If connected Then cn.Disconnect()
             Call JMsgBox("Data_Set", ex.Message)
             Exit Function
         End Try
