@@ -22,6 +22,7 @@ Partial Public Class J07016F画
         ' Loads the record on a connection of its own. Any failure is shown with JMsgBox and the
         ' method returns False instead of throwing.
         Dim dr As System.Data.Odbc.OdbcDataReader = Nothing
+        Dim connect As Boolean = False     'ODBC接続OK
         Dim sql As String = ""
         Dim oaccdb As New OdbcDbIf         'ODBCアクセス用インスタンス作成
         Data_Set = False
@@ -32,6 +33,7 @@ Partial Public Class J07016F画
         Try
             'データベースへ接続する
             oaccdb.Connect("kokuho", "kokuho", "kokuho", -1)
+            connect = True
 
             'データセットクラスに取得したデータ項目を設定する
             dr = oaccdb.ExecuteSql2(sql, -1)
@@ -48,6 +50,12 @@ Partial Public Class J07016F画
             dr.Dispose()
             Data_Set = True
         Catch ex As System.Exception
+            If dr IsNot Nothing Then
+                dr.Dispose()
+            End If
+            If connect Then
+                oaccdb.Disconnect()
+            End If
             JMsgBox("Data_Set", ex.Message)
         End Try
     End Function
