@@ -308,10 +308,12 @@ Partial Public Class J07016画
         Dim strSQL As String = ""
         Dim db As New OdbcDbIf
         Dim blnReturn As Boolean = False
+        Dim blnCon As Boolean = False
 
         strSQL = Sql_Select_Set()
         Try
             db.Connect("kokuho", "kokuho", "kokuho", -1)
+            blnCon = True
 
             OdbcReader = db.ExecuteSql2(strSQL, -1)   '引数のSql文発行
 
@@ -325,6 +327,7 @@ Partial Public Class J07016画
             End If
 
             db.Disconnect()
+            blnCon = False
 
             OdbcReader.Dispose()
 
@@ -332,6 +335,8 @@ Partial Public Class J07016画
         Catch ex As Exception
             ' The error is shown to the user and False is returned. Page_Load does not check the
             ' result.
+            If OdbcReader IsNot Nothing Then OdbcReader.Dispose()
+            If blnCon = True Then db.Disconnect()
             JMsgBox("Data_Set", ex.Message)
         End Try
 
