@@ -92,6 +92,7 @@ Partial Public Class J07016画
             J0173MK.Text = ""
             J0191MK.Text = ""
             J0192MK.Text = ""
+            J0001MK.Text = ""
 
             ErrTxt = Nothing
             ' All Exist lookups below read HJERR, so they must come after these four calls. Moving
