@@ -228,10 +228,13 @@ Partial Public Class J07016画
                                "' And TCD = " + gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ.ToString() +
                                " And HCD = " + gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ.ToString(), "") = 0 Then
 
-                udb.Connect("kokuho", "kokuho", "DB_PASSWORD_PLACEHOLDER", -1)
-                udb.ExecuteSql5(DelSql, -1)
-                udb.Disconnect()
-                udb.Dispose()
+                Try
+                    udb.Connect("kokuho", "kokuho", "DB_PASSWORD_PLACEHOLDER", -1)
+                    udb.ExecuteSql5(DelSql, -1)
+                Finally
+                    udb.Disconnect()
+                    udb.Dispose()
+                End Try
 
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－１（６）（キャンセル）", "")
