@@ -33,6 +33,7 @@ Partial Public Class J070112画
         Try
 
             'Check初期化
+            J0001MK.Text = ""
             J0011MK.Text = ""
             ' Every marker is blanked before the checks run. The code below only ever sets marks
             ' and never clears one, so a marker skipped here would keep its text from the previous
