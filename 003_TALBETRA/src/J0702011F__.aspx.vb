@@ -204,11 +204,14 @@ Partial Public Class J070211F画
             ' Rows are deleted only when Refer2 on this kind's column returns 0; the cancel entry
             ' is logged either way.
             If cm.Refer2("実績有無表", logrec, "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
-                db.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                ' Both DELETE statements go in one batch with no transaction.
-                db.ExecuteSql5(sql, -1)
-                db.Disconnect()
-                db.Dispose()
+                Try
+                    db.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
+                    ' Both DELETE statements go in one batch with no transaction.
+                    db.ExecuteSql5(sql, -1)
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
             End If
             '-----ログ出力
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", logname & "（キャンセル）", "")
