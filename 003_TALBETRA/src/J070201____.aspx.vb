@@ -185,8 +185,6 @@ Partial Public Class J07021画
                 '更新処理
                 Data_Update(oKK)
 
-                戻るボタン.OnClientClick = ""
-
                 ' The follow-up step is given the same oKK while the transaction is open.
                 Dim mKK As New ClsKousin(oKK)
                 mKK.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
@@ -198,6 +196,8 @@ Partial Public Class J07021画
 
                 'コミット
                 oKK.CommitTransaction()
+
+                戻るボタン.OnClientClick = ""
 
                 ' This message is shown only after the commit succeeds.
                 JMsgBox("データ登録", "入力したデータを登録しました。")
@@ -281,17 +281,19 @@ Partial Public Class J07021画
             If cm.Refer2("実績有無表", "FLG44", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
 
                 '接続                    
-                oKK.Connect("kokuho", "kokuho", "kokuho", -1)
+                Try
+                    oKK.Connect("kokuho", "kokuho", "kokuho", -1)
 
-                ' The delete has no UPDCHK condition and runs outside any transaction, so it
-                ' removes whatever row is at that key.
-                oKK.ExecuteSql5(mDEL, -1)
+                    ' The delete has no UPDCHK condition and runs outside any transaction, so it
+                    ' removes whatever row is at that key.
+                    oKK.ExecuteSql5(mDEL, -1)
+                Finally
+                    '切断
+                    oKK.Disconnect()
 
-                '切断
-                oKK.Disconnect()
-
-                'オブジェクト破棄
-                oKK.Dispose()
+                    'オブジェクト破棄
+                    oKK.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－２（１）（キャンセル）", "")
