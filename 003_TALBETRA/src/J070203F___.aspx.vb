@@ -223,9 +223,12 @@ Partial Public Class J07023F画
                 ' This runs on its own connection with no transaction, separate from any earlier
                 ' save.
                 db.Connect("kokuho", "kokuho", "kokuho", -1)
-                db.ExecuteSql5(wSql, -1)
-                db.Disconnect()
-                db.Dispose()
+                Try
+                    db.ExecuteSql5(wSql, -1)
+                Finally
+                    db.Disconnect()
+                    db.Dispose()
+                End Try
             End If
 
             'ログイン記録
