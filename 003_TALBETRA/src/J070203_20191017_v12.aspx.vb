@@ -233,10 +233,13 @@ Partial Public Class J07023画
             sqldel = "Delete From JISY0922 Where NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & ";"
 
             If cm.Refer2("実績有無表", "FLG204", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ & "", "") = 0 Then
-                cn.Connect("kokuho", "kokuho", "kokuho", -1)       'new DB接続
-                cn.ExecuteSql5(sqldel, -1)
-                cn.Disconnect()
-                cn.Dispose()
+                Try
+                    cn.Connect("kokuho", "kokuho", "kokuho", -1)       'new DB接続
+                    cn.ExecuteSql5(sqldel, -1)
+                Finally
+                    cn.Disconnect()
+                    cn.Dispose()
+                End Try
             End If
 
             'ログ出力
