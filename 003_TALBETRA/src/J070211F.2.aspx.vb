@@ -18,11 +18,13 @@ Partial Public Class J070211F画
 
         Dim db As New OdbcDbIf        '当システムはOracle(Odbc),他システムは注文住宅SQL
         Dim ret As Boolean = False
+        Dim bOpen As Boolean = False '処理中に例外が発生した場合のデータベースクローズ用(true:open済み)
 
         strSQL = Sql_Select_Set()
 
         Try
             db.Connect("kokuho", "kokuho", "kokuho", -1)
+            bOpen = True '以降、例外が発生した場合データベースクローズ必要
 
             dr = db.ExecuteSql2(strSQL, -1)
 
@@ -39,11 +41,18 @@ Partial Public Class J070211F画
             End If
 
             db.Disconnect()
+            bOpen = False
             dr.Dispose()
 
             ret = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then
+                dr.Dispose()
+            End If
+            If bOpen = True Then
+                db.Disconnect()
+            End If
             JMsgBox("Data_Set", ex.Message)
 
         End Try
