@@ -32,12 +32,14 @@ Partial Public Class J070211FZ画
         Dim sql As String = ""
         Dim db As New OdbcDbIf
         Dim bln As Boolean = False
+        Dim bConnect As Boolean = False
 
         sql = Sql_Select_Set()
 
         Try
 
             db.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)
+            bConnect = True
             dbReader = db.ExecuteSql2(sql, -1)
             ' No rows is not a failure: the screen keeps its current values and True is still
             ' returned.
@@ -47,10 +49,13 @@ Partial Public Class J070211FZ画
                 End While
             End If
             db.Disconnect()
+            bConnect = False
             dbReader.Dispose()
             bln = True
 
         Catch ex As System.Exception
+            If dbReader IsNot Nothing Then dbReader.Dispose()
+            If bConnect Then db.Disconnect()
             JMsgBox("Data_Set", ex.Message)
         End Try
 
@@ -377,6 +382,7 @@ Partial Public Class J070211FZ画
             J4151MK.Text = ""
 
             Dim getfocus As Integer = 0
+            Dim errItem(60) As Boolean
 
             ' Earlier results in HJERR and HJERRW are deleted before the check runs, so the
             ' lookups below see only rows produced in this run.
@@ -586,6 +592,7 @@ Partial Public Class J070211FZ画
                         ' 40 takes focus ahead of a warning on item 3.
                         getfocus = i
                     End If
+                    errItem(i) = True
 
                 End If
             Next
@@ -594,9 +601,9 @@ Partial Public Class J070211FZ画
             For i As Integer = 1 To 60
                 wTOYM = DateAdd("d", 1 * i, wFROM)
                 ' This warning pass runs after the error pass and writes into the same markers. An
-                ' item with both a '×' row and a '△' row therefore ends up showing "CHK", not
-                ' "ERR".
-                If ck.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & wTOYM & "'") Then '条件の書き方は処理に合わせる
+                ' item already marked "ERR" is skipped, so an item with both a '×' row and a '△'
+                ' row keeps showing "ERR".
+                If Not errItem(i) AndAlso ck.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & wTOYM & "'") Then '条件の書き方は処理に合わせる
                     Select Case i
                         Case 1
                             J1010MK.Text = "CHK"
