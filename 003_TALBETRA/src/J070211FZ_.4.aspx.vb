@@ -239,10 +239,13 @@ Partial Public Class J070211FZ画
             ' With an unrecognised gskbn1, wFlg is empty.
             If cm.Refer2("実績有無表", wFlg, "NENDO ='" & gﾈﾝﾄﾞ & "'" & _
                          " And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
-                cn.Connect("kokuho", "kokuho", "kokuho", -1)    ' 2018/04/20 Add
-                cn.ExecuteSql5(sSql, -1)
-                cn.Disconnect()
-                cn.Dispose()
+                Try
+                    cn.Connect("kokuho", "kokuho", "kokuho", -1)    ' 2018/04/20 Add
+                    cn.ExecuteSql5(sSql, -1)
+                Finally
+                    cn.Disconnect()
+                    cn.Dispose()
+                End Try
 
             End If
             '20210210BEGIN
