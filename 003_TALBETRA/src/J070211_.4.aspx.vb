@@ -327,6 +327,7 @@ Partial Public Class J070211画
 
         Dim strSQL As String = ""
         Dim db As New OdbcDbIf()
+        Dim bConnect As Boolean = False
         Data_Set = False
 
         'SQL
@@ -334,6 +335,7 @@ Partial Public Class J070211画
         Try
             'DB接続・オープン
             db.Connect("kokuho", "kokuho", "kokuho", -1)
+            bConnect = True
 
             'SQL発行
             dbReader = db.ExecuteSql2(strSQL, -1)
@@ -350,6 +352,8 @@ Partial Public Class J070211画
             dbReader.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If Not dbReader Is Nothing Then dbReader.Dispose()
+            If (bConnect) Then db.Disconnect()
             Call JMsgBox("Data_Set", ex.Message)
         End Try
 
