@@ -26,6 +26,7 @@ Partial Public Class J070211画
 
         Try
             'エラー表示をクリアする
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0013MK.Text = ""
             J0021MK.Text = ""
