@@ -3475,6 +3475,15 @@ Partial Public Class J07021F画
 
     End Function
 
+    ''' <summary>
+    ''' Numeric test used by the field checks above. The text must be numeric and must also be
+    ''' readable as a Decimal, so every value that passes can be reformatted.
+    ''' </summary>
+    Private Function IsNumeric(ByVal value As String) As Boolean
+        Dim parsed As Decimal
+        Return Microsoft.VisualBasic.Information.IsNumeric(value) AndAlso Decimal.TryParse(value, parsed)
+    End Function
+
 #End Region
 
 #End Region
