@@ -33,12 +33,14 @@ Partial Public Class J07021FZ画
         Dim SqlState As String = ""
         Dim cn As New OdbcDbIf
         Dim FncRtn As Boolean = False
+        Dim ConnFlg As Boolean = False
 
         SqlState = Sql_Select_Set()
 
         '閉塞・休止・廃止状況画面の廃止・休止データ読込
         Try
             cn.Connect("kokuho", "kokuho", "kokuho", -1)
+            ConnFlg = True
             reader = cn.ExecuteSql2(SqlState, -1)
             If (reader.HasRows) Then
                 While (reader.Read())
@@ -46,10 +48,17 @@ Partial Public Class J07021FZ画
                 End While
             End If
             cn.Disconnect()
+            ConnFlg = False
             reader.Dispose()
             FncRtn = True
 
         Catch ex As Exception
+            If reader IsNot Nothing Then
+                reader.Dispose()
+            End If
+            If (ConnFlg) Then
+                cn.Disconnect()
+            End If
             JMsgBox("Data_Set", ex.Message)
         End Try
 
@@ -592,7 +601,8 @@ Partial Public Class J07021FZ画
             kotoDate = gﾈﾝﾄﾞ
             For i = 1 To 60
                 serchDate = DateAdd("d", i, kotoDate)
-                If ck.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '" & "△" & "' And TUKI ='" & serchDate & "'") Then
+                If ck.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '" & "△" & "' And TUKI ='" & serchDate & "'") AndAlso
+                    Not ck.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '" & "×" & "' And TUKI ='" & serchDate & "'") Then
                     Select Case i
                         Case = 1
 
