@@ -136,20 +136,24 @@ Partial Public Class J07021FZ画
                     wSQL2 = wSQL2 & ",J0004 =  '" & Refer("JISY08F21F", "J0004", "NENDO = '" & DateAdd("yyyy", -1, dbReader("tb1_NENDO")) & "' And TCD = " & dbReader("tb1_TCD") & " And " & "HCD" & " = " & dbReader("tb1_HCD") & " And " & "DIV" & " = " & dbReader("tb1_DIV"), Db).Replace("'", "''") & "'"
                     wSQL2 = wSQL2 & ",J0010 =  '" & Refer("JISY08F21F", "J0010", "NENDO = '" & DateAdd("yyyy", -1, dbReader("tb1_NENDO")) & "' And TCD = " & dbReader("tb1_TCD") & " And " & "HCD" & " = " & dbReader("tb1_HCD") & " And " & "DIV" & " = " & dbReader("tb1_DIV"), Db).Replace("'", "''") & "'"
                     ' J0017 is written without quotes, so it is treated as a number rather than
-                    ' text.
-                    wSQL2 = wSQL2 & ",J0017 =  " & Refer("JISY08F21F", "J0017", "NENDO = '" & DateAdd("yyyy", -1, dbReader("tb1_NENDO")) & "' And TCD = " & dbReader("tb1_TCD") & " And " & "HCD" & " = " & dbReader("tb1_HCD") & " And " & "DIV" & " = " & dbReader("tb1_DIV"), Db)
+                    ' text. With no earlier row or a null, 0 is written.
+                    Dim wJ0017 As String = Refer("JISY08F21F", "J0017", "NENDO = '" & DateAdd("yyyy", -1, dbReader("tb1_NENDO")) & "' And TCD = " & dbReader("tb1_TCD") & " And " & "HCD" & " = " & dbReader("tb1_HCD") & " And " & "DIV" & " = " & dbReader("tb1_DIV"), Db)
+                    If wJ0017 = "" Then wJ0017 = "0"
+                    wSQL2 = wSQL2 & ",J0017 =  " & wJ0017
                     ' Each current-year row is updated by its own PKSEQ, so every DIV row gets the
                     ' matching previous-year values.
                     wSQL2 += " where PKSEQ = " & dbReader("tb1_PKSEQ") & ";"
                     Db.ExecuteSql(wSQL2, -1)
                 Loop
             End If
+            dbReader.Dispose()
 
             Db.CommitTransaction()
             Db.Disconnect()
             RetBln = True
 
         Catch ex As Exception
+            If dbReader IsNot Nothing Then dbReader.Dispose()
             ' DBCnct stops a rollback or disconnect from being attempted when Connect itself
             ' failed.
             If DBCnct = True Then
@@ -203,7 +207,7 @@ Partial Public Class J07021FZ画
                 dbReader.Read()
 
                 ' Only the first column of the first row is used; any further rows are ignored.
-                retStr = dbReader(0)
+                If Not dbReader.IsDBNull(0) Then retStr = dbReader(0)
 
 
             End If
@@ -294,7 +298,6 @@ Partial Public Class J07021FZ画
                 ' Clearing 戻るボタン.OnClientClick marks the entry as saved. The back handler deletes
                 ' rows only while OnClientClick is still set.
                 Data_Update(Db)
-                戻るボタン.OnClientClick = ""
 
                 Dim kousin As ClsKousin = New ClsKousin(Db)
 
@@ -309,6 +312,7 @@ Partial Public Class J07021FZ画
 
 
                 Db.CommitTransaction()
+                戻るボタン.OnClientClick = ""
                 JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
             Catch ex As Exception
