@@ -15,11 +15,13 @@ Partial Public Class J07021F画
         Dim sqlstr As String = ""
         Dim db As New OdbcDbIf
         Dim ret As Boolean = False
+        Dim connected As Boolean = False
         'SQL文の取得
         sqlstr = Sql_Select_Set()
         Try
             '検索SQLの発行
             db.Connect("kokuho", "kokuho", "kokuho", -1)
+            connected = True
             cn = db.ExecuteSql2(sqlstr, -1)
             'データの取得
             If cn.HasRows() = True Then
@@ -34,6 +36,8 @@ Partial Public Class J07021F画
             cn.Dispose()
             ret = True
         Catch ex As Exception
+            If cn IsNot Nothing Then cn.Dispose()
+            If connected = True Then db.Disconnect()
             JMsgBox("Data_Set", ex.Message)
         End Try
         Return ret
@@ -64,6 +68,7 @@ Partial Public Class J07021F画
             cn.Dispose()
             ret = True
         Catch ex As Exception
+            If cn IsNot Nothing Then cn.Dispose()
             ' ユーザーのIPアドレス(リクエスト送信元)を取得
             Dim userIpAddress As String = System.Web.HttpContext.Current.Request.UserHostAddress
             'ユーザーのブラウザ名とバージョンの取得
