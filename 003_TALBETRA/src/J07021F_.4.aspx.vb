@@ -165,13 +165,13 @@ Partial Public Class J07021F画
                                                    & " And " & "TCD" & " = " & MdbRead("tb1_TCD") _
                                                    & " And " & "HCD" & " = " & MdbRead("tb1_HCD") _
                                                    & " And " & "DIV" & " = " & MdbRead("tb1_DIV"), MDB)) & "'"
-                    ' J0017 goes in unquoted. With no earlier row, nothing follows "=", the
-                    ' statement fails, and the whole copy is rolled back.
-                    pksql += ",J0017 =  " & Refer("JISY08F221", "J0017",
+                    ' J0017 goes in unquoted. With no earlier row or a null, 0 is written.
+                    Dim prevJ0017 As String = Refer("JISY08F221", "J0017",
                                                    "NENDO = '" & CDate(DateAdd("yyyy", -1, MdbRead("tb1_NENDO"))) & "'" _
                                                    & " And " & "TCD" & " = " & MdbRead("tb1_TCD") _
                                                    & " And " & "HCD" & " = " & MdbRead("tb1_HCD") _
                                                    & " And " & "DIV" & " = " & MdbRead("tb1_DIV"), MDB)
+                    pksql += ",J0017 =  " & If(prevJ0017 = "", "0", prevJ0017)
 
                     ' Rows are addressed by PKSEQ, so each DIV of the same year and insurer gets
                     ' its own values from last year.
@@ -237,7 +237,9 @@ Partial Public Class J07021F画
 
             If SqlRead.HasRows = True Then
                 SqlRead.Read()
-                Ret = SqlRead(0)
+                If Not SqlRead.IsDBNull(0) Then
+                    Ret = SqlRead(0)
+                End If
             End If
             SqlRead.Dispose()
 
@@ -304,8 +306,6 @@ Partial Public Class J07021F画
                 ' in any of them rolls back all of them.
                 Call Data_Update(MDB)
 
-                戻るボタン.OnClientClick = ""
-
                 Dim kousin As New ClsKousin(MDB) With {.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ, .gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ, .gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ = gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ}
                 kousin.J07021F更1(0)
                 kousin.J07021F更2(0)
@@ -314,6 +314,8 @@ Partial Public Class J07021F画
 
                 'コミット
                 MDB.CommitTransaction()
+
+                戻るボタン.OnClientClick = ""
 
                 Call JMsgBox("データ登録", "入力したデータを登録しました。")
                 戻るボタン.Focus()
@@ -377,9 +379,12 @@ Partial Public Class J07021F画
             ' insurer. The two deletes are sent as one batch with no transaction started here.
             If cm.Refer2("実績有無表", "FLG11", "NENDO ='" & gﾈﾝﾄﾞ & "' And TCD = " & gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 MDB.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                MDB.ExecuteSql5(sqlstr, -1)
-                MDB.Disconnect()
-                MDB.Dispose()
+                Try
+                    MDB.ExecuteSql5(sqlstr, -1)
+                Finally
+                    MDB.Disconnect()
+                    MDB.Dispose()
+                End Try
             End If
 
             cm.Log_Put(guserid, CStr(gﾈﾝﾄﾞ), CStr(gﾈﾝﾄﾞ), HNM.Text, "実績報告", "入力処理　様式７－２（１）附表（キャンセル）", "")
