@@ -321,6 +321,7 @@ Partial Public Class J07021画
         Dim Odr As OdbcDataReader = Nothing
         Dim strSQL As String = ""
         Dim CnDB As New OdbcDbIf         'ＤＢ操作用クラスのインスタンス作成
+        Dim Flg_Open As Boolean = False
         Data_Set = False
 
 
@@ -329,6 +330,7 @@ Partial Public Class J07021画
 
         Try
             CnDB.Connect("kokuho", "kokuho", "kokuho", -1)
+            Flg_Open = True
             Odr = CnDB.ExecuteSql2(strSQL, -1)
 
             'データ取得
@@ -340,14 +342,20 @@ Partial Public Class J07021画
                 Call Gamen_Set(Odr)
 
             End If
-            ' Disconnect and Dispose are reached only when the read succeeds; on an error control
-            ' goes straight to the Catch.
+            ' Disconnect and Dispose are reached only when the read succeeds; on an error the
+            ' Catch releases the reader and connection.
             CnDB.Disconnect()
             Odr.Dispose()
 
             Data_Set = True
 
         Catch ex As Exception
+            If Odr IsNot Nothing Then
+                Odr.Dispose()
+            End If
+            If Flg_Open Then
+                CnDB.Disconnect()
+            End If
             JMsgBox("Data_Set", ex.Message)        'メッセージ出力
 
             Exit Function
