@@ -20,6 +20,7 @@ Partial Public Class J07021画
         Dim FocusCtl As TextBox = Nothing
 
         Try
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""
@@ -72,6 +73,7 @@ Partial Public Class J07021画
             J0112MK.Text = ""
             J0113MK.Text = ""
             J0131MK.Text = ""
+            J0132MK.Text = ""
             J0133MK.Text = ""
             J0137MK.Text = ""
             J0141MK.Text = ""
