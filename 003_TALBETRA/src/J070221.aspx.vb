@@ -336,12 +336,14 @@ Partial Public Class J070221画
         Dim dr As OdbcDataReader = Nothing
         Dim sql As String = ""
         Dim db0 As New OdbcDbIf
+        Dim Connect_Flg As Boolean = False
         Dim result As Boolean = False
 
         sql = Sql_Select_Set()
 
         Try
             db0.Connect("kokuho", "kokuho", "DB_PASSWORD")
+            Connect_Flg = True
             dr = db0.ExecuteSql2(sql)
 
             ' Only the first row is shown, and any further rows are ignored.
@@ -357,6 +359,12 @@ Partial Public Class J070221画
             result = True
 
         Catch ex As Exception
+            If Not dr Is Nothing Then
+                dr.Dispose()
+            End If
+            If Connect_Flg = True Then
+                db0.Disconnect()
+            End If
             JMsgBox("Data_Set", ex.Message)
         End Try
 
