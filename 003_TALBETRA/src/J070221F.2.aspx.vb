@@ -29,6 +29,7 @@ Partial Public Class J070221F画
         Dim OdbcReader As OdbcDataReader = Nothing
         Dim sql As String = ""
         Dim odbcDB As New OdbcDbIf
+        Dim DbConnect As Boolean = False        'DBコネクト済フラグ
         Data_Set = False
 
         sql = Sql_Select_Set()
@@ -36,6 +37,7 @@ Partial Public Class J070221F画
 
             'DBオープン
             odbcDB.Connect("kokuho", "kokuho", "kokuho", -1)
+            DbConnect = True        'DBコネクト済
 
             'データを取得
             OdbcReader = odbcDB.ExecuteSql2(sql, -1)
@@ -56,6 +58,8 @@ Partial Public Class J070221F画
             Data_Set = True
 
         Catch ex As Exception
+            If OdbcReader IsNot Nothing Then OdbcReader.Dispose()
+            If DbConnect = True Then odbcDB.Disconnect()
             JMsgBox("Data_Set", ex.Message)
         End Try
 
