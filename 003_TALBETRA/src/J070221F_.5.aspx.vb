@@ -99,8 +99,6 @@ Partial Public Class J070221F画
             'update
             Call Data_Update(db)
 
-            戻るボタン.OnClientClick = ""
-
             Dim Kousin1 As New ClsKousin(db)
             Kousin1.gﾈﾝﾄﾞ = gﾈﾝﾄﾞ
             Kousin1.gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ = gﾄﾄﾞｳﾌｹﾝﾊﾞﾝｺﾞｳ
@@ -115,6 +113,8 @@ Partial Public Class J070221F画
             ' Commit comes after the redisplay, which reads through the same connection that wrote
             ' the rows.
             db.CommitTransaction()
+
+            戻るボタン.OnClientClick = ""
 
             'Mess
             JMsgBox("データ登録", "入力したデータを登録しました。")
