@@ -29,6 +29,7 @@ Partial Public Class J070221画
         Dim objControl As TextBox = Nothing
 
         Try
+            Me.J0001MK.Text = ""
             Me.J0011MK.Text = ""
             Me.J0013MK.Text = ""
             Me.J0021MK.Text = ""
