@@ -27,10 +27,10 @@ Partial Public Class J070221画
         '-------------------------------------------------------------------------
         J0011.Text = StrConv(J0011.Text, vbNarrow)
         ' StrConv with vbNarrow runs before the test so that full-width digits from a Japanese
-        ' IME, such as "１２３", reach IsNumeric and Decimal.Parse as "123". If the order were
-        ' swapped, full-width input would be rejected. An empty box fails IsNumeric, so a blank
+        ' IME, such as "１２３", reach Decimal.TryParse and Decimal.Parse as "123". If the order were
+        ' swapped, full-width input would be rejected. An empty box fails the test, so a blank
         ' field is reset to 0 and counted as an error like any other non-number.
-        If Not IsNumeric(J0011.Text) Then
+        If Not Decimal.TryParse(J0011.Text, Nothing) Then
             ' The integer 0 is converted to the text "0", so the typed value is discarded. When
             ' the message appears, the user sees 0 in the bad field rather than what was entered.
             J0011.Text = 0
@@ -54,7 +54,7 @@ Partial Public Class J070221画
         ' From here on, each block differs only in its text box. A new field needs all four steps
         ' in the same order: narrow, test, reset to 0 and flag if it is the first error, otherwise
         ' format.
-        If Not IsNumeric(J0012.Text) Then
+        If Not Decimal.TryParse(J0012.Text, Nothing) Then
             J0012.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -66,7 +66,7 @@ Partial Public Class J070221画
         'N02()医療
         '-------------------------------------------------------------------------
         J0015.Text = StrConv(J0015.Text, vbNarrow)
-        If Not IsNumeric(J0015.Text) Then
+        If Not Decimal.TryParse(J0015.Text, Nothing) Then
             J0015.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -78,7 +78,7 @@ Partial Public Class J070221画
         'N02()医療（寄附金）
         '-------------------------------------------------------------------------
         J0016.Text = StrConv(J0016.Text, vbNarrow)
-        If Not IsNumeric(J0016.Text) Then
+        If Not Decimal.TryParse(J0016.Text, Nothing) Then
             J0016.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -90,7 +90,7 @@ Partial Public Class J070221画
         'N02()介護
         '-------------------------------------------------------------------------
         J0017.Text = StrConv(J0017.Text, vbNarrow)
-        If Not IsNumeric(J0017.Text) Then
+        If Not Decimal.TryParse(J0017.Text, Nothing) Then
             J0017.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -102,7 +102,7 @@ Partial Public Class J070221画
         'N03()社会保険料
         '-------------------------------------------------------------------------
         J0031.Text = StrConv(J0031.Text, vbNarrow)
-        If Not IsNumeric(J0031.Text) Then
+        If Not Decimal.TryParse(J0031.Text, Nothing) Then
             J0031.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -114,7 +114,7 @@ Partial Public Class J070221画
         'N03()社会保険料寄附金
         '-------------------------------------------------------------------------
         J0032.Text = StrConv(J0032.Text, vbNarrow)
-        If Not IsNumeric(J0032.Text) Then
+        If Not Decimal.TryParse(J0032.Text, Nothing) Then
             J0032.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -126,7 +126,7 @@ Partial Public Class J070221画
         'N04()生命保険料
         '-------------------------------------------------------------------------
         J0035.Text = StrConv(J0035.Text, vbNarrow)
-        If Not IsNumeric(J0035.Text) Then
+        If Not Decimal.TryParse(J0035.Text, Nothing) Then
             J0035.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -138,7 +138,7 @@ Partial Public Class J070221画
         'N04()生命保険料寄附金
         '-------------------------------------------------------------------------
         J0036.Text = StrConv(J0036.Text, vbNarrow)
-        If Not IsNumeric(J0036.Text) Then
+        If Not Decimal.TryParse(J0036.Text, Nothing) Then
             J0036.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -150,7 +150,7 @@ Partial Public Class J070221画
         'N05()地震保険料
         '-------------------------------------------------------------------------
         J0037.Text = StrConv(J0037.Text, vbNarrow)
-        If Not IsNumeric(J0037.Text) Then
+        If Not Decimal.TryParse(J0037.Text, Nothing) Then
             J0037.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -162,7 +162,7 @@ Partial Public Class J070221画
         'N05()地震保険料寄附金
         '-------------------------------------------------------------------------
         J0051.Text = StrConv(J0051.Text, vbNarrow)
-        If Not IsNumeric(J0051.Text) Then
+        If Not Decimal.TryParse(J0051.Text, Nothing) Then
             J0051.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -174,7 +174,7 @@ Partial Public Class J070221画
         'N07()住宅ローン（国民年金基金掛金）
         '-------------------------------------------------------------------------
         J0052.Text = StrConv(J0052.Text, vbNarrow)
-        If Not IsNumeric(J0052.Text) Then
+        If Not Decimal.TryParse(J0052.Text, Nothing) Then
             J0052.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -186,7 +186,7 @@ Partial Public Class J070221画
         'N07()住宅ローン（新生・旧長期ローン減税額）
         '-------------------------------------------------------------------------
         J0055.Text = StrConv(J0055.Text, vbNarrow)
-        If Not IsNumeric(J0055.Text) Then
+        If Not Decimal.TryParse(J0055.Text, Nothing) Then
             J0055.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -198,7 +198,7 @@ Partial Public Class J070221画
         'N07()住宅（ｻｰﾋﾞｽ・寄附金）
         '-------------------------------------------------------------------------
         J0056.Text = StrConv(J0056.Text, vbNarrow)
-        If Not IsNumeric(J0056.Text) Then
+        If Not Decimal.TryParse(J0056.Text, Nothing) Then
             J0056.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -210,7 +210,7 @@ Partial Public Class J070221画
         'N10()小規模企業共済掛金
         '-------------------------------------------------------------------------
         J0057.Text = StrConv(J0057.Text, vbNarrow)
-        If Not IsNumeric(J0057.Text) Then
+        If Not Decimal.TryParse(J0057.Text, Nothing) Then
             J0057.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -222,7 +222,7 @@ Partial Public Class J070221画
         'N10()小規模企業共済掛金寄附金
         '-------------------------------------------------------------------------
         J0071.Text = StrConv(J0071.Text, vbNarrow)
-        If Not IsNumeric(J0071.Text) Then
+        If Not Decimal.TryParse(J0071.Text, Nothing) Then
             J0071.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -234,7 +234,7 @@ Partial Public Class J070221画
         'N13()配偶者特別（給与所得者の場合）
         '-------------------------------------------------------------------------
         J0072.Text = StrConv(J0072.Text, vbNarrow)
-        If Not IsNumeric(J0072.Text) Then
+        If Not Decimal.TryParse(J0072.Text, Nothing) Then
             J0072.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -246,7 +246,7 @@ Partial Public Class J070221画
         'N13()配偶者特別（給与所得者の場合）寄附金
         '-------------------------------------------------------------------------
         J0075.Text = StrConv(J0075.Text, vbNarrow)
-        If Not IsNumeric(J0075.Text) Then
+        If Not Decimal.TryParse(J0075.Text, Nothing) Then
             J0075.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -258,7 +258,7 @@ Partial Public Class J070221画
         'N14()配偶者特別（給与所得者（本人）寄附金
         '-------------------------------------------------------------------------
         J0076.Text = StrConv(J0076.Text, vbNarrow)
-        If Not IsNumeric(J0076.Text) Then
+        If Not Decimal.TryParse(J0076.Text, Nothing) Then
             J0076.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -270,7 +270,7 @@ Partial Public Class J070221画
         'N14()配偶者特別（給与所得者の場合）
         '-------------------------------------------------------------------------
         J0091.Text = StrConv(J0091.Text, vbNarrow)
-        If Not IsNumeric(J0091.Text) Then
+        If Not Decimal.TryParse(J0091.Text, Nothing) Then
             J0091.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -282,7 +282,7 @@ Partial Public Class J070221画
         'N14()配偶者特別（給与所得者の場合）寄附金
         '-------------------------------------------------------------------------
         J0092.Text = StrConv(J0092.Text, vbNarrow)
-        If Not IsNumeric(J0092.Text) Then
+        If Not Decimal.TryParse(J0092.Text, Nothing) Then
             J0092.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -294,7 +294,7 @@ Partial Public Class J070221画
         'N14()配偶者特別（給与所得者（本人）寄附金
         '-------------------------------------------------------------------------
         J0095.Text = StrConv(J0095.Text, vbNarrow)
-        If Not IsNumeric(J0095.Text) Then
+        If Not Decimal.TryParse(J0095.Text, Nothing) Then
             J0095.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -306,7 +306,7 @@ Partial Public Class J070221画
         'N14()配偶者特別（給与所得者の場合）
         '-------------------------------------------------------------------------
         J0096.Text = StrConv(J0096.Text, vbNarrow)
-        If Not IsNumeric(J0096.Text) Then
+        If Not Decimal.TryParse(J0096.Text, Nothing) Then
             J0096.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -318,7 +318,7 @@ Partial Public Class J070221画
         'N14()配偶者特別（給与所得者の場合）寄附金
         '-------------------------------------------------------------------------
         J0111.Text = StrConv(J0111.Text, vbNarrow)
-        If Not IsNumeric(J0111.Text) Then
+        If Not Decimal.TryParse(J0111.Text, Nothing) Then
             J0111.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -330,7 +330,7 @@ Partial Public Class J070221画
         'N14()配偶者特別（給与所得者（本人）寄附金
         '-------------------------------------------------------------------------
         J0112.Text = StrConv(J0112.Text, vbNarrow)
-        If Not IsNumeric(J0112.Text) Then
+        If Not Decimal.TryParse(J0112.Text, Nothing) Then
             J0112.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -342,7 +342,7 @@ Partial Public Class J070221画
         'N15()配偶者特別（給与所得者（本人）寄附金
         '-------------------------------------------------------------------------
         J0115.Text = StrConv(J0115.Text, vbNarrow)
-        If Not IsNumeric(J0115.Text) Then
+        If Not Decimal.TryParse(J0115.Text, Nothing) Then
             J0115.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -354,7 +354,7 @@ Partial Public Class J070221画
         'N15()配偶者特別（給与所得者の場合）
         '-------------------------------------------------------------------------
         J0116.Text = StrConv(J0116.Text, vbNarrow)
-        If Not IsNumeric(J0116.Text) Then
+        If Not Decimal.TryParse(J0116.Text, Nothing) Then
             J0116.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -366,7 +366,7 @@ Partial Public Class J070221画
         'N16()配偶者特別（給与所得者の場合）寄附金
         '-------------------------------------------------------------------------
         J0131.Text = StrConv(J0131.Text, vbNarrow)
-        If Not IsNumeric(J0131.Text) Then
+        If Not Decimal.TryParse(J0131.Text, Nothing) Then
             J0131.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -378,7 +378,7 @@ Partial Public Class J070221画
         'N16()配偶者特別（給与所得者（本人）寄附金
         '-------------------------------------------------------------------------
         J0132.Text = StrConv(J0132.Text, vbNarrow)
-        If Not IsNumeric(J0132.Text) Then
+        If Not Decimal.TryParse(J0132.Text, Nothing) Then
             J0132.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -390,7 +390,7 @@ Partial Public Class J070221画
         'N19()障害者().
         '-------------------------------------------------------------------------
         J0135.Text = StrConv(J0135.Text, vbNarrow)
-        If Not IsNumeric(J0135.Text) Then
+        If Not Decimal.TryParse(J0135.Text, Nothing) Then
             J0135.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -402,7 +402,7 @@ Partial Public Class J070221画
         'N19()障害者().
         '-------------------------------------------------------------------------
         J0136.Text = StrConv(J0136.Text, vbNarrow)
-        If Not IsNumeric(J0136.Text) Then
+        If Not Decimal.TryParse(J0136.Text, Nothing) Then
             J0136.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -414,7 +414,7 @@ Partial Public Class J070221画
         'N20()寡婦()
         '-------------------------------------------------------------------------
         J0137.Text = StrConv(J0137.Text, vbNarrow)
-        If Not IsNumeric(J0137.Text) Then
+        If Not Decimal.TryParse(J0137.Text, Nothing) Then
             J0137.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -426,7 +426,7 @@ Partial Public Class J070221画
         'N21()寡婦()
         '-------------------------------------------------------------------------
         J0141.Text = StrConv(J0141.Text, vbNarrow)
-        If Not IsNumeric(J0141.Text) Then
+        If Not Decimal.TryParse(J0141.Text, Nothing) Then
             J0141.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -437,7 +437,7 @@ Partial Public Class J070221画
         End If
         '----------------------------------------------------------------------
         J0142.Text = StrConv(J0142.Text, vbNarrow)
-        If Not IsNumeric(J0142.Text) Then
+        If Not Decimal.TryParse(J0142.Text, Nothing) Then
             J0142.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -449,7 +449,7 @@ Partial Public Class J070221画
         'N22()勤労者()
         '-------------------------------------------------------------------------
         J0145.Text = StrConv(J0145.Text, vbNarrow)
-        If Not IsNumeric(J0145.Text) Then
+        If Not Decimal.TryParse(J0145.Text, Nothing) Then
             J0145.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -461,7 +461,7 @@ Partial Public Class J070221画
         'N22()勤労者()
         '-------------------------------------------------------------------------
         J0146.Text = StrConv(J0146.Text, vbNarrow)
-        If Not IsNumeric(J0146.Text) Then
+        If Not Decimal.TryParse(J0146.Text, Nothing) Then
             J0146.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -473,7 +473,7 @@ Partial Public Class J070221画
         'N23()扶養()
         '-------------------------------------------------------------------------
         J0147.Text = StrConv(J0147.Text, vbNarrow)
-        If Not IsNumeric(J0147.Text) Then
+        If Not Decimal.TryParse(J0147.Text, Nothing) Then
             J0147.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -485,7 +485,7 @@ Partial Public Class J070221画
         'N24()基礎()
         '-------------------------------------------------------------------------
         J0161.Text = StrConv(J0161.Text, vbNarrow)
-        If Not IsNumeric(J0161.Text) Then
+        If Not Decimal.TryParse(J0161.Text, Nothing) Then
             J0161.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -497,7 +497,7 @@ Partial Public Class J070221画
         'N24()基礎()
         '-------------------------------------------------------------------------
         J0162.Text = StrConv(J0162.Text, vbNarrow)
-        If Not IsNumeric(J0162.Text) Then
+        If Not Decimal.TryParse(J0162.Text, Nothing) Then
             J0162.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -509,7 +509,7 @@ Partial Public Class J070221画
         'N25(-)()
         '-------------------------------------------------------------------------
         J0165.Text = StrConv(J0165.Text, vbNarrow)
-        If Not IsNumeric(J0165.Text) Then
+        If Not Decimal.TryParse(J0165.Text, Nothing) Then
             J0165.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -521,7 +521,7 @@ Partial Public Class J070221画
         'N25(-)()
         '-------------------------------------------------------------------------
         J0166.Text = StrConv(J0166.Text, vbNarrow)
-        If Not IsNumeric(J0166.Text) Then
+        If Not Decimal.TryParse(J0166.Text, Nothing) Then
             J0166.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -533,7 +533,7 @@ Partial Public Class J070221画
         'N26()一般()
         '-------------------------------------------------------------------------
         J0167.Text = StrConv(J0167.Text, vbNarrow)
-        If Not IsNumeric(J0167.Text) Then
+        If Not Decimal.TryParse(J0167.Text, Nothing) Then
             J0167.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -545,7 +545,7 @@ Partial Public Class J070221画
         'N26()一般()
         '-------------------------------------------------------------------------
         J0171.Text = StrConv(J0171.Text, vbNarrow)
-        If Not IsNumeric(J0171.Text) Then
+        If Not Decimal.TryParse(J0171.Text, Nothing) Then
             J0171.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -557,7 +557,7 @@ Partial Public Class J070221画
         'N27()特定()
         '-------------------------------------------------------------------------
         J0172.Text = StrConv(J0172.Text, vbNarrow)
-        If Not IsNumeric(J0172.Text) Then
+        If Not Decimal.TryParse(J0172.Text, Nothing) Then
             J0172.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -569,7 +569,7 @@ Partial Public Class J070221画
         'N27()特定()
         '-------------------------------------------------------------------------
         J0175.Text = StrConv(J0175.Text, vbNarrow)
-        If Not IsNumeric(J0175.Text) Then
+        If Not Decimal.TryParse(J0175.Text, Nothing) Then
             J0175.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -581,7 +581,7 @@ Partial Public Class J070221画
         'N28()その他()
         '-------------------------------------------------------------------------
         J0176.Text = StrConv(J0176.Text, vbNarrow)
-        If Not IsNumeric(J0176.Text) Then
+        If Not Decimal.TryParse(J0176.Text, Nothing) Then
             J0176.Text = 0
             If N_Set = False Then
                 N_Set = True
@@ -593,7 +593,7 @@ Partial Public Class J070221画
         'N28()その他()
         '-------------------------------------------------------------------------
         J0177.Text = StrConv(J0177.Text, vbNarrow)
-        If Not IsNumeric(J0177.Text) Then
+        If Not Decimal.TryParse(J0177.Text, Nothing) Then
             J0177.Text = 0
             If N_Set = False Then
                 N_Set = True
