@@ -214,8 +214,6 @@ Partial Public Class J070221画
             ' 更新処理
             Data_Update(DB)
 
-            戻るボタン.OnClientClick = ""
-
             ' ClsKousin receives the same DB object, so its update joins this transaction and
             ' rolls back with it.
             Dim updKousin As New ClsKousin(DB)
@@ -233,6 +231,8 @@ Partial Public Class J070221画
             ' トランザクション終了（COMMIT）
             ' --------------------------
             DB.CommitTransaction()
+
+            戻るボタン.OnClientClick = ""
 
             ' メッセージを表示
             JMsgBox("データ登録", "入力したデータを登録しました。")
