@@ -27,10 +27,12 @@ Partial Public Class J07022F画
         Dim sql As String = ""
         Dim db As New OdbcDbIf
         Dim flg As Boolean = False
+        Dim bc As Boolean = False
 
         sql = Sql_Select_Set()
         Try
             db.Connect("kokuho", "kokuho", "<DB_PASSWORD>", -1)
+            bc = True
             dr = db.ExecuteSql2(sql, -1)
             ' Every row returned is passed to Gamen_Set in order.
             If dr.HasRows Then
@@ -38,11 +40,12 @@ Partial Public Class J07022F画
                     Gamen_Set(dr)
                 End While
             End If
-            db.Disconnect()
-            dr.Dispose()
             flg = True
         Catch ex As Exception
             JMsgBox("Data_Set", ex.Message)
+        Finally
+            If dr IsNot Nothing Then dr.Dispose()
+            If bc = True Then db.Disconnect()
         End Try
         Return flg
     End Function
