@@ -291,6 +291,7 @@ Partial Public Class J07022画
         Dim dr As System.Data.Odbc.OdbcDataReader = Nothing
         Dim sql As String = ""
         Dim db As OdbcDbIf = New OdbcDbIf
+        Dim con As Boolean = False
         Data_Set = False
 
         sql = Sql_Select_Set()
@@ -299,6 +300,7 @@ Partial Public Class J07022画
 #End If
 
         db.Connect("kokuho", "kokuho", "DB_PASSWORD", -1)
+        con = True
         dr = db.ExecuteSql2(sql, -1)
         ' Only the first row is read; any further rows are ignored.
         If dr.HasRows Then
@@ -310,6 +312,8 @@ Partial Public Class J07022画
         Data_Set = True
 #If debug = 0 Then
         Catch ex As Exception
+            If Not dr Is Nothing Then dr.Dispose()
+            If con Then db.Disconnect()
             Call JMsgBox("Data_Set", ex.Message)
             Exit Function
         End Try
