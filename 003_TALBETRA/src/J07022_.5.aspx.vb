@@ -26,6 +26,8 @@ Partial Public Class J07022画
         Try
             ' Markers are cleared before the checks so that marks from an earlier run do not
             ' remain on fields that now pass.
+            J0001MK.Text = ""
+
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""
@@ -97,6 +99,7 @@ Partial Public Class J07022画
             J0113MK.Text = ""
 
             J0131MK.Text = ""
+            J0132MK.Text = ""
             J0133MK.Text = ""
 
             J0137MK.Text = ""
