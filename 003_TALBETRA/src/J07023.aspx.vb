@@ -321,11 +321,13 @@ Partial Public Class J07023画
         Dim dataReader As Odbc.OdbcDataReader = Nothing   'データリーダー
         Dim strSQL As String = ""                         'SQL分
         Dim db As New OdbcDbIf
+        Dim F_Connect As Boolean = False
         Data_Set = False
         strSQL = Sql_Select_Set()
 
         Try
             db.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
+            F_Connect = True
             dataReader = db.ExecuteSql2(strSQL, -1)
 
             If dataReader.HasRows Then
@@ -333,9 +335,12 @@ Partial Public Class J07023画
                 Call Gamen_Set(dataReader)
             End If
             db.Disconnect()
+            F_Connect = False
             dataReader.Dispose()
             Data_Set = True
         Catch ex As Exception
+            If Not dataReader Is Nothing Then dataReader.Dispose()
+            If F_Connect = True Then db.Disconnect()
             Call JMsgBox("Data_Set", ex.Message)
         End Try
 
