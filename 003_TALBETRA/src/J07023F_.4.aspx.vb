@@ -19,6 +19,7 @@ Partial Public Class J07023F画
         Dim dr As OdbcDataReader = Nothing
         Dim sSql As String = ""
         Dim db As New OdbcDbIf
+        Dim isconn As Boolean = False
 
         Data_Set = False
 
@@ -32,6 +33,7 @@ Partial Public Class J07023F画
         Try
             '接続
             db.Connect("kokuho", "kokuho", "kokuho", -1)
+            isconn = True
             ' Every row returned goes to Gamen_Set in turn. When no rows match, the page is left
             ' untouched and the function still returns True.
             dr = db.ExecuteSql2(sSql, -1)
@@ -46,6 +48,8 @@ Partial Public Class J07023F画
             Data_Set = True
 
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
+            If isconn = True Then db.Disconnect()
             JMsgBox("Data_Set", ex.Message)
         End Try
 
