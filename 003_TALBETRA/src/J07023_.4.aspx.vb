@@ -34,6 +34,7 @@ Partial Public Class J07023画
         Try
 
             'チェック前作業
+            J0001MK.Text = ""
             J0011MK.Text = ""
             ' Every mark is blanked first because the lookups below only ever set a mark and never
             ' clear one. Without this, a mark from an earlier post-back would stay after its check
