@@ -571,4 +571,13 @@ Partial Public Class J07023画
         Return returnValue
     End Function
 
+    ''' <summary>
+    ''' Within this page, this takes the place of the VB IsNumeric. It accepts exactly the text
+    ''' that Decimal.Parse accepts, so the reformatting in Gamen_Check cannot fail.
+    ''' </summary>
+    Private Function IsNumeric(ByVal value As String) As Boolean
+        Dim parsed As Decimal
+        Return Decimal.TryParse(value, parsed)
+    End Function
+
 End Class
