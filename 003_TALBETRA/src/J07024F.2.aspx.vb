@@ -33,6 +33,7 @@ Partial Public Class J07024F画
         Dim sqlstr As String = ""
         Dim db As New OdbcDbIf
         Dim ret As Boolean = False
+        Dim conn As Boolean = False
 
         '選択したレコードを表示するＳＱＬ文の設定
         sqlstr = Sql_Select_Set()
@@ -40,6 +41,7 @@ Partial Public Class J07024F画
         Try
             '更新チェック用の出力するDB接続
             db.Connect("kokuho", "kokuho", "kokuho", -1)
+            conn = True
 
             'ＳＱＬの実行
             dr = db.ExecuteSql2(sqlstr, -1)
@@ -55,11 +57,14 @@ Partial Public Class J07024F画
             End If
 
             db.Disconnect()
+            conn = False
             ' The reader is disposed after the connection is closed.
             dr.Dispose()
 
             ret = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
+            If conn = True Then db.Disconnect()
             JMsgBox("Data_Set", ex.Message)
         End Try
 
@@ -95,6 +100,7 @@ Partial Public Class J07024F画
 
             ret = True
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Dispose()
             Dim ip As String = System.Web.HttpContext.Current.Request.UserHostAddress
             Dim brow As String = Request.Browser.Browser + Request.Browser.Version
             ' The log line is written before rethrowing, so the failing method name and user are
@@ -468,12 +474,12 @@ Partial Public Class J07024F画
 
             Next
 
-            ' This warning pass runs after the error pass and writes to the same labels, so a
-            ' month with both a '×' and a '△' row ends up marked "CHK", not "ERR".
+            ' This warning pass runs after the error pass and writes to the same labels, but a
+            ' month with both a '×' and a '△' row is skipped so it stays marked "ERR".
             dt = gﾈﾝﾄﾞ
             For i As Int32 = 1 To 36 Step 1
                 yal = DateAdd("d", i, dt)
-                If hj.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '△'" & " And " & "TUKI =" & "'" & yal & "'") = True Then
+                If hj.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '△'" & " And " & "TUKI =" & "'" & yal & "'") = True AndAlso hj.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '×'" & " And " & "TUKI =" & "'" & yal & "'") = False Then
                     Select Case i
                         Case 1
                             J1010MK.Text = "CHK"
