@@ -102,8 +102,6 @@ Partial Public Class J07024F画
             ' 入力データを登録
             Data_Update(db_appl)
 
-            戻るボタン.OnClientClick = ""
-
             ' The recalculation object is given the same connection as the save.
             Dim kousin = New ClsKousin(db_appl) With {
                 .gﾈﾝﾄﾞ = gﾈﾝﾄﾞ,
@@ -123,6 +121,7 @@ Partial Public Class J07024F画
             ' The alert is only registered here and shows after the page returns, so the user sees
             ' it after the commit.
             db_appl.CommitTransaction()
+            戻るボタン.OnClientClick = ""
             JMsgBox("データ登録", "入力したデータを登録しました。")
             戻るボタン.Focus()
             Exit Sub
