@@ -17,6 +17,7 @@ Partial Public Class J07024画
 
         Try
 
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""
