@@ -21,9 +21,9 @@ Partial Public Class J07024画
         ' Decimal.Parse see half-width text. Skipping this step would reject input typed with a
         ' full-width setting.
         J0011.Text = StrConv(J0011.Text, VbStrConv.Narrow, 0)
-        ' An empty box fails IsNumeric, so a blank entry is treated as an error and set to zero,
+        ' An empty box fails the numeric check, so a blank entry is treated as an error and set to zero,
         ' not quietly accepted.
-        If IsNumeric(J0011.Text) = False Then
+        If Decimal.TryParse(J0011.Text, Nothing) = False Then
             ' The bad entry is overwritten with "0" even though the check fails. The original text
             ' is therefore lost when the page is returned.
             J0011.Text = CStr(0)
@@ -37,14 +37,14 @@ Partial Public Class J07024画
             ' Rounds to a whole number and adds group separators using the current culture. For
             ' example, 1234567 becomes "1,234,567", 1234.5 becomes "1,235" and 0 becomes "0"
             ' because of the final 0 placeholder. Text already formatted this way, such as
-            ' "1,234", passes IsNumeric and parses back to the same value, so a repeat postback
+            ' "1,234", passes the check and parses back to the same value, so a repeat postback
             ' leaves the box unchanged.
             J0011.Text = String.Format("{0:###,###,###,##0}", (CDec(J0011.Text)))
         End If
         ' Each block from here on repeats the same narrow, check, reset or format steps for one
         ' box. A new box needs its own block placed at the point where it should rank for focus.
         J0012.Text = StrConv(J0012.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0012.Text) = False Then
+        If Decimal.TryParse(J0012.Text, Nothing) = False Then
             J0012.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -54,7 +54,7 @@ Partial Public Class J07024画
             J0012.Text = String.Format("{0:###,###,###,##0}", (CDec(J0012.Text)))
         End If
         J0015.Text = StrConv(J0015.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0015.Text) = False Then
+        If Decimal.TryParse(J0015.Text, Nothing) = False Then
             J0015.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -64,7 +64,7 @@ Partial Public Class J07024画
             J0015.Text = String.Format("{0:###,###,###,##0}", (CDec(J0015.Text)))
         End If
         J0016.Text = StrConv(J0016.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0016.Text) = False Then
+        If Decimal.TryParse(J0016.Text, Nothing) = False Then
             J0016.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -74,7 +74,7 @@ Partial Public Class J07024画
             J0016.Text = String.Format("{0:###,###,###,##0}", (CDec(J0016.Text)))
         End If
         J0017.Text = StrConv(J0017.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0017.Text) = False Then
+        If Decimal.TryParse(J0017.Text, Nothing) = False Then
             J0017.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -84,7 +84,7 @@ Partial Public Class J07024画
             J0017.Text = String.Format("{0:###,###,###,##0}", (CDec(J0017.Text)))
         End If
         J0031.Text = StrConv(J0031.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0031.Text) = False Then
+        If Decimal.TryParse(J0031.Text, Nothing) = False Then
             J0031.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -94,7 +94,7 @@ Partial Public Class J07024画
             J0031.Text = String.Format("{0:###,###,###,##0}", (CDec(J0031.Text)))
         End If
         J0032.Text = StrConv(J0032.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0032.Text) = False Then
+        If Decimal.TryParse(J0032.Text, Nothing) = False Then
             J0032.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -104,7 +104,7 @@ Partial Public Class J07024画
             J0032.Text = String.Format("{0:###,###,###,##0}", (CDec(J0032.Text)))
         End If
         J0035.Text = StrConv(J0035.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0035.Text) = False Then
+        If Decimal.TryParse(J0035.Text, Nothing) = False Then
             J0035.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -114,7 +114,7 @@ Partial Public Class J07024画
             J0035.Text = String.Format("{0:###,###,###,##0}", (CDec(J0035.Text)))
         End If
         J0036.Text = StrConv(J0036.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0036.Text) = False Then
+        If Decimal.TryParse(J0036.Text, Nothing) = False Then
             J0036.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -124,7 +124,7 @@ Partial Public Class J07024画
             J0036.Text = String.Format("{0:###,###,###,##0}", (CDec(J0036.Text)))
         End If
         J0037.Text = StrConv(J0037.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0037.Text) = False Then
+        If Decimal.TryParse(J0037.Text, Nothing) = False Then
             J0037.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -134,7 +134,7 @@ Partial Public Class J07024画
             J0037.Text = String.Format("{0:###,###,###,##0}", (CDec(J0037.Text)))
         End If
         J0051.Text = StrConv(J0051.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0051.Text) = False Then
+        If Decimal.TryParse(J0051.Text, Nothing) = False Then
             J0051.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -144,7 +144,7 @@ Partial Public Class J07024画
             J0051.Text = String.Format("{0:###,###,###,##0}", (CDec(J0051.Text)))
         End If
         J0052.Text = StrConv(J0052.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0052.Text) = False Then
+        If Decimal.TryParse(J0052.Text, Nothing) = False Then
             J0052.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -154,7 +154,7 @@ Partial Public Class J07024画
             J0052.Text = String.Format("{0:###,###,###,##0}", (CDec(J0052.Text)))
         End If
         J0055.Text = StrConv(J0055.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0055.Text) = False Then
+        If Decimal.TryParse(J0055.Text, Nothing) = False Then
             J0055.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -164,7 +164,7 @@ Partial Public Class J07024画
             J0055.Text = String.Format("{0:###,###,###,##0}", (CDec(J0055.Text)))
         End If
         J0056.Text = StrConv(J0056.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0056.Text) = False Then
+        If Decimal.TryParse(J0056.Text, Nothing) = False Then
             J0056.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -174,7 +174,7 @@ Partial Public Class J07024画
             J0056.Text = String.Format("{0:###,###,###,##0}", (CDec(J0056.Text)))
         End If
         J0057.Text = StrConv(J0057.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0057.Text) = False Then
+        If Decimal.TryParse(J0057.Text, Nothing) = False Then
             J0057.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -184,7 +184,7 @@ Partial Public Class J07024画
             J0057.Text = String.Format("{0:###,###,###,##0}", (CDec(J0057.Text)))
         End If
         J0071.Text = StrConv(J0071.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0071.Text) = False Then
+        If Decimal.TryParse(J0071.Text, Nothing) = False Then
             J0071.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -194,7 +194,7 @@ Partial Public Class J07024画
             J0071.Text = String.Format("{0:###,###,###,##0}", (CDec(J0071.Text)))
         End If
         J0072.Text = StrConv(J0072.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0072.Text) = False Then
+        If Decimal.TryParse(J0072.Text, Nothing) = False Then
             J0072.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -204,7 +204,7 @@ Partial Public Class J07024画
             J0072.Text = String.Format("{0:###,###,###,##0}", (CDec(J0072.Text)))
         End If
         J0075.Text = StrConv(J0075.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0075.Text) = False Then
+        If Decimal.TryParse(J0075.Text, Nothing) = False Then
             J0075.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -214,7 +214,7 @@ Partial Public Class J07024画
             J0075.Text = String.Format("{0:###,###,###,##0}", (CDec(J0075.Text)))
         End If
         J0076.Text = StrConv(J0076.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0076.Text) = False Then
+        If Decimal.TryParse(J0076.Text, Nothing) = False Then
             J0076.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -224,7 +224,7 @@ Partial Public Class J07024画
             J0076.Text = String.Format("{0:###,###,###,##0}", (CDec(J0076.Text)))
         End If
         J0091.Text = StrConv(J0091.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0091.Text) = False Then
+        If Decimal.TryParse(J0091.Text, Nothing) = False Then
             J0091.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -234,7 +234,7 @@ Partial Public Class J07024画
             J0091.Text = String.Format("{0:###,###,###,##0}", (CDec(J0091.Text)))
         End If
         J0092.Text = StrConv(J0092.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0092.Text) = False Then
+        If Decimal.TryParse(J0092.Text, Nothing) = False Then
             J0092.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -244,7 +244,7 @@ Partial Public Class J07024画
             J0092.Text = String.Format("{0:###,###,###,##0}", (CDec(J0092.Text)))
         End If
         J0095.Text = StrConv(J0095.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0095.Text) = False Then
+        If Decimal.TryParse(J0095.Text, Nothing) = False Then
             J0095.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -254,7 +254,7 @@ Partial Public Class J07024画
             J0095.Text = String.Format("{0:###,###,###,##0}", (CDec(J0095.Text)))
         End If
         J0096.Text = StrConv(J0096.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0096.Text) = False Then
+        If Decimal.TryParse(J0096.Text, Nothing) = False Then
             J0096.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -264,7 +264,7 @@ Partial Public Class J07024画
             J0096.Text = String.Format("{0:###,###,###,##0}", (CDec(J0096.Text)))
         End If
         J0111.Text = StrConv(J0111.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0111.Text) = False Then
+        If Decimal.TryParse(J0111.Text, Nothing) = False Then
             J0111.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -274,7 +274,7 @@ Partial Public Class J07024画
             J0111.Text = String.Format("{0:###,###,###,##0}", (CDec(J0111.Text)))
         End If
         J0112.Text = StrConv(J0112.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0112.Text) = False Then
+        If Decimal.TryParse(J0112.Text, Nothing) = False Then
             J0112.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -284,7 +284,7 @@ Partial Public Class J07024画
             J0112.Text = String.Format("{0:###,###,###,##0}", (CDec(J0112.Text)))
         End If
         J0115.Text = StrConv(J0115.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0115.Text) = False Then
+        If Decimal.TryParse(J0115.Text, Nothing) = False Then
             J0115.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -294,7 +294,7 @@ Partial Public Class J07024画
             J0115.Text = String.Format("{0:###,###,###,##0}", (CDec(J0115.Text)))
         End If
         J0116.Text = StrConv(J0116.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0116.Text) = False Then
+        If Decimal.TryParse(J0116.Text, Nothing) = False Then
             J0116.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -304,7 +304,7 @@ Partial Public Class J07024画
             J0116.Text = String.Format("{0:###,###,###,##0}", (CDec(J0116.Text)))
         End If
         J0131.Text = StrConv(J0131.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0131.Text) = False Then
+        If Decimal.TryParse(J0131.Text, Nothing) = False Then
             J0131.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -314,7 +314,7 @@ Partial Public Class J07024画
             J0131.Text = String.Format("{0:###,###,###,##0}", (CDec(J0131.Text)))
         End If
         J0132.Text = StrConv(J0132.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0132.Text) = False Then
+        If Decimal.TryParse(J0132.Text, Nothing) = False Then
             J0132.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -324,7 +324,7 @@ Partial Public Class J07024画
             J0132.Text = String.Format("{0:###,###,###,##0}", (CDec(J0132.Text)))
         End If
         J0135.Text = StrConv(J0135.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0135.Text) = False Then
+        If Decimal.TryParse(J0135.Text, Nothing) = False Then
             J0135.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -334,7 +334,7 @@ Partial Public Class J07024画
             J0135.Text = String.Format("{0:###,###,###,##0}", (CDec(J0135.Text)))
         End If
         J0136.Text = StrConv(J0136.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0136.Text) = False Then
+        If Decimal.TryParse(J0136.Text, Nothing) = False Then
             J0136.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -344,7 +344,7 @@ Partial Public Class J07024画
             J0136.Text = String.Format("{0:###,###,###,##0}", (CDec(J0136.Text)))
         End If
         J0137.Text = StrConv(J0137.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0137.Text) = False Then
+        If Decimal.TryParse(J0137.Text, Nothing) = False Then
             J0137.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -354,7 +354,7 @@ Partial Public Class J07024画
             J0137.Text = String.Format("{0:###,###,###,##0}", (CDec(J0137.Text)))
         End If
         J0141.Text = StrConv(J0141.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0141.Text) = False Then
+        If Decimal.TryParse(J0141.Text, Nothing) = False Then
             J0141.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -364,7 +364,7 @@ Partial Public Class J07024画
             J0141.Text = String.Format("{0:###,###,###,##0}", (CDec(J0141.Text)))
         End If
         J0142.Text = StrConv(J0142.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0142.Text) = False Then
+        If Decimal.TryParse(J0142.Text, Nothing) = False Then
             J0142.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -374,7 +374,7 @@ Partial Public Class J07024画
             J0142.Text = String.Format("{0:###,###,###,##0}", (CDec(J0142.Text)))
         End If
         J0145.Text = StrConv(J0145.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0145.Text) = False Then
+        If Decimal.TryParse(J0145.Text, Nothing) = False Then
             J0145.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -384,7 +384,7 @@ Partial Public Class J07024画
             J0145.Text = String.Format("{0:###,###,###,##0}", (CDec(J0145.Text)))
         End If
         J0146.Text = StrConv(J0146.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0146.Text) = False Then
+        If Decimal.TryParse(J0146.Text, Nothing) = False Then
             J0146.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -394,7 +394,7 @@ Partial Public Class J07024画
             J0146.Text = String.Format("{0:###,###,###,##0}", (CDec(J0146.Text)))
         End If
         J0147.Text = StrConv(J0147.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0147.Text) = False Then
+        If Decimal.TryParse(J0147.Text, Nothing) = False Then
             J0147.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -404,7 +404,7 @@ Partial Public Class J07024画
             J0147.Text = String.Format("{0:###,###,###,##0}", (CDec(J0147.Text)))
         End If
         J0161.Text = StrConv(J0161.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0161.Text) = False Then
+        If Decimal.TryParse(J0161.Text, Nothing) = False Then
             J0161.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -414,7 +414,7 @@ Partial Public Class J07024画
             J0161.Text = String.Format("{0:###,###,###,##0}", (CDec(J0161.Text)))
         End If
         J0162.Text = StrConv(J0162.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0162.Text) = False Then
+        If Decimal.TryParse(J0162.Text, Nothing) = False Then
             J0162.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -424,7 +424,7 @@ Partial Public Class J07024画
             J0162.Text = String.Format("{0:###,###,###,##0}", (CDec(J0162.Text)))
         End If
         J0165.Text = StrConv(J0165.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0165.Text) = False Then
+        If Decimal.TryParse(J0165.Text, Nothing) = False Then
             J0165.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -434,7 +434,7 @@ Partial Public Class J07024画
             J0165.Text = String.Format("{0:###,###,###,##0}", (CDec(J0165.Text)))
         End If
         J0166.Text = StrConv(J0166.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0166.Text) = False Then
+        If Decimal.TryParse(J0166.Text, Nothing) = False Then
             J0166.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -444,7 +444,7 @@ Partial Public Class J07024画
             J0166.Text = String.Format("{0:###,###,###,##0}", (CDec(J0166.Text)))
         End If
         J0167.Text = StrConv(J0167.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0167.Text) = False Then
+        If Decimal.TryParse(J0167.Text, Nothing) = False Then
             J0167.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -454,7 +454,7 @@ Partial Public Class J07024画
             J0167.Text = String.Format("{0:###,###,###,##0}", (CDec(J0167.Text)))
         End If
         J0171.Text = StrConv(J0171.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0171.Text) = False Then
+        If Decimal.TryParse(J0171.Text, Nothing) = False Then
             J0171.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -464,7 +464,7 @@ Partial Public Class J07024画
             J0171.Text = String.Format("{0:###,###,###,##0}", (CDec(J0171.Text)))
         End If
         J0172.Text = StrConv(J0172.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0172.Text) = False Then
+        If Decimal.TryParse(J0172.Text, Nothing) = False Then
             J0172.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -474,7 +474,7 @@ Partial Public Class J07024画
             J0172.Text = String.Format("{0:###,###,###,##0}", (CDec(J0172.Text)))
         End If
         J0175.Text = StrConv(J0175.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0175.Text) = False Then
+        If Decimal.TryParse(J0175.Text, Nothing) = False Then
             J0175.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -484,7 +484,7 @@ Partial Public Class J07024画
             J0175.Text = String.Format("{0:###,###,###,##0}", (CDec(J0175.Text)))
         End If
         J0176.Text = StrConv(J0176.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0176.Text) = False Then
+        If Decimal.TryParse(J0176.Text, Nothing) = False Then
             J0176.Text = CStr(0)
             If fm = False Then
                 fm = True
@@ -494,7 +494,7 @@ Partial Public Class J07024画
             J0176.Text = String.Format("{0:###,###,###,##0}", (CDec(J0176.Text)))
         End If
         J0177.Text = StrConv(J0177.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(J0177.Text) = False Then
+        If Decimal.TryParse(J0177.Text, Nothing) = False Then
             J0177.Text = CStr(0)
             If fm = False Then
                 fm = True
