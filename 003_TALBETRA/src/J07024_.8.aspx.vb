@@ -236,10 +236,13 @@ Partial Public Class J07024画
                        & " And HCD = " & gﾎｹﾝｼｬﾊﾞﾝｺﾞｳ, "") = 0 Then
                 'キャンセル時、登録済レコードがない場合Delete実行
                 'データベースオープン
-                odbcDB.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
-                odbcDB.ExecuteSql5(DelcmdText, -1)
-                odbcDB.Disconnect()
-                odbcDB.Dispose()
+                Try
+                    odbcDB.Connect("kokuho", "kokuho", "YOUR_DB_PASSWORD", -1)
+                    odbcDB.ExecuteSql5(DelcmdText, -1)
+                Finally
+                    odbcDB.Disconnect()
+                    odbcDB.Dispose()
+                End Try
             End If
             cm.Log_Put(guserid, gﾈﾝﾄﾞ, gﾈﾝﾄﾞ, HNM.Text, "実績報告", "入力処理　様式７－２（４）（キャンセル）", "")
         End If
