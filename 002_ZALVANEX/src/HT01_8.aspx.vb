@@ -88,7 +88,6 @@ Public Class HT01印8
             Dim bytes As Byte() = ReportViewer1.LocalReport.Render("PDF", Nothing, mimeType, encoding, extension, streamids, warnings)
 
             'MyDBｸﾛｰｽﾞ
-            L_DB.Disconnect()
             prtDs.Dispose()
             DataSource1 = Nothing
 
@@ -102,6 +101,8 @@ Public Class HT01印8
             'Response.End()実行時のThreadAbortExceptionは無視する。
         Catch ex As Exception
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            L_DB.Disconnect()
         End Try
     End Sub
     Private Function Sql_Select_Set() As String

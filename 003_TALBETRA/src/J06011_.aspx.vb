@@ -112,7 +112,6 @@ Public Class J06011印
             Response.BinaryWrite(bytes)
 
             'Dispose
-            con1.Disconnect()
             ds.Dispose()
             RDS = Nothing
             ' Response.End throws ThreadAbortException, which the empty catch below swallows so
@@ -123,6 +122,8 @@ Public Class J06011印
             ' On any other error the response is a script alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
             Exit Sub
+        Finally
+            con1.Disconnect()
         End Try
 
     End Sub

@@ -101,8 +101,6 @@ Partial Public Class J060124印
             Response.ContentType = "Application/pdf"
             Response.BinaryWrite(bin)
 
-            ODBCCtl.Disconnect()
-
             Ds.Dispose()
 
             ReportDS = Nothing
@@ -117,6 +115,8 @@ Partial Public Class J060124印
             ' Any other error is shown as a browser alert instead of a PDF.
             JMsgBox("Page_Load", ex.Message)
 
+        Finally
+            ODBCCtl.Disconnect()
         End Try
 
     End Sub

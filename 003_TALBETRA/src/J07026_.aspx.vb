@@ -106,9 +106,6 @@ Partial Public Class J07026印
             'PDF作成
             Dim bytes As Byte() = Me.ReportViewer1.LocalReport.Render("PDF", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
 
-            '切断
-            odbc.Disconnect()
-
             'Disposeでデータセットの保持するリソースを解放する
             dt.Dispose()
 
@@ -124,6 +121,8 @@ Partial Public Class J07026印
         Catch ex As Exception
             'SQL実行時の例外をキャッチ
             JMsgBox("Page_Load", ex.Message)
+        Finally
+            odbc.Disconnect()
         End Try
 
     End Sub

@@ -100,15 +100,13 @@ Public Class J07036F印
             Response.ContentType = "Application/pdf"
             Response.BinaryWrite(bytes)
 
-            objDb.Disconnect()
-
             ds.Dispose()
             objrpt = Nothing
 
             ' Response.End stops the request by throwing ThreadAbortException. The empty Catch for
             ' that type absorbs it, so a normal finish is never shown to the user as an error
-            ' through JMsgBox. Nothing after this line runs, so the disconnect and dispose above
-            ' have to stay before it. The page markup is never appended to the PDF bytes.
+            ' through JMsgBox. Nothing after this line runs, so the dispose above has to
+            ' stay before it. The page markup is never appended to the PDF bytes.
             Response.End()
 
         Catch ex As Threading.ThreadAbortException
@@ -117,6 +115,8 @@ Public Class J07036F印
             ' Any other failure is shown as a browser alert headed by cFUNCTION_NAME and carrying
             ' the exception message.
             JMsgBox(cFUNCTION_NAME, ex.Message)
+        Finally
+            objDb.Disconnect()
         End Try
 
     End Sub
