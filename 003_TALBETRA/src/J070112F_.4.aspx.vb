@@ -642,11 +642,11 @@ Partial Public Class J070112F画
             For i = 1 To 60
                 dted = DateAdd("d", i, dtst)
 
-                ERRW = clschk.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & dted & "'")
+                ERRW = clschk.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & dted & "'") AndAlso Not clschk.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & dted & "'")
                 If ERRW = True Then
 
-                    ' This loop runs after the '×' loop and writes the same two cells, so a period
-                    ' that has both a '×' and a '△' row ends up showing "CHK", not "ERR".
+                    ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+                    ' so it keeps showing ERR.
                     Select Case i
                         Case 1
                             J1010MK.Text = "CHK"

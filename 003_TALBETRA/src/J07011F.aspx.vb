@@ -593,9 +593,9 @@ Partial Public Class J07011F画
             For CNT = 1 To 60
                 DT = DateAdd(DateInterval.Day, CNT, GmTuki)
                 ''△
-                If Obj.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & DT & "'") = True Then
-                    ' This pass runs after the × pass, so a day that has both marks ends up
-                    ' showing CHK on both labels, not ERR.
+                If Obj.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & DT & "'") = True AndAlso Not Obj.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & DT & "'") Then
+                    ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+                    ' so it keeps showing ERR.
                     Select Case CNT
                         Case 1
                             J1010MK.Text = "CHK"

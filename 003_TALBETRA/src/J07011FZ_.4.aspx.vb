@@ -565,9 +565,9 @@ Partial Public Class J07011FZ画
             BASDAY = gﾈﾝﾄﾞ
             For I = 1 To 60
                 CHKDAY = DateAdd("d", I, BASDAY)
-                ' This pass runs after the "×" pass and overwrites its labels, so a day that has
-                ' both "×" and "△" rows ends up showing "CHK".
-                If DB.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & CHKDAY & "'") Then
+                ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+                ' so it keeps showing ERR.
+                If DB.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & CHKDAY & "'") AndAlso Not DB.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & CHKDAY & "'") Then
                     Select Case I
                         Case 1
                             J1010MK.Text = "CHK"

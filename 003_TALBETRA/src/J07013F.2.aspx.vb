@@ -532,7 +532,7 @@ Partial Public Class J07013F画
             fday = gﾈﾝﾄﾞ
             For iteration = 1 To 60
                 lday = DateAdd("d", iteration, fday)
-                If mycls.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & CStr(lday) & "'") = True Then
+                If mycls.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & CStr(lday) & "'") = True AndAlso Not mycls.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & CStr(lday) & "'") Then
                     Select Case iteration
                         Case 1
                             J1010MK.Text = "CHK"          '訪問有チェック 20170220 修正

@@ -478,12 +478,12 @@ Partial Public Class J07015F画
                 '必須チェック
                 If clsCk.Exist(1, "EJ71F01", "HJERR", "ERRCD", _
                                "正誤 = '" & "△" & "'" _
-                               & " And TUKI ='" & last & "'") Then
+                               & " And TUKI ='" & last & "'") AndAlso Not clsCk.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & last & "'") Then
 
                     '項目へエラー表示
                     Select Case i
-                        ' This loop runs after the "×" loop. A row found by both ends up showing
-                        ' CHK, not ERR.
+                        ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+                        ' so it keeps showing ERR.
                         Case 1 : J1010MK.Text = "CHK" : J1011MK.Text = "CHK"
                         Case 2 : J1020MK.Text = "CHK" : J1021MK.Text = "CHK"
                         Case 3 : J1030MK.Text = "CHK" : J1031MK.Text = "CHK"

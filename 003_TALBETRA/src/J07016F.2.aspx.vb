@@ -601,9 +601,9 @@ Partial Public Class J07016F画
                 '*******************************************
                 ptgt = "正誤 = '△' And TUKI ='" + CStr(wtuki) + "'"
 
-                ' This loop runs after the ERR loop and writes the same labels, so a position that
-                ' has both a '×' and a '△' row under EJ71F01 ends up showing CHK, not ERR.
-                If oaccdb.Exist(1, "EJ71F01", "HJERR", "ERRCD", ptgt) Then
+                ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+                ' so it keeps showing ERR.
+                If oaccdb.Exist(1, "EJ71F01", "HJERR", "ERRCD", ptgt) AndAlso Not oaccdb.Exist(1, "EJ71F01", "HJERR", "ERRCD", ptgt.Replace("△", "×")) Then
                     Select Case i
                         Case 1
                             J1010MK.Text = "CHK"

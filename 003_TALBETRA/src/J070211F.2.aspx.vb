@@ -562,7 +562,7 @@ Partial Public Class J070211F画
 
             For I = 1 To 60
                 e_DATE = DateAdd("d", I, s_DATE)
-                If clschk.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & e_DATE & "'") = True Then
+                If clschk.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & e_DATE & "'") = True AndAlso Not clschk.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & e_DATE & "'") Then
                     Select Case I
                         Case 1
                             J1010MK.Text = "CHK"

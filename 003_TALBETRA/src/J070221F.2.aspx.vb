@@ -350,13 +350,13 @@ Partial Public Class J070221F画
             'FROM TO の TO　の月の初日を求める
             dtDATE = gﾈﾝﾄﾞ
 
-            ' This pass runs after the error pass, so a slot with both kinds of entry ends up
-            ' showing CHK, not ERR.
+            ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+            ' so it keeps showing ERR.
             For i As Integer = 1 To 36
                 'FROM TO の　全期間
                 dfDATE = DateAdd("d", i, dtDATE)
 
-                If clsChk.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & dfDATE & "'") = True Then
+                If clsChk.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & dfDATE & "'") = True AndAlso Not clsChk.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & dfDATE & "'") Then
                     Select Case i
                         Case 1 : J1010MK.Text = "CHK" : J1011MK.Text = "CHK"
                         Case 2 : J1020MK.Text = "CHK" : J1021MK.Text = "CHK"

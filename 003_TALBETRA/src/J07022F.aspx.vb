@@ -389,12 +389,12 @@ Partial Public Class J07022F画
 
             '警告ステータス
             year = gﾈﾝﾄﾞ '2009/08/07
-            ' The warning pass runs after the error pass. When a day has both '×' and '△' rows,
-            ' its marks end as "CHK", not "ERR".
+            ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+            ' so it keeps showing ERR.
             For i = 1 To 36
                 fdat = DateAdd("d", i, (year))
                 'エラーチェック 警告
-                If chk.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & fdat & "'") Then
+                If chk.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & fdat & "'") AndAlso Not chk.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & fdat & "'") Then
                     Select Case i
                         Case 1
                             J1010MK.Text = "CHK"

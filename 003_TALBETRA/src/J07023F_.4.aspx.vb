@@ -477,14 +477,14 @@ Partial Public Class J07023F画
 
             ' ワーニングチェック（△があればワーニング）
             tuki = gﾈﾝﾄﾞ
-            ' This loop runs after the error loop. A slot that has both '×' and '△' ends up
-            ' showing "CHK" instead of "ERR".
+            ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+            ' so it keeps showing ERR.
             For idx = 1 To 36
                 tuki2 = DateAdd("d", CDbl(idx), tuki)
                 If sCheck.Exist(1, "EJ72F01", _
                                 "HJERR", _
                                 "ERRCD", _
-                                "正誤 = '△' And TUKI ='" & CStr(tuki2) & "'") = True Then
+                                "正誤 = '△' And TUKI ='" & CStr(tuki2) & "'") = True AndAlso Not sCheck.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & CStr(tuki2) & "'") Then
                     ' Uses the same slot-to-row mapping as the error loop.
                     Select Case idx
                         Case 1

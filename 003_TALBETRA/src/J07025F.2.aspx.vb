@@ -477,13 +477,13 @@ Partial Class J07025F画
             Next
             dtKaisi = gﾈﾝﾄﾞ
 
-            ' The warning pass runs after the error pass. A period with both '×' and '△' rows
-            ' therefore ends up showing CHK, not ERR.
+            ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+            ' so it keeps showing ERR.
             For idx As Integer = 1 To 36
 
                 dtTuki = DateAdd("d", idx, dtKaisi)
 
-                If csChk.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '△' " & "And TUKI ='" & dtTuki & "'") = True Then
+                If csChk.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '△' " & "And TUKI ='" & dtTuki & "'") = True AndAlso Not csChk.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '×' " & "And TUKI ='" & dtTuki & "'") Then
                     Select Case idx
                         Case Is = 1
                             J1010MK.Text = "CHK"

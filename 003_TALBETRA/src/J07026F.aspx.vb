@@ -478,7 +478,7 @@ Partial Public Class J07026F画
             For cnt = 1 To 36
                 mDate = DateAdd("d", cnt, sDate)       '次の日付を取得
                 'エラーデータの有無チェック
-                If cm.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & mDate & "'") = True Then
+                If cm.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & mDate & "'") = True AndAlso Not cm.Exist(1, "EJ72F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & mDate & "'") Then
                     'チェックデータがあれば該当箇所にチェック表示
                     Select Case cnt
                         Case 1

@@ -460,9 +460,9 @@ Partial Public Class J070311F画
             '削除も含めてチェックは後に戻す
             For i = 1 To 36
                 ymd = DateAdd("d", i, xeginpdate)
-                ' This loop runs after the error loop and writes over the same labels, so a day
-                ' that has both a '×' and a '△' row ends up showing "CHK", not "ERR".
-                If ck.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & ymd & "'") Then
+                ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+                ' so it keeps showing ERR.
+                If ck.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & ymd & "'") AndAlso Not ck.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & ymd & "'") Then
                     Select Case i
                         Case 1
                             J1010MK.Text = "CHK"

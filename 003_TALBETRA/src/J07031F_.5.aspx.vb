@@ -499,8 +499,8 @@ Partial Public Class J07031F画
 
             '整合性エラーのチェック
             naibu_date = gﾈﾝﾄﾞ
-            ' This loop runs after the error loop and writes over its markers. A period that has
-            ' both a '×' row and a '△' row therefore ends up showing "CHK".
+            ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+            ' so it keeps showing ERR.
             For cnt As Integer = 1 To 36
 
                 wari_date = DateAdd("d", cnt, naibu_date)
@@ -508,7 +508,7 @@ Partial Public Class J07031F画
                 If clsCHK.Exist(1, _
                     "EJ73F01", "HJERR", "ERRCD", _
                     "正誤 = '△'" _
-                    & " And TUKI ='" & wari_date & "'") Then
+                    & " And TUKI ='" & wari_date & "'") AndAlso Not clsCHK.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & wari_date & "'") Then
 
                     Select Case cnt
                         Case 1

@@ -473,11 +473,11 @@ Partial Public Class J070321F画
 
             '○日付のデータに該当する警告があった時の処理
             w_dt = gﾈﾝﾄﾞ
-            ' This loop runs after the error loop. A day that has both an error and a warning ends
-            ' up showing "CHK".
+            ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+            ' so it keeps showing ERR.
             For i As Integer = 1 To 36
                 w_tukidt = DateAdd("d", i, w_dt)
-                If clskey.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & w_tukidt & "'") Then
+                If clskey.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & w_tukidt & "'") AndAlso Not clskey.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & w_tukidt & "'") Then
                     'エラーが付いている
                     Select Case i
                         Case 1

@@ -423,12 +423,12 @@ Partial Public Class J07032F画
             Next i
             'CHK   項目行列
             dt = gﾈﾝﾄﾞ
-            ' This loop runs after the ERR loop, so an item that has both '×' and '△' rows ends up
-            ' showing CHK.
+            ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+            ' so it keeps showing ERR.
             For i = 1 To 36
                 sym = DateAdd("d", i, dt)
                 ' Rows marked '△' set CHK on the same label pair that the ERR loop uses.
-                If db.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & sym & "'") = True Then
+                If db.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & sym & "'") = True AndAlso Not db.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & sym & "'") Then
                     Select Case i
                         Case 1
                             J1010MK.Text = "CHK" : J1011MK.Text = "CHK"

@@ -442,7 +442,7 @@ Partial Public Class J07033F画
             For x = 1 To 36
                 dd = DateAdd("d", CDbl(x), tuki)
 
-                If c.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & dd & "'") = True Then
+                If c.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & dd & "'") = True AndAlso Not c.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & dd & "'") Then
                     Select Case x
                         Case 1
                             J1010MK.Text = "CHK"

@@ -464,11 +464,11 @@ Partial Public Class J07034F画
             Next
 
             ld = gﾈﾝﾄﾞ
-            ' This loop runs after the ERR loop and writes over it. A period that has both kinds
-            ' of rows ends up showing CHK, not ERR.
+            ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+            ' so it keeps showing ERR.
             For i As Integer = 1 To 36
                 hd = DateAdd("d", CDbl(i), ld)
-                If db.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & hd & "'") Then
+                If db.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & hd & "'") AndAlso Not db.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & hd & "'") Then
                     Select Case i
                         Case 1
                             J1010MK.Text = "CHK"

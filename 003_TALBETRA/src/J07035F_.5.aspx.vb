@@ -441,13 +441,13 @@ Partial Public Class J07035F画
                 End If
             Next
 
-            ' This warning pass runs after the error pass and writes the same labels. A position
-            ' with both a '×' and a '△' row therefore ends up showing CHK, not ERR.
+            ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+            ' so it keeps showing ERR.
             sstart = gﾈﾝﾄﾞ
             For WK_NISSU = 1 To 36
                 'エラーを設定
                 sinday = DateAdd("d", WK_NISSU, sstart)
-                If clsChk.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & sinday & "'") = True Then
+                If clsChk.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & sinday & "'") = True AndAlso Not clsChk.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & sinday & "'") Then
                     Select Case WK_NISSU
                         Case 1
                             J1010MK.Text = "CHK"

@@ -430,7 +430,7 @@ Partial Public Class J07036F画 : Inherits System.Web.UI.Page
                 '存在チェック
                 '非該当でチェック表示
                 If hnt.Exist(1, "EJ73F01", "HJERR", "ERRCD", _
-                                "正誤 = '△' And TUKI ='" & Tuki2 & "'") = True Then
+                                "正誤 = '△' And TUKI ='" & Tuki2 & "'") = True AndAlso Not hnt.Exist(1, "EJ73F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & Tuki2 & "'") Then
                     Select Case i
                         Case 1      '１
                             J1010MK.Text = "CHK"

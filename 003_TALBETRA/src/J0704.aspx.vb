@@ -428,12 +428,12 @@ Partial Public Class J070411F画
                     End If
                 End If
             Next
-            ' The warning pass runs after the error pass. A day that has both a '×' row and a '△'
-            ' row therefore ends up showing CHK, not ERR.
+            ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+            ' so it keeps showing ERR.
             tmp = gﾈﾝﾄﾞ
             For i As Integer = 1 To 36
                 tmp2 = DateAdd("d", i, tmp)
-                If check.Exist(1, "EJ74F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & CType(tmp2, String) & "'") = True Then
+                If check.Exist(1, "EJ74F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & CType(tmp2, String) & "'") = True AndAlso Not check.Exist(1, "EJ74F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & CType(tmp2, String) & "'") Then
                     Select Case i
                         Case 1
                             J1010MK.Text = "CHK"

@@ -421,7 +421,7 @@ Partial Public Class J07041F画
             '日付のクリア
             For I = 1 To 36
                 wday = DateAdd("d", I, wstartday)
-                If Chk.Exist(1, "EJ74F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & wday & "'") Then
+                If Chk.Exist(1, "EJ74F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & wday & "'") AndAlso Not Chk.Exist(1, "EJ74F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & wday & "'") Then
                     Select Case I
                         Case 1
                             J1010MK.Text = "CHK"

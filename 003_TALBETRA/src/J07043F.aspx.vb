@@ -413,12 +413,12 @@ Partial Public Class J07043F画
                 End If
             Next
 
-            ' This pass runs after the ERR pass, so a day that has both '×' and '△' rows ends up
-            ' showing CHK.
+            ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+            ' so it keeps showing ERR.
             sTuki = gﾈﾝﾄﾞ
             For nDay = 1 To 36
                 sWork = DateAdd("d", nDay, sTuki)
-                If chkerradd.Exist(1, "EJ74F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & sWork & "'") = True Then
+                If chkerradd.Exist(1, "EJ74F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & sWork & "'") = True AndAlso Not chkerradd.Exist(1, "EJ74F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & sWork & "'") Then
                     Select Case nDay
                         Case 1
                             J1010MK.Text = "CHK"

@@ -517,9 +517,9 @@ Partial Public Class J07045F画
             For i As Integer = 1 To 36
                 t1day = DateAdd("d", i, p1day)
 
-                ' Because this pass runs second, a day with both × and △ rows ends up showing CHK,
-                ' not ERR.
-                If ck.Exist(1, "EJ74F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & t1day & "'") Then
+                ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+                ' so it keeps showing ERR.
+                If ck.Exist(1, "EJ74F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & t1day & "'") AndAlso Not ck.Exist(1, "EJ74F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & t1day & "'") Then
                     Select Case i
                         Case Is = 1
                             J1010mk.text = "CHK"

@@ -423,11 +423,11 @@ Partial Public Class J07046F画
 
             '②警告の場合、該当する行の金額／数量の右側に「CHK」と表示し、メッセージ（結果）に画面にて指定した月を表示する
             dtKEY = Me.gﾈﾝﾄﾞ
-            ' This pass runs after the error pass and writes to the same labels, so a row that has
-            ' both an error and a warning ends up showing CHK.
+            ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+            ' so it keeps showing ERR.
             For i = 1 To 36
                 dtHITUKE = DateAdd("d", i, dtKEY)
-                If cCK.Exist(1, "EJ74F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & dtHITUKE & "'") = True Then
+                If cCK.Exist(1, "EJ74F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & dtHITUKE & "'") = True AndAlso Not cCK.Exist(1, "EJ74F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & dtHITUKE & "'") Then
                     Select Case i
                         Case 1
                             Me.J1010MK.Text = "CHK"

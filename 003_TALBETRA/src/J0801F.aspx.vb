@@ -482,11 +482,11 @@ Partial Public Class J0801F画
 
             '発生月の順でチェックする
             wTUKI = gﾈﾝﾄﾞ
-            ' This pass runs after the error pass and writes the same fields, so a period with
-            ' both an error and a warning ends up showing CHK.
+            ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+            ' so it keeps showing ERR.
             For i = 1 To 60
                 wERRCD = DateAdd("d", i, wTUKI)
-                If cCHK.Exist(1, "EJ81F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & wERRCD & "'") = True Then
+                If cCHK.Exist(1, "EJ81F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & wERRCD & "'") = True AndAlso Not cCHK.Exist(1, "EJ81F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & wERRCD & "'") Then
                     'チェックコードメッセージ
                     Select Case i
                         Case 1

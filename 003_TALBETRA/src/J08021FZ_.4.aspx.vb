@@ -495,9 +495,9 @@ Partial Public Class J08021FZ画
             w = gﾈﾝﾄﾞ
             For i = 1 To 60
                 w_tuki = DateAdd("d", i, w)
-                ' The warning pass runs after the error pass. A cell that has both kinds of row
-                ' therefore ends up showing "CHK".
-                If cChk.Exist(1, "EJ82F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & w_tuki & "'") Then
+                ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+                ' so it keeps showing ERR.
+                If cChk.Exist(1, "EJ82F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & w_tuki & "'") AndAlso Not cChk.Exist(1, "EJ82F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & w_tuki & "'") Then
                     Select Case i
                         Case 1
                             J1010MK.Text = "CHK"

@@ -436,14 +436,14 @@ Partial Public Class J08021F画
             For I As Integer = 1 To 60
                 '対象データを読み込み HJERR作成
                 TKDATEW = DateAdd("d", I, TKDATE)
-                If CheckOBJ.Exist(1, "EJ82F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & TKDATEW & "'") Then
+                If CheckOBJ.Exist(1, "EJ82F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & TKDATEW & "'") AndAlso Not CheckOBJ.Exist(1, "EJ82F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & TKDATEW & "'") Then
 
                 Else
                     Continue For
                 End If
 
-                ' This loop runs after the ERR loop, so a day that has both × and △ rows ends up
-                ' showing CHK.
+                ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+                ' so it keeps showing ERR.
                 Select Case I
                     Case 1
                         J1010MK.Text = "CHK"

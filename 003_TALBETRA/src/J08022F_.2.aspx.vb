@@ -414,11 +414,11 @@ Partial Public Class J08022F画
             Next i
             '△チェックを行う
             wDate = gﾈﾝﾄﾞ
-            ' This pass runs after the × pass and writes to the same labels. When both kinds exist
-            ' for one offset, the order of the two passes decides which mark that month shows.
+            ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+            ' so it keeps showing ERR.
             For i = 1 To 36
                 w1 = CStr(DateAdd("d", i, wDate))
-                chkflg = cs.Exist(1, "EJ82F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & w1 & "'")
+                chkflg = cs.Exist(1, "EJ82F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & w1 & "'") AndAlso Not cs.Exist(1, "EJ82F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & w1 & "'")
                 If chkflg = True Then
                     Select Case i
                         Case 1

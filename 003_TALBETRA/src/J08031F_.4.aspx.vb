@@ -460,13 +460,13 @@ Partial Public Class J08031F画
             'チェック年月日を求める
             kijyun_date = gﾈﾝﾄﾞ
 
-            ' Warnings are checked after errors. An entry with both shows "CHK", because it
-            ' overwrites "ERR" on the same labels.
+            ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+            ' so it keeps showing ERR.
             For cnt = 1 To 36
 
                 tmpdate = DateAdd("d", cnt, kijyun_date)
 
-                If db.Exist(1, "EJ83F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & tmpdate & "'") = True Then
+                If db.Exist(1, "EJ83F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & tmpdate & "'") = True AndAlso Not db.Exist(1, "EJ83F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & tmpdate & "'") Then
                     Select Case cnt
                         Case 1
                             J1010MK.Text = "CHK"

@@ -340,9 +340,9 @@ Partial Public Class J08032F画
             wdate = gﾈﾝﾄﾞ
             For ii As Integer = 1 To 36
                 gdate = DateAdd("d", ii, wdate)
-                ' This pass runs after the error pass and writes the same labels, so a period with
-                ' both kinds of entry ends up showing CHK.
-                If chdb.Exist(1, "EJ83F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & gdate & "'") Then
+                ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+                ' so it keeps showing ERR.
+                If chdb.Exist(1, "EJ83F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & gdate & "'") AndAlso Not chdb.Exist(1, "EJ83F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & gdate & "'") Then
                     Select Case ii
                         Case 1 : J1010MK.Text = "CHK" : J1011MK.Text = "CHK"
                         Case 2 : J1020MK.Text = "CHK" : J1021MK.Text = "CHK"

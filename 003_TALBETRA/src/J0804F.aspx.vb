@@ -415,9 +415,9 @@ Partial Public Class J0804F画
             dtwork = gﾈﾝﾄﾞ
             For correctionindex As Integer = 1 To 36
                 dtwork1 = DateAdd("d", correctionindex, dtwork)
-                If objCheck.Exist(1, "EJ84F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & CType(dtwork1, String) & "'") Then
-                    ' This pass runs after the ERR pass and writes the same labels, so a day with
-                    ' both '×' and '△' rows ends up showing CHK.
+                If objCheck.Exist(1, "EJ84F01", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & CType(dtwork1, String) & "'") AndAlso Not objCheck.Exist(1, "EJ84F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & CType(dtwork1, String) & "'") Then
+                    ' This pass runs after the error pass. An entry that also has a '×' row is skipped,
+                    ' so it keeps showing ERR.
                     Select Case correctionindex
                         Case 1
                             J1010MK.Text = "CHK"
