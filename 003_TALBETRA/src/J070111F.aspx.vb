@@ -776,7 +776,7 @@ Partial Public Class J070111F画
             For i = 1 To 60
                 Dim Tuki_wk2 As DateTime = DateAdd("d", i, Tuki_wk)
                 'KEYチェック
-                If cCheck.Exist(1, "EJ71F98", "HJERR", "ERRCD", "正誤 = '" & "△" & "' And TUKI ='" & Tuki_wk2 & "'") Then
+                If cCheck.Exist(1, "EJ71F98", "HJERR", "ERRCD", "正誤 = '" & "△" & "' And TUKI ='" & Tuki_wk2 & "'") AndAlso Not cCheck.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '" & "×" & "' And TUKI ='" & Tuki_wk2 & "'") Then
                     '画面にワーニングがあればワーニングマークをセット
                     Select Case i
                         Case 7

@@ -843,7 +843,7 @@ Partial Public Class J070112F画
             For i = 1 To 60
                 dted = DateAdd("d", i, dtst)
 
-                ERRW = clschk.Exist(1, "EJ71F98", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & dted & "'")
+                ERRW = clschk.Exist(1, "EJ71F98", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & dted & "'") AndAlso Not clschk.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & dted & "'")
                 If ERRW = True Then
 
                     ' Only the second cell of each group's 7th to 9th period is set here, which

@@ -787,7 +787,7 @@ Partial Public Class J07011F画
             GmTuki = gﾈﾝﾄﾞ
             For CNT = 1 To 60
                 DT = DateAdd(DateInterval.Day, CNT, GmTuki)
-                If Obj.Exist(1, "EJ71F98", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & DT & "'") = True Then
+                If Obj.Exist(1, "EJ71F98", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & DT & "'") = True AndAlso Not Obj.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & DT & "'") Then
                     ' Only days 7-9 and 13-15 of each block mark anything, and only on the second
                     ' label of the pair. A hit on any other day marks nothing but can still set
                     ' GmMin.

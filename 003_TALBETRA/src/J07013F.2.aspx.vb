@@ -724,7 +724,7 @@ Partial Public Class J07013F画
             fday = gﾈﾝﾄﾞ
             For iteration = 1 To 60
                 lday = DateAdd("d", iteration, fday)
-                If mycls.Exist(1, "EJ71F98", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & CStr(lday) & "'") = True Then
+                If mycls.Exist(1, "EJ71F98", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & CStr(lday) & "'") = True AndAlso Not mycls.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & CStr(lday) & "'") Then
                     Select Case iteration
                         Case 13
                             J1131MK.Text = "CHK"         'うつ　　　２項目

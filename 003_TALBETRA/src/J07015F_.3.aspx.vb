@@ -565,7 +565,7 @@ Partial Public Class J07015F画
                 '必須チェック
                 If clsCk.Exist(1, "EJ71F98", "HJERR", "ERRCD", _
                                "正誤 = '" & "△" & "'" _
-                               & " And TUKI ='" & last & "'") Then
+                               & " And TUKI ='" & last & "'") AndAlso Not clsCk.Exist(1, "EJ71F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & last & "'") Then
 
                     '項目へエラー表示
                     Select Case i

@@ -804,10 +804,9 @@ Partial Public Class J07016F画
                 ptgt = "正誤 = '△' And TUKI ='" + CStr(wtuki) + "'"
 
                 ' EJ71F98 warnings mark only the second label of rows 13 to 15 in each block, and
-                ' only with CHK; this can replace an ERR left in that label while the paired
-                ' ...0MK label keeps ERR. A match at any other position shows no mark but can
-                ' still set wch.
-                If oaccdb.Exist(1, "EJ71F98", "HJERR", "ERRCD", ptgt) Then
+                ' only with CHK; a position that also has an EJ71F01 '×' row is skipped, so its
+                ' ERR stays. A match at any other position shows no mark but can still set wch.
+                If oaccdb.Exist(1, "EJ71F98", "HJERR", "ERRCD", ptgt) AndAlso Not oaccdb.Exist(1, "EJ71F01", "HJERR", "ERRCD", ptgt.Replace("△", "×")) Then
                     Select Case i
                         Case 13
                             J1131MK.Text = "CHK"

@@ -622,9 +622,9 @@ Partial Public Class J0801F画
             wTUKI = gﾈﾝﾄﾞ
             For i = 1 To 60
                 wERRCD = DateAdd("d", i, wTUKI)
-                ' This pass marks only the second field of rows 7 to 9 in each group, and it can
-                ' overwrite an ERR already there.
-                If cCHK.Exist(1, "EJ81F98", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & wERRCD & "'") = True Then
+                ' This pass marks only the second field of rows 7 to 9 in each group; a period that
+                ' also has an EJ81F01 '×' row is skipped, so its ERR stays.
+                If cCHK.Exist(1, "EJ81F98", "HJERR", "ERRCD", "正誤 = '△' And TUKI ='" & wERRCD & "'") = True AndAlso Not cCHK.Exist(1, "EJ81F01", "HJERR", "ERRCD", "正誤 = '×' And TUKI ='" & wERRCD & "'") Then
                     'チェックコードメッセージ
                     Select Case i
                         Case 7
