@@ -301,11 +301,11 @@ Partial Public Class J0801画
                     errObj = J0132
                 End If
             End If
-            ' This block overwrites the ERR marks that EJ81059 set on J0011MK and J0012MK with
-            ' CHK. When both codes are present, these fields show CHK.
+            ' This block marks J0011MK and J0012MK with CHK, but a mark that EJ81059 already set
+            ' to ERR keeps ERR.
             If CheckDb.Exist(1, "EJ81063", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0011MK.Text = "CHK"
-                J0012MK.Text = "CHK"
+                If J0012MK.Text = "" Then J0012MK.Text = "CHK"
                 If errObj Is Nothing Then
                     errObj = J0012
                 End If
@@ -313,12 +313,12 @@ Partial Public Class J0801画
 
             If CheckDb.Exist(1, "EJ81064", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0021MK.Text = "CHK"
-                J0022MK.Text = "CHK"
+                If J0022MK.Text = "" Then J0022MK.Text = "CHK"
             End If
 
             If CheckDb.Exist(1, "EJ81065", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0031MK.Text = "CHK"
-                J0032MK.Text = "CHK"
+                If J0032MK.Text = "" Then J0032MK.Text = "CHK"
                 If errObj Is Nothing Then
                     errObj = J0032
                 End If
@@ -326,12 +326,12 @@ Partial Public Class J0801画
 
             If CheckDb.Exist(1, "EJ81066", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0041MK.Text = "CHK"
-                J0042MK.Text = "CHK"
+                If J0042MK.Text = "" Then J0042MK.Text = "CHK"
             End If
 
             If CheckDb.Exist(1, "EJ81067", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0051MK.Text = "CHK"
-                J0052MK.Text = "CHK"
+                If J0052MK.Text = "" Then J0052MK.Text = "CHK"
                 If errObj Is Nothing Then
                     errObj = J0052
                 End If
@@ -339,7 +339,7 @@ Partial Public Class J0801画
 
             If CheckDb.Exist(1, "EJ81068", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0131MK.Text = "CHK"
-                J0132MK.Text = "CHK"
+                If J0132MK.Text = "" Then J0132MK.Text = "CHK"
                 If errObj Is Nothing Then
                     errObj = J0132
                 End If
@@ -347,7 +347,7 @@ Partial Public Class J0801画
 
             If CheckDb.Exist(1, "EJ81069", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0141MK.Text = "CHK"
-                J0142MK.Text = "CHK"
+                If J0142MK.Text = "" Then J0142MK.Text = "CHK"
                 If errObj Is Nothing Then
                     errObj = J0142
                 End If
@@ -355,7 +355,7 @@ Partial Public Class J0801画
 
             If CheckDb.Exist(1, "EJ81070", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0161MK.Text = "CHK"
-                J0162MK.Text = "CHK"
+                If J0162MK.Text = "" Then J0162MK.Text = "CHK"
                 If errObj Is Nothing Then
                     errObj = J0162
                 End If
@@ -363,7 +363,7 @@ Partial Public Class J0801画
 
             If CheckDb.Exist(1, "EJ81071", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0171MK.Text = "CHK"
-                J0172MK.Text = "CHK"
+                If J0172MK.Text = "" Then J0172MK.Text = "CHK"
                 If errObj Is Nothing Then
                     errObj = J0172
                 End If

@@ -233,51 +233,50 @@ Partial Public Class J08021画
             End If
 
             ' These review checks run after the error block above. A marker already set to ERR
-            ' there, such as J0012MK, is replaced by CHK when the matching review code is also
-            ' present. Only the last assignment to a marker shows.
+            ' there, such as J0012MK, keeps ERR when the matching review code is also present.
             If cCHK.Exist(1, "EJ82163", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0011MK.Text = "CHK"
-                J0012MK.Text = "CHK"
+                If J0012MK.Text = "" Then J0012MK.Text = "CHK"
                 If JFocused Is Nothing Then JFocused = J0012
             End If
             ' EJ82164 and EJ82166 flag both fields but leave the focus alone, unlike the other
             ' checks in this group.
             If cCHK.Exist(1, "EJ82164", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0021MK.Text = "CHK"
-                J0022MK.Text = "CHK"
+                If J0022MK.Text = "" Then J0022MK.Text = "CHK"
             End If
             If cCHK.Exist(1, "EJ82165", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0031MK.Text = "CHK"
-                J0032MK.Text = "CHK"
+                If J0032MK.Text = "" Then J0032MK.Text = "CHK"
                 If JFocused Is Nothing Then JFocused = J0032
             End If
             If cCHK.Exist(1, "EJ82166", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0041MK.Text = "CHK"
-                J0042MK.Text = "CHK"
+                If J0042MK.Text = "" Then J0042MK.Text = "CHK"
             End If
             If cCHK.Exist(1, "EJ82167", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0051MK.Text = "CHK"
-                J0052MK.Text = "CHK"
+                If J0052MK.Text = "" Then J0052MK.Text = "CHK"
                 If JFocused Is Nothing Then JFocused = J0052
             End If
             If cCHK.Exist(1, "EJ82168", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0131MK.Text = "CHK"
-                J0132MK.Text = "CHK"
+                If J0132MK.Text = "" Then J0132MK.Text = "CHK"
                 If JFocused Is Nothing Then JFocused = J0132
             End If
             If cCHK.Exist(1, "EJ82169", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0141MK.Text = "CHK"
-                J0142MK.Text = "CHK"
+                If J0142MK.Text = "" Then J0142MK.Text = "CHK"
                 If JFocused Is Nothing Then JFocused = J0142
             End If
             If cCHK.Exist(1, "EJ82170", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0161MK.Text = "CHK"
-                J0162MK.Text = "CHK"
+                If J0162MK.Text = "" Then J0162MK.Text = "CHK"
                 If JFocused Is Nothing Then JFocused = J0162
             End If
             If cCHK.Exist(1, "EJ82171", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 J0171MK.Text = "CHK"
-                J0172MK.Text = "CHK"
+                If J0172MK.Text = "" Then J0172MK.Text = "CHK"
                 If JFocused Is Nothing Then JFocused = J0172
             End If
 

@@ -264,11 +264,10 @@ Partial Public Class J08022画
 
             '(((警告)))
             If cCHK.Exist(1, "EJ82263", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
-                ' These warning blocks run after the error group. A match here overwrites any
-                ' "ERR" set above on the same marker with "CHK", e.g. J0012MK after EJ82259. The
-                ' last matching block decides what a marker shows.
+                ' These warning blocks run after the error group. A marker already set to "ERR"
+                ' above keeps it, e.g. J0012MK after EJ82259.
                 Me.J0011MK.Text = "CHK"
-                Me.J0012MK.Text = "CHK"
+                If Me.J0012MK.Text = "" Then Me.J0012MK.Text = "CHK"
                 If wob Is Nothing Then wob = J0012
             End If
 
@@ -276,47 +275,47 @@ Partial Public Class J08022画
                 ' This block sets no focus target, unlike its neighbours, so J0021 and J0022 are
                 ' marked but never focused by this code.
                 Me.J0021MK.Text = "CHK"
-                Me.J0022MK.Text = "CHK"
+                If Me.J0022MK.Text = "" Then Me.J0022MK.Text = "CHK"
             End If
 
             If cCHK.Exist(1, "EJ82265", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 Me.J0031MK.Text = "CHK"
-                Me.J0032MK.Text = "CHK"
+                If Me.J0032MK.Text = "" Then Me.J0032MK.Text = "CHK"
                 If wob Is Nothing Then wob = J0032
             End If
 
             If cCHK.Exist(1, "EJ82266", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 Me.J0041MK.Text = "CHK"
-                Me.J0042MK.Text = "CHK"
+                If Me.J0042MK.Text = "" Then Me.J0042MK.Text = "CHK"
             End If
 
             If cCHK.Exist(1, "EJ82267", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 Me.J0051MK.Text = "CHK"
-                Me.J0052MK.Text = "CHK"
+                If Me.J0052MK.Text = "" Then Me.J0052MK.Text = "CHK"
                 If wob Is Nothing Then wob = J0052
             End If
 
             If cCHK.Exist(1, "EJ82268", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 Me.J0131MK.Text = "CHK"
-                Me.J0132MK.Text = "CHK"
+                If Me.J0132MK.Text = "" Then Me.J0132MK.Text = "CHK"
                 If wob Is Nothing Then wob = J0132
             End If
 
             If cCHK.Exist(1, "EJ82269", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 Me.J0141MK.Text = "CHK"
-                Me.J0142MK.Text = "CHK"
+                If Me.J0142MK.Text = "" Then Me.J0142MK.Text = "CHK"
                 If wob Is Nothing Then wob = J0142
             End If
 
             If cCHK.Exist(1, "EJ82270", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 Me.J0161MK.Text = "CHK"
-                Me.J0162MK.Text = "CHK"
+                If Me.J0162MK.Text = "" Then Me.J0162MK.Text = "CHK"
                 If wob Is Nothing Then wob = J0162
             End If
 
             If cCHK.Exist(1, "EJ82271", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
                 Me.J0171MK.Text = "CHK"
-                Me.J0172MK.Text = "CHK"
+                If Me.J0172MK.Text = "" Then Me.J0172MK.Text = "CHK"
                 If wob Is Nothing Then wob = J0172
             End If
 

@@ -250,7 +250,7 @@ Partial Public Class J08031画
             'Ｅ２５０：
             '[EJ83163]最下段 幼児数（実員） E２４９：=next(""△""）　項目間整合性チェック　エラー内容：複数行指定が空白です　エラーコード＝029　
             If cl.Exist(1, "EJ83163", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
-                J0011MK.Text = "CHK" : J0012MK.Text = "CHK"
+                J0011MK.Text = "CHK" : If J0012MK.Text = "" Then J0012MK.Text = "CHK"
 
                 If ctrl Is Nothing Then
                     ctrl = J0012
@@ -259,12 +259,12 @@ Partial Public Class J08031画
             'Ｉ２５０：
             '[EJ83164]最下段 法人保育所等の需要費監査額 J２４９：=next(）　項目間整合性チェック　エラー内容：複数行指定が空白です　エラーコード＝030　
             If cl.Exist(1, "EJ83164", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
-                J0021MK.Text = "CHK" : J0022MK.Text = "CHK"
+                J0021MK.Text = "CHK" : If J0022MK.Text = "" Then J0022MK.Text = "CHK"
             End If
             'Ｍ２５０：
             '[EJ83165]最下段 法人本部の需要費認定値 M２４９：=next(）　項目間整合性チェック　エラー内容：複数行指定が空白です　エラーコード＝031　
             If cl.Exist(1, "EJ83165", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
-                J0031MK.Text = "CHK" : J0032MK.Text = "CHK"
+                J0031MK.Text = "CHK" : If J0032MK.Text = "" Then J0032MK.Text = "CHK"
 
                 If ctrl Is Nothing Then
                     ctrl = J0032
@@ -273,12 +273,12 @@ Partial Public Class J08031画
             'Ｏ２５０：
             '[EJ83166]最下段 −・・・（４段目）　需要費計 O２４９：=next(）　項目間整合性チェック　エラー内容：複数行指定が空白です　エラーコード＝032　
             If cl.Exist(1, "EJ83166", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
-                J0041MK.Text = "CHK" : J0042MK.Text = "CHK"
+                J0041MK.Text = "CHK" : If J0042MK.Text = "" Then J0042MK.Text = "CHK"
             End If
             'Ｋ２５０：
             '[EJ83167]最下段 法人本部の需要費認定値 K２４９：=next(）　項目間整合性チェック　エラー内容：複数行指定が空白です　エラーコード＝033　
             If cl.Exist(1, "EJ83167", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
-                J0051MK.Text = "CHK" : J0052MK.Text = "CHK"
+                J0051MK.Text = "CHK" : If J0052MK.Text = "" Then J0052MK.Text = "CHK"
 
                 If ctrl Is Nothing Then
                     ctrl = J0052
@@ -287,7 +287,7 @@ Partial Public Class J08031画
             'P２５0：
             '[EJ83168]最下段 各段計 p２４９：= p２５0 項目間整合性チェック　エラー内容：複数行指定が空白です　エラーコード＝034　
             If cl.Exist(1, "EJ83168", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
-                J0131MK.Text = "CHK" : J0132MK.Text = "CHK"
+                J0131MK.Text = "CHK" : If J0132MK.Text = "" Then J0132MK.Text = "CHK"
 
                 If ctrl Is Nothing Then
                     ctrl = J0132
@@ -295,7 +295,7 @@ Partial Public Class J08031画
             End If
             '[EJ83169]
             If cl.Exist(1, "EJ83169", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
-                J0141MK.Text = "CHK" : J0142MK.Text = "CHK"
+                J0141MK.Text = "CHK" : If J0142MK.Text = "" Then J0142MK.Text = "CHK"
 
                 If ctrl Is Nothing Then
                     ctrl = J0142
@@ -303,7 +303,7 @@ Partial Public Class J08031画
             End If
             '[EJ83170]
             If cl.Exist(1, "EJ83170", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
-                J0161MK.Text = "CHK" : J0162MK.Text = "CHK"
+                J0161MK.Text = "CHK" : If J0162MK.Text = "" Then J0162MK.Text = "CHK"
 
                 If ctrl Is Nothing Then
                     ctrl = J0162
@@ -311,7 +311,7 @@ Partial Public Class J08031画
             End If
             '[EJ83171]
             If cl.Exist(1, "EJ83171", "HJERR", "ERRCD", "正誤 = '△' ") = True Then
-                J0171MK.Text = "CHK" : J0172MK.Text = "CHK"
+                J0171MK.Text = "CHK" : If J0172MK.Text = "" Then J0172MK.Text = "CHK"
 
                 If ctrl Is Nothing Then
                     ctrl = J0172

@@ -243,53 +243,51 @@ Partial Public Class J08032画
                 J0142MK.Text = "ERR"
                 If ERRX Is Nothing Then ERRX = J0132
             End If
-            ' From here on, each warning code marks a pair of fields. Labels are overwritten, not
-            ' merged, so the last matching block decides what a label shows. For example, J0022MK
-            ' is set to "ERR" by EJ83259, then to "CHK" by EJ83264, then back to "ERR" by EJ83203
-            ' if that code is also present.
+            ' From here on, each warning code marks a pair of fields. A label already set to "ERR"
+            ' keeps it: J0022MK set to "ERR" by EJ83259 stays "ERR" when EJ83264 also matches.
             If db.Exist(1, "EJ83263", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0011MK.Text = "CHK"
-                J0012MK.Text = "CHK"
+                If J0012MK.Text = "" Then J0012MK.Text = "CHK"
                 If ERRX Is Nothing Then ERRX = J0012
             End If
             ' This pair is marked but does not take focus, unlike the neighbouring pairs.
             If db.Exist(1, "EJ83264", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0021MK.Text = "CHK"
-                J0022MK.Text = "CHK"
+                If J0022MK.Text = "" Then J0022MK.Text = "CHK"
             End If
             If db.Exist(1, "EJ83265", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0031MK.Text = "CHK"
-                J0032MK.Text = "CHK"
+                If J0032MK.Text = "" Then J0032MK.Text = "CHK"
                 If ERRX Is Nothing Then ERRX = J0032
             End If
             ' This pair is marked but does not take focus.
             If db.Exist(1, "EJ83266", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0041MK.Text = "CHK"
-                J0042MK.Text = "CHK"
+                If J0042MK.Text = "" Then J0042MK.Text = "CHK"
             End If
             If db.Exist(1, "EJ83267", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0051MK.Text = "CHK"
-                J0052MK.Text = "CHK"
+                If J0052MK.Text = "" Then J0052MK.Text = "CHK"
                 If ERRX Is Nothing Then ERRX = J0052
             End If
             If db.Exist(1, "EJ83268", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0131MK.Text = "CHK"
-                J0132MK.Text = "CHK"
+                If J0132MK.Text = "" Then J0132MK.Text = "CHK"
                 If ERRX Is Nothing Then ERRX = J0132
             End If
             If db.Exist(1, "EJ83269", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0141MK.Text = "CHK"
-                J0142MK.Text = "CHK"
+                If J0142MK.Text = "" Then J0142MK.Text = "CHK"
                 If ERRX Is Nothing Then ERRX = J0142
             End If
             If db.Exist(1, "EJ83270", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0161MK.Text = "CHK"
-                J0162MK.Text = "CHK"
+                If J0162MK.Text = "" Then J0162MK.Text = "CHK"
                 If ERRX Is Nothing Then ERRX = J0162
             End If
             If db.Exist(1, "EJ83271", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0171MK.Text = "CHK"
-                J0172MK.Text = "CHK"
+                If J0172MK.Text = "" Then J0172MK.Text = "CHK"
                 If ERRX Is Nothing Then ERRX = J0172
             End If
             ' The single-field errors below take no focus. Because they come after the warning

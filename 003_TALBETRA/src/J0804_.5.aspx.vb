@@ -227,10 +227,8 @@ Partial Public Class J0804画
                 J0101MK.Text = "CHK"
             End If
 
-            ' A mark is simply overwritten by any later block for the same field, so the last
-            ' matching block decides what shows. For example, EJ84059 sets J0012MK to "ERR", but a
-            ' later EJ84063 match turns it back to "CHK". Reordering blocks changes what the user
-            ' sees.
+            ' A warning block leaves a mark that is already "ERR". For example, EJ84059 sets J0012MK
+            ' to "ERR", and a later EJ84063 match keeps it.
             If ns.Exist(1, "EJ84001", "HJERR", "ERRCD", "正誤 = '×' ") Then
                 J0001MK.Text = "ERR"
             End If
@@ -280,53 +278,53 @@ Partial Public Class J0804画
             ' focus. The others move it to the second field of the pair.
             If ns.Exist(1, "EJ84063", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0011MK.Text = "CHK"
-                J0012MK.Text = "CHK"
+                If J0012MK.Text = "" Then J0012MK.Text = "CHK"
                 If strFocusTextBox Is Nothing Then strFocusTextBox = J0012
             End If
 
             If ns.Exist(1, "EJ84064", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0021MK.Text = "CHK"
-                J0022MK.Text = "CHK"
+                If J0022MK.Text = "" Then J0022MK.Text = "CHK"
             End If
 
             If ns.Exist(1, "EJ84065", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0031MK.Text = "CHK"
-                J0032MK.Text = "CHK"
+                If J0032MK.Text = "" Then J0032MK.Text = "CHK"
                 If strFocusTextBox Is Nothing Then strFocusTextBox = J0032
             End If
 
             If ns.Exist(1, "EJ84066", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0041MK.Text = "CHK"
-                J0042MK.Text = "CHK"
+                If J0042MK.Text = "" Then J0042MK.Text = "CHK"
             End If
 
             If ns.Exist(1, "EJ84067", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0051MK.Text = "CHK"
-                J0052MK.Text = "CHK"
+                If J0052MK.Text = "" Then J0052MK.Text = "CHK"
                 If strFocusTextBox Is Nothing Then strFocusTextBox = J0052
             End If
 
             If ns.Exist(1, "EJ84068", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0131MK.Text = "CHK"
-                J0132MK.Text = "CHK"
+                If J0132MK.Text = "" Then J0132MK.Text = "CHK"
                 If strFocusTextBox Is Nothing Then strFocusTextBox = J0132
             End If
 
             If ns.Exist(1, "EJ84069", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0141MK.Text = "CHK"
-                J0142MK.Text = "CHK"
+                If J0142MK.Text = "" Then J0142MK.Text = "CHK"
                 If strFocusTextBox Is Nothing Then strFocusTextBox = J0142
             End If
 
             If ns.Exist(1, "EJ84070", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0161MK.Text = "CHK"
-                J0162MK.Text = "CHK"
+                If J0162MK.Text = "" Then J0162MK.Text = "CHK"
                 If strFocusTextBox Is Nothing Then strFocusTextBox = J0162
             End If
 
             If ns.Exist(1, "EJ84071", "HJERR", "ERRCD", "正誤 = '△' ") Then
                 J0171MK.Text = "CHK"
-                J0172MK.Text = "CHK"
+                If J0172MK.Text = "" Then J0172MK.Text = "CHK"
                 If strFocusTextBox Is Nothing Then strFocusTextBox = J0172
             End If
 
