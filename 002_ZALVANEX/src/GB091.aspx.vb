@@ -331,9 +331,10 @@ Partial Public Class GB0画91
 
             If cm.Exist(1, "EGBC162", "GNERR", "ERRCD", "正誤 = '△'") = True Then
                 ' This rule filters on '△' rather than '×' and writes CHK rather than ERR, but it
-                ' still adds to the count and turns B140 red. EGBC148 above also marks B140, so
-                ' when both fail the label ends as CHK because this assignment runs later.
-                B140MK.Text = "CHK" : エラー件数 += 1
+                ' still adds to the count and turns B140 red. EGBC148 above also marks B140; when
+                ' both fail the label keeps ERR.
+                If B140MK.Text = "" Then B140MK.Text = "CHK"
+                エラー件数 += 1
                 If ｷｬｯｼｭﾌｫｰｶｽ Is Nothing Then ｷｬｯｼｭﾌｫｰｶｽ = B140
                 B140.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000") ' 課税売上高
             End If

@@ -719,7 +719,7 @@ Partial Public Class GB0画101
 
             If cm.Exist(1, "EGBC162", "GNERR", "ERRCD", "正誤 = '△'") Then
 
-                B140MK.Text = "CHK"
+                If B140MK.Text = "" Then B140MK.Text = "CHK"
 
                 intErr = intErr + 1
 

@@ -368,10 +368,10 @@ Partial Public Class GB0画81
             End If
 
             ' This is the only check that looks for '△' instead of '×'. It writes "CHK", but it
-            ' still adds to kensuu and colours the field. It runs after EGBC148, so if both hit,
-            ' B140 ends up showing "CHK" rather than "ERR".
+            ' still adds to kensuu and colours the field. It runs after EGBC148; if both hit,
+            ' B140 keeps "ERR".
             If cm.Exist(1, "EGBC162", "GNERR", "ERRCD", "正誤 = '△'") Then
-                B140MK.Text = "CHK"
+                If B140MK.Text = "" Then B140MK.Text = "CHK"
                 kensuu = kensuu + 1
                 If SetFocus Is Nothing Then SetFocus = B140
                 B140.BackColor = System.Drawing.ColorTranslator.FromHtml("0xFF0000")

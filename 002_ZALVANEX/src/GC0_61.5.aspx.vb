@@ -751,10 +751,9 @@ Partial Public Class GC0画61
             'エラーがある場合
             If cm.Exist(1, "EGCC360", "GNERR", "ERRCD", "正誤 = '△'") = True Then
                 ' The '△' checks look for rows that need attention rather than hard errors. They
-                ' still add to wERR and use the same red as '×' errors. They run last, so when
-                ' C25MK or C26MK already shows ERR from a '×' code, it is overwritten with CHK.
-                ' Moving these blocks ahead of the '×' checks would let ERR win instead.
-                C25MK.Text = "CHK"
+                ' still add to wERR and use the same red as '×' errors. They run last, but when
+                ' C25MK or C26MK already shows ERR from a '×' code, it keeps ERR.
+                If C25MK.Text = "" Then C25MK.Text = "CHK"
                 If wERRWK Is Nothing Then
                     wERRWK = C025
                 End If
@@ -765,7 +764,7 @@ Partial Public Class GC0画61
             If cm.Exist(1, "EGCC361", "GNERR", "ERRCD", "正誤 = '△'") = True Then
                 ' EGCC360 and EGCC361 both mark C25MK and C025. When both are present, the total
                 ' rises by 2 while the field shows a single CHK.
-                C25MK.Text = "CHK"
+                If C25MK.Text = "" Then C25MK.Text = "CHK"
                 If wERRWK Is Nothing Then
                     wERRWK = C025
                 End If
@@ -775,7 +774,7 @@ Partial Public Class GC0画61
             'エラーがある場合
             If cm.Exist(1, "EGCC362", "GNERR", "ERRCD", "正誤 = '△'") = True Then
                 ' EGCC362 and EGCC363 both mark C26MK and C026, and each adds 1 to the total.
-                C26MK.Text = "CHK"
+                If C26MK.Text = "" Then C26MK.Text = "CHK"
                 If wERRWK Is Nothing Then
                     wERRWK = C026
                 End If
@@ -784,7 +783,7 @@ Partial Public Class GC0画61
             End If
             'エラーがある場合
             If cm.Exist(1, "EGCC363", "GNERR", "ERRCD", "正誤 = '△'") = True Then
-                C26MK.Text = "CHK"
+                If C26MK.Text = "" Then C26MK.Text = "CHK"
                 If wERRWK Is Nothing Then
                     wERRWK = C026
                 End If
