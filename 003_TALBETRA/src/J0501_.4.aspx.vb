@@ -498,6 +498,7 @@ Partial Public Class J0501画
             J0162MK.Text = ""
             J0163MK.Text = ""
             J0164MK.Text = ""
+            J0165MK.Text = ""
             J0115MK.Text = ""
 
             'データチェック画面用作業用テーブルの初期化

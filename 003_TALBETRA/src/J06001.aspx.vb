@@ -306,7 +306,7 @@ Partial Public Class J06001画
             J1128MK.Text = ""
             J1132MK.Text = ""
             J1137MK.Text = ""
-            J1137MK.Text = ""
+            J1138MK.Text = ""
             J1142MK.Text = ""
             J1147MK.Text = ""
             J1148MK.Text = ""

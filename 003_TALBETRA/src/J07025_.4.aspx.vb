@@ -28,6 +28,7 @@ Partial Public Class J07025画
         Try
             ' Every mark label listed here is blanked first, so CHK or ERR from an earlier
             ' postback does not carry over into this run's marks.
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""

@@ -29,6 +29,7 @@ Partial Public Class J07026画
             ' Every marker label is cleared first because label text is kept across postbacks.
             ' Without this, a mark from an earlier check would stay beside a field that now
             ' passes.
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""

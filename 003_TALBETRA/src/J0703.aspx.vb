@@ -35,6 +35,7 @@ Partial Public Class J07036画
             '-------------------------------------------------------------------------------
             '項目クリア
             '-------------------------------------------------------------------------------
+            J0001MK.Text = ""
             J0011MK.Text = ""
             ' All marks are blanked first so that only the CHK/ERR results of this run remain on
             ' screen. A field is marked again below only if its code is found this time.

@@ -41,6 +41,7 @@ Partial Public Class J07031画
 
             ' The markers are blanked first so that marks from an earlier postback do not stay on
             ' fields that now pass.
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""

@@ -28,6 +28,7 @@ Inherits System.Web.UI.Page
         Try
             ' All markers are cleared first, so a repeated check on a later post back does not
             ' keep CHK or ERR from the previous one.
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0013MK.Text = ""
             J0021MK.Text = ""

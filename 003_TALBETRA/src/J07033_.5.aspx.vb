@@ -28,6 +28,7 @@ Partial Public Class J07033画
         Try
             ' Every marker is cleared before checking, so marks from an earlier run never stay on
             ' a field that now passes.
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""

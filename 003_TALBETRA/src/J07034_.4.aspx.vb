@@ -30,6 +30,7 @@ Partial Public Class J07034画
         ' Without the clearing, a field corrected since the last check would keep its old mark.
         Try
             'エラーチェッククリア
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""

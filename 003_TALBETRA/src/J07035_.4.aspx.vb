@@ -27,6 +27,7 @@ Partial Public Class J07035画
         Dim errf As TextBox = Nothing
         Try
             'インジケータのクリア
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""

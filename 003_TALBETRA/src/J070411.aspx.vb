@@ -31,7 +31,7 @@ Partial Public Class J070411画
         Try
 
             '初期化
-            J0011MK.Text = "" : J0013MK.Text = "" : J0021MK.Text = ""
+            J0001MK.Text = "" : J0011MK.Text = "" : J0013MK.Text = "" : J0021MK.Text = ""
             J0022MK.Text = "" : J0023MK.Text = "" : J0025MK.Text = ""
             J0026MK.Text = "" : J0027MK.Text = "" : J0028MK.Text = ""
             J0029MK.Text = "" : J0031MK.Text = "" : J0033MK.Text = ""

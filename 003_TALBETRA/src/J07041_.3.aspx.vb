@@ -32,6 +32,7 @@ Partial Public Class J07041画
             ' Every mark label is blanked first so marks from an earlier postback do not survive
             ' when that problem has been corrected. A new mark field needs a line here as well as
             ' its If block below.
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""

@@ -26,6 +26,7 @@ Partial Public Class J07043画
 
         Try
             '非表示チェック項目クリア
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""

@@ -31,6 +31,7 @@ Partial Public Class J07045画
         Try
             ' Every mark is cleared before checking so that flags from an earlier run don't remain
             ' on fields that now pass. A mark missing from this list keeps its old text.
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""

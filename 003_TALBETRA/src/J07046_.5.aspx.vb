@@ -32,6 +32,7 @@ Partial Public Class J07046画
         Try
             'エラーマークをクリアする
 
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""

@@ -25,6 +25,7 @@ Partial Public Class J0801画
             ' Marks are blanked first so that a mark from an earlier run can't remain when its
             ' code is no longer reported. After this, a field shows ERR or CHK only if a lookup
             ' below sets it.
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""
@@ -248,7 +249,6 @@ Partial Public Class J0801画
                 J0101MK.Text = "CHK"
             End If
 
-            ' J0001MK is set here but is not among the marks blanked at the top of the Try.
             If CheckDb.Exist(1, "EJ81001", "HJERR", "ERRCD", "正誤 = '×' ") = True Then
                 J0001MK.Text = "ERR"
             End If

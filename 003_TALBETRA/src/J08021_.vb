@@ -25,6 +25,7 @@ Partial Public Class J08021画
             ' All markers are blanked before the checks, so flags from an earlier run do not
             ' survive once the condition has been corrected. Each check below only sets a marker
             ' and never clears it.
+            J0001MK.Text = ""
             J0011MK.Text = ""    '教諭（実数）
             J0012MK.Text = ""    '　１号
             J0013MK.Text = ""    '　２号

@@ -27,7 +27,7 @@ Partial Public Class J08022画
         Try
             ' Clears the markers first so a flag from an earlier postback does not stay on a field
             ' that now passes.
-            Me.J0011MK.Text = "" : Me.J0012MK.Text = "" : Me.J0013MK.Text = "" : Me.J0017MK.Text = ""
+            Me.J0001MK.Text = "" : Me.J0011MK.Text = "" : Me.J0012MK.Text = "" : Me.J0013MK.Text = "" : Me.J0017MK.Text = ""
             Me.J0021MK.Text = "" : Me.J0022MK.Text = "" : Me.J0023MK.Text = "" : Me.J0025MK.Text = "" : Me.J0026MK.Text = "" : Me.J0027MK.Text = "" : Me.J0028MK.Text = "" : Me.J0029MK.Text = "" : Me.J0031MK.Text = "" : Me.J0032MK.Text = "" : Me.J0033MK.Text = "" : Me.J0037MK.Text = ""
             Me.J0041MK.Text = ""
             Me.J0042MK.Text = ""
@@ -216,8 +216,7 @@ Partial Public Class J08022画
             '(((エラー)))
 
             If cCHK.Exist(1, "EJ82201", "HJERR", "ERRCD", "正誤 = '×' ") = True Then
-                ' J0001MK is only set here and is not in the reset list above, so it keeps
-                ' whatever text it had before this run unless this code matches.
+                ' J0001MK is only set here; it is blanked with the others above.
                 Me.J0001MK.Text = "ERR"
             End If
 

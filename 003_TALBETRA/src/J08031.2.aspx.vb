@@ -22,7 +22,7 @@ Partial Public Class J08031画
         '　エラークリア処理　
         '----------------------------------
         Try
-            J0011MK.Text = "" : J0012MK.Text = "" : J0013MK.Text = ""
+            J0001MK.Text = "" : J0011MK.Text = "" : J0012MK.Text = "" : J0013MK.Text = ""
             J0017MK.Text = ""
             J0021MK.Text = "" : J0022MK.Text = "" : J0023MK.Text = ""
             J0025MK.Text = "" : J0026MK.Text = "" : J0027MK.Text = "" : J0028MK.Text = "" : J0029MK.Text = ""

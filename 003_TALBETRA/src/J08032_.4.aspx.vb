@@ -31,6 +31,7 @@ Partial Public Class J08032画
             ' Marks are cleared first because each block below only ever sets a label. A label
             ' left over from the previous postback would otherwise stay shown when its code no
             ' longer appears.
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""

@@ -40,6 +40,7 @@ Partial Public Class J0804画
 
             ' Marks from the previous check are cleared first, so a field fixed since then shows
             ' no old flag.
+            J0001MK.Text = ""
             J0011MK.Text = ""
             J0012MK.Text = ""
             J0013MK.Text = ""
