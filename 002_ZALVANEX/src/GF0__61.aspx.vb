@@ -40,8 +40,8 @@ Partial Public Class GF0画61
         Try
             シスエラー = 0
 
-            ' Marker labels are blanked before the checks so that a label listed here shows ERR
-            ' only when one of its codes fails in this run.
+            ' Marker labels are blanked before the checks so that a label shows ERR only when one
+            ' of its codes fails in this run.
             F01MK.Text = ""
             F02MK.Text = ""
             F211MK.Text = ""
@@ -76,6 +76,12 @@ Partial Public Class GF0画61
             F565MK.Text = ""
             F177MK.Text = ""
             F361MK.Text = ""
+            F541MK.Text = ""
+            F546MK.Text = ""
+            F551MK.Text = ""
+            F556MK.Text = ""
+            F455MK.Text = ""
+            F467MK.Text = ""
             ﾌｫｰｶｽ = Nothing
 
             'エラー情報削除
