@@ -121,4 +121,56 @@ Public Class FormsBJobTests
         Assert.DoesNotContain("name=""ﾁｪｯｸボタン""", w.Html)
     End Sub
 
+    ''' <summary>県 53：その行を消してログインし（保険者 hcd、2024 年度）、JMENU1 の処理２で button を押して page を開く</summary>
+    Private Shared Function Open53(ByVal button As String, ByVal page As String, ByVal hcd As Integer) As WebForm
+        For Each t As String In {"状況F", "HJERR", "JISY082", "JISY08F12A", "JISY0912", "保険者マスタ", "都道府県ﾏｽﾀ"}
+            TestDb.Exec("DELETE FROM " & t & " WHERE TCD = 53")
+        Next
+        TestDb.Exec("INSERT INTO 都道府県ﾏｽﾀ (TCD, TNM) VALUES (53, ?)", "テスト県")
+        TestDb.Exec("INSERT INTO 保険者マスタ (TCD, HCD, HNM) VALUES (53, ?, ?)", hcd, "テスト保険者")
+        Dim w As New WebForm
+        w.Get("/KLKYO/login.aspx")
+        w.Post("LOGIN", New Dictionary(Of String, String) From {
+            {"USERID", "user53"}, {"TCD", "53"}, {"HCD", hcd.ToString}, {"NENGETSU", "2025/03/01"}, {"NENDO", "2024/01/01"}})
+        w.Get("/TALBETRA/JMENU1.aspx")
+        w.Post(Nothing, New Dictionary(Of String, String) From {{"処理_G", "処理2"}, {"__EVENTTARGET", "処理2"}})
+        w.Post(button)
+        Assert.Equal("/TALBETRA/" & page & ".aspx", Uri.UnescapeDataString(w.Url.AbsolutePath))
+        Return w
+    End Function
+
+    ''' <summary>
+    ''' ﾁｪｯｸを二度（J07015画）：附表の J0151 が様式の J0001 と合わない（EJ71501 ×）と J0001MK が ERR。附表を直して
+    ''' もう一度ﾁｪｯｸすると印は消える
+    ''' </summary>
+    <Fact>
+    Public Sub ﾁｪｯｸ_直して二度目は前の印が残らない()
+        Dim w As WebForm = Open53("様070150", "J07015画", 153)
+        TestDb.Exec("INSERT INTO JISY08F12A (NENDO, TCD, HCD, DIV, J0151) VALUES ('2024/01/01', 53, 153, 0, 0.5)")
+        w.Post("ﾁｪｯｸボタン")
+        Assert.Equal("×", TestDb.Value("SELECT 正誤 FROM HJERR WHERE TCD = 53 AND ERRCD = 'EJ71501'"))
+        Assert.Matches("id=""J0001MK""[^>]*>ERR<", w.Html)
+
+        TestDb.Exec("UPDATE JISY08F12A SET J0151 = (SELECT J0001 FROM JISY082 WHERE TCD = 53 AND HCD = 153) WHERE TCD = 53")
+        w.Post("ﾁｪｯｸボタン")
+        Assert.Equal("○", TestDb.Value("SELECT 正誤 FROM HJERR WHERE TCD = 53 AND ERRCD = 'EJ71501'"))
+        Assert.DoesNotMatch("id=""J0001MK""[^>]*>ERR<", w.Html)
+    End Sub
+
+    ''' <summary>
+    ''' エラーと警告が同じ印に（J08021画、組合）：J0011 と J0012 の割合が目安外（EJ82163 △）で、J0012 を含む合計も合わない
+    ''' （EJ82159 ×）とき、J0011MK は CHK、J0012MK は ERR のまま
+    ''' </summary>
+    <Fact>
+    Public Sub ﾁｪｯｸ_エラーと警告が重なる欄はERRを示す()
+        Dim w As WebForm = Open53("様080210", "J08021画", 353)
+        w.Post("登録ボタン", New Dictionary(Of String, String) From {{"J0011", "10"}, {"J0012", "1"}})
+        Assert.Contains("入力したデータを登録しました", w.Html)
+        w.Post("ﾁｪｯｸボタン")
+        Assert.Equal("×", TestDb.Value("SELECT 正誤 FROM HJERR WHERE TCD = 53 AND ERRCD = 'EJ82159'"))
+        Assert.Equal("△", TestDb.Value("SELECT 正誤 FROM HJERR WHERE TCD = 53 AND ERRCD = 'EJ82163'"))
+        Assert.Matches("id=""J0011MK""[^>]*>CHK<", w.Html)
+        Assert.Matches("id=""J0012MK""[^>]*>ERR<", w.Html)
+    End Sub
+
 End Class
