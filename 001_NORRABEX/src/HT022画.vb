@@ -200,7 +200,7 @@ Public MustInherit Class HT022画
         For Each tbx As TextBox In H項目()
             If tbx.ReadOnly Then Continue For
             tbx.Text = StrConv(tbx.Text, vbNarrow)
-            If IsNumeric(tbx.Text) Then
+            If Decimal.TryParse(tbx.Text, Nothing) Then
                 tbx.Text = String.Format("{0:###,###,###,##0}", CDec(tbx.Text))
             Else
                 tbx.Text = 0

@@ -550,13 +550,13 @@ Public Class HT02画6
         Gamen_Check = False
         Dim FirstErr As TextBox = Nothing
 
-        ' Narrow turns full-width digits and signs into half-width ones before IsNumeric. Input
+        ' Narrow turns full-width digits and signs into half-width ones before Decimal.TryParse. Input
         ' typed in full-width form is then accepted.
         H004.Text = StrConv(H004.Text, VbStrConv.Narrow)
         ' A non-numeric entry is replaced by 0, and the first such field gets focus. The method
         ' still runs to the end, so every field is normalised and the totals are refreshed before
         ' it returns False.
-        If IsNumeric(H004.Text) = False Then
+        If Decimal.TryParse(H004.Text, Nothing) = False Then
             H004.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H004
@@ -568,7 +568,7 @@ Public Class HT02画6
             H004.Text = String.Format("{0:###,###,###,##0}", CDec(H004.Text))
         End If
         H014.Text = StrConv(H014.Text, VbStrConv.Narrow)
-        If IsNumeric(H014.Text) = False Then
+        If Decimal.TryParse(H014.Text, Nothing) = False Then
             H014.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H014
@@ -577,7 +577,7 @@ Public Class HT02画6
             H014.Text = String.Format("{0:###,###,###,##0}", CDec(H014.Text))
         End If
         H101.Text = StrConv(H101.Text, VbStrConv.Narrow)
-        If IsNumeric(H101.Text) = False Then
+        If Decimal.TryParse(H101.Text, Nothing) = False Then
             H101.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H101
@@ -586,7 +586,7 @@ Public Class HT02画6
             H101.Text = String.Format("{0:###,###,###,##0}", CDec(H101.Text))
         End If
         H105.Text = StrConv(H105.Text, VbStrConv.Narrow)
-        If IsNumeric(H105.Text) = False Then
+        If Decimal.TryParse(H105.Text, Nothing) = False Then
             H105.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H105
@@ -595,7 +595,7 @@ Public Class HT02画6
             H105.Text = String.Format("{0:###,###,###,##0}", CDec(H105.Text))
         End If
         H102.Text = StrConv(H102.Text, VbStrConv.Narrow)
-        If IsNumeric(H102.Text) = False Then
+        If Decimal.TryParse(H102.Text, Nothing) = False Then
             H102.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H102
@@ -604,7 +604,7 @@ Public Class HT02画6
             H102.Text = String.Format("{0:###,###,###,##0}", CDec(H102.Text))
         End If
         H103.Text = StrConv(H103.Text, VbStrConv.Narrow)
-        If IsNumeric(H103.Text) = False Then
+        If Decimal.TryParse(H103.Text, Nothing) = False Then
             H103.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H103
@@ -613,7 +613,7 @@ Public Class HT02画6
             H103.Text = String.Format("{0:###,###,###,##0}", CDec(H103.Text))
         End If
         H294.Text = StrConv(H294.Text, VbStrConv.Narrow)
-        If IsNumeric(H294.Text) = False Then
+        If Decimal.TryParse(H294.Text, Nothing) = False Then
             H294.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H294
@@ -622,7 +622,7 @@ Public Class HT02画6
             H294.Text = String.Format("{0:###,###,###,##0}", CDec(H294.Text))
         End If
         H005.Text = StrConv(H005.Text, VbStrConv.Narrow)
-        If IsNumeric(H005.Text) = False Then
+        If Decimal.TryParse(H005.Text, Nothing) = False Then
             H005.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H005
@@ -631,7 +631,7 @@ Public Class HT02画6
             H005.Text = String.Format("{0:###,###,###,##0}", CDec(H005.Text))
         End If
         H015.Text = StrConv(H015.Text, VbStrConv.Narrow)
-        If IsNumeric(H015.Text) = False Then
+        If Decimal.TryParse(H015.Text, Nothing) = False Then
             H015.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H015
@@ -640,7 +640,7 @@ Public Class HT02画6
             H015.Text = String.Format("{0:###,###,###,##0}", CDec(H015.Text))
         End If
         H121.Text = StrConv(H121.Text, VbStrConv.Narrow)
-        If IsNumeric(H121.Text) = False Then
+        If Decimal.TryParse(H121.Text, Nothing) = False Then
             H121.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H121
@@ -649,7 +649,7 @@ Public Class HT02画6
             H121.Text = String.Format("{0:###,###,###,##0}", CDec(H121.Text))
         End If
         H122.Text = StrConv(H122.Text, VbStrConv.Narrow)
-        If IsNumeric(H122.Text) = False Then
+        If Decimal.TryParse(H122.Text, Nothing) = False Then
             H122.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H122
@@ -658,7 +658,7 @@ Public Class HT02画6
             H122.Text = String.Format("{0:###,###,###,##0}", CDec(H122.Text))
         End If
         H123.Text = StrConv(H123.Text, VbStrConv.Narrow)
-        If IsNumeric(H123.Text) = False Then
+        If Decimal.TryParse(H123.Text, Nothing) = False Then
             H123.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H123
@@ -667,7 +667,7 @@ Public Class HT02画6
             H123.Text = String.Format("{0:###,###,###,##0}", CDec(H123.Text))
         End If
         H124.Text = StrConv(H124.Text, VbStrConv.Narrow)
-        If IsNumeric(H124.Text) = False Then
+        If Decimal.TryParse(H124.Text, Nothing) = False Then
             H124.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H124
@@ -676,7 +676,7 @@ Public Class HT02画6
             H124.Text = String.Format("{0:###,###,###,##0}", CDec(H124.Text))
         End If
         H295.Text = StrConv(H295.Text, VbStrConv.Narrow)
-        If IsNumeric(H295.Text) = False Then
+        If Decimal.TryParse(H295.Text, Nothing) = False Then
             H295.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H295
@@ -685,7 +685,7 @@ Public Class HT02画6
             H295.Text = String.Format("{0:###,###,###,##0}", CDec(H295.Text))
         End If
         H061.Text = StrConv(H061.Text, VbStrConv.Narrow)
-        If IsNumeric(H061.Text) = False Then
+        If Decimal.TryParse(H061.Text, Nothing) = False Then
             H061.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H061
@@ -694,7 +694,7 @@ Public Class HT02画6
             H061.Text = String.Format("{0:###,###,###,##0}", CDec(H061.Text))
         End If
         H062.Text = StrConv(H062.Text, VbStrConv.Narrow)
-        If IsNumeric(H062.Text) = False Then
+        If Decimal.TryParse(H062.Text, Nothing) = False Then
             H062.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H062
@@ -703,7 +703,7 @@ Public Class HT02画6
             H062.Text = String.Format("{0:###,###,###,##0}", CDec(H062.Text))
         End If
         H063.Text = StrConv(H063.Text, VbStrConv.Narrow)
-        If IsNumeric(H063.Text) = False Then
+        If Decimal.TryParse(H063.Text, Nothing) = False Then
             H063.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H063
@@ -712,7 +712,7 @@ Public Class HT02画6
             H063.Text = String.Format("{0:###,###,###,##0}", CDec(H063.Text))
         End If
         H064.Text = StrConv(H064.Text, VbStrConv.Narrow)
-        If IsNumeric(H064.Text) = False Then
+        If Decimal.TryParse(H064.Text, Nothing) = False Then
             H064.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H064
@@ -722,7 +722,7 @@ Public Class HT02画6
         End If
 
         H071.Text = StrConv(H071.Text, VbStrConv.Narrow)
-        If IsNumeric(H071.Text) = False Then
+        If Decimal.TryParse(H071.Text, Nothing) = False Then
             H071.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H071
@@ -731,7 +731,7 @@ Public Class HT02画6
             H071.Text = String.Format("{0:###,###,###,##0}", CDec(H071.Text))
         End If
         H072.Text = StrConv(H072.Text, VbStrConv.Narrow)
-        If IsNumeric(H072.Text) = False Then
+        If Decimal.TryParse(H072.Text, Nothing) = False Then
             H072.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H072
@@ -740,7 +740,7 @@ Public Class HT02画6
             H072.Text = String.Format("{0:###,###,###,##0}", CDec(H072.Text))
         End If
         H073.Text = StrConv(H073.Text, VbStrConv.Narrow)
-        If IsNumeric(H073.Text) = False Then
+        If Decimal.TryParse(H073.Text, Nothing) = False Then
             H073.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H073
@@ -749,7 +749,7 @@ Public Class HT02画6
             H073.Text = String.Format("{0:###,###,###,##0}", CDec(H073.Text))
         End If
         H074.Text = StrConv(H074.Text, VbStrConv.Narrow)
-        If IsNumeric(H074.Text) = False Then
+        If Decimal.TryParse(H074.Text, Nothing) = False Then
             H074.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H074
@@ -759,7 +759,7 @@ Public Class HT02画6
         End If
 
         H081.Text = StrConv(H081.Text, VbStrConv.Narrow)
-        If IsNumeric(H081.Text) = False Then
+        If Decimal.TryParse(H081.Text, Nothing) = False Then
             H081.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H081
@@ -768,7 +768,7 @@ Public Class HT02画6
             H081.Text = String.Format("{0:###,###,###,##0}", CDec(H081.Text))
         End If
         H082.Text = StrConv(H082.Text, VbStrConv.Narrow)
-        If IsNumeric(H082.Text) = False Then
+        If Decimal.TryParse(H082.Text, Nothing) = False Then
             H082.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H082
@@ -777,7 +777,7 @@ Public Class HT02画6
             H082.Text = String.Format("{0:###,###,###,##0}", CDec(H082.Text))
         End If
         H083.Text = StrConv(H083.Text, VbStrConv.Narrow)
-        If IsNumeric(H083.Text) = False Then
+        If Decimal.TryParse(H083.Text, Nothing) = False Then
             H083.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H083
@@ -786,7 +786,7 @@ Public Class HT02画6
             H083.Text = String.Format("{0:###,###,###,##0}", CDec(H083.Text))
         End If
         H084.Text = StrConv(H084.Text, VbStrConv.Narrow)
-        If IsNumeric(H084.Text) = False Then
+        If Decimal.TryParse(H084.Text, Nothing) = False Then
             H084.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H084
@@ -796,7 +796,7 @@ Public Class HT02画6
         End If
 
         H141.Text = StrConv(H141.Text, VbStrConv.Narrow)
-        If IsNumeric(H141.Text) = False Then
+        If Decimal.TryParse(H141.Text, Nothing) = False Then
             H141.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H141
@@ -805,7 +805,7 @@ Public Class HT02画6
             H141.Text = String.Format("{0:###,###,###,##0}", CDec(H141.Text))
         End If
         H142.Text = StrConv(H142.Text, VbStrConv.Narrow)
-        If IsNumeric(H142.Text) = False Then
+        If Decimal.TryParse(H142.Text, Nothing) = False Then
             H142.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H142
@@ -814,7 +814,7 @@ Public Class HT02画6
             H142.Text = String.Format("{0:###,###,###,##0}", CDec(H142.Text))
         End If
         H143.Text = StrConv(H143.Text, VbStrConv.Narrow)
-        If IsNumeric(H143.Text) = False Then
+        If Decimal.TryParse(H143.Text, Nothing) = False Then
             H143.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H143
@@ -823,7 +823,7 @@ Public Class HT02画6
             H143.Text = String.Format("{0:###,###,###,##0}", CDec(H143.Text))
         End If
         H144.Text = StrConv(H144.Text, VbStrConv.Narrow)
-        If IsNumeric(H144.Text) = False Then
+        If Decimal.TryParse(H144.Text, Nothing) = False Then
             H144.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H144
@@ -833,7 +833,7 @@ Public Class HT02画6
         End If
 
         H091.Text = StrConv(H091.Text, VbStrConv.Narrow)
-        If IsNumeric(H091.Text) = False Then
+        If Decimal.TryParse(H091.Text, Nothing) = False Then
             H091.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H091
@@ -842,7 +842,7 @@ Public Class HT02画6
             H091.Text = String.Format("{0:###,###,###,##0}", CDec(H091.Text))
         End If
         H092.Text = StrConv(H092.Text, VbStrConv.Narrow)
-        If IsNumeric(H092.Text) = False Then
+        If Decimal.TryParse(H092.Text, Nothing) = False Then
             H092.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H092
@@ -851,7 +851,7 @@ Public Class HT02画6
             H092.Text = String.Format("{0:###,###,###,##0}", CDec(H092.Text))
         End If
         H093.Text = StrConv(H093.Text, VbStrConv.Narrow)
-        If IsNumeric(H093.Text) = False Then
+        If Decimal.TryParse(H093.Text, Nothing) = False Then
             H093.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H093
@@ -860,7 +860,7 @@ Public Class HT02画6
             H093.Text = String.Format("{0:###,###,###,##0}", CDec(H093.Text))
         End If
         H094.Text = StrConv(H094.Text, VbStrConv.Narrow)
-        If IsNumeric(H094.Text) = False Then
+        If Decimal.TryParse(H094.Text, Nothing) = False Then
             H094.Text = CStr(0)
             If FirstErr Is Nothing Then
                 FirstErr = H094

@@ -455,12 +455,12 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
 
         '入力チェック１(数値項目)
         H004.Text = StrConv(H004.Text, VbStrConv.Narrow)
-        ' Full-width characters are first narrowed so IsNumeric can accept full-width digits. A
+        ' Full-width characters are first narrowed so Decimal.TryParse can accept full-width digits. A
         ' non-numeric entry is replaced by 0 so later parsing and totals still work. A valid entry
         ' is rewritten with thousands separators and no decimals, e.g. 1234567.6 becomes
         ' "1,234,568". Sql_Update_Set_01 parses this text, so fractions are rounded before they
         ' reach the database.
-        If IsNumeric(H004.Text) = False Then
+        If Decimal.TryParse(H004.Text, Nothing) = False Then
             H004.Text = 0
             ' errFlg is set only once, so ctl1 keeps the first failing field in the order checked
             ' here.
@@ -472,7 +472,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H004.Text = String.Format("{0:###,###,###,##0}", CDec(H004.Text))
         End If
         H014.Text = StrConv(H014.Text, VbStrConv.Narrow)
-        If IsNumeric(H014.Text) = False Then
+        If Decimal.TryParse(H014.Text, Nothing) = False Then
             H014.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -482,7 +482,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H014.Text = String.Format("{0:###,###,###,##0}", CDec(H014.Text))
         End If
         H101.Text = StrConv(H101.Text, VbStrConv.Narrow)
-        If IsNumeric(H101.Text) = False Then
+        If Decimal.TryParse(H101.Text, Nothing) = False Then
             H101.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -492,7 +492,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H101.Text = String.Format("{0:###,###,###,##0}", CDec(H101.Text))
         End If
         H105.Text = StrConv(H105.Text, VbStrConv.Narrow)
-        If IsNumeric(H105.Text) = False Then
+        If Decimal.TryParse(H105.Text, Nothing) = False Then
             H105.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -502,7 +502,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H105.Text = String.Format("{0:###,###,###,##0}", CDec(H105.Text))
         End If
         H102.Text = StrConv(H102.Text, VbStrConv.Narrow)
-        If IsNumeric(H102.Text) = False Then
+        If Decimal.TryParse(H102.Text, Nothing) = False Then
             H102.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -512,7 +512,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H102.Text = String.Format("{0:###,###,###,##0}", CDec(H102.Text))
         End If
         H103.Text = StrConv(H103.Text, VbStrConv.Narrow)
-        If IsNumeric(H103.Text) = False Then
+        If Decimal.TryParse(H103.Text, Nothing) = False Then
             H103.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -522,7 +522,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H103.Text = String.Format("{0:###,###,###,##0}", CDec(H103.Text))
         End If
         H294.Text = StrConv(H294.Text, VbStrConv.Narrow)
-        If IsNumeric(H294.Text) = False Then
+        If Decimal.TryParse(H294.Text, Nothing) = False Then
             H294.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -532,7 +532,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H294.Text = String.Format("{0:###,###,###,##0}", CDec(H294.Text))
         End If
         H005.Text = StrConv(H005.Text, VbStrConv.Narrow)
-        If IsNumeric(H005.Text) = False Then
+        If Decimal.TryParse(H005.Text, Nothing) = False Then
             H005.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -542,7 +542,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H005.Text = String.Format("{0:###,###,###,##0}", CDec(H005.Text))
         End If
         H015.Text = StrConv(H015.Text, VbStrConv.Narrow)
-        If IsNumeric(H015.Text) = False Then
+        If Decimal.TryParse(H015.Text, Nothing) = False Then
             H015.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -552,7 +552,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H015.Text = String.Format("{0:###,###,###,##0}", CDec(H015.Text))
         End If
         H121.Text = StrConv(H121.Text, VbStrConv.Narrow)
-        If IsNumeric(H121.Text) = False Then
+        If Decimal.TryParse(H121.Text, Nothing) = False Then
             H121.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -562,7 +562,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H121.Text = String.Format("{0:###,###,###,##0}", CDec(H121.Text))
         End If
         H122.Text = StrConv(H122.Text, VbStrConv.Narrow)
-        If IsNumeric(H122.Text) = False Then
+        If Decimal.TryParse(H122.Text, Nothing) = False Then
             H122.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -572,7 +572,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H122.Text = String.Format("{0:###,###,###,##0}", CDec(H122.Text))
         End If
         H123.Text = StrConv(H123.Text, VbStrConv.Narrow)
-        If IsNumeric(H123.Text) = False Then
+        If Decimal.TryParse(H123.Text, Nothing) = False Then
             H123.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -582,7 +582,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H123.Text = String.Format("{0:###,###,###,##0}", CDec(H123.Text))
         End If
         H124.Text = StrConv(H124.Text, VbStrConv.Narrow)
-        If IsNumeric(H124.Text) = False Then
+        If Decimal.TryParse(H124.Text, Nothing) = False Then
             H124.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -592,7 +592,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H124.Text = String.Format("{0:###,###,###,##0}", CDec(H124.Text))
         End If
         H295.Text = StrConv(H295.Text, VbStrConv.Narrow)
-        If IsNumeric(H295.Text) = False Then
+        If Decimal.TryParse(H295.Text, Nothing) = False Then
             H295.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -602,7 +602,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H295.Text = String.Format("{0:###,###,###,##0}", CDec(H295.Text))
         End If
         H061.Text = StrConv(H061.Text, VbStrConv.Narrow)
-        If IsNumeric(H061.Text) = False Then
+        If Decimal.TryParse(H061.Text, Nothing) = False Then
             H061.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -612,7 +612,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H061.Text = String.Format("{0:###,###,###,##0}", CDec(H061.Text))
         End If
         H062.Text = StrConv(H062.Text, VbStrConv.Narrow)
-        If IsNumeric(H062.Text) = False Then
+        If Decimal.TryParse(H062.Text, Nothing) = False Then
             H062.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -622,7 +622,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H062.Text = String.Format("{0:###,###,###,##0}", CDec(H062.Text))
         End If
         H063.Text = StrConv(H063.Text, VbStrConv.Narrow)
-        If IsNumeric(H063.Text) = False Then
+        If Decimal.TryParse(H063.Text, Nothing) = False Then
             H063.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -632,7 +632,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H063.Text = String.Format("{0:###,###,###,##0}", CDec(H063.Text))
         End If
         H064.Text = StrConv(H064.Text, VbStrConv.Narrow)
-        If IsNumeric(H064.Text) = False Then
+        If Decimal.TryParse(H064.Text, Nothing) = False Then
             H064.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -642,7 +642,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H064.Text = String.Format("{0:###,###,###,##0}", CDec(H064.Text))
         End If
         H071.Text = StrConv(H071.Text, VbStrConv.Narrow)
-        If IsNumeric(H071.Text) = False Then
+        If Decimal.TryParse(H071.Text, Nothing) = False Then
             H071.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -652,7 +652,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H071.Text = String.Format("{0:###,###,###,##0}", CDec(H071.Text))
         End If
         H072.Text = StrConv(H072.Text, VbStrConv.Narrow)
-        If IsNumeric(H072.Text) = False Then
+        If Decimal.TryParse(H072.Text, Nothing) = False Then
             H072.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -662,7 +662,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H072.Text = String.Format("{0:###,###,###,##0}", CDec(H072.Text))
         End If
         H073.Text = StrConv(H073.Text, VbStrConv.Narrow)
-        If IsNumeric(H073.Text) = False Then
+        If Decimal.TryParse(H073.Text, Nothing) = False Then
             H073.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -672,7 +672,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H073.Text = String.Format("{0:###,###,###,##0}", CDec(H073.Text))
         End If
         H074.Text = StrConv(H074.Text, VbStrConv.Narrow)
-        If IsNumeric(H074.Text) = False Then
+        If Decimal.TryParse(H074.Text, Nothing) = False Then
             H074.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -682,7 +682,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H074.Text = String.Format("{0:###,###,###,##0}", CDec(H074.Text))
         End If
         H081.Text = StrConv(H081.Text, VbStrConv.Narrow)
-        If IsNumeric(H081.Text) = False Then
+        If Decimal.TryParse(H081.Text, Nothing) = False Then
             H081.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -692,7 +692,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H081.Text = String.Format("{0:###,###,###,##0}", CDec(H081.Text))
         End If
         H082.Text = StrConv(H082.Text, VbStrConv.Narrow)
-        If IsNumeric(H082.Text) = False Then
+        If Decimal.TryParse(H082.Text, Nothing) = False Then
             H082.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -702,7 +702,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H082.Text = String.Format("{0:###,###,###,##0}", CDec(H082.Text))
         End If
         H083.Text = StrConv(H083.Text, VbStrConv.Narrow)
-        If IsNumeric(H083.Text) = False Then
+        If Decimal.TryParse(H083.Text, Nothing) = False Then
             H083.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -712,7 +712,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H083.Text = String.Format("{0:###,###,###,##0}", CDec(H083.Text))
         End If
         H084.Text = StrConv(H084.Text, VbStrConv.Narrow)
-        If IsNumeric(H084.Text) = False Then
+        If Decimal.TryParse(H084.Text, Nothing) = False Then
             H084.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -722,7 +722,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H084.Text = String.Format("{0:###,###,###,##0}", CDec(H084.Text))
         End If
         H141.Text = StrConv(H141.Text, VbStrConv.Narrow)
-        If IsNumeric(H141.Text) = False Then
+        If Decimal.TryParse(H141.Text, Nothing) = False Then
             H141.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -732,7 +732,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H141.Text = String.Format("{0:###,###,###,##0}", CDec(H141.Text))
         End If
         H142.Text = StrConv(H142.Text, VbStrConv.Narrow)
-        If IsNumeric(H142.Text) = False Then
+        If Decimal.TryParse(H142.Text, Nothing) = False Then
             H142.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -742,7 +742,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H142.Text = String.Format("{0:###,###,###,##0}", CDec(H142.Text))
         End If
         H143.Text = StrConv(H143.Text, VbStrConv.Narrow)
-        If IsNumeric(H143.Text) = False Then
+        If Decimal.TryParse(H143.Text, Nothing) = False Then
             H143.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -752,7 +752,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H143.Text = String.Format("{0:###,###,###,##0}", CDec(H143.Text))
         End If
         H144.Text = StrConv(H144.Text, VbStrConv.Narrow)
-        If IsNumeric(H144.Text) = False Then
+        If Decimal.TryParse(H144.Text, Nothing) = False Then
             H144.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -762,7 +762,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H144.Text = String.Format("{0:###,###,###,##0}", CDec(H144.Text))
         End If
         H091.Text = StrConv(H091.Text, VbStrConv.Narrow)
-        If IsNumeric(H091.Text) = False Then
+        If Decimal.TryParse(H091.Text, Nothing) = False Then
             H091.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -772,7 +772,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H091.Text = String.Format("{0:###,###,###,##0}", CDec(H091.Text))
         End If
         H092.Text = StrConv(H092.Text, VbStrConv.Narrow)
-        If IsNumeric(H092.Text) = False Then
+        If Decimal.TryParse(H092.Text, Nothing) = False Then
             H092.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -782,7 +782,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H092.Text = String.Format("{0:###,###,###,##0}", CDec(H092.Text))
         End If
         H093.Text = StrConv(H093.Text, VbStrConv.Narrow)
-        If IsNumeric(H093.Text) = False Then
+        If Decimal.TryParse(H093.Text, Nothing) = False Then
             H093.Text = 0
             If errFlg = False Then
                 errFlg = True
@@ -792,7 +792,7 @@ Public Class HT02画7 : Inherits System.Web.UI.Page
             H093.Text = String.Format("{0:###,###,###,##0}", CDec(H093.Text))
         End If
         H094.Text = StrConv(H094.Text, VbStrConv.Narrow)
-        If IsNumeric(H094.Text) = False Then
+        If Decimal.TryParse(H094.Text, Nothing) = False Then
             H094.Text = 0
             If errFlg = False Then
                 errFlg = True

@@ -15,14 +15,14 @@ Partial Public Class JT022画62
         ' block changes which field receives focus.
         Dim strErrOBJ As TextBox = Nothing
 
-        ' This must run before IsNumeric. Full-width digits, signs and commas become half-width
-        ' here, so full-width input passes both IsNumeric and Decimal.Parse. J091 through J4062
+        ' This must run before Decimal.TryParse. Full-width digits, signs and commas become half-width
+        ' here, so full-width input passes both Decimal.TryParse and Decimal.Parse. J091 through J4062
         ' form the first row, which is summed into J098 below.
         J091.Text = StrConv(J091.Text, VbStrConv.Narrow)
-        ' An empty field fails IsNumeric, so a blank field counts as an error and is set to 0
+        ' An empty field fails Decimal.TryParse, so a blank field counts as an error and is set to 0
         ' rather than left blank. Text that an earlier pass already formatted with group
         ' separators, such as 1,234, passes again.
-        If Not IsNumeric(J091.Text) Then
+        If Not Decimal.TryParse(J091.Text, Nothing) Then
             ' The reset to 0 is needed even though the field failed. The totals below run
             ' Decimal.Parse on every field and would throw on the original text. The Integer 0 is
             ' stored as the text "0".
@@ -44,7 +44,7 @@ Partial Public Class JT022画62
 
 
         J092.Text = StrConv(J092.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J092.Text) Then
+        If Not Decimal.TryParse(J092.Text, Nothing) Then
             J092.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -56,7 +56,7 @@ Partial Public Class JT022画62
 
 
         J094.Text = StrConv(J094.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J094.Text) Then
+        If Not Decimal.TryParse(J094.Text, Nothing) Then
             J094.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -68,7 +68,7 @@ Partial Public Class JT022画62
 
 
         J095.Text = StrConv(J095.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J095.Text) Then
+        If Not Decimal.TryParse(J095.Text, Nothing) Then
             J095.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -80,7 +80,7 @@ Partial Public Class JT022画62
 
 
         J4061.Text = StrConv(J4061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4061.Text) Then
+        If Not Decimal.TryParse(J4061.Text, Nothing) Then
             J4061.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -92,7 +92,7 @@ Partial Public Class JT022画62
 
 
         J096.Text = StrConv(J096.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J096.Text) Then
+        If Not Decimal.TryParse(J096.Text, Nothing) Then
             J096.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -104,7 +104,7 @@ Partial Public Class JT022画62
 
 
         J4062.Text = StrConv(J4062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4062.Text) Then
+        If Not Decimal.TryParse(J4062.Text, Nothing) Then
             J4062.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -116,7 +116,7 @@ Partial Public Class JT022画62
 
 
         J4063.Text = StrConv(J4063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4063.Text) Then
+        If Not Decimal.TryParse(J4063.Text, Nothing) Then
             J4063.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -131,7 +131,7 @@ Partial Public Class JT022画62
         ' repeats the same narrow, check, reset-or-format steps, so a change to one block's rules
         ' has to be made in all of them.
         J111.Text = StrConv(J111.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J111.Text) Then
+        If Not Decimal.TryParse(J111.Text, Nothing) Then
             J111.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -143,7 +143,7 @@ Partial Public Class JT022画62
 
 
         J112.Text = StrConv(J112.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J112.Text) Then
+        If Not Decimal.TryParse(J112.Text, Nothing) Then
             J112.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -155,7 +155,7 @@ Partial Public Class JT022画62
 
 
         J114.Text = StrConv(J114.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J114.Text) Then
+        If Not Decimal.TryParse(J114.Text, Nothing) Then
             J114.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -167,7 +167,7 @@ Partial Public Class JT022画62
 
 
         J115.Text = StrConv(J115.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J115.Text) Then
+        If Not Decimal.TryParse(J115.Text, Nothing) Then
             J115.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -179,7 +179,7 @@ Partial Public Class JT022画62
 
 
         J4071.Text = StrConv(J4071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4071.Text) Then
+        If Not Decimal.TryParse(J4071.Text, Nothing) Then
             J4071.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -191,7 +191,7 @@ Partial Public Class JT022画62
 
 
         J116.Text = StrConv(J116.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J116.Text) Then
+        If Not Decimal.TryParse(J116.Text, Nothing) Then
             J116.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -203,7 +203,7 @@ Partial Public Class JT022画62
 
 
         J4072.Text = StrConv(J4072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4072.Text) Then
+        If Not Decimal.TryParse(J4072.Text, Nothing) Then
             J4072.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -215,7 +215,7 @@ Partial Public Class JT022画62
 
 
         J4073.Text = StrConv(J4073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4073.Text) Then
+        If Not Decimal.TryParse(J4073.Text, Nothing) Then
             J4073.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -229,7 +229,7 @@ Partial Public Class JT022画62
         ' J4081 through J4087 form the row summed into J4088. The total field itself is not
         ' checked here because it is overwritten below.
         J4081.Text = StrConv(J4081.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4081.Text) Then
+        If Not Decimal.TryParse(J4081.Text, Nothing) Then
             J4081.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -241,7 +241,7 @@ Partial Public Class JT022画62
 
 
         J4082.Text = StrConv(J4082.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4082.Text) Then
+        If Not Decimal.TryParse(J4082.Text, Nothing) Then
             J4082.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -253,7 +253,7 @@ Partial Public Class JT022画62
 
 
         J4083.Text = StrConv(J4083.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4083.Text) Then
+        If Not Decimal.TryParse(J4083.Text, Nothing) Then
             J4083.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -265,7 +265,7 @@ Partial Public Class JT022画62
 
 
         J4084.Text = StrConv(J4084.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4084.Text) Then
+        If Not Decimal.TryParse(J4084.Text, Nothing) Then
             J4084.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -277,7 +277,7 @@ Partial Public Class JT022画62
 
 
         J4085.Text = StrConv(J4085.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4085.Text) Then
+        If Not Decimal.TryParse(J4085.Text, Nothing) Then
             J4085.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -289,7 +289,7 @@ Partial Public Class JT022画62
 
 
         J4086.Text = StrConv(J4086.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4086.Text) Then
+        If Not Decimal.TryParse(J4086.Text, Nothing) Then
             J4086.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -301,7 +301,7 @@ Partial Public Class JT022画62
 
 
         J4087.Text = StrConv(J4087.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4087.Text) Then
+        If Not Decimal.TryParse(J4087.Text, Nothing) Then
             J4087.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -314,7 +314,7 @@ Partial Public Class JT022画62
 
         ' J4091 through J4097 form the row summed into J4098.
         J4091.Text = StrConv(J4091.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4091.Text) Then
+        If Not Decimal.TryParse(J4091.Text, Nothing) Then
             J4091.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -326,7 +326,7 @@ Partial Public Class JT022画62
 
 
         J4092.Text = StrConv(J4092.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4092.Text) Then
+        If Not Decimal.TryParse(J4092.Text, Nothing) Then
             J4092.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -338,7 +338,7 @@ Partial Public Class JT022画62
 
 
         J4093.Text = StrConv(J4093.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4093.Text) Then
+        If Not Decimal.TryParse(J4093.Text, Nothing) Then
             J4093.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -350,7 +350,7 @@ Partial Public Class JT022画62
 
 
         J4094.Text = StrConv(J4094.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4094.Text) Then
+        If Not Decimal.TryParse(J4094.Text, Nothing) Then
             J4094.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -362,7 +362,7 @@ Partial Public Class JT022画62
 
 
         J4095.Text = StrConv(J4095.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4095.Text) Then
+        If Not Decimal.TryParse(J4095.Text, Nothing) Then
             J4095.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -374,7 +374,7 @@ Partial Public Class JT022画62
 
 
         J4096.Text = StrConv(J4096.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4096.Text) Then
+        If Not Decimal.TryParse(J4096.Text, Nothing) Then
             J4096.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -386,7 +386,7 @@ Partial Public Class JT022画62
 
 
         J4097.Text = StrConv(J4097.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4097.Text) Then
+        If Not Decimal.TryParse(J4097.Text, Nothing) Then
             J4097.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -399,7 +399,7 @@ Partial Public Class JT022画62
 
         ' J674, J675, J676, J677, J4101, J678 and J4102 form the row summed into J679.
         J674.Text = StrConv(J674.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J674.Text) Then
+        If Not Decimal.TryParse(J674.Text, Nothing) Then
             J674.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -411,7 +411,7 @@ Partial Public Class JT022画62
 
 
         J675.Text = StrConv(J675.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J675.Text) Then
+        If Not Decimal.TryParse(J675.Text, Nothing) Then
             J675.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -423,7 +423,7 @@ Partial Public Class JT022画62
 
 
         J676.Text = StrConv(J676.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J676.Text) Then
+        If Not Decimal.TryParse(J676.Text, Nothing) Then
             J676.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -435,7 +435,7 @@ Partial Public Class JT022画62
 
 
         J677.Text = StrConv(J677.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J677.Text) Then
+        If Not Decimal.TryParse(J677.Text, Nothing) Then
             J677.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -447,7 +447,7 @@ Partial Public Class JT022画62
 
 
         J4101.Text = StrConv(J4101.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4101.Text) Then
+        If Not Decimal.TryParse(J4101.Text, Nothing) Then
             J4101.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -459,7 +459,7 @@ Partial Public Class JT022画62
 
 
         J678.Text = StrConv(J678.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J678.Text) Then
+        If Not Decimal.TryParse(J678.Text, Nothing) Then
             J678.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -471,7 +471,7 @@ Partial Public Class JT022画62
 
 
         J4102.Text = StrConv(J4102.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4102.Text) Then
+        If Not Decimal.TryParse(J4102.Text, Nothing) Then
             J4102.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -484,7 +484,7 @@ Partial Public Class JT022画62
 
         ' J694, J695, J696, J697, J4111, J698 and J4112 form the row summed into J699.
         J694.Text = StrConv(J694.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J694.Text) Then
+        If Not Decimal.TryParse(J694.Text, Nothing) Then
             J694.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -496,7 +496,7 @@ Partial Public Class JT022画62
 
 
         J695.Text = StrConv(J695.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J695.Text) Then
+        If Not Decimal.TryParse(J695.Text, Nothing) Then
             J695.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -508,7 +508,7 @@ Partial Public Class JT022画62
 
 
         J696.Text = StrConv(J696.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J696.Text) Then
+        If Not Decimal.TryParse(J696.Text, Nothing) Then
             J696.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -520,7 +520,7 @@ Partial Public Class JT022画62
 
 
         J697.Text = StrConv(J697.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J697.Text) Then
+        If Not Decimal.TryParse(J697.Text, Nothing) Then
             J697.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -532,7 +532,7 @@ Partial Public Class JT022画62
 
 
         J4111.Text = StrConv(J4111.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4111.Text) Then
+        If Not Decimal.TryParse(J4111.Text, Nothing) Then
             J4111.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -544,7 +544,7 @@ Partial Public Class JT022画62
 
 
         J698.Text = StrConv(J698.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J698.Text) Then
+        If Not Decimal.TryParse(J698.Text, Nothing) Then
             J698.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -556,7 +556,7 @@ Partial Public Class JT022画62
 
 
         J4112.Text = StrConv(J4112.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4112.Text) Then
+        If Not Decimal.TryParse(J4112.Text, Nothing) Then
             J4112.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -569,7 +569,7 @@ Partial Public Class JT022画62
 
         ' J704, J705, J706, J707, J4121, J708 and J4122 form the row summed into J709.
         J704.Text = StrConv(J704.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J704.Text) Then
+        If Not Decimal.TryParse(J704.Text, Nothing) Then
             J704.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -581,7 +581,7 @@ Partial Public Class JT022画62
 
 
         J705.Text = StrConv(J705.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J705.Text) Then
+        If Not Decimal.TryParse(J705.Text, Nothing) Then
             J705.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -593,7 +593,7 @@ Partial Public Class JT022画62
 
 
         J706.Text = StrConv(J706.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J706.Text) Then
+        If Not Decimal.TryParse(J706.Text, Nothing) Then
             J706.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -605,7 +605,7 @@ Partial Public Class JT022画62
 
 
         J707.Text = StrConv(J707.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J707.Text) Then
+        If Not Decimal.TryParse(J707.Text, Nothing) Then
             J707.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -617,7 +617,7 @@ Partial Public Class JT022画62
 
 
         J4121.Text = StrConv(J4121.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4121.Text) Then
+        If Not Decimal.TryParse(J4121.Text, Nothing) Then
             J4121.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -629,7 +629,7 @@ Partial Public Class JT022画62
 
 
         J708.Text = StrConv(J708.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J708.Text) Then
+        If Not Decimal.TryParse(J708.Text, Nothing) Then
             J708.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -641,7 +641,7 @@ Partial Public Class JT022画62
 
 
         J4122.Text = StrConv(J4122.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4122.Text) Then
+        If Not Decimal.TryParse(J4122.Text, Nothing) Then
             J4122.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -654,7 +654,7 @@ Partial Public Class JT022画62
 
         ' J724, J725, J726, J727, J4131, J728 and J4132 form the row summed into J729.
         J724.Text = StrConv(J724.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J724.Text) Then
+        If Not Decimal.TryParse(J724.Text, Nothing) Then
             J724.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -666,7 +666,7 @@ Partial Public Class JT022画62
 
 
         J725.Text = StrConv(J725.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J725.Text) Then
+        If Not Decimal.TryParse(J725.Text, Nothing) Then
             J725.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -678,7 +678,7 @@ Partial Public Class JT022画62
 
 
         J726.Text = StrConv(J726.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J726.Text) Then
+        If Not Decimal.TryParse(J726.Text, Nothing) Then
             J726.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -690,7 +690,7 @@ Partial Public Class JT022画62
 
 
         J727.Text = StrConv(J727.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J727.Text) Then
+        If Not Decimal.TryParse(J727.Text, Nothing) Then
             J727.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -702,7 +702,7 @@ Partial Public Class JT022画62
 
 
         J4131.Text = StrConv(J4131.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4131.Text) Then
+        If Not Decimal.TryParse(J4131.Text, Nothing) Then
             J4131.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -714,7 +714,7 @@ Partial Public Class JT022画62
 
 
         J728.Text = StrConv(J728.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J728.Text) Then
+        If Not Decimal.TryParse(J728.Text, Nothing) Then
             J728.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -726,7 +726,7 @@ Partial Public Class JT022画62
 
 
         J4132.Text = StrConv(J4132.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4132.Text) Then
+        If Not Decimal.TryParse(J4132.Text, Nothing) Then
             J4132.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -739,7 +739,7 @@ Partial Public Class JT022画62
 
         ' J734, J735, J736, J737, J4141, J738 and J4142 form the row summed into J739.
         J734.Text = StrConv(J734.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J734.Text) Then
+        If Not Decimal.TryParse(J734.Text, Nothing) Then
             J734.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -751,7 +751,7 @@ Partial Public Class JT022画62
 
 
         J735.Text = StrConv(J735.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J735.Text) Then
+        If Not Decimal.TryParse(J735.Text, Nothing) Then
             J735.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -763,7 +763,7 @@ Partial Public Class JT022画62
 
 
         J736.Text = StrConv(J736.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J736.Text) Then
+        If Not Decimal.TryParse(J736.Text, Nothing) Then
             J736.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -775,7 +775,7 @@ Partial Public Class JT022画62
 
 
         J737.Text = StrConv(J737.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J737.Text) Then
+        If Not Decimal.TryParse(J737.Text, Nothing) Then
             J737.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -787,7 +787,7 @@ Partial Public Class JT022画62
 
 
         J4141.Text = StrConv(J4141.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4141.Text) Then
+        If Not Decimal.TryParse(J4141.Text, Nothing) Then
             J4141.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -799,7 +799,7 @@ Partial Public Class JT022画62
 
 
         J738.Text = StrConv(J738.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J738.Text) Then
+        If Not Decimal.TryParse(J738.Text, Nothing) Then
             J738.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -811,7 +811,7 @@ Partial Public Class JT022画62
 
 
         J4142.Text = StrConv(J4142.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4142.Text) Then
+        If Not Decimal.TryParse(J4142.Text, Nothing) Then
             J4142.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -824,7 +824,7 @@ Partial Public Class JT022画62
 
         ' J754, J755, J756, J757, J4151, J758 and J4152 form the row summed into J759.
         J754.Text = StrConv(J754.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J754.Text) Then
+        If Not Decimal.TryParse(J754.Text, Nothing) Then
             J754.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -836,7 +836,7 @@ Partial Public Class JT022画62
 
 
         J755.Text = StrConv(J755.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J755.Text) Then
+        If Not Decimal.TryParse(J755.Text, Nothing) Then
             J755.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -848,7 +848,7 @@ Partial Public Class JT022画62
 
 
         J756.Text = StrConv(J756.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J756.Text) Then
+        If Not Decimal.TryParse(J756.Text, Nothing) Then
             J756.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -860,7 +860,7 @@ Partial Public Class JT022画62
 
 
         J757.Text = StrConv(J757.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J757.Text) Then
+        If Not Decimal.TryParse(J757.Text, Nothing) Then
             J757.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -872,7 +872,7 @@ Partial Public Class JT022画62
 
 
         J4151.Text = StrConv(J4151.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4151.Text) Then
+        If Not Decimal.TryParse(J4151.Text, Nothing) Then
             J4151.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -884,7 +884,7 @@ Partial Public Class JT022画62
 
 
         J758.Text = StrConv(J758.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J758.Text) Then
+        If Not Decimal.TryParse(J758.Text, Nothing) Then
             J758.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -896,7 +896,7 @@ Partial Public Class JT022画62
 
 
         J4152.Text = StrConv(J4152.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4152.Text) Then
+        If Not Decimal.TryParse(J4152.Text, Nothing) Then
             J4152.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -910,7 +910,7 @@ Partial Public Class JT022画62
         ' J4161 and J4171 are checked and formatted like the others but feed none of the totals
         ' computed below. An error in either one can still block the result and take focus.
         J4161.Text = StrConv(J4161.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4161.Text) Then
+        If Not Decimal.TryParse(J4161.Text, Nothing) Then
             J4161.Text = 0
             If blnERR = False Then
                 blnERR = True
@@ -922,7 +922,7 @@ Partial Public Class JT022画62
 
 
         J4171.Text = StrConv(J4171.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J4171.Text) Then
+        If Not Decimal.TryParse(J4171.Text, Nothing) Then
             J4171.Text = 0
             If blnERR = False Then
                 blnERR = True

@@ -31,7 +31,7 @@ Partial Public Class JT022画61
         ' An empty box fails this test, so an untouched field is reported as an error and set to
         ' 0, not silently taken as zero. Text this method has already formatted, such as "1,234"
         ' or "-500", passes, so running the check again on its own output changes nothing.
-        If IsNumeric(J011.Text) = False Then
+        If Decimal.TryParse(J011.Text, Nothing) = False Then
             ' Resetting a failed field to 0, rather than leaving the bad text, is what lets the
             ' totals from 1705 onward run: they call Decimal.Parse on every field's Text and would
             ' throw FormatException on non-numeric text. The Integer 0 is converted implicitly to
@@ -53,7 +53,7 @@ Partial Public Class JT022画61
         End If
 
         J012.Text = StrConv(J012.Text, vbNarrow)
-        If IsNumeric(J012.Text) = False Then
+        If Decimal.TryParse(J012.Text, Nothing) = False Then
             J012.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -68,7 +68,7 @@ Partial Public Class JT022画61
         End If
 
         J013.Text = StrConv(J013.Text, vbNarrow)
-        If IsNumeric(J013.Text) = False Then
+        If Decimal.TryParse(J013.Text, Nothing) = False Then
             J013.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -79,7 +79,7 @@ Partial Public Class JT022画61
         End If
 
         J017.Text = StrConv(J017.Text, vbNarrow)
-        If IsNumeric(J017.Text) = False Then
+        If Decimal.TryParse(J017.Text, Nothing) = False Then
             J017.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -91,7 +91,7 @@ Partial Public Class JT022画61
 
         ' This row feeds only the balance J304 at 1706.
         J301.Text = StrConv(J301.Text, vbNarrow)
-        If IsNumeric(J301.Text) = False Then
+        If Decimal.TryParse(J301.Text, Nothing) = False Then
             J301.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -102,7 +102,7 @@ Partial Public Class JT022画61
         End If
 
         J302.Text = StrConv(J302.Text, vbNarrow)
-        If IsNumeric(J302.Text) = False Then
+        If Decimal.TryParse(J302.Text, Nothing) = False Then
             J302.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -113,7 +113,7 @@ Partial Public Class JT022画61
         End If
 
         J303.Text = StrConv(J303.Text, vbNarrow)
-        If IsNumeric(J303.Text) = False Then
+        If Decimal.TryParse(J303.Text, Nothing) = False Then
             J303.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -124,7 +124,7 @@ Partial Public Class JT022画61
         End If
 
         J307.Text = StrConv(J307.Text, vbNarrow)
-        If IsNumeric(J307.Text) = False Then
+        If Decimal.TryParse(J307.Text, Nothing) = False Then
             J307.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -137,7 +137,7 @@ Partial Public Class JT022画61
         ' Row J02x has columns 1, 3 and 7 but no column 2, which is why its balance at 1707 starts
         ' from zero.
         J021.Text = StrConv(J021.Text, vbNarrow)
-        If IsNumeric(J021.Text) = False Then
+        If Decimal.TryParse(J021.Text, Nothing) = False Then
             J021.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -148,7 +148,7 @@ Partial Public Class JT022画61
         End If
 
         J023.Text = StrConv(J023.Text, vbNarrow)
-        If IsNumeric(J023.Text) = False Then
+        If Decimal.TryParse(J023.Text, Nothing) = False Then
             J023.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -159,7 +159,7 @@ Partial Public Class JT022画61
         End If
 
         J027.Text = StrConv(J027.Text, vbNarrow)
-        If IsNumeric(J027.Text) = False Then
+        If Decimal.TryParse(J027.Text, Nothing) = False Then
             J027.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -172,7 +172,7 @@ Partial Public Class JT022画61
         ' J031 opens the six rows, with J1261, J1271, J1281, J1291 and J041, that 1714–1718 sum
         ' into J051–J057.
         J031.Text = StrConv(J031.Text, vbNarrow)
-        If IsNumeric(J031.Text) = False Then
+        If Decimal.TryParse(J031.Text, Nothing) = False Then
             J031.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -183,7 +183,7 @@ Partial Public Class JT022画61
         End If
 
         J032.Text = StrConv(J032.Text, vbNarrow)
-        If IsNumeric(J032.Text) = False Then
+        If Decimal.TryParse(J032.Text, Nothing) = False Then
             J032.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -194,7 +194,7 @@ Partial Public Class JT022画61
         End If
 
         J033.Text = StrConv(J033.Text, vbNarrow)
-        If IsNumeric(J033.Text) = False Then
+        If Decimal.TryParse(J033.Text, Nothing) = False Then
             J033.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -205,7 +205,7 @@ Partial Public Class JT022画61
         End If
 
         J037.Text = StrConv(J037.Text, vbNarrow)
-        If IsNumeric(J037.Text) = False Then
+        If Decimal.TryParse(J037.Text, Nothing) = False Then
             J037.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -216,7 +216,7 @@ Partial Public Class JT022画61
         End If
 
         J1261.Text = StrConv(J1261.Text, vbNarrow)
-        If IsNumeric(J1261.Text) = False Then
+        If Decimal.TryParse(J1261.Text, Nothing) = False Then
             J1261.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -227,7 +227,7 @@ Partial Public Class JT022画61
         End If
 
         J1262.Text = StrConv(J1262.Text, vbNarrow)
-        If IsNumeric(J1262.Text) = False Then
+        If Decimal.TryParse(J1262.Text, Nothing) = False Then
             J1262.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -238,7 +238,7 @@ Partial Public Class JT022画61
         End If
 
         J1263.Text = StrConv(J1263.Text, vbNarrow)
-        If IsNumeric(J1263.Text) = False Then
+        If Decimal.TryParse(J1263.Text, Nothing) = False Then
             J1263.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -249,7 +249,7 @@ Partial Public Class JT022画61
         End If
 
         J1267.Text = StrConv(J1267.Text, vbNarrow)
-        If IsNumeric(J1267.Text) = False Then
+        If Decimal.TryParse(J1267.Text, Nothing) = False Then
             J1267.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -260,7 +260,7 @@ Partial Public Class JT022画61
         End If
 
         J1271.Text = StrConv(J1271.Text, vbNarrow)
-        If IsNumeric(J1271.Text) = False Then
+        If Decimal.TryParse(J1271.Text, Nothing) = False Then
             J1271.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -271,7 +271,7 @@ Partial Public Class JT022画61
         End If
 
         J1272.Text = StrConv(J1272.Text, vbNarrow)
-        If IsNumeric(J1272.Text) = False Then
+        If Decimal.TryParse(J1272.Text, Nothing) = False Then
             J1272.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -282,7 +282,7 @@ Partial Public Class JT022画61
         End If
 
         J1273.Text = StrConv(J1273.Text, vbNarrow)
-        If IsNumeric(J1273.Text) = False Then
+        If Decimal.TryParse(J1273.Text, Nothing) = False Then
             J1273.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -293,7 +293,7 @@ Partial Public Class JT022画61
         End If
 
         J1277.Text = StrConv(J1277.Text, vbNarrow)
-        If IsNumeric(J1277.Text) = False Then
+        If Decimal.TryParse(J1277.Text, Nothing) = False Then
             J1277.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -304,7 +304,7 @@ Partial Public Class JT022画61
         End If
 
         J1281.Text = StrConv(J1281.Text, vbNarrow)
-        If IsNumeric(J1281.Text) = False Then
+        If Decimal.TryParse(J1281.Text, Nothing) = False Then
             J1281.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -315,7 +315,7 @@ Partial Public Class JT022画61
         End If
 
         J1282.Text = StrConv(J1282.Text, vbNarrow)
-        If IsNumeric(J1282.Text) = False Then
+        If Decimal.TryParse(J1282.Text, Nothing) = False Then
             J1282.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -326,7 +326,7 @@ Partial Public Class JT022画61
         End If
 
         J1283.Text = StrConv(J1283.Text, vbNarrow)
-        If IsNumeric(J1283.Text) = False Then
+        If Decimal.TryParse(J1283.Text, Nothing) = False Then
             J1283.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -337,7 +337,7 @@ Partial Public Class JT022画61
         End If
 
         J1287.Text = StrConv(J1287.Text, vbNarrow)
-        If IsNumeric(J1287.Text) = False Then
+        If Decimal.TryParse(J1287.Text, Nothing) = False Then
             J1287.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -348,7 +348,7 @@ Partial Public Class JT022画61
         End If
 
         J1291.Text = StrConv(J1291.Text, vbNarrow)
-        If IsNumeric(J1291.Text) = False Then
+        If Decimal.TryParse(J1291.Text, Nothing) = False Then
             J1291.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -359,7 +359,7 @@ Partial Public Class JT022画61
         End If
 
         J1292.Text = StrConv(J1292.Text, vbNarrow)
-        If IsNumeric(J1292.Text) = False Then
+        If Decimal.TryParse(J1292.Text, Nothing) = False Then
             J1292.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -370,7 +370,7 @@ Partial Public Class JT022画61
         End If
 
         J1293.Text = StrConv(J1293.Text, vbNarrow)
-        If IsNumeric(J1293.Text) = False Then
+        If Decimal.TryParse(J1293.Text, Nothing) = False Then
             J1293.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -381,7 +381,7 @@ Partial Public Class JT022画61
         End If
 
         J1297.Text = StrConv(J1297.Text, vbNarrow)
-        If IsNumeric(J1297.Text) = False Then
+        If Decimal.TryParse(J1297.Text, Nothing) = False Then
             J1297.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -394,7 +394,7 @@ Partial Public Class JT022画61
         ' Last of the six rows summed into J051–J057. A row added to that group needs its own
         ' balance line before 1717 and a term in each of 1714–1718.
         J041.Text = StrConv(J041.Text, vbNarrow)
-        If IsNumeric(J041.Text) = False Then
+        If Decimal.TryParse(J041.Text, Nothing) = False Then
             J041.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -405,7 +405,7 @@ Partial Public Class JT022画61
         End If
 
         J042.Text = StrConv(J042.Text, vbNarrow)
-        If IsNumeric(J042.Text) = False Then
+        If Decimal.TryParse(J042.Text, Nothing) = False Then
             J042.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -416,7 +416,7 @@ Partial Public Class JT022画61
         End If
 
         J043.Text = StrConv(J043.Text, vbNarrow)
-        If IsNumeric(J043.Text) = False Then
+        If Decimal.TryParse(J043.Text, Nothing) = False Then
             J043.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -427,7 +427,7 @@ Partial Public Class JT022画61
         End If
 
         J047.Text = StrConv(J047.Text, vbNarrow)
-        If IsNumeric(J047.Text) = False Then
+        If Decimal.TryParse(J047.Text, Nothing) = False Then
             J047.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -438,7 +438,7 @@ Partial Public Class JT022画61
         End If
 
         J071.Text = StrConv(J071.Text, vbNarrow)
-        If IsNumeric(J071.Text) = False Then
+        If Decimal.TryParse(J071.Text, Nothing) = False Then
             J071.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -449,7 +449,7 @@ Partial Public Class JT022画61
         End If
 
         J072.Text = StrConv(J072.Text, vbNarrow)
-        If IsNumeric(J072.Text) = False Then
+        If Decimal.TryParse(J072.Text, Nothing) = False Then
             J072.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -460,7 +460,7 @@ Partial Public Class JT022画61
         End If
 
         J073.Text = StrConv(J073.Text, vbNarrow)
-        If IsNumeric(J073.Text) = False Then
+        If Decimal.TryParse(J073.Text, Nothing) = False Then
             J073.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -471,7 +471,7 @@ Partial Public Class JT022画61
         End If
 
         J077.Text = StrConv(J077.Text, vbNarrow)
-        If IsNumeric(J077.Text) = False Then
+        If Decimal.TryParse(J077.Text, Nothing) = False Then
             J077.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -484,7 +484,7 @@ Partial Public Class JT022画61
         ' Start of the second block of rows, totalled into J2081–J2087 at 1730–1734 with the same
         ' layout as J081–J087.
         J2001.Text = StrConv(J2001.Text, vbNarrow)
-        If IsNumeric(J2001.Text) = False Then
+        If Decimal.TryParse(J2001.Text, Nothing) = False Then
             J2001.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -495,7 +495,7 @@ Partial Public Class JT022画61
         End If
 
         J2002.Text = StrConv(J2002.Text, vbNarrow)
-        If IsNumeric(J2002.Text) = False Then
+        If Decimal.TryParse(J2002.Text, Nothing) = False Then
             J2002.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -506,7 +506,7 @@ Partial Public Class JT022画61
         End If
 
         J2003.Text = StrConv(J2003.Text, vbNarrow)
-        If IsNumeric(J2003.Text) = False Then
+        If Decimal.TryParse(J2003.Text, Nothing) = False Then
             J2003.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -517,7 +517,7 @@ Partial Public Class JT022画61
         End If
 
         J2007.Text = StrConv(J2007.Text, vbNarrow)
-        If IsNumeric(J2007.Text) = False Then
+        If Decimal.TryParse(J2007.Text, Nothing) = False Then
             J2007.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -528,7 +528,7 @@ Partial Public Class JT022画61
         End If
 
         J2011.Text = StrConv(J2011.Text, vbNarrow)
-        If IsNumeric(J2011.Text) = False Then
+        If Decimal.TryParse(J2011.Text, Nothing) = False Then
             J2011.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -539,7 +539,7 @@ Partial Public Class JT022画61
         End If
 
         J2012.Text = StrConv(J2012.Text, vbNarrow)
-        If IsNumeric(J2012.Text) = False Then
+        If Decimal.TryParse(J2012.Text, Nothing) = False Then
             J2012.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -550,7 +550,7 @@ Partial Public Class JT022画61
         End If
 
         J2013.Text = StrConv(J2013.Text, vbNarrow)
-        If IsNumeric(J2013.Text) = False Then
+        If Decimal.TryParse(J2013.Text, Nothing) = False Then
             J2013.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -561,7 +561,7 @@ Partial Public Class JT022画61
         End If
 
         J2017.Text = StrConv(J2017.Text, vbNarrow)
-        If IsNumeric(J2017.Text) = False Then
+        If Decimal.TryParse(J2017.Text, Nothing) = False Then
             J2017.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -574,7 +574,7 @@ Partial Public Class JT022画61
         ' Like J021, this row has no column-2 input, and its balance J2024 starts from zero at
         ' 1727.
         J2021.Text = StrConv(J2021.Text, vbNarrow)
-        If IsNumeric(J2021.Text) = False Then
+        If Decimal.TryParse(J2021.Text, Nothing) = False Then
             J2021.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -585,7 +585,7 @@ Partial Public Class JT022画61
         End If
 
         J2023.Text = StrConv(J2023.Text, vbNarrow)
-        If IsNumeric(J2023.Text) = False Then
+        If Decimal.TryParse(J2023.Text, Nothing) = False Then
             J2023.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -596,7 +596,7 @@ Partial Public Class JT022画61
         End If
 
         J2027.Text = StrConv(J2027.Text, vbNarrow)
-        If IsNumeric(J2027.Text) = False Then
+        If Decimal.TryParse(J2027.Text, Nothing) = False Then
             J2027.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -607,7 +607,7 @@ Partial Public Class JT022画61
         End If
 
         J2051.Text = StrConv(J2051.Text, vbNarrow)
-        If IsNumeric(J2051.Text) = False Then
+        If Decimal.TryParse(J2051.Text, Nothing) = False Then
             J2051.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -618,7 +618,7 @@ Partial Public Class JT022画61
         End If
 
         J2052.Text = StrConv(J2052.Text, vbNarrow)
-        If IsNumeric(J2052.Text) = False Then
+        If Decimal.TryParse(J2052.Text, Nothing) = False Then
             J2052.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -629,7 +629,7 @@ Partial Public Class JT022画61
         End If
 
         J2053.Text = StrConv(J2053.Text, vbNarrow)
-        If IsNumeric(J2053.Text) = False Then
+        If Decimal.TryParse(J2053.Text, Nothing) = False Then
             J2053.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -640,7 +640,7 @@ Partial Public Class JT022画61
         End If
 
         J2057.Text = StrConv(J2057.Text, vbNarrow)
-        If IsNumeric(J2057.Text) = False Then
+        If Decimal.TryParse(J2057.Text, Nothing) = False Then
             J2057.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -651,7 +651,7 @@ Partial Public Class JT022画61
         End If
 
         J2071.Text = StrConv(J2071.Text, vbNarrow)
-        If IsNumeric(J2071.Text) = False Then
+        If Decimal.TryParse(J2071.Text, Nothing) = False Then
             J2071.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -662,7 +662,7 @@ Partial Public Class JT022画61
         End If
 
         J2072.Text = StrConv(J2072.Text, vbNarrow)
-        If IsNumeric(J2072.Text) = False Then
+        If Decimal.TryParse(J2072.Text, Nothing) = False Then
             J2072.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -673,7 +673,7 @@ Partial Public Class JT022画61
         End If
 
         J2073.Text = StrConv(J2073.Text, vbNarrow)
-        If IsNumeric(J2073.Text) = False Then
+        If Decimal.TryParse(J2073.Text, Nothing) = False Then
             J2073.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -684,7 +684,7 @@ Partial Public Class JT022画61
         End If
 
         J2077.Text = StrConv(J2077.Text, vbNarrow)
-        If IsNumeric(J2077.Text) = False Then
+        If Decimal.TryParse(J2077.Text, Nothing) = False Then
             J2077.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -696,7 +696,7 @@ Partial Public Class JT022画61
 
         ' Start of the block totalled into J391–J397. Its zero-start row is J33x, not J32x.
         J311.Text = StrConv(J311.Text, vbNarrow)
-        If IsNumeric(J311.Text) = False Then
+        If Decimal.TryParse(J311.Text, Nothing) = False Then
             J311.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -707,7 +707,7 @@ Partial Public Class JT022画61
         End If
 
         J312.Text = StrConv(J312.Text, vbNarrow)
-        If IsNumeric(J312.Text) = False Then
+        If Decimal.TryParse(J312.Text, Nothing) = False Then
             J312.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -718,7 +718,7 @@ Partial Public Class JT022画61
         End If
 
         J313.Text = StrConv(J313.Text, vbNarrow)
-        If IsNumeric(J313.Text) = False Then
+        If Decimal.TryParse(J313.Text, Nothing) = False Then
             J313.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -729,7 +729,7 @@ Partial Public Class JT022画61
         End If
 
         J317.Text = StrConv(J317.Text, vbNarrow)
-        If IsNumeric(J317.Text) = False Then
+        If Decimal.TryParse(J317.Text, Nothing) = False Then
             J317.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -740,7 +740,7 @@ Partial Public Class JT022画61
         End If
 
         J321.Text = StrConv(J321.Text, vbNarrow)
-        If IsNumeric(J321.Text) = False Then
+        If Decimal.TryParse(J321.Text, Nothing) = False Then
             J321.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -751,7 +751,7 @@ Partial Public Class JT022画61
         End If
 
         J322.Text = StrConv(J322.Text, vbNarrow)
-        If IsNumeric(J322.Text) = False Then
+        If Decimal.TryParse(J322.Text, Nothing) = False Then
             J322.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -762,7 +762,7 @@ Partial Public Class JT022画61
         End If
 
         J323.Text = StrConv(J323.Text, vbNarrow)
-        If IsNumeric(J323.Text) = False Then
+        If Decimal.TryParse(J323.Text, Nothing) = False Then
             J323.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -773,7 +773,7 @@ Partial Public Class JT022画61
         End If
 
         J327.Text = StrConv(J327.Text, vbNarrow)
-        If IsNumeric(J327.Text) = False Then
+        If Decimal.TryParse(J327.Text, Nothing) = False Then
             J327.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -785,7 +785,7 @@ Partial Public Class JT022画61
 
         ' This row has columns 1, 3 and 7 only, and J334 at 1737 starts its balance from zero.
         J331.Text = StrConv(J331.Text, vbNarrow)
-        If IsNumeric(J331.Text) = False Then
+        If Decimal.TryParse(J331.Text, Nothing) = False Then
             J331.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -796,7 +796,7 @@ Partial Public Class JT022画61
         End If
 
         J333.Text = StrConv(J333.Text, vbNarrow)
-        If IsNumeric(J333.Text) = False Then
+        If Decimal.TryParse(J333.Text, Nothing) = False Then
             J333.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -807,7 +807,7 @@ Partial Public Class JT022画61
         End If
 
         J337.Text = StrConv(J337.Text, vbNarrow)
-        If IsNumeric(J337.Text) = False Then
+        If Decimal.TryParse(J337.Text, Nothing) = False Then
             J337.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -818,7 +818,7 @@ Partial Public Class JT022画61
         End If
 
         J361.Text = StrConv(J361.Text, vbNarrow)
-        If IsNumeric(J361.Text) = False Then
+        If Decimal.TryParse(J361.Text, Nothing) = False Then
             J361.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -829,7 +829,7 @@ Partial Public Class JT022画61
         End If
 
         J362.Text = StrConv(J362.Text, vbNarrow)
-        If IsNumeric(J362.Text) = False Then
+        If Decimal.TryParse(J362.Text, Nothing) = False Then
             J362.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -840,7 +840,7 @@ Partial Public Class JT022画61
         End If
 
         J363.Text = StrConv(J363.Text, vbNarrow)
-        If IsNumeric(J363.Text) = False Then
+        If Decimal.TryParse(J363.Text, Nothing) = False Then
             J363.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -851,7 +851,7 @@ Partial Public Class JT022画61
         End If
 
         J367.Text = StrConv(J367.Text, vbNarrow)
-        If IsNumeric(J367.Text) = False Then
+        If Decimal.TryParse(J367.Text, Nothing) = False Then
             J367.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -862,7 +862,7 @@ Partial Public Class JT022画61
         End If
 
         J381.Text = StrConv(J381.Text, vbNarrow)
-        If IsNumeric(J381.Text) = False Then
+        If Decimal.TryParse(J381.Text, Nothing) = False Then
             J381.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -873,7 +873,7 @@ Partial Public Class JT022画61
         End If
 
         J382.Text = StrConv(J382.Text, vbNarrow)
-        If IsNumeric(J382.Text) = False Then
+        If Decimal.TryParse(J382.Text, Nothing) = False Then
             J382.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -884,7 +884,7 @@ Partial Public Class JT022画61
         End If
 
         J383.Text = StrConv(J383.Text, vbNarrow)
-        If IsNumeric(J383.Text) = False Then
+        If Decimal.TryParse(J383.Text, Nothing) = False Then
             J383.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -895,7 +895,7 @@ Partial Public Class JT022画61
         End If
 
         J387.Text = StrConv(J387.Text, vbNarrow)
-        If IsNumeric(J387.Text) = False Then
+        If Decimal.TryParse(J387.Text, Nothing) = False Then
             J387.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -907,7 +907,7 @@ Partial Public Class JT022画61
 
         ' Start of the block totalled into J3081–J3087, with the same layout as the J20xx block.
         J3001.Text = StrConv(J3001.Text, vbNarrow)
-        If IsNumeric(J3001.Text) = False Then
+        If Decimal.TryParse(J3001.Text, Nothing) = False Then
             J3001.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -918,7 +918,7 @@ Partial Public Class JT022画61
         End If
 
         J3002.Text = StrConv(J3002.Text, vbNarrow)
-        If IsNumeric(J3002.Text) = False Then
+        If Decimal.TryParse(J3002.Text, Nothing) = False Then
             J3002.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -929,7 +929,7 @@ Partial Public Class JT022画61
         End If
 
         J3003.Text = StrConv(J3003.Text, vbNarrow)
-        If IsNumeric(J3003.Text) = False Then
+        If Decimal.TryParse(J3003.Text, Nothing) = False Then
             J3003.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -940,7 +940,7 @@ Partial Public Class JT022画61
         End If
 
         J3007.Text = StrConv(J3007.Text, vbNarrow)
-        If IsNumeric(J3007.Text) = False Then
+        If Decimal.TryParse(J3007.Text, Nothing) = False Then
             J3007.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -951,7 +951,7 @@ Partial Public Class JT022画61
         End If
 
         J3011.Text = StrConv(J3011.Text, vbNarrow)
-        If IsNumeric(J3011.Text) = False Then
+        If Decimal.TryParse(J3011.Text, Nothing) = False Then
             J3011.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -962,7 +962,7 @@ Partial Public Class JT022画61
         End If
 
         J3012.Text = StrConv(J3012.Text, vbNarrow)
-        If IsNumeric(J3012.Text) = False Then
+        If Decimal.TryParse(J3012.Text, Nothing) = False Then
             J3012.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -973,7 +973,7 @@ Partial Public Class JT022画61
         End If
 
         J3013.Text = StrConv(J3013.Text, vbNarrow)
-        If IsNumeric(J3013.Text) = False Then
+        If Decimal.TryParse(J3013.Text, Nothing) = False Then
             J3013.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -984,7 +984,7 @@ Partial Public Class JT022画61
         End If
 
         J3017.Text = StrConv(J3017.Text, vbNarrow)
-        If IsNumeric(J3017.Text) = False Then
+        If Decimal.TryParse(J3017.Text, Nothing) = False Then
             J3017.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -995,7 +995,7 @@ Partial Public Class JT022画61
         End If
 
         J3021.Text = StrConv(J3021.Text, vbNarrow)
-        If IsNumeric(J3021.Text) = False Then
+        If Decimal.TryParse(J3021.Text, Nothing) = False Then
             J3021.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1006,7 +1006,7 @@ Partial Public Class JT022画61
         End If
 
         J3023.Text = StrConv(J3023.Text, vbNarrow)
-        If IsNumeric(J3023.Text) = False Then
+        If Decimal.TryParse(J3023.Text, Nothing) = False Then
             J3023.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1017,7 +1017,7 @@ Partial Public Class JT022画61
         End If
 
         J3027.Text = StrConv(J3027.Text, vbNarrow)
-        If IsNumeric(J3027.Text) = False Then
+        If Decimal.TryParse(J3027.Text, Nothing) = False Then
             J3027.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1028,7 +1028,7 @@ Partial Public Class JT022画61
         End If
 
         J3051.Text = StrConv(J3051.Text, vbNarrow)
-        If IsNumeric(J3051.Text) = False Then
+        If Decimal.TryParse(J3051.Text, Nothing) = False Then
             J3051.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1039,7 +1039,7 @@ Partial Public Class JT022画61
         End If
 
         J3052.Text = StrConv(J3052.Text, vbNarrow)
-        If IsNumeric(J3052.Text) = False Then
+        If Decimal.TryParse(J3052.Text, Nothing) = False Then
             J3052.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1050,7 +1050,7 @@ Partial Public Class JT022画61
         End If
 
         J3053.Text = StrConv(J3053.Text, vbNarrow)
-        If IsNumeric(J3053.Text) = False Then
+        If Decimal.TryParse(J3053.Text, Nothing) = False Then
             J3053.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1061,7 +1061,7 @@ Partial Public Class JT022画61
         End If
 
         J3057.Text = StrConv(J3057.Text, vbNarrow)
-        If IsNumeric(J3057.Text) = False Then
+        If Decimal.TryParse(J3057.Text, Nothing) = False Then
             J3057.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1072,7 +1072,7 @@ Partial Public Class JT022画61
         End If
 
         J3071.Text = StrConv(J3071.Text, vbNarrow)
-        If IsNumeric(J3071.Text) = False Then
+        If Decimal.TryParse(J3071.Text, Nothing) = False Then
             J3071.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1083,7 +1083,7 @@ Partial Public Class JT022画61
         End If
 
         J3072.Text = StrConv(J3072.Text, vbNarrow)
-        If IsNumeric(J3072.Text) = False Then
+        If Decimal.TryParse(J3072.Text, Nothing) = False Then
             J3072.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1094,7 +1094,7 @@ Partial Public Class JT022画61
         End If
 
         J3073.Text = StrConv(J3073.Text, vbNarrow)
-        If IsNumeric(J3073.Text) = False Then
+        If Decimal.TryParse(J3073.Text, Nothing) = False Then
             J3073.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1105,7 +1105,7 @@ Partial Public Class JT022画61
         End If
 
         J3077.Text = StrConv(J3077.Text, vbNarrow)
-        If IsNumeric(J3077.Text) = False Then
+        If Decimal.TryParse(J3077.Text, Nothing) = False Then
             J3077.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1117,7 +1117,7 @@ Partial Public Class JT022画61
 
         ' Start of the block totalled into J481–J487, with J42x as the row that has no column 2.
         J401.Text = StrConv(J401.Text, vbNarrow)
-        If IsNumeric(J401.Text) = False Then
+        If Decimal.TryParse(J401.Text, Nothing) = False Then
             J401.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1128,7 +1128,7 @@ Partial Public Class JT022画61
         End If
 
         J402.Text = StrConv(J402.Text, vbNarrow)
-        If IsNumeric(J402.Text) = False Then
+        If Decimal.TryParse(J402.Text, Nothing) = False Then
             J402.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1139,7 +1139,7 @@ Partial Public Class JT022画61
         End If
 
         J403.Text = StrConv(J403.Text, vbNarrow)
-        If IsNumeric(J403.Text) = False Then
+        If Decimal.TryParse(J403.Text, Nothing) = False Then
             J403.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1150,7 +1150,7 @@ Partial Public Class JT022画61
         End If
 
         J407.Text = StrConv(J407.Text, vbNarrow)
-        If IsNumeric(J407.Text) = False Then
+        If Decimal.TryParse(J407.Text, Nothing) = False Then
             J407.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1161,7 +1161,7 @@ Partial Public Class JT022画61
         End If
 
         J411.Text = StrConv(J411.Text, vbNarrow)
-        If IsNumeric(J411.Text) = False Then
+        If Decimal.TryParse(J411.Text, Nothing) = False Then
             J411.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1172,7 +1172,7 @@ Partial Public Class JT022画61
         End If
 
         J412.Text = StrConv(J412.Text, vbNarrow)
-        If IsNumeric(J412.Text) = False Then
+        If Decimal.TryParse(J412.Text, Nothing) = False Then
             J412.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1183,7 +1183,7 @@ Partial Public Class JT022画61
         End If
 
         J413.Text = StrConv(J413.Text, vbNarrow)
-        If IsNumeric(J413.Text) = False Then
+        If Decimal.TryParse(J413.Text, Nothing) = False Then
             J413.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1194,7 +1194,7 @@ Partial Public Class JT022画61
         End If
 
         J417.Text = StrConv(J417.Text, vbNarrow)
-        If IsNumeric(J417.Text) = False Then
+        If Decimal.TryParse(J417.Text, Nothing) = False Then
             J417.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1206,7 +1206,7 @@ Partial Public Class JT022画61
 
         ' This row has no column-2 input, and its balance J424 starts from zero at 1757.
         J421.Text = StrConv(J421.Text, vbNarrow)
-        If IsNumeric(J421.Text) = False Then
+        If Decimal.TryParse(J421.Text, Nothing) = False Then
             J421.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1217,7 +1217,7 @@ Partial Public Class JT022画61
         End If
 
         J423.Text = StrConv(J423.Text, vbNarrow)
-        If IsNumeric(J423.Text) = False Then
+        If Decimal.TryParse(J423.Text, Nothing) = False Then
             J423.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1228,7 +1228,7 @@ Partial Public Class JT022画61
         End If
 
         J427.Text = StrConv(J427.Text, vbNarrow)
-        If IsNumeric(J427.Text) = False Then
+        If Decimal.TryParse(J427.Text, Nothing) = False Then
             J427.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1239,7 +1239,7 @@ Partial Public Class JT022画61
         End If
 
         J451.Text = StrConv(J451.Text, vbNarrow)
-        If IsNumeric(J451.Text) = False Then
+        If Decimal.TryParse(J451.Text, Nothing) = False Then
             J451.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1250,7 +1250,7 @@ Partial Public Class JT022画61
         End If
 
         J452.Text = StrConv(J452.Text, vbNarrow)
-        If IsNumeric(J452.Text) = False Then
+        If Decimal.TryParse(J452.Text, Nothing) = False Then
             J452.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1261,7 +1261,7 @@ Partial Public Class JT022画61
         End If
 
         J453.Text = StrConv(J453.Text, vbNarrow)
-        If IsNumeric(J453.Text) = False Then
+        If Decimal.TryParse(J453.Text, Nothing) = False Then
             J453.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1272,7 +1272,7 @@ Partial Public Class JT022画61
         End If
 
         J457.Text = StrConv(J457.Text, vbNarrow)
-        If IsNumeric(J457.Text) = False Then
+        If Decimal.TryParse(J457.Text, Nothing) = False Then
             J457.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1283,7 +1283,7 @@ Partial Public Class JT022画61
         End If
 
         J471.Text = StrConv(J471.Text, vbNarrow)
-        If IsNumeric(J471.Text) = False Then
+        If Decimal.TryParse(J471.Text, Nothing) = False Then
             J471.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1294,7 +1294,7 @@ Partial Public Class JT022画61
         End If
 
         J472.Text = StrConv(J472.Text, vbNarrow)
-        If IsNumeric(J472.Text) = False Then
+        If Decimal.TryParse(J472.Text, Nothing) = False Then
             J472.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1305,7 +1305,7 @@ Partial Public Class JT022画61
         End If
 
         J473.Text = StrConv(J473.Text, vbNarrow)
-        If IsNumeric(J473.Text) = False Then
+        If Decimal.TryParse(J473.Text, Nothing) = False Then
             J473.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1316,7 +1316,7 @@ Partial Public Class JT022画61
         End If
 
         J477.Text = StrConv(J477.Text, vbNarrow)
-        If IsNumeric(J477.Text) = False Then
+        If Decimal.TryParse(J477.Text, Nothing) = False Then
             J477.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1329,7 +1329,7 @@ Partial Public Class JT022画61
         ' Start of the block totalled into J1081–J1087, with J102x as the row that has no column
         ' 2.
         J1001.Text = StrConv(J1001.Text, vbNarrow)
-        If IsNumeric(J1001.Text) = False Then
+        If Decimal.TryParse(J1001.Text, Nothing) = False Then
             J1001.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1340,7 +1340,7 @@ Partial Public Class JT022画61
         End If
 
         J1002.Text = StrConv(J1002.Text, vbNarrow)
-        If IsNumeric(J1002.Text) = False Then
+        If Decimal.TryParse(J1002.Text, Nothing) = False Then
             J1002.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1351,7 +1351,7 @@ Partial Public Class JT022画61
         End If
 
         J1003.Text = StrConv(J1003.Text, vbNarrow)
-        If IsNumeric(J1003.Text) = False Then
+        If Decimal.TryParse(J1003.Text, Nothing) = False Then
             J1003.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1362,7 +1362,7 @@ Partial Public Class JT022画61
         End If
 
         J1007.Text = StrConv(J1007.Text, vbNarrow)
-        If IsNumeric(J1007.Text) = False Then
+        If Decimal.TryParse(J1007.Text, Nothing) = False Then
             J1007.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1373,7 +1373,7 @@ Partial Public Class JT022画61
         End If
 
         J1011.Text = StrConv(J1011.Text, vbNarrow)
-        If IsNumeric(J1011.Text) = False Then
+        If Decimal.TryParse(J1011.Text, Nothing) = False Then
             J1011.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1384,7 +1384,7 @@ Partial Public Class JT022画61
         End If
 
         J1012.Text = StrConv(J1012.Text, vbNarrow)
-        If IsNumeric(J1012.Text) = False Then
+        If Decimal.TryParse(J1012.Text, Nothing) = False Then
             J1012.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1395,7 +1395,7 @@ Partial Public Class JT022画61
         End If
 
         J1013.Text = StrConv(J1013.Text, vbNarrow)
-        If IsNumeric(J1013.Text) = False Then
+        If Decimal.TryParse(J1013.Text, Nothing) = False Then
             J1013.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1406,7 +1406,7 @@ Partial Public Class JT022画61
         End If
 
         J1017.Text = StrConv(J1017.Text, vbNarrow)
-        If IsNumeric(J1017.Text) = False Then
+        If Decimal.TryParse(J1017.Text, Nothing) = False Then
             J1017.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1417,7 +1417,7 @@ Partial Public Class JT022画61
         End If
 
         J1021.Text = StrConv(J1021.Text, vbNarrow)
-        If IsNumeric(J1021.Text) = False Then
+        If Decimal.TryParse(J1021.Text, Nothing) = False Then
             J1021.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1428,7 +1428,7 @@ Partial Public Class JT022画61
         End If
 
         J1023.Text = StrConv(J1023.Text, vbNarrow)
-        If IsNumeric(J1023.Text) = False Then
+        If Decimal.TryParse(J1023.Text, Nothing) = False Then
             J1023.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1439,7 +1439,7 @@ Partial Public Class JT022画61
         End If
 
         J1027.Text = StrConv(J1027.Text, vbNarrow)
-        If IsNumeric(J1027.Text) = False Then
+        If Decimal.TryParse(J1027.Text, Nothing) = False Then
             J1027.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1450,7 +1450,7 @@ Partial Public Class JT022画61
         End If
 
         J1051.Text = StrConv(J1051.Text, vbNarrow)
-        If IsNumeric(J1051.Text) = False Then
+        If Decimal.TryParse(J1051.Text, Nothing) = False Then
             J1051.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1461,7 +1461,7 @@ Partial Public Class JT022画61
         End If
 
         J1052.Text = StrConv(J1052.Text, vbNarrow)
-        If IsNumeric(J1052.Text) = False Then
+        If Decimal.TryParse(J1052.Text, Nothing) = False Then
             J1052.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1472,7 +1472,7 @@ Partial Public Class JT022画61
         End If
 
         J1053.Text = StrConv(J1053.Text, vbNarrow)
-        If IsNumeric(J1053.Text) = False Then
+        If Decimal.TryParse(J1053.Text, Nothing) = False Then
             J1053.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1483,7 +1483,7 @@ Partial Public Class JT022画61
         End If
 
         J1057.Text = StrConv(J1057.Text, vbNarrow)
-        If IsNumeric(J1057.Text) = False Then
+        If Decimal.TryParse(J1057.Text, Nothing) = False Then
             J1057.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1494,7 +1494,7 @@ Partial Public Class JT022画61
         End If
 
         J1071.Text = StrConv(J1071.Text, vbNarrow)
-        If IsNumeric(J1071.Text) = False Then
+        If Decimal.TryParse(J1071.Text, Nothing) = False Then
             J1071.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1505,7 +1505,7 @@ Partial Public Class JT022画61
         End If
 
         J1072.Text = StrConv(J1072.Text, vbNarrow)
-        If IsNumeric(J1072.Text) = False Then
+        If Decimal.TryParse(J1072.Text, Nothing) = False Then
             J1072.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1516,7 +1516,7 @@ Partial Public Class JT022画61
         End If
 
         J1073.Text = StrConv(J1073.Text, vbNarrow)
-        If IsNumeric(J1073.Text) = False Then
+        If Decimal.TryParse(J1073.Text, Nothing) = False Then
             J1073.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1527,7 +1527,7 @@ Partial Public Class JT022画61
         End If
 
         J1077.Text = StrConv(J1077.Text, vbNarrow)
-        If IsNumeric(J1077.Text) = False Then
+        If Decimal.TryParse(J1077.Text, Nothing) = False Then
             J1077.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1540,7 +1540,7 @@ Partial Public Class JT022画61
         ' Start of the last block, totalled into J571–J577, with J51x as the row that has no
         ' column 2.
         J491.Text = StrConv(J491.Text, vbNarrow)
-        If IsNumeric(J491.Text) = False Then
+        If Decimal.TryParse(J491.Text, Nothing) = False Then
             J491.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1551,7 +1551,7 @@ Partial Public Class JT022画61
         End If
 
         J492.Text = StrConv(J492.Text, vbNarrow)
-        If IsNumeric(J492.Text) = False Then
+        If Decimal.TryParse(J492.Text, Nothing) = False Then
             J492.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1562,7 +1562,7 @@ Partial Public Class JT022画61
         End If
 
         J493.Text = StrConv(J493.Text, vbNarrow)
-        If IsNumeric(J493.Text) = False Then
+        If Decimal.TryParse(J493.Text, Nothing) = False Then
             J493.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1573,7 +1573,7 @@ Partial Public Class JT022画61
         End If
 
         J497.Text = StrConv(J497.Text, vbNarrow)
-        If IsNumeric(J497.Text) = False Then
+        If Decimal.TryParse(J497.Text, Nothing) = False Then
             J497.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1584,7 +1584,7 @@ Partial Public Class JT022画61
         End If
 
         J501.Text = StrConv(J501.Text, vbNarrow)
-        If IsNumeric(J501.Text) = False Then
+        If Decimal.TryParse(J501.Text, Nothing) = False Then
             J501.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1595,7 +1595,7 @@ Partial Public Class JT022画61
         End If
 
         J502.Text = StrConv(J502.Text, vbNarrow)
-        If IsNumeric(J502.Text) = False Then
+        If Decimal.TryParse(J502.Text, Nothing) = False Then
             J502.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1606,7 +1606,7 @@ Partial Public Class JT022画61
         End If
 
         J503.Text = StrConv(J503.Text, vbNarrow)
-        If IsNumeric(J503.Text) = False Then
+        If Decimal.TryParse(J503.Text, Nothing) = False Then
             J503.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1617,7 +1617,7 @@ Partial Public Class JT022画61
         End If
 
         J507.Text = StrConv(J507.Text, vbNarrow)
-        If IsNumeric(J507.Text) = False Then
+        If Decimal.TryParse(J507.Text, Nothing) = False Then
             J507.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1629,7 +1629,7 @@ Partial Public Class JT022画61
 
         ' This row has columns 1, 3 and 7 only, and its balance J514 starts from zero at 1777.
         J511.Text = StrConv(J511.Text, vbNarrow)
-        If IsNumeric(J511.Text) = False Then
+        If Decimal.TryParse(J511.Text, Nothing) = False Then
             J511.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1640,7 +1640,7 @@ Partial Public Class JT022画61
         End If
 
         J513.Text = StrConv(J513.Text, vbNarrow)
-        If IsNumeric(J513.Text) = False Then
+        If Decimal.TryParse(J513.Text, Nothing) = False Then
             J513.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1651,7 +1651,7 @@ Partial Public Class JT022画61
         End If
 
         J517.Text = StrConv(J517.Text, vbNarrow)
-        If IsNumeric(J517.Text) = False Then
+        If Decimal.TryParse(J517.Text, Nothing) = False Then
             J517.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1662,7 +1662,7 @@ Partial Public Class JT022画61
         End If
 
         J541.Text = StrConv(J541.Text, vbNarrow)
-        If IsNumeric(J541.Text) = False Then
+        If Decimal.TryParse(J541.Text, Nothing) = False Then
             J541.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1673,7 +1673,7 @@ Partial Public Class JT022画61
         End If
 
         J542.Text = StrConv(J542.Text, vbNarrow)
-        If IsNumeric(J542.Text) = False Then
+        If Decimal.TryParse(J542.Text, Nothing) = False Then
             J542.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1684,7 +1684,7 @@ Partial Public Class JT022画61
         End If
 
         J543.Text = StrConv(J543.Text, vbNarrow)
-        If IsNumeric(J543.Text) = False Then
+        If Decimal.TryParse(J543.Text, Nothing) = False Then
             J543.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1695,7 +1695,7 @@ Partial Public Class JT022画61
         End If
 
         J547.Text = StrConv(J547.Text, vbNarrow)
-        If IsNumeric(J547.Text) = False Then
+        If Decimal.TryParse(J547.Text, Nothing) = False Then
             J547.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1706,7 +1706,7 @@ Partial Public Class JT022画61
         End If
 
         J561.Text = StrConv(J561.Text, vbNarrow)
-        If IsNumeric(J561.Text) = False Then
+        If Decimal.TryParse(J561.Text, Nothing) = False Then
             J561.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1717,7 +1717,7 @@ Partial Public Class JT022画61
         End If
 
         J562.Text = StrConv(J562.Text, vbNarrow)
-        If IsNumeric(J562.Text) = False Then
+        If Decimal.TryParse(J562.Text, Nothing) = False Then
             J562.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1728,7 +1728,7 @@ Partial Public Class JT022画61
         End If
 
         J563.Text = StrConv(J563.Text, vbNarrow)
-        If IsNumeric(J563.Text) = False Then
+        If Decimal.TryParse(J563.Text, Nothing) = False Then
             J563.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True
@@ -1739,7 +1739,7 @@ Partial Public Class JT022画61
         End If
 
         J567.Text = StrConv(J567.Text, vbNarrow)
-        If IsNumeric(J567.Text) = False Then
+        If Decimal.TryParse(J567.Text, Nothing) = False Then
             J567.Text = 0
             If vbErrSet = False Then
                 vbErrSet = True

@@ -484,13 +484,13 @@ Public Class JT02画6
         lErr = False
         firstTextBox = Nothing
 
-        ' Narrow turns full-width input into half-width, so "１２３" becomes "123". IsNumeric and
+        ' Narrow turns full-width input into half-width, so "１２３" becomes "123". Decimal.TryParse and
         ' Decimal.Parse both accept thousands separators, so reformatted text like "1,234" passes
         ' again on the next save.
         J004.Text = StrConv(J004.Text, VbStrConv.Narrow)
         ' Empty or non-numeric input is replaced by 0, and only the first failing box is kept for
         ' focus. Every box is still normalised so the whole screen shows consistent values.
-        If Not IsNumeric(J004.Text) Then
+        If Not Decimal.TryParse(J004.Text, Nothing) Then
             J004.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -502,7 +502,7 @@ Public Class JT02画6
             J004.Text = String.Format("{0:###,###,###,##0}", CDec(J004.Text))
         End If
         J014.Text = StrConv(J014.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J014.Text) Then
+        If Not Decimal.TryParse(J014.Text, Nothing) Then
             J014.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -512,7 +512,7 @@ Public Class JT02画6
             J014.Text = String.Format("{0:###,###,###,##0}", CDec(J014.Text))
         End If
         J101.Text = StrConv(J101.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J101.Text) Then
+        If Not Decimal.TryParse(J101.Text, Nothing) Then
             J101.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -522,7 +522,7 @@ Public Class JT02画6
             J101.Text = String.Format("{0:###,###,###,##0}", CDec(J101.Text))
         End If
         J105.Text = StrConv(J105.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J105.Text) Then
+        If Not Decimal.TryParse(J105.Text, Nothing) Then
             J105.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -532,7 +532,7 @@ Public Class JT02画6
             J105.Text = String.Format("{0:###,###,###,##0}", CDec(J105.Text))
         End If
         J102.Text = StrConv(J102.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J102.Text) Then
+        If Not Decimal.TryParse(J102.Text, Nothing) Then
             J102.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -542,7 +542,7 @@ Public Class JT02画6
             J102.Text = String.Format("{0:###,###,###,##0}", CDec(J102.Text))
         End If
         J103.Text = StrConv(J103.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J103.Text) Then
+        If Not Decimal.TryParse(J103.Text, Nothing) Then
             J103.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -552,7 +552,7 @@ Public Class JT02画6
             J103.Text = String.Format("{0:###,###,###,##0}", CDec(J103.Text))
         End If
         J294.Text = StrConv(J294.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J294.Text) Then
+        If Not Decimal.TryParse(J294.Text, Nothing) Then
             J294.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -562,7 +562,7 @@ Public Class JT02画6
             J294.Text = String.Format("{0:###,###,###,##0}", CDec(J294.Text))
         End If
         J005.Text = StrConv(J005.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J005.Text) Then
+        If Not Decimal.TryParse(J005.Text, Nothing) Then
             J005.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -572,7 +572,7 @@ Public Class JT02画6
             J005.Text = String.Format("{0:###,###,###,##0}", CDec(J005.Text))
         End If
         J015.Text = StrConv(J015.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J015.Text) Then
+        If Not Decimal.TryParse(J015.Text, Nothing) Then
             J015.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -582,7 +582,7 @@ Public Class JT02画6
             J015.Text = String.Format("{0:###,###,###,##0}", CDec(J015.Text))
         End If
         J121.Text = StrConv(J121.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J121.Text) Then
+        If Not Decimal.TryParse(J121.Text, Nothing) Then
             J121.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -592,7 +592,7 @@ Public Class JT02画6
             J121.Text = String.Format("{0:###,###,###,##0}", CDec(J121.Text))
         End If
         J122.Text = StrConv(J122.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J122.Text) Then
+        If Not Decimal.TryParse(J122.Text, Nothing) Then
             J122.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -602,7 +602,7 @@ Public Class JT02画6
             J122.Text = String.Format("{0:###,###,###,##0}", CDec(J122.Text))
         End If
         J123.Text = StrConv(J123.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J123.Text) Then
+        If Not Decimal.TryParse(J123.Text, Nothing) Then
             J123.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -612,7 +612,7 @@ Public Class JT02画6
             J123.Text = String.Format("{0:###,###,###,##0}", CDec(J123.Text))
         End If
         J124.Text = StrConv(J124.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J124.Text) Then
+        If Not Decimal.TryParse(J124.Text, Nothing) Then
             J124.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -622,7 +622,7 @@ Public Class JT02画6
             J124.Text = String.Format("{0:###,###,###,##0}", CDec(J124.Text))
         End If
         J295.Text = StrConv(J295.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J295.Text) Then
+        If Not Decimal.TryParse(J295.Text, Nothing) Then
             J295.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -632,7 +632,7 @@ Public Class JT02画6
             J295.Text = String.Format("{0:###,###,###,##0}", CDec(J295.Text))
         End If
         J061.Text = StrConv(J061.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J061.Text) Then
+        If Not Decimal.TryParse(J061.Text, Nothing) Then
             J061.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -642,7 +642,7 @@ Public Class JT02画6
             J061.Text = String.Format("{0:###,###,###,##0}", CDec(J061.Text))
         End If
         J062.Text = StrConv(J062.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J062.Text) Then
+        If Not Decimal.TryParse(J062.Text, Nothing) Then
             J062.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -652,7 +652,7 @@ Public Class JT02画6
             J062.Text = String.Format("{0:###,###,###,##0}", CDec(J062.Text))
         End If
         J063.Text = StrConv(J063.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J063.Text) Then
+        If Not Decimal.TryParse(J063.Text, Nothing) Then
             J063.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -662,7 +662,7 @@ Public Class JT02画6
             J063.Text = String.Format("{0:###,###,###,##0}", CDec(J063.Text))
         End If
         J064.Text = StrConv(J064.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J064.Text) Then
+        If Not Decimal.TryParse(J064.Text, Nothing) Then
             J064.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -672,7 +672,7 @@ Public Class JT02画6
             J064.Text = String.Format("{0:###,###,###,##0}", CDec(J064.Text))
         End If
         J071.Text = StrConv(J071.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J071.Text) Then
+        If Not Decimal.TryParse(J071.Text, Nothing) Then
             J071.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -682,7 +682,7 @@ Public Class JT02画6
             J071.Text = String.Format("{0:###,###,###,##0}", CDec(J071.Text))
         End If
         J072.Text = StrConv(J072.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J072.Text) Then
+        If Not Decimal.TryParse(J072.Text, Nothing) Then
             J072.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -692,7 +692,7 @@ Public Class JT02画6
             J072.Text = String.Format("{0:###,###,###,##0}", CDec(J072.Text))
         End If
         J073.Text = StrConv(J073.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J073.Text) Then
+        If Not Decimal.TryParse(J073.Text, Nothing) Then
             J073.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -702,7 +702,7 @@ Public Class JT02画6
             J073.Text = String.Format("{0:###,###,###,##0}", CDec(J073.Text))
         End If
         J074.Text = StrConv(J074.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J074.Text) Then
+        If Not Decimal.TryParse(J074.Text, Nothing) Then
             J074.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -712,7 +712,7 @@ Public Class JT02画6
             J074.Text = String.Format("{0:###,###,###,##0}", CDec(J074.Text))
         End If
         J081.Text = StrConv(J081.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J081.Text) Then
+        If Not Decimal.TryParse(J081.Text, Nothing) Then
             J081.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -722,7 +722,7 @@ Public Class JT02画6
             J081.Text = String.Format("{0:###,###,###,##0}", CDec(J081.Text))
         End If
         J082.Text = StrConv(J082.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J082.Text) Then
+        If Not Decimal.TryParse(J082.Text, Nothing) Then
             J082.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -732,7 +732,7 @@ Public Class JT02画6
             J082.Text = String.Format("{0:###,###,###,##0}", CDec(J082.Text))
         End If
         J083.Text = StrConv(J083.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J083.Text) Then
+        If Not Decimal.TryParse(J083.Text, Nothing) Then
             J083.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -742,7 +742,7 @@ Public Class JT02画6
             J083.Text = String.Format("{0:###,###,###,##0}", CDec(J083.Text))
         End If
         J084.Text = StrConv(J084.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J084.Text) Then
+        If Not Decimal.TryParse(J084.Text, Nothing) Then
             J084.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -752,7 +752,7 @@ Public Class JT02画6
             J084.Text = String.Format("{0:###,###,###,##0}", CDec(J084.Text))
         End If
         J141.Text = StrConv(J141.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J141.Text) Then
+        If Not Decimal.TryParse(J141.Text, Nothing) Then
             J141.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -762,7 +762,7 @@ Public Class JT02画6
             J141.Text = String.Format("{0:###,###,###,##0}", CDec(J141.Text))
         End If
         J142.Text = StrConv(J142.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J142.Text) Then
+        If Not Decimal.TryParse(J142.Text, Nothing) Then
             J142.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -772,7 +772,7 @@ Public Class JT02画6
             J142.Text = String.Format("{0:###,###,###,##0}", CDec(J142.Text))
         End If
         J143.Text = StrConv(J143.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J143.Text) Then
+        If Not Decimal.TryParse(J143.Text, Nothing) Then
             J143.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -782,7 +782,7 @@ Public Class JT02画6
             J143.Text = String.Format("{0:###,###,###,##0}", CDec(J143.Text))
         End If
         J144.Text = StrConv(J144.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J144.Text) Then
+        If Not Decimal.TryParse(J144.Text, Nothing) Then
             J144.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -792,7 +792,7 @@ Public Class JT02画6
             J144.Text = String.Format("{0:###,###,###,##0}", CDec(J144.Text))
         End If
         J091.Text = StrConv(J091.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J091.Text) Then
+        If Not Decimal.TryParse(J091.Text, Nothing) Then
             J091.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -802,7 +802,7 @@ Public Class JT02画6
             J091.Text = String.Format("{0:###,###,###,##0}", CDec(J091.Text))
         End If
         J092.Text = StrConv(J092.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J092.Text) Then
+        If Not Decimal.TryParse(J092.Text, Nothing) Then
             J092.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -812,7 +812,7 @@ Public Class JT02画6
             J092.Text = String.Format("{0:###,###,###,##0}", CDec(J092.Text))
         End If
         J093.Text = StrConv(J093.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J093.Text) Then
+        If Not Decimal.TryParse(J093.Text, Nothing) Then
             J093.Text = 0 'ERR
             If lErr = False Then
                 lErr = True
@@ -822,7 +822,7 @@ Public Class JT02画6
             J093.Text = String.Format("{0:###,###,###,##0}", CDec(J093.Text))
         End If
         J094.Text = StrConv(J094.Text, VbStrConv.Narrow)
-        If Not IsNumeric(J094.Text) Then
+        If Not Decimal.TryParse(J094.Text, Nothing) Then
             J094.Text = 0 'ERR
             If lErr = False Then
                 lErr = True

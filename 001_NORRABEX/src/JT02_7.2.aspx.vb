@@ -601,9 +601,9 @@ Public Class JT02画7
         Dim Errfld As TextBox = Nothing
 
         ' Narrowing turns full-width digits and signs into half-width ones, so "１２３" passes
-        ' IsNumeric as "123".
+        ' Decimal.TryParse as "123".
         J004.Text = StrConv(J004.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J004.Text) Then
+        If Not Decimal.TryParse(J004.Text, Nothing) Then
             ' An empty or non-numeric entry is replaced by 0 and marks the check as failed, so the
             ' save does not run.
             J004.Text = 0
@@ -613,14 +613,14 @@ Public Class JT02画7
             End If
         Else
             ' Re-formats with thousands separators and no decimals, so 1234567.4 shows as
-            ' "1,234,567". IsNumeric and Decimal.Parse both accept this grouped text on the next
+            ' "1,234,567". Decimal.TryParse and Decimal.Parse both accept this grouped text on the next
             ' check.
             J004.Text = String.Format("{0:###,###,###,##0}", CDec(J004.Text))
         End If
 
 
         J014.Text = StrConv(J014.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J014.Text) Then
+        If Not Decimal.TryParse(J014.Text, Nothing) Then
             J014.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -632,7 +632,7 @@ Public Class JT02画7
 
 
         J101.Text = StrConv(J101.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J101.Text) Then
+        If Not Decimal.TryParse(J101.Text, Nothing) Then
             J101.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -644,7 +644,7 @@ Public Class JT02画7
 
 
         J105.Text = StrConv(J105.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J105.Text) Then
+        If Not Decimal.TryParse(J105.Text, Nothing) Then
             J105.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -656,7 +656,7 @@ Public Class JT02画7
 
 
         J102.Text = StrConv(J102.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J102.Text) Then
+        If Not Decimal.TryParse(J102.Text, Nothing) Then
             J102.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -668,7 +668,7 @@ Public Class JT02画7
 
 
         J103.Text = StrConv(J103.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J103.Text) Then
+        If Not Decimal.TryParse(J103.Text, Nothing) Then
             J103.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -680,7 +680,7 @@ Public Class JT02画7
 
 
         J294.Text = StrConv(J294.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J294.Text) Then
+        If Not Decimal.TryParse(J294.Text, Nothing) Then
             J294.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -692,7 +692,7 @@ Public Class JT02画7
 
 
         J005.Text = StrConv(J005.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J005.Text) Then
+        If Not Decimal.TryParse(J005.Text, Nothing) Then
             J005.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -704,7 +704,7 @@ Public Class JT02画7
 
 
         J015.Text = StrConv(J015.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J015.Text) Then
+        If Not Decimal.TryParse(J015.Text, Nothing) Then
             J015.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -716,7 +716,7 @@ Public Class JT02画7
 
 
         J121.Text = StrConv(J121.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J121.Text) Then
+        If Not Decimal.TryParse(J121.Text, Nothing) Then
             J121.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -728,7 +728,7 @@ Public Class JT02画7
 
 
         J122.Text = StrConv(J122.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J122.Text) Then
+        If Not Decimal.TryParse(J122.Text, Nothing) Then
             J122.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -740,7 +740,7 @@ Public Class JT02画7
 
 
         J123.Text = StrConv(J123.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J123.Text) Then
+        If Not Decimal.TryParse(J123.Text, Nothing) Then
             J123.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -752,7 +752,7 @@ Public Class JT02画7
 
 
         J124.Text = StrConv(J124.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J124.Text) Then
+        If Not Decimal.TryParse(J124.Text, Nothing) Then
             J124.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -764,7 +764,7 @@ Public Class JT02画7
 
 
         J295.Text = StrConv(J295.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J295.Text) Then
+        If Not Decimal.TryParse(J295.Text, Nothing) Then
             J295.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -776,7 +776,7 @@ Public Class JT02画7
 
 
         J061.Text = StrConv(J061.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J061.Text) Then
+        If Not Decimal.TryParse(J061.Text, Nothing) Then
             J061.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -788,7 +788,7 @@ Public Class JT02画7
 
 
         J062.Text = StrConv(J062.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J062.Text) Then
+        If Not Decimal.TryParse(J062.Text, Nothing) Then
             J062.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -800,7 +800,7 @@ Public Class JT02画7
 
 
         J063.Text = StrConv(J063.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J063.Text) Then
+        If Not Decimal.TryParse(J063.Text, Nothing) Then
             J063.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -812,7 +812,7 @@ Public Class JT02画7
 
 
         J064.Text = StrConv(J064.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J064.Text) Then
+        If Not Decimal.TryParse(J064.Text, Nothing) Then
             J064.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -824,7 +824,7 @@ Public Class JT02画7
 
 
         J071.Text = StrConv(J071.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J071.Text) Then
+        If Not Decimal.TryParse(J071.Text, Nothing) Then
             J071.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -836,7 +836,7 @@ Public Class JT02画7
 
 
         J072.Text = StrConv(J072.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J072.Text) Then
+        If Not Decimal.TryParse(J072.Text, Nothing) Then
             J072.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -848,7 +848,7 @@ Public Class JT02画7
 
 
         J073.Text = StrConv(J073.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J073.Text) Then
+        If Not Decimal.TryParse(J073.Text, Nothing) Then
             J073.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -860,7 +860,7 @@ Public Class JT02画7
 
 
         J074.Text = StrConv(J074.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J074.Text) Then
+        If Not Decimal.TryParse(J074.Text, Nothing) Then
             J074.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -872,7 +872,7 @@ Public Class JT02画7
 
 
         J081.Text = StrConv(J081.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J081.Text) Then
+        If Not Decimal.TryParse(J081.Text, Nothing) Then
             J081.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -884,7 +884,7 @@ Public Class JT02画7
 
 
         J082.Text = StrConv(J082.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J082.Text) Then
+        If Not Decimal.TryParse(J082.Text, Nothing) Then
             J082.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -896,7 +896,7 @@ Public Class JT02画7
 
 
         J083.Text = StrConv(J083.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J083.Text) Then
+        If Not Decimal.TryParse(J083.Text, Nothing) Then
             J083.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -908,7 +908,7 @@ Public Class JT02画7
 
 
         J084.Text = StrConv(J084.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J084.Text) Then
+        If Not Decimal.TryParse(J084.Text, Nothing) Then
             J084.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -920,7 +920,7 @@ Public Class JT02画7
 
 
         J141.Text = StrConv(J141.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J141.Text) Then
+        If Not Decimal.TryParse(J141.Text, Nothing) Then
             J141.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -932,7 +932,7 @@ Public Class JT02画7
 
 
         J142.Text = StrConv(J142.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J142.Text) Then
+        If Not Decimal.TryParse(J142.Text, Nothing) Then
             J142.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -944,7 +944,7 @@ Public Class JT02画7
 
 
         J143.Text = StrConv(J143.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J143.Text) Then
+        If Not Decimal.TryParse(J143.Text, Nothing) Then
             J143.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -956,7 +956,7 @@ Public Class JT02画7
 
 
         J144.Text = StrConv(J144.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J144.Text) Then
+        If Not Decimal.TryParse(J144.Text, Nothing) Then
             J144.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -968,7 +968,7 @@ Public Class JT02画7
 
 
         J091.Text = StrConv(J091.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J091.Text) Then
+        If Not Decimal.TryParse(J091.Text, Nothing) Then
             J091.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -980,7 +980,7 @@ Public Class JT02画7
 
 
         J092.Text = StrConv(J092.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J092.Text) Then
+        If Not Decimal.TryParse(J092.Text, Nothing) Then
             J092.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -992,7 +992,7 @@ Public Class JT02画7
 
 
         J093.Text = StrConv(J093.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J093.Text) Then
+        If Not Decimal.TryParse(J093.Text, Nothing) Then
             J093.Text = 0
             If Errflg = False Then
                 Errflg = True
@@ -1004,7 +1004,7 @@ Public Class JT02画7
 
 
         J094.Text = StrConv(J094.Text, VbStrConv.Narrow, 0)      '7Byte_Lenは、"、"も１byteとして数える。
-        If Not IsNumeric(J094.Text) Then
+        If Not Decimal.TryParse(J094.Text, Nothing) Then
             J094.Text = 0
             If Errflg = False Then
                 Errflg = True
