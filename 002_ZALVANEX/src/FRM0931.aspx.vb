@@ -21,11 +21,11 @@ Partial Public Class GC0画53
         '1. 数値項目未入力の場合、ゼロをセット
 
         C075.Text = StrConv(C075.Text, VbStrConv.Narrow) + ""
-        ' The narrow conversion runs first so that full-width input can pass IsNumeric. For
-        ' example, "１，２３４" becomes "1,234", which IsNumeric accepts and Decimal.Parse reads as
-        ' 1234 under a culture that groups digits with commas. An empty box fails IsNumeric, so a
+        ' The narrow conversion runs first so that full-width input can pass Decimal.TryParse. For
+        ' example, "１，２３４" becomes "1,234", which Decimal.TryParse accepts and Decimal.Parse reads as
+        ' 1234 under a culture that groups digits with commas. An empty box fails Decimal.TryParse, so a
         ' blank field is both set to "0" and counted as an error.
-        If IsNumeric(C075.Text) = False Then
+        If Decimal.TryParse(C075.Text, Nothing) = False Then
             '数値変換
             C075.Text = 0
             ' Only the first failure is recorded. Later bad fields are still reset to "0", but
@@ -45,7 +45,7 @@ Partial Public Class GC0画53
         ' The shorter pattern is used for the first field of each set of three, and the longer
         ' pattern for the other two.
         C076.Text = StrConv(C076.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C076.Text) = False Then
+        If Decimal.TryParse(C076.Text, Nothing) = False Then
             '数値変換
             C076.Text = 0
             If Errsw = False Then
@@ -59,7 +59,7 @@ Partial Public Class GC0画53
             C076.Text = String.Format("{0:###,###,###,##0}", CDec(C076.Text))
         End If
         C077.Text = StrConv(C077.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C077.Text) = False Then
+        If Decimal.TryParse(C077.Text, Nothing) = False Then
             '数値変換
             C077.Text = 0
             If Errsw = False Then
@@ -70,7 +70,7 @@ Partial Public Class GC0画53
             C077.Text = String.Format("{0:###,###,###,##0}", CDec(C077.Text))
         End If
         C078.Text = StrConv(C078.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C078.Text) = False Then
+        If Decimal.TryParse(C078.Text, Nothing) = False Then
             '数値変換
             C078.Text = 0
             If Errsw = False Then
@@ -81,7 +81,7 @@ Partial Public Class GC0画53
             C078.Text = String.Format("{0:###,###,##0}", CDec(C078.Text))
         End If
         C079.Text = StrConv(C079.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C079.Text) = False Then
+        If Decimal.TryParse(C079.Text, Nothing) = False Then
             '数値変換
             C079.Text = 0
             If Errsw = False Then
@@ -92,7 +92,7 @@ Partial Public Class GC0画53
             C079.Text = String.Format("{0:###,###,###,##0}", CDec(C079.Text))
         End If
         C080.Text = StrConv(C080.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C080.Text) = False Then
+        If Decimal.TryParse(C080.Text, Nothing) = False Then
             '数値変換
             C080.Text = 0
             If Errsw = False Then
@@ -103,7 +103,7 @@ Partial Public Class GC0画53
             C080.Text = String.Format("{0:###,###,###,##0}", CDec(C080.Text))
         End If
         C081.Text = StrConv(C081.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C081.Text) = False Then
+        If Decimal.TryParse(C081.Text, Nothing) = False Then
             '数値変換
             C081.Text = 0
             If Errsw = False Then
@@ -114,7 +114,7 @@ Partial Public Class GC0画53
             C081.Text = String.Format("{0:###,###,##0}", CDec(C081.Text))
         End If
         C082.Text = StrConv(C082.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C082.Text) = False Then
+        If Decimal.TryParse(C082.Text, Nothing) = False Then
             '数値変換
             C082.Text = 0
             If Errsw = False Then
@@ -125,7 +125,7 @@ Partial Public Class GC0画53
             C082.Text = String.Format("{0:###,###,###,##0}", CDec(C082.Text))
         End If
         C083.Text = StrConv(C083.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C083.Text) = False Then
+        If Decimal.TryParse(C083.Text, Nothing) = False Then
             '数値変換
             C083.Text = 0
             If Errsw = False Then
@@ -136,7 +136,7 @@ Partial Public Class GC0画53
             C083.Text = String.Format("{0:###,###,###,##0}", CDec(C083.Text))
         End If
         C087.Text = StrConv(C087.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C087.Text) = False Then
+        If Decimal.TryParse(C087.Text, Nothing) = False Then
             '数値変換
             C087.Text = 0
             If Errsw = False Then
@@ -147,7 +147,7 @@ Partial Public Class GC0画53
             C087.Text = String.Format("{0:###,###,##0}", CDec(C087.Text))
         End If
         C088.Text = StrConv(C088.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C088.Text) = False Then
+        If Decimal.TryParse(C088.Text, Nothing) = False Then
             '数値変換
             C088.Text = 0
             If Errsw = False Then
@@ -158,7 +158,7 @@ Partial Public Class GC0画53
             C088.Text = String.Format("{0:###,###,###,##0}", CDec(C088.Text))
         End If
         C089.Text = StrConv(C089.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C089.Text) = False Then
+        If Decimal.TryParse(C089.Text, Nothing) = False Then
             '数値変換
             C089.Text = 0
             If Errsw = False Then
@@ -169,7 +169,7 @@ Partial Public Class GC0画53
             C089.Text = String.Format("{0:###,###,###,##0}", CDec(C089.Text))
         End If
         C107.Text = StrConv(C107.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C107.Text) = False Then
+        If Decimal.TryParse(C107.Text, Nothing) = False Then
             '数値変換
             C107.Text = 0
             If Errsw = False Then
@@ -180,7 +180,7 @@ Partial Public Class GC0画53
             C107.Text = String.Format("{0:###,###,##0}", CDec(C107.Text))
         End If
         C108.Text = StrConv(C108.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C108.Text) = False Then
+        If Decimal.TryParse(C108.Text, Nothing) = False Then
             '数値変換
             C108.Text = 0
             If Errsw = False Then
@@ -191,7 +191,7 @@ Partial Public Class GC0画53
             C108.Text = String.Format("{0:###,###,###,##0}", CDec(C108.Text))
         End If
         C109.Text = StrConv(C109.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C109.Text) = False Then
+        If Decimal.TryParse(C109.Text, Nothing) = False Then
             '数値変換
             C109.Text = 0
             If Errsw = False Then
@@ -202,7 +202,7 @@ Partial Public Class GC0画53
             C109.Text = String.Format("{0:###,###,###,##0}", CDec(C109.Text))
         End If
         C110.Text = StrConv(C110.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C110.Text) = False Then
+        If Decimal.TryParse(C110.Text, Nothing) = False Then
             '数値変換
             C110.Text = 0
             If Errsw = False Then
@@ -213,7 +213,7 @@ Partial Public Class GC0画53
             C110.Text = String.Format("{0:###,###,##0}", CDec(C110.Text))
         End If
         C111.Text = StrConv(C111.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C111.Text) = False Then
+        If Decimal.TryParse(C111.Text, Nothing) = False Then
             '数値変換
             C111.Text = 0
             If Errsw = False Then
@@ -224,7 +224,7 @@ Partial Public Class GC0画53
             C111.Text = String.Format("{0:###,###,###,##0}", CDec(C111.Text))
         End If
         C112.Text = StrConv(C112.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C112.Text) = False Then
+        If Decimal.TryParse(C112.Text, Nothing) = False Then
             '数値変換
             C112.Text = 0
             If Errsw = False Then
@@ -235,7 +235,7 @@ Partial Public Class GC0画53
             C112.Text = String.Format("{0:###,###,###,##0}", CDec(C112.Text))
         End If
         C603.Text = StrConv(C603.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C603.Text) = False Then
+        If Decimal.TryParse(C603.Text, Nothing) = False Then
             '数値変換
             C603.Text = 0
             If Errsw = False Then
@@ -246,7 +246,7 @@ Partial Public Class GC0画53
             C603.Text = String.Format("{0:###,###,##0}", CDec(C603.Text))
         End If
         C604.Text = StrConv(C604.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C604.Text) = False Then
+        If Decimal.TryParse(C604.Text, Nothing) = False Then
             '数値変換
             C604.Text = 0
             If Errsw = False Then
@@ -257,7 +257,7 @@ Partial Public Class GC0画53
             C604.Text = String.Format("{0:###,###,###,##0}", CDec(C604.Text))
         End If
         C605.Text = StrConv(C605.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C605.Text) = False Then
+        If Decimal.TryParse(C605.Text, Nothing) = False Then
             '数値変換
             C605.Text = 0
             If Errsw = False Then
@@ -268,7 +268,7 @@ Partial Public Class GC0画53
             C605.Text = String.Format("{0:###,###,###,##0}", CDec(C605.Text))
         End If
         C606.Text = StrConv(C606.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C606.Text) = False Then
+        If Decimal.TryParse(C606.Text, Nothing) = False Then
             '数値変換
             C606.Text = 0
             If Errsw = False Then
@@ -279,7 +279,7 @@ Partial Public Class GC0画53
             C606.Text = String.Format("{0:###,###,##0}", CDec(C606.Text))
         End If
         C607.Text = StrConv(C607.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C607.Text) = False Then
+        If Decimal.TryParse(C607.Text, Nothing) = False Then
             '数値変換
             C607.Text = 0
             If Errsw = False Then
@@ -290,7 +290,7 @@ Partial Public Class GC0画53
             C607.Text = String.Format("{0:###,###,###,##0}", CDec(C607.Text))
         End If
         C608.Text = StrConv(C608.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C608.Text) = False Then
+        If Decimal.TryParse(C608.Text, Nothing) = False Then
             '数値変換
             C608.Text = 0
             If Errsw = False Then
@@ -301,7 +301,7 @@ Partial Public Class GC0画53
             C608.Text = String.Format("{0:###,###,###,##0}", CDec(C608.Text))
         End If
         C609.Text = StrConv(C609.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C609.Text) = False Then
+        If Decimal.TryParse(C609.Text, Nothing) = False Then
             '数値変換
             C609.Text = 0
             If Errsw = False Then
@@ -312,7 +312,7 @@ Partial Public Class GC0画53
             C609.Text = String.Format("{0:###,###,##0}", CDec(C609.Text))
         End If
         C610.Text = StrConv(C610.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C610.Text) = False Then
+        If Decimal.TryParse(C610.Text, Nothing) = False Then
             '数値変換
             C610.Text = 0
             If Errsw = False Then
@@ -323,7 +323,7 @@ Partial Public Class GC0画53
             C610.Text = String.Format("{0:###,###,###,##0}", CDec(C610.Text))
         End If
         C611.Text = StrConv(C611.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C611.Text) = False Then
+        If Decimal.TryParse(C611.Text, Nothing) = False Then
             '数値変換
             C611.Text = 0
             If Errsw = False Then
@@ -334,7 +334,7 @@ Partial Public Class GC0画53
             C611.Text = String.Format("{0:###,###,###,##0}", CDec(C611.Text))
         End If
         C615.Text = StrConv(C615.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C615.Text) = False Then
+        If Decimal.TryParse(C615.Text, Nothing) = False Then
             '数値変換
             C615.Text = 0
             If Errsw = False Then
@@ -345,7 +345,7 @@ Partial Public Class GC0画53
             C615.Text = String.Format("{0:###,###,##0}", CDec(C615.Text))
         End If
         C616.Text = StrConv(C616.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C616.Text) = False Then
+        If Decimal.TryParse(C616.Text, Nothing) = False Then
             '数値変換
             C616.Text = 0
             If Errsw = False Then
@@ -356,7 +356,7 @@ Partial Public Class GC0画53
             C616.Text = String.Format("{0:###,###,###,##0}", CDec(C616.Text))
         End If
         C617.Text = StrConv(C617.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C617.Text) = False Then
+        If Decimal.TryParse(C617.Text, Nothing) = False Then
             '数値変換
             C617.Text = 0
             If Errsw = False Then
@@ -367,7 +367,7 @@ Partial Public Class GC0画53
             C617.Text = String.Format("{0:###,###,###,##0}", CDec(C617.Text))
         End If
         C618.Text = StrConv(C618.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C618.Text) = False Then
+        If Decimal.TryParse(C618.Text, Nothing) = False Then
             '数値変換
             C618.Text = 0
             If Errsw = False Then
@@ -378,7 +378,7 @@ Partial Public Class GC0画53
             C618.Text = String.Format("{0:###,###,##0}", CDec(C618.Text))
         End If
         C619.Text = StrConv(C619.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C619.Text) = False Then
+        If Decimal.TryParse(C619.Text, Nothing) = False Then
             '数値変換
             C619.Text = 0
             If Errsw = False Then
@@ -389,7 +389,7 @@ Partial Public Class GC0画53
             C619.Text = String.Format("{0:###,###,###,##0}", CDec(C619.Text))
         End If
         C620.Text = StrConv(C620.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C620.Text) = False Then
+        If Decimal.TryParse(C620.Text, Nothing) = False Then
             '数値変換
             C620.Text = 0
             If Errsw = False Then
@@ -400,7 +400,7 @@ Partial Public Class GC0画53
             C620.Text = String.Format("{0:###,###,###,##0}", CDec(C620.Text))
         End If
         C621.Text = StrConv(C621.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C621.Text) = False Then
+        If Decimal.TryParse(C621.Text, Nothing) = False Then
             '数値変換
             C621.Text = 0
             If Errsw = False Then
@@ -411,7 +411,7 @@ Partial Public Class GC0画53
             C621.Text = String.Format("{0:###,###,##0}", CDec(C621.Text))
         End If
         C622.Text = StrConv(C622.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C622.Text) = False Then
+        If Decimal.TryParse(C622.Text, Nothing) = False Then
             '数値変換
             C622.Text = 0
             If Errsw = False Then
@@ -422,7 +422,7 @@ Partial Public Class GC0画53
             C622.Text = String.Format("{0:###,###,###,##0}", CDec(C622.Text))
         End If
         C623.Text = StrConv(C623.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C623.Text) = False Then
+        If Decimal.TryParse(C623.Text, Nothing) = False Then
             '数値変換
             C623.Text = 0
             If Errsw = False Then
@@ -433,7 +433,7 @@ Partial Public Class GC0画53
             C623.Text = String.Format("{0:###,###,###,##0}", CDec(C623.Text))
         End If
         C438.Text = StrConv(C438.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C438.Text) = False Then
+        If Decimal.TryParse(C438.Text, Nothing) = False Then
             '数値変換
             C438.Text = 0
             If Errsw = False Then
@@ -444,7 +444,7 @@ Partial Public Class GC0画53
             C438.Text = String.Format("{0:###,###,##0}", CDec(C438.Text))
         End If
         C439.Text = StrConv(C439.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C439.Text) = False Then
+        If Decimal.TryParse(C439.Text, Nothing) = False Then
             '数値変換
             C439.Text = 0
             If Errsw = False Then
@@ -455,7 +455,7 @@ Partial Public Class GC0画53
             C439.Text = String.Format("{0:###,###,###,##0}", CDec(C439.Text))
         End If
         C440.Text = StrConv(C440.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C440.Text) = False Then
+        If Decimal.TryParse(C440.Text, Nothing) = False Then
             '数値変換
             C440.Text = 0
             If Errsw = False Then
@@ -466,7 +466,7 @@ Partial Public Class GC0画53
             C440.Text = String.Format("{0:###,###,###,##0}", CDec(C440.Text))
         End If
         C441.Text = StrConv(C441.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C441.Text) = False Then
+        If Decimal.TryParse(C441.Text, Nothing) = False Then
             '数値変換
             C441.Text = 0
             If Errsw = False Then
@@ -477,7 +477,7 @@ Partial Public Class GC0画53
             C441.Text = String.Format("{0:###,###,##0}", CDec(C441.Text))
         End If
         C442.Text = StrConv(C442.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C442.Text) = False Then
+        If Decimal.TryParse(C442.Text, Nothing) = False Then
             '数値変換
             C442.Text = 0
             If Errsw = False Then
@@ -488,7 +488,7 @@ Partial Public Class GC0画53
             C442.Text = String.Format("{0:###,###,###,##0}", CDec(C442.Text))
         End If
         C443.Text = StrConv(C443.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C443.Text) = False Then
+        If Decimal.TryParse(C443.Text, Nothing) = False Then
             '数値変換
             C443.Text = 0
             If Errsw = False Then
@@ -499,7 +499,7 @@ Partial Public Class GC0画53
             C443.Text = String.Format("{0:###,###,###,##0}", CDec(C443.Text))
         End If
         C444.Text = StrConv(C444.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C444.Text) = False Then
+        If Decimal.TryParse(C444.Text, Nothing) = False Then
             '数値変換
             C444.Text = 0
             If Errsw = False Then
@@ -510,7 +510,7 @@ Partial Public Class GC0画53
             C444.Text = String.Format("{0:###,###,##0}", CDec(C444.Text))
         End If
         C445.Text = StrConv(C445.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C445.Text) = False Then
+        If Decimal.TryParse(C445.Text, Nothing) = False Then
             '数値変換
             C445.Text = 0
             If Errsw = False Then
@@ -521,7 +521,7 @@ Partial Public Class GC0画53
             C445.Text = String.Format("{0:###,###,###,##0}", CDec(C445.Text))
         End If
         C446.Text = StrConv(C446.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C446.Text) = False Then
+        If Decimal.TryParse(C446.Text, Nothing) = False Then
             '数値変換
             C446.Text = 0
             If Errsw = False Then
@@ -532,7 +532,7 @@ Partial Public Class GC0画53
             C446.Text = String.Format("{0:###,###,###,##0}", CDec(C446.Text))
         End If
         C450.Text = StrConv(C450.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C450.Text) = False Then
+        If Decimal.TryParse(C450.Text, Nothing) = False Then
             '数値変換
             C450.Text = 0
             If Errsw = False Then
@@ -543,7 +543,7 @@ Partial Public Class GC0画53
             C450.Text = String.Format("{0:###,###,##0}", CDec(C450.Text))
         End If
         C451.Text = StrConv(C451.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C451.Text) = False Then
+        If Decimal.TryParse(C451.Text, Nothing) = False Then
             '数値変換
             C451.Text = 0
             If Errsw = False Then
@@ -554,7 +554,7 @@ Partial Public Class GC0画53
             C451.Text = String.Format("{0:###,###,###,##0}", CDec(C451.Text))
         End If
         C452.Text = StrConv(C452.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C452.Text) = False Then
+        If Decimal.TryParse(C452.Text, Nothing) = False Then
             '数値変換
             C452.Text = 0
             If Errsw = False Then
@@ -565,7 +565,7 @@ Partial Public Class GC0画53
             C452.Text = String.Format("{0:###,###,###,##0}", CDec(C452.Text))
         End If
         C453.Text = StrConv(C453.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C453.Text) = False Then
+        If Decimal.TryParse(C453.Text, Nothing) = False Then
             '数値変換
             C453.Text = 0
             If Errsw = False Then
@@ -576,7 +576,7 @@ Partial Public Class GC0画53
             C453.Text = String.Format("{0:###,###,##0}", CDec(C453.Text))
         End If
         C454.Text = StrConv(C454.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C454.Text) = False Then
+        If Decimal.TryParse(C454.Text, Nothing) = False Then
             '数値変換
             C454.Text = 0
             If Errsw = False Then
@@ -587,7 +587,7 @@ Partial Public Class GC0画53
             C454.Text = String.Format("{0:###,###,###,##0}", CDec(C454.Text))
         End If
         C455.Text = StrConv(C455.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C455.Text) = False Then
+        If Decimal.TryParse(C455.Text, Nothing) = False Then
             '数値変換
             C455.Text = 0
             If Errsw = False Then
@@ -598,7 +598,7 @@ Partial Public Class GC0画53
             C455.Text = String.Format("{0:###,###,###,##0}", CDec(C455.Text))
         End If
         C456.Text = StrConv(C456.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C456.Text) = False Then
+        If Decimal.TryParse(C456.Text, Nothing) = False Then
             '数値変換
             C456.Text = 0
             If Errsw = False Then
@@ -609,7 +609,7 @@ Partial Public Class GC0画53
             C456.Text = String.Format("{0:###,###,##0}", CDec(C456.Text))
         End If
         C457.Text = StrConv(C457.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C457.Text) = False Then
+        If Decimal.TryParse(C457.Text, Nothing) = False Then
             '数値変換
             C457.Text = 0
             If Errsw = False Then
@@ -620,7 +620,7 @@ Partial Public Class GC0画53
             C457.Text = String.Format("{0:###,###,###,##0}", CDec(C457.Text))
         End If
         C458.Text = StrConv(C458.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C458.Text) = False Then
+        If Decimal.TryParse(C458.Text, Nothing) = False Then
             '数値変換
             C458.Text = 0
             If Errsw = False Then
@@ -631,7 +631,7 @@ Partial Public Class GC0画53
             C458.Text = String.Format("{0:###,###,###,##0}", CDec(C458.Text))
         End If
         C462.Text = StrConv(C462.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C462.Text) = False Then
+        If Decimal.TryParse(C462.Text, Nothing) = False Then
             '数値変換
             C462.Text = 0
             If Errsw = False Then
@@ -642,7 +642,7 @@ Partial Public Class GC0画53
             C462.Text = String.Format("{0:###,###,##0}", CDec(C462.Text))
         End If
         C463.Text = StrConv(C463.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C463.Text) = False Then
+        If Decimal.TryParse(C463.Text, Nothing) = False Then
             '数値変換
             C463.Text = 0
             If Errsw = False Then
@@ -653,7 +653,7 @@ Partial Public Class GC0画53
             C463.Text = String.Format("{0:###,###,###,##0}", CDec(C463.Text))
         End If
         C464.Text = StrConv(C464.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C464.Text) = False Then
+        If Decimal.TryParse(C464.Text, Nothing) = False Then
             '数値変換
             C464.Text = 0
             If Errsw = False Then
@@ -664,7 +664,7 @@ Partial Public Class GC0画53
             C464.Text = String.Format("{0:###,###,###,##0}", CDec(C464.Text))
         End If
         C465.Text = StrConv(C465.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C465.Text) = False Then
+        If Decimal.TryParse(C465.Text, Nothing) = False Then
             '数値変換
             C465.Text = 0
             If Errsw = False Then
@@ -675,7 +675,7 @@ Partial Public Class GC0画53
             C465.Text = String.Format("{0:###,###,##0}", CDec(C465.Text))
         End If
         C466.Text = StrConv(C466.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C466.Text) = False Then
+        If Decimal.TryParse(C466.Text, Nothing) = False Then
             '数値変換
             C466.Text = 0
             If Errsw = False Then
@@ -686,7 +686,7 @@ Partial Public Class GC0画53
             C466.Text = String.Format("{0:###,###,###,##0}", CDec(C466.Text))
         End If
         C467.Text = StrConv(C467.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C467.Text) = False Then
+        If Decimal.TryParse(C467.Text, Nothing) = False Then
             '数値変換
             C467.Text = 0
             If Errsw = False Then
@@ -697,7 +697,7 @@ Partial Public Class GC0画53
             C467.Text = String.Format("{0:###,###,###,##0}", CDec(C467.Text))
         End If
         C468.Text = StrConv(C468.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C468.Text) = False Then
+        If Decimal.TryParse(C468.Text, Nothing) = False Then
             '数値変換
             C468.Text = 0
             If Errsw = False Then
@@ -708,7 +708,7 @@ Partial Public Class GC0画53
             C468.Text = String.Format("{0:###,###,##0}", CDec(C468.Text))
         End If
         C469.Text = StrConv(C469.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C469.Text) = False Then
+        If Decimal.TryParse(C469.Text, Nothing) = False Then
             '数値変換
             C469.Text = 0
             If Errsw = False Then
@@ -719,7 +719,7 @@ Partial Public Class GC0画53
             C469.Text = String.Format("{0:###,###,###,##0}", CDec(C469.Text))
         End If
         C470.Text = StrConv(C470.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C470.Text) = False Then
+        If Decimal.TryParse(C470.Text, Nothing) = False Then
             '数値変換
             C470.Text = 0
             If Errsw = False Then
@@ -730,7 +730,7 @@ Partial Public Class GC0画53
             C470.Text = String.Format("{0:###,###,###,##0}", CDec(C470.Text))
         End If
         C474.Text = StrConv(C474.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C474.Text) = False Then
+        If Decimal.TryParse(C474.Text, Nothing) = False Then
             '数値変換
             C474.Text = 0
             If Errsw = False Then
@@ -741,7 +741,7 @@ Partial Public Class GC0画53
             C474.Text = String.Format("{0:###,###,##0}", CDec(C474.Text))
         End If
         C475.Text = StrConv(C475.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C475.Text) = False Then
+        If Decimal.TryParse(C475.Text, Nothing) = False Then
             '数値変換
             C475.Text = 0
             If Errsw = False Then
@@ -752,7 +752,7 @@ Partial Public Class GC0画53
             C475.Text = String.Format("{0:###,###,###,##0}", CDec(C475.Text))
         End If
         C476.Text = StrConv(C476.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C476.Text) = False Then
+        If Decimal.TryParse(C476.Text, Nothing) = False Then
             '数値変換
             C476.Text = 0
             If Errsw = False Then
@@ -763,7 +763,7 @@ Partial Public Class GC0画53
             C476.Text = String.Format("{0:###,###,###,##0}", CDec(C476.Text))
         End If
         C477.Text = StrConv(C477.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C477.Text) = False Then
+        If Decimal.TryParse(C477.Text, Nothing) = False Then
             '数値変換
             C477.Text = 0
             If Errsw = False Then
@@ -774,7 +774,7 @@ Partial Public Class GC0画53
             C477.Text = String.Format("{0:###,###,##0}", CDec(C477.Text))
         End If
         C478.Text = StrConv(C478.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C478.Text) = False Then
+        If Decimal.TryParse(C478.Text, Nothing) = False Then
             '数値変換
             C478.Text = 0
             If Errsw = False Then
@@ -785,7 +785,7 @@ Partial Public Class GC0画53
             C478.Text = String.Format("{0:###,###,###,##0}", CDec(C478.Text))
         End If
         C479.Text = StrConv(C479.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C479.Text) = False Then
+        If Decimal.TryParse(C479.Text, Nothing) = False Then
             '数値変換
             C479.Text = 0
             If Errsw = False Then
@@ -796,7 +796,7 @@ Partial Public Class GC0画53
             C479.Text = String.Format("{0:###,###,###,##0}", CDec(C479.Text))
         End If
         C480.Text = StrConv(C480.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C480.Text) = False Then
+        If Decimal.TryParse(C480.Text, Nothing) = False Then
             '数値変換
             C480.Text = 0
             If Errsw = False Then
@@ -807,7 +807,7 @@ Partial Public Class GC0画53
             C480.Text = String.Format("{0:###,###,##0}", CDec(C480.Text))
         End If
         C481.Text = StrConv(C481.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C481.Text) = False Then
+        If Decimal.TryParse(C481.Text, Nothing) = False Then
             '数値変換
             C481.Text = 0
             If Errsw = False Then
@@ -818,7 +818,7 @@ Partial Public Class GC0画53
             C481.Text = String.Format("{0:###,###,###,##0}", CDec(C481.Text))
         End If
         C482.Text = StrConv(C482.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C482.Text) = False Then
+        If Decimal.TryParse(C482.Text, Nothing) = False Then
             '数値変換
             C482.Text = 0
             If Errsw = False Then
@@ -829,7 +829,7 @@ Partial Public Class GC0画53
             C482.Text = String.Format("{0:###,###,###,##0}", CDec(C482.Text))
         End If
         C486.Text = StrConv(C486.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C486.Text) = False Then
+        If Decimal.TryParse(C486.Text, Nothing) = False Then
             '数値変換
             C486.Text = 0
             If Errsw = False Then
@@ -840,7 +840,7 @@ Partial Public Class GC0画53
             C486.Text = String.Format("{0:###,###,##0}", CDec(C486.Text))
         End If
         C487.Text = StrConv(C487.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C487.Text) = False Then
+        If Decimal.TryParse(C487.Text, Nothing) = False Then
             '数値変換
             C487.Text = 0
             If Errsw = False Then
@@ -851,7 +851,7 @@ Partial Public Class GC0画53
             C487.Text = String.Format("{0:###,###,###,##0}", CDec(C487.Text))
         End If
         C488.Text = StrConv(C488.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C488.Text) = False Then
+        If Decimal.TryParse(C488.Text, Nothing) = False Then
             '数値変換
             C488.Text = 0
             If Errsw = False Then
@@ -862,7 +862,7 @@ Partial Public Class GC0画53
             C488.Text = String.Format("{0:###,###,###,##0}", CDec(C488.Text))
         End If
         C489.Text = StrConv(C489.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C489.Text) = False Then
+        If Decimal.TryParse(C489.Text, Nothing) = False Then
             '数値変換
             C489.Text = 0
             If Errsw = False Then
@@ -873,7 +873,7 @@ Partial Public Class GC0画53
             C489.Text = String.Format("{0:###,###,##0}", CDec(C489.Text))
         End If
         C490.Text = StrConv(C490.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C490.Text) = False Then
+        If Decimal.TryParse(C490.Text, Nothing) = False Then
             '数値変換
             C490.Text = 0
             If Errsw = False Then
@@ -884,7 +884,7 @@ Partial Public Class GC0画53
             C490.Text = String.Format("{0:###,###,###,##0}", CDec(C490.Text))
         End If
         C491.Text = StrConv(C491.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C491.Text) = False Then
+        If Decimal.TryParse(C491.Text, Nothing) = False Then
             '数値変換
             C491.Text = 0
             If Errsw = False Then
@@ -895,7 +895,7 @@ Partial Public Class GC0画53
             C491.Text = String.Format("{0:###,###,###,##0}", CDec(C491.Text))
         End If
         C492.Text = StrConv(C492.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C492.Text) = False Then
+        If Decimal.TryParse(C492.Text, Nothing) = False Then
             '数値変換
             C492.Text = 0
             If Errsw = False Then
@@ -906,7 +906,7 @@ Partial Public Class GC0画53
             C492.Text = String.Format("{0:###,###,##0}", CDec(C492.Text))
         End If
         C493.Text = StrConv(C493.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C493.Text) = False Then
+        If Decimal.TryParse(C493.Text, Nothing) = False Then
             '数値変換
             C493.Text = 0
             If Errsw = False Then
@@ -917,7 +917,7 @@ Partial Public Class GC0画53
             C493.Text = String.Format("{0:###,###,###,##0}", CDec(C493.Text))
         End If
         C494.Text = StrConv(C494.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C494.Text) = False Then
+        If Decimal.TryParse(C494.Text, Nothing) = False Then
             '数値変換
             C494.Text = 0
             If Errsw = False Then
@@ -928,7 +928,7 @@ Partial Public Class GC0画53
             C494.Text = String.Format("{0:###,###,###,##0}", CDec(C494.Text))
         End If
         C498.Text = StrConv(C498.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C498.Text) = False Then
+        If Decimal.TryParse(C498.Text, Nothing) = False Then
             '数値変換
             C498.Text = 0
             If Errsw = False Then
@@ -939,7 +939,7 @@ Partial Public Class GC0画53
             C498.Text = String.Format("{0:###,###,##0}", CDec(C498.Text))
         End If
         C499.Text = StrConv(C499.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C499.Text) = False Then
+        If Decimal.TryParse(C499.Text, Nothing) = False Then
             '数値変換
             C499.Text = 0
             If Errsw = False Then
@@ -950,7 +950,7 @@ Partial Public Class GC0画53
             C499.Text = String.Format("{0:###,###,###,##0}", CDec(C499.Text))
         End If
         C500.Text = StrConv(C500.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C500.Text) = False Then
+        If Decimal.TryParse(C500.Text, Nothing) = False Then
             '数値変換
             C500.Text = 0
             If Errsw = False Then
@@ -961,7 +961,7 @@ Partial Public Class GC0画53
             C500.Text = String.Format("{0:###,###,###,##0}", CDec(C500.Text))
         End If
         C501.Text = StrConv(C501.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C501.Text) = False Then
+        If Decimal.TryParse(C501.Text, Nothing) = False Then
             '数値変換
             C501.Text = 0
             If Errsw = False Then
@@ -972,7 +972,7 @@ Partial Public Class GC0画53
             C501.Text = String.Format("{0:###,###,##0}", CDec(C501.Text))
         End If
         C502.Text = StrConv(C502.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C502.Text) = False Then
+        If Decimal.TryParse(C502.Text, Nothing) = False Then
             '数値変換
             C502.Text = 0
             If Errsw = False Then
@@ -983,7 +983,7 @@ Partial Public Class GC0画53
             C502.Text = String.Format("{0:###,###,###,##0}", CDec(C502.Text))
         End If
         C503.Text = StrConv(C503.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C503.Text) = False Then
+        If Decimal.TryParse(C503.Text, Nothing) = False Then
             '数値変換
             C503.Text = 0
             If Errsw = False Then
@@ -994,7 +994,7 @@ Partial Public Class GC0画53
             C503.Text = String.Format("{0:###,###,###,##0}", CDec(C503.Text))
         End If
         C504.Text = StrConv(C504.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C504.Text) = False Then
+        If Decimal.TryParse(C504.Text, Nothing) = False Then
             '数値変換
             C504.Text = 0
             If Errsw = False Then
@@ -1005,7 +1005,7 @@ Partial Public Class GC0画53
             C504.Text = String.Format("{0:###,###,##0}", CDec(C504.Text))
         End If
         C505.Text = StrConv(C505.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C505.Text) = False Then
+        If Decimal.TryParse(C505.Text, Nothing) = False Then
             '数値変換
             C505.Text = 0
             If Errsw = False Then
@@ -1016,7 +1016,7 @@ Partial Public Class GC0画53
             C505.Text = String.Format("{0:###,###,###,##0}", CDec(C505.Text))
         End If
         C506.Text = StrConv(C506.Text, VbStrConv.Narrow) + ""
-        If IsNumeric(C506.Text) = False Then
+        If Decimal.TryParse(C506.Text, Nothing) = False Then
             '数値変換
             C506.Text = 0
             If Errsw = False Then

@@ -149,7 +149,7 @@ Public Class GA0画5
         For Each n As Integer In 項目()
             Dim t As TextBox = 欄(n)
             t.Text = StrConv(t.Text, VbStrConv.Narrow)
-            If IsNumeric(t.Text) Then
+            If Decimal.TryParse(t.Text, Nothing) Then
                 t.Text = String.Format("{0:###,###,###,##0}", CDec(t.Text))
             Else
                 t.Text = "0"

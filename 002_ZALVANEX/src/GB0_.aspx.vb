@@ -36,11 +36,11 @@ Partial Public Class GB0画101
         '** [直接授受]の項目 ******
         B174.Text = StrConv(B174.Text, vbNarrow)
         ' StrConv with vbNarrow turns full-width digits, signs and commas into narrow ones before
-        ' the test, so amounts typed in full-width mode are accepted. IsNumeric("") is False, so a
+        ' the test, so amounts typed in full-width mode are accepted. Decimal.TryParse("") is False, so a
         ' blank box counts as an error and becomes 0. Text already formatted on an earlier
         ' postback, such as "1,234", still passes the test. Every block below follows this same
         ' pattern for its own box.
-        If IsNumeric(B174.Text) = False Then
+        If Decimal.TryParse(B174.Text, Nothing) = False Then
             ' Under Option Strict Off the number 0 is stored as the text "0", so the CDec calls in
             ' the totals never meet non-numeric text. Every failing box is zeroed, not only the
             ' first one.
@@ -59,7 +59,7 @@ Partial Public Class GB0画101
         End If
 
         B71.Text = StrConv(B71.Text, vbNarrow)
-        If IsNumeric(B71.Text) = False Then
+        If Decimal.TryParse(B71.Text, Nothing) = False Then
             B71.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -70,7 +70,7 @@ Partial Public Class GB0画101
         End If
 
         B220.Text = StrConv(B220.Text, vbNarrow)
-        If IsNumeric(B220.Text) = False Then
+        If Decimal.TryParse(B220.Text, Nothing) = False Then
             B220.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -81,7 +81,7 @@ Partial Public Class GB0画101
         End If
 
         B231.Text = StrConv(B231.Text, vbNarrow)
-        If IsNumeric(B231.Text) = False Then
+        If Decimal.TryParse(B231.Text, Nothing) = False Then
             B231.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -92,7 +92,7 @@ Partial Public Class GB0画101
         End If
 
         B72.Text = StrConv(B72.Text, vbNarrow)
-        If IsNumeric(B72.Text) = False Then
+        If Decimal.TryParse(B72.Text, Nothing) = False Then
             B72.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -103,7 +103,7 @@ Partial Public Class GB0画101
         End If
 
         B175.Text = StrConv(B175.Text, vbNarrow)
-        If IsNumeric(B175.Text) = False Then
+        If Decimal.TryParse(B175.Text, Nothing) = False Then
             B175.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -114,7 +114,7 @@ Partial Public Class GB0画101
         End If
 
         B186.Text = StrConv(B186.Text, vbNarrow)
-        If IsNumeric(B186.Text) = False Then
+        If Decimal.TryParse(B186.Text, Nothing) = False Then
             B186.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -125,7 +125,7 @@ Partial Public Class GB0画101
         End If
 
         B73.Text = StrConv(B73.Text, vbNarrow)
-        If IsNumeric(B73.Text) = False Then
+        If Decimal.TryParse(B73.Text, Nothing) = False Then
             B73.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -136,7 +136,7 @@ Partial Public Class GB0画101
         End If
 
         B176.Text = StrConv(B176.Text, vbNarrow)
-        If IsNumeric(B176.Text) = False Then
+        If Decimal.TryParse(B176.Text, Nothing) = False Then
             B176.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -147,7 +147,7 @@ Partial Public Class GB0画101
         End If
 
         B75.Text = StrConv(B75.Text, vbNarrow)
-        If IsNumeric(B75.Text) = False Then
+        If Decimal.TryParse(B75.Text, Nothing) = False Then
             B75.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -157,7 +157,7 @@ Partial Public Class GB0画101
             B75.Text = String.Format("{0:###,###,###,##0}", CDec(B75.Text))
         End If
         B221.Text = StrConv(B221.Text, vbNarrow)
-        If IsNumeric(B221.Text) = False Then
+        If Decimal.TryParse(B221.Text, Nothing) = False Then
             B221.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -169,7 +169,7 @@ Partial Public Class GB0画101
 
 
         B233.Text = StrConv(B233.Text, vbNarrow)
-        If IsNumeric(B233.Text) = False Then
+        If Decimal.TryParse(B233.Text, Nothing) = False Then
             B233.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -180,7 +180,7 @@ Partial Public Class GB0画101
         End If
 
         B246.Text = StrConv(B246.Text, vbNarrow)
-        If IsNumeric(B246.Text) = False Then
+        If Decimal.TryParse(B246.Text, Nothing) = False Then
             B246.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -191,7 +191,7 @@ Partial Public Class GB0画101
         End If
 
         B177.Text = StrConv(B177.Text, vbNarrow)
-        If IsNumeric(B177.Text) = False Then
+        If Decimal.TryParse(B177.Text, Nothing) = False Then
             B177.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -202,7 +202,7 @@ Partial Public Class GB0画101
         End If
 
         B188.Text = StrConv(B188.Text, vbNarrow)
-        If IsNumeric(B188.Text) = False Then
+        If Decimal.TryParse(B188.Text, Nothing) = False Then
             B188.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -213,7 +213,7 @@ Partial Public Class GB0画101
         End If
 
         B152.Text = StrConv(B152.Text, vbNarrow)
-        If IsNumeric(B152.Text) = False Then
+        If Decimal.TryParse(B152.Text, Nothing) = False Then
             B152.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -224,7 +224,7 @@ Partial Public Class GB0画101
         End If
 
         B154.Text = StrConv(B154.Text, vbNarrow)
-        If IsNumeric(B154.Text) = False Then
+        If Decimal.TryParse(B154.Text, Nothing) = False Then
             B154.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -235,7 +235,7 @@ Partial Public Class GB0画101
         End If
 
         B77.Text = StrConv(B77.Text, vbNarrow)
-        If IsNumeric(B77.Text) = False Then
+        If Decimal.TryParse(B77.Text, Nothing) = False Then
             B77.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -246,7 +246,7 @@ Partial Public Class GB0画101
         End If
 
         B30.Text = StrConv(B30.Text, vbNarrow)
-        If IsNumeric(B30.Text) = False Then
+        If Decimal.TryParse(B30.Text, Nothing) = False Then
             B30.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -257,7 +257,7 @@ Partial Public Class GB0画101
         End If
 
         B78.Text = StrConv(B78.Text, vbNarrow)
-        If IsNumeric(B78.Text) = False Then
+        If Decimal.TryParse(B78.Text, Nothing) = False Then
             B78.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -268,7 +268,7 @@ Partial Public Class GB0画101
         End If
 
         B293.Text = StrConv(B293.Text, vbNarrow)
-        If IsNumeric(B293.Text) = False Then
+        If Decimal.TryParse(B293.Text, Nothing) = False Then
             B293.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -279,7 +279,7 @@ Partial Public Class GB0画101
         End If
 
         B79.Text = StrConv(B79.Text, vbNarrow)
-        If IsNumeric(B79.Text) = False Then
+        If Decimal.TryParse(B79.Text, Nothing) = False Then
             B79.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -290,7 +290,7 @@ Partial Public Class GB0画101
         End If
 
         B294.Text = StrConv(B294.Text, vbNarrow)
-        If IsNumeric(B294.Text) = False Then
+        If Decimal.TryParse(B294.Text, Nothing) = False Then
             B294.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -301,7 +301,7 @@ Partial Public Class GB0画101
         End If
 
         B295.Text = StrConv(B295.Text, vbNarrow)
-        If IsNumeric(B295.Text) = False Then
+        If Decimal.TryParse(B295.Text, Nothing) = False Then
             B295.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -312,7 +312,7 @@ Partial Public Class GB0画101
         End If
 
         B305.Text = StrConv(B305.Text, vbNarrow)
-        If IsNumeric(B305.Text) = False Then
+        If Decimal.TryParse(B305.Text, Nothing) = False Then
             B305.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -323,7 +323,7 @@ Partial Public Class GB0画101
         End If
 
         B296.Text = StrConv(B296.Text, vbNarrow)
-        If IsNumeric(B296.Text) = False Then
+        If Decimal.TryParse(B296.Text, Nothing) = False Then
             B296.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -334,7 +334,7 @@ Partial Public Class GB0画101
         End If
 
         B306.Text = StrConv(B306.Text, vbNarrow)
-        If IsNumeric(B306.Text) = False Then
+        If Decimal.TryParse(B306.Text, Nothing) = False Then
             B306.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -345,7 +345,7 @@ Partial Public Class GB0画101
         End If
         '2018/12/19 
         B473.Text = StrConv(B473.Text, vbNarrow)
-        If IsNumeric(B473.Text) = False Then
+        If Decimal.TryParse(B473.Text, Nothing) = False Then
             B473.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -356,7 +356,7 @@ Partial Public Class GB0画101
         End If
         '2018/12/19
         B474.Text = StrConv(B474.Text, vbNarrow)
-        If IsNumeric(B474.Text) = False Then
+        If Decimal.TryParse(B474.Text, Nothing) = False Then
             B474.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -367,7 +367,7 @@ Partial Public Class GB0画101
         End If
         '2018/12/19
         B475.Text = StrConv(B475.Text, vbNarrow)
-        If IsNumeric(B475.Text) = False Then
+        If Decimal.TryParse(B475.Text, Nothing) = False Then
             B475.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -378,7 +378,7 @@ Partial Public Class GB0画101
         End If
         '2018/12/19
         B476.Text = StrConv(B476.Text, vbNarrow)
-        If IsNumeric(B476.Text) = False Then
+        If Decimal.TryParse(B476.Text, Nothing) = False Then
             B476.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -389,7 +389,7 @@ Partial Public Class GB0画101
         End If
         '2018/12/19
         B477.Text = StrConv(B477.Text, vbNarrow)
-        If IsNumeric(B477.Text) = False Then
+        If Decimal.TryParse(B477.Text, Nothing) = False Then
             B477.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -400,7 +400,7 @@ Partial Public Class GB0画101
         End If
 
         B82.Text = StrConv(B82.Text, vbNarrow)
-        If IsNumeric(B82.Text) = False Then
+        If Decimal.TryParse(B82.Text, Nothing) = False Then
             B82.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -411,7 +411,7 @@ Partial Public Class GB0画101
         End If
 
         B298.Text = StrConv(B298.Text, vbNarrow)
-        If IsNumeric(B298.Text) = False Then
+        If Decimal.TryParse(B298.Text, Nothing) = False Then
             B298.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -422,7 +422,7 @@ Partial Public Class GB0画101
         End If
 
         B247.Text = StrConv(B247.Text, vbNarrow)
-        If IsNumeric(B247.Text) = False Then
+        If Decimal.TryParse(B247.Text, Nothing) = False Then
             B247.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -433,7 +433,7 @@ Partial Public Class GB0画101
         End If
 
         B207.Text = StrConv(B207.Text, vbNarrow)
-        If IsNumeric(B207.Text) = False Then
+        If Decimal.TryParse(B207.Text, Nothing) = False Then
             B207.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -444,7 +444,7 @@ Partial Public Class GB0画101
         End If
 
         B156.Text = StrConv(B156.Text, vbNarrow)
-        If IsNumeric(B156.Text) = False Then
+        If Decimal.TryParse(B156.Text, Nothing) = False Then
             B156.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -455,7 +455,7 @@ Partial Public Class GB0画101
         End If
 
         B33.Text = StrConv(B33.Text, vbNarrow)
-        If IsNumeric(B33.Text) = False Then
+        If Decimal.TryParse(B33.Text, Nothing) = False Then
             B33.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -466,7 +466,7 @@ Partial Public Class GB0画101
         End If
 
         B84.Text = StrConv(B84.Text, vbNarrow)
-        If IsNumeric(B84.Text) = False Then
+        If Decimal.TryParse(B84.Text, Nothing) = False Then
             B84.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -477,7 +477,7 @@ Partial Public Class GB0画101
         End If
 
         B208.Text = StrConv(B208.Text, vbNarrow)
-        If IsNumeric(B208.Text) = False Then
+        If Decimal.TryParse(B208.Text, Nothing) = False Then
             B208.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -488,7 +488,7 @@ Partial Public Class GB0画101
         End If
 
         B301.Text = StrConv(B301.Text, vbNarrow)
-        If IsNumeric(B301.Text) = False Then
+        If Decimal.TryParse(B301.Text, Nothing) = False Then
             B301.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -499,7 +499,7 @@ Partial Public Class GB0画101
         End If
 
         B210.Text = StrConv(B210.Text, vbNarrow)
-        If IsNumeric(B210.Text) = False Then
+        If Decimal.TryParse(B210.Text, Nothing) = False Then
             B210.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -510,7 +510,7 @@ Partial Public Class GB0画101
         End If
         '2018/12/19
         B209.Text = StrConv(B209.Text, vbNarrow)
-        If IsNumeric(B209.Text) = False Then
+        If Decimal.TryParse(B209.Text, Nothing) = False Then
             B209.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -521,7 +521,7 @@ Partial Public Class GB0画101
         End If
 
         B302.Text = StrConv(B302.Text, vbNarrow)
-        If IsNumeric(B302.Text) = False Then
+        If Decimal.TryParse(B302.Text, Nothing) = False Then
             B302.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -532,7 +532,7 @@ Partial Public Class GB0画101
         End If
 
         B211.Text = StrConv(B211.Text, vbNarrow)
-        If IsNumeric(B211.Text) = False Then
+        If Decimal.TryParse(B211.Text, Nothing) = False Then
             B211.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -543,7 +543,7 @@ Partial Public Class GB0画101
         End If
 
         B307.Text = StrConv(B307.Text, vbNarrow)
-        If IsNumeric(B307.Text) = False Then
+        If Decimal.TryParse(B307.Text, Nothing) = False Then
             B307.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -554,7 +554,7 @@ Partial Public Class GB0画101
         End If
 
         YB4_2.Text = StrConv(YB4_2.Text, vbNarrow)
-        If IsNumeric(YB4_2.Text) = False Then
+        If Decimal.TryParse(YB4_2.Text, Nothing) = False Then
             YB4_2.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -565,7 +565,7 @@ Partial Public Class GB0画101
         End If
 
         B308.Text = StrConv(B308.Text, vbNarrow)
-        If IsNumeric(B308.Text) = False Then
+        If Decimal.TryParse(B308.Text, Nothing) = False Then
             B308.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -576,7 +576,7 @@ Partial Public Class GB0画101
         End If
 
         YB5_2.Text = StrConv(YB5_2.Text, vbNarrow)
-        If IsNumeric(YB5_2.Text) = False Then
+        If Decimal.TryParse(YB5_2.Text, Nothing) = False Then
             YB5_2.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -587,7 +587,7 @@ Partial Public Class GB0画101
         End If
 
         YB6_2.Text = StrConv(YB6_2.Text, vbNarrow)
-        If IsNumeric(YB6_2.Text) = False Then
+        If Decimal.TryParse(YB6_2.Text, Nothing) = False Then
             YB6_2.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -598,7 +598,7 @@ Partial Public Class GB0画101
         End If
 
         B310.Text = StrConv(B310.Text, vbNarrow)
-        If IsNumeric(B310.Text) = False Then
+        If Decimal.TryParse(B310.Text, Nothing) = False Then
             B310.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -609,7 +609,7 @@ Partial Public Class GB0画101
         End If
 
         B318.Text = StrConv(B318.Text, vbNarrow)
-        If IsNumeric(B318.Text) = False Then
+        If Decimal.TryParse(B318.Text, Nothing) = False Then
             B318.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -620,7 +620,7 @@ Partial Public Class GB0画101
         End If
 
         B35.Text = StrConv(B35.Text, vbNarrow)
-        If IsNumeric(B35.Text) = False Then
+        If Decimal.TryParse(B35.Text, Nothing) = False Then
             B35.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -631,7 +631,7 @@ Partial Public Class GB0画101
         End If
 
         B311.Text = StrConv(B311.Text, vbNarrow)
-        If IsNumeric(B311.Text) = False Then
+        If Decimal.TryParse(B311.Text, Nothing) = False Then
             B311.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -642,7 +642,7 @@ Partial Public Class GB0画101
         End If
 
         B319.Text = StrConv(B319.Text, vbNarrow)
-        If IsNumeric(B319.Text) = False Then
+        If Decimal.TryParse(B319.Text, Nothing) = False Then
             B319.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -654,7 +654,7 @@ Partial Public Class GB0画101
 
 
         B37.Text = StrConv(B37.Text, vbNarrow)
-        If IsNumeric(B37.Text) = False Then
+        If Decimal.TryParse(B37.Text, Nothing) = False Then
             B37.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -665,7 +665,7 @@ Partial Public Class GB0画101
         End If
 
         B313.Text = StrConv(B313.Text, vbNarrow)
-        If IsNumeric(B313.Text) = False Then
+        If Decimal.TryParse(B313.Text, Nothing) = False Then
             B313.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -676,7 +676,7 @@ Partial Public Class GB0画101
         End If
 
         B322.Text = StrConv(B322.Text, vbNarrow)
-        If IsNumeric(B322.Text) = False Then
+        If Decimal.TryParse(B322.Text, Nothing) = False Then
             B322.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -687,7 +687,7 @@ Partial Public Class GB0画101
         End If
 
         B39.Text = StrConv(B39.Text, vbNarrow)
-        If IsNumeric(B39.Text) = False Then
+        If Decimal.TryParse(B39.Text, Nothing) = False Then
             B39.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -698,7 +698,7 @@ Partial Public Class GB0画101
         End If
 
         B315.Text = StrConv(B315.Text, vbNarrow)
-        If IsNumeric(B315.Text) = False Then
+        If Decimal.TryParse(B315.Text, Nothing) = False Then
             B315.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -709,7 +709,7 @@ Partial Public Class GB0画101
         End If
         '2018/12/19
         B90.Text = StrConv(B90.Text, vbNarrow)
-        If IsNumeric(B90.Text) = False Then
+        If Decimal.TryParse(B90.Text, Nothing) = False Then
             B90.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -720,7 +720,7 @@ Partial Public Class GB0画101
         End If
         '2018/12/19
         B254.Text = StrConv(B254.Text, vbNarrow)
-        If IsNumeric(B254.Text) = False Then
+        If Decimal.TryParse(B254.Text, Nothing) = False Then
             B254.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -731,7 +731,7 @@ Partial Public Class GB0画101
         End If
 
         B255.Text = StrConv(B255.Text, vbNarrow)
-        If IsNumeric(B255.Text) = False Then
+        If Decimal.TryParse(B255.Text, Nothing) = False Then
             B255.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -742,7 +742,7 @@ Partial Public Class GB0画101
         End If
 
         B317.Text = StrConv(B317.Text, vbNarrow)
-        If IsNumeric(B317.Text) = False Then
+        If Decimal.TryParse(B317.Text, Nothing) = False Then
             B317.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -753,7 +753,7 @@ Partial Public Class GB0画101
         End If
 
         B91.Text = StrConv(B91.Text, vbNarrow)
-        If IsNumeric(B91.Text) = False Then
+        If Decimal.TryParse(B91.Text, Nothing) = False Then
             B91.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -764,7 +764,7 @@ Partial Public Class GB0画101
         End If
 
         B93.Text = StrConv(B93.Text, vbNarrow)
-        If IsNumeric(B93.Text) = False Then
+        If Decimal.TryParse(B93.Text, Nothing) = False Then
             B93.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -775,7 +775,7 @@ Partial Public Class GB0画101
         End If
 
         B259.Text = StrConv(B259.Text, vbNarrow)
-        If IsNumeric(B259.Text) = False Then
+        If Decimal.TryParse(B259.Text, Nothing) = False Then
             B259.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -786,7 +786,7 @@ Partial Public Class GB0画101
         End If
 
         B201.Text = StrConv(B201.Text, vbNarrow)
-        If IsNumeric(B201.Text) = False Then
+        If Decimal.TryParse(B201.Text, Nothing) = False Then
             B201.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -797,7 +797,7 @@ Partial Public Class GB0画101
         End If
 
         B36.Text = StrConv(B36.Text, vbNarrow)
-        If IsNumeric(B36.Text) = False Then
+        If Decimal.TryParse(B36.Text, Nothing) = False Then
             B36.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -808,7 +808,7 @@ Partial Public Class GB0画101
         End If
 
         B185.Text = StrConv(B185.Text, vbNarrow)
-        If IsNumeric(B185.Text) = False Then
+        If Decimal.TryParse(B185.Text, Nothing) = False Then
             B185.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -819,7 +819,7 @@ Partial Public Class GB0画101
         End If
 
         B38.Text = StrConv(B38.Text, vbNarrow)
-        If IsNumeric(B38.Text) = False Then
+        If Decimal.TryParse(B38.Text, Nothing) = False Then
             B38.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -830,7 +830,7 @@ Partial Public Class GB0画101
         End If
 
         B94.Text = StrConv(B94.Text, vbNarrow)
-        If IsNumeric(B94.Text) = False Then
+        If Decimal.TryParse(B94.Text, Nothing) = False Then
             B94.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -841,7 +841,7 @@ Partial Public Class GB0画101
         End If
 
         B92.Text = StrConv(B92.Text, vbNarrow)
-        If IsNumeric(B92.Text) = False Then
+        If Decimal.TryParse(B92.Text, Nothing) = False Then
             B92.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -852,7 +852,7 @@ Partial Public Class GB0画101
         End If
 
         B325.Text = StrConv(B325.Text, vbNarrow)
-        If IsNumeric(B325.Text) = False Then
+        If Decimal.TryParse(B325.Text, Nothing) = False Then
             B325.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -863,7 +863,7 @@ Partial Public Class GB0画101
         End If
 
         B44.Text = StrConv(B44.Text, vbNarrow)
-        If IsNumeric(B44.Text) = False Then
+        If Decimal.TryParse(B44.Text, Nothing) = False Then
             B44.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -874,7 +874,7 @@ Partial Public Class GB0画101
         End If
 
         B96.Text = StrConv(B96.Text, vbNarrow)
-        If IsNumeric(B96.Text) = False Then
+        If Decimal.TryParse(B96.Text, Nothing) = False Then
             B96.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -885,7 +885,7 @@ Partial Public Class GB0画101
         End If
 
         B97.Text = StrConv(B97.Text, vbNarrow)
-        If IsNumeric(B97.Text) = False Then
+        If Decimal.TryParse(B97.Text, Nothing) = False Then
             B97.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -896,7 +896,7 @@ Partial Public Class GB0画101
         End If
 
         B98.Text = StrConv(B98.Text, vbNarrow)
-        If IsNumeric(B98.Text) = False Then
+        If Decimal.TryParse(B98.Text, Nothing) = False Then
             B98.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -907,7 +907,7 @@ Partial Public Class GB0画101
         End If
 
         B99.Text = StrConv(B99.Text, vbNarrow)
-        If IsNumeric(B99.Text) = False Then
+        If Decimal.TryParse(B99.Text, Nothing) = False Then
             B99.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -918,7 +918,7 @@ Partial Public Class GB0画101
         End If
 
         B101.Text = StrConv(B101.Text, vbNarrow)
-        If IsNumeric(B101.Text) = False Then
+        If Decimal.TryParse(B101.Text, Nothing) = False Then
             B101.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -929,7 +929,7 @@ Partial Public Class GB0画101
         End If
 
         B102.Text = StrConv(B102.Text, vbNarrow)
-        If IsNumeric(B102.Text) = False Then
+        If Decimal.TryParse(B102.Text, Nothing) = False Then
             B102.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -940,7 +940,7 @@ Partial Public Class GB0画101
         End If
 
         B103.Text = StrConv(B103.Text, vbNarrow)
-        If IsNumeric(B103.Text) = False Then
+        If Decimal.TryParse(B103.Text, Nothing) = False Then
             B103.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -951,7 +951,7 @@ Partial Public Class GB0画101
         End If
 
         B104.Text = StrConv(B104.Text, vbNarrow)
-        If IsNumeric(B104.Text) = False Then
+        If Decimal.TryParse(B104.Text, Nothing) = False Then
             B104.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -962,7 +962,7 @@ Partial Public Class GB0画101
         End If
 
         B105.Text = StrConv(B105.Text, vbNarrow)
-        If IsNumeric(B105.Text) = False Then
+        If Decimal.TryParse(B105.Text, Nothing) = False Then
             B105.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -973,7 +973,7 @@ Partial Public Class GB0画101
         End If
 
         B107.Text = StrConv(B107.Text, vbNarrow)
-        If IsNumeric(B107.Text) = False Then
+        If Decimal.TryParse(B107.Text, Nothing) = False Then
             B107.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -984,7 +984,7 @@ Partial Public Class GB0画101
         End If
 
         B114.Text = StrConv(B114.Text, vbNarrow)
-        If IsNumeric(B114.Text) = False Then
+        If Decimal.TryParse(B114.Text, Nothing) = False Then
             B114.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -995,7 +995,7 @@ Partial Public Class GB0画101
         End If
 
         B115.Text = StrConv(B115.Text, vbNarrow)
-        If IsNumeric(B115.Text) = False Then
+        If Decimal.TryParse(B115.Text, Nothing) = False Then
             B115.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1006,7 +1006,7 @@ Partial Public Class GB0画101
         End If
 
         B116.Text = StrConv(B116.Text, vbNarrow)
-        If IsNumeric(B116.Text) = False Then
+        If Decimal.TryParse(B116.Text, Nothing) = False Then
             B116.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1017,7 +1017,7 @@ Partial Public Class GB0画101
         End If
 
         B117.Text = StrConv(B117.Text, vbNarrow)
-        If IsNumeric(B117.Text) = False Then
+        If Decimal.TryParse(B117.Text, Nothing) = False Then
             B117.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1028,7 +1028,7 @@ Partial Public Class GB0画101
         End If
 
         B119.Text = StrConv(B119.Text, vbNarrow)
-        If IsNumeric(B119.Text) = False Then
+        If Decimal.TryParse(B119.Text, Nothing) = False Then
             B119.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1039,7 +1039,7 @@ Partial Public Class GB0画101
         End If
 
         B120.Text = StrConv(B120.Text, vbNarrow)
-        If IsNumeric(B120.Text) = False Then
+        If Decimal.TryParse(B120.Text, Nothing) = False Then
             B120.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1050,7 +1050,7 @@ Partial Public Class GB0画101
         End If
 
         B121.Text = StrConv(B121.Text, vbNarrow)
-        If IsNumeric(B121.Text) = False Then
+        If Decimal.TryParse(B121.Text, Nothing) = False Then
             B121.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1061,7 +1061,7 @@ Partial Public Class GB0画101
         End If
 
         B122.Text = StrConv(B122.Text, vbNarrow)
-        If IsNumeric(B122.Text) = False Then
+        If Decimal.TryParse(B122.Text, Nothing) = False Then
             B122.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1072,7 +1072,7 @@ Partial Public Class GB0画101
         End If
 
         B124.Text = StrConv(B124.Text, vbNarrow)
-        If IsNumeric(B124.Text) = False Then
+        If Decimal.TryParse(B124.Text, Nothing) = False Then
             B124.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1083,7 +1083,7 @@ Partial Public Class GB0画101
         End If
 
         B125.Text = StrConv(B125.Text, vbNarrow)
-        If IsNumeric(B125.Text) = False Then
+        If Decimal.TryParse(B125.Text, Nothing) = False Then
             B125.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1094,7 +1094,7 @@ Partial Public Class GB0画101
         End If
 
         B126.Text = StrConv(B126.Text, vbNarrow)
-        If IsNumeric(B126.Text) = False Then
+        If Decimal.TryParse(B126.Text, Nothing) = False Then
             B126.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1105,7 +1105,7 @@ Partial Public Class GB0画101
         End If
 
         B127.Text = StrConv(B127.Text, vbNarrow)
-        If IsNumeric(B127.Text) = False Then
+        If Decimal.TryParse(B127.Text, Nothing) = False Then
             B127.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1116,7 +1116,7 @@ Partial Public Class GB0画101
         End If
 
         B129.Text = StrConv(B129.Text, vbNarrow)
-        If IsNumeric(B129.Text) = False Then
+        If Decimal.TryParse(B129.Text, Nothing) = False Then
             B129.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1127,7 +1127,7 @@ Partial Public Class GB0画101
         End If
 
         B130.Text = StrConv(B130.Text, vbNarrow)
-        If IsNumeric(B130.Text) = False Then
+        If Decimal.TryParse(B130.Text, Nothing) = False Then
             B130.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1138,7 +1138,7 @@ Partial Public Class GB0画101
         End If
 
         B131.Text = StrConv(B131.Text, vbNarrow)
-        If IsNumeric(B131.Text) = False Then
+        If Decimal.TryParse(B131.Text, Nothing) = False Then
             B131.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1149,7 +1149,7 @@ Partial Public Class GB0画101
         End If
 
         B132.Text = StrConv(B132.Text, vbNarrow)
-        If IsNumeric(B132.Text) = False Then
+        If Decimal.TryParse(B132.Text, Nothing) = False Then
             B132.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1160,7 +1160,7 @@ Partial Public Class GB0画101
         End If
 
         B134.Text = StrConv(B134.Text, vbNarrow)
-        If IsNumeric(B134.Text) = False Then
+        If Decimal.TryParse(B134.Text, Nothing) = False Then
             B134.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1171,7 +1171,7 @@ Partial Public Class GB0画101
         End If
 
         B135.Text = StrConv(B135.Text, vbNarrow)
-        If IsNumeric(B135.Text) = False Then
+        If Decimal.TryParse(B135.Text, Nothing) = False Then
             B135.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1182,7 +1182,7 @@ Partial Public Class GB0画101
         End If
 
         B136.Text = StrConv(B136.Text, vbNarrow)
-        If IsNumeric(B136.Text) = False Then
+        If Decimal.TryParse(B136.Text, Nothing) = False Then
             B136.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1193,7 +1193,7 @@ Partial Public Class GB0画101
         End If
 
         B137.Text = StrConv(B137.Text, vbNarrow)
-        If IsNumeric(B137.Text) = False Then
+        If Decimal.TryParse(B137.Text, Nothing) = False Then
             B137.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1204,7 +1204,7 @@ Partial Public Class GB0画101
         End If
 
         B278.Text = StrConv(B278.Text, vbNarrow)
-        If IsNumeric(B278.Text) = False Then
+        If Decimal.TryParse(B278.Text, Nothing) = False Then
             B278.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1215,7 +1215,7 @@ Partial Public Class GB0画101
         End If
 
         B279.Text = StrConv(B279.Text, vbNarrow)
-        If IsNumeric(B279.Text) = False Then
+        If Decimal.TryParse(B279.Text, Nothing) = False Then
             B279.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1226,7 +1226,7 @@ Partial Public Class GB0画101
         End If
 
         B280.Text = StrConv(B280.Text, vbNarrow)
-        If IsNumeric(B280.Text) = False Then
+        If Decimal.TryParse(B280.Text, Nothing) = False Then
             B280.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1237,7 +1237,7 @@ Partial Public Class GB0画101
         End If
 
         B281.Text = StrConv(B281.Text, vbNarrow)
-        If IsNumeric(B281.Text) = False Then
+        If Decimal.TryParse(B281.Text, Nothing) = False Then
             B281.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1248,7 +1248,7 @@ Partial Public Class GB0画101
         End If
 
         B159.Text = StrConv(B159.Text, vbNarrow)
-        If IsNumeric(B159.Text) = False Then
+        If Decimal.TryParse(B159.Text, Nothing) = False Then
             B159.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1259,7 +1259,7 @@ Partial Public Class GB0画101
         End If
 
         B160.Text = StrConv(B160.Text, vbNarrow)
-        If IsNumeric(B160.Text) = False Then
+        If Decimal.TryParse(B160.Text, Nothing) = False Then
             B160.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1270,7 +1270,7 @@ Partial Public Class GB0画101
         End If
 
         B161.Text = StrConv(B161.Text, vbNarrow)
-        If IsNumeric(B161.Text) = False Then
+        If Decimal.TryParse(B161.Text, Nothing) = False Then
             B161.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1281,7 +1281,7 @@ Partial Public Class GB0画101
         End If
 
         B162.Text = StrConv(B162.Text, vbNarrow)
-        If IsNumeric(B162.Text) = False Then
+        If Decimal.TryParse(B162.Text, Nothing) = False Then
             B162.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1292,7 +1292,7 @@ Partial Public Class GB0画101
         End If
 
         B139.Text = StrConv(B139.Text, vbNarrow)
-        If IsNumeric(B139.Text) = False Then
+        If Decimal.TryParse(B139.Text, Nothing) = False Then
             B139.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1303,7 +1303,7 @@ Partial Public Class GB0画101
         End If
 
         B140.Text = StrConv(B140.Text, vbNarrow)
-        If IsNumeric(B140.Text) = False Then
+        If Decimal.TryParse(B140.Text, Nothing) = False Then
             B140.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1314,7 +1314,7 @@ Partial Public Class GB0画101
         End If
 
         B141.Text = StrConv(B141.Text, vbNarrow)
-        If IsNumeric(B141.Text) = False Then
+        If Decimal.TryParse(B141.Text, Nothing) = False Then
             B141.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1325,7 +1325,7 @@ Partial Public Class GB0画101
         End If
 
         B142.Text = StrConv(B142.Text, vbNarrow)
-        If IsNumeric(B142.Text) = False Then
+        If Decimal.TryParse(B142.Text, Nothing) = False Then
             B142.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1336,7 +1336,7 @@ Partial Public Class GB0画101
         End If
         '2018/12/19  2018/11/28
         YB7_1.Text = StrConv(YB7_1.Text, vbNarrow)
-        If IsNumeric(YB7_1.Text) = False Then
+        If Decimal.TryParse(YB7_1.Text, Nothing) = False Then
             YB7_1.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1347,7 +1347,7 @@ Partial Public Class GB0画101
         End If
 
         YB7_2.Text = StrConv(YB7_2.Text, vbNarrow)
-        If IsNumeric(YB7_2.Text) = False Then
+        If Decimal.TryParse(YB7_2.Text, Nothing) = False Then
             YB7_2.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1358,7 +1358,7 @@ Partial Public Class GB0画101
         End If
 
         YB8_1.Text = StrConv(YB8_1.Text, vbNarrow)
-        If IsNumeric(YB8_1.Text) = False Then
+        If Decimal.TryParse(YB8_1.Text, Nothing) = False Then
             YB8_1.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1369,7 +1369,7 @@ Partial Public Class GB0画101
         End If
 
         YB8_2.Text = StrConv(YB8_2.Text, vbNarrow)
-        If IsNumeric(YB8_2.Text) = False Then
+        If Decimal.TryParse(YB8_2.Text, Nothing) = False Then
             YB8_2.Text = 0
             If Check_OK = False Then
                 Check_OK = True
@@ -1380,7 +1380,7 @@ Partial Public Class GB0画101
         End If
 
         YB9_1.Text = StrConv(YB9_1.Text, vbNarrow)
-        If IsNumeric(YB9_1.Text) = False Then
+        If Decimal.TryParse(YB9_1.Text, Nothing) = False Then
             YB9_1.Text = 0
             If Check_OK = False Then
                 Check_OK = True

@@ -24,11 +24,11 @@ Partial Public Class GB0画111
         '-----------------------------------------------------------------------
         B174.Text = StrConv(B174.Text, VbStrConv.Narrow, 0)
         ' Every numeric field follows this pattern. Full-width characters are narrowed first, so
-        ' an entry such as "１２３" passes IsNumeric as "123". A non-numeric entry is overwritten
+        ' an entry such as "１２３" passes Decimal.TryParse as "123". A non-numeric entry is overwritten
         ' with "0" so that the Decimal.Parse calls in the totals below see a number in every
         ' field. Checking does not stop at a failure; all remaining fields are still converted and
         ' formatted.
-        If IsNumeric(B174.Text) = False Then
+        If Decimal.TryParse(B174.Text, Nothing) = False Then
             ' The Integer 0 becomes the text "0". From here on the field no longer holds the
             ' rejected entry, even when the method returns False.
             B174.Text = 0
@@ -49,7 +49,7 @@ Partial Public Class GB0画111
         ' B71 has no subtotal of its own. It is added directly into B256, so a rejected entry here
         ' lowers that grand total by its whole amount.
         B71.Text = StrConv(B71.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B71.Text) = False Then
+        If Decimal.TryParse(B71.Text, Nothing) = False Then
             B71.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -59,7 +59,7 @@ Partial Public Class GB0画111
             B71.Text = String.Format("{0:###,###,###,##0}", CDec(B71.Text))
         End If
         B220.Text = StrConv(B220.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B220.Text) = False Then
+        If Decimal.TryParse(B220.Text, Nothing) = False Then
             B220.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -69,7 +69,7 @@ Partial Public Class GB0画111
             B220.Text = String.Format("{0:###,###,###,##0}", CDec(B220.Text))
         End If
         B231.Text = StrConv(B231.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B231.Text) = False Then
+        If Decimal.TryParse(B231.Text, Nothing) = False Then
             B231.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -80,7 +80,7 @@ Partial Public Class GB0画111
         End If
         ' B72 here and B73 below make up B74, which is the first term of B80.
         B72.Text = StrConv(B72.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B72.Text) = False Then
+        If Decimal.TryParse(B72.Text, Nothing) = False Then
             B72.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -90,7 +90,7 @@ Partial Public Class GB0画111
             B72.Text = String.Format("{0:###,###,###,##0}", CDec(B72.Text))
         End If
         B175.Text = StrConv(B175.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B175.Text) = False Then
+        If Decimal.TryParse(B175.Text, Nothing) = False Then
             B175.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -100,7 +100,7 @@ Partial Public Class GB0画111
             B175.Text = String.Format("{0:###,###,###,##0}", CDec(B175.Text))
         End If
         B186.Text = StrConv(B186.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B186.Text) = False Then
+        If Decimal.TryParse(B186.Text, Nothing) = False Then
             B186.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -110,7 +110,7 @@ Partial Public Class GB0画111
             B186.Text = String.Format("{0:###,###,###,##0}", CDec(B186.Text))
         End If
         B73.Text = StrConv(B73.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B73.Text) = False Then
+        If Decimal.TryParse(B73.Text, Nothing) = False Then
             B73.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -120,7 +120,7 @@ Partial Public Class GB0画111
             B73.Text = String.Format("{0:###,###,###,##0}", CDec(B73.Text))
         End If
         B479.Text = StrConv(B479.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B479.Text) = False Then
+        If Decimal.TryParse(B479.Text, Nothing) = False Then
             B479.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -130,7 +130,7 @@ Partial Public Class GB0画111
             B479.Text = String.Format("{0:###,###,###,##0}", CDec(B479.Text))
         End If
         B480.Text = StrConv(B480.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B480.Text) = False Then
+        If Decimal.TryParse(B480.Text, Nothing) = False Then
             B480.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -140,7 +140,7 @@ Partial Public Class GB0画111
             B480.Text = String.Format("{0:###,###,###,##0}", CDec(B480.Text))
         End If
         B75.Text = StrConv(B75.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B75.Text) = False Then
+        If Decimal.TryParse(B75.Text, Nothing) = False Then
             B75.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -150,7 +150,7 @@ Partial Public Class GB0画111
             B75.Text = String.Format("{0:###,###,###,##0}", CDec(B75.Text))
         End If
         B30.Text = StrConv(B30.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B30.Text) = False Then
+        If Decimal.TryParse(B30.Text, Nothing) = False Then
             B30.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -160,7 +160,7 @@ Partial Public Class GB0画111
             B30.Text = String.Format("{0:###,###,###,##0}", CDec(B30.Text))
         End If
         B246.Text = StrConv(B246.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B246.Text) = False Then
+        If Decimal.TryParse(B246.Text, Nothing) = False Then
             B246.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -170,7 +170,7 @@ Partial Public Class GB0画111
             B246.Text = String.Format("{0:###,###,###,##0}", CDec(B246.Text))
         End If
         B293.Text = StrConv(B293.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B293.Text) = False Then
+        If Decimal.TryParse(B293.Text, Nothing) = False Then
             B293.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -180,7 +180,7 @@ Partial Public Class GB0画111
             B293.Text = String.Format("{0:###,###,###,##0}", CDec(B293.Text))
         End If
         B152.Text = StrConv(B152.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B152.Text) = False Then
+        If Decimal.TryParse(B152.Text, Nothing) = False Then
             B152.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -190,7 +190,7 @@ Partial Public Class GB0画111
             B152.Text = String.Format("{0:###,###,###,##0}", CDec(B152.Text))
         End If
         B294.Text = StrConv(B294.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B294.Text) = False Then
+        If Decimal.TryParse(B294.Text, Nothing) = False Then
             B294.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -200,7 +200,7 @@ Partial Public Class GB0画111
             B294.Text = String.Format("{0:###,###,###,##0}", CDec(B294.Text))
         End If
         B154.Text = StrConv(B154.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B154.Text) = False Then
+        If Decimal.TryParse(B154.Text, Nothing) = False Then
             B154.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -210,7 +210,7 @@ Partial Public Class GB0画111
             B154.Text = String.Format("{0:###,###,###,##0}", CDec(B154.Text))
         End If
         B295.Text = StrConv(B295.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B295.Text) = False Then
+        If Decimal.TryParse(B295.Text, Nothing) = False Then
             B295.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -220,7 +220,7 @@ Partial Public Class GB0画111
             B295.Text = String.Format("{0:###,###,###,##0}", CDec(B295.Text))
         End If
         B77.Text = StrConv(B77.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B77.Text) = False Then
+        If Decimal.TryParse(B77.Text, Nothing) = False Then
             B77.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -230,7 +230,7 @@ Partial Public Class GB0画111
             B77.Text = String.Format("{0:###,###,###,##0}", CDec(B77.Text))
         End If
         B296.Text = StrConv(B296.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B296.Text) = False Then
+        If Decimal.TryParse(B296.Text, Nothing) = False Then
             B296.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -240,7 +240,7 @@ Partial Public Class GB0画111
             B296.Text = String.Format("{0:###,###,###,##0}", CDec(B296.Text))
         End If
         B78.Text = StrConv(B78.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B78.Text) = False Then
+        If Decimal.TryParse(B78.Text, Nothing) = False Then
             B78.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -250,7 +250,7 @@ Partial Public Class GB0画111
             B78.Text = String.Format("{0:###,###,###,##0}", CDec(B78.Text))
         End If
         B473.Text = StrConv(B473.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B473.Text) = False Then
+        If Decimal.TryParse(B473.Text, Nothing) = False Then
             B473.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -260,7 +260,7 @@ Partial Public Class GB0画111
             B473.Text = String.Format("{0:###,###,###,##0}", CDec(B473.Text))
         End If
         B79.Text = StrConv(B79.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B79.Text) = False Then
+        If Decimal.TryParse(B79.Text, Nothing) = False Then
             B79.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -270,7 +270,7 @@ Partial Public Class GB0画111
             B79.Text = String.Format("{0:###,###,###,##0}", CDec(B79.Text))
         End If
         B298.Text = StrConv(B298.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B298.Text) = False Then
+        If Decimal.TryParse(B298.Text, Nothing) = False Then
             B298.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -280,7 +280,7 @@ Partial Public Class GB0画111
             B298.Text = String.Format("{0:###,###,###,##0}", CDec(B298.Text))
         End If
         B84.Text = StrConv(B84.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B84.Text) = False Then
+        If Decimal.TryParse(B84.Text, Nothing) = False Then
             B84.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -290,7 +290,7 @@ Partial Public Class GB0画111
             B84.Text = String.Format("{0:###,###,###,##0}", CDec(B84.Text))
         End If
         B207.Text = StrConv(B207.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B207.Text) = False Then
+        If Decimal.TryParse(B207.Text, Nothing) = False Then
             B207.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -300,7 +300,7 @@ Partial Public Class GB0画111
             B207.Text = String.Format("{0:###,###,###,##0}", CDec(B207.Text))
         End If
         B309.Text = StrConv(B309.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B309.Text) = False Then
+        If Decimal.TryParse(B309.Text, Nothing) = False Then
             B309.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -310,7 +310,7 @@ Partial Public Class GB0画111
             B309.Text = String.Format("{0:###,###,###,##0}", CDec(B309.Text))
         End If
         B33.Text = StrConv(B33.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B33.Text) = False Then
+        If Decimal.TryParse(B33.Text, Nothing) = False Then
             B33.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -320,7 +320,7 @@ Partial Public Class GB0画111
             B33.Text = String.Format("{0:###,###,###,##0}", CDec(B33.Text))
         End If
         B312.Text = StrConv(B312.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B312.Text) = False Then
+        If Decimal.TryParse(B312.Text, Nothing) = False Then
             B312.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -330,7 +330,7 @@ Partial Public Class GB0画111
             B312.Text = String.Format("{0:###,###,###,##0}", CDec(B312.Text))
         End If
         B320.Text = StrConv(B320.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B320.Text) = False Then
+        If Decimal.TryParse(B320.Text, Nothing) = False Then
             B320.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -340,7 +340,7 @@ Partial Public Class GB0画111
             B320.Text = String.Format("{0:###,###,###,##0}", CDec(B320.Text))
         End If
         B208.Text = StrConv(B208.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B208.Text) = False Then
+        If Decimal.TryParse(B208.Text, Nothing) = False Then
             B208.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -350,7 +350,7 @@ Partial Public Class GB0画111
             B208.Text = String.Format("{0:###,###,###,##0}", CDec(B208.Text))
         End If
         B301.Text = StrConv(B301.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B301.Text) = False Then
+        If Decimal.TryParse(B301.Text, Nothing) = False Then
             B301.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -360,7 +360,7 @@ Partial Public Class GB0画111
             B301.Text = String.Format("{0:###,###,###,##0}", CDec(B301.Text))
         End If
         B210.Text = StrConv(B210.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B210.Text) = False Then
+        If Decimal.TryParse(B210.Text, Nothing) = False Then
             B210.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -370,7 +370,7 @@ Partial Public Class GB0画111
             B210.Text = String.Format("{0:###,###,###,##0}", CDec(B210.Text))
         End If
         B482.Text = StrConv(B482.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B482.Text) = False Then
+        If Decimal.TryParse(B482.Text, Nothing) = False Then
             B482.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -380,7 +380,7 @@ Partial Public Class GB0画111
             B482.Text = String.Format("{0:###,###,###,##0}", CDec(B482.Text))
         End If
         B313.Text = StrConv(B313.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B313.Text) = False Then
+        If Decimal.TryParse(B313.Text, Nothing) = False Then
             B313.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -390,7 +390,7 @@ Partial Public Class GB0画111
             B313.Text = String.Format("{0:###,###,###,##0}", CDec(B313.Text))
         End If
         B322.Text = StrConv(B322.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B322.Text) = False Then
+        If Decimal.TryParse(B322.Text, Nothing) = False Then
             B322.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -400,7 +400,7 @@ Partial Public Class GB0画111
             B322.Text = String.Format("{0:###,###,###,##0}", CDec(B322.Text))
         End If
         B209.Text = StrConv(B209.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B209.Text) = False Then
+        If Decimal.TryParse(B209.Text, Nothing) = False Then
             B209.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -410,7 +410,7 @@ Partial Public Class GB0画111
             B209.Text = String.Format("{0:###,###,###,##0}", CDec(B209.Text))
         End If
         B302.Text = StrConv(B302.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B302.Text) = False Then
+        If Decimal.TryParse(B302.Text, Nothing) = False Then
             B302.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -420,7 +420,7 @@ Partial Public Class GB0画111
             B302.Text = String.Format("{0:###,###,###,##0}", CDec(B302.Text))
         End If
         B211.Text = StrConv(B211.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B211.Text) = False Then
+        If Decimal.TryParse(B211.Text, Nothing) = False Then
             B211.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -430,7 +430,7 @@ Partial Public Class GB0画111
             B211.Text = String.Format("{0:###,###,###,##0}", CDec(B211.Text))
         End If
         B483.Text = StrConv(B483.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B483.Text) = False Then
+        If Decimal.TryParse(B483.Text, Nothing) = False Then
             B483.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -440,7 +440,7 @@ Partial Public Class GB0画111
             B483.Text = String.Format("{0:###,###,###,##0}", CDec(B483.Text))
         End If
         B488.Text = StrConv(B488.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B488.Text) = False Then
+        If Decimal.TryParse(B488.Text, Nothing) = False Then
             B488.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -450,7 +450,7 @@ Partial Public Class GB0画111
             B488.Text = String.Format("{0:###,###,###,##0}", CDec(B488.Text))
         End If
         B489.Text = StrConv(B489.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B489.Text) = False Then
+        If Decimal.TryParse(B489.Text, Nothing) = False Then
             B489.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -460,7 +460,7 @@ Partial Public Class GB0画111
             B489.Text = String.Format("{0:###,###,###,##0}", CDec(B489.Text))
         End If
         B474.Text = StrConv(B474.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B474.Text) = False Then
+        If Decimal.TryParse(B474.Text, Nothing) = False Then
             B474.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -470,7 +470,7 @@ Partial Public Class GB0画111
             B474.Text = String.Format("{0:###,###,###,##0}", CDec(B474.Text))
         End If
         B475.Text = StrConv(B475.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B475.Text) = False Then
+        If Decimal.TryParse(B475.Text, Nothing) = False Then
             B475.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -480,7 +480,7 @@ Partial Public Class GB0画111
             B475.Text = String.Format("{0:###,###,###,##0}", CDec(B475.Text))
         End If
         B484.Text = StrConv(B484.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B484.Text) = False Then
+        If Decimal.TryParse(B484.Text, Nothing) = False Then
             B484.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -491,7 +491,7 @@ Partial Public Class GB0画111
         End If
         ' YB4_2 follows the same rule as the B fields and is one of the eight terms of B300.
         YB4_2.Text = StrConv(YB4_2.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(YB4_2.Text) = False Then
+        If Decimal.TryParse(YB4_2.Text, Nothing) = False Then
             YB4_2.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -501,7 +501,7 @@ Partial Public Class GB0画111
             YB4_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB4_2.Text))
         End If
         B315.Text = StrConv(B315.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B315.Text) = False Then
+        If Decimal.TryParse(B315.Text, Nothing) = False Then
             B315.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -511,7 +511,7 @@ Partial Public Class GB0画111
             B315.Text = String.Format("{0:###,###,###,##0}", CDec(B315.Text))
         End If
         B476.Text = StrConv(B476.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B476.Text) = False Then
+        If Decimal.TryParse(B476.Text, Nothing) = False Then
             B476.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -521,7 +521,7 @@ Partial Public Class GB0画111
             B476.Text = String.Format("{0:###,###,###,##0}", CDec(B476.Text))
         End If
         B477.Text = StrConv(B477.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B477.Text) = False Then
+        If Decimal.TryParse(B477.Text, Nothing) = False Then
             B477.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -531,7 +531,7 @@ Partial Public Class GB0画111
             B477.Text = String.Format("{0:###,###,###,##0}", CDec(B477.Text))
         End If
         B478.Text = StrConv(B478.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B478.Text) = False Then
+        If Decimal.TryParse(B478.Text, Nothing) = False Then
             B478.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -541,7 +541,7 @@ Partial Public Class GB0画111
             B478.Text = String.Format("{0:###,###,###,##0}", CDec(B478.Text))
         End If
         B485.Text = StrConv(B485.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B485.Text) = False Then
+        If Decimal.TryParse(B485.Text, Nothing) = False Then
             B485.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -551,7 +551,7 @@ Partial Public Class GB0画111
             B485.Text = String.Format("{0:###,###,###,##0}", CDec(B485.Text))
         End If
         B90.Text = StrConv(B90.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B90.Text) = False Then
+        If Decimal.TryParse(B90.Text, Nothing) = False Then
             B90.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -561,7 +561,7 @@ Partial Public Class GB0画111
             B90.Text = String.Format("{0:###,###,###,##0}", CDec(B90.Text))
         End If
         YB5_2.Text = StrConv(YB5_2.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(YB5_2.Text) = False Then
+        If Decimal.TryParse(YB5_2.Text, Nothing) = False Then
             YB5_2.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -571,7 +571,7 @@ Partial Public Class GB0画111
             YB5_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB5_2.Text))
         End If
         B254.Text = StrConv(B254.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B254.Text) = False Then
+        If Decimal.TryParse(B254.Text, Nothing) = False Then
             B254.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -581,7 +581,7 @@ Partial Public Class GB0画111
             B254.Text = String.Format("{0:###,###,###,##0}", CDec(B254.Text))
         End If
         YB6_2.Text = StrConv(YB6_2.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(YB6_2.Text) = False Then
+        If Decimal.TryParse(YB6_2.Text, Nothing) = False Then
             YB6_2.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -591,7 +591,7 @@ Partial Public Class GB0画111
             YB6_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB6_2.Text))
         End If
         B255.Text = StrConv(B255.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B255.Text) = False Then
+        If Decimal.TryParse(B255.Text, Nothing) = False Then
             B255.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -601,7 +601,7 @@ Partial Public Class GB0画111
             B255.Text = String.Format("{0:###,###,###,##0}", CDec(B255.Text))
         End If
         B35.Text = StrConv(B35.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B35.Text) = False Then
+        If Decimal.TryParse(B35.Text, Nothing) = False Then
             B35.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -611,7 +611,7 @@ Partial Public Class GB0画111
             B35.Text = String.Format("{0:###,###,###,##0}", CDec(B35.Text))
         End If
         B317.Text = StrConv(B317.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B317.Text) = False Then
+        If Decimal.TryParse(B317.Text, Nothing) = False Then
             B317.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -621,7 +621,7 @@ Partial Public Class GB0画111
             B317.Text = String.Format("{0:###,###,###,##0}", CDec(B317.Text))
         End If
         B91.Text = StrConv(B91.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B91.Text) = False Then
+        If Decimal.TryParse(B91.Text, Nothing) = False Then
             B91.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -631,7 +631,7 @@ Partial Public Class GB0画111
             B91.Text = String.Format("{0:###,###,###,##0}", CDec(B91.Text))
         End If
         B37.Text = StrConv(B37.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B37.Text) = False Then
+        If Decimal.TryParse(B37.Text, Nothing) = False Then
             B37.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -641,7 +641,7 @@ Partial Public Class GB0画111
             B37.Text = String.Format("{0:###,###,###,##0}", CDec(B37.Text))
         End If
         B93.Text = StrConv(B93.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B93.Text) = False Then
+        If Decimal.TryParse(B93.Text, Nothing) = False Then
             B93.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -651,7 +651,7 @@ Partial Public Class GB0画111
             B93.Text = String.Format("{0:###,###,###,##0}", CDec(B93.Text))
         End If
         B259.Text = StrConv(B259.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B259.Text) = False Then
+        If Decimal.TryParse(B259.Text, Nothing) = False Then
             B259.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -661,7 +661,7 @@ Partial Public Class GB0画111
             B259.Text = String.Format("{0:###,###,###,##0}", CDec(B259.Text))
         End If
         B201.Text = StrConv(B201.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B201.Text) = False Then
+        If Decimal.TryParse(B201.Text, Nothing) = False Then
             B201.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -671,7 +671,7 @@ Partial Public Class GB0画111
             B201.Text = String.Format("{0:###,###,###,##0}", CDec(B201.Text))
         End If
         B491.Text = StrConv(B491.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B491.Text) = False Then
+        If Decimal.TryParse(B491.Text, Nothing) = False Then
             B491.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -681,7 +681,7 @@ Partial Public Class GB0画111
             B491.Text = String.Format("{0:###,###,###,##0}", CDec(B491.Text))
         End If
         B39.Text = StrConv(B39.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B39.Text) = False Then
+        If Decimal.TryParse(B39.Text, Nothing) = False Then
             B39.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -691,7 +691,7 @@ Partial Public Class GB0画111
             B39.Text = String.Format("{0:###,###,###,##0}", CDec(B39.Text))
         End If
         B36.Text = StrConv(B36.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B36.Text) = False Then
+        If Decimal.TryParse(B36.Text, Nothing) = False Then
             B36.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -701,7 +701,7 @@ Partial Public Class GB0画111
             B36.Text = String.Format("{0:###,###,###,##0}", CDec(B36.Text))
         End If
         B185.Text = StrConv(B185.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B185.Text) = False Then
+        If Decimal.TryParse(B185.Text, Nothing) = False Then
             B185.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -711,7 +711,7 @@ Partial Public Class GB0画111
             B185.Text = String.Format("{0:###,###,###,##0}", CDec(B185.Text))
         End If
         B38.Text = StrConv(B38.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B38.Text) = False Then
+        If Decimal.TryParse(B38.Text, Nothing) = False Then
             B38.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -721,7 +721,7 @@ Partial Public Class GB0画111
             B38.Text = String.Format("{0:###,###,###,##0}", CDec(B38.Text))
         End If
         B94.Text = StrConv(B94.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B94.Text) = False Then
+        If Decimal.TryParse(B94.Text, Nothing) = False Then
             B94.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -731,7 +731,7 @@ Partial Public Class GB0画111
             B94.Text = String.Format("{0:###,###,###,##0}", CDec(B94.Text))
         End If
         B92.Text = StrConv(B92.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B92.Text) = False Then
+        If Decimal.TryParse(B92.Text, Nothing) = False Then
             B92.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -741,7 +741,7 @@ Partial Public Class GB0画111
             B92.Text = String.Format("{0:###,###,###,##0}", CDec(B92.Text))
         End If
         B325.Text = StrConv(B325.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B325.Text) = False Then
+        If Decimal.TryParse(B325.Text, Nothing) = False Then
             B325.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -753,7 +753,7 @@ Partial Public Class GB0画111
         ' B44 is the base of B42, which adds a stored figure looked up with 前月. A rejected entry
         ' here still lets that lookup run, with B44 counted as 0.
         B44.Text = StrConv(B44.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B44.Text) = False Then
+        If Decimal.TryParse(B44.Text, Nothing) = False Then
             B44.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -765,7 +765,7 @@ Partial Public Class GB0画111
         ' B96 feeds B100, B108 and the B率1 denominator. A rejected entry becomes 0, which can make
         ' B96 - B101 zero and so force B率1 to 0.00.
         B96.Text = StrConv(B96.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B96.Text) = False Then
+        If Decimal.TryParse(B96.Text, Nothing) = False Then
             B96.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -775,7 +775,7 @@ Partial Public Class GB0画111
             B96.Text = String.Format("{0:###,###,###,##0}", CDec(B96.Text))
         End If
         B97.Text = StrConv(B97.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B97.Text) = False Then
+        If Decimal.TryParse(B97.Text, Nothing) = False Then
             B97.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -785,7 +785,7 @@ Partial Public Class GB0画111
             B97.Text = String.Format("{0:###,###,###,##0}", CDec(B97.Text))
         End If
         B98.Text = StrConv(B98.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B98.Text) = False Then
+        If Decimal.TryParse(B98.Text, Nothing) = False Then
             B98.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -795,7 +795,7 @@ Partial Public Class GB0画111
             B98.Text = String.Format("{0:###,###,###,##0}", CDec(B98.Text))
         End If
         B99.Text = StrConv(B99.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B99.Text) = False Then
+        If Decimal.TryParse(B99.Text, Nothing) = False Then
             B99.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -807,7 +807,7 @@ Partial Public Class GB0画111
         ' B101 is subtracted in the B率1 denominator and added into B113, which is subtracted in
         ' the B率3 denominator.
         B101.Text = StrConv(B101.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B101.Text) = False Then
+        If Decimal.TryParse(B101.Text, Nothing) = False Then
             B101.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -819,7 +819,7 @@ Partial Public Class GB0画111
         ' B102 feeds B106, B108 and the B率2 denominator. A zero here together with a zero B107
         ' gives a B率2 of 0.00.
         B102.Text = StrConv(B102.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B102.Text) = False Then
+        If Decimal.TryParse(B102.Text, Nothing) = False Then
             B102.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -829,7 +829,7 @@ Partial Public Class GB0画111
             B102.Text = String.Format("{0:###,###,###,##0}", CDec(B102.Text))
         End If
         B103.Text = StrConv(B103.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B103.Text) = False Then
+        If Decimal.TryParse(B103.Text, Nothing) = False Then
             B103.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -839,7 +839,7 @@ Partial Public Class GB0画111
             B103.Text = String.Format("{0:###,###,###,##0}", CDec(B103.Text))
         End If
         B104.Text = StrConv(B104.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B104.Text) = False Then
+        If Decimal.TryParse(B104.Text, Nothing) = False Then
             B104.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -849,7 +849,7 @@ Partial Public Class GB0画111
             B104.Text = String.Format("{0:###,###,###,##0}", CDec(B104.Text))
         End If
         B105.Text = StrConv(B105.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B105.Text) = False Then
+        If Decimal.TryParse(B105.Text, Nothing) = False Then
             B105.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -859,7 +859,7 @@ Partial Public Class GB0画111
             B105.Text = String.Format("{0:###,###,###,##0}", CDec(B105.Text))
         End If
         B107.Text = StrConv(B107.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B107.Text) = False Then
+        If Decimal.TryParse(B107.Text, Nothing) = False Then
             B107.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -869,7 +869,7 @@ Partial Public Class GB0画111
             B107.Text = String.Format("{0:###,###,###,##0}", CDec(B107.Text))
         End If
         B114.Text = StrConv(B114.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B114.Text) = False Then
+        If Decimal.TryParse(B114.Text, Nothing) = False Then
             B114.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -879,7 +879,7 @@ Partial Public Class GB0画111
             B114.Text = String.Format("{0:###,###,###,##0}", CDec(B114.Text))
         End If
         B115.Text = StrConv(B115.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B115.Text) = False Then
+        If Decimal.TryParse(B115.Text, Nothing) = False Then
             B115.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -889,7 +889,7 @@ Partial Public Class GB0画111
             B115.Text = String.Format("{0:###,###,###,##0}", CDec(B115.Text))
         End If
         B116.Text = StrConv(B116.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B116.Text) = False Then
+        If Decimal.TryParse(B116.Text, Nothing) = False Then
             B116.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -899,7 +899,7 @@ Partial Public Class GB0画111
             B116.Text = String.Format("{0:###,###,###,##0}", CDec(B116.Text))
         End If
         B117.Text = StrConv(B117.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B117.Text) = False Then
+        If Decimal.TryParse(B117.Text, Nothing) = False Then
             B117.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -909,7 +909,7 @@ Partial Public Class GB0画111
             B117.Text = String.Format("{0:###,###,###,##0}", CDec(B117.Text))
         End If
         B119.Text = StrConv(B119.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B119.Text) = False Then
+        If Decimal.TryParse(B119.Text, Nothing) = False Then
             B119.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -919,7 +919,7 @@ Partial Public Class GB0画111
             B119.Text = String.Format("{0:###,###,###,##0}", CDec(B119.Text))
         End If
         B120.Text = StrConv(B120.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B120.Text) = False Then
+        If Decimal.TryParse(B120.Text, Nothing) = False Then
             B120.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -929,7 +929,7 @@ Partial Public Class GB0画111
             B120.Text = String.Format("{0:###,###,###,##0}", CDec(B120.Text))
         End If
         B121.Text = StrConv(B121.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B121.Text) = False Then
+        If Decimal.TryParse(B121.Text, Nothing) = False Then
             B121.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -939,7 +939,7 @@ Partial Public Class GB0画111
             B121.Text = String.Format("{0:###,###,###,##0}", CDec(B121.Text))
         End If
         B122.Text = StrConv(B122.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B122.Text) = False Then
+        If Decimal.TryParse(B122.Text, Nothing) = False Then
             B122.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -949,7 +949,7 @@ Partial Public Class GB0画111
             B122.Text = String.Format("{0:###,###,###,##0}", CDec(B122.Text))
         End If
         B124.Text = StrConv(B124.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B124.Text) = False Then
+        If Decimal.TryParse(B124.Text, Nothing) = False Then
             B124.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -959,7 +959,7 @@ Partial Public Class GB0画111
             B124.Text = String.Format("{0:###,###,###,##0}", CDec(B124.Text))
         End If
         B125.Text = StrConv(B125.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B125.Text) = False Then
+        If Decimal.TryParse(B125.Text, Nothing) = False Then
             B125.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -969,7 +969,7 @@ Partial Public Class GB0画111
             B125.Text = String.Format("{0:###,###,###,##0}", CDec(B125.Text))
         End If
         B126.Text = StrConv(B126.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B126.Text) = False Then
+        If Decimal.TryParse(B126.Text, Nothing) = False Then
             B126.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -979,7 +979,7 @@ Partial Public Class GB0画111
             B126.Text = String.Format("{0:###,###,###,##0}", CDec(B126.Text))
         End If
         B127.Text = StrConv(B127.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B127.Text) = False Then
+        If Decimal.TryParse(B127.Text, Nothing) = False Then
             B127.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -989,7 +989,7 @@ Partial Public Class GB0画111
             B127.Text = String.Format("{0:###,###,###,##0}", CDec(B127.Text))
         End If
         B129.Text = StrConv(B129.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B129.Text) = False Then
+        If Decimal.TryParse(B129.Text, Nothing) = False Then
             B129.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -999,7 +999,7 @@ Partial Public Class GB0画111
             B129.Text = String.Format("{0:###,###,###,##0}", CDec(B129.Text))
         End If
         B130.Text = StrConv(B130.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B130.Text) = False Then
+        If Decimal.TryParse(B130.Text, Nothing) = False Then
             B130.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1009,7 +1009,7 @@ Partial Public Class GB0画111
             B130.Text = String.Format("{0:###,###,###,##0}", CDec(B130.Text))
         End If
         B131.Text = StrConv(B131.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B131.Text) = False Then
+        If Decimal.TryParse(B131.Text, Nothing) = False Then
             B131.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1019,7 +1019,7 @@ Partial Public Class GB0画111
             B131.Text = String.Format("{0:###,###,###,##0}", CDec(B131.Text))
         End If
         B132.Text = StrConv(B132.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B132.Text) = False Then
+        If Decimal.TryParse(B132.Text, Nothing) = False Then
             B132.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1029,7 +1029,7 @@ Partial Public Class GB0画111
             B132.Text = String.Format("{0:###,###,###,##0}", CDec(B132.Text))
         End If
         B134.Text = StrConv(B134.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B134.Text) = False Then
+        If Decimal.TryParse(B134.Text, Nothing) = False Then
             B134.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1039,7 +1039,7 @@ Partial Public Class GB0画111
             B134.Text = String.Format("{0:###,###,###,##0}", CDec(B134.Text))
         End If
         B135.Text = StrConv(B135.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B135.Text) = False Then
+        If Decimal.TryParse(B135.Text, Nothing) = False Then
             B135.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1049,7 +1049,7 @@ Partial Public Class GB0画111
             B135.Text = String.Format("{0:###,###,###,##0}", CDec(B135.Text))
         End If
         B136.Text = StrConv(B136.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B136.Text) = False Then
+        If Decimal.TryParse(B136.Text, Nothing) = False Then
             B136.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1059,7 +1059,7 @@ Partial Public Class GB0画111
             B136.Text = String.Format("{0:###,###,###,##0}", CDec(B136.Text))
         End If
         B137.Text = StrConv(B137.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B137.Text) = False Then
+        If Decimal.TryParse(B137.Text, Nothing) = False Then
             B137.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1069,7 +1069,7 @@ Partial Public Class GB0画111
             B137.Text = String.Format("{0:###,###,###,##0}", CDec(B137.Text))
         End If
         B278.Text = StrConv(B278.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B278.Text) = False Then
+        If Decimal.TryParse(B278.Text, Nothing) = False Then
             B278.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1079,7 +1079,7 @@ Partial Public Class GB0画111
             B278.Text = String.Format("{0:###,###,###,##0}", CDec(B278.Text))
         End If
         B279.Text = StrConv(B279.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B279.Text) = False Then
+        If Decimal.TryParse(B279.Text, Nothing) = False Then
             B279.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1089,7 +1089,7 @@ Partial Public Class GB0画111
             B279.Text = String.Format("{0:###,###,###,##0}", CDec(B279.Text))
         End If
         B280.Text = StrConv(B280.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B280.Text) = False Then
+        If Decimal.TryParse(B280.Text, Nothing) = False Then
             B280.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1099,7 +1099,7 @@ Partial Public Class GB0画111
             B280.Text = String.Format("{0:###,###,###,##0}", CDec(B280.Text))
         End If
         B281.Text = StrConv(B281.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B281.Text) = False Then
+        If Decimal.TryParse(B281.Text, Nothing) = False Then
             B281.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1109,7 +1109,7 @@ Partial Public Class GB0画111
             B281.Text = String.Format("{0:###,###,###,##0}", CDec(B281.Text))
         End If
         B159.Text = StrConv(B159.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B159.Text) = False Then
+        If Decimal.TryParse(B159.Text, Nothing) = False Then
             B159.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1119,7 +1119,7 @@ Partial Public Class GB0画111
             B159.Text = String.Format("{0:###,###,###,##0}", CDec(B159.Text))
         End If
         B160.Text = StrConv(B160.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B160.Text) = False Then
+        If Decimal.TryParse(B160.Text, Nothing) = False Then
             B160.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1129,7 +1129,7 @@ Partial Public Class GB0画111
             B160.Text = String.Format("{0:###,###,###,##0}", CDec(B160.Text))
         End If
         B161.Text = StrConv(B161.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B161.Text) = False Then
+        If Decimal.TryParse(B161.Text, Nothing) = False Then
             B161.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1139,7 +1139,7 @@ Partial Public Class GB0画111
             B161.Text = String.Format("{0:###,###,###,##0}", CDec(B161.Text))
         End If
         B162.Text = StrConv(B162.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B162.Text) = False Then
+        If Decimal.TryParse(B162.Text, Nothing) = False Then
             B162.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1149,7 +1149,7 @@ Partial Public Class GB0画111
             B162.Text = String.Format("{0:###,###,###,##0}", CDec(B162.Text))
         End If
         B139.Text = StrConv(B139.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B139.Text) = False Then
+        If Decimal.TryParse(B139.Text, Nothing) = False Then
             B139.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1159,7 +1159,7 @@ Partial Public Class GB0画111
             B139.Text = String.Format("{0:###,###,###,##0}", CDec(B139.Text))
         End If
         B140.Text = StrConv(B140.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B140.Text) = False Then
+        If Decimal.TryParse(B140.Text, Nothing) = False Then
             B140.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1169,7 +1169,7 @@ Partial Public Class GB0画111
             B140.Text = String.Format("{0:###,###,###,##0}", CDec(B140.Text))
         End If
         B141.Text = StrConv(B141.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B141.Text) = False Then
+        If Decimal.TryParse(B141.Text, Nothing) = False Then
             B141.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1179,7 +1179,7 @@ Partial Public Class GB0画111
             B141.Text = String.Format("{0:###,###,###,##0}", CDec(B141.Text))
         End If
         B142.Text = StrConv(B142.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(B142.Text) = False Then
+        If Decimal.TryParse(B142.Text, Nothing) = False Then
             B142.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1189,7 +1189,7 @@ Partial Public Class GB0画111
             B142.Text = String.Format("{0:###,###,###,##0}", CDec(B142.Text))
         End If
         YB7_1.Text = StrConv(YB7_1.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(YB7_1.Text) = False Then
+        If Decimal.TryParse(YB7_1.Text, Nothing) = False Then
             YB7_1.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1199,7 +1199,7 @@ Partial Public Class GB0画111
             YB7_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB7_1.Text))
         End If
         YB7_2.Text = StrConv(YB7_2.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(YB7_2.Text) = False Then
+        If Decimal.TryParse(YB7_2.Text, Nothing) = False Then
             YB7_2.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1209,7 +1209,7 @@ Partial Public Class GB0画111
             YB7_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB7_2.Text))
         End If
         YB8_1.Text = StrConv(YB8_1.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(YB8_1.Text) = False Then
+        If Decimal.TryParse(YB8_1.Text, Nothing) = False Then
             YB8_1.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1219,7 +1219,7 @@ Partial Public Class GB0画111
             YB8_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB8_1.Text))
         End If
         YB8_2.Text = StrConv(YB8_2.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(YB8_2.Text) = False Then
+        If Decimal.TryParse(YB8_2.Text, Nothing) = False Then
             YB8_2.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True
@@ -1229,7 +1229,7 @@ Partial Public Class GB0画111
             YB8_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB8_2.Text))
         End If
         YB9_1.Text = StrConv(YB9_1.Text, VbStrConv.Narrow, 0)
-        If IsNumeric(YB9_1.Text) = False Then
+        If Decimal.TryParse(YB9_1.Text, Nothing) = False Then
             YB9_1.Text = 0
             If oneFocusFlg = False Then
                 oneFocusFlg = True

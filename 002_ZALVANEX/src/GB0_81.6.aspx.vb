@@ -23,9 +23,9 @@ Partial Public Class GB0画81
         ' 123. Without this step, amounts typed in full-width form would all fail.
         B174.Text = StrConv(B174.Text, VbStrConv.Narrow)
         ' Empty text is not numeric, so a blank field counts as an error, not as zero. Text that
-        ' already carries thousands separators from an earlier check passes, because IsNumeric and
+        ' already carries thousands separators from an earlier check passes, because Decimal.TryParse and
         ' Decimal.Parse both accept the current culture's group separator.
-        If IsNumeric(B174.Text) = False Then
+        If Decimal.TryParse(B174.Text, Nothing) = False Then
             ' A field that fails is overwritten with "0" so that the totals below can always parse
             ' it. The text the user typed is lost, and the user sees 0 in the field that gets the
             ' focus.
@@ -48,7 +48,7 @@ Partial Public Class GB0画81
         ' before the first total that reads it, or Decimal.Parse may meet unformatted or
         ' non-numeric text.
         B71.Text = StrConv(B71.Text, VbStrConv.Narrow)
-        If IsNumeric(B71.Text) = False Then
+        If Decimal.TryParse(B71.Text, Nothing) = False Then
             B71.Text = 0
             If focused = False Then
                 focused = True
@@ -59,7 +59,7 @@ Partial Public Class GB0画81
         End If
 
         B220.Text = StrConv(B220.Text, VbStrConv.Narrow)
-        If IsNumeric(B220.Text) = False Then
+        If Decimal.TryParse(B220.Text, Nothing) = False Then
             B220.Text = 0
             If focused = False Then
                 focused = True
@@ -70,7 +70,7 @@ Partial Public Class GB0画81
         End If
 
         B231.Text = StrConv(B231.Text, VbStrConv.Narrow)
-        If IsNumeric(B231.Text) = False Then
+        If Decimal.TryParse(B231.Text, Nothing) = False Then
             B231.Text = 0
             If focused = False Then
                 focused = True
@@ -81,7 +81,7 @@ Partial Public Class GB0画81
         End If
 
         B72.Text = StrConv(B72.Text, VbStrConv.Narrow)
-        If IsNumeric(B72.Text) = False Then
+        If Decimal.TryParse(B72.Text, Nothing) = False Then
             B72.Text = 0
             If focused = False Then
                 focused = True
@@ -92,7 +92,7 @@ Partial Public Class GB0画81
         End If
 
         B175.Text = StrConv(B175.Text, VbStrConv.Narrow)
-        If IsNumeric(B175.Text) = False Then
+        If Decimal.TryParse(B175.Text, Nothing) = False Then
             B175.Text = 0
             If focused = False Then
                 focused = True
@@ -103,7 +103,7 @@ Partial Public Class GB0画81
         End If
 
         B186.Text = StrConv(B186.Text, VbStrConv.Narrow)
-        If IsNumeric(B186.Text) = False Then
+        If Decimal.TryParse(B186.Text, Nothing) = False Then
             B186.Text = 0
             If focused = False Then
                 focused = True
@@ -114,7 +114,7 @@ Partial Public Class GB0画81
         End If
 
         B73.Text = StrConv(B73.Text, VbStrConv.Narrow)
-        If IsNumeric(B73.Text) = False Then
+        If Decimal.TryParse(B73.Text, Nothing) = False Then
             B73.Text = 0
             If focused = False Then
                 focused = True
@@ -125,7 +125,7 @@ Partial Public Class GB0画81
         End If
 
         B176.Text = StrConv(B176.Text, VbStrConv.Narrow)
-        If IsNumeric(B176.Text) = False Then
+        If Decimal.TryParse(B176.Text, Nothing) = False Then
             B176.Text = 0
             If focused = False Then
                 focused = True
@@ -136,7 +136,7 @@ Partial Public Class GB0画81
         End If
 
         B75.Text = StrConv(B75.Text, VbStrConv.Narrow)
-        If IsNumeric(B75.Text) = False Then
+        If Decimal.TryParse(B75.Text, Nothing) = False Then
             B75.Text = 0
             If focused = False Then
                 focused = True
@@ -147,7 +147,7 @@ Partial Public Class GB0画81
         End If
 
         B221.Text = StrConv(B221.Text, VbStrConv.Narrow)
-        If IsNumeric(B221.Text) = False Then
+        If Decimal.TryParse(B221.Text, Nothing) = False Then
             B221.Text = 0
             If focused = False Then
                 focused = True
@@ -158,7 +158,7 @@ Partial Public Class GB0画81
         End If
 
         B233.Text = StrConv(B233.Text, VbStrConv.Narrow)
-        If IsNumeric(B233.Text) = False Then
+        If Decimal.TryParse(B233.Text, Nothing) = False Then
             B233.Text = 0
             If focused = False Then
                 focused = True
@@ -169,7 +169,7 @@ Partial Public Class GB0画81
         End If
 
         B246.Text = StrConv(B246.Text, VbStrConv.Narrow)
-        If IsNumeric(B246.Text) = False Then
+        If Decimal.TryParse(B246.Text, Nothing) = False Then
             B246.Text = 0
             If focused = False Then
                 focused = True
@@ -180,7 +180,7 @@ Partial Public Class GB0画81
         End If
 
         B177.Text = StrConv(B177.Text, VbStrConv.Narrow)
-        If IsNumeric(B177.Text) = False Then
+        If Decimal.TryParse(B177.Text, Nothing) = False Then
             B177.Text = 0
             If focused = False Then
                 focused = True
@@ -191,7 +191,7 @@ Partial Public Class GB0画81
         End If
 
         B188.Text = StrConv(B188.Text, VbStrConv.Narrow)
-        If IsNumeric(B188.Text) = False Then
+        If Decimal.TryParse(B188.Text, Nothing) = False Then
             B188.Text = 0
             If focused = False Then
                 focused = True
@@ -202,7 +202,7 @@ Partial Public Class GB0画81
         End If
 
         B152.Text = StrConv(B152.Text, VbStrConv.Narrow)
-        If IsNumeric(B152.Text) = False Then
+        If Decimal.TryParse(B152.Text, Nothing) = False Then
             B152.Text = 0
             If focused = False Then
                 focused = True
@@ -213,7 +213,7 @@ Partial Public Class GB0画81
         End If
 
         B154.Text = StrConv(B154.Text, VbStrConv.Narrow)
-        If IsNumeric(B154.Text) = False Then
+        If Decimal.TryParse(B154.Text, Nothing) = False Then
             B154.Text = 0
             If focused = False Then
                 focused = True
@@ -224,7 +224,7 @@ Partial Public Class GB0画81
         End If
 
         B77.Text = StrConv(B77.Text, VbStrConv.Narrow)
-        If IsNumeric(B77.Text) = False Then
+        If Decimal.TryParse(B77.Text, Nothing) = False Then
             B77.Text = 0
             If focused = False Then
                 focused = True
@@ -235,7 +235,7 @@ Partial Public Class GB0画81
         End If
 
         B30.Text = StrConv(B30.Text, VbStrConv.Narrow)
-        If IsNumeric(B30.Text) = False Then
+        If Decimal.TryParse(B30.Text, Nothing) = False Then
             B30.Text = 0
             If focused = False Then
                 focused = True
@@ -246,7 +246,7 @@ Partial Public Class GB0画81
         End If
 
         B78.Text = StrConv(B78.Text, VbStrConv.Narrow)
-        If IsNumeric(B78.Text) = False Then
+        If Decimal.TryParse(B78.Text, Nothing) = False Then
             B78.Text = 0
             If focused = False Then
                 focused = True
@@ -257,7 +257,7 @@ Partial Public Class GB0画81
         End If
 
         B293.Text = StrConv(B293.Text, VbStrConv.Narrow)
-        If IsNumeric(B293.Text) = False Then
+        If Decimal.TryParse(B293.Text, Nothing) = False Then
             B293.Text = 0
             If focused = False Then
                 focused = True
@@ -268,7 +268,7 @@ Partial Public Class GB0画81
         End If
 
         B79.Text = StrConv(B79.Text, VbStrConv.Narrow)
-        If IsNumeric(B79.Text) = False Then
+        If Decimal.TryParse(B79.Text, Nothing) = False Then
             B79.Text = 0
             If focused = False Then
                 focused = True
@@ -279,7 +279,7 @@ Partial Public Class GB0画81
         End If
 
         B294.Text = StrConv(B294.Text, VbStrConv.Narrow)
-        If IsNumeric(B294.Text) = False Then
+        If Decimal.TryParse(B294.Text, Nothing) = False Then
             B294.Text = 0
             If focused = False Then
                 focused = True
@@ -290,7 +290,7 @@ Partial Public Class GB0画81
         End If
 
         B295.Text = StrConv(B295.Text, VbStrConv.Narrow)
-        If IsNumeric(B295.Text) = False Then
+        If Decimal.TryParse(B295.Text, Nothing) = False Then
             B295.Text = 0
             If focused = False Then
                 focused = True
@@ -301,7 +301,7 @@ Partial Public Class GB0画81
         End If
 
         B305.Text = StrConv(B305.Text, VbStrConv.Narrow)
-        If IsNumeric(B305.Text) = False Then
+        If Decimal.TryParse(B305.Text, Nothing) = False Then
             B305.Text = 0
             If focused = False Then
                 focused = True
@@ -312,7 +312,7 @@ Partial Public Class GB0画81
         End If
 
         B296.Text = StrConv(B296.Text, VbStrConv.Narrow)
-        If IsNumeric(B296.Text) = False Then
+        If Decimal.TryParse(B296.Text, Nothing) = False Then
             B296.Text = 0
             If focused = False Then
                 focused = True
@@ -323,7 +323,7 @@ Partial Public Class GB0画81
         End If
 
         B306.Text = StrConv(B306.Text, VbStrConv.Narrow)
-        If IsNumeric(B306.Text) = False Then
+        If Decimal.TryParse(B306.Text, Nothing) = False Then
             B306.Text = 0
             If focused = False Then
                 focused = True
@@ -334,7 +334,7 @@ Partial Public Class GB0画81
         End If
 
         B473.Text = StrConv(B473.Text, VbStrConv.Narrow)
-        If IsNumeric(B473.Text) = False Then
+        If Decimal.TryParse(B473.Text, Nothing) = False Then
             B473.Text = 0
             If focused = False Then
                 focused = True
@@ -345,7 +345,7 @@ Partial Public Class GB0画81
         End If
 
         B82.Text = StrConv(B82.Text, VbStrConv.Narrow)
-        If IsNumeric(B82.Text) = False Then
+        If Decimal.TryParse(B82.Text, Nothing) = False Then
             B82.Text = 0
             If focused = False Then
                 focused = True
@@ -356,7 +356,7 @@ Partial Public Class GB0画81
         End If
 
         B298.Text = StrConv(B298.Text, VbStrConv.Narrow)
-        If IsNumeric(B298.Text) = False Then
+        If Decimal.TryParse(B298.Text, Nothing) = False Then
             B298.Text = 0
             If focused = False Then
                 focused = True
@@ -367,7 +367,7 @@ Partial Public Class GB0画81
         End If
 
         B247.Text = StrConv(B247.Text, VbStrConv.Narrow)
-        If IsNumeric(B247.Text) = False Then
+        If Decimal.TryParse(B247.Text, Nothing) = False Then
             B247.Text = 0
             If focused = False Then
                 focused = True
@@ -378,7 +378,7 @@ Partial Public Class GB0画81
         End If
 
         B207.Text = StrConv(B207.Text, VbStrConv.Narrow)
-        If IsNumeric(B207.Text) = False Then
+        If Decimal.TryParse(B207.Text, Nothing) = False Then
             B207.Text = 0
             If focused = False Then
                 focused = True
@@ -389,7 +389,7 @@ Partial Public Class GB0画81
         End If
 
         B156.Text = StrConv(B156.Text, VbStrConv.Narrow)
-        If IsNumeric(B156.Text) = False Then
+        If Decimal.TryParse(B156.Text, Nothing) = False Then
             B156.Text = 0
             If focused = False Then
                 focused = True
@@ -400,7 +400,7 @@ Partial Public Class GB0画81
         End If
 
         B33.Text = StrConv(B33.Text, VbStrConv.Narrow)
-        If IsNumeric(B33.Text) = False Then
+        If Decimal.TryParse(B33.Text, Nothing) = False Then
             B33.Text = 0
             If focused = False Then
                 focused = True
@@ -411,7 +411,7 @@ Partial Public Class GB0画81
         End If
 
         B84.Text = StrConv(B84.Text, VbStrConv.Narrow)
-        If IsNumeric(B84.Text) = False Then
+        If Decimal.TryParse(B84.Text, Nothing) = False Then
             B84.Text = 0
             If focused = False Then
                 focused = True
@@ -422,7 +422,7 @@ Partial Public Class GB0画81
         End If
 
         B208.Text = StrConv(B208.Text, VbStrConv.Narrow)
-        If IsNumeric(B208.Text) = False Then
+        If Decimal.TryParse(B208.Text, Nothing) = False Then
             B208.Text = 0
             If focused = False Then
                 focused = True
@@ -433,7 +433,7 @@ Partial Public Class GB0画81
         End If
 
         B301.Text = StrConv(B301.Text, VbStrConv.Narrow)
-        If IsNumeric(B301.Text) = False Then
+        If Decimal.TryParse(B301.Text, Nothing) = False Then
             B301.Text = 0
             If focused = False Then
                 focused = True
@@ -444,7 +444,7 @@ Partial Public Class GB0画81
         End If
 
         B210.Text = StrConv(B210.Text, VbStrConv.Narrow)
-        If IsNumeric(B210.Text) = False Then
+        If Decimal.TryParse(B210.Text, Nothing) = False Then
             B210.Text = 0
             If focused = False Then
                 focused = True
@@ -455,7 +455,7 @@ Partial Public Class GB0画81
         End If
 
         B209.Text = StrConv(B209.Text, VbStrConv.Narrow)
-        If IsNumeric(B209.Text) = False Then
+        If Decimal.TryParse(B209.Text, Nothing) = False Then
             B209.Text = 0
             If focused = False Then
                 focused = True
@@ -466,7 +466,7 @@ Partial Public Class GB0画81
         End If
 
         B302.Text = StrConv(B302.Text, VbStrConv.Narrow)
-        If IsNumeric(B302.Text) = False Then
+        If Decimal.TryParse(B302.Text, Nothing) = False Then
             B302.Text = 0
             If focused = False Then
                 focused = True
@@ -477,7 +477,7 @@ Partial Public Class GB0画81
         End If
 
         B211.Text = StrConv(B211.Text, VbStrConv.Narrow)
-        If IsNumeric(B211.Text) = False Then
+        If Decimal.TryParse(B211.Text, Nothing) = False Then
             B211.Text = 0
             If focused = False Then
                 focused = True
@@ -488,7 +488,7 @@ Partial Public Class GB0画81
         End If
 
         B307.Text = StrConv(B307.Text, VbStrConv.Narrow)
-        If IsNumeric(B307.Text) = False Then
+        If Decimal.TryParse(B307.Text, Nothing) = False Then
             B307.Text = 0
             If focused = False Then
                 focused = True
@@ -499,7 +499,7 @@ Partial Public Class GB0画81
         End If
 
         YB4_2.Text = StrConv(YB4_2.Text, VbStrConv.Narrow)
-        If IsNumeric(YB4_2.Text) = False Then
+        If Decimal.TryParse(YB4_2.Text, Nothing) = False Then
             YB4_2.Text = 0
             If focused = False Then
                 focused = True
@@ -510,7 +510,7 @@ Partial Public Class GB0画81
         End If
 
         B308.Text = StrConv(B308.Text, VbStrConv.Narrow)
-        If IsNumeric(B308.Text) = False Then
+        If Decimal.TryParse(B308.Text, Nothing) = False Then
             B308.Text = 0
             If focused = False Then
                 focused = True
@@ -521,7 +521,7 @@ Partial Public Class GB0画81
         End If
 
         YB5_2.Text = StrConv(YB5_2.Text, VbStrConv.Narrow)
-        If IsNumeric(YB5_2.Text) = False Then
+        If Decimal.TryParse(YB5_2.Text, Nothing) = False Then
             YB5_2.Text = 0
             If focused = False Then
                 focused = True
@@ -532,7 +532,7 @@ Partial Public Class GB0画81
         End If
 
         YB6_2.Text = StrConv(YB6_2.Text, VbStrConv.Narrow)
-        If IsNumeric(YB6_2.Text) = False Then
+        If Decimal.TryParse(YB6_2.Text, Nothing) = False Then
             YB6_2.Text = 0
             If focused = False Then
                 focused = True
@@ -543,7 +543,7 @@ Partial Public Class GB0画81
         End If
 
         B310.Text = StrConv(B310.Text, VbStrConv.Narrow)
-        If IsNumeric(B310.Text) = False Then
+        If Decimal.TryParse(B310.Text, Nothing) = False Then
             B310.Text = 0
             If focused = False Then
                 focused = True
@@ -554,7 +554,7 @@ Partial Public Class GB0画81
         End If
 
         B318.Text = StrConv(B318.Text, VbStrConv.Narrow)
-        If IsNumeric(B318.Text) = False Then
+        If Decimal.TryParse(B318.Text, Nothing) = False Then
             B318.Text = 0
             If focused = False Then
                 focused = True
@@ -565,7 +565,7 @@ Partial Public Class GB0画81
         End If
 
         B35.Text = StrConv(B35.Text, VbStrConv.Narrow)
-        If IsNumeric(B35.Text) = False Then
+        If Decimal.TryParse(B35.Text, Nothing) = False Then
             B35.Text = 0
             If focused = False Then
                 focused = True
@@ -576,7 +576,7 @@ Partial Public Class GB0画81
         End If
 
         B311.Text = StrConv(B311.Text, VbStrConv.Narrow)
-        If IsNumeric(B311.Text) = False Then
+        If Decimal.TryParse(B311.Text, Nothing) = False Then
             B311.Text = 0
             If focused = False Then
                 focused = True
@@ -587,7 +587,7 @@ Partial Public Class GB0画81
         End If
 
         B319.Text = StrConv(B319.Text, VbStrConv.Narrow)
-        If IsNumeric(B319.Text) = False Then
+        If Decimal.TryParse(B319.Text, Nothing) = False Then
             B319.Text = 0
             If focused = False Then
                 focused = True
@@ -598,7 +598,7 @@ Partial Public Class GB0画81
         End If
 
         B37.Text = StrConv(B37.Text, VbStrConv.Narrow)
-        If IsNumeric(B37.Text) = False Then
+        If Decimal.TryParse(B37.Text, Nothing) = False Then
             B37.Text = 0
             If focused = False Then
                 focused = True
@@ -609,7 +609,7 @@ Partial Public Class GB0画81
         End If
 
         B313.Text = StrConv(B313.Text, VbStrConv.Narrow)
-        If IsNumeric(B313.Text) = False Then
+        If Decimal.TryParse(B313.Text, Nothing) = False Then
             B313.Text = 0
             If focused = False Then
                 focused = True
@@ -620,7 +620,7 @@ Partial Public Class GB0画81
         End If
 
         B322.Text = StrConv(B322.Text, VbStrConv.Narrow)
-        If IsNumeric(B322.Text) = False Then
+        If Decimal.TryParse(B322.Text, Nothing) = False Then
             B322.Text = 0
             If focused = False Then
                 focused = True
@@ -631,7 +631,7 @@ Partial Public Class GB0画81
         End If
 
         B39.Text = StrConv(B39.Text, VbStrConv.Narrow)
-        If IsNumeric(B39.Text) = False Then
+        If Decimal.TryParse(B39.Text, Nothing) = False Then
             B39.Text = 0
             If focused = False Then
                 focused = True
@@ -642,7 +642,7 @@ Partial Public Class GB0画81
         End If
 
         B315.Text = StrConv(B315.Text, VbStrConv.Narrow)
-        If IsNumeric(B315.Text) = False Then
+        If Decimal.TryParse(B315.Text, Nothing) = False Then
             B315.Text = 0
             If focused = False Then
                 focused = True
@@ -653,7 +653,7 @@ Partial Public Class GB0画81
         End If
 
         B90.Text = StrConv(B90.Text, VbStrConv.Narrow)
-        If IsNumeric(B90.Text) = False Then
+        If Decimal.TryParse(B90.Text, Nothing) = False Then
             B90.Text = 0
             If focused = False Then
                 focused = True
@@ -664,7 +664,7 @@ Partial Public Class GB0画81
         End If
 
         B254.Text = StrConv(B254.Text, VbStrConv.Narrow)
-        If IsNumeric(B254.Text) = False Then
+        If Decimal.TryParse(B254.Text, Nothing) = False Then
             B254.Text = 0
             If focused = False Then
                 focused = True
@@ -675,7 +675,7 @@ Partial Public Class GB0画81
         End If
 
         B255.Text = StrConv(B255.Text, VbStrConv.Narrow)
-        If IsNumeric(B255.Text) = False Then
+        If Decimal.TryParse(B255.Text, Nothing) = False Then
             B255.Text = 0
             If focused = False Then
                 focused = True
@@ -686,7 +686,7 @@ Partial Public Class GB0画81
         End If
 
         B317.Text = StrConv(B317.Text, VbStrConv.Narrow)
-        If IsNumeric(B317.Text) = False Then
+        If Decimal.TryParse(B317.Text, Nothing) = False Then
             B317.Text = 0
             If focused = False Then
                 focused = True
@@ -697,7 +697,7 @@ Partial Public Class GB0画81
         End If
 
         B91.Text = StrConv(B91.Text, VbStrConv.Narrow)
-        If IsNumeric(B91.Text) = False Then
+        If Decimal.TryParse(B91.Text, Nothing) = False Then
             B91.Text = 0
             If focused = False Then
                 focused = True
@@ -708,7 +708,7 @@ Partial Public Class GB0画81
         End If
 
         B93.Text = StrConv(B93.Text, VbStrConv.Narrow)
-        If IsNumeric(B93.Text) = False Then
+        If Decimal.TryParse(B93.Text, Nothing) = False Then
             B93.Text = 0
             If focused = False Then
                 focused = True
@@ -719,7 +719,7 @@ Partial Public Class GB0画81
         End If
 
         B259.Text = StrConv(B259.Text, VbStrConv.Narrow)
-        If IsNumeric(B259.Text) = False Then
+        If Decimal.TryParse(B259.Text, Nothing) = False Then
             B259.Text = 0
             If focused = False Then
                 focused = True
@@ -730,7 +730,7 @@ Partial Public Class GB0画81
         End If
 
         B201.Text = StrConv(B201.Text, VbStrConv.Narrow)
-        If IsNumeric(B201.Text) = False Then
+        If Decimal.TryParse(B201.Text, Nothing) = False Then
             B201.Text = 0
             If focused = False Then
                 focused = True
@@ -741,7 +741,7 @@ Partial Public Class GB0画81
         End If
 
         B36.Text = StrConv(B36.Text, VbStrConv.Narrow)
-        If IsNumeric(B36.Text) = False Then
+        If Decimal.TryParse(B36.Text, Nothing) = False Then
             B36.Text = 0
             If focused = False Then
                 focused = True
@@ -752,7 +752,7 @@ Partial Public Class GB0画81
         End If
 
         B185.Text = StrConv(B185.Text, VbStrConv.Narrow)
-        If IsNumeric(B185.Text) = False Then
+        If Decimal.TryParse(B185.Text, Nothing) = False Then
             B185.Text = 0
             If focused = False Then
                 focused = True
@@ -763,7 +763,7 @@ Partial Public Class GB0画81
         End If
 
         B38.Text = StrConv(B38.Text, VbStrConv.Narrow)
-        If IsNumeric(B38.Text) = False Then
+        If Decimal.TryParse(B38.Text, Nothing) = False Then
             B38.Text = 0
             If focused = False Then
                 focused = True
@@ -774,7 +774,7 @@ Partial Public Class GB0画81
         End If
 
         B94.Text = StrConv(B94.Text, VbStrConv.Narrow)
-        If IsNumeric(B94.Text) = False Then
+        If Decimal.TryParse(B94.Text, Nothing) = False Then
             B94.Text = 0
             If focused = False Then
                 focused = True
@@ -785,7 +785,7 @@ Partial Public Class GB0画81
         End If
 
         B92.Text = StrConv(B92.Text, VbStrConv.Narrow)
-        If IsNumeric(B92.Text) = False Then
+        If Decimal.TryParse(B92.Text, Nothing) = False Then
             B92.Text = 0
             If focused = False Then
                 focused = True
@@ -796,7 +796,7 @@ Partial Public Class GB0画81
         End If
 
         B325.Text = StrConv(B325.Text, VbStrConv.Narrow)
-        If IsNumeric(B325.Text) = False Then
+        If Decimal.TryParse(B325.Text, Nothing) = False Then
             B325.Text = 0
             If focused = False Then
                 focused = True
@@ -807,7 +807,7 @@ Partial Public Class GB0画81
         End If
 
         B44.Text = StrConv(B44.Text, VbStrConv.Narrow)
-        If IsNumeric(B44.Text) = False Then
+        If Decimal.TryParse(B44.Text, Nothing) = False Then
             B44.Text = 0
             If focused = False Then
                 focused = True
@@ -818,7 +818,7 @@ Partial Public Class GB0画81
         End If
 
         B96.Text = StrConv(B96.Text, VbStrConv.Narrow)
-        If IsNumeric(B96.Text) = False Then
+        If Decimal.TryParse(B96.Text, Nothing) = False Then
             B96.Text = 0
             If focused = False Then
                 focused = True
@@ -829,7 +829,7 @@ Partial Public Class GB0画81
         End If
 
         B97.Text = StrConv(B97.Text, VbStrConv.Narrow)
-        If IsNumeric(B97.Text) = False Then
+        If Decimal.TryParse(B97.Text, Nothing) = False Then
             B97.Text = 0
             If focused = False Then
                 focused = True
@@ -840,7 +840,7 @@ Partial Public Class GB0画81
         End If
 
         B98.Text = StrConv(B98.Text, VbStrConv.Narrow)
-        If IsNumeric(B98.Text) = False Then
+        If Decimal.TryParse(B98.Text, Nothing) = False Then
             B98.Text = 0
             If focused = False Then
                 focused = True
@@ -851,7 +851,7 @@ Partial Public Class GB0画81
         End If
 
         B99.Text = StrConv(B99.Text, VbStrConv.Narrow)
-        If IsNumeric(B99.Text) = False Then
+        If Decimal.TryParse(B99.Text, Nothing) = False Then
             B99.Text = 0
             If focused = False Then
                 focused = True
@@ -862,7 +862,7 @@ Partial Public Class GB0画81
         End If
 
         B101.Text = StrConv(B101.Text, VbStrConv.Narrow)
-        If IsNumeric(B101.Text) = False Then
+        If Decimal.TryParse(B101.Text, Nothing) = False Then
             B101.Text = 0
             If focused = False Then
                 focused = True
@@ -873,7 +873,7 @@ Partial Public Class GB0画81
         End If
 
         B102.Text = StrConv(B102.Text, VbStrConv.Narrow)
-        If IsNumeric(B102.Text) = False Then
+        If Decimal.TryParse(B102.Text, Nothing) = False Then
             B102.Text = 0
             If focused = False Then
                 focused = True
@@ -884,7 +884,7 @@ Partial Public Class GB0画81
         End If
 
         B103.Text = StrConv(B103.Text, VbStrConv.Narrow)
-        If IsNumeric(B103.Text) = False Then
+        If Decimal.TryParse(B103.Text, Nothing) = False Then
             B103.Text = 0
             If focused = False Then
                 focused = True
@@ -895,7 +895,7 @@ Partial Public Class GB0画81
         End If
 
         B104.Text = StrConv(B104.Text, VbStrConv.Narrow)
-        If IsNumeric(B104.Text) = False Then
+        If Decimal.TryParse(B104.Text, Nothing) = False Then
             B104.Text = 0
             If focused = False Then
                 focused = True
@@ -906,7 +906,7 @@ Partial Public Class GB0画81
         End If
 
         B105.Text = StrConv(B105.Text, VbStrConv.Narrow)
-        If IsNumeric(B105.Text) = False Then
+        If Decimal.TryParse(B105.Text, Nothing) = False Then
             B105.Text = 0
             If focused = False Then
                 focused = True
@@ -917,7 +917,7 @@ Partial Public Class GB0画81
         End If
 
         B107.Text = StrConv(B107.Text, VbStrConv.Narrow)
-        If IsNumeric(B107.Text) = False Then
+        If Decimal.TryParse(B107.Text, Nothing) = False Then
             B107.Text = 0
             If focused = False Then
                 focused = True
@@ -928,7 +928,7 @@ Partial Public Class GB0画81
         End If
 
         B114.Text = StrConv(B114.Text, VbStrConv.Narrow)
-        If IsNumeric(B114.Text) = False Then
+        If Decimal.TryParse(B114.Text, Nothing) = False Then
             B114.Text = 0
             If focused = False Then
                 focused = True
@@ -939,7 +939,7 @@ Partial Public Class GB0画81
         End If
 
         B115.Text = StrConv(B115.Text, VbStrConv.Narrow)
-        If IsNumeric(B115.Text) = False Then
+        If Decimal.TryParse(B115.Text, Nothing) = False Then
             B115.Text = 0
             If focused = False Then
                 focused = True
@@ -950,7 +950,7 @@ Partial Public Class GB0画81
         End If
 
         B116.Text = StrConv(B116.Text, VbStrConv.Narrow)
-        If IsNumeric(B116.Text) = False Then
+        If Decimal.TryParse(B116.Text, Nothing) = False Then
             B116.Text = 0
             If focused = False Then
                 focused = True
@@ -961,7 +961,7 @@ Partial Public Class GB0画81
         End If
 
         B117.Text = StrConv(B117.Text, VbStrConv.Narrow)
-        If IsNumeric(B117.Text) = False Then
+        If Decimal.TryParse(B117.Text, Nothing) = False Then
             B117.Text = 0
             If focused = False Then
                 focused = True
@@ -972,7 +972,7 @@ Partial Public Class GB0画81
         End If
 
         B119.Text = StrConv(B119.Text, VbStrConv.Narrow)
-        If IsNumeric(B119.Text) = False Then
+        If Decimal.TryParse(B119.Text, Nothing) = False Then
             B119.Text = 0
             If focused = False Then
                 focused = True
@@ -983,7 +983,7 @@ Partial Public Class GB0画81
         End If
 
         B120.Text = StrConv(B120.Text, VbStrConv.Narrow)
-        If IsNumeric(B120.Text) = False Then
+        If Decimal.TryParse(B120.Text, Nothing) = False Then
             B120.Text = 0
             If focused = False Then
                 focused = True
@@ -994,7 +994,7 @@ Partial Public Class GB0画81
         End If
 
         B121.Text = StrConv(B121.Text, VbStrConv.Narrow)
-        If IsNumeric(B121.Text) = False Then
+        If Decimal.TryParse(B121.Text, Nothing) = False Then
             B121.Text = 0
             If focused = False Then
                 focused = True
@@ -1005,7 +1005,7 @@ Partial Public Class GB0画81
         End If
 
         B122.Text = StrConv(B122.Text, VbStrConv.Narrow)
-        If IsNumeric(B122.Text) = False Then
+        If Decimal.TryParse(B122.Text, Nothing) = False Then
             B122.Text = 0
             If focused = False Then
                 focused = True
@@ -1016,7 +1016,7 @@ Partial Public Class GB0画81
         End If
 
         B124.Text = StrConv(B124.Text, VbStrConv.Narrow)
-        If IsNumeric(B124.Text) = False Then
+        If Decimal.TryParse(B124.Text, Nothing) = False Then
             B124.Text = 0
             If focused = False Then
                 focused = True
@@ -1027,7 +1027,7 @@ Partial Public Class GB0画81
         End If
 
         B125.Text = StrConv(B125.Text, VbStrConv.Narrow)
-        If IsNumeric(B125.Text) = False Then
+        If Decimal.TryParse(B125.Text, Nothing) = False Then
             B125.Text = 0
             If focused = False Then
                 focused = True
@@ -1038,7 +1038,7 @@ Partial Public Class GB0画81
         End If
 
         B126.Text = StrConv(B126.Text, VbStrConv.Narrow)
-        If IsNumeric(B126.Text) = False Then
+        If Decimal.TryParse(B126.Text, Nothing) = False Then
             B126.Text = 0
             If focused = False Then
                 focused = True
@@ -1049,7 +1049,7 @@ Partial Public Class GB0画81
         End If
 
         B127.Text = StrConv(B127.Text, VbStrConv.Narrow)
-        If IsNumeric(B127.Text) = False Then
+        If Decimal.TryParse(B127.Text, Nothing) = False Then
             B127.Text = 0
             If focused = False Then
                 focused = True
@@ -1060,7 +1060,7 @@ Partial Public Class GB0画81
         End If
 
         B129.Text = StrConv(B129.Text, VbStrConv.Narrow)
-        If IsNumeric(B129.Text) = False Then
+        If Decimal.TryParse(B129.Text, Nothing) = False Then
             B129.Text = 0
             If focused = False Then
                 focused = True
@@ -1071,7 +1071,7 @@ Partial Public Class GB0画81
         End If
 
         B130.Text = StrConv(B130.Text, VbStrConv.Narrow)
-        If IsNumeric(B130.Text) = False Then
+        If Decimal.TryParse(B130.Text, Nothing) = False Then
             B130.Text = 0
             If focused = False Then
                 focused = True
@@ -1082,7 +1082,7 @@ Partial Public Class GB0画81
         End If
 
         B131.Text = StrConv(B131.Text, VbStrConv.Narrow)
-        If IsNumeric(B131.Text) = False Then
+        If Decimal.TryParse(B131.Text, Nothing) = False Then
             B131.Text = 0
             If focused = False Then
                 focused = True
@@ -1093,7 +1093,7 @@ Partial Public Class GB0画81
         End If
 
         B132.Text = StrConv(B132.Text, VbStrConv.Narrow)
-        If IsNumeric(B132.Text) = False Then
+        If Decimal.TryParse(B132.Text, Nothing) = False Then
             B132.Text = 0
             If focused = False Then
                 focused = True
@@ -1104,7 +1104,7 @@ Partial Public Class GB0画81
         End If
 
         B134.Text = StrConv(B134.Text, VbStrConv.Narrow)
-        If IsNumeric(B134.Text) = False Then
+        If Decimal.TryParse(B134.Text, Nothing) = False Then
             B134.Text = 0
             If focused = False Then
                 focused = True
@@ -1115,7 +1115,7 @@ Partial Public Class GB0画81
         End If
 
         B135.Text = StrConv(B135.Text, VbStrConv.Narrow)
-        If IsNumeric(B135.Text) = False Then
+        If Decimal.TryParse(B135.Text, Nothing) = False Then
             B135.Text = 0
             If focused = False Then
                 focused = True
@@ -1126,7 +1126,7 @@ Partial Public Class GB0画81
         End If
 
         B136.Text = StrConv(B136.Text, VbStrConv.Narrow)
-        If IsNumeric(B136.Text) = False Then
+        If Decimal.TryParse(B136.Text, Nothing) = False Then
             B136.Text = 0
             If focused = False Then
                 focused = True
@@ -1137,7 +1137,7 @@ Partial Public Class GB0画81
         End If
 
         B137.Text = StrConv(B137.Text, VbStrConv.Narrow)
-        If IsNumeric(B137.Text) = False Then
+        If Decimal.TryParse(B137.Text, Nothing) = False Then
             B137.Text = 0
             If focused = False Then
                 focused = True
@@ -1148,7 +1148,7 @@ Partial Public Class GB0画81
         End If
 
         B278.Text = StrConv(B278.Text, VbStrConv.Narrow)
-        If IsNumeric(B278.Text) = False Then
+        If Decimal.TryParse(B278.Text, Nothing) = False Then
             B278.Text = 0
             If focused = False Then
                 focused = True
@@ -1159,7 +1159,7 @@ Partial Public Class GB0画81
         End If
 
         B279.Text = StrConv(B279.Text, VbStrConv.Narrow)
-        If IsNumeric(B279.Text) = False Then
+        If Decimal.TryParse(B279.Text, Nothing) = False Then
             B279.Text = 0
             If focused = False Then
                 focused = True
@@ -1170,7 +1170,7 @@ Partial Public Class GB0画81
         End If
 
         B280.Text = StrConv(B280.Text, VbStrConv.Narrow)
-        If IsNumeric(B280.Text) = False Then
+        If Decimal.TryParse(B280.Text, Nothing) = False Then
             B280.Text = 0
             If focused = False Then
                 focused = True
@@ -1181,7 +1181,7 @@ Partial Public Class GB0画81
         End If
 
         B281.Text = StrConv(B281.Text, VbStrConv.Narrow)
-        If IsNumeric(B281.Text) = False Then
+        If Decimal.TryParse(B281.Text, Nothing) = False Then
             B281.Text = 0
             If focused = False Then
                 focused = True
@@ -1192,7 +1192,7 @@ Partial Public Class GB0画81
         End If
 
         B159.Text = StrConv(B159.Text, VbStrConv.Narrow)
-        If IsNumeric(B159.Text) = False Then
+        If Decimal.TryParse(B159.Text, Nothing) = False Then
             B159.Text = 0
             If focused = False Then
                 focused = True
@@ -1203,7 +1203,7 @@ Partial Public Class GB0画81
         End If
 
         B160.Text = StrConv(B160.Text, VbStrConv.Narrow)
-        If IsNumeric(B160.Text) = False Then
+        If Decimal.TryParse(B160.Text, Nothing) = False Then
             B160.Text = 0
             If focused = False Then
                 focused = True
@@ -1214,7 +1214,7 @@ Partial Public Class GB0画81
         End If
 
         B161.Text = StrConv(B161.Text, VbStrConv.Narrow)
-        If IsNumeric(B161.Text) = False Then
+        If Decimal.TryParse(B161.Text, Nothing) = False Then
             B161.Text = 0
             If focused = False Then
                 focused = True
@@ -1225,7 +1225,7 @@ Partial Public Class GB0画81
         End If
 
         B162.Text = StrConv(B162.Text, VbStrConv.Narrow)
-        If IsNumeric(B162.Text) = False Then
+        If Decimal.TryParse(B162.Text, Nothing) = False Then
             B162.Text = 0
             If focused = False Then
                 focused = True
@@ -1236,7 +1236,7 @@ Partial Public Class GB0画81
         End If
 
         B139.Text = StrConv(B139.Text, VbStrConv.Narrow)
-        If IsNumeric(B139.Text) = False Then
+        If Decimal.TryParse(B139.Text, Nothing) = False Then
             B139.Text = 0
             If focused = False Then
                 focused = True
@@ -1247,7 +1247,7 @@ Partial Public Class GB0画81
         End If
 
         B140.Text = StrConv(B140.Text, VbStrConv.Narrow)
-        If IsNumeric(B140.Text) = False Then
+        If Decimal.TryParse(B140.Text, Nothing) = False Then
             B140.Text = 0
             If focused = False Then
                 focused = True
@@ -1258,7 +1258,7 @@ Partial Public Class GB0画81
         End If
 
         B141.Text = StrConv(B141.Text, VbStrConv.Narrow)
-        If IsNumeric(B141.Text) = False Then
+        If Decimal.TryParse(B141.Text, Nothing) = False Then
             B141.Text = 0
             If focused = False Then
                 focused = True
@@ -1269,7 +1269,7 @@ Partial Public Class GB0画81
         End If
 
         B142.Text = StrConv(B142.Text, VbStrConv.Narrow)
-        If IsNumeric(B142.Text) = False Then
+        If Decimal.TryParse(B142.Text, Nothing) = False Then
             B142.Text = 0
             If focused = False Then
                 focused = True
@@ -1280,7 +1280,7 @@ Partial Public Class GB0画81
         End If
 
         YB7_1.Text = StrConv(YB7_1.Text, VbStrConv.Narrow)
-        If IsNumeric(YB7_1.Text) = False Then
+        If Decimal.TryParse(YB7_1.Text, Nothing) = False Then
             YB7_1.Text = 0
             If focused = False Then
                 focused = True
@@ -1291,7 +1291,7 @@ Partial Public Class GB0画81
         End If
 
         YB7_2.Text = StrConv(YB7_2.Text, VbStrConv.Narrow)
-        If IsNumeric(YB7_2.Text) = False Then
+        If Decimal.TryParse(YB7_2.Text, Nothing) = False Then
             YB7_2.Text = 0
             If focused = False Then
                 focused = True
@@ -1302,7 +1302,7 @@ Partial Public Class GB0画81
         End If
 
         YB8_1.Text = StrConv(YB8_1.Text, VbStrConv.Narrow)
-        If IsNumeric(YB8_1.Text) = False Then
+        If Decimal.TryParse(YB8_1.Text, Nothing) = False Then
             YB8_1.Text = 0
             If focused = False Then
                 focused = True
@@ -1313,7 +1313,7 @@ Partial Public Class GB0画81
         End If
 
         YB8_2.Text = StrConv(YB8_2.Text, VbStrConv.Narrow)
-        If IsNumeric(YB8_2.Text) = False Then
+        If Decimal.TryParse(YB8_2.Text, Nothing) = False Then
             YB8_2.Text = 0
             If focused = False Then
                 focused = True
@@ -1324,7 +1324,7 @@ Partial Public Class GB0画81
         End If
 
         YB9_1.Text = StrConv(YB9_1.Text, VbStrConv.Narrow)
-        If IsNumeric(YB9_1.Text) = False Then
+        If Decimal.TryParse(YB9_1.Text, Nothing) = False Then
             YB9_1.Text = 0
             If focused = False Then
                 focused = True

@@ -20,8 +20,8 @@ Partial Public Class GB0画82
         ' StrConv with VbStrConv.Narrow turns full-width characters into their half-width forms
         ' before the check, so full-width digits are checked and parsed as ordinary digits.
         B174.Text = StrConv(B174.Text, VbStrConv.Narrow)
-        If IsNumeric(B174.Text) = False Then
-            ' A blank or non-numeric entry fails IsNumeric and is overwritten with 0. This lets
+        If Decimal.TryParse(B174.Text, Nothing) = False Then
+            ' A blank or non-numeric entry fails Decimal.TryParse and is overwritten with 0. This lets
             ' the totals below parse it, but the text the user typed is not kept.
             B174.Text = 0
             ' Only the first invalid field is remembered. Later invalid fields are still set to 0
@@ -34,14 +34,14 @@ Partial Public Class GB0画82
         Else
             ' Rewrites the entry as a whole number with group separators. The custom format has no
             ' decimal places, so a fraction is rounded: 1234.56 is shown as "1,235", and every sum
-            ' below uses the rounded figure. IsNumeric and Decimal.Parse both accept the
+            ' below uses the rounded figure. Decimal.TryParse and Decimal.Parse both accept the
             ' separators, so a field already showing "1,235" passes again unchanged on the next
             ' check.
             B174.Text = String.Format("{0:###,###,###,##0}", CDec(B174.Text))
         End If
 
         B71.Text = StrConv(B71.Text, VbStrConv.Narrow)
-        If IsNumeric(B71.Text) = False Then
+        If Decimal.TryParse(B71.Text, Nothing) = False Then
             B71.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -52,7 +52,7 @@ Partial Public Class GB0画82
         End If
 
         B220.Text = StrConv(B220.Text, VbStrConv.Narrow)
-        If IsNumeric(B220.Text) = False Then
+        If Decimal.TryParse(B220.Text, Nothing) = False Then
             B220.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -63,7 +63,7 @@ Partial Public Class GB0画82
         End If
 
         B231.Text = StrConv(B231.Text, VbStrConv.Narrow)
-        If IsNumeric(B231.Text) = False Then
+        If Decimal.TryParse(B231.Text, Nothing) = False Then
             B231.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -74,7 +74,7 @@ Partial Public Class GB0画82
         End If
 
         B72.Text = StrConv(B72.Text, VbStrConv.Narrow)
-        If IsNumeric(B72.Text) = False Then
+        If Decimal.TryParse(B72.Text, Nothing) = False Then
             B72.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -85,7 +85,7 @@ Partial Public Class GB0画82
         End If
 
         B175.Text = StrConv(B175.Text, VbStrConv.Narrow)
-        If IsNumeric(B175.Text) = False Then
+        If Decimal.TryParse(B175.Text, Nothing) = False Then
             B175.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -96,7 +96,7 @@ Partial Public Class GB0画82
         End If
 
         B186.Text = StrConv(B186.Text, VbStrConv.Narrow)
-        If IsNumeric(B186.Text) = False Then
+        If Decimal.TryParse(B186.Text, Nothing) = False Then
             B186.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -107,7 +107,7 @@ Partial Public Class GB0画82
         End If
 
         B73.Text = StrConv(B73.Text, VbStrConv.Narrow)
-        If IsNumeric(B73.Text) = False Then
+        If Decimal.TryParse(B73.Text, Nothing) = False Then
             B73.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -118,7 +118,7 @@ Partial Public Class GB0画82
         End If
 
         B24.Text = StrConv(B24.Text, VbStrConv.Narrow)
-        If IsNumeric(B24.Text) = False Then
+        If Decimal.TryParse(B24.Text, Nothing) = False Then
             B24.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -129,7 +129,7 @@ Partial Public Class GB0画82
         End If
 
         B236.Text = StrConv(B236.Text, VbStrConv.Narrow)
-        If IsNumeric(B236.Text) = False Then
+        If Decimal.TryParse(B236.Text, Nothing) = False Then
             B236.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -140,7 +140,7 @@ Partial Public Class GB0画82
         End If
 
         B191.Text = StrConv(B191.Text, VbStrConv.Narrow)
-        If IsNumeric(B191.Text) = False Then
+        If Decimal.TryParse(B191.Text, Nothing) = False Then
             B191.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -151,7 +151,7 @@ Partial Public Class GB0画82
         End If
 
         B75.Text = StrConv(B75.Text, VbStrConv.Narrow)
-        If IsNumeric(B75.Text) = False Then
+        If Decimal.TryParse(B75.Text, Nothing) = False Then
             B75.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -162,7 +162,7 @@ Partial Public Class GB0画82
         End If
 
         B25.Text = StrConv(B25.Text, VbStrConv.Narrow)
-        If IsNumeric(B25.Text) = False Then
+        If Decimal.TryParse(B25.Text, Nothing) = False Then
             B25.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -173,7 +173,7 @@ Partial Public Class GB0画82
         End If
 
         B237.Text = StrConv(B237.Text, VbStrConv.Narrow)
-        If IsNumeric(B237.Text) = False Then
+        If Decimal.TryParse(B237.Text, Nothing) = False Then
             B237.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -184,7 +184,7 @@ Partial Public Class GB0画82
         End If
 
         B192.Text = StrConv(B192.Text, VbStrConv.Narrow)
-        If IsNumeric(B192.Text) = False Then
+        If Decimal.TryParse(B192.Text, Nothing) = False Then
             B192.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -195,7 +195,7 @@ Partial Public Class GB0画82
         End If
 
         B246.Text = StrConv(B246.Text, VbStrConv.Narrow)
-        If IsNumeric(B246.Text) = False Then
+        If Decimal.TryParse(B246.Text, Nothing) = False Then
             B246.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -206,7 +206,7 @@ Partial Public Class GB0画82
         End If
 
         B205.Text = StrConv(B205.Text, VbStrConv.Narrow)
-        If IsNumeric(B205.Text) = False Then
+        If Decimal.TryParse(B205.Text, Nothing) = False Then
             B205.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -217,7 +217,7 @@ Partial Public Class GB0画82
         End If
 
         B152.Text = StrConv(B152.Text, VbStrConv.Narrow)
-        If IsNumeric(B152.Text) = False Then
+        If Decimal.TryParse(B152.Text, Nothing) = False Then
             B152.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -228,7 +228,7 @@ Partial Public Class GB0画82
         End If
 
         B222.Text = StrConv(B222.Text, VbStrConv.Narrow)
-        If IsNumeric(B222.Text) = False Then
+        If Decimal.TryParse(B222.Text, Nothing) = False Then
             B222.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -239,7 +239,7 @@ Partial Public Class GB0画82
         End If
 
         B154.Text = StrConv(B154.Text, VbStrConv.Narrow)
-        If IsNumeric(B154.Text) = False Then
+        If Decimal.TryParse(B154.Text, Nothing) = False Then
             B154.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -250,7 +250,7 @@ Partial Public Class GB0画82
         End If
 
         B28.Text = StrConv(B28.Text, VbStrConv.Narrow)
-        If IsNumeric(B28.Text) = False Then
+        If Decimal.TryParse(B28.Text, Nothing) = False Then
             B28.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -261,7 +261,7 @@ Partial Public Class GB0画82
         End If
 
         B77.Text = StrConv(B77.Text, VbStrConv.Narrow)
-        If IsNumeric(B77.Text) = False Then
+        If Decimal.TryParse(B77.Text, Nothing) = False Then
             B77.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -272,7 +272,7 @@ Partial Public Class GB0画82
         End If
 
         B328.Text = StrConv(B328.Text, VbStrConv.Narrow)
-        If IsNumeric(B328.Text) = False Then
+        If Decimal.TryParse(B328.Text, Nothing) = False Then
             B328.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -283,7 +283,7 @@ Partial Public Class GB0画82
         End If
 
         B329.Text = StrConv(B329.Text, VbStrConv.Narrow)
-        If IsNumeric(B329.Text) = False Then
+        If Decimal.TryParse(B329.Text, Nothing) = False Then
             B329.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -294,7 +294,7 @@ Partial Public Class GB0画82
         End If
 
         B331.Text = StrConv(B331.Text, VbStrConv.Narrow)
-        If IsNumeric(B331.Text) = False Then
+        If Decimal.TryParse(B331.Text, Nothing) = False Then
             B331.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -305,7 +305,7 @@ Partial Public Class GB0画82
         End If
 
         B78.Text = StrConv(B78.Text, VbStrConv.Narrow)
-        If IsNumeric(B78.Text) = False Then
+        If Decimal.TryParse(B78.Text, Nothing) = False Then
             B78.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -316,7 +316,7 @@ Partial Public Class GB0画82
         End If
 
         B79.Text = StrConv(B79.Text, VbStrConv.Narrow)
-        If IsNumeric(B79.Text) = False Then
+        If Decimal.TryParse(B79.Text, Nothing) = False Then
             B79.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -327,7 +327,7 @@ Partial Public Class GB0画82
         End If
 
         B223.Text = StrConv(B223.Text, VbStrConv.Narrow)
-        If IsNumeric(B223.Text) = False Then
+        If Decimal.TryParse(B223.Text, Nothing) = False Then
             B223.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -338,7 +338,7 @@ Partial Public Class GB0画82
         End If
 
         B224.Text = StrConv(B224.Text, VbStrConv.Narrow)
-        If IsNumeric(B224.Text) = False Then
+        If Decimal.TryParse(B224.Text, Nothing) = False Then
             B224.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -349,7 +349,7 @@ Partial Public Class GB0画82
         End If
 
         B84.Text = StrConv(B84.Text, VbStrConv.Narrow)
-        If IsNumeric(B84.Text) = False Then
+        If Decimal.TryParse(B84.Text, Nothing) = False Then
             B84.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -360,7 +360,7 @@ Partial Public Class GB0画82
         End If
 
         B207.Text = StrConv(B207.Text, VbStrConv.Narrow)
-        If IsNumeric(B207.Text) = False Then
+        If Decimal.TryParse(B207.Text, Nothing) = False Then
             B207.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -371,7 +371,7 @@ Partial Public Class GB0画82
         End If
 
         B243.Text = StrConv(B243.Text, VbStrConv.Narrow)
-        If IsNumeric(B243.Text) = False Then
+        If Decimal.TryParse(B243.Text, Nothing) = False Then
             B243.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -382,7 +382,7 @@ Partial Public Class GB0画82
         End If
 
         B228.Text = StrConv(B228.Text, VbStrConv.Narrow)
-        If IsNumeric(B228.Text) = False Then
+        If Decimal.TryParse(B228.Text, Nothing) = False Then
             B228.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -393,7 +393,7 @@ Partial Public Class GB0画82
         End If
 
         B248.Text = StrConv(B248.Text, VbStrConv.Narrow)
-        If IsNumeric(B248.Text) = False Then
+        If Decimal.TryParse(B248.Text, Nothing) = False Then
             B248.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -404,7 +404,7 @@ Partial Public Class GB0画82
         End If
 
         B333.Text = StrConv(B333.Text, VbStrConv.Narrow)
-        If IsNumeric(B333.Text) = False Then
+        If Decimal.TryParse(B333.Text, Nothing) = False Then
             B333.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -415,7 +415,7 @@ Partial Public Class GB0画82
         End If
 
         B215.Text = StrConv(B215.Text, VbStrConv.Narrow)
-        If IsNumeric(B215.Text) = False Then
+        If Decimal.TryParse(B215.Text, Nothing) = False Then
             B215.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -426,7 +426,7 @@ Partial Public Class GB0画82
         End If
 
         B249.Text = StrConv(B249.Text, VbStrConv.Narrow)
-        If IsNumeric(B249.Text) = False Then
+        If Decimal.TryParse(B249.Text, Nothing) = False Then
             B249.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -437,7 +437,7 @@ Partial Public Class GB0画82
         End If
 
         B334.Text = StrConv(B334.Text, VbStrConv.Narrow)
-        If IsNumeric(B334.Text) = False Then
+        If Decimal.TryParse(B334.Text, Nothing) = False Then
             B334.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -448,7 +448,7 @@ Partial Public Class GB0画82
         End If
 
         B37.Text = StrConv(B37.Text, VbStrConv.Narrow)
-        If IsNumeric(B37.Text) = False Then
+        If Decimal.TryParse(B37.Text, Nothing) = False Then
             B37.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -459,7 +459,7 @@ Partial Public Class GB0画82
         End If
 
         B39.Text = StrConv(B39.Text, VbStrConv.Narrow)
-        If IsNumeric(B39.Text) = False Then
+        If Decimal.TryParse(B39.Text, Nothing) = False Then
             B39.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -470,7 +470,7 @@ Partial Public Class GB0画82
         End If
 
         B251.Text = StrConv(B251.Text, VbStrConv.Narrow)
-        If IsNumeric(B251.Text) = False Then
+        If Decimal.TryParse(B251.Text, Nothing) = False Then
             B251.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -481,7 +481,7 @@ Partial Public Class GB0画82
         End If
 
         B252.Text = StrConv(B252.Text, VbStrConv.Narrow)
-        If IsNumeric(B252.Text) = False Then
+        If Decimal.TryParse(B252.Text, Nothing) = False Then
             B252.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -492,7 +492,7 @@ Partial Public Class GB0画82
         End If
 
         B179.Text = StrConv(B179.Text, VbStrConv.Narrow)
-        If IsNumeric(B179.Text) = False Then
+        If Decimal.TryParse(B179.Text, Nothing) = False Then
             B179.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -503,7 +503,7 @@ Partial Public Class GB0画82
         End If
 
         B200.Text = StrConv(B200.Text, VbStrConv.Narrow)
-        If IsNumeric(B200.Text) = False Then
+        If Decimal.TryParse(B200.Text, Nothing) = False Then
             B200.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -514,7 +514,7 @@ Partial Public Class GB0画82
         End If
 
         B217.Text = StrConv(B217.Text, VbStrConv.Narrow)
-        If IsNumeric(B217.Text) = False Then
+        If Decimal.TryParse(B217.Text, Nothing) = False Then
             B217.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -525,7 +525,7 @@ Partial Public Class GB0画82
         End If
 
         B90.Text = StrConv(B90.Text, VbStrConv.Narrow)
-        If IsNumeric(B90.Text) = False Then
+        If Decimal.TryParse(B90.Text, Nothing) = False Then
             B90.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -536,7 +536,7 @@ Partial Public Class GB0画82
         End If
 
         B254.Text = StrConv(B254.Text, VbStrConv.Narrow)
-        If IsNumeric(B254.Text) = False Then
+        If Decimal.TryParse(B254.Text, Nothing) = False Then
             B254.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -547,7 +547,7 @@ Partial Public Class GB0画82
         End If
 
         B255.Text = StrConv(B255.Text, VbStrConv.Narrow)
-        If IsNumeric(B255.Text) = False Then
+        If Decimal.TryParse(B255.Text, Nothing) = False Then
             B255.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -558,7 +558,7 @@ Partial Public Class GB0画82
         End If
 
         B91.Text = StrConv(B91.Text, VbStrConv.Narrow)
-        If IsNumeric(B91.Text) = False Then
+        If Decimal.TryParse(B91.Text, Nothing) = False Then
             B91.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -569,7 +569,7 @@ Partial Public Class GB0画82
         End If
 
         B93.Text = StrConv(B93.Text, VbStrConv.Narrow)
-        If IsNumeric(B93.Text) = False Then
+        If Decimal.TryParse(B93.Text, Nothing) = False Then
             B93.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -580,7 +580,7 @@ Partial Public Class GB0画82
         End If
 
         B259.Text = StrConv(B259.Text, VbStrConv.Narrow)
-        If IsNumeric(B259.Text) = False Then
+        If Decimal.TryParse(B259.Text, Nothing) = False Then
             B259.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -591,7 +591,7 @@ Partial Public Class GB0画82
         End If
 
         B201.Text = StrConv(B201.Text, VbStrConv.Narrow)
-        If IsNumeric(B201.Text) = False Then
+        If Decimal.TryParse(B201.Text, Nothing) = False Then
             B201.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -602,7 +602,7 @@ Partial Public Class GB0画82
         End If
 
         B36.Text = StrConv(B36.Text, VbStrConv.Narrow)
-        If IsNumeric(B36.Text) = False Then
+        If Decimal.TryParse(B36.Text, Nothing) = False Then
             B36.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -613,7 +613,7 @@ Partial Public Class GB0画82
         End If
 
         B185.Text = StrConv(B185.Text, VbStrConv.Narrow)
-        If IsNumeric(B185.Text) = False Then
+        If Decimal.TryParse(B185.Text, Nothing) = False Then
             B185.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -624,7 +624,7 @@ Partial Public Class GB0画82
         End If
 
         B38.Text = StrConv(B38.Text, VbStrConv.Narrow)
-        If IsNumeric(B38.Text) = False Then
+        If Decimal.TryParse(B38.Text, Nothing) = False Then
             B38.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -635,7 +635,7 @@ Partial Public Class GB0画82
         End If
 
         B94.Text = StrConv(B94.Text, VbStrConv.Narrow)
-        If IsNumeric(B94.Text) = False Then
+        If Decimal.TryParse(B94.Text, Nothing) = False Then
             B94.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -646,7 +646,7 @@ Partial Public Class GB0画82
         End If
 
         B92.Text = StrConv(B92.Text, VbStrConv.Narrow)
-        If IsNumeric(B92.Text) = False Then
+        If Decimal.TryParse(B92.Text, Nothing) = False Then
             B92.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -657,7 +657,7 @@ Partial Public Class GB0画82
         End If
 
         B44.Text = StrConv(B44.Text, VbStrConv.Narrow)
-        If IsNumeric(B44.Text) = False Then
+        If Decimal.TryParse(B44.Text, Nothing) = False Then
             B44.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -668,7 +668,7 @@ Partial Public Class GB0画82
         End If
 
         B96.Text = StrConv(B96.Text, VbStrConv.Narrow)
-        If IsNumeric(B96.Text) = False Then
+        If Decimal.TryParse(B96.Text, Nothing) = False Then
             B96.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -679,7 +679,7 @@ Partial Public Class GB0画82
         End If
 
         B97.Text = StrConv(B97.Text, VbStrConv.Narrow)
-        If IsNumeric(B97.Text) = False Then
+        If Decimal.TryParse(B97.Text, Nothing) = False Then
             B97.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -690,7 +690,7 @@ Partial Public Class GB0画82
         End If
 
         B98.Text = StrConv(B98.Text, VbStrConv.Narrow)
-        If IsNumeric(B98.Text) = False Then
+        If Decimal.TryParse(B98.Text, Nothing) = False Then
             B98.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -701,7 +701,7 @@ Partial Public Class GB0画82
         End If
 
         B99.Text = StrConv(B99.Text, VbStrConv.Narrow)
-        If IsNumeric(B99.Text) = False Then
+        If Decimal.TryParse(B99.Text, Nothing) = False Then
             B99.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -712,7 +712,7 @@ Partial Public Class GB0画82
         End If
 
         B101.Text = StrConv(B101.Text, VbStrConv.Narrow)
-        If IsNumeric(B101.Text) = False Then
+        If Decimal.TryParse(B101.Text, Nothing) = False Then
             B101.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -723,7 +723,7 @@ Partial Public Class GB0画82
         End If
 
         B102.Text = StrConv(B102.Text, VbStrConv.Narrow)
-        If IsNumeric(B102.Text) = False Then
+        If Decimal.TryParse(B102.Text, Nothing) = False Then
             B102.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -734,7 +734,7 @@ Partial Public Class GB0画82
         End If
 
         B103.Text = StrConv(B103.Text, VbStrConv.Narrow)
-        If IsNumeric(B103.Text) = False Then
+        If Decimal.TryParse(B103.Text, Nothing) = False Then
             B103.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -745,7 +745,7 @@ Partial Public Class GB0画82
         End If
 
         B104.Text = StrConv(B104.Text, VbStrConv.Narrow)
-        If IsNumeric(B104.Text) = False Then
+        If Decimal.TryParse(B104.Text, Nothing) = False Then
             B104.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -756,7 +756,7 @@ Partial Public Class GB0画82
         End If
 
         B105.Text = StrConv(B105.Text, VbStrConv.Narrow)
-        If IsNumeric(B105.Text) = False Then
+        If Decimal.TryParse(B105.Text, Nothing) = False Then
             B105.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -767,7 +767,7 @@ Partial Public Class GB0画82
         End If
 
         B107.Text = StrConv(B107.Text, VbStrConv.Narrow)
-        If IsNumeric(B107.Text) = False Then
+        If Decimal.TryParse(B107.Text, Nothing) = False Then
             B107.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -778,7 +778,7 @@ Partial Public Class GB0画82
         End If
 
         B114.Text = StrConv(B114.Text, VbStrConv.Narrow)
-        If IsNumeric(B114.Text) = False Then
+        If Decimal.TryParse(B114.Text, Nothing) = False Then
             B114.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -789,7 +789,7 @@ Partial Public Class GB0画82
         End If
 
         B115.Text = StrConv(B115.Text, VbStrConv.Narrow)
-        If IsNumeric(B115.Text) = False Then
+        If Decimal.TryParse(B115.Text, Nothing) = False Then
             B115.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -800,7 +800,7 @@ Partial Public Class GB0画82
         End If
 
         B116.Text = StrConv(B116.Text, VbStrConv.Narrow)
-        If IsNumeric(B116.Text) = False Then
+        If Decimal.TryParse(B116.Text, Nothing) = False Then
             B116.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -811,7 +811,7 @@ Partial Public Class GB0画82
         End If
 
         B117.Text = StrConv(B117.Text, VbStrConv.Narrow)
-        If IsNumeric(B117.Text) = False Then
+        If Decimal.TryParse(B117.Text, Nothing) = False Then
             B117.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -822,7 +822,7 @@ Partial Public Class GB0画82
         End If
 
         B119.Text = StrConv(B119.Text, VbStrConv.Narrow)
-        If IsNumeric(B119.Text) = False Then
+        If Decimal.TryParse(B119.Text, Nothing) = False Then
             B119.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -833,7 +833,7 @@ Partial Public Class GB0画82
         End If
 
         B120.Text = StrConv(B120.Text, VbStrConv.Narrow)
-        If IsNumeric(B120.Text) = False Then
+        If Decimal.TryParse(B120.Text, Nothing) = False Then
             B120.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -844,7 +844,7 @@ Partial Public Class GB0画82
         End If
 
         B121.Text = StrConv(B121.Text, VbStrConv.Narrow)
-        If IsNumeric(B121.Text) = False Then
+        If Decimal.TryParse(B121.Text, Nothing) = False Then
             B121.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -855,7 +855,7 @@ Partial Public Class GB0画82
         End If
 
         B122.Text = StrConv(B122.Text, VbStrConv.Narrow)
-        If IsNumeric(B122.Text) = False Then
+        If Decimal.TryParse(B122.Text, Nothing) = False Then
             B122.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -866,7 +866,7 @@ Partial Public Class GB0画82
         End If
 
         B124.Text = StrConv(B124.Text, VbStrConv.Narrow)
-        If IsNumeric(B124.Text) = False Then
+        If Decimal.TryParse(B124.Text, Nothing) = False Then
             B124.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -877,7 +877,7 @@ Partial Public Class GB0画82
         End If
 
         B125.Text = StrConv(B125.Text, VbStrConv.Narrow)
-        If IsNumeric(B125.Text) = False Then
+        If Decimal.TryParse(B125.Text, Nothing) = False Then
             B125.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -888,7 +888,7 @@ Partial Public Class GB0画82
         End If
 
         B126.Text = StrConv(B126.Text, VbStrConv.Narrow)
-        If IsNumeric(B126.Text) = False Then
+        If Decimal.TryParse(B126.Text, Nothing) = False Then
             B126.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -899,7 +899,7 @@ Partial Public Class GB0画82
         End If
 
         B127.Text = StrConv(B127.Text, VbStrConv.Narrow)
-        If IsNumeric(B127.Text) = False Then
+        If Decimal.TryParse(B127.Text, Nothing) = False Then
             B127.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -910,7 +910,7 @@ Partial Public Class GB0画82
         End If
 
         B129.Text = StrConv(B129.Text, VbStrConv.Narrow)
-        If IsNumeric(B129.Text) = False Then
+        If Decimal.TryParse(B129.Text, Nothing) = False Then
             B129.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -921,7 +921,7 @@ Partial Public Class GB0画82
         End If
 
         B130.Text = StrConv(B130.Text, VbStrConv.Narrow)
-        If IsNumeric(B130.Text) = False Then
+        If Decimal.TryParse(B130.Text, Nothing) = False Then
             B130.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -932,7 +932,7 @@ Partial Public Class GB0画82
         End If
 
         B131.Text = StrConv(B131.Text, VbStrConv.Narrow)
-        If IsNumeric(B131.Text) = False Then
+        If Decimal.TryParse(B131.Text, Nothing) = False Then
             B131.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -943,7 +943,7 @@ Partial Public Class GB0画82
         End If
 
         B132.Text = StrConv(B132.Text, VbStrConv.Narrow)
-        If IsNumeric(B132.Text) = False Then
+        If Decimal.TryParse(B132.Text, Nothing) = False Then
             B132.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -954,7 +954,7 @@ Partial Public Class GB0画82
         End If
 
         B134.Text = StrConv(B134.Text, VbStrConv.Narrow)
-        If IsNumeric(B134.Text) = False Then
+        If Decimal.TryParse(B134.Text, Nothing) = False Then
             B134.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -965,7 +965,7 @@ Partial Public Class GB0画82
         End If
 
         B135.Text = StrConv(B135.Text, VbStrConv.Narrow)
-        If IsNumeric(B135.Text) = False Then
+        If Decimal.TryParse(B135.Text, Nothing) = False Then
             B135.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -976,7 +976,7 @@ Partial Public Class GB0画82
         End If
 
         B136.Text = StrConv(B136.Text, VbStrConv.Narrow)
-        If IsNumeric(B136.Text) = False Then
+        If Decimal.TryParse(B136.Text, Nothing) = False Then
             B136.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -987,7 +987,7 @@ Partial Public Class GB0画82
         End If
 
         B137.Text = StrConv(B137.Text, VbStrConv.Narrow)
-        If IsNumeric(B137.Text) = False Then
+        If Decimal.TryParse(B137.Text, Nothing) = False Then
             B137.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -998,7 +998,7 @@ Partial Public Class GB0画82
         End If
 
         B278.Text = StrConv(B278.Text, VbStrConv.Narrow)
-        If IsNumeric(B278.Text) = False Then
+        If Decimal.TryParse(B278.Text, Nothing) = False Then
             B278.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1009,7 +1009,7 @@ Partial Public Class GB0画82
         End If
 
         B279.Text = StrConv(B279.Text, VbStrConv.Narrow)
-        If IsNumeric(B279.Text) = False Then
+        If Decimal.TryParse(B279.Text, Nothing) = False Then
             B279.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1020,7 +1020,7 @@ Partial Public Class GB0画82
         End If
 
         B280.Text = StrConv(B280.Text, VbStrConv.Narrow)
-        If IsNumeric(B280.Text) = False Then
+        If Decimal.TryParse(B280.Text, Nothing) = False Then
             B280.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1031,7 +1031,7 @@ Partial Public Class GB0画82
         End If
 
         B281.Text = StrConv(B281.Text, VbStrConv.Narrow)
-        If IsNumeric(B281.Text) = False Then
+        If Decimal.TryParse(B281.Text, Nothing) = False Then
             B281.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1042,7 +1042,7 @@ Partial Public Class GB0画82
         End If
 
         B159.Text = StrConv(B159.Text, VbStrConv.Narrow)
-        If IsNumeric(B159.Text) = False Then
+        If Decimal.TryParse(B159.Text, Nothing) = False Then
             B159.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1053,7 +1053,7 @@ Partial Public Class GB0画82
         End If
 
         B160.Text = StrConv(B160.Text, VbStrConv.Narrow)
-        If IsNumeric(B160.Text) = False Then
+        If Decimal.TryParse(B160.Text, Nothing) = False Then
             B160.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1064,7 +1064,7 @@ Partial Public Class GB0画82
         End If
 
         B161.Text = StrConv(B161.Text, VbStrConv.Narrow)
-        If IsNumeric(B161.Text) = False Then
+        If Decimal.TryParse(B161.Text, Nothing) = False Then
             B161.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1075,7 +1075,7 @@ Partial Public Class GB0画82
         End If
 
         B162.Text = StrConv(B162.Text, VbStrConv.Narrow)
-        If IsNumeric(B162.Text) = False Then
+        If Decimal.TryParse(B162.Text, Nothing) = False Then
             B162.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1086,7 +1086,7 @@ Partial Public Class GB0画82
         End If
 
         B139.Text = StrConv(B139.Text, VbStrConv.Narrow)
-        If IsNumeric(B139.Text) = False Then
+        If Decimal.TryParse(B139.Text, Nothing) = False Then
             B139.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1097,7 +1097,7 @@ Partial Public Class GB0画82
         End If
 
         B140.Text = StrConv(B140.Text, VbStrConv.Narrow)
-        If IsNumeric(B140.Text) = False Then
+        If Decimal.TryParse(B140.Text, Nothing) = False Then
             B140.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1108,7 +1108,7 @@ Partial Public Class GB0画82
         End If
 
         B141.Text = StrConv(B141.Text, VbStrConv.Narrow)
-        If IsNumeric(B141.Text) = False Then
+        If Decimal.TryParse(B141.Text, Nothing) = False Then
             B141.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1119,7 +1119,7 @@ Partial Public Class GB0画82
         End If
 
         B142.Text = StrConv(B142.Text, VbStrConv.Narrow)
-        If IsNumeric(B142.Text) = False Then
+        If Decimal.TryParse(B142.Text, Nothing) = False Then
             B142.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1130,7 +1130,7 @@ Partial Public Class GB0画82
         End If
 
         B283.Text = StrConv(B283.Text, VbStrConv.Narrow)
-        If IsNumeric(B283.Text) = False Then
+        If Decimal.TryParse(B283.Text, Nothing) = False Then
             B283.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1141,7 +1141,7 @@ Partial Public Class GB0画82
         End If
 
         B284.Text = StrConv(B284.Text, VbStrConv.Narrow)
-        If IsNumeric(B284.Text) = False Then
+        If Decimal.TryParse(B284.Text, Nothing) = False Then
             B284.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1152,7 +1152,7 @@ Partial Public Class GB0画82
         End If
 
         B286.Text = StrConv(B286.Text, VbStrConv.Narrow)
-        If IsNumeric(B286.Text) = False Then
+        If Decimal.TryParse(B286.Text, Nothing) = False Then
             B286.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1163,7 +1163,7 @@ Partial Public Class GB0画82
         End If
 
         B287.Text = StrConv(B287.Text, VbStrConv.Narrow)
-        If IsNumeric(B287.Text) = False Then
+        If Decimal.TryParse(B287.Text, Nothing) = False Then
             B287.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1174,7 +1174,7 @@ Partial Public Class GB0画82
         End If
 
         B180.Text = StrConv(B180.Text, VbStrConv.Narrow)
-        If IsNumeric(B180.Text) = False Then
+        If Decimal.TryParse(B180.Text, Nothing) = False Then
             B180.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1185,7 +1185,7 @@ Partial Public Class GB0画82
         End If
 
         B181.Text = StrConv(B181.Text, VbStrConv.Narrow)
-        If IsNumeric(B181.Text) = False Then
+        If Decimal.TryParse(B181.Text, Nothing) = False Then
             B181.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1196,7 +1196,7 @@ Partial Public Class GB0画82
         End If
 
         YB7_1.Text = StrConv(YB7_1.Text, VbStrConv.Narrow)
-        If IsNumeric(YB7_1.Text) = False Then
+        If Decimal.TryParse(YB7_1.Text, Nothing) = False Then
             YB7_1.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1207,7 +1207,7 @@ Partial Public Class GB0画82
         End If
 
         YB7_2.Text = StrConv(YB7_2.Text, VbStrConv.Narrow)
-        If IsNumeric(YB7_2.Text) = False Then
+        If Decimal.TryParse(YB7_2.Text, Nothing) = False Then
             YB7_2.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1218,7 +1218,7 @@ Partial Public Class GB0画82
         End If
 
         YB8_1.Text = StrConv(YB8_1.Text, VbStrConv.Narrow)
-        If IsNumeric(YB8_1.Text) = False Then
+        If Decimal.TryParse(YB8_1.Text, Nothing) = False Then
             YB8_1.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1229,7 +1229,7 @@ Partial Public Class GB0画82
         End If
 
         YB8_2.Text = StrConv(YB8_2.Text, VbStrConv.Narrow)
-        If IsNumeric(YB8_2.Text) = False Then
+        If Decimal.TryParse(YB8_2.Text, Nothing) = False Then
             YB8_2.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True
@@ -1240,7 +1240,7 @@ Partial Public Class GB0画82
         End If
 
         YB9_1.Text = StrConv(YB9_1.Text, VbStrConv.Narrow)
-        If IsNumeric(YB9_1.Text) = False Then
+        If Decimal.TryParse(YB9_1.Text, Nothing) = False Then
             YB9_1.Text = 0
             If Err_Sw = False Then
                 Err_Sw = True

@@ -14,13 +14,13 @@ Partial Public Class GB0画91
         Dim objOtherErrorControl As System.Web.UI.WebControls.TextBox = Nothing
 
         ' StrConv with Narrow turns full-width characters into half-width ones, so "１２３" becomes
-        ' "123" and IsNumeric and Decimal.Parse see ASCII digits. The same four steps repeat for
+        ' "123" and Decimal.TryParse and Decimal.Parse see ASCII digits. The same four steps repeat for
         ' every input field down to YB9_1: convert, check, flag, format.
         B174.Text = StrConv(B174.Text, VbStrConv.Narrow, 0)
         ' Decimal.Parse in the totals below would throw on non-numeric text. An invalid entry is
         ' therefore overwritten with 0 here and only flagged, not left as typed. Every total is
         ' then still computed, with 0 standing in for each invalid value.
-        If Not IsNumeric(B174.Text) Then
+        If Not Decimal.TryParse(B174.Text, Nothing) Then
             B174.Text = 0
             ' Only the first invalid field, in the order checked here, is remembered and later
             ' gets focus. Later invalid fields are still set to 0 but are not recorded. Moving
@@ -37,7 +37,7 @@ Partial Public Class GB0画91
             B174.Text = String.Format("{0:###,###,###,##0}", CDec(B174.Text))
         End If
         B71.Text = StrConv(B71.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B71.Text) Then
+        If Not Decimal.TryParse(B71.Text, Nothing) Then
             B71.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -47,7 +47,7 @@ Partial Public Class GB0画91
             B71.Text = String.Format("{0:###,###,###,##0}", CDec(B71.Text))
         End If
         B220.Text = StrConv(B220.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B220.Text) Then
+        If Not Decimal.TryParse(B220.Text, Nothing) Then
             B220.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -57,7 +57,7 @@ Partial Public Class GB0画91
             B220.Text = String.Format("{0:###,###,###,##0}", CDec(B220.Text))
         End If
         B231.Text = StrConv(B231.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B231.Text) Then
+        If Not Decimal.TryParse(B231.Text, Nothing) Then
             B231.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -67,7 +67,7 @@ Partial Public Class GB0画91
             B231.Text = String.Format("{0:###,###,###,##0}", CDec(B231.Text))
         End If
         B72.Text = StrConv(B72.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B72.Text) Then
+        If Not Decimal.TryParse(B72.Text, Nothing) Then
             B72.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -77,7 +77,7 @@ Partial Public Class GB0画91
             B72.Text = String.Format("{0:###,###,###,##0}", CDec(B72.Text))
         End If
         B175.Text = StrConv(B175.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B175.Text) Then
+        If Not Decimal.TryParse(B175.Text, Nothing) Then
             B175.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -87,7 +87,7 @@ Partial Public Class GB0画91
             B175.Text = String.Format("{0:###,###,###,##0}", CDec(B175.Text))
         End If
         B186.Text = StrConv(B186.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B186.Text) Then
+        If Not Decimal.TryParse(B186.Text, Nothing) Then
             B186.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -97,7 +97,7 @@ Partial Public Class GB0画91
             B186.Text = String.Format("{0:###,###,###,##0}", CDec(B186.Text))
         End If
         B73.Text = StrConv(B73.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B73.Text) Then
+        If Not Decimal.TryParse(B73.Text, Nothing) Then
             B73.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -107,7 +107,7 @@ Partial Public Class GB0画91
             B73.Text = String.Format("{0:###,###,###,##0}", CDec(B73.Text))
         End If
         B176.Text = StrConv(B176.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B176.Text) Then
+        If Not Decimal.TryParse(B176.Text, Nothing) Then
             B176.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -117,7 +117,7 @@ Partial Public Class GB0画91
             B176.Text = String.Format("{0:###,###,###,##0}", CDec(B176.Text))
         End If
         B75.Text = StrConv(B75.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B75.Text) Then
+        If Not Decimal.TryParse(B75.Text, Nothing) Then
             B75.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -127,7 +127,7 @@ Partial Public Class GB0画91
             B75.Text = String.Format("{0:###,###,###,##0}", CDec(B75.Text))
         End If
         B221.Text = StrConv(B221.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B221.Text) Then
+        If Not Decimal.TryParse(B221.Text, Nothing) Then
             B221.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -137,7 +137,7 @@ Partial Public Class GB0画91
             B221.Text = String.Format("{0:###,###,###,##0}", CDec(B221.Text))
         End If
         B233.Text = StrConv(B233.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B233.Text) Then
+        If Not Decimal.TryParse(B233.Text, Nothing) Then
             B233.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -147,7 +147,7 @@ Partial Public Class GB0画91
             B233.Text = String.Format("{0:###,###,###,##0}", CDec(B233.Text))
         End If
         B246.Text = StrConv(B246.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B246.Text) Then
+        If Not Decimal.TryParse(B246.Text, Nothing) Then
             B246.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -157,7 +157,7 @@ Partial Public Class GB0画91
             B246.Text = String.Format("{0:###,###,###,##0}", CDec(B246.Text))
         End If
         B177.Text = StrConv(B177.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B177.Text) Then
+        If Not Decimal.TryParse(B177.Text, Nothing) Then
             B177.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -167,7 +167,7 @@ Partial Public Class GB0画91
             B177.Text = String.Format("{0:###,###,###,##0}", CDec(B177.Text))
         End If
         B188.Text = StrConv(B188.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B188.Text) Then
+        If Not Decimal.TryParse(B188.Text, Nothing) Then
             B188.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -177,7 +177,7 @@ Partial Public Class GB0画91
             B188.Text = String.Format("{0:###,###,###,##0}", CDec(B188.Text))
         End If
         B152.Text = StrConv(B152.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B152.Text) Then
+        If Not Decimal.TryParse(B152.Text, Nothing) Then
             B152.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -187,7 +187,7 @@ Partial Public Class GB0画91
             B152.Text = String.Format("{0:###,###,###,##0}", CDec(B152.Text))
         End If
         B154.Text = StrConv(B154.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B154.Text) Then
+        If Not Decimal.TryParse(B154.Text, Nothing) Then
             B154.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -197,7 +197,7 @@ Partial Public Class GB0画91
             B154.Text = String.Format("{0:###,###,###,##0}", CDec(B154.Text))
         End If
         B77.Text = StrConv(B77.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B77.Text) Then
+        If Not Decimal.TryParse(B77.Text, Nothing) Then
             B77.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -207,7 +207,7 @@ Partial Public Class GB0画91
             B77.Text = String.Format("{0:###,###,###,##0}", CDec(B77.Text))
         End If
         B30.Text = StrConv(B30.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B30.Text) Then
+        If Not Decimal.TryParse(B30.Text, Nothing) Then
             B30.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -217,7 +217,7 @@ Partial Public Class GB0画91
             B30.Text = String.Format("{0:###,###,###,##0}", CDec(B30.Text))
         End If
         B78.Text = StrConv(B78.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B78.Text) Then
+        If Not Decimal.TryParse(B78.Text, Nothing) Then
             B78.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -227,7 +227,7 @@ Partial Public Class GB0画91
             B78.Text = String.Format("{0:###,###,###,##0}", CDec(B78.Text))
         End If
         B293.Text = StrConv(B293.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B293.Text) Then
+        If Not Decimal.TryParse(B293.Text, Nothing) Then
             B293.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -237,7 +237,7 @@ Partial Public Class GB0画91
             B293.Text = String.Format("{0:###,###,###,##0}", CDec(B293.Text))
         End If
         B79.Text = StrConv(B79.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B79.Text) Then
+        If Not Decimal.TryParse(B79.Text, Nothing) Then
             B79.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -247,7 +247,7 @@ Partial Public Class GB0画91
             B79.Text = String.Format("{0:###,###,###,##0}", CDec(B79.Text))
         End If
         B294.Text = StrConv(B294.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B294.Text) Then
+        If Not Decimal.TryParse(B294.Text, Nothing) Then
             B294.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -257,7 +257,7 @@ Partial Public Class GB0画91
             B294.Text = String.Format("{0:###,###,###,##0}", CDec(B294.Text))
         End If
         B295.Text = StrConv(B295.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B295.Text) Then
+        If Not Decimal.TryParse(B295.Text, Nothing) Then
             B295.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -267,7 +267,7 @@ Partial Public Class GB0画91
             B295.Text = String.Format("{0:###,###,###,##0}", CDec(B295.Text))
         End If
         B305.Text = StrConv(B305.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B305.Text) Then
+        If Not Decimal.TryParse(B305.Text, Nothing) Then
             B305.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -277,7 +277,7 @@ Partial Public Class GB0画91
             B305.Text = String.Format("{0:###,###,###,##0}", CDec(B305.Text))
         End If
         B296.Text = StrConv(B296.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B296.Text) Then
+        If Not Decimal.TryParse(B296.Text, Nothing) Then
             B296.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -287,7 +287,7 @@ Partial Public Class GB0画91
             B296.Text = String.Format("{0:###,###,###,##0}", CDec(B296.Text))
         End If
         B306.Text = StrConv(B306.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B306.Text) Then
+        If Not Decimal.TryParse(B306.Text, Nothing) Then
             B306.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -297,7 +297,7 @@ Partial Public Class GB0画91
             B306.Text = String.Format("{0:###,###,###,##0}", CDec(B306.Text))
         End If
         B473.Text = StrConv(B473.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B473.Text) Then
+        If Not Decimal.TryParse(B473.Text, Nothing) Then
             B473.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -307,7 +307,7 @@ Partial Public Class GB0画91
             B473.Text = String.Format("{0:###,###,###,##0}", CDec(B473.Text))
         End If
         B474.Text = StrConv(B474.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B474.Text) Then
+        If Not Decimal.TryParse(B474.Text, Nothing) Then
             B474.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -317,7 +317,7 @@ Partial Public Class GB0画91
             B474.Text = String.Format("{0:###,###,###,##0}", CDec(B474.Text))
         End If
         B475.Text = StrConv(B475.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B475.Text) Then
+        If Not Decimal.TryParse(B475.Text, Nothing) Then
             B475.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -327,7 +327,7 @@ Partial Public Class GB0画91
             B475.Text = String.Format("{0:###,###,###,##0}", CDec(B475.Text))
         End If
         B82.Text = StrConv(B82.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B82.Text) Then
+        If Not Decimal.TryParse(B82.Text, Nothing) Then
             B82.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -337,7 +337,7 @@ Partial Public Class GB0画91
             B82.Text = String.Format("{0:###,###,###,##0}", CDec(B82.Text))
         End If
         B298.Text = StrConv(B298.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B298.Text) Then
+        If Not Decimal.TryParse(B298.Text, Nothing) Then
             B298.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -347,7 +347,7 @@ Partial Public Class GB0画91
             B298.Text = String.Format("{0:###,###,###,##0}", CDec(B298.Text))
         End If
         B247.Text = StrConv(B247.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B247.Text) Then
+        If Not Decimal.TryParse(B247.Text, Nothing) Then
             B247.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -357,7 +357,7 @@ Partial Public Class GB0画91
             B247.Text = String.Format("{0:###,###,###,##0}", CDec(B247.Text))
         End If
         B207.Text = StrConv(B207.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B207.Text) Then
+        If Not Decimal.TryParse(B207.Text, Nothing) Then
             B207.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -367,7 +367,7 @@ Partial Public Class GB0画91
             B207.Text = String.Format("{0:###,###,###,##0}", CDec(B207.Text))
         End If
         B156.Text = StrConv(B156.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B156.Text) Then
+        If Not Decimal.TryParse(B156.Text, Nothing) Then
             B156.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -377,7 +377,7 @@ Partial Public Class GB0画91
             B156.Text = String.Format("{0:###,###,###,##0}", CDec(B156.Text))
         End If
         B33.Text = StrConv(B33.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B33.Text) Then
+        If Not Decimal.TryParse(B33.Text, Nothing) Then
             B33.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -387,7 +387,7 @@ Partial Public Class GB0画91
             B33.Text = String.Format("{0:###,###,###,##0}", CDec(B33.Text))
         End If
         B84.Text = StrConv(B84.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B84.Text) Then
+        If Not Decimal.TryParse(B84.Text, Nothing) Then
             B84.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -397,7 +397,7 @@ Partial Public Class GB0画91
             B84.Text = String.Format("{0:###,###,###,##0}", CDec(B84.Text))
         End If
         B208.Text = StrConv(B208.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B208.Text) Then
+        If Not Decimal.TryParse(B208.Text, Nothing) Then
             B208.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -407,7 +407,7 @@ Partial Public Class GB0画91
             B208.Text = String.Format("{0:###,###,###,##0}", CDec(B208.Text))
         End If
         B301.Text = StrConv(B301.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B301.Text) Then
+        If Not Decimal.TryParse(B301.Text, Nothing) Then
             B301.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -417,7 +417,7 @@ Partial Public Class GB0画91
             B301.Text = String.Format("{0:###,###,###,##0}", CDec(B301.Text))
         End If
         B210.Text = StrConv(B210.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B210.Text) Then
+        If Not Decimal.TryParse(B210.Text, Nothing) Then
             B210.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -427,7 +427,7 @@ Partial Public Class GB0画91
             B210.Text = String.Format("{0:###,###,###,##0}", CDec(B210.Text))
         End If
         B209.Text = StrConv(B209.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B209.Text) Then
+        If Not Decimal.TryParse(B209.Text, Nothing) Then
             B209.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -437,7 +437,7 @@ Partial Public Class GB0画91
             B209.Text = String.Format("{0:###,###,###,##0}", CDec(B209.Text))
         End If
         B302.Text = StrConv(B302.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B302.Text) Then
+        If Not Decimal.TryParse(B302.Text, Nothing) Then
             B302.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -447,7 +447,7 @@ Partial Public Class GB0画91
             B302.Text = String.Format("{0:###,###,###,##0}", CDec(B302.Text))
         End If
         B211.Text = StrConv(B211.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B211.Text) Then
+        If Not Decimal.TryParse(B211.Text, Nothing) Then
             B211.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -457,7 +457,7 @@ Partial Public Class GB0画91
             B211.Text = String.Format("{0:###,###,###,##0}", CDec(B211.Text))
         End If
         B307.Text = StrConv(B307.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B307.Text) Then
+        If Not Decimal.TryParse(B307.Text, Nothing) Then
             B307.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -467,7 +467,7 @@ Partial Public Class GB0画91
             B307.Text = String.Format("{0:###,###,###,##0}", CDec(B307.Text))
         End If
         YB4_2.Text = StrConv(YB4_2.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(YB4_2.Text) Then
+        If Not Decimal.TryParse(YB4_2.Text, Nothing) Then
             YB4_2.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -477,7 +477,7 @@ Partial Public Class GB0画91
             YB4_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB4_2.Text))
         End If
         B308.Text = StrConv(B308.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B308.Text) Then
+        If Not Decimal.TryParse(B308.Text, Nothing) Then
             B308.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -487,7 +487,7 @@ Partial Public Class GB0画91
             B308.Text = String.Format("{0:###,###,###,##0}", CDec(B308.Text))
         End If
         YB5_2.Text = StrConv(YB5_2.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(YB5_2.Text) Then
+        If Not Decimal.TryParse(YB5_2.Text, Nothing) Then
             YB5_2.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -497,7 +497,7 @@ Partial Public Class GB0画91
             YB5_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB5_2.Text))
         End If
         YB6_2.Text = StrConv(YB6_2.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(YB6_2.Text) Then
+        If Not Decimal.TryParse(YB6_2.Text, Nothing) Then
             YB6_2.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -507,7 +507,7 @@ Partial Public Class GB0画91
             YB6_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB6_2.Text))
         End If
         B310.Text = StrConv(B310.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B310.Text) Then
+        If Not Decimal.TryParse(B310.Text, Nothing) Then
             B310.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -517,7 +517,7 @@ Partial Public Class GB0画91
             B310.Text = String.Format("{0:###,###,###,##0}", CDec(B310.Text))
         End If
         B318.Text = StrConv(B318.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B318.Text) Then
+        If Not Decimal.TryParse(B318.Text, Nothing) Then
             B318.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -527,7 +527,7 @@ Partial Public Class GB0画91
             B318.Text = String.Format("{0:###,###,###,##0}", CDec(B318.Text))
         End If
         B35.Text = StrConv(B35.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B35.Text) Then
+        If Not Decimal.TryParse(B35.Text, Nothing) Then
             B35.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -537,7 +537,7 @@ Partial Public Class GB0画91
             B35.Text = String.Format("{0:###,###,###,##0}", CDec(B35.Text))
         End If
         B311.Text = StrConv(B311.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B311.Text) Then
+        If Not Decimal.TryParse(B311.Text, Nothing) Then
             B311.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -547,7 +547,7 @@ Partial Public Class GB0画91
             B311.Text = String.Format("{0:###,###,###,##0}", CDec(B311.Text))
         End If
         B319.Text = StrConv(B319.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B319.Text) Then
+        If Not Decimal.TryParse(B319.Text, Nothing) Then
             B319.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -557,7 +557,7 @@ Partial Public Class GB0画91
             B319.Text = String.Format("{0:###,###,###,##0}", CDec(B319.Text))
         End If
         B37.Text = StrConv(B37.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B37.Text) Then
+        If Not Decimal.TryParse(B37.Text, Nothing) Then
             B37.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -567,7 +567,7 @@ Partial Public Class GB0画91
             B37.Text = String.Format("{0:###,###,###,##0}", CDec(B37.Text))
         End If
         B313.Text = StrConv(B313.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B313.Text) Then
+        If Not Decimal.TryParse(B313.Text, Nothing) Then
             B313.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -577,7 +577,7 @@ Partial Public Class GB0画91
             B313.Text = String.Format("{0:###,###,###,##0}", CDec(B313.Text))
         End If
         B322.Text = StrConv(B322.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B322.Text) Then
+        If Not Decimal.TryParse(B322.Text, Nothing) Then
             B322.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -587,7 +587,7 @@ Partial Public Class GB0画91
             B322.Text = String.Format("{0:###,###,###,##0}", CDec(B322.Text))
         End If
         B39.Text = StrConv(B39.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B39.Text) Then
+        If Not Decimal.TryParse(B39.Text, Nothing) Then
             B39.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -597,7 +597,7 @@ Partial Public Class GB0画91
             B39.Text = String.Format("{0:###,###,###,##0}", CDec(B39.Text))
         End If
         B315.Text = StrConv(B315.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B315.Text) Then
+        If Not Decimal.TryParse(B315.Text, Nothing) Then
             B315.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -607,7 +607,7 @@ Partial Public Class GB0画91
             B315.Text = String.Format("{0:###,###,###,##0}", CDec(B315.Text))
         End If
         B90.Text = StrConv(B90.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B90.Text) Then
+        If Not Decimal.TryParse(B90.Text, Nothing) Then
             B90.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -617,7 +617,7 @@ Partial Public Class GB0画91
             B90.Text = String.Format("{0:###,###,###,##0}", CDec(B90.Text))
         End If
         B254.Text = StrConv(B254.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B254.Text) Then
+        If Not Decimal.TryParse(B254.Text, Nothing) Then
             B254.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -627,7 +627,7 @@ Partial Public Class GB0画91
             B254.Text = String.Format("{0:###,###,###,##0}", CDec(B254.Text))
         End If
         B255.Text = StrConv(B255.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B255.Text) Then
+        If Not Decimal.TryParse(B255.Text, Nothing) Then
             B255.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -637,7 +637,7 @@ Partial Public Class GB0画91
             B255.Text = String.Format("{0:###,###,###,##0}", CDec(B255.Text))
         End If
         B317.Text = StrConv(B317.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B317.Text) Then
+        If Not Decimal.TryParse(B317.Text, Nothing) Then
             B317.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -647,7 +647,7 @@ Partial Public Class GB0画91
             B317.Text = String.Format("{0:###,###,###,##0}", CDec(B317.Text))
         End If
         B91.Text = StrConv(B91.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B91.Text) Then
+        If Not Decimal.TryParse(B91.Text, Nothing) Then
             B91.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -657,7 +657,7 @@ Partial Public Class GB0画91
             B91.Text = String.Format("{0:###,###,###,##0}", CDec(B91.Text))
         End If
         B93.Text = StrConv(B93.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B93.Text) Then
+        If Not Decimal.TryParse(B93.Text, Nothing) Then
             B93.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -667,7 +667,7 @@ Partial Public Class GB0画91
             B93.Text = String.Format("{0:###,###,###,##0}", CDec(B93.Text))
         End If
         B259.Text = StrConv(B259.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B259.Text) Then
+        If Not Decimal.TryParse(B259.Text, Nothing) Then
             B259.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -677,7 +677,7 @@ Partial Public Class GB0画91
             B259.Text = String.Format("{0:###,###,###,##0}", CDec(B259.Text))
         End If
         B201.Text = StrConv(B201.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B201.Text) Then
+        If Not Decimal.TryParse(B201.Text, Nothing) Then
             B201.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -687,7 +687,7 @@ Partial Public Class GB0画91
             B201.Text = String.Format("{0:###,###,###,##0}", CDec(B201.Text))
         End If
         B36.Text = StrConv(B36.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B36.Text) Then
+        If Not Decimal.TryParse(B36.Text, Nothing) Then
             B36.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -697,7 +697,7 @@ Partial Public Class GB0画91
             B36.Text = String.Format("{0:###,###,###,##0}", CDec(B36.Text))
         End If
         B185.Text = StrConv(B185.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B185.Text) Then
+        If Not Decimal.TryParse(B185.Text, Nothing) Then
             B185.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -707,7 +707,7 @@ Partial Public Class GB0画91
             B185.Text = String.Format("{0:###,###,###,##0}", CDec(B185.Text))
         End If
         B38.Text = StrConv(B38.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B38.Text) Then
+        If Not Decimal.TryParse(B38.Text, Nothing) Then
             B38.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -717,7 +717,7 @@ Partial Public Class GB0画91
             B38.Text = String.Format("{0:###,###,###,##0}", CDec(B38.Text))
         End If
         B94.Text = StrConv(B94.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B94.Text) Then
+        If Not Decimal.TryParse(B94.Text, Nothing) Then
             B94.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -727,7 +727,7 @@ Partial Public Class GB0画91
             B94.Text = String.Format("{0:###,###,###,##0}", CDec(B94.Text))
         End If
         B92.Text = StrConv(B92.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B92.Text) Then
+        If Not Decimal.TryParse(B92.Text, Nothing) Then
             B92.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -737,7 +737,7 @@ Partial Public Class GB0画91
             B92.Text = String.Format("{0:###,###,###,##0}", CDec(B92.Text))
         End If
         B325.Text = StrConv(B325.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B325.Text) Then
+        If Not Decimal.TryParse(B325.Text, Nothing) Then
             B325.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -747,7 +747,7 @@ Partial Public Class GB0画91
             B325.Text = String.Format("{0:###,###,###,##0}", CDec(B325.Text))
         End If
         B44.Text = StrConv(B44.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B44.Text) Then
+        If Not Decimal.TryParse(B44.Text, Nothing) Then
             B44.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -757,7 +757,7 @@ Partial Public Class GB0画91
             B44.Text = String.Format("{0:###,###,###,##0}", CDec(B44.Text))
         End If
         B96.Text = StrConv(B96.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B96.Text) Then
+        If Not Decimal.TryParse(B96.Text, Nothing) Then
             B96.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -767,7 +767,7 @@ Partial Public Class GB0画91
             B96.Text = String.Format("{0:###,###,###,##0}", CDec(B96.Text))
         End If
         B97.Text = StrConv(B97.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B97.Text) Then
+        If Not Decimal.TryParse(B97.Text, Nothing) Then
             B97.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -777,7 +777,7 @@ Partial Public Class GB0画91
             B97.Text = String.Format("{0:###,###,###,##0}", CDec(B97.Text))
         End If
         B98.Text = StrConv(B98.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B98.Text) Then
+        If Not Decimal.TryParse(B98.Text, Nothing) Then
             B98.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -787,7 +787,7 @@ Partial Public Class GB0画91
             B98.Text = String.Format("{0:###,###,###,##0}", CDec(B98.Text))
         End If
         B99.Text = StrConv(B99.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B99.Text) Then
+        If Not Decimal.TryParse(B99.Text, Nothing) Then
             B99.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -797,7 +797,7 @@ Partial Public Class GB0画91
             B99.Text = String.Format("{0:###,###,###,##0}", CDec(B99.Text))
         End If
         B101.Text = StrConv(B101.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B101.Text) Then
+        If Not Decimal.TryParse(B101.Text, Nothing) Then
             B101.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -807,7 +807,7 @@ Partial Public Class GB0画91
             B101.Text = String.Format("{0:###,###,###,##0}", CDec(B101.Text))
         End If
         B102.Text = StrConv(B102.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B102.Text) Then
+        If Not Decimal.TryParse(B102.Text, Nothing) Then
             B102.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -817,7 +817,7 @@ Partial Public Class GB0画91
             B102.Text = String.Format("{0:###,###,###,##0}", CDec(B102.Text))
         End If
         B103.Text = StrConv(B103.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B103.Text) Then
+        If Not Decimal.TryParse(B103.Text, Nothing) Then
             B103.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -827,7 +827,7 @@ Partial Public Class GB0画91
             B103.Text = String.Format("{0:###,###,###,##0}", CDec(B103.Text))
         End If
         B104.Text = StrConv(B104.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B104.Text) Then
+        If Not Decimal.TryParse(B104.Text, Nothing) Then
             B104.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -837,7 +837,7 @@ Partial Public Class GB0画91
             B104.Text = String.Format("{0:###,###,###,##0}", CDec(B104.Text))
         End If
         B105.Text = StrConv(B105.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B105.Text) Then
+        If Not Decimal.TryParse(B105.Text, Nothing) Then
             B105.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -847,7 +847,7 @@ Partial Public Class GB0画91
             B105.Text = String.Format("{0:###,###,###,##0}", CDec(B105.Text))
         End If
         B107.Text = StrConv(B107.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B107.Text) Then
+        If Not Decimal.TryParse(B107.Text, Nothing) Then
             B107.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -857,7 +857,7 @@ Partial Public Class GB0画91
             B107.Text = String.Format("{0:###,###,###,##0}", CDec(B107.Text))
         End If
         B114.Text = StrConv(B114.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B114.Text) Then
+        If Not Decimal.TryParse(B114.Text, Nothing) Then
             B114.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -867,7 +867,7 @@ Partial Public Class GB0画91
             B114.Text = String.Format("{0:###,###,###,##0}", CDec(B114.Text))
         End If
         B115.Text = StrConv(B115.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B115.Text) Then
+        If Not Decimal.TryParse(B115.Text, Nothing) Then
             B115.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -877,7 +877,7 @@ Partial Public Class GB0画91
             B115.Text = String.Format("{0:###,###,###,##0}", CDec(B115.Text))
         End If
         B116.Text = StrConv(B116.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B116.Text) Then
+        If Not Decimal.TryParse(B116.Text, Nothing) Then
             B116.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -887,7 +887,7 @@ Partial Public Class GB0画91
             B116.Text = String.Format("{0:###,###,###,##0}", CDec(B116.Text))
         End If
         B117.Text = StrConv(B117.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B117.Text) Then
+        If Not Decimal.TryParse(B117.Text, Nothing) Then
             B117.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -897,7 +897,7 @@ Partial Public Class GB0画91
             B117.Text = String.Format("{0:###,###,###,##0}", CDec(B117.Text))
         End If
         B119.Text = StrConv(B119.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B119.Text) Then
+        If Not Decimal.TryParse(B119.Text, Nothing) Then
             B119.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -907,7 +907,7 @@ Partial Public Class GB0画91
             B119.Text = String.Format("{0:###,###,###,##0}", CDec(B119.Text))
         End If
         B120.Text = StrConv(B120.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B120.Text) Then
+        If Not Decimal.TryParse(B120.Text, Nothing) Then
             B120.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -917,7 +917,7 @@ Partial Public Class GB0画91
             B120.Text = String.Format("{0:###,###,###,##0}", CDec(B120.Text))
         End If
         B121.Text = StrConv(B121.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B121.Text) Then
+        If Not Decimal.TryParse(B121.Text, Nothing) Then
             B121.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -927,7 +927,7 @@ Partial Public Class GB0画91
             B121.Text = String.Format("{0:###,###,###,##0}", CDec(B121.Text))
         End If
         B122.Text = StrConv(B122.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B122.Text) Then
+        If Not Decimal.TryParse(B122.Text, Nothing) Then
             B122.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -937,7 +937,7 @@ Partial Public Class GB0画91
             B122.Text = String.Format("{0:###,###,###,##0}", CDec(B122.Text))
         End If
         B124.Text = StrConv(B124.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B124.Text) Then
+        If Not Decimal.TryParse(B124.Text, Nothing) Then
             B124.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -947,7 +947,7 @@ Partial Public Class GB0画91
             B124.Text = String.Format("{0:###,###,###,##0}", CDec(B124.Text))
         End If
         B125.Text = StrConv(B125.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B125.Text) Then
+        If Not Decimal.TryParse(B125.Text, Nothing) Then
             B125.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -957,7 +957,7 @@ Partial Public Class GB0画91
             B125.Text = String.Format("{0:###,###,###,##0}", CDec(B125.Text))
         End If
         B126.Text = StrConv(B126.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B126.Text) Then
+        If Not Decimal.TryParse(B126.Text, Nothing) Then
             B126.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -967,7 +967,7 @@ Partial Public Class GB0画91
             B126.Text = String.Format("{0:###,###,###,##0}", CDec(B126.Text))
         End If
         B127.Text = StrConv(B127.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B127.Text) Then
+        If Not Decimal.TryParse(B127.Text, Nothing) Then
             B127.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -977,7 +977,7 @@ Partial Public Class GB0画91
             B127.Text = String.Format("{0:###,###,###,##0}", CDec(B127.Text))
         End If
         B129.Text = StrConv(B129.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B129.Text) Then
+        If Not Decimal.TryParse(B129.Text, Nothing) Then
             B129.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -987,7 +987,7 @@ Partial Public Class GB0画91
             B129.Text = String.Format("{0:###,###,###,##0}", CDec(B129.Text))
         End If
         B130.Text = StrConv(B130.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B130.Text) Then
+        If Not Decimal.TryParse(B130.Text, Nothing) Then
             B130.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -997,7 +997,7 @@ Partial Public Class GB0画91
             B130.Text = String.Format("{0:###,###,###,##0}", CDec(B130.Text))
         End If
         B131.Text = StrConv(B131.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B131.Text) Then
+        If Not Decimal.TryParse(B131.Text, Nothing) Then
             B131.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1007,7 +1007,7 @@ Partial Public Class GB0画91
             B131.Text = String.Format("{0:###,###,###,##0}", CDec(B131.Text))
         End If
         B132.Text = StrConv(B132.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B132.Text) Then
+        If Not Decimal.TryParse(B132.Text, Nothing) Then
             B132.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1017,7 +1017,7 @@ Partial Public Class GB0画91
             B132.Text = String.Format("{0:###,###,###,##0}", CDec(B132.Text))
         End If
         B134.Text = StrConv(B134.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B134.Text) Then
+        If Not Decimal.TryParse(B134.Text, Nothing) Then
             B134.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1027,7 +1027,7 @@ Partial Public Class GB0画91
             B134.Text = String.Format("{0:###,###,###,##0}", CDec(B134.Text))
         End If
         B135.Text = StrConv(B135.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B135.Text) Then
+        If Not Decimal.TryParse(B135.Text, Nothing) Then
             B135.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1037,7 +1037,7 @@ Partial Public Class GB0画91
             B135.Text = String.Format("{0:###,###,###,##0}", CDec(B135.Text))
         End If
         B136.Text = StrConv(B136.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B136.Text) Then
+        If Not Decimal.TryParse(B136.Text, Nothing) Then
             B136.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1047,7 +1047,7 @@ Partial Public Class GB0画91
             B136.Text = String.Format("{0:###,###,###,##0}", CDec(B136.Text))
         End If
         B137.Text = StrConv(B137.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B137.Text) Then
+        If Not Decimal.TryParse(B137.Text, Nothing) Then
             B137.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1057,7 +1057,7 @@ Partial Public Class GB0画91
             B137.Text = String.Format("{0:###,###,###,##0}", CDec(B137.Text))
         End If
         B278.Text = StrConv(B278.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B278.Text) Then
+        If Not Decimal.TryParse(B278.Text, Nothing) Then
             B278.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1067,7 +1067,7 @@ Partial Public Class GB0画91
             B278.Text = String.Format("{0:###,###,###,##0}", CDec(B278.Text))
         End If
         B279.Text = StrConv(B279.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B279.Text) Then
+        If Not Decimal.TryParse(B279.Text, Nothing) Then
             B279.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1077,7 +1077,7 @@ Partial Public Class GB0画91
             B279.Text = String.Format("{0:###,###,###,##0}", CDec(B279.Text))
         End If
         B280.Text = StrConv(B280.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B280.Text) Then
+        If Not Decimal.TryParse(B280.Text, Nothing) Then
             B280.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1087,7 +1087,7 @@ Partial Public Class GB0画91
             B280.Text = String.Format("{0:###,###,###,##0}", CDec(B280.Text))
         End If
         B281.Text = StrConv(B281.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B281.Text) Then
+        If Not Decimal.TryParse(B281.Text, Nothing) Then
             B281.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1097,7 +1097,7 @@ Partial Public Class GB0画91
             B281.Text = String.Format("{0:###,###,###,##0}", CDec(B281.Text))
         End If
         B159.Text = StrConv(B159.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B159.Text) Then
+        If Not Decimal.TryParse(B159.Text, Nothing) Then
             B159.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1107,7 +1107,7 @@ Partial Public Class GB0画91
             B159.Text = String.Format("{0:###,###,###,##0}", CDec(B159.Text))
         End If
         B160.Text = StrConv(B160.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B160.Text) Then
+        If Not Decimal.TryParse(B160.Text, Nothing) Then
             B160.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1117,7 +1117,7 @@ Partial Public Class GB0画91
             B160.Text = String.Format("{0:###,###,###,##0}", CDec(B160.Text))
         End If
         B161.Text = StrConv(B161.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B161.Text) Then
+        If Not Decimal.TryParse(B161.Text, Nothing) Then
             B161.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1127,7 +1127,7 @@ Partial Public Class GB0画91
             B161.Text = String.Format("{0:###,###,###,##0}", CDec(B161.Text))
         End If
         B162.Text = StrConv(B162.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B162.Text) Then
+        If Not Decimal.TryParse(B162.Text, Nothing) Then
             B162.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1137,7 +1137,7 @@ Partial Public Class GB0画91
             B162.Text = String.Format("{0:###,###,###,##0}", CDec(B162.Text))
         End If
         B139.Text = StrConv(B139.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B139.Text) Then
+        If Not Decimal.TryParse(B139.Text, Nothing) Then
             B139.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1147,7 +1147,7 @@ Partial Public Class GB0画91
             B139.Text = String.Format("{0:###,###,###,##0}", CDec(B139.Text))
         End If
         B140.Text = StrConv(B140.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B140.Text) Then
+        If Not Decimal.TryParse(B140.Text, Nothing) Then
             B140.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1157,7 +1157,7 @@ Partial Public Class GB0画91
             B140.Text = String.Format("{0:###,###,###,##0}", CDec(B140.Text))
         End If
         B141.Text = StrConv(B141.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B141.Text) Then
+        If Not Decimal.TryParse(B141.Text, Nothing) Then
             B141.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1167,7 +1167,7 @@ Partial Public Class GB0画91
             B141.Text = String.Format("{0:###,###,###,##0}", CDec(B141.Text))
         End If
         B142.Text = StrConv(B142.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(B142.Text) Then
+        If Not Decimal.TryParse(B142.Text, Nothing) Then
             B142.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1177,7 +1177,7 @@ Partial Public Class GB0画91
             B142.Text = String.Format("{0:###,###,###,##0}", CDec(B142.Text))
         End If
         YB7_1.Text = StrConv(YB7_1.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(YB7_1.Text) Then
+        If Not Decimal.TryParse(YB7_1.Text, Nothing) Then
             YB7_1.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1187,7 +1187,7 @@ Partial Public Class GB0画91
             YB7_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB7_1.Text))
         End If
         YB7_2.Text = StrConv(YB7_2.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(YB7_2.Text) Then
+        If Not Decimal.TryParse(YB7_2.Text, Nothing) Then
             YB7_2.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1197,7 +1197,7 @@ Partial Public Class GB0画91
             YB7_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB7_2.Text))
         End If
         YB8_1.Text = StrConv(YB8_1.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(YB8_1.Text) Then
+        If Not Decimal.TryParse(YB8_1.Text, Nothing) Then
             YB8_1.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1207,7 +1207,7 @@ Partial Public Class GB0画91
             YB8_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB8_1.Text))
         End If
         YB8_2.Text = StrConv(YB8_2.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(YB8_2.Text) Then
+        If Not Decimal.TryParse(YB8_2.Text, Nothing) Then
             YB8_2.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True
@@ -1217,7 +1217,7 @@ Partial Public Class GB0画91
             YB8_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB8_2.Text))
         End If
         YB9_1.Text = StrConv(YB9_1.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(YB9_1.Text) Then
+        If Not Decimal.TryParse(YB9_1.Text, Nothing) Then
             YB9_1.Text = 0
             If blnOtherError = False Then
                 blnOtherError = True

@@ -19,11 +19,11 @@ Partial Public Class GB0画92
         Dim pfFirstObject As System.Web.UI.WebControls.TextBox = Nothing
 
         ' Turns full-width digits and symbols, as typed with a Japanese input method, into
-        ' half-width ones. Without this, such input would fail IsNumeric and be reset to 0.
+        ' half-width ones. Without this, such input would fail Decimal.TryParse and be reset to 0.
         B174.Text = StrConv(B174.Text, vbNarrow)
         ' A blank field is not numeric, so leaving any field empty also raises the error message
         ' and stores 0.
-        If Not IsNumeric(B174.Text) Then
+        If Not Decimal.TryParse(B174.Text, Nothing) Then
             ' The field is reset to 0 so that the Decimal.Parse calls in the totals below can read
             ' every field. The rejected entry is lost from the screen.
             B174.Text = 0
@@ -42,7 +42,7 @@ Partial Public Class GB0画92
             B174.Text = String.Format("{0:###,###,###,##0}", CDec(B174.Text))
         End If
         B71.Text = StrConv(B71.Text, vbNarrow)
-        If Not IsNumeric(B71.Text) Then
+        If Not Decimal.TryParse(B71.Text, Nothing) Then
             B71.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -52,7 +52,7 @@ Partial Public Class GB0画92
             B71.Text = String.Format("{0:###,###,###,##0}", CDec(B71.Text))
         End If
         B220.Text = StrConv(B220.Text, vbNarrow)
-        If Not IsNumeric(B220.Text) Then
+        If Not Decimal.TryParse(B220.Text, Nothing) Then
             B220.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -62,7 +62,7 @@ Partial Public Class GB0画92
             B220.Text = String.Format("{0:###,###,###,##0}", CDec(B220.Text))
         End If
         B231.Text = StrConv(B231.Text, vbNarrow)
-        If Not IsNumeric(B231.Text) Then
+        If Not Decimal.TryParse(B231.Text, Nothing) Then
             B231.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -72,7 +72,7 @@ Partial Public Class GB0画92
             B231.Text = String.Format("{0:###,###,###,##0}", CDec(B231.Text))
         End If
         B72.Text = StrConv(B72.Text, vbNarrow)
-        If Not IsNumeric(B72.Text) Then
+        If Not Decimal.TryParse(B72.Text, Nothing) Then
             B72.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -82,7 +82,7 @@ Partial Public Class GB0画92
             B72.Text = String.Format("{0:###,###,###,##0}", CDec(B72.Text))
         End If
         B175.Text = StrConv(B175.Text, vbNarrow)
-        If Not IsNumeric(B175.Text) Then
+        If Not Decimal.TryParse(B175.Text, Nothing) Then
             B175.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -92,7 +92,7 @@ Partial Public Class GB0画92
             B175.Text = String.Format("{0:###,###,###,##0}", CDec(B175.Text))
         End If
         B186.Text = StrConv(B186.Text, vbNarrow)
-        If Not IsNumeric(B186.Text) Then
+        If Not Decimal.TryParse(B186.Text, Nothing) Then
             B186.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -102,7 +102,7 @@ Partial Public Class GB0画92
             B186.Text = String.Format("{0:###,###,###,##0}", CDec(B186.Text))
         End If
         B73.Text = StrConv(B73.Text, vbNarrow)
-        If Not IsNumeric(B73.Text) Then
+        If Not Decimal.TryParse(B73.Text, Nothing) Then
             B73.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -112,7 +112,7 @@ Partial Public Class GB0画92
             B73.Text = String.Format("{0:###,###,###,##0}", CDec(B73.Text))
         End If
         B479.Text = StrConv(B479.Text, vbNarrow)
-        If Not IsNumeric(B479.Text) Then
+        If Not Decimal.TryParse(B479.Text, Nothing) Then
             B479.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -122,7 +122,7 @@ Partial Public Class GB0画92
             B479.Text = String.Format("{0:###,###,###,##0}", CDec(B479.Text))
         End If
         B480.Text = StrConv(B480.Text, vbNarrow)
-        If Not IsNumeric(B480.Text) Then
+        If Not Decimal.TryParse(B480.Text, Nothing) Then
             B480.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -132,7 +132,7 @@ Partial Public Class GB0画92
             B480.Text = String.Format("{0:###,###,###,##0}", CDec(B480.Text))
         End If
         B75.Text = StrConv(B75.Text, vbNarrow)
-        If Not IsNumeric(B75.Text) Then
+        If Not Decimal.TryParse(B75.Text, Nothing) Then
             B75.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -142,7 +142,7 @@ Partial Public Class GB0画92
             B75.Text = String.Format("{0:###,###,###,##0}", CDec(B75.Text))
         End If
         B24.Text = StrConv(B24.Text, vbNarrow)
-        If Not IsNumeric(B24.Text) Then
+        If Not Decimal.TryParse(B24.Text, Nothing) Then
             B24.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -152,7 +152,7 @@ Partial Public Class GB0画92
             B24.Text = String.Format("{0:###,###,###,##0}", CDec(B24.Text))
         End If
         B236.Text = StrConv(B236.Text, vbNarrow)
-        If Not IsNumeric(B236.Text) Then
+        If Not Decimal.TryParse(B236.Text, Nothing) Then
             B236.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -162,7 +162,7 @@ Partial Public Class GB0画92
             B236.Text = String.Format("{0:###,###,###,##0}", CDec(B236.Text))
         End If
         B191.Text = StrConv(B191.Text, vbNarrow)
-        If Not IsNumeric(B191.Text) Then
+        If Not Decimal.TryParse(B191.Text, Nothing) Then
             B191.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -172,7 +172,7 @@ Partial Public Class GB0画92
             B191.Text = String.Format("{0:###,###,###,##0}", CDec(B191.Text))
         End If
         B495.Text = StrConv(B495.Text, vbNarrow)
-        If Not IsNumeric(B495.Text) Then
+        If Not Decimal.TryParse(B495.Text, Nothing) Then
             B495.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -182,7 +182,7 @@ Partial Public Class GB0画92
             B495.Text = String.Format("{0:###,###,###,##0}", CDec(B495.Text))
         End If
         B246.Text = StrConv(B246.Text, vbNarrow)
-        If Not IsNumeric(B246.Text) Then
+        If Not Decimal.TryParse(B246.Text, Nothing) Then
             B246.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -192,7 +192,7 @@ Partial Public Class GB0画92
             B246.Text = String.Format("{0:###,###,###,##0}", CDec(B246.Text))
         End If
         B25.Text = StrConv(B25.Text, vbNarrow)
-        If Not IsNumeric(B25.Text) Then
+        If Not Decimal.TryParse(B25.Text, Nothing) Then
             B25.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -202,7 +202,7 @@ Partial Public Class GB0画92
             B25.Text = String.Format("{0:###,###,###,##0}", CDec(B25.Text))
         End If
         B237.Text = StrConv(B237.Text, vbNarrow)
-        If Not IsNumeric(B237.Text) Then
+        If Not Decimal.TryParse(B237.Text, Nothing) Then
             B237.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -212,7 +212,7 @@ Partial Public Class GB0画92
             B237.Text = String.Format("{0:###,###,###,##0}", CDec(B237.Text))
         End If
         B192.Text = StrConv(B192.Text, vbNarrow)
-        If Not IsNumeric(B192.Text) Then
+        If Not Decimal.TryParse(B192.Text, Nothing) Then
             B192.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -222,7 +222,7 @@ Partial Public Class GB0画92
             B192.Text = String.Format("{0:###,###,###,##0}", CDec(B192.Text))
         End If
         B496.Text = StrConv(B496.Text, vbNarrow)
-        If Not IsNumeric(B496.Text) Then
+        If Not Decimal.TryParse(B496.Text, Nothing) Then
             B496.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -232,7 +232,7 @@ Partial Public Class GB0画92
             B496.Text = String.Format("{0:###,###,###,##0}", CDec(B496.Text))
         End If
         B152.Text = StrConv(B152.Text, vbNarrow)
-        If Not IsNumeric(B152.Text) Then
+        If Not Decimal.TryParse(B152.Text, Nothing) Then
             B152.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -242,7 +242,7 @@ Partial Public Class GB0画92
             B152.Text = String.Format("{0:###,###,###,##0}", CDec(B152.Text))
         End If
         B205.Text = StrConv(B205.Text, vbNarrow)
-        If Not IsNumeric(B205.Text) Then
+        If Not Decimal.TryParse(B205.Text, Nothing) Then
             B205.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -252,7 +252,7 @@ Partial Public Class GB0画92
             B205.Text = String.Format("{0:###,###,###,##0}", CDec(B205.Text))
         End If
         B154.Text = StrConv(B154.Text, vbNarrow)
-        If Not IsNumeric(B154.Text) Then
+        If Not Decimal.TryParse(B154.Text, Nothing) Then
             B154.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -262,7 +262,7 @@ Partial Public Class GB0画92
             B154.Text = String.Format("{0:###,###,###,##0}", CDec(B154.Text))
         End If
         B222.Text = StrConv(B222.Text, vbNarrow)
-        If Not IsNumeric(B222.Text) Then
+        If Not Decimal.TryParse(B222.Text, Nothing) Then
             B222.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -272,7 +272,7 @@ Partial Public Class GB0画92
             B222.Text = String.Format("{0:###,###,###,##0}", CDec(B222.Text))
         End If
         B77.Text = StrConv(B77.Text, vbNarrow)
-        If Not IsNumeric(B77.Text) Then
+        If Not Decimal.TryParse(B77.Text, Nothing) Then
             B77.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -282,7 +282,7 @@ Partial Public Class GB0画92
             B77.Text = String.Format("{0:###,###,###,##0}", CDec(B77.Text))
         End If
         B28.Text = StrConv(B28.Text, vbNarrow)
-        If Not IsNumeric(B28.Text) Then
+        If Not Decimal.TryParse(B28.Text, Nothing) Then
             B28.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -292,7 +292,7 @@ Partial Public Class GB0画92
             B28.Text = String.Format("{0:###,###,###,##0}", CDec(B28.Text))
         End If
         B78.Text = StrConv(B78.Text, vbNarrow)
-        If Not IsNumeric(B78.Text) Then
+        If Not Decimal.TryParse(B78.Text, Nothing) Then
             B78.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -302,7 +302,7 @@ Partial Public Class GB0画92
             B78.Text = String.Format("{0:###,###,###,##0}", CDec(B78.Text))
         End If
         B328.Text = StrConv(B328.Text, vbNarrow)
-        If Not IsNumeric(B328.Text) Then
+        If Not Decimal.TryParse(B328.Text, Nothing) Then
             B328.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -312,7 +312,7 @@ Partial Public Class GB0画92
             B328.Text = String.Format("{0:###,###,###,##0}", CDec(B328.Text))
         End If
         B329.Text = StrConv(B329.Text, vbNarrow)
-        If Not IsNumeric(B329.Text) Then
+        If Not Decimal.TryParse(B329.Text, Nothing) Then
             B329.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -322,7 +322,7 @@ Partial Public Class GB0画92
             B329.Text = String.Format("{0:###,###,###,##0}", CDec(B329.Text))
         End If
         B331.Text = StrConv(B331.Text, vbNarrow)
-        If Not IsNumeric(B331.Text) Then
+        If Not Decimal.TryParse(B331.Text, Nothing) Then
             B331.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -332,7 +332,7 @@ Partial Public Class GB0画92
             B331.Text = String.Format("{0:###,###,###,##0}", CDec(B331.Text))
         End If
         B497.Text = StrConv(B497.Text, vbNarrow)
-        If Not IsNumeric(B497.Text) Then
+        If Not Decimal.TryParse(B497.Text, Nothing) Then
             B497.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -342,7 +342,7 @@ Partial Public Class GB0画92
             B497.Text = String.Format("{0:###,###,###,##0}", CDec(B497.Text))
         End If
         B79.Text = StrConv(B79.Text, vbNarrow)
-        If Not IsNumeric(B79.Text) Then
+        If Not Decimal.TryParse(B79.Text, Nothing) Then
             B79.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -352,7 +352,7 @@ Partial Public Class GB0画92
             B79.Text = String.Format("{0:###,###,###,##0}", CDec(B79.Text))
         End If
         B223.Text = StrConv(B223.Text, vbNarrow)
-        If Not IsNumeric(B223.Text) Then
+        If Not Decimal.TryParse(B223.Text, Nothing) Then
             B223.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -362,7 +362,7 @@ Partial Public Class GB0画92
             B223.Text = String.Format("{0:###,###,###,##0}", CDec(B223.Text))
         End If
         B84.Text = StrConv(B84.Text, vbNarrow)
-        If Not IsNumeric(B84.Text) Then
+        If Not Decimal.TryParse(B84.Text, Nothing) Then
             B84.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -372,7 +372,7 @@ Partial Public Class GB0画92
             B84.Text = String.Format("{0:###,###,###,##0}", CDec(B84.Text))
         End If
         B494.Text = StrConv(B494.Text, vbNarrow)
-        If Not IsNumeric(B494.Text) Then
+        If Not Decimal.TryParse(B494.Text, Nothing) Then
             B494.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -382,7 +382,7 @@ Partial Public Class GB0画92
             B494.Text = String.Format("{0:###,###,###,##0}", CDec(B494.Text))
         End If
         B224.Text = StrConv(B224.Text, vbNarrow)
-        If Not IsNumeric(B224.Text) Then
+        If Not Decimal.TryParse(B224.Text, Nothing) Then
             B224.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -392,7 +392,7 @@ Partial Public Class GB0画92
             B224.Text = String.Format("{0:###,###,###,##0}", CDec(B224.Text))
         End If
         B248.Text = StrConv(B248.Text, vbNarrow)
-        If Not IsNumeric(B248.Text) Then
+        If Not Decimal.TryParse(B248.Text, Nothing) Then
             B248.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -402,7 +402,7 @@ Partial Public Class GB0画92
             B248.Text = String.Format("{0:###,###,###,##0}", CDec(B248.Text))
         End If
         B333.Text = StrConv(B333.Text, vbNarrow)
-        If Not IsNumeric(B333.Text) Then
+        If Not Decimal.TryParse(B333.Text, Nothing) Then
             B333.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -412,7 +412,7 @@ Partial Public Class GB0画92
             B333.Text = String.Format("{0:###,###,###,##0}", CDec(B333.Text))
         End If
         B207.Text = StrConv(B207.Text, vbNarrow)
-        If Not IsNumeric(B207.Text) Then
+        If Not Decimal.TryParse(B207.Text, Nothing) Then
             B207.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -422,7 +422,7 @@ Partial Public Class GB0画92
             B207.Text = String.Format("{0:###,###,###,##0}", CDec(B207.Text))
         End If
         B243.Text = StrConv(B243.Text, vbNarrow)
-        If Not IsNumeric(B243.Text) Then
+        If Not Decimal.TryParse(B243.Text, Nothing) Then
             B243.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -432,7 +432,7 @@ Partial Public Class GB0画92
             B243.Text = String.Format("{0:###,###,###,##0}", CDec(B243.Text))
         End If
         B228.Text = StrConv(B228.Text, vbNarrow)
-        If Not IsNumeric(B228.Text) Then
+        If Not Decimal.TryParse(B228.Text, Nothing) Then
             B228.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -442,7 +442,7 @@ Partial Public Class GB0画92
             B228.Text = String.Format("{0:###,###,###,##0}", CDec(B228.Text))
         End If
         B499.Text = StrConv(B499.Text, vbNarrow)
-        If Not IsNumeric(B499.Text) Then
+        If Not Decimal.TryParse(B499.Text, Nothing) Then
             B499.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -452,7 +452,7 @@ Partial Public Class GB0画92
             B499.Text = String.Format("{0:###,###,###,##0}", CDec(B499.Text))
         End If
         B249.Text = StrConv(B249.Text, vbNarrow)
-        If Not IsNumeric(B249.Text) Then
+        If Not Decimal.TryParse(B249.Text, Nothing) Then
             B249.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -462,7 +462,7 @@ Partial Public Class GB0画92
             B249.Text = String.Format("{0:###,###,###,##0}", CDec(B249.Text))
         End If
         B334.Text = StrConv(B334.Text, vbNarrow)
-        If Not IsNumeric(B334.Text) Then
+        If Not Decimal.TryParse(B334.Text, Nothing) Then
             B334.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -472,7 +472,7 @@ Partial Public Class GB0画92
             B334.Text = String.Format("{0:###,###,###,##0}", CDec(B334.Text))
         End If
         B501.Text = StrConv(B501.Text, vbNarrow)
-        If Not IsNumeric(B501.Text) Then
+        If Not Decimal.TryParse(B501.Text, Nothing) Then
             B501.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -482,7 +482,7 @@ Partial Public Class GB0画92
             B501.Text = String.Format("{0:###,###,###,##0}", CDec(B501.Text))
         End If
         B506.Text = StrConv(B506.Text, vbNarrow)
-        If Not IsNumeric(B506.Text) Then
+        If Not Decimal.TryParse(B506.Text, Nothing) Then
             B506.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -492,7 +492,7 @@ Partial Public Class GB0画92
             B506.Text = String.Format("{0:###,###,###,##0}", CDec(B506.Text))
         End If
         B215.Text = StrConv(B215.Text, vbNarrow)
-        If Not IsNumeric(B215.Text) Then
+        If Not Decimal.TryParse(B215.Text, Nothing) Then
             B215.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -502,7 +502,7 @@ Partial Public Class GB0画92
             B215.Text = String.Format("{0:###,###,###,##0}", CDec(B215.Text))
         End If
         B37.Text = StrConv(B37.Text, vbNarrow)
-        If Not IsNumeric(B37.Text) Then
+        If Not Decimal.TryParse(B37.Text, Nothing) Then
             B37.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -512,7 +512,7 @@ Partial Public Class GB0画92
             B37.Text = String.Format("{0:###,###,###,##0}", CDec(B37.Text))
         End If
         B251.Text = StrConv(B251.Text, vbNarrow)
-        If Not IsNumeric(B251.Text) Then
+        If Not Decimal.TryParse(B251.Text, Nothing) Then
             B251.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -522,7 +522,7 @@ Partial Public Class GB0画92
             B251.Text = String.Format("{0:###,###,###,##0}", CDec(B251.Text))
         End If
         B39.Text = StrConv(B39.Text, vbNarrow)
-        If Not IsNumeric(B39.Text) Then
+        If Not Decimal.TryParse(B39.Text, Nothing) Then
             B39.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -532,7 +532,7 @@ Partial Public Class GB0画92
             B39.Text = String.Format("{0:###,###,###,##0}", CDec(B39.Text))
         End If
         B252.Text = StrConv(B252.Text, vbNarrow)
-        If Not IsNumeric(B252.Text) Then
+        If Not Decimal.TryParse(B252.Text, Nothing) Then
             B252.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -542,7 +542,7 @@ Partial Public Class GB0画92
             B252.Text = String.Format("{0:###,###,###,##0}", CDec(B252.Text))
         End If
         B179.Text = StrConv(B179.Text, vbNarrow)
-        If Not IsNumeric(B179.Text) Then
+        If Not Decimal.TryParse(B179.Text, Nothing) Then
             B179.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -552,7 +552,7 @@ Partial Public Class GB0画92
             B179.Text = String.Format("{0:###,###,###,##0}", CDec(B179.Text))
         End If
         B200.Text = StrConv(B200.Text, vbNarrow)
-        If Not IsNumeric(B200.Text) Then
+        If Not Decimal.TryParse(B200.Text, Nothing) Then
             B200.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -562,7 +562,7 @@ Partial Public Class GB0画92
             B200.Text = String.Format("{0:###,###,###,##0}", CDec(B200.Text))
         End If
         B502.Text = StrConv(B502.Text, vbNarrow)
-        If Not IsNumeric(B502.Text) Then
+        If Not Decimal.TryParse(B502.Text, Nothing) Then
             B502.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -572,7 +572,7 @@ Partial Public Class GB0画92
             B502.Text = String.Format("{0:###,###,###,##0}", CDec(B502.Text))
         End If
         B507.Text = StrConv(B507.Text, vbNarrow)
-        If Not IsNumeric(B507.Text) Then
+        If Not Decimal.TryParse(B507.Text, Nothing) Then
             B507.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -582,7 +582,7 @@ Partial Public Class GB0画92
             B507.Text = String.Format("{0:###,###,###,##0}", CDec(B507.Text))
         End If
         B503.Text = StrConv(B503.Text, vbNarrow)
-        If Not IsNumeric(B503.Text) Then
+        If Not Decimal.TryParse(B503.Text, Nothing) Then
             B503.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -592,7 +592,7 @@ Partial Public Class GB0画92
             B503.Text = String.Format("{0:###,###,###,##0}", CDec(B503.Text))
         End If
         B504.Text = StrConv(B504.Text, vbNarrow)
-        If Not IsNumeric(B504.Text) Then
+        If Not Decimal.TryParse(B504.Text, Nothing) Then
             B504.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -602,7 +602,7 @@ Partial Public Class GB0画92
             B504.Text = String.Format("{0:###,###,###,##0}", CDec(B504.Text))
         End If
         B217.Text = StrConv(B217.Text, vbNarrow)
-        If Not IsNumeric(B217.Text) Then
+        If Not Decimal.TryParse(B217.Text, Nothing) Then
             B217.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -612,7 +612,7 @@ Partial Public Class GB0画92
             B217.Text = String.Format("{0:###,###,###,##0}", CDec(B217.Text))
         End If
         B90.Text = StrConv(B90.Text, vbNarrow)
-        If Not IsNumeric(B90.Text) Then
+        If Not Decimal.TryParse(B90.Text, Nothing) Then
             B90.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -622,7 +622,7 @@ Partial Public Class GB0画92
             B90.Text = String.Format("{0:###,###,###,##0}", CDec(B90.Text))
         End If
         B254.Text = StrConv(B254.Text, vbNarrow)
-        If Not IsNumeric(B254.Text) Then
+        If Not Decimal.TryParse(B254.Text, Nothing) Then
             B254.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -632,7 +632,7 @@ Partial Public Class GB0画92
             B254.Text = String.Format("{0:###,###,###,##0}", CDec(B254.Text))
         End If
         B255.Text = StrConv(B255.Text, vbNarrow)
-        If Not IsNumeric(B255.Text) Then
+        If Not Decimal.TryParse(B255.Text, Nothing) Then
             B255.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -642,7 +642,7 @@ Partial Public Class GB0画92
             B255.Text = String.Format("{0:###,###,###,##0}", CDec(B255.Text))
         End If
         B91.Text = StrConv(B91.Text, vbNarrow)
-        If Not IsNumeric(B91.Text) Then
+        If Not Decimal.TryParse(B91.Text, Nothing) Then
             B91.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -652,7 +652,7 @@ Partial Public Class GB0画92
             B91.Text = String.Format("{0:###,###,###,##0}", CDec(B91.Text))
         End If
         B93.Text = StrConv(B93.Text, vbNarrow)
-        If Not IsNumeric(B93.Text) Then
+        If Not Decimal.TryParse(B93.Text, Nothing) Then
             B93.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -662,7 +662,7 @@ Partial Public Class GB0画92
             B93.Text = String.Format("{0:###,###,###,##0}", CDec(B93.Text))
         End If
         B259.Text = StrConv(B259.Text, vbNarrow)
-        If Not IsNumeric(B259.Text) Then
+        If Not Decimal.TryParse(B259.Text, Nothing) Then
             B259.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -672,7 +672,7 @@ Partial Public Class GB0画92
             B259.Text = String.Format("{0:###,###,###,##0}", CDec(B259.Text))
         End If
         B201.Text = StrConv(B201.Text, vbNarrow)
-        If Not IsNumeric(B201.Text) Then
+        If Not Decimal.TryParse(B201.Text, Nothing) Then
             B201.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -682,7 +682,7 @@ Partial Public Class GB0画92
             B201.Text = String.Format("{0:###,###,###,##0}", CDec(B201.Text))
         End If
         B491.Text = StrConv(B491.Text, vbNarrow)
-        If Not IsNumeric(B491.Text) Then
+        If Not Decimal.TryParse(B491.Text, Nothing) Then
             B491.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -692,7 +692,7 @@ Partial Public Class GB0画92
             B491.Text = String.Format("{0:###,###,###,##0}", CDec(B491.Text))
         End If
         B36.Text = StrConv(B36.Text, vbNarrow)
-        If Not IsNumeric(B36.Text) Then
+        If Not Decimal.TryParse(B36.Text, Nothing) Then
             B36.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -702,7 +702,7 @@ Partial Public Class GB0画92
             B36.Text = String.Format("{0:###,###,###,##0}", CDec(B36.Text))
         End If
         B185.Text = StrConv(B185.Text, vbNarrow)
-        If Not IsNumeric(B185.Text) Then
+        If Not Decimal.TryParse(B185.Text, Nothing) Then
             B185.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -712,7 +712,7 @@ Partial Public Class GB0画92
             B185.Text = String.Format("{0:###,###,###,##0}", CDec(B185.Text))
         End If
         B38.Text = StrConv(B38.Text, vbNarrow)
-        If Not IsNumeric(B38.Text) Then
+        If Not Decimal.TryParse(B38.Text, Nothing) Then
             B38.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -722,7 +722,7 @@ Partial Public Class GB0画92
             B38.Text = String.Format("{0:###,###,###,##0}", CDec(B38.Text))
         End If
         B94.Text = StrConv(B94.Text, vbNarrow)
-        If Not IsNumeric(B94.Text) Then
+        If Not Decimal.TryParse(B94.Text, Nothing) Then
             B94.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -732,7 +732,7 @@ Partial Public Class GB0画92
             B94.Text = String.Format("{0:###,###,###,##0}", CDec(B94.Text))
         End If
         B92.Text = StrConv(B92.Text, vbNarrow)
-        If Not IsNumeric(B92.Text) Then
+        If Not Decimal.TryParse(B92.Text, Nothing) Then
             B92.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -742,7 +742,7 @@ Partial Public Class GB0画92
             B92.Text = String.Format("{0:###,###,###,##0}", CDec(B92.Text))
         End If
         B44.Text = StrConv(B44.Text, vbNarrow)
-        If Not IsNumeric(B44.Text) Then
+        If Not Decimal.TryParse(B44.Text, Nothing) Then
             B44.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -752,7 +752,7 @@ Partial Public Class GB0画92
             B44.Text = String.Format("{0:###,###,###,##0}", CDec(B44.Text))
         End If
         B96.Text = StrConv(B96.Text, vbNarrow)
-        If Not IsNumeric(B96.Text) Then
+        If Not Decimal.TryParse(B96.Text, Nothing) Then
             B96.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -762,7 +762,7 @@ Partial Public Class GB0画92
             B96.Text = String.Format("{0:###,###,###,##0}", CDec(B96.Text))
         End If
         B97.Text = StrConv(B97.Text, vbNarrow)
-        If Not IsNumeric(B97.Text) Then
+        If Not Decimal.TryParse(B97.Text, Nothing) Then
             B97.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -772,7 +772,7 @@ Partial Public Class GB0画92
             B97.Text = String.Format("{0:###,###,###,##0}", CDec(B97.Text))
         End If
         B98.Text = StrConv(B98.Text, vbNarrow)
-        If Not IsNumeric(B98.Text) Then
+        If Not Decimal.TryParse(B98.Text, Nothing) Then
             B98.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -782,7 +782,7 @@ Partial Public Class GB0画92
             B98.Text = String.Format("{0:###,###,###,##0}", CDec(B98.Text))
         End If
         B99.Text = StrConv(B99.Text, vbNarrow)
-        If Not IsNumeric(B99.Text) Then
+        If Not Decimal.TryParse(B99.Text, Nothing) Then
             B99.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -792,7 +792,7 @@ Partial Public Class GB0画92
             B99.Text = String.Format("{0:###,###,###,##0}", CDec(B99.Text))
         End If
         B101.Text = StrConv(B101.Text, vbNarrow)
-        If Not IsNumeric(B101.Text) Then
+        If Not Decimal.TryParse(B101.Text, Nothing) Then
             B101.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -802,7 +802,7 @@ Partial Public Class GB0画92
             B101.Text = String.Format("{0:###,###,###,##0}", CDec(B101.Text))
         End If
         B102.Text = StrConv(B102.Text, vbNarrow)
-        If Not IsNumeric(B102.Text) Then
+        If Not Decimal.TryParse(B102.Text, Nothing) Then
             B102.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -812,7 +812,7 @@ Partial Public Class GB0画92
             B102.Text = String.Format("{0:###,###,###,##0}", CDec(B102.Text))
         End If
         B103.Text = StrConv(B103.Text, vbNarrow)
-        If Not IsNumeric(B103.Text) Then
+        If Not Decimal.TryParse(B103.Text, Nothing) Then
             B103.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -822,7 +822,7 @@ Partial Public Class GB0画92
             B103.Text = String.Format("{0:###,###,###,##0}", CDec(B103.Text))
         End If
         B104.Text = StrConv(B104.Text, vbNarrow)
-        If Not IsNumeric(B104.Text) Then
+        If Not Decimal.TryParse(B104.Text, Nothing) Then
             B104.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -832,7 +832,7 @@ Partial Public Class GB0画92
             B104.Text = String.Format("{0:###,###,###,##0}", CDec(B104.Text))
         End If
         B105.Text = StrConv(B105.Text, vbNarrow)
-        If Not IsNumeric(B105.Text) Then
+        If Not Decimal.TryParse(B105.Text, Nothing) Then
             B105.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -842,7 +842,7 @@ Partial Public Class GB0画92
             B105.Text = String.Format("{0:###,###,###,##0}", CDec(B105.Text))
         End If
         B107.Text = StrConv(B107.Text, vbNarrow)
-        If Not IsNumeric(B107.Text) Then
+        If Not Decimal.TryParse(B107.Text, Nothing) Then
             B107.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -852,7 +852,7 @@ Partial Public Class GB0画92
             B107.Text = String.Format("{0:###,###,###,##0}", CDec(B107.Text))
         End If
         B114.Text = StrConv(B114.Text, vbNarrow)
-        If Not IsNumeric(B114.Text) Then
+        If Not Decimal.TryParse(B114.Text, Nothing) Then
             B114.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -862,7 +862,7 @@ Partial Public Class GB0画92
             B114.Text = String.Format("{0:###,###,###,##0}", CDec(B114.Text))
         End If
         B115.Text = StrConv(B115.Text, vbNarrow)
-        If Not IsNumeric(B115.Text) Then
+        If Not Decimal.TryParse(B115.Text, Nothing) Then
             B115.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -872,7 +872,7 @@ Partial Public Class GB0画92
             B115.Text = String.Format("{0:###,###,###,##0}", CDec(B115.Text))
         End If
         B116.Text = StrConv(B116.Text, vbNarrow)
-        If Not IsNumeric(B116.Text) Then
+        If Not Decimal.TryParse(B116.Text, Nothing) Then
             B116.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -882,7 +882,7 @@ Partial Public Class GB0画92
             B116.Text = String.Format("{0:###,###,###,##0}", CDec(B116.Text))
         End If
         B117.Text = StrConv(B117.Text, vbNarrow)
-        If Not IsNumeric(B117.Text) Then
+        If Not Decimal.TryParse(B117.Text, Nothing) Then
             B117.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -892,7 +892,7 @@ Partial Public Class GB0画92
             B117.Text = String.Format("{0:###,###,###,##0}", CDec(B117.Text))
         End If
         B119.Text = StrConv(B119.Text, vbNarrow)
-        If Not IsNumeric(B119.Text) Then
+        If Not Decimal.TryParse(B119.Text, Nothing) Then
             B119.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -902,7 +902,7 @@ Partial Public Class GB0画92
             B119.Text = String.Format("{0:###,###,###,##0}", CDec(B119.Text))
         End If
         B120.Text = StrConv(B120.Text, vbNarrow)
-        If Not IsNumeric(B120.Text) Then
+        If Not Decimal.TryParse(B120.Text, Nothing) Then
             B120.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -912,7 +912,7 @@ Partial Public Class GB0画92
             B120.Text = String.Format("{0:###,###,###,##0}", CDec(B120.Text))
         End If
         B121.Text = StrConv(B121.Text, vbNarrow)
-        If Not IsNumeric(B121.Text) Then
+        If Not Decimal.TryParse(B121.Text, Nothing) Then
             B121.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -922,7 +922,7 @@ Partial Public Class GB0画92
             B121.Text = String.Format("{0:###,###,###,##0}", CDec(B121.Text))
         End If
         B122.Text = StrConv(B122.Text, vbNarrow)
-        If Not IsNumeric(B122.Text) Then
+        If Not Decimal.TryParse(B122.Text, Nothing) Then
             B122.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -932,7 +932,7 @@ Partial Public Class GB0画92
             B122.Text = String.Format("{0:###,###,###,##0}", CDec(B122.Text))
         End If
         B124.Text = StrConv(B124.Text, vbNarrow)
-        If Not IsNumeric(B124.Text) Then
+        If Not Decimal.TryParse(B124.Text, Nothing) Then
             B124.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -942,7 +942,7 @@ Partial Public Class GB0画92
             B124.Text = String.Format("{0:###,###,###,##0}", CDec(B124.Text))
         End If
         B125.Text = StrConv(B125.Text, vbNarrow)
-        If Not IsNumeric(B125.Text) Then
+        If Not Decimal.TryParse(B125.Text, Nothing) Then
             B125.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -952,7 +952,7 @@ Partial Public Class GB0画92
             B125.Text = String.Format("{0:###,###,###,##0}", CDec(B125.Text))
         End If
         B126.Text = StrConv(B126.Text, vbNarrow)
-        If Not IsNumeric(B126.Text) Then
+        If Not Decimal.TryParse(B126.Text, Nothing) Then
             B126.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -962,7 +962,7 @@ Partial Public Class GB0画92
             B126.Text = String.Format("{0:###,###,###,##0}", CDec(B126.Text))
         End If
         B127.Text = StrConv(B127.Text, vbNarrow)
-        If Not IsNumeric(B127.Text) Then
+        If Not Decimal.TryParse(B127.Text, Nothing) Then
             B127.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -972,7 +972,7 @@ Partial Public Class GB0画92
             B127.Text = String.Format("{0:###,###,###,##0}", CDec(B127.Text))
         End If
         B129.Text = StrConv(B129.Text, vbNarrow)
-        If Not IsNumeric(B129.Text) Then
+        If Not Decimal.TryParse(B129.Text, Nothing) Then
             B129.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -982,7 +982,7 @@ Partial Public Class GB0画92
             B129.Text = String.Format("{0:###,###,###,##0}", CDec(B129.Text))
         End If
         B130.Text = StrConv(B130.Text, vbNarrow)
-        If Not IsNumeric(B130.Text) Then
+        If Not Decimal.TryParse(B130.Text, Nothing) Then
             B130.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -992,7 +992,7 @@ Partial Public Class GB0画92
             B130.Text = String.Format("{0:###,###,###,##0}", CDec(B130.Text))
         End If
         B131.Text = StrConv(B131.Text, vbNarrow)
-        If Not IsNumeric(B131.Text) Then
+        If Not Decimal.TryParse(B131.Text, Nothing) Then
             B131.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1002,7 +1002,7 @@ Partial Public Class GB0画92
             B131.Text = String.Format("{0:###,###,###,##0}", CDec(B131.Text))
         End If
         B132.Text = StrConv(B132.Text, vbNarrow)
-        If Not IsNumeric(B132.Text) Then
+        If Not Decimal.TryParse(B132.Text, Nothing) Then
             B132.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1012,7 +1012,7 @@ Partial Public Class GB0画92
             B132.Text = String.Format("{0:###,###,###,##0}", CDec(B132.Text))
         End If
         B134.Text = StrConv(B134.Text, vbNarrow)
-        If Not IsNumeric(B134.Text) Then
+        If Not Decimal.TryParse(B134.Text, Nothing) Then
             B134.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1022,7 +1022,7 @@ Partial Public Class GB0画92
             B134.Text = String.Format("{0:###,###,###,##0}", CDec(B134.Text))
         End If
         B135.Text = StrConv(B135.Text, vbNarrow)
-        If Not IsNumeric(B135.Text) Then
+        If Not Decimal.TryParse(B135.Text, Nothing) Then
             B135.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1032,7 +1032,7 @@ Partial Public Class GB0画92
             B135.Text = String.Format("{0:###,###,###,##0}", CDec(B135.Text))
         End If
         B136.Text = StrConv(B136.Text, vbNarrow)
-        If Not IsNumeric(B136.Text) Then
+        If Not Decimal.TryParse(B136.Text, Nothing) Then
             B136.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1042,7 +1042,7 @@ Partial Public Class GB0画92
             B136.Text = String.Format("{0:###,###,###,##0}", CDec(B136.Text))
         End If
         B137.Text = StrConv(B137.Text, vbNarrow)
-        If Not IsNumeric(B137.Text) Then
+        If Not Decimal.TryParse(B137.Text, Nothing) Then
             B137.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1052,7 +1052,7 @@ Partial Public Class GB0画92
             B137.Text = String.Format("{0:###,###,###,##0}", CDec(B137.Text))
         End If
         B278.Text = StrConv(B278.Text, vbNarrow)
-        If Not IsNumeric(B278.Text) Then
+        If Not Decimal.TryParse(B278.Text, Nothing) Then
             B278.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1062,7 +1062,7 @@ Partial Public Class GB0画92
             B278.Text = String.Format("{0:###,###,###,##0}", CDec(B278.Text))
         End If
         B279.Text = StrConv(B279.Text, vbNarrow)
-        If Not IsNumeric(B279.Text) Then
+        If Not Decimal.TryParse(B279.Text, Nothing) Then
             B279.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1072,7 +1072,7 @@ Partial Public Class GB0画92
             B279.Text = String.Format("{0:###,###,###,##0}", CDec(B279.Text))
         End If
         B280.Text = StrConv(B280.Text, vbNarrow)
-        If Not IsNumeric(B280.Text) Then
+        If Not Decimal.TryParse(B280.Text, Nothing) Then
             B280.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1082,7 +1082,7 @@ Partial Public Class GB0画92
             B280.Text = String.Format("{0:###,###,###,##0}", CDec(B280.Text))
         End If
         B281.Text = StrConv(B281.Text, vbNarrow)
-        If Not IsNumeric(B281.Text) Then
+        If Not Decimal.TryParse(B281.Text, Nothing) Then
             B281.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1092,7 +1092,7 @@ Partial Public Class GB0画92
             B281.Text = String.Format("{0:###,###,###,##0}", CDec(B281.Text))
         End If
         B159.Text = StrConv(B159.Text, vbNarrow)
-        If Not IsNumeric(B159.Text) Then
+        If Not Decimal.TryParse(B159.Text, Nothing) Then
             B159.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1102,7 +1102,7 @@ Partial Public Class GB0画92
             B159.Text = String.Format("{0:###,###,###,##0}", CDec(B159.Text))
         End If
         B160.Text = StrConv(B160.Text, vbNarrow)
-        If Not IsNumeric(B160.Text) Then
+        If Not Decimal.TryParse(B160.Text, Nothing) Then
             B160.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1112,7 +1112,7 @@ Partial Public Class GB0画92
             B160.Text = String.Format("{0:###,###,###,##0}", CDec(B160.Text))
         End If
         B161.Text = StrConv(B161.Text, vbNarrow)
-        If Not IsNumeric(B161.Text) Then
+        If Not Decimal.TryParse(B161.Text, Nothing) Then
             B161.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1122,7 +1122,7 @@ Partial Public Class GB0画92
             B161.Text = String.Format("{0:###,###,###,##0}", CDec(B161.Text))
         End If
         B162.Text = StrConv(B162.Text, vbNarrow)
-        If Not IsNumeric(B162.Text) Then
+        If Not Decimal.TryParse(B162.Text, Nothing) Then
             B162.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1132,7 +1132,7 @@ Partial Public Class GB0画92
             B162.Text = String.Format("{0:###,###,###,##0}", CDec(B162.Text))
         End If
         B139.Text = StrConv(B139.Text, vbNarrow)
-        If Not IsNumeric(B139.Text) Then
+        If Not Decimal.TryParse(B139.Text, Nothing) Then
             B139.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1142,7 +1142,7 @@ Partial Public Class GB0画92
             B139.Text = String.Format("{0:###,###,###,##0}", CDec(B139.Text))
         End If
         B140.Text = StrConv(B140.Text, vbNarrow)
-        If Not IsNumeric(B140.Text) Then
+        If Not Decimal.TryParse(B140.Text, Nothing) Then
             B140.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1152,7 +1152,7 @@ Partial Public Class GB0画92
             B140.Text = String.Format("{0:###,###,###,##0}", CDec(B140.Text))
         End If
         B141.Text = StrConv(B141.Text, vbNarrow)
-        If Not IsNumeric(B141.Text) Then
+        If Not Decimal.TryParse(B141.Text, Nothing) Then
             B141.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1162,7 +1162,7 @@ Partial Public Class GB0画92
             B141.Text = String.Format("{0:###,###,###,##0}", CDec(B141.Text))
         End If
         B142.Text = StrConv(B142.Text, vbNarrow)
-        If Not IsNumeric(B142.Text) Then
+        If Not Decimal.TryParse(B142.Text, Nothing) Then
             B142.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1172,7 +1172,7 @@ Partial Public Class GB0画92
             B142.Text = String.Format("{0:###,###,###,##0}", CDec(B142.Text))
         End If
         B283.Text = StrConv(B283.Text, vbNarrow)
-        If Not IsNumeric(B283.Text) Then
+        If Not Decimal.TryParse(B283.Text, Nothing) Then
             B283.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1182,7 +1182,7 @@ Partial Public Class GB0画92
             B283.Text = String.Format("{0:###,###,###,##0}", CDec(B283.Text))
         End If
         B284.Text = StrConv(B284.Text, vbNarrow)
-        If Not IsNumeric(B284.Text) Then
+        If Not Decimal.TryParse(B284.Text, Nothing) Then
             B284.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1192,7 +1192,7 @@ Partial Public Class GB0画92
             B284.Text = String.Format("{0:###,###,###,##0}", CDec(B284.Text))
         End If
         B286.Text = StrConv(B286.Text, vbNarrow)
-        If Not IsNumeric(B286.Text) Then
+        If Not Decimal.TryParse(B286.Text, Nothing) Then
             B286.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1202,7 +1202,7 @@ Partial Public Class GB0画92
             B286.Text = String.Format("{0:###,###,###,##0}", CDec(B286.Text))
         End If
         B287.Text = StrConv(B287.Text, vbNarrow)
-        If Not IsNumeric(B287.Text) Then
+        If Not Decimal.TryParse(B287.Text, Nothing) Then
             B287.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1212,7 +1212,7 @@ Partial Public Class GB0画92
             B287.Text = String.Format("{0:###,###,###,##0}", CDec(B287.Text))
         End If
         B180.Text = StrConv(B180.Text, vbNarrow)
-        If Not IsNumeric(B180.Text) Then
+        If Not Decimal.TryParse(B180.Text, Nothing) Then
             B180.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1222,7 +1222,7 @@ Partial Public Class GB0画92
             B180.Text = String.Format("{0:###,###,###,##0}", CDec(B180.Text))
         End If
         B181.Text = StrConv(B181.Text, vbNarrow)
-        If Not IsNumeric(B181.Text) Then
+        If Not Decimal.TryParse(B181.Text, Nothing) Then
             B181.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1232,7 +1232,7 @@ Partial Public Class GB0画92
             B181.Text = String.Format("{0:###,###,###,##0}", CDec(B181.Text))
         End If
         B534.Text = StrConv(B534.Text, vbNarrow)
-        If Not IsNumeric(B534.Text) Then
+        If Not Decimal.TryParse(B534.Text, Nothing) Then
             B534.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1242,7 +1242,7 @@ Partial Public Class GB0画92
             B534.Text = String.Format("{0:###,###,###,##0}", CDec(B534.Text))
         End If
         B535.Text = StrConv(B535.Text, vbNarrow)
-        If Not IsNumeric(B535.Text) Then
+        If Not Decimal.TryParse(B535.Text, Nothing) Then
             B535.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1252,7 +1252,7 @@ Partial Public Class GB0画92
             B535.Text = String.Format("{0:###,###,###,##0}", CDec(B535.Text))
         End If
         B537.Text = StrConv(B537.Text, vbNarrow)
-        If Not IsNumeric(B537.Text) Then
+        If Not Decimal.TryParse(B537.Text, Nothing) Then
             B537.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1262,7 +1262,7 @@ Partial Public Class GB0画92
             B537.Text = String.Format("{0:###,###,###,##0}", CDec(B537.Text))
         End If
         B538.Text = StrConv(B538.Text, vbNarrow)
-        If Not IsNumeric(B538.Text) Then
+        If Not Decimal.TryParse(B538.Text, Nothing) Then
             B538.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1272,7 +1272,7 @@ Partial Public Class GB0画92
             B538.Text = String.Format("{0:###,###,###,##0}", CDec(B538.Text))
         End If
         YB7_1.Text = StrConv(YB7_1.Text, vbNarrow)
-        If Not IsNumeric(YB7_1.Text) Then
+        If Not Decimal.TryParse(YB7_1.Text, Nothing) Then
             YB7_1.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1282,7 +1282,7 @@ Partial Public Class GB0画92
             YB7_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB7_1.Text))
         End If
         YB7_2.Text = StrConv(YB7_2.Text, vbNarrow)
-        If Not IsNumeric(YB7_2.Text) Then
+        If Not Decimal.TryParse(YB7_2.Text, Nothing) Then
             YB7_2.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1292,7 +1292,7 @@ Partial Public Class GB0画92
             YB7_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB7_2.Text))
         End If
         YB8_1.Text = StrConv(YB8_1.Text, vbNarrow)
-        If Not IsNumeric(YB8_1.Text) Then
+        If Not Decimal.TryParse(YB8_1.Text, Nothing) Then
             YB8_1.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1302,7 +1302,7 @@ Partial Public Class GB0画92
             YB8_1.Text = String.Format("{0:###,###,###,##0}", CDec(YB8_1.Text))
         End If
         YB8_2.Text = StrConv(YB8_2.Text, vbNarrow)
-        If Not IsNumeric(YB8_2.Text) Then
+        If Not Decimal.TryParse(YB8_2.Text, Nothing) Then
             YB8_2.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True
@@ -1312,7 +1312,7 @@ Partial Public Class GB0画92
             YB8_2.Text = String.Format("{0:###,###,###,##0}", CDec(YB8_2.Text))
         End If
         YB9_1.Text = StrConv(YB9_1.Text, vbNarrow)
-        If Not IsNumeric(YB9_1.Text) Then
+        If Not Decimal.TryParse(YB9_1.Text, Nothing) Then
             YB9_1.Text = 0
             If (pfCheckError = False) Then
                 pfCheckError = True

@@ -167,7 +167,7 @@ Public Class GB0画7
         For Each c As String In 項目().Concat(項目2)
             Dim t As TextBox = 欄(c)
             t.Text = StrConv(t.Text, VbStrConv.Narrow)
-            If IsNumeric(t.Text) Then
+            If Decimal.TryParse(t.Text, Nothing) Then
                 t.Text = String.Format("{0:###,###,###,##0}", CDec(t.Text))
             Else
                 t.Text = "0"

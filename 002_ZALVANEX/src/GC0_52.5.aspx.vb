@@ -26,10 +26,10 @@ Partial Public Class GC0画52
         ' input method are tested, and then stored, in their half-width form. Without the
         ' narrowing step, the same keystrokes could fail the check or be written back in
         ' full-width form.
-        If (IsNumeric(C031.Text) = False) Then
+        If (Decimal.TryParse(C031.Text, Nothing) = False) Then
             ' The invalid entry is overwritten with zero rather than left as typed, because the
             ' totals below call Decimal.Parse on every field and would throw on text that failed
-            ' IsNumeric. The user's original entry is therefore lost, and the zero is counted in
+            ' Decimal.TryParse. The user's original entry is therefore lost, and the zero is counted in
             ' the row total.
             C031.Text = 0
             ' Only the first failing field is remembered, so the field that gets focus is the
@@ -44,7 +44,7 @@ Partial Public Class GC0画52
             ' Rewrites the value as a whole number with thousands separators. For example, 1234567
             ' becomes "1,234,567" and 1234567.8 is rounded to "1,234,568". Zero shows as "0"
             ' because of the trailing 0 in the pattern, and a negative value keeps its sign, as in
-            ' "-1,500". Because Decimal.Parse and IsNumeric both accept group separators, a value
+            ' "-1,500". Because Decimal.Parse and Decimal.TryParse both accept group separators, a value
             ' that was already formatted on an earlier postback, such as "1,234", passes again and
             ' comes out unchanged.
             C031.Text = String.Format("{0:###,###,###,##0}", CDec(C031.Text))
@@ -53,7 +53,7 @@ Partial Public Class GC0画52
         ' either zero it and record the first failure or reformat it. A change to one block's rule
         ' has to be copied to every block to keep the fields consistent.
         C032.Text = StrConv(C032.Text, VbStrConv.Narrow)
-        If (IsNumeric(C032.Text) = False) Then
+        If (Decimal.TryParse(C032.Text, Nothing) = False) Then
             C032.Text = 0
             If (err = False) Then
                 err = True
@@ -63,7 +63,7 @@ Partial Public Class GC0画52
             C032.Text = String.Format("{0:###,###,###,##0}", CDec(C032.Text))
         End If
         C033.Text = StrConv(C033.Text, VbStrConv.Narrow)
-        If (IsNumeric(C033.Text) = False) Then
+        If (Decimal.TryParse(C033.Text, Nothing) = False) Then
             C033.Text = 0
             If (err = False) Then
                 err = True
@@ -73,7 +73,7 @@ Partial Public Class GC0画52
             C033.Text = String.Format("{0:###,###,###,##0}", CDec(C033.Text))
         End If
         C034.Text = StrConv(C034.Text, VbStrConv.Narrow)
-        If (IsNumeric(C034.Text) = False) Then
+        If (Decimal.TryParse(C034.Text, Nothing) = False) Then
             C034.Text = 0
             If (err = False) Then
                 err = True
@@ -83,7 +83,7 @@ Partial Public Class GC0画52
             C034.Text = String.Format("{0:###,###,###,##0}", CDec(C034.Text))
         End If
         C559.Text = StrConv(C559.Text, VbStrConv.Narrow)
-        If (IsNumeric(C559.Text) = False) Then
+        If (Decimal.TryParse(C559.Text, Nothing) = False) Then
             C559.Text = 0
             If (err = False) Then
                 err = True
@@ -93,7 +93,7 @@ Partial Public Class GC0画52
             C559.Text = String.Format("{0:###,###,###,##0}", CDec(C559.Text))
         End If
         C035.Text = StrConv(C035.Text, VbStrConv.Narrow)
-        If (IsNumeric(C035.Text) = False) Then
+        If (Decimal.TryParse(C035.Text, Nothing) = False) Then
             C035.Text = 0
             If (err = False) Then
                 err = True
@@ -103,7 +103,7 @@ Partial Public Class GC0画52
             C035.Text = String.Format("{0:###,###,###,##0}", CDec(C035.Text))
         End If
         C560.Text = StrConv(C560.Text, VbStrConv.Narrow)
-        If (IsNumeric(C560.Text) = False) Then
+        If (Decimal.TryParse(C560.Text, Nothing) = False) Then
             C560.Text = 0
             If (err = False) Then
                 err = True
@@ -113,7 +113,7 @@ Partial Public Class GC0画52
             C560.Text = String.Format("{0:###,###,###,##0}", CDec(C560.Text))
         End If
         C561.Text = StrConv(C561.Text, VbStrConv.Narrow)
-        If (IsNumeric(C561.Text) = False) Then
+        If (Decimal.TryParse(C561.Text, Nothing) = False) Then
             C561.Text = 0
             If (err = False) Then
                 err = True
@@ -123,7 +123,7 @@ Partial Public Class GC0画52
             C561.Text = String.Format("{0:###,###,###,##0}", CDec(C561.Text))
         End If
         C043.Text = StrConv(C043.Text, VbStrConv.Narrow)
-        If (IsNumeric(C043.Text) = False) Then
+        If (Decimal.TryParse(C043.Text, Nothing) = False) Then
             C043.Text = 0
             If (err = False) Then
                 err = True
@@ -133,7 +133,7 @@ Partial Public Class GC0画52
             C043.Text = String.Format("{0:###,###,###,##0}", CDec(C043.Text))
         End If
         C044.Text = StrConv(C044.Text, VbStrConv.Narrow)
-        If (IsNumeric(C044.Text) = False) Then
+        If (Decimal.TryParse(C044.Text, Nothing) = False) Then
             C044.Text = 0
             If (err = False) Then
                 err = True
@@ -143,7 +143,7 @@ Partial Public Class GC0画52
             C044.Text = String.Format("{0:###,###,###,##0}", CDec(C044.Text))
         End If
         C045.Text = StrConv(C045.Text, VbStrConv.Narrow)
-        If (IsNumeric(C045.Text) = False) Then
+        If (Decimal.TryParse(C045.Text, Nothing) = False) Then
             C045.Text = 0
             If (err = False) Then
                 err = True
@@ -153,7 +153,7 @@ Partial Public Class GC0画52
             C045.Text = String.Format("{0:###,###,###,##0}", CDec(C045.Text))
         End If
         C046.Text = StrConv(C046.Text, VbStrConv.Narrow)
-        If (IsNumeric(C046.Text) = False) Then
+        If (Decimal.TryParse(C046.Text, Nothing) = False) Then
             C046.Text = 0
             If (err = False) Then
                 err = True
@@ -163,7 +163,7 @@ Partial Public Class GC0画52
             C046.Text = String.Format("{0:###,###,###,##0}", CDec(C046.Text))
         End If
         C562.Text = StrConv(C562.Text, VbStrConv.Narrow)
-        If (IsNumeric(C562.Text) = False) Then
+        If (Decimal.TryParse(C562.Text, Nothing) = False) Then
             C562.Text = 0
             If (err = False) Then
                 err = True
@@ -173,7 +173,7 @@ Partial Public Class GC0画52
             C562.Text = String.Format("{0:###,###,###,##0}", CDec(C562.Text))
         End If
         C047.Text = StrConv(C047.Text, VbStrConv.Narrow)
-        If (IsNumeric(C047.Text) = False) Then
+        If (Decimal.TryParse(C047.Text, Nothing) = False) Then
             C047.Text = 0
             If (err = False) Then
                 err = True
@@ -183,7 +183,7 @@ Partial Public Class GC0画52
             C047.Text = String.Format("{0:###,###,###,##0}", CDec(C047.Text))
         End If
         C563.Text = StrConv(C563.Text, VbStrConv.Narrow)
-        If (IsNumeric(C563.Text) = False) Then
+        If (Decimal.TryParse(C563.Text, Nothing) = False) Then
             C563.Text = 0
             If (err = False) Then
                 err = True
@@ -193,7 +193,7 @@ Partial Public Class GC0画52
             C563.Text = String.Format("{0:###,###,###,##0}", CDec(C563.Text))
         End If
         C564.Text = StrConv(C564.Text, VbStrConv.Narrow)
-        If (IsNumeric(C564.Text) = False) Then
+        If (Decimal.TryParse(C564.Text, Nothing) = False) Then
             C564.Text = 0
             If (err = False) Then
                 err = True
@@ -203,7 +203,7 @@ Partial Public Class GC0画52
             C564.Text = String.Format("{0:###,###,###,##0}", CDec(C564.Text))
         End If
         C565.Text = StrConv(C565.Text, VbStrConv.Narrow)
-        If (IsNumeric(C565.Text) = False) Then
+        If (Decimal.TryParse(C565.Text, Nothing) = False) Then
             C565.Text = 0
             If (err = False) Then
                 err = True
@@ -213,7 +213,7 @@ Partial Public Class GC0画52
             C565.Text = String.Format("{0:###,###,###,##0}", CDec(C565.Text))
         End If
         C566.Text = StrConv(C566.Text, VbStrConv.Narrow)
-        If (IsNumeric(C566.Text) = False) Then
+        If (Decimal.TryParse(C566.Text, Nothing) = False) Then
             C566.Text = 0
             If (err = False) Then
                 err = True
@@ -223,7 +223,7 @@ Partial Public Class GC0画52
             C566.Text = String.Format("{0:###,###,###,##0}", CDec(C566.Text))
         End If
         C567.Text = StrConv(C567.Text, VbStrConv.Narrow)
-        If (IsNumeric(C567.Text) = False) Then
+        If (Decimal.TryParse(C567.Text, Nothing) = False) Then
             C567.Text = 0
             If (err = False) Then
                 err = True
@@ -233,7 +233,7 @@ Partial Public Class GC0画52
             C567.Text = String.Format("{0:###,###,###,##0}", CDec(C567.Text))
         End If
         C568.Text = StrConv(C568.Text, VbStrConv.Narrow)
-        If (IsNumeric(C568.Text) = False) Then
+        If (Decimal.TryParse(C568.Text, Nothing) = False) Then
             C568.Text = 0
             If (err = False) Then
                 err = True
@@ -243,7 +243,7 @@ Partial Public Class GC0画52
             C568.Text = String.Format("{0:###,###,###,##0}", CDec(C568.Text))
         End If
         C569.Text = StrConv(C569.Text, VbStrConv.Narrow)
-        If (IsNumeric(C569.Text) = False) Then
+        If (Decimal.TryParse(C569.Text, Nothing) = False) Then
             C569.Text = 0
             If (err = False) Then
                 err = True
@@ -253,7 +253,7 @@ Partial Public Class GC0画52
             C569.Text = String.Format("{0:###,###,###,##0}", CDec(C569.Text))
         End If
         C570.Text = StrConv(C570.Text, VbStrConv.Narrow)
-        If (IsNumeric(C570.Text) = False) Then
+        If (Decimal.TryParse(C570.Text, Nothing) = False) Then
             C570.Text = 0
             If (err = False) Then
                 err = True
@@ -263,7 +263,7 @@ Partial Public Class GC0画52
             C570.Text = String.Format("{0:###,###,###,##0}", CDec(C570.Text))
         End If
         C571.Text = StrConv(C571.Text, VbStrConv.Narrow)
-        If (IsNumeric(C571.Text) = False) Then
+        If (Decimal.TryParse(C571.Text, Nothing) = False) Then
             C571.Text = 0
             If (err = False) Then
                 err = True
@@ -273,7 +273,7 @@ Partial Public Class GC0画52
             C571.Text = String.Format("{0:###,###,###,##0}", CDec(C571.Text))
         End If
         C573.Text = StrConv(C573.Text, VbStrConv.Narrow)
-        If (IsNumeric(C573.Text) = False) Then
+        If (Decimal.TryParse(C573.Text, Nothing) = False) Then
             C573.Text = 0
             If (err = False) Then
                 err = True
@@ -283,7 +283,7 @@ Partial Public Class GC0画52
             C573.Text = String.Format("{0:###,###,###,##0}", CDec(C573.Text))
         End If
         C574.Text = StrConv(C574.Text, VbStrConv.Narrow)
-        If (IsNumeric(C574.Text) = False) Then
+        If (Decimal.TryParse(C574.Text, Nothing) = False) Then
             C574.Text = 0
             If (err = False) Then
                 err = True
@@ -293,7 +293,7 @@ Partial Public Class GC0画52
             C574.Text = String.Format("{0:###,###,###,##0}", CDec(C574.Text))
         End If
         C575.Text = StrConv(C575.Text, VbStrConv.Narrow)
-        If (IsNumeric(C575.Text) = False) Then
+        If (Decimal.TryParse(C575.Text, Nothing) = False) Then
             C575.Text = 0
             If (err = False) Then
                 err = True
@@ -303,7 +303,7 @@ Partial Public Class GC0画52
             C575.Text = String.Format("{0:###,###,###,##0}", CDec(C575.Text))
         End If
         C576.Text = StrConv(C576.Text, VbStrConv.Narrow)
-        If (IsNumeric(C576.Text) = False) Then
+        If (Decimal.TryParse(C576.Text, Nothing) = False) Then
             C576.Text = 0
             If (err = False) Then
                 err = True
@@ -313,7 +313,7 @@ Partial Public Class GC0画52
             C576.Text = String.Format("{0:###,###,###,##0}", CDec(C576.Text))
         End If
         C577.Text = StrConv(C577.Text, VbStrConv.Narrow)
-        If (IsNumeric(C577.Text) = False) Then
+        If (Decimal.TryParse(C577.Text, Nothing) = False) Then
             C577.Text = 0
             If (err = False) Then
                 err = True
@@ -323,7 +323,7 @@ Partial Public Class GC0画52
             C577.Text = String.Format("{0:###,###,###,##0}", CDec(C577.Text))
         End If
         C578.Text = StrConv(C578.Text, VbStrConv.Narrow)
-        If (IsNumeric(C578.Text) = False) Then
+        If (Decimal.TryParse(C578.Text, Nothing) = False) Then
             C578.Text = 0
             If (err = False) Then
                 err = True
@@ -333,7 +333,7 @@ Partial Public Class GC0画52
             C578.Text = String.Format("{0:###,###,###,##0}", CDec(C578.Text))
         End If
         C579.Text = StrConv(C579.Text, VbStrConv.Narrow)
-        If (IsNumeric(C579.Text) = False) Then
+        If (Decimal.TryParse(C579.Text, Nothing) = False) Then
             C579.Text = 0
             If (err = False) Then
                 err = True
@@ -343,7 +343,7 @@ Partial Public Class GC0画52
             C579.Text = String.Format("{0:###,###,###,##0}", CDec(C579.Text))
         End If
         C375.Text = StrConv(C375.Text, VbStrConv.Narrow)
-        If (IsNumeric(C375.Text) = False) Then
+        If (Decimal.TryParse(C375.Text, Nothing) = False) Then
             C375.Text = 0
             If (err = False) Then
                 err = True
@@ -353,7 +353,7 @@ Partial Public Class GC0画52
             C375.Text = String.Format("{0:###,###,###,##0}", CDec(C375.Text))
         End If
         C376.Text = StrConv(C376.Text, VbStrConv.Narrow)
-        If (IsNumeric(C376.Text) = False) Then
+        If (Decimal.TryParse(C376.Text, Nothing) = False) Then
             C376.Text = 0
             If (err = False) Then
                 err = True
@@ -363,7 +363,7 @@ Partial Public Class GC0画52
             C376.Text = String.Format("{0:###,###,###,##0}", CDec(C376.Text))
         End If
         C581.Text = StrConv(C581.Text, VbStrConv.Narrow)
-        If (IsNumeric(C581.Text) = False) Then
+        If (Decimal.TryParse(C581.Text, Nothing) = False) Then
             C581.Text = 0
             If (err = False) Then
                 err = True
@@ -373,7 +373,7 @@ Partial Public Class GC0画52
             C581.Text = String.Format("{0:###,###,###,##0}", CDec(C581.Text))
         End If
         C377.Text = StrConv(C377.Text, VbStrConv.Narrow)
-        If (IsNumeric(C377.Text) = False) Then
+        If (Decimal.TryParse(C377.Text, Nothing) = False) Then
             C377.Text = 0
             If (err = False) Then
                 err = True
@@ -383,7 +383,7 @@ Partial Public Class GC0画52
             C377.Text = String.Format("{0:###,###,###,##0}", CDec(C377.Text))
         End If
         C582.Text = StrConv(C582.Text, VbStrConv.Narrow)
-        If (IsNumeric(C582.Text) = False) Then
+        If (Decimal.TryParse(C582.Text, Nothing) = False) Then
             C582.Text = 0
             If (err = False) Then
                 err = True
@@ -393,7 +393,7 @@ Partial Public Class GC0画52
             C582.Text = String.Format("{0:###,###,###,##0}", CDec(C582.Text))
         End If
         C378.Text = StrConv(C378.Text, VbStrConv.Narrow)
-        If (IsNumeric(C378.Text) = False) Then
+        If (Decimal.TryParse(C378.Text, Nothing) = False) Then
             C378.Text = 0
             If (err = False) Then
                 err = True
@@ -403,7 +403,7 @@ Partial Public Class GC0画52
             C378.Text = String.Format("{0:###,###,###,##0}", CDec(C378.Text))
         End If
         C583.Text = StrConv(C583.Text, VbStrConv.Narrow)
-        If (IsNumeric(C583.Text) = False) Then
+        If (Decimal.TryParse(C583.Text, Nothing) = False) Then
             C583.Text = 0
             If (err = False) Then
                 err = True
@@ -413,7 +413,7 @@ Partial Public Class GC0画52
             C583.Text = String.Format("{0:###,###,###,##0}", CDec(C583.Text))
         End If
         C391.Text = StrConv(C391.Text, VbStrConv.Narrow)
-        If (IsNumeric(C391.Text) = False) Then
+        If (Decimal.TryParse(C391.Text, Nothing) = False) Then
             C391.Text = 0
             If (err = False) Then
                 err = True
@@ -423,7 +423,7 @@ Partial Public Class GC0画52
             C391.Text = String.Format("{0:###,###,###,##0}", CDec(C391.Text))
         End If
         C392.Text = StrConv(C392.Text, VbStrConv.Narrow)
-        If (IsNumeric(C392.Text) = False) Then
+        If (Decimal.TryParse(C392.Text, Nothing) = False) Then
             C392.Text = 0
             If (err = False) Then
                 err = True
@@ -433,7 +433,7 @@ Partial Public Class GC0画52
             C392.Text = String.Format("{0:###,###,###,##0}", CDec(C392.Text))
         End If
         C584.Text = StrConv(C584.Text, VbStrConv.Narrow)
-        If (IsNumeric(C584.Text) = False) Then
+        If (Decimal.TryParse(C584.Text, Nothing) = False) Then
             C584.Text = 0
             If (err = False) Then
                 err = True
@@ -443,7 +443,7 @@ Partial Public Class GC0画52
             C584.Text = String.Format("{0:###,###,###,##0}", CDec(C584.Text))
         End If
         C393.Text = StrConv(C393.Text, VbStrConv.Narrow)
-        If (IsNumeric(C393.Text) = False) Then
+        If (Decimal.TryParse(C393.Text, Nothing) = False) Then
             C393.Text = 0
             If (err = False) Then
                 err = True
@@ -453,7 +453,7 @@ Partial Public Class GC0画52
             C393.Text = String.Format("{0:###,###,###,##0}", CDec(C393.Text))
         End If
         C585.Text = StrConv(C585.Text, VbStrConv.Narrow)
-        If (IsNumeric(C585.Text) = False) Then
+        If (Decimal.TryParse(C585.Text, Nothing) = False) Then
             C585.Text = 0
             If (err = False) Then
                 err = True
@@ -463,7 +463,7 @@ Partial Public Class GC0画52
             C585.Text = String.Format("{0:###,###,###,##0}", CDec(C585.Text))
         End If
         C394.Text = StrConv(C394.Text, VbStrConv.Narrow)
-        If (IsNumeric(C394.Text) = False) Then
+        If (Decimal.TryParse(C394.Text, Nothing) = False) Then
             C394.Text = 0
             If (err = False) Then
                 err = True
@@ -473,7 +473,7 @@ Partial Public Class GC0画52
             C394.Text = String.Format("{0:###,###,###,##0}", CDec(C394.Text))
         End If
         C586.Text = StrConv(C586.Text, VbStrConv.Narrow)
-        If (IsNumeric(C586.Text) = False) Then
+        If (Decimal.TryParse(C586.Text, Nothing) = False) Then
             C586.Text = 0
             If (err = False) Then
                 err = True
@@ -483,7 +483,7 @@ Partial Public Class GC0画52
             C586.Text = String.Format("{0:###,###,###,##0}", CDec(C586.Text))
         End If
         C399.Text = StrConv(C399.Text, VbStrConv.Narrow)
-        If (IsNumeric(C399.Text) = False) Then
+        If (Decimal.TryParse(C399.Text, Nothing) = False) Then
             C399.Text = 0
             If (err = False) Then
                 err = True
@@ -493,7 +493,7 @@ Partial Public Class GC0画52
             C399.Text = String.Format("{0:###,###,###,##0}", CDec(C399.Text))
         End If
         C400.Text = StrConv(C400.Text, VbStrConv.Narrow)
-        If (IsNumeric(C400.Text) = False) Then
+        If (Decimal.TryParse(C400.Text, Nothing) = False) Then
             C400.Text = 0
             If (err = False) Then
                 err = True
@@ -503,7 +503,7 @@ Partial Public Class GC0画52
             C400.Text = String.Format("{0:###,###,###,##0}", CDec(C400.Text))
         End If
         C587.Text = StrConv(C587.Text, VbStrConv.Narrow)
-        If (IsNumeric(C587.Text) = False) Then
+        If (Decimal.TryParse(C587.Text, Nothing) = False) Then
             C587.Text = 0
             If (err = False) Then
                 err = True
@@ -513,7 +513,7 @@ Partial Public Class GC0画52
             C587.Text = String.Format("{0:###,###,###,##0}", CDec(C587.Text))
         End If
         C401.Text = StrConv(C401.Text, VbStrConv.Narrow)
-        If (IsNumeric(C401.Text) = False) Then
+        If (Decimal.TryParse(C401.Text, Nothing) = False) Then
             C401.Text = 0
             If (err = False) Then
                 err = True
@@ -523,7 +523,7 @@ Partial Public Class GC0画52
             C401.Text = String.Format("{0:###,###,###,##0}", CDec(C401.Text))
         End If
         C588.Text = StrConv(C588.Text, VbStrConv.Narrow)
-        If (IsNumeric(C588.Text) = False) Then
+        If (Decimal.TryParse(C588.Text, Nothing) = False) Then
             C588.Text = 0
             If (err = False) Then
                 err = True
@@ -533,7 +533,7 @@ Partial Public Class GC0画52
             C588.Text = String.Format("{0:###,###,###,##0}", CDec(C588.Text))
         End If
         C402.Text = StrConv(C402.Text, VbStrConv.Narrow)
-        If (IsNumeric(C402.Text) = False) Then
+        If (Decimal.TryParse(C402.Text, Nothing) = False) Then
             C402.Text = 0
             If (err = False) Then
                 err = True
@@ -543,7 +543,7 @@ Partial Public Class GC0画52
             C402.Text = String.Format("{0:###,###,###,##0}", CDec(C402.Text))
         End If
         C589.Text = StrConv(C589.Text, VbStrConv.Narrow)
-        If (IsNumeric(C589.Text) = False) Then
+        If (Decimal.TryParse(C589.Text, Nothing) = False) Then
             C589.Text = 0
             If (err = False) Then
                 err = True
@@ -553,7 +553,7 @@ Partial Public Class GC0画52
             C589.Text = String.Format("{0:###,###,###,##0}", CDec(C589.Text))
         End If
         C415.Text = StrConv(C415.Text, VbStrConv.Narrow)
-        If (IsNumeric(C415.Text) = False) Then
+        If (Decimal.TryParse(C415.Text, Nothing) = False) Then
             C415.Text = 0
             If (err = False) Then
                 err = True
@@ -563,7 +563,7 @@ Partial Public Class GC0画52
             C415.Text = String.Format("{0:###,###,###,##0}", CDec(C415.Text))
         End If
         C416.Text = StrConv(C416.Text, VbStrConv.Narrow)
-        If (IsNumeric(C416.Text) = False) Then
+        If (Decimal.TryParse(C416.Text, Nothing) = False) Then
             C416.Text = 0
             If (err = False) Then
                 err = True
@@ -573,7 +573,7 @@ Partial Public Class GC0画52
             C416.Text = String.Format("{0:###,###,###,##0}", CDec(C416.Text))
         End If
         C590.Text = StrConv(C590.Text, VbStrConv.Narrow)
-        If (IsNumeric(C590.Text) = False) Then
+        If (Decimal.TryParse(C590.Text, Nothing) = False) Then
             C590.Text = 0
             If (err = False) Then
                 err = True
@@ -583,7 +583,7 @@ Partial Public Class GC0画52
             C590.Text = String.Format("{0:###,###,###,##0}", CDec(C590.Text))
         End If
         C417.Text = StrConv(C417.Text, VbStrConv.Narrow)
-        If (IsNumeric(C417.Text) = False) Then
+        If (Decimal.TryParse(C417.Text, Nothing) = False) Then
             C417.Text = 0
             If (err = False) Then
                 err = True
@@ -593,7 +593,7 @@ Partial Public Class GC0画52
             C417.Text = String.Format("{0:###,###,###,##0}", CDec(C417.Text))
         End If
         C591.Text = StrConv(C591.Text, VbStrConv.Narrow)
-        If (IsNumeric(C591.Text) = False) Then
+        If (Decimal.TryParse(C591.Text, Nothing) = False) Then
             C591.Text = 0
             If (err = False) Then
                 err = True
@@ -603,7 +603,7 @@ Partial Public Class GC0画52
             C591.Text = String.Format("{0:###,###,###,##0}", CDec(C591.Text))
         End If
         C418.Text = StrConv(C418.Text, VbStrConv.Narrow)
-        If (IsNumeric(C418.Text) = False) Then
+        If (Decimal.TryParse(C418.Text, Nothing) = False) Then
             C418.Text = 0
             If (err = False) Then
                 err = True
@@ -613,7 +613,7 @@ Partial Public Class GC0画52
             C418.Text = String.Format("{0:###,###,###,##0}", CDec(C418.Text))
         End If
         C592.Text = StrConv(C592.Text, VbStrConv.Narrow)
-        If (IsNumeric(C592.Text) = False) Then
+        If (Decimal.TryParse(C592.Text, Nothing) = False) Then
             C592.Text = 0
             If (err = False) Then
                 err = True
@@ -623,7 +623,7 @@ Partial Public Class GC0画52
             C592.Text = String.Format("{0:###,###,###,##0}", CDec(C592.Text))
         End If
         C420.Text = StrConv(C420.Text, VbStrConv.Narrow)
-        If (IsNumeric(C420.Text) = False) Then
+        If (Decimal.TryParse(C420.Text, Nothing) = False) Then
             C420.Text = 0
             If (err = False) Then
                 err = True
@@ -633,7 +633,7 @@ Partial Public Class GC0画52
             C420.Text = String.Format("{0:###,###,###,##0}", CDec(C420.Text))
         End If
         C421.Text = StrConv(C421.Text, VbStrConv.Narrow)
-        If (IsNumeric(C421.Text) = False) Then
+        If (Decimal.TryParse(C421.Text, Nothing) = False) Then
             C421.Text = 0
             If (err = False) Then
                 err = True
@@ -643,7 +643,7 @@ Partial Public Class GC0画52
             C421.Text = String.Format("{0:###,###,###,##0}", CDec(C421.Text))
         End If
         C422.Text = StrConv(C422.Text, VbStrConv.Narrow)
-        If (IsNumeric(C422.Text) = False) Then
+        If (Decimal.TryParse(C422.Text, Nothing) = False) Then
             C422.Text = 0
             If (err = False) Then
                 err = True
@@ -653,7 +653,7 @@ Partial Public Class GC0画52
             C422.Text = String.Format("{0:###,###,###,##0}", CDec(C422.Text))
         End If
         C423.Text = StrConv(C423.Text, VbStrConv.Narrow)
-        If (IsNumeric(C423.Text) = False) Then
+        If (Decimal.TryParse(C423.Text, Nothing) = False) Then
             C423.Text = 0
             If (err = False) Then
                 err = True
@@ -663,7 +663,7 @@ Partial Public Class GC0画52
             C423.Text = String.Format("{0:###,###,###,##0}", CDec(C423.Text))
         End If
         C593.Text = StrConv(C593.Text, VbStrConv.Narrow)
-        If (IsNumeric(C593.Text) = False) Then
+        If (Decimal.TryParse(C593.Text, Nothing) = False) Then
             C593.Text = 0
             If (err = False) Then
                 err = True
@@ -673,7 +673,7 @@ Partial Public Class GC0画52
             C593.Text = String.Format("{0:###,###,###,##0}", CDec(C593.Text))
         End If
         C424.Text = StrConv(C424.Text, VbStrConv.Narrow)
-        If (IsNumeric(C424.Text) = False) Then
+        If (Decimal.TryParse(C424.Text, Nothing) = False) Then
             C424.Text = 0
             If (err = False) Then
                 err = True
@@ -683,7 +683,7 @@ Partial Public Class GC0画52
             C424.Text = String.Format("{0:###,###,###,##0}", CDec(C424.Text))
         End If
         C594.Text = StrConv(C594.Text, VbStrConv.Narrow)
-        If (IsNumeric(C594.Text) = False) Then
+        If (Decimal.TryParse(C594.Text, Nothing) = False) Then
             C594.Text = 0
             If (err = False) Then
                 err = True
@@ -693,7 +693,7 @@ Partial Public Class GC0画52
             C594.Text = String.Format("{0:###,###,###,##0}", CDec(C594.Text))
         End If
         C432.Text = StrConv(C432.Text, VbStrConv.Narrow)
-        If (IsNumeric(C432.Text) = False) Then
+        If (Decimal.TryParse(C432.Text, Nothing) = False) Then
             C432.Text = 0
             If (err = False) Then
                 err = True
@@ -703,7 +703,7 @@ Partial Public Class GC0画52
             C432.Text = String.Format("{0:###,###,###,##0}", CDec(C432.Text))
         End If
         C433.Text = StrConv(C433.Text, VbStrConv.Narrow)
-        If (IsNumeric(C433.Text) = False) Then
+        If (Decimal.TryParse(C433.Text, Nothing) = False) Then
             C433.Text = 0
             If (err = False) Then
                 err = True
@@ -713,7 +713,7 @@ Partial Public Class GC0画52
             C433.Text = String.Format("{0:###,###,###,##0}", CDec(C433.Text))
         End If
         C434.Text = StrConv(C434.Text, VbStrConv.Narrow)
-        If (IsNumeric(C434.Text) = False) Then
+        If (Decimal.TryParse(C434.Text, Nothing) = False) Then
             C434.Text = 0
             If (err = False) Then
                 err = True
@@ -723,7 +723,7 @@ Partial Public Class GC0画52
             C434.Text = String.Format("{0:###,###,###,##0}", CDec(C434.Text))
         End If
         C435.Text = StrConv(C435.Text, VbStrConv.Narrow)
-        If (IsNumeric(C435.Text) = False) Then
+        If (Decimal.TryParse(C435.Text, Nothing) = False) Then
             C435.Text = 0
             If (err = False) Then
                 err = True
@@ -733,7 +733,7 @@ Partial Public Class GC0画52
             C435.Text = String.Format("{0:###,###,###,##0}", CDec(C435.Text))
         End If
         C595.Text = StrConv(C595.Text, VbStrConv.Narrow)
-        If (IsNumeric(C595.Text) = False) Then
+        If (Decimal.TryParse(C595.Text, Nothing) = False) Then
             C595.Text = 0
             If (err = False) Then
                 err = True
@@ -743,7 +743,7 @@ Partial Public Class GC0画52
             C595.Text = String.Format("{0:###,###,###,##0}", CDec(C595.Text))
         End If
         C436.Text = StrConv(C436.Text, VbStrConv.Narrow)
-        If (IsNumeric(C436.Text) = False) Then
+        If (Decimal.TryParse(C436.Text, Nothing) = False) Then
             C436.Text = 0
             If (err = False) Then
                 err = True
@@ -753,7 +753,7 @@ Partial Public Class GC0画52
             C436.Text = String.Format("{0:###,###,###,##0}", CDec(C436.Text))
         End If
         C596.Text = StrConv(C596.Text, VbStrConv.Narrow)
-        If (IsNumeric(C596.Text) = False) Then
+        If (Decimal.TryParse(C596.Text, Nothing) = False) Then
             C596.Text = 0
             If (err = False) Then
                 err = True
@@ -763,7 +763,7 @@ Partial Public Class GC0画52
             C596.Text = String.Format("{0:###,###,###,##0}", CDec(C596.Text))
         End If
         C064.Text = StrConv(C064.Text, VbStrConv.Narrow)
-        If (IsNumeric(C064.Text) = False) Then
+        If (Decimal.TryParse(C064.Text, Nothing) = False) Then
             C064.Text = 0
             If (err = False) Then
                 err = True
@@ -773,7 +773,7 @@ Partial Public Class GC0画52
             C064.Text = String.Format("{0:###,###,###,##0}", CDec(C064.Text))
         End If
         C597.Text = StrConv(C597.Text, VbStrConv.Narrow)
-        If (IsNumeric(C597.Text) = False) Then
+        If (Decimal.TryParse(C597.Text, Nothing) = False) Then
             C597.Text = 0
             If (err = False) Then
                 err = True
@@ -783,7 +783,7 @@ Partial Public Class GC0画52
             C597.Text = String.Format("{0:###,###,###,##0}", CDec(C597.Text))
         End If
         C598.Text = StrConv(C598.Text, VbStrConv.Narrow)
-        If (IsNumeric(C598.Text) = False) Then
+        If (Decimal.TryParse(C598.Text, Nothing) = False) Then
             C598.Text = 0
             If (err = False) Then
                 err = True
@@ -793,7 +793,7 @@ Partial Public Class GC0画52
             C598.Text = String.Format("{0:###,###,###,##0}", CDec(C598.Text))
         End If
         C105.Text = StrConv(C105.Text, VbStrConv.Narrow)
-        If (IsNumeric(C105.Text) = False) Then
+        If (Decimal.TryParse(C105.Text, Nothing) = False) Then
             C105.Text = 0
             If (err = False) Then
                 err = True
@@ -803,7 +803,7 @@ Partial Public Class GC0画52
             C105.Text = String.Format("{0:###,###,###,##0}", CDec(C105.Text))
         End If
         C066.Text = StrConv(C066.Text, VbStrConv.Narrow)
-        If (IsNumeric(C066.Text) = False) Then
+        If (Decimal.TryParse(C066.Text, Nothing) = False) Then
             C066.Text = 0
             If (err = False) Then
                 err = True
@@ -813,7 +813,7 @@ Partial Public Class GC0画52
             C066.Text = String.Format("{0:###,###,###,##0}", CDec(C066.Text))
         End If
         C599.Text = StrConv(C599.Text, VbStrConv.Narrow)
-        If (IsNumeric(C599.Text) = False) Then
+        If (Decimal.TryParse(C599.Text, Nothing) = False) Then
             C599.Text = 0
             If (err = False) Then
                 err = True
@@ -823,7 +823,7 @@ Partial Public Class GC0画52
             C599.Text = String.Format("{0:###,###,###,##0}", CDec(C599.Text))
         End If
         C600.Text = StrConv(C600.Text, VbStrConv.Narrow)
-        If (IsNumeric(C600.Text) = False) Then
+        If (Decimal.TryParse(C600.Text, Nothing) = False) Then
             C600.Text = 0
             If (err = False) Then
                 err = True
@@ -833,7 +833,7 @@ Partial Public Class GC0画52
             C600.Text = String.Format("{0:###,###,###,##0}", CDec(C600.Text))
         End If
         C068.Text = StrConv(C068.Text, VbStrConv.Narrow)
-        If (IsNumeric(C068.Text) = False) Then
+        If (Decimal.TryParse(C068.Text, Nothing) = False) Then
             C068.Text = 0
             If (err = False) Then
                 err = True
@@ -843,7 +843,7 @@ Partial Public Class GC0画52
             C068.Text = String.Format("{0:###,###,###,##0}", CDec(C068.Text))
         End If
         C106.Text = StrConv(C106.Text, VbStrConv.Narrow)
-        If (IsNumeric(C106.Text) = False) Then
+        If (Decimal.TryParse(C106.Text, Nothing) = False) Then
             C106.Text = 0
             If (err = False) Then
                 err = True
@@ -853,7 +853,7 @@ Partial Public Class GC0画52
             C106.Text = String.Format("{0:###,###,###,##0}", CDec(C106.Text))
         End If
         C071.Text = StrConv(C071.Text, VbStrConv.Narrow)
-        If (IsNumeric(C071.Text) = False) Then
+        If (Decimal.TryParse(C071.Text, Nothing) = False) Then
             C071.Text = 0
             If (err = False) Then
                 err = True
@@ -863,7 +863,7 @@ Partial Public Class GC0画52
             C071.Text = String.Format("{0:###,###,###,##0}", CDec(C071.Text))
         End If
         C601.Text = StrConv(C601.Text, VbStrConv.Narrow)
-        If (IsNumeric(C601.Text) = False) Then
+        If (Decimal.TryParse(C601.Text, Nothing) = False) Then
             C601.Text = 0
             If (err = False) Then
                 err = True
@@ -873,7 +873,7 @@ Partial Public Class GC0画52
             C601.Text = String.Format("{0:###,###,###,##0}", CDec(C601.Text))
         End If
         C602.Text = StrConv(C602.Text, VbStrConv.Narrow)
-        If (IsNumeric(C602.Text) = False) Then
+        If (Decimal.TryParse(C602.Text, Nothing) = False) Then
             C602.Text = 0
             If (err = False) Then
                 err = True
@@ -883,7 +883,7 @@ Partial Public Class GC0画52
             C602.Text = String.Format("{0:###,###,###,##0}", CDec(C602.Text))
         End If
         C073.Text = StrConv(C073.Text, VbStrConv.Narrow)
-        If (IsNumeric(C073.Text) = False) Then
+        If (Decimal.TryParse(C073.Text, Nothing) = False) Then
             C073.Text = 0
             If (err = False) Then
                 err = True

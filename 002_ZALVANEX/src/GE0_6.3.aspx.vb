@@ -597,7 +597,7 @@ Partial Public Class GE0画6
         Dim boxes() As TextBox = {E04, E08, E12, E16, E162, E20, E165, E156, E40, E183, E41, E29, E42, E30, E43, E177, E136, E44, E184, E45, E46, E47, E48, E49, E50, E51, E52, E137, E54, E55, E56, E57, E58, E138, E60, E61, E62, E63, E64, E139, E66, E67, E68, E69, E70, E71, E72, E73, E74, E75, E76, E77, E78, E79, E80, E81, E82, E83, E84, E85, E86, E87, E88, E89, E90, E178, E179, E180, E181, E182, E140, E141, E142, E143, E144, YB9_1, YB9_2, YB10_1, YB10_2}
         For Each tb As TextBox In boxes
             tb.Text = StrConv(tb.Text, VbStrConv.Narrow)
-            If IsNumeric(tb.Text) = False Then
+            If Decimal.TryParse(tb.Text, Nothing) = False Then
                 tb.Text = "0"
                 If FocusItem Is Nothing Then FocusItem = tb
             Else

@@ -20,12 +20,12 @@ Partial Public Class GF0画52
         Dim dataNothing As Boolean = False
         Dim txtH As TextBox = Nothing
 
-        ' Narrowing first lets full-width digits, commas and signs pass IsNumeric and
+        ' Narrowing first lets full-width digits, commas and signs pass Decimal.TryParse and
         ' Decimal.Parse. Without it, digits typed in full-width mode would be rejected as invalid.
         F65.Text = StrConv(F65.Text, VbStrConv.Narrow)
-        ' An empty or blank box fails IsNumeric too, so a cleared field is reset to 0 and reported
+        ' An empty or blank box fails Decimal.TryParse too, so a cleared field is reset to 0 and reported
         ' like any other bad entry.
-        If (IsNumeric(F65.Text) = False) Then
+        If (Decimal.TryParse(F65.Text, Nothing) = False) Then
             ' The integer 0 is converted to the string "0", which parses as zero in the totals
             ' below. This lets them run without a separate check.
             F65.Text = 0
@@ -44,7 +44,7 @@ Partial Public Class GF0画52
             F65.Text = String.Format("{0:###,###,##0}", CDec(F65.Text))
         End If
         F71.Text = StrConv(F71.Text, VbStrConv.Narrow)
-        If (IsNumeric(F71.Text) = False) Then
+        If (Decimal.TryParse(F71.Text, Nothing) = False) Then
             F71.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -58,7 +58,7 @@ Partial Public Class GF0画52
         End If
 
         F77.Text = StrConv(F77.Text, VbStrConv.Narrow)
-        If (IsNumeric(F77.Text) = False) Then
+        If (Decimal.TryParse(F77.Text, Nothing) = False) Then
             F77.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -68,7 +68,7 @@ Partial Public Class GF0画52
             F77.Text = String.Format("{0:###,###,###,##0}", CDec(F77.Text))
         End If
         F83.Text = StrConv(F83.Text, VbStrConv.Narrow)
-        If (IsNumeric(F83.Text) = False) Then
+        If (Decimal.TryParse(F83.Text, Nothing) = False) Then
             F83.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -78,7 +78,7 @@ Partial Public Class GF0画52
             F83.Text = String.Format("{0:###,###,##0}", CDec(F83.Text))
         End If
         F90.Text = StrConv(F90.Text, VbStrConv.Narrow)
-        If (IsNumeric(F90.Text) = False) Then
+        If (Decimal.TryParse(F90.Text, Nothing) = False) Then
             F90.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -88,7 +88,7 @@ Partial Public Class GF0画52
             F90.Text = String.Format("{0:###,###,###,##0}", CDec(F90.Text))
         End If
         F97.Text = StrConv(F97.Text, VbStrConv.Narrow)
-        If (IsNumeric(F97.Text) = False) Then
+        If (Decimal.TryParse(F97.Text, Nothing) = False) Then
             F97.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -98,7 +98,7 @@ Partial Public Class GF0画52
             F97.Text = String.Format("{0:###,###,###,##0}", CDec(F97.Text))
         End If
         F66.Text = StrConv(F66.Text, VbStrConv.Narrow)
-        If (IsNumeric(F66.Text) = False) Then
+        If (Decimal.TryParse(F66.Text, Nothing) = False) Then
             F66.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -108,7 +108,7 @@ Partial Public Class GF0画52
             F66.Text = String.Format("{0:###,###,##0}", CDec(F66.Text))
         End If
         F72.Text = StrConv(F72.Text, VbStrConv.Narrow)
-        If (IsNumeric(F72.Text) = False) Then
+        If (Decimal.TryParse(F72.Text, Nothing) = False) Then
             F72.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -119,7 +119,7 @@ Partial Public Class GF0画52
         End If
 
         F78.Text = StrConv(F78.Text, VbStrConv.Narrow)
-        If (IsNumeric(F78.Text) = False) Then
+        If (Decimal.TryParse(F78.Text, Nothing) = False) Then
             F78.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -129,7 +129,7 @@ Partial Public Class GF0画52
             F78.Text = String.Format("{0:###,###,###,##0}", CDec(F78.Text))
         End If
         F84.Text = StrConv(F84.Text, VbStrConv.Narrow)
-        If (IsNumeric(F84.Text) = False) Then
+        If (Decimal.TryParse(F84.Text, Nothing) = False) Then
             F84.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -139,7 +139,7 @@ Partial Public Class GF0画52
             F84.Text = String.Format("{0:###,###,##0}", CDec(F84.Text))
         End If
         F91.Text = StrConv(F91.Text, VbStrConv.Narrow)
-        If (IsNumeric(F91.Text) = False) Then
+        If (Decimal.TryParse(F91.Text, Nothing) = False) Then
             F91.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -149,7 +149,7 @@ Partial Public Class GF0画52
             F91.Text = String.Format("{0:###,###,###,##0}", CDec(F91.Text))
         End If
         F98.Text = StrConv(F98.Text, VbStrConv.Narrow)
-        If (IsNumeric(F98.Text) = False) Then
+        If (Decimal.TryParse(F98.Text, Nothing) = False) Then
             F98.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -159,7 +159,7 @@ Partial Public Class GF0画52
             F98.Text = String.Format("{0:###,###,###,##0}", CDec(F98.Text))
         End If
         F67.Text = StrConv(F67.Text, VbStrConv.Narrow)
-        If (IsNumeric(F67.Text) = False) Then
+        If (Decimal.TryParse(F67.Text, Nothing) = False) Then
             F67.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -169,7 +169,7 @@ Partial Public Class GF0画52
             F67.Text = String.Format("{0:###,###,##0}", CDec(F67.Text))
         End If
         F73.Text = StrConv(F73.Text, VbStrConv.Narrow)
-        If (IsNumeric(F73.Text) = False) Then
+        If (Decimal.TryParse(F73.Text, Nothing) = False) Then
             F73.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -180,7 +180,7 @@ Partial Public Class GF0画52
         End If
 
         F79.Text = StrConv(F79.Text, VbStrConv.Narrow)
-        If (IsNumeric(F79.Text) = False) Then
+        If (Decimal.TryParse(F79.Text, Nothing) = False) Then
             F79.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -190,7 +190,7 @@ Partial Public Class GF0画52
             F79.Text = String.Format("{0:###,###,###,##0}", CDec(F79.Text))
         End If
         F85.Text = StrConv(F85.Text, VbStrConv.Narrow)
-        If (IsNumeric(F85.Text) = False) Then
+        If (Decimal.TryParse(F85.Text, Nothing) = False) Then
             F85.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -200,7 +200,7 @@ Partial Public Class GF0画52
             F85.Text = String.Format("{0:###,###,##0}", CDec(F85.Text))
         End If
         F92.Text = StrConv(F92.Text, VbStrConv.Narrow)
-        If (IsNumeric(F92.Text) = False) Then
+        If (Decimal.TryParse(F92.Text, Nothing) = False) Then
             F92.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -210,7 +210,7 @@ Partial Public Class GF0画52
             F92.Text = String.Format("{0:###,###,###,##0}", CDec(F92.Text))
         End If
         F99.Text = StrConv(F99.Text, VbStrConv.Narrow)
-        If (IsNumeric(F99.Text) = False) Then
+        If (Decimal.TryParse(F99.Text, Nothing) = False) Then
             F99.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -221,7 +221,7 @@ Partial Public Class GF0画52
         End If
 
         F69.Text = StrConv(F69.Text, VbStrConv.Narrow)
-        If (IsNumeric(F69.Text) = False) Then
+        If (Decimal.TryParse(F69.Text, Nothing) = False) Then
             F69.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -231,7 +231,7 @@ Partial Public Class GF0画52
             F69.Text = String.Format("{0:###,###,##0}", CDec(F69.Text))
         End If
         F75.Text = StrConv(F75.Text, VbStrConv.Narrow)
-        If (IsNumeric(F75.Text) = False) Then
+        If (Decimal.TryParse(F75.Text, Nothing) = False) Then
             F75.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -242,7 +242,7 @@ Partial Public Class GF0画52
         End If
 
         F81.Text = StrConv(F81.Text, VbStrConv.Narrow)
-        If (IsNumeric(F81.Text) = False) Then
+        If (Decimal.TryParse(F81.Text, Nothing) = False) Then
             F81.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -252,7 +252,7 @@ Partial Public Class GF0画52
             F81.Text = String.Format("{0:###,###,###,##0}", CDec(F81.Text))
         End If
         F87.Text = StrConv(F87.Text, VbStrConv.Narrow)
-        If (IsNumeric(F87.Text) = False) Then
+        If (Decimal.TryParse(F87.Text, Nothing) = False) Then
             F87.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -262,7 +262,7 @@ Partial Public Class GF0画52
             F87.Text = String.Format("{0:###,###,##0}", CDec(F87.Text))
         End If
         F94.Text = StrConv(F94.Text, VbStrConv.Narrow)
-        If (IsNumeric(F94.Text) = False) Then
+        If (Decimal.TryParse(F94.Text, Nothing) = False) Then
             F94.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -272,7 +272,7 @@ Partial Public Class GF0画52
             F94.Text = String.Format("{0:###,###,###,##0}", CDec(F94.Text))
         End If
         F101.Text = StrConv(F101.Text, VbStrConv.Narrow)
-        If (IsNumeric(F101.Text) = False) Then
+        If (Decimal.TryParse(F101.Text, Nothing) = False) Then
             F101.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -283,7 +283,7 @@ Partial Public Class GF0画52
         End If
 
         F120.Text = StrConv(F120.Text, VbStrConv.Narrow)
-        If (IsNumeric(F120.Text) = False) Then
+        If (Decimal.TryParse(F120.Text, Nothing) = False) Then
             F120.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -293,7 +293,7 @@ Partial Public Class GF0画52
             F120.Text = String.Format("{0:###,###,##0}", CDec(F120.Text))
         End If
         F121.Text = StrConv(F121.Text, VbStrConv.Narrow)
-        If (IsNumeric(F121.Text) = False) Then
+        If (Decimal.TryParse(F121.Text, Nothing) = False) Then
             F121.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -303,7 +303,7 @@ Partial Public Class GF0画52
             F121.Text = String.Format("{0:###,###,###,##0}", CDec(F121.Text))
         End If
         F122.Text = StrConv(F122.Text, VbStrConv.Narrow)
-        If (IsNumeric(F122.Text) = False) Then
+        If (Decimal.TryParse(F122.Text, Nothing) = False) Then
             F122.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -314,7 +314,7 @@ Partial Public Class GF0画52
         End If
 
         F123.Text = StrConv(F123.Text, VbStrConv.Narrow)
-        If (IsNumeric(F123.Text) = False) Then
+        If (Decimal.TryParse(F123.Text, Nothing) = False) Then
             F123.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -324,7 +324,7 @@ Partial Public Class GF0画52
             F123.Text = String.Format("{0:###,###,##0}", CDec(F123.Text))
         End If
         F124.Text = StrConv(F124.Text, VbStrConv.Narrow)
-        If (IsNumeric(F124.Text) = False) Then
+        If (Decimal.TryParse(F124.Text, Nothing) = False) Then
             F124.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -334,7 +334,7 @@ Partial Public Class GF0画52
             F124.Text = String.Format("{0:###,###,###,##0}", CDec(F124.Text))
         End If
         F125.Text = StrConv(F125.Text, VbStrConv.Narrow)
-        If (IsNumeric(F125.Text) = False) Then
+        If (Decimal.TryParse(F125.Text, Nothing) = False) Then
             F125.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -345,7 +345,7 @@ Partial Public Class GF0画52
         End If
 
         F126.Text = StrConv(F126.Text, VbStrConv.Narrow)
-        If (IsNumeric(F126.Text) = False) Then
+        If (Decimal.TryParse(F126.Text, Nothing) = False) Then
             F126.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -355,7 +355,7 @@ Partial Public Class GF0画52
             F126.Text = String.Format("{0:###,###,##0}", CDec(F126.Text))
         End If
         F127.Text = StrConv(F127.Text, VbStrConv.Narrow)
-        If (IsNumeric(F127.Text) = False) Then
+        If (Decimal.TryParse(F127.Text, Nothing) = False) Then
             F127.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -365,7 +365,7 @@ Partial Public Class GF0画52
             F127.Text = String.Format("{0:###,###,###,##0}", CDec(F127.Text))
         End If
         F128.Text = StrConv(F128.Text, VbStrConv.Narrow)
-        If (IsNumeric(F128.Text) = False) Then
+        If (Decimal.TryParse(F128.Text, Nothing) = False) Then
             F128.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -377,7 +377,7 @@ Partial Public Class GF0画52
 
 
         F129.Text = StrConv(F129.Text, VbStrConv.Narrow)
-        If (IsNumeric(F129.Text) = False) Then
+        If (Decimal.TryParse(F129.Text, Nothing) = False) Then
             F129.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -387,7 +387,7 @@ Partial Public Class GF0画52
             F129.Text = String.Format("{0:###,###,##0}", CDec(F129.Text))
         End If
         F130.Text = StrConv(F130.Text, VbStrConv.Narrow)
-        If (IsNumeric(F130.Text) = False) Then
+        If (Decimal.TryParse(F130.Text, Nothing) = False) Then
             F130.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -397,7 +397,7 @@ Partial Public Class GF0画52
             F130.Text = String.Format("{0:###,###,###,##0}", CDec(F130.Text))
         End If
         F131.Text = StrConv(F131.Text, VbStrConv.Narrow)
-        If (IsNumeric(F131.Text) = False) Then
+        If (Decimal.TryParse(F131.Text, Nothing) = False) Then
             F131.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -411,7 +411,7 @@ Partial Public Class GF0画52
         ' These boxes follow the same rule, and a failure here only sets txtH if none of the boxes
         ' above had already failed.
         F516.Text = StrConv(F516.Text, VbStrConv.Narrow)
-        If (IsNumeric(F516.Text) = False) Then
+        If (Decimal.TryParse(F516.Text, Nothing) = False) Then
             F516.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -421,7 +421,7 @@ Partial Public Class GF0画52
             F516.Text = String.Format("{0:###,###,##0}", CDec(F516.Text))
         End If
         F524.Text = StrConv(F524.Text, VbStrConv.Narrow)
-        If (IsNumeric(F524.Text) = False) Then
+        If (Decimal.TryParse(F524.Text, Nothing) = False) Then
             F524.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -431,7 +431,7 @@ Partial Public Class GF0画52
             F524.Text = String.Format("{0:###,###,###,##0}", CDec(F524.Text))
         End If
         F532.Text = StrConv(F532.Text, VbStrConv.Narrow)
-        If (IsNumeric(F532.Text) = False) Then
+        If (Decimal.TryParse(F532.Text, Nothing) = False) Then
             F532.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -442,7 +442,7 @@ Partial Public Class GF0画52
         End If
 
         F517.Text = StrConv(F517.Text, VbStrConv.Narrow)
-        If (IsNumeric(F517.Text) = False) Then
+        If (Decimal.TryParse(F517.Text, Nothing) = False) Then
             F517.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -452,7 +452,7 @@ Partial Public Class GF0画52
             F517.Text = String.Format("{0:###,###,##0}", CDec(F517.Text))
         End If
         F525.Text = StrConv(F525.Text, VbStrConv.Narrow)
-        If (IsNumeric(F525.Text) = False) Then
+        If (Decimal.TryParse(F525.Text, Nothing) = False) Then
             F525.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -462,7 +462,7 @@ Partial Public Class GF0画52
             F525.Text = String.Format("{0:###,###,###,##0}", CDec(F525.Text))
         End If
         F533.Text = StrConv(F533.Text, VbStrConv.Narrow)
-        If (IsNumeric(F533.Text) = False) Then
+        If (Decimal.TryParse(F533.Text, Nothing) = False) Then
             F533.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -473,7 +473,7 @@ Partial Public Class GF0画52
         End If
 
         F518.Text = StrConv(F518.Text, VbStrConv.Narrow)
-        If (IsNumeric(F518.Text) = False) Then
+        If (Decimal.TryParse(F518.Text, Nothing) = False) Then
             F518.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -483,7 +483,7 @@ Partial Public Class GF0画52
             F518.Text = String.Format("{0:###,###,##0}", CDec(F518.Text))
         End If
         F526.Text = StrConv(F526.Text, VbStrConv.Narrow)
-        If (IsNumeric(F526.Text) = False) Then
+        If (Decimal.TryParse(F526.Text, Nothing) = False) Then
             F526.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -493,7 +493,7 @@ Partial Public Class GF0画52
             F526.Text = String.Format("{0:###,###,###,##0}", CDec(F526.Text))
         End If
         F534.Text = StrConv(F534.Text, VbStrConv.Narrow)
-        If (IsNumeric(F534.Text) = False) Then
+        If (Decimal.TryParse(F534.Text, Nothing) = False) Then
             F534.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -504,7 +504,7 @@ Partial Public Class GF0画52
         End If
 
         F520.Text = StrConv(F520.Text, VbStrConv.Narrow)
-        If (IsNumeric(F520.Text) = False) Then
+        If (Decimal.TryParse(F520.Text, Nothing) = False) Then
             F520.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -514,7 +514,7 @@ Partial Public Class GF0画52
             F520.Text = String.Format("{0:###,###,##0}", CDec(F520.Text))
         End If
         F528.Text = StrConv(F528.Text, VbStrConv.Narrow)
-        If (IsNumeric(F528.Text) = False) Then
+        If (Decimal.TryParse(F528.Text, Nothing) = False) Then
             F528.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -524,7 +524,7 @@ Partial Public Class GF0画52
             F528.Text = String.Format("{0:###,###,###,##0}", CDec(F528.Text))
         End If
         F536.Text = StrConv(F536.Text, VbStrConv.Narrow)
-        If (IsNumeric(F536.Text) = False) Then
+        If (Decimal.TryParse(F536.Text, Nothing) = False) Then
             F536.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -535,7 +535,7 @@ Partial Public Class GF0画52
         End If
 
         F521.Text = StrConv(F521.Text, VbStrConv.Narrow)
-        If (IsNumeric(F521.Text) = False) Then
+        If (Decimal.TryParse(F521.Text, Nothing) = False) Then
             F521.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -545,7 +545,7 @@ Partial Public Class GF0画52
             F521.Text = String.Format("{0:###,###,##0}", CDec(F521.Text))
         End If
         F529.Text = StrConv(F529.Text, VbStrConv.Narrow)
-        If (IsNumeric(F529.Text) = False) Then
+        If (Decimal.TryParse(F529.Text, Nothing) = False) Then
             F529.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -555,7 +555,7 @@ Partial Public Class GF0画52
             F529.Text = String.Format("{0:###,###,###,##0}", CDec(F529.Text))
         End If
         F537.Text = StrConv(F537.Text, VbStrConv.Narrow)
-        If (IsNumeric(F537.Text) = False) Then
+        If (Decimal.TryParse(F537.Text, Nothing) = False) Then
             F537.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -566,7 +566,7 @@ Partial Public Class GF0画52
         End If
 
         F522.Text = StrConv(F522.Text, VbStrConv.Narrow)
-        If (IsNumeric(F522.Text) = False) Then
+        If (Decimal.TryParse(F522.Text, Nothing) = False) Then
             F522.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -576,7 +576,7 @@ Partial Public Class GF0画52
             F522.Text = String.Format("{0:###,###,##0}", CDec(F522.Text))
         End If
         F530.Text = StrConv(F530.Text, VbStrConv.Narrow)
-        If (IsNumeric(F530.Text) = False) Then
+        If (Decimal.TryParse(F530.Text, Nothing) = False) Then
             F530.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True
@@ -586,7 +586,7 @@ Partial Public Class GF0画52
             F530.Text = String.Format("{0:###,###,###,##0}", CDec(F530.Text))
         End If
         F538.Text = StrConv(F538.Text, VbStrConv.Narrow)
-        If (IsNumeric(F538.Text) = False) Then
+        If (Decimal.TryParse(F538.Text, Nothing) = False) Then
             F538.Text = 0
             If (dataNothing = False) Then
                 dataNothing = True

@@ -36,7 +36,7 @@ Partial Public Class GF0画61
         ' A blank box fails this test, so an empty field is flagged and set to 0 like any other
         ' bad entry. The StrConv call above turns full-width digits into half-width ones first, so
         ' "１２３" passes as "123".
-        If (IsNumeric(F01.Text) = False) Then
+        If (Decimal.TryParse(F01.Text, Nothing) = False) Then
             ' Writing 0 back, which becomes "0" through implicit conversion, keeps the box
             ' parseable. The subtotal section calls Decimal.Parse on every box with no check of
             ' its own, so a non-numeric entry left in place would throw there. The failed box then
@@ -57,7 +57,7 @@ Partial Public Class GF0画61
         End If
         '賦課金調定額　　　一般
         F02.Text = StrConv(F02.Text, vbNarrow)
-        If (IsNumeric(F02.Text) = False) Then
+        If (Decimal.TryParse(F02.Text, Nothing) = False) Then
             F02.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -70,7 +70,7 @@ Partial Public Class GF0画61
         End If
         '賦課金調定額　　　退職
         F03.Text = StrConv(F03.Text, vbNarrow)
-        If (IsNumeric(F03.Text) = False) Then
+        If (Decimal.TryParse(F03.Text, Nothing) = False) Then
             F03.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -81,7 +81,7 @@ Partial Public Class GF0画61
         End If
         '賦課金調定額　　　介護
         F06.Text = StrConv(F06.Text, vbNarrow)
-        If (IsNumeric(F06.Text) = False) Then
+        If (Decimal.TryParse(F06.Text, Nothing) = False) Then
             F06.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -92,7 +92,7 @@ Partial Public Class GF0画61
         End If
         '賦課金調定額　（へき地療養費を除く）　　　合計
         F211.Text = StrConv(F211.Text, vbNarrow)
-        If (IsNumeric(F211.Text) = False) Then
+        If (Decimal.TryParse(F211.Text, Nothing) = False) Then
             F211.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -103,7 +103,7 @@ Partial Public Class GF0画61
         End If
         '賦課金調定額　（へき地療養費を除く）　　　一般
         F212.Text = StrConv(F212.Text, vbNarrow)
-        If (IsNumeric(F212.Text) = False) Then
+        If (Decimal.TryParse(F212.Text, Nothing) = False) Then
             F212.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -114,7 +114,7 @@ Partial Public Class GF0画61
         End If
         '賦課金調定額　（へき地療養費を除く）　　　退職
         F213.Text = StrConv(F213.Text, vbNarrow)
-        If (IsNumeric(F213.Text) = False) Then
+        If (Decimal.TryParse(F213.Text, Nothing) = False) Then
             F213.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -125,7 +125,7 @@ Partial Public Class GF0画61
         End If
         '賦課金調定額　（へき地療養費を除く）　　　介護
         F216.Text = StrConv(F216.Text, vbNarrow)
-        If (IsNumeric(F216.Text) = False) Then
+        If (Decimal.TryParse(F216.Text, Nothing) = False) Then
             F216.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -136,7 +136,7 @@ Partial Public Class GF0画61
         End If
         '還付充当金額　　　合計
         F109.Text = StrConv(F109.Text, vbNarrow)
-        If (IsNumeric(F109.Text) = False) Then
+        If (Decimal.TryParse(F109.Text, Nothing) = False) Then
             F109.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -147,7 +147,7 @@ Partial Public Class GF0画61
         End If
         '還付充当金額　　　退職
         F110.Text = StrConv(F110.Text, vbNarrow)
-        If (IsNumeric(F110.Text) = False) Then
+        If (Decimal.TryParse(F110.Text, Nothing) = False) Then
             F110.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -158,7 +158,7 @@ Partial Public Class GF0画61
         End If
         '還付充当金額　　　介護
         F113.Text = StrConv(F113.Text, vbNarrow)
-        If (IsNumeric(F113.Text) = False) Then
+        If (Decimal.TryParse(F113.Text, Nothing) = False) Then
             F113.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -169,7 +169,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ａ　　　合計
         F07.Text = StrConv(F07.Text, vbNarrow)
-        If (IsNumeric(F07.Text) = False) Then
+        If (Decimal.TryParse(F07.Text, Nothing) = False) Then
             F07.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -180,7 +180,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ａ　　　一般
         F08.Text = StrConv(F08.Text, vbNarrow)
-        If (IsNumeric(F08.Text) = False) Then
+        If (Decimal.TryParse(F08.Text, Nothing) = False) Then
             F08.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -191,7 +191,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ａ　　　退職
         F09.Text = StrConv(F09.Text, vbNarrow)
-        If (IsNumeric(F09.Text) = False) Then
+        If (Decimal.TryParse(F09.Text, Nothing) = False) Then
             F09.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -202,7 +202,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ａ　　　介護
         F12.Text = StrConv(F12.Text, vbNarrow)
-        If (IsNumeric(F12.Text) = False) Then
+        If (Decimal.TryParse(F12.Text, Nothing) = False) Then
             F12.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -213,7 +213,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ｂ　　　合計
         F540.Text = StrConv(F540.Text, vbNarrow)
-        If (IsNumeric(F540.Text) = False) Then
+        If (Decimal.TryParse(F540.Text, Nothing) = False) Then
             F540.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -224,7 +224,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ｂ　　　一般
         F541.Text = StrConv(F541.Text, vbNarrow)
-        If (IsNumeric(F541.Text) = False) Then
+        If (Decimal.TryParse(F541.Text, Nothing) = False) Then
             F541.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -235,7 +235,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ｂ　　　退職
         F542.Text = StrConv(F542.Text, vbNarrow)
-        If (IsNumeric(F542.Text) = False) Then
+        If (Decimal.TryParse(F542.Text, Nothing) = False) Then
             F542.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -246,7 +246,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ｂ　　　介護
         F544.Text = StrConv(F544.Text, vbNarrow)
-        If (IsNumeric(F544.Text) = False) Then
+        If (Decimal.TryParse(F544.Text, Nothing) = False) Then
             F544.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -257,7 +257,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ｃ　　　合計
         F545.Text = StrConv(F545.Text, vbNarrow)
-        If (IsNumeric(F545.Text) = False) Then
+        If (Decimal.TryParse(F545.Text, Nothing) = False) Then
             F545.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -268,7 +268,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ｃ　　　一般
         F546.Text = StrConv(F546.Text, vbNarrow)
-        If (IsNumeric(F546.Text) = False) Then
+        If (Decimal.TryParse(F546.Text, Nothing) = False) Then
             F546.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -279,7 +279,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ｃ　　　退職
         F547.Text = StrConv(F547.Text, vbNarrow)
-        If (IsNumeric(F547.Text) = False) Then
+        If (Decimal.TryParse(F547.Text, Nothing) = False) Then
             F547.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -290,7 +290,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ｃ　　　介護
         F549.Text = StrConv(F549.Text, vbNarrow)
-        If (IsNumeric(F549.Text) = False) Then
+        If (Decimal.TryParse(F549.Text, Nothing) = False) Then
             F549.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -301,7 +301,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ｄ　　　合計
         F550.Text = StrConv(F550.Text, vbNarrow)
-        If (IsNumeric(F550.Text) = False) Then
+        If (Decimal.TryParse(F550.Text, Nothing) = False) Then
             F550.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -312,7 +312,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ｄ　　　一般
         F551.Text = StrConv(F551.Text, vbNarrow)
-        If (IsNumeric(F551.Text) = False) Then
+        If (Decimal.TryParse(F551.Text, Nothing) = False) Then
             F551.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -323,7 +323,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ｄ　　　退職
         F552.Text = StrConv(F552.Text, vbNarrow)
-        If (IsNumeric(F552.Text) = False) Then
+        If (Decimal.TryParse(F552.Text, Nothing) = False) Then
             F552.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -334,7 +334,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ｄ　　　介護
         F554.Text = StrConv(F554.Text, vbNarrow)
-        If (IsNumeric(F554.Text) = False) Then
+        If (Decimal.TryParse(F554.Text, Nothing) = False) Then
             F554.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -345,7 +345,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ｅ　　　合計
         F555.Text = StrConv(F555.Text, vbNarrow)
-        If (IsNumeric(F555.Text) = False) Then
+        If (Decimal.TryParse(F555.Text, Nothing) = False) Then
             F555.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -356,7 +356,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ｅ　　　一般
         F556.Text = StrConv(F556.Text, vbNarrow)
-        If (IsNumeric(F556.Text) = False) Then
+        If (Decimal.TryParse(F556.Text, Nothing) = False) Then
             F556.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -367,7 +367,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ｅ　　　退職
         F557.Text = StrConv(F557.Text, vbNarrow)
-        If (IsNumeric(F557.Text) = False) Then
+        If (Decimal.TryParse(F557.Text, Nothing) = False) Then
             F557.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -378,7 +378,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額　Ｅ　　　介護
         F559.Text = StrConv(F559.Text, vbNarrow)
-        If (IsNumeric(F559.Text) = False) Then
+        If (Decimal.TryParse(F559.Text, Nothing) = False) Then
             F559.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -389,7 +389,7 @@ Partial Public Class GF0画61
         End If
         '退職被保険者等に係る所得割額　　　合計
         F13.Text = StrConv(F13.Text, vbNarrow)
-        If (IsNumeric(F13.Text) = False) Then
+        If (Decimal.TryParse(F13.Text, Nothing) = False) Then
             F13.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -400,7 +400,7 @@ Partial Public Class GF0画61
         End If
         '退職被保険者等に係る所得割額　　　一般
         F14.Text = StrConv(F14.Text, vbNarrow)
-        If (IsNumeric(F14.Text) = False) Then
+        If (Decimal.TryParse(F14.Text, Nothing) = False) Then
             F14.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -411,7 +411,7 @@ Partial Public Class GF0画61
         End If
         '退職被保険者等に係る所得割額　　　退職
         F15.Text = StrConv(F15.Text, vbNarrow)
-        If (IsNumeric(F15.Text) = False) Then
+        If (Decimal.TryParse(F15.Text, Nothing) = False) Then
             F15.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -422,7 +422,7 @@ Partial Public Class GF0画61
         End If
         '退職被保険者等に係る所得割額　　　介護
         F18.Text = StrConv(F18.Text, vbNarrow)
-        If (IsNumeric(F18.Text) = False) Then
+        If (Decimal.TryParse(F18.Text, Nothing) = False) Then
             F18.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -433,7 +433,7 @@ Partial Public Class GF0画61
         End If
         '法定軽減額に係る所得割額（全体）　　　合計
         F176.Text = StrConv(F176.Text, vbNarrow)
-        If (IsNumeric(F176.Text) = False) Then
+        If (Decimal.TryParse(F176.Text, Nothing) = False) Then
             F176.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -444,7 +444,7 @@ Partial Public Class GF0画61
         End If
         '法定軽減額に係る所得割額（全体）　　　一般
         F177.Text = StrConv(F177.Text, vbNarrow)
-        If (IsNumeric(F177.Text) = False) Then
+        If (Decimal.TryParse(F177.Text, Nothing) = False) Then
             F177.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -455,7 +455,7 @@ Partial Public Class GF0画61
         End If
         '法定軽減額に係る所得割額（全体）　　　退職
         F178.Text = StrConv(F178.Text, vbNarrow)
-        If (IsNumeric(F178.Text) = False) Then
+        If (Decimal.TryParse(F178.Text, Nothing) = False) Then
             F178.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -466,7 +466,7 @@ Partial Public Class GF0画61
         End If
         '法定軽減額に係る所得割額（全体）　　　介護
         F182.Text = StrConv(F182.Text, vbNarrow)
-        If (IsNumeric(F182.Text) = False) Then
+        If (Decimal.TryParse(F182.Text, Nothing) = False) Then
             F182.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -477,7 +477,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額（へき地療養費分）　　　合計
         F114.Text = StrConv(F114.Text, vbNarrow)
-        If (IsNumeric(F114.Text) = False) Then
+        If (Decimal.TryParse(F114.Text, Nothing) = False) Then
             F114.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -488,7 +488,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額（へき地療養費分）　　　一般
         F115.Text = StrConv(F115.Text, vbNarrow)
-        If (IsNumeric(F115.Text) = False) Then
+        If (Decimal.TryParse(F115.Text, Nothing) = False) Then
             F115.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -499,7 +499,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額（へき地療養費分）　　　退職
         F116.Text = StrConv(F116.Text, vbNarrow)
-        If (IsNumeric(F116.Text) = False) Then
+        If (Decimal.TryParse(F116.Text, Nothing) = False) Then
             F116.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -510,7 +510,7 @@ Partial Public Class GF0画61
         End If
         '賦課・賦課調定額（へき地療養費分）　　　介護
         F119.Text = StrConv(F119.Text, vbNarrow)
-        If (IsNumeric(F119.Text) = False) Then
+        If (Decimal.TryParse(F119.Text, Nothing) = False) Then
             F119.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -521,7 +521,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ａ　　　合計
         F325.Text = StrConv(F325.Text, vbNarrow)
-        If (IsNumeric(F325.Text) = False) Then
+        If (Decimal.TryParse(F325.Text, Nothing) = False) Then
             F325.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -532,7 +532,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ａ　　　一般
         F326.Text = StrConv(F326.Text, vbNarrow)
-        If (IsNumeric(F326.Text) = False) Then
+        If (Decimal.TryParse(F326.Text, Nothing) = False) Then
             F326.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -543,7 +543,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ａ　　　退職
         F327.Text = StrConv(F327.Text, vbNarrow)
-        If (IsNumeric(F327.Text) = False) Then
+        If (Decimal.TryParse(F327.Text, Nothing) = False) Then
             F327.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -554,7 +554,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ａ　　　介護
         F330.Text = StrConv(F330.Text, vbNarrow)
-        If (IsNumeric(F330.Text) = False) Then
+        If (Decimal.TryParse(F330.Text, Nothing) = False) Then
             F330.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -565,7 +565,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｂ　　　合計
         F331.Text = StrConv(F331.Text, vbNarrow)
-        If (IsNumeric(F331.Text) = False) Then
+        If (Decimal.TryParse(F331.Text, Nothing) = False) Then
             F331.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -576,7 +576,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｂ　　　一般
         F332.Text = StrConv(F332.Text, vbNarrow)
-        If (IsNumeric(F332.Text) = False) Then
+        If (Decimal.TryParse(F332.Text, Nothing) = False) Then
             F332.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -587,7 +587,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｂ　　　退職
         F333.Text = StrConv(F333.Text, vbNarrow)
-        If (IsNumeric(F333.Text) = False) Then
+        If (Decimal.TryParse(F333.Text, Nothing) = False) Then
             F333.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -598,7 +598,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｂ　　　介護
         F336.Text = StrConv(F336.Text, vbNarrow)
-        If (IsNumeric(F336.Text) = False) Then
+        If (Decimal.TryParse(F336.Text, Nothing) = False) Then
             F336.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -609,7 +609,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｃ　　　合計
         F337.Text = StrConv(F337.Text, vbNarrow)
-        If (IsNumeric(F337.Text) = False) Then
+        If (Decimal.TryParse(F337.Text, Nothing) = False) Then
             F337.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -620,7 +620,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｃ　　　退職
         F338.Text = StrConv(F338.Text, vbNarrow)
-        If (IsNumeric(F338.Text) = False) Then
+        If (Decimal.TryParse(F338.Text, Nothing) = False) Then
             F338.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -631,7 +631,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｃ　　　介護
         F341.Text = StrConv(F341.Text, vbNarrow)
-        If (IsNumeric(F341.Text) = False) Then
+        If (Decimal.TryParse(F341.Text, Nothing) = False) Then
             F341.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -642,7 +642,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｄ　　　合計
         F354.Text = StrConv(F354.Text, vbNarrow)
-        If (IsNumeric(F354.Text) = False) Then
+        If (Decimal.TryParse(F354.Text, Nothing) = False) Then
             F354.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -653,7 +653,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｄ　　　一般
         F355.Text = StrConv(F355.Text, vbNarrow)
-        If (IsNumeric(F355.Text) = False) Then
+        If (Decimal.TryParse(F355.Text, Nothing) = False) Then
             F355.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -664,7 +664,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｄ　　　退職
         F356.Text = StrConv(F356.Text, vbNarrow)
-        If (IsNumeric(F356.Text) = False) Then
+        If (Decimal.TryParse(F356.Text, Nothing) = False) Then
             F356.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -675,7 +675,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｄ　　　介護
         F359.Text = StrConv(F359.Text, vbNarrow)
-        If (IsNumeric(F359.Text) = False) Then
+        If (Decimal.TryParse(F359.Text, Nothing) = False) Then
             F359.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -686,7 +686,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｅ　　　合計
         F360.Text = StrConv(F360.Text, vbNarrow)
-        If (IsNumeric(F360.Text) = False) Then
+        If (Decimal.TryParse(F360.Text, Nothing) = False) Then
             F360.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -697,7 +697,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｅ　　　一般
         F361.Text = StrConv(F361.Text, vbNarrow)
-        If (IsNumeric(F361.Text) = False) Then
+        If (Decimal.TryParse(F361.Text, Nothing) = False) Then
             F361.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -708,7 +708,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｅ　　　退職
         F362.Text = StrConv(F362.Text, vbNarrow)
-        If (IsNumeric(F362.Text) = False) Then
+        If (Decimal.TryParse(F362.Text, Nothing) = False) Then
             F362.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -719,7 +719,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｅ　　　介護
         F365.Text = StrConv(F365.Text, vbNarrow)
-        If (IsNumeric(F365.Text) = False) Then
+        If (Decimal.TryParse(F365.Text, Nothing) = False) Then
             F365.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -730,7 +730,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｆ　　　合計
         F366.Text = StrConv(F366.Text, vbNarrow)
-        If (IsNumeric(F366.Text) = False) Then
+        If (Decimal.TryParse(F366.Text, Nothing) = False) Then
             F366.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -741,7 +741,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｆ　　　一般
         F367.Text = StrConv(F367.Text, vbNarrow)
-        If (IsNumeric(F367.Text) = False) Then
+        If (Decimal.TryParse(F367.Text, Nothing) = False) Then
             F367.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -752,7 +752,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｆ　　　退職
         F368.Text = StrConv(F368.Text, vbNarrow)
-        If (IsNumeric(F368.Text) = False) Then
+        If (Decimal.TryParse(F368.Text, Nothing) = False) Then
             F368.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -763,7 +763,7 @@ Partial Public Class GF0画61
         End If
         '軽減額　Ｆ　　　介護
         F371.Text = StrConv(F371.Text, vbNarrow)
-        If (IsNumeric(F371.Text) = False) Then
+        If (Decimal.TryParse(F371.Text, Nothing) = False) Then
             F371.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -774,7 +774,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　一般被保険者でない者等　　　一般
         F31.Text = StrConv(F31.Text, vbNarrow)
-        If (IsNumeric(F31.Text) = False) Then
+        If (Decimal.TryParse(F31.Text, Nothing) = False) Then
             F31.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -785,7 +785,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　一般被保険者でない者等　　　退職
         F32.Text = StrConv(F32.Text, vbNarrow)
-        If (IsNumeric(F32.Text) = False) Then
+        If (Decimal.TryParse(F32.Text, Nothing) = False) Then
             F32.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -796,7 +796,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　一般被保険者でない者等　　　介護
         F33.Text = StrConv(F33.Text, vbNarrow)
-        If (IsNumeric(F33.Text) = False) Then
+        If (Decimal.TryParse(F33.Text, Nothing) = False) Then
             F33.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -807,7 +807,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　一般被保険者でない者等　　　子ども
         F34.Text = StrConv(F34.Text, vbNarrow)
-        If (IsNumeric(F34.Text) = False) Then
+        If (Decimal.TryParse(F34.Text, Nothing) = False) Then
             F34.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -818,7 +818,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　一般被保険者でない者等　　　一般（一般被保険者でない者等以外）
         F560.Text = StrConv(F560.Text, vbNarrow)
-        If (IsNumeric(F560.Text) = False) Then
+        If (Decimal.TryParse(F560.Text, Nothing) = False) Then
             F560.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -829,7 +829,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　一般被保険者でない者等　　　一般（一般被保険者でない者等以外）
         F35.Text = StrConv(F35.Text, vbNarrow)
-        If (IsNumeric(F35.Text) = False) Then
+        If (Decimal.TryParse(F35.Text, Nothing) = False) Then
             F35.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -840,7 +840,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　一般被保険者でない者等　　　2割
         F561.Text = StrConv(F561.Text, vbNarrow)
-        If (IsNumeric(F561.Text) = False) Then
+        If (Decimal.TryParse(F561.Text, Nothing) = False) Then
             F561.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -851,7 +851,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　一般被保険者でない者等　　　5割
         F562.Text = StrConv(F562.Text, vbNarrow)
-        If (IsNumeric(F562.Text) = False) Then
+        If (Decimal.TryParse(F562.Text, Nothing) = False) Then
             F562.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -862,7 +862,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　出産被保険者でない者等　　　一般
         F43.Text = StrConv(F43.Text, vbNarrow)
-        If (IsNumeric(F43.Text) = False) Then
+        If (Decimal.TryParse(F43.Text, Nothing) = False) Then
             F43.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -873,7 +873,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　出産被保険者でない者等　　　退職
         F44.Text = StrConv(F44.Text, vbNarrow)
-        If (IsNumeric(F44.Text) = False) Then
+        If (Decimal.TryParse(F44.Text, Nothing) = False) Then
             F44.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -884,7 +884,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　出産被保険者でない者等　　　介護
         F45.Text = StrConv(F45.Text, vbNarrow)
-        If (IsNumeric(F45.Text) = False) Then
+        If (Decimal.TryParse(F45.Text, Nothing) = False) Then
             F45.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -895,7 +895,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　出産被保険者でない者等　　　子ども
         F46.Text = StrConv(F46.Text, vbNarrow)
-        If (IsNumeric(F46.Text) = False) Then
+        If (Decimal.TryParse(F46.Text, Nothing) = False) Then
             F46.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -906,7 +906,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　出産被保険者でない者等　　　一般（一般被保険者でない者等以外）
         F563.Text = StrConv(F563.Text, vbNarrow)
-        If (IsNumeric(F563.Text) = False) Then
+        If (Decimal.TryParse(F563.Text, Nothing) = False) Then
             F563.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -917,7 +917,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　出産被保険者でない者等　　　一般（一般被保険者でない者等以外）
         F47.Text = StrConv(F47.Text, vbNarrow)
-        If (IsNumeric(F47.Text) = False) Then
+        If (Decimal.TryParse(F47.Text, Nothing) = False) Then
             F47.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -928,7 +928,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　出産被保険者でない者等　　　2割
         F564.Text = StrConv(F564.Text, vbNarrow)
-        If (IsNumeric(F564.Text) = False) Then
+        If (Decimal.TryParse(F564.Text, Nothing) = False) Then
             F564.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -939,7 +939,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　出産被保険者でない者等　　　5割
         F565.Text = StrConv(F565.Text, vbNarrow)
-        If (IsNumeric(F565.Text) = False) Then
+        If (Decimal.TryParse(F565.Text, Nothing) = False) Then
             F565.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -950,7 +950,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　一般被保険者　　　一般
         F450.Text = StrConv(F450.Text, vbNarrow)
-        If (IsNumeric(F450.Text) = False) Then
+        If (Decimal.TryParse(F450.Text, Nothing) = False) Then
             F450.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -961,7 +961,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　一般被保険者　　　退職
         F451.Text = StrConv(F451.Text, vbNarrow)
-        If (IsNumeric(F451.Text) = False) Then
+        If (Decimal.TryParse(F451.Text, Nothing) = False) Then
             F451.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -972,7 +972,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　一般被保険者　　　介護
         F452.Text = StrConv(F452.Text, vbNarrow)
-        If (IsNumeric(F452.Text) = False) Then
+        If (Decimal.TryParse(F452.Text, Nothing) = False) Then
             F452.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -983,7 +983,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　一般被保険者　　　子ども
         F453.Text = StrConv(F453.Text, vbNarrow)
-        If (IsNumeric(F453.Text) = False) Then
+        If (Decimal.TryParse(F453.Text, Nothing) = False) Then
             F453.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -994,7 +994,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　一般被保険者　　　一般（一般被保険者でない者等以外）
         F566.Text = StrConv(F566.Text, vbNarrow)
-        If (IsNumeric(F566.Text) = False) Then
+        If (Decimal.TryParse(F566.Text, Nothing) = False) Then
             F566.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -1005,7 +1005,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　一般被保険者　　　一般（一般被保険者でない者等以外）
         F454.Text = StrConv(F454.Text, vbNarrow)
-        If (IsNumeric(F454.Text) = False) Then
+        If (Decimal.TryParse(F454.Text, Nothing) = False) Then
             F454.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -1016,7 +1016,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　一般被保険者　　　2割
         F567.Text = StrConv(F567.Text, vbNarrow)
-        If (IsNumeric(F567.Text) = False) Then
+        If (Decimal.TryParse(F567.Text, Nothing) = False) Then
             F567.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -1027,7 +1027,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　一般被保険者　　　5割
         F462.Text = StrConv(F462.Text, vbNarrow)
-        If (IsNumeric(F462.Text) = False) Then
+        If (Decimal.TryParse(F462.Text, Nothing) = False) Then
             F462.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -1038,7 +1038,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　退職被保険者　　　一般
         F463.Text = StrConv(F463.Text, vbNarrow)
-        If (IsNumeric(F463.Text) = False) Then
+        If (Decimal.TryParse(F463.Text, Nothing) = False) Then
             F463.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -1049,7 +1049,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　退職被保険者　　　退職
         F464.Text = StrConv(F464.Text, vbNarrow)
-        If (IsNumeric(F464.Text) = False) Then
+        If (Decimal.TryParse(F464.Text, Nothing) = False) Then
             F464.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -1060,7 +1060,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　退職被保険者　　　介護
         F465.Text = StrConv(F465.Text, vbNarrow)
-        If (IsNumeric(F465.Text) = False) Then
+        If (Decimal.TryParse(F465.Text, Nothing) = False) Then
             F465.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -1071,7 +1071,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　退職被保険者　　　一般（一般被保険者でない者等以外）
         F568.Text = StrConv(F568.Text, vbNarrow)
-        If (IsNumeric(F568.Text) = False) Then
+        If (Decimal.TryParse(F568.Text, Nothing) = False) Then
             F568.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -1082,7 +1082,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　退職被保険者　　　一般（一般被保険者でない者等以外）
         F466.Text = StrConv(F466.Text, vbNarrow)
-        If (IsNumeric(F466.Text) = False) Then
+        If (Decimal.TryParse(F466.Text, Nothing) = False) Then
             F466.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -1093,7 +1093,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　退職被保険者　　　2割
         F569.Text = StrConv(F569.Text, vbNarrow)
-        If (IsNumeric(F569.Text) = False) Then
+        If (Decimal.TryParse(F569.Text, Nothing) = False) Then
             F569.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -1104,7 +1104,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　退職被保険者　　　5割
         F64.Text = StrConv(F64.Text, vbNarrow)
-        If (IsNumeric(F64.Text) = False) Then
+        If (Decimal.TryParse(F64.Text, Nothing) = False) Then
             F64.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -1115,7 +1115,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　特定同一労働者派遣の派遣労働者　　　一般
         F570.Text = StrConv(F570.Text, vbNarrow)
-        If (IsNumeric(F570.Text) = False) Then
+        If (Decimal.TryParse(F570.Text, Nothing) = False) Then
             F570.Text = 0
             If Is_Err = False Then
                 Is_Err = True
@@ -1126,7 +1126,7 @@ Partial Public Class GF0画61
         End If
         '軽減額既判定分　　　特定同一労働者派遣の派遣労働者　　　介護
         F571.Text = StrConv(F571.Text, vbNarrow)
-        If (IsNumeric(F571.Text) = False) Then
+        If (Decimal.TryParse(F571.Text, Nothing) = False) Then
             F571.Text = 0
             If Is_Err = False Then
                 Is_Err = True

@@ -17,12 +17,12 @@ Partial Public Class HT012画51
         ' Stays Nothing when every field is valid. It is only used when wErrFlag is True, so it is
         ' never Nothing at that point.
         Dim wObj As TextBox = Nothing
-        ' The conversion must come before IsNumeric so that full-width digits such as "１２３" are
+        ' The conversion must come before Decimal.TryParse so that full-width digits such as "１２３" are
         ' accepted. The converted text is written back even when the check then fails.
         H011.Text = StrConv(H011.Text, vbNarrow)
         ' Empty text is not numeric, so a blank field is set to 0 and counts as an error like any
         ' other bad entry.
-        If Not IsNumeric(H011.Text) Then
+        If Not Decimal.TryParse(H011.Text, Nothing) Then
             ' The Integer 0 becomes the text "0" by implicit conversion. This keeps every later
             ' Decimal.Parse in this method from seeing the bad text. The user's original entry is
             ' discarded and 0 is shown instead.
@@ -38,7 +38,7 @@ Partial Public Class HT012画51
             H011.Text = String.Format("{0:###,###,##0}", CDec(H011.Text))
         End If
         H012.Text = StrConv(H012.Text, vbNarrow)
-        If Not IsNumeric(H012.Text) Then
+        If Not Decimal.TryParse(H012.Text, Nothing) Then
             H012.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -51,7 +51,7 @@ Partial Public Class HT012画51
             H012.Text = String.Format("{0:###,###,###,##0}", CDec(H012.Text))
         End If
         H013.Text = StrConv(H013.Text, vbNarrow)
-        If Not IsNumeric(H013.Text) Then
+        If Not Decimal.TryParse(H013.Text, Nothing) Then
             H013.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -61,7 +61,7 @@ Partial Public Class HT012画51
             H013.Text = String.Format("{0:###,###,###,##0}", CDec(H013.Text))
         End If
         H017.Text = StrConv(H017.Text, vbNarrow)
-        If Not IsNumeric(H017.Text) Then
+        If Not Decimal.TryParse(H017.Text, Nothing) Then
             H017.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -71,7 +71,7 @@ Partial Public Class HT012画51
             H017.Text = String.Format("{0:###,###,###,##0}", CDec(H017.Text))
         End If
         H301.Text = StrConv(H301.Text, vbNarrow)
-        If Not IsNumeric(H301.Text) Then
+        If Not Decimal.TryParse(H301.Text, Nothing) Then
             H301.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -81,7 +81,7 @@ Partial Public Class HT012画51
             H301.Text = String.Format("{0:###,###,##0}", CDec(H301.Text))
         End If
         H302.Text = StrConv(H302.Text, vbNarrow)
-        If Not IsNumeric(H302.Text) Then
+        If Not Decimal.TryParse(H302.Text, Nothing) Then
             H302.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -91,7 +91,7 @@ Partial Public Class HT012画51
             H302.Text = String.Format("{0:###,###,###,##0}", CDec(H302.Text))
         End If
         H303.Text = StrConv(H303.Text, vbNarrow)
-        If Not IsNumeric(H303.Text) Then
+        If Not Decimal.TryParse(H303.Text, Nothing) Then
             H303.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -101,7 +101,7 @@ Partial Public Class HT012画51
             H303.Text = String.Format("{0:###,###,###,##0}", CDec(H303.Text))
         End If
         H307.Text = StrConv(H307.Text, vbNarrow)
-        If Not IsNumeric(H307.Text) Then
+        If Not Decimal.TryParse(H307.Text, Nothing) Then
             H307.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -111,7 +111,7 @@ Partial Public Class HT012画51
             H307.Text = String.Format("{0:###,###,###,##0}", CDec(H307.Text))
         End If
         H021.Text = StrConv(H021.Text, vbNarrow)
-        If Not IsNumeric(H021.Text) Then
+        If Not Decimal.TryParse(H021.Text, Nothing) Then
             H021.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -121,7 +121,7 @@ Partial Public Class HT012画51
             H021.Text = String.Format("{0:###,###,##0}", CDec(H021.Text))
         End If
         H023.Text = StrConv(H023.Text, vbNarrow)
-        If Not IsNumeric(H023.Text) Then
+        If Not Decimal.TryParse(H023.Text, Nothing) Then
             H023.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -131,7 +131,7 @@ Partial Public Class HT012画51
             H023.Text = String.Format("{0:###,###,###,##0}", CDec(H023.Text))
         End If
         H027.Text = StrConv(H027.Text, vbNarrow)
-        If Not IsNumeric(H027.Text) Then
+        If Not Decimal.TryParse(H027.Text, Nothing) Then
             H027.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -141,7 +141,7 @@ Partial Public Class HT012画51
             H027.Text = String.Format("{0:###,###,###,##0}", CDec(H027.Text))
         End If
         H031.Text = StrConv(H031.Text, vbNarrow)
-        If Not IsNumeric(H031.Text) Then
+        If Not Decimal.TryParse(H031.Text, Nothing) Then
             H031.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -151,7 +151,7 @@ Partial Public Class HT012画51
             H031.Text = String.Format("{0:###,###,##0}", CDec(H031.Text))
         End If
         H032.Text = StrConv(H032.Text, vbNarrow)
-        If Not IsNumeric(H032.Text) Then
+        If Not Decimal.TryParse(H032.Text, Nothing) Then
             H032.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -161,7 +161,7 @@ Partial Public Class HT012画51
             H032.Text = String.Format("{0:###,###,###,##0}", CDec(H032.Text))
         End If
         H033.Text = StrConv(H033.Text, vbNarrow)
-        If Not IsNumeric(H033.Text) Then
+        If Not Decimal.TryParse(H033.Text, Nothing) Then
             H033.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -171,7 +171,7 @@ Partial Public Class HT012画51
             H033.Text = String.Format("{0:###,###,###,##0}", CDec(H033.Text))
         End If
         H037.Text = StrConv(H037.Text, vbNarrow)
-        If Not IsNumeric(H037.Text) Then
+        If Not Decimal.TryParse(H037.Text, Nothing) Then
             H037.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -181,7 +181,7 @@ Partial Public Class HT012画51
             H037.Text = String.Format("{0:###,###,###,##0}", CDec(H037.Text))
         End If
         H1261.Text = StrConv(H1261.Text, vbNarrow)
-        If Not IsNumeric(H1261.Text) Then
+        If Not Decimal.TryParse(H1261.Text, Nothing) Then
             H1261.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -191,7 +191,7 @@ Partial Public Class HT012画51
             H1261.Text = String.Format("{0:###,###,##0}", CDec(H1261.Text))
         End If
         H1262.Text = StrConv(H1262.Text, vbNarrow)
-        If Not IsNumeric(H1262.Text) Then
+        If Not Decimal.TryParse(H1262.Text, Nothing) Then
             H1262.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -201,7 +201,7 @@ Partial Public Class HT012画51
             H1262.Text = String.Format("{0:###,###,###,##0}", CDec(H1262.Text))
         End If
         H1263.Text = StrConv(H1263.Text, vbNarrow)
-        If Not IsNumeric(H1263.Text) Then
+        If Not Decimal.TryParse(H1263.Text, Nothing) Then
             H1263.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -211,7 +211,7 @@ Partial Public Class HT012画51
             H1263.Text = String.Format("{0:###,###,###,##0}", CDec(H1263.Text))
         End If
         H1267.Text = StrConv(H1267.Text, vbNarrow)
-        If Not IsNumeric(H1267.Text) Then
+        If Not Decimal.TryParse(H1267.Text, Nothing) Then
             H1267.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -221,7 +221,7 @@ Partial Public Class HT012画51
             H1267.Text = String.Format("{0:###,###,###,##0}", CDec(H1267.Text))
         End If
         H1271.Text = StrConv(H1271.Text, vbNarrow)
-        If Not IsNumeric(H1271.Text) Then
+        If Not Decimal.TryParse(H1271.Text, Nothing) Then
             H1271.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -231,7 +231,7 @@ Partial Public Class HT012画51
             H1271.Text = String.Format("{0:###,###,##0}", CDec(H1271.Text))
         End If
         H1272.Text = StrConv(H1272.Text, vbNarrow)
-        If Not IsNumeric(H1272.Text) Then
+        If Not Decimal.TryParse(H1272.Text, Nothing) Then
             H1272.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -241,7 +241,7 @@ Partial Public Class HT012画51
             H1272.Text = String.Format("{0:###,###,###,##0}", CDec(H1272.Text))
         End If
         H1273.Text = StrConv(H1273.Text, vbNarrow)
-        If Not IsNumeric(H1273.Text) Then
+        If Not Decimal.TryParse(H1273.Text, Nothing) Then
             H1273.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -251,7 +251,7 @@ Partial Public Class HT012画51
             H1273.Text = String.Format("{0:###,###,###,##0}", CDec(H1273.Text))
         End If
         H1277.Text = StrConv(H1277.Text, vbNarrow)
-        If Not IsNumeric(H1277.Text) Then
+        If Not Decimal.TryParse(H1277.Text, Nothing) Then
             H1277.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -261,7 +261,7 @@ Partial Public Class HT012画51
             H1277.Text = String.Format("{0:###,###,###,##0}", CDec(H1277.Text))
         End If
         H1281.Text = StrConv(H1281.Text, vbNarrow)
-        If Not IsNumeric(H1281.Text) Then
+        If Not Decimal.TryParse(H1281.Text, Nothing) Then
             H1281.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -271,7 +271,7 @@ Partial Public Class HT012画51
             H1281.Text = String.Format("{0:###,###,##0}", CDec(H1281.Text))
         End If
         H1282.Text = StrConv(H1282.Text, vbNarrow)
-        If Not IsNumeric(H1282.Text) Then
+        If Not Decimal.TryParse(H1282.Text, Nothing) Then
             H1282.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -281,7 +281,7 @@ Partial Public Class HT012画51
             H1282.Text = String.Format("{0:###,###,###,##0}", CDec(H1282.Text))
         End If
         H1283.Text = StrConv(H1283.Text, vbNarrow)
-        If Not IsNumeric(H1283.Text) Then
+        If Not Decimal.TryParse(H1283.Text, Nothing) Then
             H1283.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -291,7 +291,7 @@ Partial Public Class HT012画51
             H1283.Text = String.Format("{0:###,###,###,##0}", CDec(H1283.Text))
         End If
         H1287.Text = StrConv(H1287.Text, vbNarrow)
-        If Not IsNumeric(H1287.Text) Then
+        If Not Decimal.TryParse(H1287.Text, Nothing) Then
             H1287.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -301,7 +301,7 @@ Partial Public Class HT012画51
             H1287.Text = String.Format("{0:###,###,###,##0}", CDec(H1287.Text))
         End If
         H1291.Text = StrConv(H1291.Text, vbNarrow)
-        If Not IsNumeric(H1291.Text) Then
+        If Not Decimal.TryParse(H1291.Text, Nothing) Then
             H1291.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -311,7 +311,7 @@ Partial Public Class HT012画51
             H1291.Text = String.Format("{0:###,###,##0}", CDec(H1291.Text))
         End If
         H1292.Text = StrConv(H1292.Text, vbNarrow)
-        If Not IsNumeric(H1292.Text) Then
+        If Not Decimal.TryParse(H1292.Text, Nothing) Then
             H1292.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -321,7 +321,7 @@ Partial Public Class HT012画51
             H1292.Text = String.Format("{0:###,###,###,##0}", CDec(H1292.Text))
         End If
         H1293.Text = StrConv(H1293.Text, vbNarrow)
-        If Not IsNumeric(H1293.Text) Then
+        If Not Decimal.TryParse(H1293.Text, Nothing) Then
             H1293.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -331,7 +331,7 @@ Partial Public Class HT012画51
             H1293.Text = String.Format("{0:###,###,###,##0}", CDec(H1293.Text))
         End If
         H1297.Text = StrConv(H1297.Text, vbNarrow)
-        If Not IsNumeric(H1297.Text) Then
+        If Not Decimal.TryParse(H1297.Text, Nothing) Then
             H1297.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -341,7 +341,7 @@ Partial Public Class HT012画51
             H1297.Text = String.Format("{0:###,###,###,##0}", CDec(H1297.Text))
         End If
         H041.Text = StrConv(H041.Text, vbNarrow)
-        If Not IsNumeric(H041.Text) Then
+        If Not Decimal.TryParse(H041.Text, Nothing) Then
             H041.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -351,7 +351,7 @@ Partial Public Class HT012画51
             H041.Text = String.Format("{0:###,###,##0}", CDec(H041.Text))
         End If
         H042.Text = StrConv(H042.Text, vbNarrow)
-        If Not IsNumeric(H042.Text) Then
+        If Not Decimal.TryParse(H042.Text, Nothing) Then
             H042.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -361,7 +361,7 @@ Partial Public Class HT012画51
             H042.Text = String.Format("{0:###,###,###,##0}", CDec(H042.Text))
         End If
         H043.Text = StrConv(H043.Text, vbNarrow)
-        If Not IsNumeric(H043.Text) Then
+        If Not Decimal.TryParse(H043.Text, Nothing) Then
             H043.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -371,7 +371,7 @@ Partial Public Class HT012画51
             H043.Text = String.Format("{0:###,###,###,##0}", CDec(H043.Text))
         End If
         H047.Text = StrConv(H047.Text, vbNarrow)
-        If Not IsNumeric(H047.Text) Then
+        If Not Decimal.TryParse(H047.Text, Nothing) Then
             H047.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -381,7 +381,7 @@ Partial Public Class HT012画51
             H047.Text = String.Format("{0:###,###,###,##0}", CDec(H047.Text))
         End If
         H071.Text = StrConv(H071.Text, vbNarrow)
-        If Not IsNumeric(H071.Text) Then
+        If Not Decimal.TryParse(H071.Text, Nothing) Then
             H071.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -391,7 +391,7 @@ Partial Public Class HT012画51
             H071.Text = String.Format("{0:###,###,##0}", CDec(H071.Text))
         End If
         H072.Text = StrConv(H072.Text, vbNarrow)
-        If Not IsNumeric(H072.Text) Then
+        If Not Decimal.TryParse(H072.Text, Nothing) Then
             H072.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -401,7 +401,7 @@ Partial Public Class HT012画51
             H072.Text = String.Format("{0:###,###,###,##0}", CDec(H072.Text))
         End If
         H073.Text = StrConv(H073.Text, vbNarrow)
-        If Not IsNumeric(H073.Text) Then
+        If Not Decimal.TryParse(H073.Text, Nothing) Then
             H073.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -411,7 +411,7 @@ Partial Public Class HT012画51
             H073.Text = String.Format("{0:###,###,###,##0}", CDec(H073.Text))
         End If
         H077.Text = StrConv(H077.Text, vbNarrow)
-        If Not IsNumeric(H077.Text) Then
+        If Not Decimal.TryParse(H077.Text, Nothing) Then
             H077.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -421,7 +421,7 @@ Partial Public Class HT012画51
             H077.Text = String.Format("{0:###,###,###,##0}", CDec(H077.Text))
         End If
         H1001.Text = StrConv(H1001.Text, vbNarrow)
-        If Not IsNumeric(H1001.Text) Then
+        If Not Decimal.TryParse(H1001.Text, Nothing) Then
             H1001.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -431,7 +431,7 @@ Partial Public Class HT012画51
             H1001.Text = String.Format("{0:###,###,##0}", CDec(H1001.Text))
         End If
         H1002.Text = StrConv(H1002.Text, vbNarrow)
-        If Not IsNumeric(H1002.Text) Then
+        If Not Decimal.TryParse(H1002.Text, Nothing) Then
             H1002.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -441,7 +441,7 @@ Partial Public Class HT012画51
             H1002.Text = String.Format("{0:###,###,###,##0}", CDec(H1002.Text))
         End If
         H1003.Text = StrConv(H1003.Text, vbNarrow)
-        If Not IsNumeric(H1003.Text) Then
+        If Not Decimal.TryParse(H1003.Text, Nothing) Then
             H1003.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -451,7 +451,7 @@ Partial Public Class HT012画51
             H1003.Text = String.Format("{0:###,###,###,##0}", CDec(H1003.Text))
         End If
         H1007.Text = StrConv(H1007.Text, vbNarrow)
-        If Not IsNumeric(H1007.Text) Then
+        If Not Decimal.TryParse(H1007.Text, Nothing) Then
             H1007.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -461,7 +461,7 @@ Partial Public Class HT012画51
             H1007.Text = String.Format("{0:###,###,###,##0}", CDec(H1007.Text))
         End If
         H1011.Text = StrConv(H1011.Text, vbNarrow)
-        If Not IsNumeric(H1011.Text) Then
+        If Not Decimal.TryParse(H1011.Text, Nothing) Then
             H1011.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -471,7 +471,7 @@ Partial Public Class HT012画51
             H1011.Text = String.Format("{0:###,###,##0}", CDec(H1011.Text))
         End If
         H1012.Text = StrConv(H1012.Text, vbNarrow)
-        If Not IsNumeric(H1012.Text) Then
+        If Not Decimal.TryParse(H1012.Text, Nothing) Then
             H1012.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -481,7 +481,7 @@ Partial Public Class HT012画51
             H1012.Text = String.Format("{0:###,###,###,##0}", CDec(H1012.Text))
         End If
         H1013.Text = StrConv(H1013.Text, vbNarrow)
-        If Not IsNumeric(H1013.Text) Then
+        If Not Decimal.TryParse(H1013.Text, Nothing) Then
             H1013.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -491,7 +491,7 @@ Partial Public Class HT012画51
             H1013.Text = String.Format("{0:###,###,###,##0}", CDec(H1013.Text))
         End If
         H1017.Text = StrConv(H1017.Text, vbNarrow)
-        If Not IsNumeric(H1017.Text) Then
+        If Not Decimal.TryParse(H1017.Text, Nothing) Then
             H1017.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -501,7 +501,7 @@ Partial Public Class HT012画51
             H1017.Text = String.Format("{0:###,###,###,##0}", CDec(H1017.Text))
         End If
         H1021.Text = StrConv(H1021.Text, vbNarrow)
-        If Not IsNumeric(H1021.Text) Then
+        If Not Decimal.TryParse(H1021.Text, Nothing) Then
             H1021.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -511,7 +511,7 @@ Partial Public Class HT012画51
             H1021.Text = String.Format("{0:###,###,##0}", CDec(H1021.Text))
         End If
         H1023.Text = StrConv(H1023.Text, vbNarrow)
-        If Not IsNumeric(H1023.Text) Then
+        If Not Decimal.TryParse(H1023.Text, Nothing) Then
             H1023.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -521,7 +521,7 @@ Partial Public Class HT012画51
             H1023.Text = String.Format("{0:###,###,###,##0}", CDec(H1023.Text))
         End If
         H1027.Text = StrConv(H1027.Text, vbNarrow)
-        If Not IsNumeric(H1027.Text) Then
+        If Not Decimal.TryParse(H1027.Text, Nothing) Then
             H1027.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -531,7 +531,7 @@ Partial Public Class HT012画51
             H1027.Text = String.Format("{0:###,###,###,##0}", CDec(H1027.Text))
         End If
         H1031.Text = StrConv(H1031.Text, vbNarrow)
-        If Not IsNumeric(H1031.Text) Then
+        If Not Decimal.TryParse(H1031.Text, Nothing) Then
             H1031.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -541,7 +541,7 @@ Partial Public Class HT012画51
             H1031.Text = String.Format("{0:###,###,##0}", CDec(H1031.Text))
         End If
         H1032.Text = StrConv(H1032.Text, vbNarrow)
-        If Not IsNumeric(H1032.Text) Then
+        If Not Decimal.TryParse(H1032.Text, Nothing) Then
             H1032.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -551,7 +551,7 @@ Partial Public Class HT012画51
             H1032.Text = String.Format("{0:###,###,###,##0}", CDec(H1032.Text))
         End If
         H1033.Text = StrConv(H1033.Text, vbNarrow)
-        If Not IsNumeric(H1033.Text) Then
+        If Not Decimal.TryParse(H1033.Text, Nothing) Then
             H1033.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -561,7 +561,7 @@ Partial Public Class HT012画51
             H1033.Text = String.Format("{0:###,###,###,##0}", CDec(H1033.Text))
         End If
         H1037.Text = StrConv(H1037.Text, vbNarrow)
-        If Not IsNumeric(H1037.Text) Then
+        If Not Decimal.TryParse(H1037.Text, Nothing) Then
             H1037.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -571,7 +571,7 @@ Partial Public Class HT012画51
             H1037.Text = String.Format("{0:###,###,###,##0}", CDec(H1037.Text))
         End If
         H1041.Text = StrConv(H1041.Text, vbNarrow)
-        If Not IsNumeric(H1041.Text) Then
+        If Not Decimal.TryParse(H1041.Text, Nothing) Then
             H1041.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -581,7 +581,7 @@ Partial Public Class HT012画51
             H1041.Text = String.Format("{0:###,###,##0}", CDec(H1041.Text))
         End If
         H1042.Text = StrConv(H1042.Text, vbNarrow)
-        If Not IsNumeric(H1042.Text) Then
+        If Not Decimal.TryParse(H1042.Text, Nothing) Then
             H1042.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -591,7 +591,7 @@ Partial Public Class HT012画51
             H1042.Text = String.Format("{0:###,###,###,##0}", CDec(H1042.Text))
         End If
         H1043.Text = StrConv(H1043.Text, vbNarrow)
-        If Not IsNumeric(H1043.Text) Then
+        If Not Decimal.TryParse(H1043.Text, Nothing) Then
             H1043.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -601,7 +601,7 @@ Partial Public Class HT012画51
             H1043.Text = String.Format("{0:###,###,###,##0}", CDec(H1043.Text))
         End If
         H1047.Text = StrConv(H1047.Text, vbNarrow)
-        If Not IsNumeric(H1047.Text) Then
+        If Not Decimal.TryParse(H1047.Text, Nothing) Then
             H1047.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -611,7 +611,7 @@ Partial Public Class HT012画51
             H1047.Text = String.Format("{0:###,###,###,##0}", CDec(H1047.Text))
         End If
         H311.Text = StrConv(H311.Text, vbNarrow)
-        If Not IsNumeric(H311.Text) Then
+        If Not Decimal.TryParse(H311.Text, Nothing) Then
             H311.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -621,7 +621,7 @@ Partial Public Class HT012画51
             H311.Text = String.Format("{0:###,###,##0}", CDec(H311.Text))
         End If
         H312.Text = StrConv(H312.Text, vbNarrow)
-        If Not IsNumeric(H312.Text) Then
+        If Not Decimal.TryParse(H312.Text, Nothing) Then
             H312.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -631,7 +631,7 @@ Partial Public Class HT012画51
             H312.Text = String.Format("{0:###,###,###,##0}", CDec(H312.Text))
         End If
         H313.Text = StrConv(H313.Text, vbNarrow)
-        If Not IsNumeric(H313.Text) Then
+        If Not Decimal.TryParse(H313.Text, Nothing) Then
             H313.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -641,7 +641,7 @@ Partial Public Class HT012画51
             H313.Text = String.Format("{0:###,###,###,##0}", CDec(H313.Text))
         End If
         H317.Text = StrConv(H317.Text, vbNarrow)
-        If Not IsNumeric(H317.Text) Then
+        If Not Decimal.TryParse(H317.Text, Nothing) Then
             H317.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -651,7 +651,7 @@ Partial Public Class HT012画51
             H317.Text = String.Format("{0:###,###,###,##0}", CDec(H317.Text))
         End If
         H321.Text = StrConv(H321.Text, vbNarrow)
-        If Not IsNumeric(H321.Text) Then
+        If Not Decimal.TryParse(H321.Text, Nothing) Then
             H321.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -661,7 +661,7 @@ Partial Public Class HT012画51
             H321.Text = String.Format("{0:###,###,##0}", CDec(H321.Text))
         End If
         H322.Text = StrConv(H322.Text, vbNarrow)
-        If Not IsNumeric(H322.Text) Then
+        If Not Decimal.TryParse(H322.Text, Nothing) Then
             H322.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -671,7 +671,7 @@ Partial Public Class HT012画51
             H322.Text = String.Format("{0:###,###,###,##0}", CDec(H322.Text))
         End If
         H323.Text = StrConv(H323.Text, vbNarrow)
-        If Not IsNumeric(H323.Text) Then
+        If Not Decimal.TryParse(H323.Text, Nothing) Then
             H323.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -681,7 +681,7 @@ Partial Public Class HT012画51
             H323.Text = String.Format("{0:###,###,###,##0}", CDec(H323.Text))
         End If
         H327.Text = StrConv(H327.Text, vbNarrow)
-        If Not IsNumeric(H327.Text) Then
+        If Not Decimal.TryParse(H327.Text, Nothing) Then
             H327.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -691,7 +691,7 @@ Partial Public Class HT012画51
             H327.Text = String.Format("{0:###,###,###,##0}", CDec(H327.Text))
         End If
         H331.Text = StrConv(H331.Text, vbNarrow)
-        If Not IsNumeric(H331.Text) Then
+        If Not Decimal.TryParse(H331.Text, Nothing) Then
             H331.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -701,7 +701,7 @@ Partial Public Class HT012画51
             H331.Text = String.Format("{0:###,###,##0}", CDec(H331.Text))
         End If
         H333.Text = StrConv(H333.Text, vbNarrow)
-        If Not IsNumeric(H333.Text) Then
+        If Not Decimal.TryParse(H333.Text, Nothing) Then
             H333.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -711,7 +711,7 @@ Partial Public Class HT012画51
             H333.Text = String.Format("{0:###,###,###,##0}", CDec(H333.Text))
         End If
         H337.Text = StrConv(H337.Text, vbNarrow)
-        If Not IsNumeric(H337.Text) Then
+        If Not Decimal.TryParse(H337.Text, Nothing) Then
             H337.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -721,7 +721,7 @@ Partial Public Class HT012画51
             H337.Text = String.Format("{0:###,###,###,##0}", CDec(H337.Text))
         End If
         H361.Text = StrConv(H361.Text, vbNarrow)
-        If Not IsNumeric(H361.Text) Then
+        If Not Decimal.TryParse(H361.Text, Nothing) Then
             H361.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -731,7 +731,7 @@ Partial Public Class HT012画51
             H361.Text = String.Format("{0:###,###,##0}", CDec(H361.Text))
         End If
         H362.Text = StrConv(H362.Text, vbNarrow)
-        If Not IsNumeric(H362.Text) Then
+        If Not Decimal.TryParse(H362.Text, Nothing) Then
             H362.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -741,7 +741,7 @@ Partial Public Class HT012画51
             H362.Text = String.Format("{0:###,###,###,##0}", CDec(H362.Text))
         End If
         H363.Text = StrConv(H363.Text, vbNarrow)
-        If Not IsNumeric(H363.Text) Then
+        If Not Decimal.TryParse(H363.Text, Nothing) Then
             H363.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -751,7 +751,7 @@ Partial Public Class HT012画51
             H363.Text = String.Format("{0:###,###,###,##0}", CDec(H363.Text))
         End If
         H367.Text = StrConv(H367.Text, vbNarrow)
-        If Not IsNumeric(H367.Text) Then
+        If Not Decimal.TryParse(H367.Text, Nothing) Then
             H367.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -761,7 +761,7 @@ Partial Public Class HT012画51
             H367.Text = String.Format("{0:###,###,###,##0}", CDec(H367.Text))
         End If
         H381.Text = StrConv(H381.Text, vbNarrow)
-        If Not IsNumeric(H381.Text) Then
+        If Not Decimal.TryParse(H381.Text, Nothing) Then
             H381.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -771,7 +771,7 @@ Partial Public Class HT012画51
             H381.Text = String.Format("{0:###,###,##0}", CDec(H381.Text))
         End If
         H382.Text = StrConv(H382.Text, vbNarrow)
-        If Not IsNumeric(H382.Text) Then
+        If Not Decimal.TryParse(H382.Text, Nothing) Then
             H382.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -781,7 +781,7 @@ Partial Public Class HT012画51
             H382.Text = String.Format("{0:###,###,###,##0}", CDec(H382.Text))
         End If
         H383.Text = StrConv(H383.Text, vbNarrow)
-        If Not IsNumeric(H383.Text) Then
+        If Not Decimal.TryParse(H383.Text, Nothing) Then
             H383.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -791,7 +791,7 @@ Partial Public Class HT012画51
             H383.Text = String.Format("{0:###,###,###,##0}", CDec(H383.Text))
         End If
         H387.Text = StrConv(H387.Text, vbNarrow)
-        If Not IsNumeric(H387.Text) Then
+        If Not Decimal.TryParse(H387.Text, Nothing) Then
             H387.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -801,7 +801,7 @@ Partial Public Class HT012画51
             H387.Text = String.Format("{0:###,###,###,##0}", CDec(H387.Text))
         End If
         H401.Text = StrConv(H401.Text, vbNarrow)
-        If Not IsNumeric(H401.Text) Then
+        If Not Decimal.TryParse(H401.Text, Nothing) Then
             H401.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -811,7 +811,7 @@ Partial Public Class HT012画51
             H401.Text = String.Format("{0:###,###,##0}", CDec(H401.Text))
         End If
         H402.Text = StrConv(H402.Text, vbNarrow)
-        If Not IsNumeric(H402.Text) Then
+        If Not Decimal.TryParse(H402.Text, Nothing) Then
             H402.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -821,7 +821,7 @@ Partial Public Class HT012画51
             H402.Text = String.Format("{0:###,###,###,##0}", CDec(H402.Text))
         End If
         H403.Text = StrConv(H403.Text, vbNarrow)
-        If Not IsNumeric(H403.Text) Then
+        If Not Decimal.TryParse(H403.Text, Nothing) Then
             H403.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -831,7 +831,7 @@ Partial Public Class HT012画51
             H403.Text = String.Format("{0:###,###,###,##0}", CDec(H403.Text))
         End If
         H407.Text = StrConv(H407.Text, vbNarrow)
-        If Not IsNumeric(H407.Text) Then
+        If Not Decimal.TryParse(H407.Text, Nothing) Then
             H407.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -841,7 +841,7 @@ Partial Public Class HT012画51
             H407.Text = String.Format("{0:###,###,###,##0}", CDec(H407.Text))
         End If
         H411.Text = StrConv(H411.Text, vbNarrow)
-        If Not IsNumeric(H411.Text) Then
+        If Not Decimal.TryParse(H411.Text, Nothing) Then
             H411.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -851,7 +851,7 @@ Partial Public Class HT012画51
             H411.Text = String.Format("{0:###,###,##0}", CDec(H411.Text))
         End If
         H412.Text = StrConv(H412.Text, vbNarrow)
-        If Not IsNumeric(H412.Text) Then
+        If Not Decimal.TryParse(H412.Text, Nothing) Then
             H412.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -861,7 +861,7 @@ Partial Public Class HT012画51
             H412.Text = String.Format("{0:###,###,###,##0}", CDec(H412.Text))
         End If
         H413.Text = StrConv(H413.Text, vbNarrow)
-        If Not IsNumeric(H413.Text) Then
+        If Not Decimal.TryParse(H413.Text, Nothing) Then
             H413.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -871,7 +871,7 @@ Partial Public Class HT012画51
             H413.Text = String.Format("{0:###,###,###,##0}", CDec(H413.Text))
         End If
         H417.Text = StrConv(H417.Text, vbNarrow)
-        If Not IsNumeric(H417.Text) Then
+        If Not Decimal.TryParse(H417.Text, Nothing) Then
             H417.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -881,7 +881,7 @@ Partial Public Class HT012画51
             H417.Text = String.Format("{0:###,###,###,##0}", CDec(H417.Text))
         End If
         H421.Text = StrConv(H421.Text, vbNarrow)
-        If Not IsNumeric(H421.Text) Then
+        If Not Decimal.TryParse(H421.Text, Nothing) Then
             H421.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -891,7 +891,7 @@ Partial Public Class HT012画51
             H421.Text = String.Format("{0:###,###,##0}", CDec(H421.Text))
         End If
         H423.Text = StrConv(H423.Text, vbNarrow)
-        If Not IsNumeric(H423.Text) Then
+        If Not Decimal.TryParse(H423.Text, Nothing) Then
             H423.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -901,7 +901,7 @@ Partial Public Class HT012画51
             H423.Text = String.Format("{0:###,###,###,##0}", CDec(H423.Text))
         End If
         H427.Text = StrConv(H427.Text, vbNarrow)
-        If Not IsNumeric(H427.Text) Then
+        If Not Decimal.TryParse(H427.Text, Nothing) Then
             H427.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -911,7 +911,7 @@ Partial Public Class HT012画51
             H427.Text = String.Format("{0:###,###,###,##0}", CDec(H427.Text))
         End If
         H451.Text = StrConv(H451.Text, vbNarrow)
-        If Not IsNumeric(H451.Text) Then
+        If Not Decimal.TryParse(H451.Text, Nothing) Then
             H451.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -921,7 +921,7 @@ Partial Public Class HT012画51
             H451.Text = String.Format("{0:###,###,##0}", CDec(H451.Text))
         End If
         H452.Text = StrConv(H452.Text, vbNarrow)
-        If Not IsNumeric(H452.Text) Then
+        If Not Decimal.TryParse(H452.Text, Nothing) Then
             H452.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -931,7 +931,7 @@ Partial Public Class HT012画51
             H452.Text = String.Format("{0:###,###,###,##0}", CDec(H452.Text))
         End If
         H453.Text = StrConv(H453.Text, vbNarrow)
-        If Not IsNumeric(H453.Text) Then
+        If Not Decimal.TryParse(H453.Text, Nothing) Then
             H453.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -941,7 +941,7 @@ Partial Public Class HT012画51
             H453.Text = String.Format("{0:###,###,###,##0}", CDec(H453.Text))
         End If
         H457.Text = StrConv(H457.Text, vbNarrow)
-        If Not IsNumeric(H457.Text) Then
+        If Not Decimal.TryParse(H457.Text, Nothing) Then
             H457.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -951,7 +951,7 @@ Partial Public Class HT012画51
             H457.Text = String.Format("{0:###,###,###,##0}", CDec(H457.Text))
         End If
         H471.Text = StrConv(H471.Text, vbNarrow)
-        If Not IsNumeric(H471.Text) Then
+        If Not Decimal.TryParse(H471.Text, Nothing) Then
             H471.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -961,7 +961,7 @@ Partial Public Class HT012画51
             H471.Text = String.Format("{0:###,###,##0}", CDec(H471.Text))
         End If
         H472.Text = StrConv(H472.Text, vbNarrow)
-        If Not IsNumeric(H472.Text) Then
+        If Not Decimal.TryParse(H472.Text, Nothing) Then
             H472.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -971,7 +971,7 @@ Partial Public Class HT012画51
             H472.Text = String.Format("{0:###,###,###,##0}", CDec(H472.Text))
         End If
         H473.Text = StrConv(H473.Text, vbNarrow)
-        If Not IsNumeric(H473.Text) Then
+        If Not Decimal.TryParse(H473.Text, Nothing) Then
             H473.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -981,7 +981,7 @@ Partial Public Class HT012画51
             H473.Text = String.Format("{0:###,###,###,##0}", CDec(H473.Text))
         End If
         H477.Text = StrConv(H477.Text, vbNarrow)
-        If Not IsNumeric(H477.Text) Then
+        If Not Decimal.TryParse(H477.Text, Nothing) Then
             H477.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -991,7 +991,7 @@ Partial Public Class HT012画51
             H477.Text = String.Format("{0:###,###,###,##0}", CDec(H477.Text))
         End If
         H491.Text = StrConv(H491.Text, vbNarrow)
-        If Not IsNumeric(H491.Text) Then
+        If Not Decimal.TryParse(H491.Text, Nothing) Then
             H491.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1001,7 +1001,7 @@ Partial Public Class HT012画51
             H491.Text = String.Format("{0:###,###,##0}", CDec(H491.Text))
         End If
         H492.Text = StrConv(H492.Text, vbNarrow)
-        If Not IsNumeric(H492.Text) Then
+        If Not Decimal.TryParse(H492.Text, Nothing) Then
             H492.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1011,7 +1011,7 @@ Partial Public Class HT012画51
             H492.Text = String.Format("{0:###,###,###,##0}", CDec(H492.Text))
         End If
         H493.Text = StrConv(H493.Text, vbNarrow)
-        If Not IsNumeric(H493.Text) Then
+        If Not Decimal.TryParse(H493.Text, Nothing) Then
             H493.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1021,7 +1021,7 @@ Partial Public Class HT012画51
             H493.Text = String.Format("{0:###,###,###,##0}", CDec(H493.Text))
         End If
         H497.Text = StrConv(H497.Text, vbNarrow)
-        If Not IsNumeric(H497.Text) Then
+        If Not Decimal.TryParse(H497.Text, Nothing) Then
             H497.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1031,7 +1031,7 @@ Partial Public Class HT012画51
             H497.Text = String.Format("{0:###,###,###,##0}", CDec(H497.Text))
         End If
         H501.Text = StrConv(H501.Text, vbNarrow)
-        If Not IsNumeric(H501.Text) Then
+        If Not Decimal.TryParse(H501.Text, Nothing) Then
             H501.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1041,7 +1041,7 @@ Partial Public Class HT012画51
             H501.Text = String.Format("{0:###,###,##0}", CDec(H501.Text))
         End If
         H502.Text = StrConv(H502.Text, vbNarrow)
-        If Not IsNumeric(H502.Text) Then
+        If Not Decimal.TryParse(H502.Text, Nothing) Then
             H502.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1051,7 +1051,7 @@ Partial Public Class HT012画51
             H502.Text = String.Format("{0:###,###,###,##0}", CDec(H502.Text))
         End If
         H503.Text = StrConv(H503.Text, vbNarrow)
-        If Not IsNumeric(H503.Text) Then
+        If Not Decimal.TryParse(H503.Text, Nothing) Then
             H503.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1061,7 +1061,7 @@ Partial Public Class HT012画51
             H503.Text = String.Format("{0:###,###,###,##0}", CDec(H503.Text))
         End If
         H507.Text = StrConv(H507.Text, vbNarrow)
-        If Not IsNumeric(H507.Text) Then
+        If Not Decimal.TryParse(H507.Text, Nothing) Then
             H507.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1071,7 +1071,7 @@ Partial Public Class HT012画51
             H507.Text = String.Format("{0:###,###,###,##0}", CDec(H507.Text))
         End If
         H511.Text = StrConv(H511.Text, vbNarrow)
-        If Not IsNumeric(H511.Text) Then
+        If Not Decimal.TryParse(H511.Text, Nothing) Then
             H511.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1081,7 +1081,7 @@ Partial Public Class HT012画51
             H511.Text = String.Format("{0:###,###,##0}", CDec(H511.Text))
         End If
         H513.Text = StrConv(H513.Text, vbNarrow)
-        If Not IsNumeric(H513.Text) Then
+        If Not Decimal.TryParse(H513.Text, Nothing) Then
             H513.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1091,7 +1091,7 @@ Partial Public Class HT012画51
             H513.Text = String.Format("{0:###,###,###,##0}", CDec(H513.Text))
         End If
         H517.Text = StrConv(H517.Text, vbNarrow)
-        If Not IsNumeric(H517.Text) Then
+        If Not Decimal.TryParse(H517.Text, Nothing) Then
             H517.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1101,7 +1101,7 @@ Partial Public Class HT012画51
             H517.Text = String.Format("{0:###,###,###,##0}", CDec(H517.Text))
         End If
         H541.Text = StrConv(H541.Text, vbNarrow)
-        If Not IsNumeric(H541.Text) Then
+        If Not Decimal.TryParse(H541.Text, Nothing) Then
             H541.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1111,7 +1111,7 @@ Partial Public Class HT012画51
             H541.Text = String.Format("{0:###,###,##0}", CDec(H541.Text))
         End If
         H542.Text = StrConv(H542.Text, vbNarrow)
-        If Not IsNumeric(H542.Text) Then
+        If Not Decimal.TryParse(H542.Text, Nothing) Then
             H542.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1121,7 +1121,7 @@ Partial Public Class HT012画51
             H542.Text = String.Format("{0:###,###,###,##0}", CDec(H542.Text))
         End If
         H543.Text = StrConv(H543.Text, vbNarrow)
-        If Not IsNumeric(H543.Text) Then
+        If Not Decimal.TryParse(H543.Text, Nothing) Then
             H543.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1131,7 +1131,7 @@ Partial Public Class HT012画51
             H543.Text = String.Format("{0:###,###,###,##0}", CDec(H543.Text))
         End If
         H547.Text = StrConv(H547.Text, vbNarrow)
-        If Not IsNumeric(H547.Text) Then
+        If Not Decimal.TryParse(H547.Text, Nothing) Then
             H547.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1141,7 +1141,7 @@ Partial Public Class HT012画51
             H547.Text = String.Format("{0:###,###,###,##0}", CDec(H547.Text))
         End If
         H561.Text = StrConv(H561.Text, vbNarrow)
-        If Not IsNumeric(H561.Text) Then
+        If Not Decimal.TryParse(H561.Text, Nothing) Then
             H561.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1151,7 +1151,7 @@ Partial Public Class HT012画51
             H561.Text = String.Format("{0:###,###,##0}", CDec(H561.Text))
         End If
         H562.Text = StrConv(H562.Text, vbNarrow)
-        If Not IsNumeric(H562.Text) Then
+        If Not Decimal.TryParse(H562.Text, Nothing) Then
             H562.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1161,7 +1161,7 @@ Partial Public Class HT012画51
             H562.Text = String.Format("{0:###,###,###,##0}", CDec(H562.Text))
         End If
         H563.Text = StrConv(H563.Text, vbNarrow)
-        If Not IsNumeric(H563.Text) Then
+        If Not Decimal.TryParse(H563.Text, Nothing) Then
             H563.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True
@@ -1171,7 +1171,7 @@ Partial Public Class HT012画51
             H563.Text = String.Format("{0:###,###,###,##0}", CDec(H563.Text))
         End If
         H567.Text = StrConv(H567.Text, vbNarrow)
-        If Not IsNumeric(H567.Text) Then
+        If Not Decimal.TryParse(H567.Text, Nothing) Then
             H567.Text = 0
             If wErrFlag = False Then
                 wErrFlag = True

@@ -24,11 +24,11 @@ Partial Public Class HT012画53
         '①金額部分チェック
         H181.Text = StrConv(H181.Text, VbStrConv.Narrow, 0)
         ' Each box is first narrowed, so full-width input such as "１２３４" becomes "1234" before
-        ' IsNumeric sees it. Empty or whitespace-only text is not numeric, so a blank box counts
+        ' Decimal.TryParse sees it. Empty or whitespace-only text is not numeric, so a blank box counts
         ' as invalid: it is reset to zero and triggers the warning. Text already formatted on an
         ' earlier post, such as "1,234,567", still passes, so resubmitting an unchanged page
         ' works.
-        If Not IsNumeric(H181.Text) Then
+        If Not Decimal.TryParse(H181.Text, Nothing) Then
             ' The integer 0 becomes the text "0" when assigned. This guarantees that every checked
             ' box holds parseable text before the calculation block runs, so an invalid entry adds
             ' nothing to the totals.
@@ -48,7 +48,7 @@ Partial Public Class HT012画53
             H181.Text = String.Format("{0:###,###,##0}", CDec(H181.Text))
         End If
         H182.Text = StrConv(H182.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H182.Text) Then
+        If Not Decimal.TryParse(H182.Text, Nothing) Then
             H182.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -61,7 +61,7 @@ Partial Public Class HT012画53
             H182.Text = String.Format("{0:###,###,###,##0}", CDec(H182.Text))
         End If
         H183.Text = StrConv(H183.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H183.Text) Then
+        If Not Decimal.TryParse(H183.Text, Nothing) Then
             H183.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -73,7 +73,7 @@ Partial Public Class HT012画53
 
         '②金額部分チェック
         H191.Text = StrConv(H191.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H191.Text) Then
+        If Not Decimal.TryParse(H191.Text, Nothing) Then
             H191.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -83,7 +83,7 @@ Partial Public Class HT012画53
             H191.Text = String.Format("{0:###,###,##0}", CDec(H191.Text))
         End If
         H192.Text = StrConv(H192.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H192.Text) Then
+        If Not Decimal.TryParse(H192.Text, Nothing) Then
             H192.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -93,7 +93,7 @@ Partial Public Class HT012画53
             H192.Text = String.Format("{0:###,###,###,##0}", CDec(H192.Text))
         End If
         H193.Text = StrConv(H193.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H193.Text) Then
+        If Not Decimal.TryParse(H193.Text, Nothing) Then
             H193.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -105,7 +105,7 @@ Partial Public Class HT012画53
 
         '③金額部分チェック
         H201.Text = StrConv(H201.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H201.Text) Then
+        If Not Decimal.TryParse(H201.Text, Nothing) Then
             H201.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -115,7 +115,7 @@ Partial Public Class HT012画53
             H201.Text = String.Format("{0:###,###,##0}", CDec(H201.Text))
         End If
         H202.Text = StrConv(H202.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H202.Text) Then
+        If Not Decimal.TryParse(H202.Text, Nothing) Then
             H202.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -125,7 +125,7 @@ Partial Public Class HT012画53
             H202.Text = String.Format("{0:###,###,###,##0}", CDec(H202.Text))
         End If
         H203.Text = StrConv(H203.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H203.Text) Then
+        If Not Decimal.TryParse(H203.Text, Nothing) Then
             H203.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -137,7 +137,7 @@ Partial Public Class HT012画53
 
         '④金額部分チェック
         H221.Text = StrConv(H221.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H221.Text) Then
+        If Not Decimal.TryParse(H221.Text, Nothing) Then
             H221.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -147,7 +147,7 @@ Partial Public Class HT012画53
             H221.Text = String.Format("{0:###,###,##0}", CDec(H221.Text))
         End If
         H222.Text = StrConv(H222.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H222.Text) Then
+        If Not Decimal.TryParse(H222.Text, Nothing) Then
             H222.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -157,7 +157,7 @@ Partial Public Class HT012画53
             H222.Text = String.Format("{0:###,###,###,##0}", CDec(H222.Text))
         End If
         H223.Text = StrConv(H223.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H223.Text) Then
+        If Not Decimal.TryParse(H223.Text, Nothing) Then
             H223.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -169,7 +169,7 @@ Partial Public Class HT012画53
 
         '⑥金額部分チェック
         H231.Text = StrConv(H231.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H231.Text) Then
+        If Not Decimal.TryParse(H231.Text, Nothing) Then
             H231.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -179,7 +179,7 @@ Partial Public Class HT012画53
             H231.Text = String.Format("{0:###,###,##0}", CDec(H231.Text))
         End If
         H232.Text = StrConv(H232.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H232.Text) Then
+        If Not Decimal.TryParse(H232.Text, Nothing) Then
             H232.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -189,7 +189,7 @@ Partial Public Class HT012画53
             H232.Text = String.Format("{0:###,###,###,##0}", CDec(H232.Text))
         End If
         H233.Text = StrConv(H233.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H233.Text) Then
+        If Not Decimal.TryParse(H233.Text, Nothing) Then
             H233.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -201,7 +201,7 @@ Partial Public Class HT012画53
 
         '⑦金額部分チェック
         H241.Text = StrConv(H241.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H241.Text) Then
+        If Not Decimal.TryParse(H241.Text, Nothing) Then
             H241.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -211,7 +211,7 @@ Partial Public Class HT012画53
             H241.Text = String.Format("{0:###,###,##0}", CDec(H241.Text))
         End If
         H242.Text = StrConv(H242.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H242.Text) Then
+        If Not Decimal.TryParse(H242.Text, Nothing) Then
             H242.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -221,7 +221,7 @@ Partial Public Class HT012画53
             H242.Text = String.Format("{0:###,###,###,##0}", CDec(H242.Text))
         End If
         H243.Text = StrConv(H243.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H243.Text) Then
+        If Not Decimal.TryParse(H243.Text, Nothing) Then
             H243.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -236,7 +236,7 @@ Partial Public Class HT012画53
         ' This group follows the same narrow, check, then format rule as the first group. Since
         ' all groups share one blnLog, a bad value in any earlier box, for example H181, takes
         ' focus before a bad H1181.
-        If Not IsNumeric(H1181.Text) Then
+        If Not Decimal.TryParse(H1181.Text, Nothing) Then
             H1181.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -246,7 +246,7 @@ Partial Public Class HT012画53
             H1181.Text = String.Format("{0:###,###,##0}", CDec(H1181.Text))
         End If
         H1182.Text = StrConv(H1182.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H1182.Text) Then
+        If Not Decimal.TryParse(H1182.Text, Nothing) Then
             H1182.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -256,7 +256,7 @@ Partial Public Class HT012画53
             H1182.Text = String.Format("{0:###,###,###,##0}", CDec(H1182.Text))
         End If
         H1183.Text = StrConv(H1183.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H1183.Text) Then
+        If Not Decimal.TryParse(H1183.Text, Nothing) Then
             H1183.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -268,7 +268,7 @@ Partial Public Class HT012画53
 
         '②金額部分チェック
         H1191.Text = StrConv(H1191.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H1191.Text) Then
+        If Not Decimal.TryParse(H1191.Text, Nothing) Then
             H1191.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -278,7 +278,7 @@ Partial Public Class HT012画53
             H1191.Text = String.Format("{0:###,###,##0}", CDec(H1191.Text))
         End If
         H1192.Text = StrConv(H1192.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H1192.Text) Then
+        If Not Decimal.TryParse(H1192.Text, Nothing) Then
             H1192.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -288,7 +288,7 @@ Partial Public Class HT012画53
             H1192.Text = String.Format("{0:###,###,###,##0}", CDec(H1192.Text))
         End If
         H1193.Text = StrConv(H1193.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H1193.Text) Then
+        If Not Decimal.TryParse(H1193.Text, Nothing) Then
             H1193.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -300,7 +300,7 @@ Partial Public Class HT012画53
 
         '③金額部分チェック
         H1201.Text = StrConv(H1201.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H1201.Text) Then
+        If Not Decimal.TryParse(H1201.Text, Nothing) Then
             H1201.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -310,7 +310,7 @@ Partial Public Class HT012画53
             H1201.Text = String.Format("{0:###,###,##0}", CDec(H1201.Text))
         End If
         H1202.Text = StrConv(H1202.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H1202.Text) Then
+        If Not Decimal.TryParse(H1202.Text, Nothing) Then
             H1202.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -320,7 +320,7 @@ Partial Public Class HT012画53
             H1202.Text = String.Format("{0:###,###,###,##0}", CDec(H1202.Text))
         End If
         H1203.Text = StrConv(H1203.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H1203.Text) Then
+        If Not Decimal.TryParse(H1203.Text, Nothing) Then
             H1203.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -332,7 +332,7 @@ Partial Public Class HT012画53
 
         '④金額部分チェック
         H1221.Text = StrConv(H1221.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H1221.Text) Then
+        If Not Decimal.TryParse(H1221.Text, Nothing) Then
             H1221.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -342,7 +342,7 @@ Partial Public Class HT012画53
             H1221.Text = String.Format("{0:###,###,##0}", CDec(H1221.Text))
         End If
         H1222.Text = StrConv(H1222.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H1222.Text) Then
+        If Not Decimal.TryParse(H1222.Text, Nothing) Then
             H1222.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -352,7 +352,7 @@ Partial Public Class HT012画53
             H1222.Text = String.Format("{0:###,###,###,##0}", CDec(H1222.Text))
         End If
         H1223.Text = StrConv(H1223.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H1223.Text) Then
+        If Not Decimal.TryParse(H1223.Text, Nothing) Then
             H1223.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -364,7 +364,7 @@ Partial Public Class HT012画53
 
         '⑥金額部分チェック
         H1231.Text = StrConv(H1231.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H1231.Text) Then
+        If Not Decimal.TryParse(H1231.Text, Nothing) Then
             H1231.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -374,7 +374,7 @@ Partial Public Class HT012画53
             H1231.Text = String.Format("{0:###,###,##0}", CDec(H1231.Text))
         End If
         H1232.Text = StrConv(H1232.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H1232.Text) Then
+        If Not Decimal.TryParse(H1232.Text, Nothing) Then
             H1232.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -384,7 +384,7 @@ Partial Public Class HT012画53
             H1232.Text = String.Format("{0:###,###,###,##0}", CDec(H1232.Text))
         End If
         H1233.Text = StrConv(H1233.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H1233.Text) Then
+        If Not Decimal.TryParse(H1233.Text, Nothing) Then
             H1233.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -396,7 +396,7 @@ Partial Public Class HT012画53
 
         '⑦金額部分チェック
         H1241.Text = StrConv(H1241.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H1241.Text) Then
+        If Not Decimal.TryParse(H1241.Text, Nothing) Then
             H1241.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -406,7 +406,7 @@ Partial Public Class HT012画53
             H1241.Text = String.Format("{0:###,###,##0}", CDec(H1241.Text))
         End If
         H1242.Text = StrConv(H1242.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H1242.Text) Then
+        If Not Decimal.TryParse(H1242.Text, Nothing) Then
             H1242.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -416,7 +416,7 @@ Partial Public Class HT012画53
             H1242.Text = String.Format("{0:###,###,###,##0}", CDec(H1242.Text))
         End If
         H1243.Text = StrConv(H1243.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H1243.Text) Then
+        If Not Decimal.TryParse(H1243.Text, Nothing) Then
             H1243.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -430,7 +430,7 @@ Partial Public Class HT012画53
         H761.Text = StrConv(H761.Text, VbStrConv.Narrow, 0)
         ' These boxes feed the H79x to H99x totals rather than H21x to H25x. They are still
         ' checked in one pass, so a single message covers every section on the page.
-        If Not IsNumeric(H761.Text) Then
+        If Not Decimal.TryParse(H761.Text, Nothing) Then
             H761.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -440,7 +440,7 @@ Partial Public Class HT012画53
             H761.Text = String.Format("{0:###,###,##0}", CDec(H761.Text))
         End If
         H762.Text = StrConv(H762.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H762.Text) Then
+        If Not Decimal.TryParse(H762.Text, Nothing) Then
             H762.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -450,7 +450,7 @@ Partial Public Class HT012画53
             H762.Text = String.Format("{0:###,###,###,##0}", CDec(H762.Text))
         End If
         H763.Text = StrConv(H763.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H763.Text) Then
+        If Not Decimal.TryParse(H763.Text, Nothing) Then
             H763.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -462,7 +462,7 @@ Partial Public Class HT012画53
 
         '②金額部分チェック
         H771.Text = StrConv(H771.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H771.Text) Then
+        If Not Decimal.TryParse(H771.Text, Nothing) Then
             H771.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -472,7 +472,7 @@ Partial Public Class HT012画53
             H771.Text = String.Format("{0:###,###,##0}", CDec(H771.Text))
         End If
         H772.Text = StrConv(H772.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H772.Text) Then
+        If Not Decimal.TryParse(H772.Text, Nothing) Then
             H772.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -482,7 +482,7 @@ Partial Public Class HT012画53
             H772.Text = String.Format("{0:###,###,###,##0}", CDec(H772.Text))
         End If
         H773.Text = StrConv(H773.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H773.Text) Then
+        If Not Decimal.TryParse(H773.Text, Nothing) Then
             H773.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -494,7 +494,7 @@ Partial Public Class HT012画53
 
         '③金額部分チェック
         H781.Text = StrConv(H781.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H781.Text) Then
+        If Not Decimal.TryParse(H781.Text, Nothing) Then
             H781.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -504,7 +504,7 @@ Partial Public Class HT012画53
             H781.Text = String.Format("{0:###,###,##0}", CDec(H781.Text))
         End If
         H782.Text = StrConv(H782.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H782.Text) Then
+        If Not Decimal.TryParse(H782.Text, Nothing) Then
             H782.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -514,7 +514,7 @@ Partial Public Class HT012画53
             H782.Text = String.Format("{0:###,###,###,##0}", CDec(H782.Text))
         End If
         H783.Text = StrConv(H783.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H783.Text) Then
+        If Not Decimal.TryParse(H783.Text, Nothing) Then
             H783.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -526,7 +526,7 @@ Partial Public Class HT012画53
 
         '①金額部分チェック
         H801.Text = StrConv(H801.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H801.Text) Then
+        If Not Decimal.TryParse(H801.Text, Nothing) Then
             H801.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -536,7 +536,7 @@ Partial Public Class HT012画53
             H801.Text = String.Format("{0:###,###,##0}", CDec(H801.Text))
         End If
         H802.Text = StrConv(H802.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H802.Text) Then
+        If Not Decimal.TryParse(H802.Text, Nothing) Then
             H802.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -546,7 +546,7 @@ Partial Public Class HT012画53
             H802.Text = String.Format("{0:###,###,###,##0}", CDec(H802.Text))
         End If
         H803.Text = StrConv(H803.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H803.Text) Then
+        If Not Decimal.TryParse(H803.Text, Nothing) Then
             H803.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -558,7 +558,7 @@ Partial Public Class HT012画53
 
         '②金額部分チェック
         H811.Text = StrConv(H811.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H811.Text) Then
+        If Not Decimal.TryParse(H811.Text, Nothing) Then
             H811.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -568,7 +568,7 @@ Partial Public Class HT012画53
             H811.Text = String.Format("{0:###,###,##0}", CDec(H811.Text))
         End If
         H812.Text = StrConv(H812.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H812.Text) Then
+        If Not Decimal.TryParse(H812.Text, Nothing) Then
             H812.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -578,7 +578,7 @@ Partial Public Class HT012画53
             H812.Text = String.Format("{0:###,###,###,##0}", CDec(H812.Text))
         End If
         H813.Text = StrConv(H813.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H813.Text) Then
+        If Not Decimal.TryParse(H813.Text, Nothing) Then
             H813.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -590,7 +590,7 @@ Partial Public Class HT012画53
 
         '③金額部分チェック
         H821.Text = StrConv(H821.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H821.Text) Then
+        If Not Decimal.TryParse(H821.Text, Nothing) Then
             H821.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -600,7 +600,7 @@ Partial Public Class HT012画53
             H821.Text = String.Format("{0:###,###,##0}", CDec(H821.Text))
         End If
         H822.Text = StrConv(H822.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H822.Text) Then
+        If Not Decimal.TryParse(H822.Text, Nothing) Then
             H822.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -610,7 +610,7 @@ Partial Public Class HT012画53
             H822.Text = String.Format("{0:###,###,###,##0}", CDec(H822.Text))
         End If
         H823.Text = StrConv(H823.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H823.Text) Then
+        If Not Decimal.TryParse(H823.Text, Nothing) Then
             H823.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -622,7 +622,7 @@ Partial Public Class HT012画53
 
         '①金額部分チェック
         H841.Text = StrConv(H841.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H841.Text) Then
+        If Not Decimal.TryParse(H841.Text, Nothing) Then
             H841.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -632,7 +632,7 @@ Partial Public Class HT012画53
             H841.Text = String.Format("{0:###,###,##0}", CDec(H841.Text))
         End If
         H842.Text = StrConv(H842.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H842.Text) Then
+        If Not Decimal.TryParse(H842.Text, Nothing) Then
             H842.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -642,7 +642,7 @@ Partial Public Class HT012画53
             H842.Text = String.Format("{0:###,###,###,##0}", CDec(H842.Text))
         End If
         H843.Text = StrConv(H843.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H843.Text) Then
+        If Not Decimal.TryParse(H843.Text, Nothing) Then
             H843.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -654,7 +654,7 @@ Partial Public Class HT012画53
 
         '②金額部分チェック
         H851.Text = StrConv(H851.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H851.Text) Then
+        If Not Decimal.TryParse(H851.Text, Nothing) Then
             H851.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -664,7 +664,7 @@ Partial Public Class HT012画53
             H851.Text = String.Format("{0:###,###,##0}", CDec(H851.Text))
         End If
         H852.Text = StrConv(H852.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H852.Text) Then
+        If Not Decimal.TryParse(H852.Text, Nothing) Then
             H852.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -674,7 +674,7 @@ Partial Public Class HT012画53
             H852.Text = String.Format("{0:###,###,###,##0}", CDec(H852.Text))
         End If
         H853.Text = StrConv(H853.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H853.Text) Then
+        If Not Decimal.TryParse(H853.Text, Nothing) Then
             H853.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -686,7 +686,7 @@ Partial Public Class HT012画53
 
         '③金額部分チェック
         H861.Text = StrConv(H861.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H861.Text) Then
+        If Not Decimal.TryParse(H861.Text, Nothing) Then
             H861.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -696,7 +696,7 @@ Partial Public Class HT012画53
             H861.Text = String.Format("{0:###,###,##0}", CDec(H861.Text))
         End If
         H862.Text = StrConv(H862.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H862.Text) Then
+        If Not Decimal.TryParse(H862.Text, Nothing) Then
             H862.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -706,7 +706,7 @@ Partial Public Class HT012画53
             H862.Text = String.Format("{0:###,###,###,##0}", CDec(H862.Text))
         End If
         H863.Text = StrConv(H863.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H863.Text) Then
+        If Not Decimal.TryParse(H863.Text, Nothing) Then
             H863.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -718,7 +718,7 @@ Partial Public Class HT012画53
 
         '①金額部分チェック
         H881.Text = StrConv(H881.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H881.Text) Then
+        If Not Decimal.TryParse(H881.Text, Nothing) Then
             H881.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -728,7 +728,7 @@ Partial Public Class HT012画53
             H881.Text = String.Format("{0:###,###,##0}", CDec(H881.Text))
         End If
         H882.Text = StrConv(H882.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H882.Text) Then
+        If Not Decimal.TryParse(H882.Text, Nothing) Then
             H882.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -738,7 +738,7 @@ Partial Public Class HT012画53
             H882.Text = String.Format("{0:###,###,###,##0}", CDec(H882.Text))
         End If
         H883.Text = StrConv(H883.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H883.Text) Then
+        If Not Decimal.TryParse(H883.Text, Nothing) Then
             H883.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -750,7 +750,7 @@ Partial Public Class HT012画53
 
         '②金額部分チェック
         H891.Text = StrConv(H891.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H891.Text) Then
+        If Not Decimal.TryParse(H891.Text, Nothing) Then
             H891.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -760,7 +760,7 @@ Partial Public Class HT012画53
             H891.Text = String.Format("{0:###,###,##0}", CDec(H891.Text))
         End If
         H892.Text = StrConv(H892.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H892.Text) Then
+        If Not Decimal.TryParse(H892.Text, Nothing) Then
             H892.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -770,7 +770,7 @@ Partial Public Class HT012画53
             H892.Text = String.Format("{0:###,###,###,##0}", CDec(H892.Text))
         End If
         H893.Text = StrConv(H893.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H893.Text) Then
+        If Not Decimal.TryParse(H893.Text, Nothing) Then
             H893.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -782,7 +782,7 @@ Partial Public Class HT012画53
 
         '③金額部分チェック
         H901.Text = StrConv(H901.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H901.Text) Then
+        If Not Decimal.TryParse(H901.Text, Nothing) Then
             H901.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -792,7 +792,7 @@ Partial Public Class HT012画53
             H901.Text = String.Format("{0:###,###,##0}", CDec(H901.Text))
         End If
         H902.Text = StrConv(H902.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H902.Text) Then
+        If Not Decimal.TryParse(H902.Text, Nothing) Then
             H902.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -802,7 +802,7 @@ Partial Public Class HT012画53
             H902.Text = String.Format("{0:###,###,###,##0}", CDec(H902.Text))
         End If
         H903.Text = StrConv(H903.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H903.Text) Then
+        If Not Decimal.TryParse(H903.Text, Nothing) Then
             H903.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -814,7 +814,7 @@ Partial Public Class HT012画53
 
         '①金額部分チェック
         H921.Text = StrConv(H921.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H921.Text) Then
+        If Not Decimal.TryParse(H921.Text, Nothing) Then
             H921.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -824,7 +824,7 @@ Partial Public Class HT012画53
             H921.Text = String.Format("{0:###,###,##0}", CDec(H921.Text))
         End If
         H922.Text = StrConv(H922.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H922.Text) Then
+        If Not Decimal.TryParse(H922.Text, Nothing) Then
             H922.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -834,7 +834,7 @@ Partial Public Class HT012画53
             H922.Text = String.Format("{0:###,###,###,##0}", CDec(H922.Text))
         End If
         H923.Text = StrConv(H923.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H923.Text) Then
+        If Not Decimal.TryParse(H923.Text, Nothing) Then
             H923.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -846,7 +846,7 @@ Partial Public Class HT012画53
 
         '③金額部分チェック
         H931.Text = StrConv(H931.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H931.Text) Then
+        If Not Decimal.TryParse(H931.Text, Nothing) Then
             H931.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -856,7 +856,7 @@ Partial Public Class HT012画53
             H931.Text = String.Format("{0:###,###,##0}", CDec(H931.Text))
         End If
         H932.Text = StrConv(H932.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H932.Text) Then
+        If Not Decimal.TryParse(H932.Text, Nothing) Then
             H932.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -866,7 +866,7 @@ Partial Public Class HT012画53
             H932.Text = String.Format("{0:###,###,###,##0}", CDec(H932.Text))
         End If
         H933.Text = StrConv(H933.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H933.Text) Then
+        If Not Decimal.TryParse(H933.Text, Nothing) Then
             H933.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -878,7 +878,7 @@ Partial Public Class HT012画53
 
         '④金額部分チェック
         H941.Text = StrConv(H941.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H941.Text) Then
+        If Not Decimal.TryParse(H941.Text, Nothing) Then
             H941.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -888,7 +888,7 @@ Partial Public Class HT012画53
             H941.Text = String.Format("{0:###,###,##0}", CDec(H941.Text))
         End If
         H942.Text = StrConv(H942.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H942.Text) Then
+        If Not Decimal.TryParse(H942.Text, Nothing) Then
             H942.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -898,7 +898,7 @@ Partial Public Class HT012画53
             H942.Text = String.Format("{0:###,###,###,##0}", CDec(H942.Text))
         End If
         H943.Text = StrConv(H943.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H943.Text) Then
+        If Not Decimal.TryParse(H943.Text, Nothing) Then
             H943.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -910,7 +910,7 @@ Partial Public Class HT012画53
 
         '⑥金額部分チェック
         H961.Text = StrConv(H961.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H961.Text) Then
+        If Not Decimal.TryParse(H961.Text, Nothing) Then
             H961.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -920,7 +920,7 @@ Partial Public Class HT012画53
             H961.Text = String.Format("{0:###,###,##0}", CDec(H961.Text))
         End If
         H962.Text = StrConv(H962.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H962.Text) Then
+        If Not Decimal.TryParse(H962.Text, Nothing) Then
             H962.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -930,7 +930,7 @@ Partial Public Class HT012画53
             H962.Text = String.Format("{0:###,###,###,##0}", CDec(H962.Text))
         End If
         H963.Text = StrConv(H963.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H963.Text) Then
+        If Not Decimal.TryParse(H963.Text, Nothing) Then
             H963.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -942,7 +942,7 @@ Partial Public Class HT012画53
 
         '①金額部分チェック
         H971.Text = StrConv(H971.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H971.Text) Then
+        If Not Decimal.TryParse(H971.Text, Nothing) Then
             H971.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -952,7 +952,7 @@ Partial Public Class HT012画53
             H971.Text = String.Format("{0:###,###,##0}", CDec(H971.Text))
         End If
         H972.Text = StrConv(H972.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H972.Text) Then
+        If Not Decimal.TryParse(H972.Text, Nothing) Then
             H972.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -962,7 +962,7 @@ Partial Public Class HT012画53
             H972.Text = String.Format("{0:###,###,###,##0}", CDec(H972.Text))
         End If
         H973.Text = StrConv(H973.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H973.Text) Then
+        If Not Decimal.TryParse(H973.Text, Nothing) Then
             H973.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -974,7 +974,7 @@ Partial Public Class HT012画53
 
         '③金額部分チェック
         H981.Text = StrConv(H981.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H981.Text) Then
+        If Not Decimal.TryParse(H981.Text, Nothing) Then
             H981.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -984,7 +984,7 @@ Partial Public Class HT012画53
             H981.Text = String.Format("{0:###,###,##0}", CDec(H981.Text))
         End If
         H982.Text = StrConv(H982.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H982.Text) Then
+        If Not Decimal.TryParse(H982.Text, Nothing) Then
             H982.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True
@@ -994,7 +994,7 @@ Partial Public Class HT012画53
             H982.Text = String.Format("{0:###,###,###,##0}", CDec(H982.Text))
         End If
         H983.Text = StrConv(H983.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H983.Text) Then
+        If Not Decimal.TryParse(H983.Text, Nothing) Then
             H983.Text = 0 ' "0"
             If Not blnLog Then
                 blnLog = True

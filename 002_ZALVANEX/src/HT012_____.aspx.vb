@@ -30,10 +30,10 @@ Partial Public Class HT012画52
         '半角
         'H091　備品購入 台数
         H091.Text = StrConv(H091.Text, VbStrConv.Narrow)
-        ' The text was narrowed first, so full-width digits pass IsNumeric and Decimal.Parse. The
+        ' The text was narrowed first, so full-width digits pass Decimal.TryParse and Decimal.Parse. The
         ' narrowed text is written back even if the check then fails. A blank field is not
         ' numeric, so it counts as an error and becomes 0.
-        If IsNumeric(H091.Text) = False Then
+        If Decimal.TryParse(H091.Text, Nothing) = False Then
             ' A failed field is overwritten with "0" rather than left as typed, so the user sees 0
             ' in place of the bad entry. The row totals below call Decimal.Parse on every field
             ' with no further check, and this reset keeps them from failing.
@@ -56,7 +56,7 @@ Partial Public Class HT012画52
         ' Every block follows the same pattern: narrow, check, then reset or format. A new field
         ' needs a block here. If it belongs to a row, it also needs a term in that row's total
         ' below.
-        If IsNumeric(H092.Text) = False Then
+        If Decimal.TryParse(H092.Text, Nothing) = False Then
             H092.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -71,7 +71,7 @@ Partial Public Class HT012画52
 
         'H094　備品購入 単価
         H094.Text = StrConv(H094.Text, VbStrConv.Narrow)
-        If IsNumeric(H094.Text) = False Then
+        If Decimal.TryParse(H094.Text, Nothing) = False Then
             H094.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -83,7 +83,7 @@ Partial Public Class HT012画52
 
         'H095　備品購入 消費税
         H095.Text = StrConv(H095.Text, VbStrConv.Narrow)
-        If IsNumeric(H095.Text) = False Then
+        If Decimal.TryParse(H095.Text, Nothing) = False Then
             H095.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -95,7 +95,7 @@ Partial Public Class HT012画52
 
         'H1061　借上 概数 
         H1061.Text = StrConv(H1061.Text, VbStrConv.Narrow)
-        If IsNumeric(H1061.Text) = False Then
+        If Decimal.TryParse(H1061.Text, Nothing) = False Then
             H1061.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -107,7 +107,7 @@ Partial Public Class HT012画52
 
         'H096　借上 １ヵ月の賃借料
         H096.Text = StrConv(H096.Text, VbStrConv.Narrow)
-        If IsNumeric(H096.Text) = False Then
+        If Decimal.TryParse(H096.Text, Nothing) = False Then
             H096.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -119,7 +119,7 @@ Partial Public Class HT012画52
 
         'H1062　借上 単数
         H1062.Text = StrConv(H1062.Text, VbStrConv.Narrow)
-        If IsNumeric(H1062.Text) = False Then
+        If Decimal.TryParse(H1062.Text, Nothing) = False Then
             H1062.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -133,7 +133,7 @@ Partial Public Class HT012画52
         H1063.Text = StrConv(H1063.Text, VbStrConv.Narrow)
         ' H1063 is checked and formatted like the others but is not one of the seven terms in the
         ' H098 total.
-        If IsNumeric(H1063.Text) = False Then
+        If Decimal.TryParse(H1063.Text, Nothing) = False Then
             H1063.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -145,7 +145,7 @@ Partial Public Class HT012画52
 
         'H111　設置 台数
         H111.Text = StrConv(H111.Text, VbStrConv.Narrow)
-        If IsNumeric(H111.Text) = False Then
+        If Decimal.TryParse(H111.Text, Nothing) = False Then
             H111.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -157,7 +157,7 @@ Partial Public Class HT012画52
 
         'H112　設置 概数
         H112.Text = StrConv(H112.Text, VbStrConv.Narrow)
-        If IsNumeric(H112.Text) = False Then
+        If Decimal.TryParse(H112.Text, Nothing) = False Then
             H112.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -169,7 +169,7 @@ Partial Public Class HT012画52
 
         'H114　設置 単価
         H114.Text = StrConv(H114.Text, VbStrConv.Narrow)
-        If IsNumeric(H114.Text) = False Then
+        If Decimal.TryParse(H114.Text, Nothing) = False Then
             H114.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -181,7 +181,7 @@ Partial Public Class HT012画52
 
         'H115　設置 消費税
         H115.Text = StrConv(H115.Text, VbStrConv.Narrow)
-        If IsNumeric(H115.Text) = False Then
+        If Decimal.TryParse(H115.Text, Nothing) = False Then
             H115.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -193,7 +193,7 @@ Partial Public Class HT012画52
 
         'H1071　移設 概数 
         H1071.Text = StrConv(H1071.Text, VbStrConv.Narrow)
-        If IsNumeric(H1071.Text) = False Then
+        If Decimal.TryParse(H1071.Text, Nothing) = False Then
             H1071.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -205,7 +205,7 @@ Partial Public Class HT012画52
 
         'H116　移設 単数
         H116.Text = StrConv(H116.Text, VbStrConv.Narrow)
-        If IsNumeric(H116.Text) = False Then
+        If Decimal.TryParse(H116.Text, Nothing) = False Then
             H116.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -217,7 +217,7 @@ Partial Public Class HT012画52
 
         'H1072　移設 契約月数
         H1072.Text = StrConv(H1072.Text, VbStrConv.Narrow)
-        If IsNumeric(H1072.Text) = False Then
+        If Decimal.TryParse(H1072.Text, Nothing) = False Then
             H1072.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -230,7 +230,7 @@ Partial Public Class HT012画52
         'H1073　移設 移設後月数（複数月）
         H1073.Text = StrConv(H1073.Text, VbStrConv.Narrow)
         ' H1073 is checked and formatted but is not one of the seven terms in the H118 total.
-        If IsNumeric(H1073.Text) = False Then
+        If Decimal.TryParse(H1073.Text, Nothing) = False Then
             H1073.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -242,7 +242,7 @@ Partial Public Class HT012画52
 
         'H1081　撤去 概数 
         H1081.Text = StrConv(H1081.Text, VbStrConv.Narrow)
-        If IsNumeric(H1081.Text) = False Then
+        If Decimal.TryParse(H1081.Text, Nothing) = False Then
             H1081.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -254,7 +254,7 @@ Partial Public Class HT012画52
 
         'H1082　撤去 単価
         H1082.Text = StrConv(H1082.Text, VbStrConv.Narrow)
-        If IsNumeric(H1082.Text) = False Then
+        If Decimal.TryParse(H1082.Text, Nothing) = False Then
             H1082.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -266,7 +266,7 @@ Partial Public Class HT012画52
 
         'H1083　撤去　消費税
         H1083.Text = StrConv(H1083.Text, VbStrConv.Narrow)
-        If IsNumeric(H1083.Text) = False Then
+        If Decimal.TryParse(H1083.Text, Nothing) = False Then
             H1083.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -279,7 +279,7 @@ Partial Public Class HT012画52
         'H1084　交換 台数
         H1084.Text = StrConv(H1084.Text, VbStrConv.Narrow)
         ' H1084 to H1087 are summed into H1088 together with H1081 to H1083.
-        If IsNumeric(H1084.Text) = False Then
+        If Decimal.TryParse(H1084.Text, Nothing) = False Then
             H1084.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -291,7 +291,7 @@ Partial Public Class HT012画52
 
         'H1085　交換 概数
         H1085.Text = StrConv(H1085.Text, VbStrConv.Narrow)
-        If IsNumeric(H1085.Text) = False Then
+        If Decimal.TryParse(H1085.Text, Nothing) = False Then
             H1085.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -304,7 +304,7 @@ Partial Public Class HT012画52
 
         'H1086　交換 単価
         H1086.Text = StrConv(H1086.Text, VbStrConv.Narrow)
-        If IsNumeric(H1086.Text) = False Then
+        If Decimal.TryParse(H1086.Text, Nothing) = False Then
             H1086.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -316,7 +316,7 @@ Partial Public Class HT012画52
 
         'H1087　交換　消費税
         H1087.Text = StrConv(H1087.Text, VbStrConv.Narrow)
-        If IsNumeric(H1087.Text) = False Then
+        If Decimal.TryParse(H1087.Text, Nothing) = False Then
             H1087.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -328,7 +328,7 @@ Partial Public Class HT012画52
 
         'H1091　【参考】サーバ等 台数
         H1091.Text = StrConv(H1091.Text, VbStrConv.Narrow)
-        If IsNumeric(H1091.Text) = False Then
+        If Decimal.TryParse(H1091.Text, Nothing) = False Then
             H1091.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -340,7 +340,7 @@ Partial Public Class HT012画52
 
         'H1092　【参考】サーバ等 概数
         H1092.Text = StrConv(H1092.Text, VbStrConv.Narrow)
-        If IsNumeric(H1092.Text) = False Then
+        If Decimal.TryParse(H1092.Text, Nothing) = False Then
             H1092.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -352,7 +352,7 @@ Partial Public Class HT012画52
 
         'H1093　【参考】サーバ等 単価
         H1093.Text = StrConv(H1093.Text, VbStrConv.Narrow)
-        If IsNumeric(H1093.Text) = False Then
+        If Decimal.TryParse(H1093.Text, Nothing) = False Then
             H1093.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -364,7 +364,7 @@ Partial Public Class HT012画52
 
         'H1094　【参考】 消費税
         H1094.Text = StrConv(H1094.Text, VbStrConv.Narrow)
-        If IsNumeric(H1094.Text) = False Then
+        If Decimal.TryParse(H1094.Text, Nothing) = False Then
             H1094.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -376,7 +376,7 @@ Partial Public Class HT012画52
 
         'H1095　【参考】ストレージ 概数
         H1095.Text = StrConv(H1095.Text, VbStrConv.Narrow)
-        If IsNumeric(H1095.Text) = False Then
+        If Decimal.TryParse(H1095.Text, Nothing) = False Then
             H1095.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -388,7 +388,7 @@ Partial Public Class HT012画52
 
         'H1096　【参考】ストレージ 単数
         H1096.Text = StrConv(H1096.Text, VbStrConv.Narrow)
-        If IsNumeric(H1096.Text) = False Then
+        If Decimal.TryParse(H1096.Text, Nothing) = False Then
             H1096.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -400,7 +400,7 @@ Partial Public Class HT012画52
 
         'H1097　【参考】ストレージ 単価
         H1097.Text = StrConv(H1097.Text, VbStrConv.Narrow)
-        If IsNumeric(H1097.Text) = False Then
+        If Decimal.TryParse(H1097.Text, Nothing) = False Then
             H1097.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -413,7 +413,7 @@ Partial Public Class HT012画52
 
         'H674 系統⑧ 民　既
         H674.Text = StrConv(H674.Text, VbStrConv.Narrow)
-        If IsNumeric(H674.Text) = False Then
+        If Decimal.TryParse(H674.Text, Nothing) = False Then
             H674.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -425,7 +425,7 @@ Partial Public Class HT012画52
 
         'H675 系統⑧ 民　新
         H675.Text = StrConv(H675.Text, VbStrConv.Narrow)
-        If IsNumeric(H675.Text) = False Then
+        If Decimal.TryParse(H675.Text, Nothing) = False Then
             H675.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -439,7 +439,7 @@ Partial Public Class HT012画52
         H676.Text = StrConv(H676.Text, VbStrConv.Narrow)
         ' The 差引 fields are entered values here, not computed from 既 and 新. They are only checked,
         ' then summed into H679 with the other six fields of the row.
-        If IsNumeric(H676.Text) = False Then
+        If Decimal.TryParse(H676.Text, Nothing) = False Then
             H676.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -451,7 +451,7 @@ Partial Public Class HT012画52
 
         'H677 系統⑧ 住居　既
         H677.Text = StrConv(H677.Text, VbStrConv.Narrow)
-        If IsNumeric(H677.Text) = False Then
+        If Decimal.TryParse(H677.Text, Nothing) = False Then
             H677.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -463,7 +463,7 @@ Partial Public Class HT012画52
 
         'H1101 系統⑧ 住居　新 
         H1101.Text = StrConv(H1101.Text, VbStrConv.Narrow)
-        If IsNumeric(H1101.Text) = False Then
+        If Decimal.TryParse(H1101.Text, Nothing) = False Then
             H1101.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -475,7 +475,7 @@ Partial Public Class HT012画52
 
         'H678 系統⑧ 住居　差引
         H678.Text = StrConv(H678.Text, VbStrConv.Narrow)
-        If IsNumeric(H678.Text) = False Then
+        If Decimal.TryParse(H678.Text, Nothing) = False Then
             H678.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -487,7 +487,7 @@ Partial Public Class HT012画52
 
         'H1102 系統⑧ 人員
         H1102.Text = StrConv(H1102.Text, VbStrConv.Narrow)
-        If IsNumeric(H1102.Text) = False Then
+        If Decimal.TryParse(H1102.Text, Nothing) = False Then
             H1102.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -499,7 +499,7 @@ Partial Public Class HT012画52
 
         'H694 系統⑨　民 既
         H694.Text = StrConv(H694.Text, VbStrConv.Narrow)
-        If IsNumeric(H694.Text) = False Then
+        If Decimal.TryParse(H694.Text, Nothing) = False Then
             H694.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -511,7 +511,7 @@ Partial Public Class HT012画52
 
         'H695　系統⑨　民 新 
         H695.Text = StrConv(H695.Text, VbStrConv.Narrow)
-        If IsNumeric(H695.Text) = False Then
+        If Decimal.TryParse(H695.Text, Nothing) = False Then
             H695.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -523,7 +523,7 @@ Partial Public Class HT012画52
 
         'H696　系統⑨　民 差引
         H696.Text = StrConv(H696.Text, VbStrConv.Narrow)
-        If IsNumeric(H696.Text) = False Then
+        If Decimal.TryParse(H696.Text, Nothing) = False Then
             H696.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -535,7 +535,7 @@ Partial Public Class HT012画52
 
         'H697　系統⑨　住居 既
         H697.Text = StrConv(H697.Text, VbStrConv.Narrow)
-        If IsNumeric(H697.Text) = False Then
+        If Decimal.TryParse(H697.Text, Nothing) = False Then
             H697.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -547,7 +547,7 @@ Partial Public Class HT012画52
 
         'H1111 系統⑨　住居 新 
         H1111.Text = StrConv(H1111.Text, VbStrConv.Narrow)
-        If IsNumeric(H1111.Text) = False Then
+        If Decimal.TryParse(H1111.Text, Nothing) = False Then
             H1111.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -559,7 +559,7 @@ Partial Public Class HT012画52
 
         'H698　系統⑨　住居 差引
         H698.Text = StrConv(H698.Text, VbStrConv.Narrow)
-        If IsNumeric(H698.Text) = False Then
+        If Decimal.TryParse(H698.Text, Nothing) = False Then
             H698.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -571,7 +571,7 @@ Partial Public Class HT012画52
 
         'H1112　系統⑨　人員
         H1112.Text = StrConv(H1112.Text, VbStrConv.Narrow)
-        If IsNumeric(H1112.Text) = False Then
+        If Decimal.TryParse(H1112.Text, Nothing) = False Then
             H1112.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -583,7 +583,7 @@ Partial Public Class HT012画52
 
         'H704 系統10　民 既
         H704.Text = StrConv(H704.Text, VbStrConv.Narrow)
-        If IsNumeric(H704.Text) = False Then
+        If Decimal.TryParse(H704.Text, Nothing) = False Then
             H704.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -595,7 +595,7 @@ Partial Public Class HT012画52
 
         'H705　系統10　民 新 
         H705.Text = StrConv(H705.Text, VbStrConv.Narrow)
-        If IsNumeric(H705.Text) = False Then
+        If Decimal.TryParse(H705.Text, Nothing) = False Then
             H705.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -607,7 +607,7 @@ Partial Public Class HT012画52
 
         'H706　系統10　民 差引
         H706.Text = StrConv(H706.Text, VbStrConv.Narrow)
-        If IsNumeric(H706.Text) = False Then
+        If Decimal.TryParse(H706.Text, Nothing) = False Then
             H706.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -619,7 +619,7 @@ Partial Public Class HT012画52
 
         'H707　系統10　住居 既
         H707.Text = StrConv(H707.Text, VbStrConv.Narrow)
-        If IsNumeric(H707.Text) = False Then
+        If Decimal.TryParse(H707.Text, Nothing) = False Then
             H707.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -631,7 +631,7 @@ Partial Public Class HT012画52
 
         'H1121 系統10　住居 新 
         H1121.Text = StrConv(H1121.Text, VbStrConv.Narrow)
-        If IsNumeric(H1121.Text) = False Then
+        If Decimal.TryParse(H1121.Text, Nothing) = False Then
             H1121.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -643,7 +643,7 @@ Partial Public Class HT012画52
 
         'H708　系統10　住居 差引
         H708.Text = StrConv(H708.Text, VbStrConv.Narrow)
-        If IsNumeric(H708.Text) = False Then
+        If Decimal.TryParse(H708.Text, Nothing) = False Then
             H708.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -655,7 +655,7 @@ Partial Public Class HT012画52
 
         'H1122　系統10　人員
         H1122.Text = StrConv(H1122.Text, VbStrConv.Narrow)
-        If IsNumeric(H1122.Text) = False Then
+        If Decimal.TryParse(H1122.Text, Nothing) = False Then
             H1122.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -667,7 +667,7 @@ Partial Public Class HT012画52
 
         'H724 系統11　民 既
         H724.Text = StrConv(H724.Text, VbStrConv.Narrow)
-        If IsNumeric(H724.Text) = False Then
+        If Decimal.TryParse(H724.Text, Nothing) = False Then
             H724.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -679,7 +679,7 @@ Partial Public Class HT012画52
 
         'H725　系統11　民 新 
         H725.Text = StrConv(H725.Text, VbStrConv.Narrow)
-        If IsNumeric(H725.Text) = False Then
+        If Decimal.TryParse(H725.Text, Nothing) = False Then
             H725.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -691,7 +691,7 @@ Partial Public Class HT012画52
 
         'H726　系統11　民 差引
         H726.Text = StrConv(H726.Text, VbStrConv.Narrow)
-        If IsNumeric(H726.Text) = False Then
+        If Decimal.TryParse(H726.Text, Nothing) = False Then
             H726.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -703,7 +703,7 @@ Partial Public Class HT012画52
 
         'H727　系統11　住居 既
         H727.Text = StrConv(H727.Text, VbStrConv.Narrow)
-        If IsNumeric(H727.Text) = False Then
+        If Decimal.TryParse(H727.Text, Nothing) = False Then
             H727.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -716,7 +716,7 @@ Partial Public Class HT012画52
 
         'H1131 系統11　住居 新 
         H1131.Text = StrConv(H1131.Text, VbStrConv.Narrow)
-        If IsNumeric(H1131.Text) = False Then
+        If Decimal.TryParse(H1131.Text, Nothing) = False Then
             H1131.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -728,7 +728,7 @@ Partial Public Class HT012画52
 
         'H728　系統11　住居 差引
         H728.Text = StrConv(H728.Text, VbStrConv.Narrow)
-        If IsNumeric(H728.Text) = False Then
+        If Decimal.TryParse(H728.Text, Nothing) = False Then
             H728.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -740,7 +740,7 @@ Partial Public Class HT012画52
 
         'H1132　系統11　人員
         H1132.Text = StrConv(H1132.Text, VbStrConv.Narrow)
-        If IsNumeric(H1132.Text) = False Then
+        If Decimal.TryParse(H1132.Text, Nothing) = False Then
             H1132.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -752,7 +752,7 @@ Partial Public Class HT012画52
 
         'H734 系統12　民 既
         H734.Text = StrConv(H734.Text, VbStrConv.Narrow)
-        If IsNumeric(H734.Text) = False Then
+        If Decimal.TryParse(H734.Text, Nothing) = False Then
             H734.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -765,7 +765,7 @@ Partial Public Class HT012画52
 
         'H735　系統12　民 新 
         H735.Text = StrConv(H735.Text, VbStrConv.Narrow)
-        If IsNumeric(H735.Text) = False Then
+        If Decimal.TryParse(H735.Text, Nothing) = False Then
             H735.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -777,7 +777,7 @@ Partial Public Class HT012画52
 
         'H736　系統12　民 差引
         H736.Text = StrConv(H736.Text, VbStrConv.Narrow)
-        If IsNumeric(H736.Text) = False Then
+        If Decimal.TryParse(H736.Text, Nothing) = False Then
             H736.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -789,7 +789,7 @@ Partial Public Class HT012画52
 
         'H737　系統12　住居 既
         H737.Text = StrConv(H737.Text, VbStrConv.Narrow)
-        If IsNumeric(H737.Text) = False Then
+        If Decimal.TryParse(H737.Text, Nothing) = False Then
             H737.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -802,7 +802,7 @@ Partial Public Class HT012画52
 
         'H1141 系統12　住居 新 
         H1141.Text = StrConv(H1141.Text, VbStrConv.Narrow)
-        If IsNumeric(H1141.Text) = False Then
+        If Decimal.TryParse(H1141.Text, Nothing) = False Then
             H1141.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -814,7 +814,7 @@ Partial Public Class HT012画52
 
         'H738　系統12　住居 差引
         H738.Text = StrConv(H738.Text, VbStrConv.Narrow)
-        If IsNumeric(H738.Text) = False Then
+        If Decimal.TryParse(H738.Text, Nothing) = False Then
             H738.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -827,7 +827,7 @@ Partial Public Class HT012画52
 
         'H1142　系統12　人員 
         H1142.Text = StrConv(H1142.Text, VbStrConv.Narrow)
-        If IsNumeric(H1142.Text) = False Then
+        If Decimal.TryParse(H1142.Text, Nothing) = False Then
             H1142.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -839,7 +839,7 @@ Partial Public Class HT012画52
 
         'H754 系統13　民 既
         H754.Text = StrConv(H754.Text, VbStrConv.Narrow)
-        If IsNumeric(H754.Text) = False Then
+        If Decimal.TryParse(H754.Text, Nothing) = False Then
             H754.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -851,7 +851,7 @@ Partial Public Class HT012画52
 
         'H755　系統13　民 新 
         H755.Text = StrConv(H755.Text, VbStrConv.Narrow)
-        If IsNumeric(H755.Text) = False Then
+        If Decimal.TryParse(H755.Text, Nothing) = False Then
             H755.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -863,7 +863,7 @@ Partial Public Class HT012画52
 
         'H756　系統13　民 差引
         H756.Text = StrConv(H756.Text, VbStrConv.Narrow)
-        If IsNumeric(H756.Text) = False Then
+        If Decimal.TryParse(H756.Text, Nothing) = False Then
             H756.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -875,7 +875,7 @@ Partial Public Class HT012画52
 
         'H757　系統13　住居 既
         H757.Text = StrConv(H757.Text, VbStrConv.Narrow)
-        If IsNumeric(H757.Text) = False Then
+        If Decimal.TryParse(H757.Text, Nothing) = False Then
             H757.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -887,7 +887,7 @@ Partial Public Class HT012画52
 
         'H1151 系統13　住居 新
         H1151.Text = StrConv(H1151.Text, VbStrConv.Narrow)
-        If IsNumeric(H1151.Text) = False Then
+        If Decimal.TryParse(H1151.Text, Nothing) = False Then
             H1151.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -899,7 +899,7 @@ Partial Public Class HT012画52
 
         'H758　系統13　住居 差引
         H758.Text = StrConv(H758.Text, VbStrConv.Narrow)
-        If IsNumeric(H758.Text) = False Then
+        If Decimal.TryParse(H758.Text, Nothing) = False Then
             H758.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -911,7 +911,7 @@ Partial Public Class HT012画52
 
         'H1152　系統13　人員
         H1152.Text = StrConv(H1152.Text, VbStrConv.Narrow)
-        If IsNumeric(H1152.Text) = False Then
+        If Decimal.TryParse(H1152.Text, Nothing) = False Then
             H1152.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -924,7 +924,7 @@ Partial Public Class HT012画52
         'H1161 支払調書　対象センサス件数　民
         H1161.Text = StrConv(H1161.Text, VbStrConv.Narrow)
         ' H1161 and H1171 are checked and formatted but feed no total in this method.
-        If IsNumeric(H1161.Text) = False Then
+        If Decimal.TryParse(H1161.Text, Nothing) = False Then
             H1161.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True
@@ -936,7 +936,7 @@ Partial Public Class HT012画52
 
         'H1171 支払調書　対象センサス件数　住居
         H1171.Text = StrConv(H1171.Text, VbStrConv.Narrow)
-        If IsNumeric(H1171.Text) = False Then
+        If Decimal.TryParse(H1171.Text, Nothing) = False Then
             H1171.Text = CStr(0)
             If WInputOK = False Then
                 WInputOK = True

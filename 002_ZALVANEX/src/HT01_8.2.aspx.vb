@@ -514,7 +514,7 @@ Partial Public Class HT01画8
         ' StrConv Narrow turns full-width digits into half-width ones first, so "１２３" is accepted
         ' as 123. An entry that is not numeric is replaced with "0". This keeps the totals below
         ' from failing, and the error is still flagged.
-        If Not IsNumeric(H002.Text) Then
+        If Not Decimal.TryParse(H002.Text, Nothing) Then
             H002.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -528,7 +528,7 @@ Partial Public Class HT01画8
         End If
 
         H003.Text = StrConv(H003.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H003.Text) Then
+        If Not Decimal.TryParse(H003.Text, Nothing) Then
             H003.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -539,7 +539,7 @@ Partial Public Class HT01画8
         End If
 
         H012.Text = StrConv(H012.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H012.Text) Then
+        If Not Decimal.TryParse(H012.Text, Nothing) Then
             H012.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -550,7 +550,7 @@ Partial Public Class HT01画8
         End If
 
         H013.Text = StrConv(H013.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H013.Text) Then
+        If Not Decimal.TryParse(H013.Text, Nothing) Then
             H013.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -561,7 +561,7 @@ Partial Public Class HT01画8
         End If
 
         H101.Text = StrConv(H101.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H101.Text) Then
+        If Not Decimal.TryParse(H101.Text, Nothing) Then
             H101.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -572,7 +572,7 @@ Partial Public Class HT01画8
         End If
 
         H105.Text = StrConv(H105.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H105.Text) Then
+        If Not Decimal.TryParse(H105.Text, Nothing) Then
             H105.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -583,7 +583,7 @@ Partial Public Class HT01画8
         End If
 
         H102.Text = StrConv(H102.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H102.Text) Then
+        If Not Decimal.TryParse(H102.Text, Nothing) Then
             H102.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -593,7 +593,7 @@ Partial Public Class HT01画8
             H102.Text = String.Format("{0:###,###,##0}", CDec(H102.Text))
         End If
         H103.Text = StrConv(H103.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H103.Text) Then
+        If Not Decimal.TryParse(H103.Text, Nothing) Then
             H103.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -604,7 +604,7 @@ Partial Public Class HT01画8
         End If
 
         H292.Text = StrConv(H292.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H292.Text) Then
+        If Not Decimal.TryParse(H292.Text, Nothing) Then
             H292.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -614,7 +614,7 @@ Partial Public Class HT01画8
             H292.Text = String.Format("{0:###,###,##0}", CDec(H292.Text))
         End If
         H293.Text = StrConv(H293.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H293.Text) Then
+        If Not Decimal.TryParse(H293.Text, Nothing) Then
             H293.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -625,7 +625,7 @@ Partial Public Class HT01画8
         End If
 
         H061.Text = StrConv(H061.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H061.Text) Then
+        If Not Decimal.TryParse(H061.Text, Nothing) Then
             H061.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -635,7 +635,7 @@ Partial Public Class HT01画8
             H061.Text = String.Format("{0:###,###,###,##0}", CDec(H061.Text))
         End If
         H062.Text = StrConv(H062.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H062.Text) Then
+        If Not Decimal.TryParse(H062.Text, Nothing) Then
             H062.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -645,7 +645,7 @@ Partial Public Class HT01画8
             H062.Text = String.Format("{0:###,###,###,##0}", CDec(H062.Text))
         End If
         H063.Text = StrConv(H063.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H063.Text) Then
+        If Not Decimal.TryParse(H063.Text, Nothing) Then
             H063.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -655,7 +655,7 @@ Partial Public Class HT01画8
             H063.Text = String.Format("{0:###,###,###,##0}", CDec(H063.Text))
         End If
         H064.Text = StrConv(H064.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H064.Text) Then
+        If Not Decimal.TryParse(H064.Text, Nothing) Then
             H064.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -666,7 +666,7 @@ Partial Public Class HT01画8
         End If
 
         H071.Text = StrConv(H071.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H071.Text) Then
+        If Not Decimal.TryParse(H071.Text, Nothing) Then
             H071.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -676,7 +676,7 @@ Partial Public Class HT01画8
             H071.Text = String.Format("{0:###,###,###,##0}", CDec(H071.Text))
         End If
         H072.Text = StrConv(H072.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H072.Text) Then
+        If Not Decimal.TryParse(H072.Text, Nothing) Then
             H072.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -686,7 +686,7 @@ Partial Public Class HT01画8
             H072.Text = String.Format("{0:###,###,###,##0}", CDec(H072.Text))
         End If
         H073.Text = StrConv(H073.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H073.Text) Then
+        If Not Decimal.TryParse(H073.Text, Nothing) Then
             H073.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -696,7 +696,7 @@ Partial Public Class HT01画8
             H073.Text = String.Format("{0:###,###,###,##0}", CDec(H073.Text))
         End If
         H074.Text = StrConv(H074.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H074.Text) Then
+        If Not Decimal.TryParse(H074.Text, Nothing) Then
             H074.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -707,7 +707,7 @@ Partial Public Class HT01画8
         End If
 
         H081.Text = StrConv(H081.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H081.Text) Then
+        If Not Decimal.TryParse(H081.Text, Nothing) Then
             H081.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -717,7 +717,7 @@ Partial Public Class HT01画8
             H081.Text = String.Format("{0:###,###,###,##0}", CDec(H081.Text))
         End If
         H082.Text = StrConv(H082.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H082.Text) Then
+        If Not Decimal.TryParse(H082.Text, Nothing) Then
             H082.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -727,7 +727,7 @@ Partial Public Class HT01画8
             H082.Text = String.Format("{0:###,###,###,##0}", CDec(H082.Text))
         End If
         H083.Text = StrConv(H083.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H083.Text) Then
+        If Not Decimal.TryParse(H083.Text, Nothing) Then
             H083.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -737,7 +737,7 @@ Partial Public Class HT01画8
             H083.Text = String.Format("{0:###,###,###,##0}", CDec(H083.Text))
         End If
         H084.Text = StrConv(H084.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H084.Text) Then
+        If Not Decimal.TryParse(H084.Text, Nothing) Then
             H084.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -748,7 +748,7 @@ Partial Public Class HT01画8
         End If
 
         H141.Text = StrConv(H141.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H141.Text) Then
+        If Not Decimal.TryParse(H141.Text, Nothing) Then
             H141.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -758,7 +758,7 @@ Partial Public Class HT01画8
             H141.Text = String.Format("{0:###,###,###,##0}", CDec(H141.Text))
         End If
         H142.Text = StrConv(H142.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H142.Text) Then
+        If Not Decimal.TryParse(H142.Text, Nothing) Then
             H142.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -768,7 +768,7 @@ Partial Public Class HT01画8
             H142.Text = String.Format("{0:###,###,###,##0}", CDec(H142.Text))
         End If
         H143.Text = StrConv(H143.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H143.Text) Then
+        If Not Decimal.TryParse(H143.Text, Nothing) Then
             H143.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -778,7 +778,7 @@ Partial Public Class HT01画8
             H143.Text = String.Format("{0:###,###,###,##0}", CDec(H143.Text))
         End If
         H144.Text = StrConv(H144.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H144.Text) Then
+        If Not Decimal.TryParse(H144.Text, Nothing) Then
             H144.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -790,7 +790,7 @@ Partial Public Class HT01画8
 
 
         H091.Text = StrConv(H091.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H091.Text) Then
+        If Not Decimal.TryParse(H091.Text, Nothing) Then
             H091.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -800,7 +800,7 @@ Partial Public Class HT01画8
             H091.Text = String.Format("{0:###,###,###,##0}", CDec(H091.Text))
         End If
         H092.Text = StrConv(H092.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H092.Text) Then
+        If Not Decimal.TryParse(H092.Text, Nothing) Then
             H092.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -810,7 +810,7 @@ Partial Public Class HT01画8
             H092.Text = String.Format("{0:###,###,###,##0}", CDec(H092.Text))
         End If
         H093.Text = StrConv(H093.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H093.Text) Then
+        If Not Decimal.TryParse(H093.Text, Nothing) Then
             H093.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True
@@ -820,7 +820,7 @@ Partial Public Class HT01画8
             H093.Text = String.Format("{0:###,###,###,##0}", CDec(H093.Text))
         End If
         H094.Text = StrConv(H094.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H094.Text) Then
+        If Not Decimal.TryParse(H094.Text, Nothing) Then
             H094.Text = "0"
             If ErrFlg = False Then
                 ErrFlg = True

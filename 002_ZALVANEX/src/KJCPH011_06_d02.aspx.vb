@@ -35,9 +35,9 @@ Partial Public Class GC0画61
         C001.Text = StrConv(C001.Text, vbNarrow)
         ' StrConv with vbNarrow turns full-width digits, commas, points and minus signs into
         ' half-width before the test, so full-width entry is accepted. A blank field fails
-        ' IsNumeric, so every amount must be filled in; blank is not read as zero. Text formatted
+        ' Decimal.TryParse, so every amount must be filled in; blank is not read as zero. Text formatted
         ' with group commas on an earlier postback, such as "1,234", passes the test again.
-        If Not IsNumeric(C001.Text) Then
+        If Not Decimal.TryParse(C001.Text, Nothing) Then
             ' The failing field is overwritten with "0", the Integer literal turned into text, so
             ' the Decimal.Parse calls that build the derived fields further down always get text
             ' they can parse. The user's entry is lost, and the field shows 0 when the message
@@ -62,7 +62,7 @@ Partial Public Class GC0画61
         '========項目「C002」========
         C002.Text = StrConv(C002.Text, vbNarrow)
         ' Every input block below repeats the C001 steps; only the field and the pattern differ.
-        If Not IsNumeric(C002.Text) Then
+        If Not Decimal.TryParse(C002.Text, Nothing) Then
             C002.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -80,7 +80,7 @@ Partial Public Class GC0画61
 
         '========項目「C003」========
         C003.Text = StrConv(C003.Text, vbNarrow)
-        If Not IsNumeric(C003.Text) Then
+        If Not Decimal.TryParse(C003.Text, Nothing) Then
             C003.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -92,7 +92,7 @@ Partial Public Class GC0画61
 
         '========項目「C006」========
         C006.Text = StrConv(C006.Text, vbNarrow)
-        If Not IsNumeric(C006.Text) Then
+        If Not Decimal.TryParse(C006.Text, Nothing) Then
             C006.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -104,7 +104,7 @@ Partial Public Class GC0画61
 
         '========項目「C181」========
         C181.Text = StrConv(C181.Text, vbNarrow)
-        If Not IsNumeric(C181.Text) Then
+        If Not Decimal.TryParse(C181.Text, Nothing) Then
             C181.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -116,7 +116,7 @@ Partial Public Class GC0画61
 
         '========項目「C182」========
         C182.Text = StrConv(C182.Text, vbNarrow)
-        If Not IsNumeric(C182.Text) Then
+        If Not Decimal.TryParse(C182.Text, Nothing) Then
             C182.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -130,7 +130,7 @@ Partial Public Class GC0画61
 
         '========項目「C183」========
         C183.Text = StrConv(C183.Text, vbNarrow)
-        If Not IsNumeric(C183.Text) Then
+        If Not Decimal.TryParse(C183.Text, Nothing) Then
             C183.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -142,7 +142,7 @@ Partial Public Class GC0画61
 
         '========項目「C186」========
         C186.Text = StrConv(C186.Text, vbNarrow)
-        If Not IsNumeric(C186.Text) Then
+        If Not Decimal.TryParse(C186.Text, Nothing) Then
             C186.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -154,7 +154,7 @@ Partial Public Class GC0画61
 
         '========項目「C094」========
         C094.Text = StrConv(C094.Text, vbNarrow)
-        If Not IsNumeric(C094.Text) Then
+        If Not Decimal.TryParse(C094.Text, Nothing) Then
             C094.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -167,7 +167,7 @@ Partial Public Class GC0画61
 
         '========項目「C095」========
         C095.Text = StrConv(C095.Text, vbNarrow)
-        If Not IsNumeric(C095.Text) Then
+        If Not Decimal.TryParse(C095.Text, Nothing) Then
             C095.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -182,7 +182,7 @@ Partial Public Class GC0画61
 
         '========項目「C098」========
         C098.Text = StrConv(C098.Text, vbNarrow)
-        If Not IsNumeric(C098.Text) Then
+        If Not Decimal.TryParse(C098.Text, Nothing) Then
             C098.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -194,7 +194,7 @@ Partial Public Class GC0画61
 
         '========項目「C007」========
         C007.Text = StrConv(C007.Text, vbNarrow)
-        If Not IsNumeric(C007.Text) Then
+        If Not Decimal.TryParse(C007.Text, Nothing) Then
             C007.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -208,7 +208,7 @@ Partial Public Class GC0画61
 
         '========項目「C008」========
         C008.Text = StrConv(C008.Text, vbNarrow)
-        If Not IsNumeric(C008.Text) Then
+        If Not Decimal.TryParse(C008.Text, Nothing) Then
             C008.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -226,7 +226,7 @@ Partial Public Class GC0画61
 
         '========項目「C009」========
         C009.Text = StrConv(C009.Text, vbNarrow)
-        If Not IsNumeric(C009.Text) Then
+        If Not Decimal.TryParse(C009.Text, Nothing) Then
             C009.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -238,7 +238,7 @@ Partial Public Class GC0画61
 
         '========項目「C012」========
         C012.Text = StrConv(C012.Text, vbNarrow)
-        If Not IsNumeric(C012.Text) Then
+        If Not Decimal.TryParse(C012.Text, Nothing) Then
             C012.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -250,7 +250,7 @@ Partial Public Class GC0画61
 
         '========項目「C510」========
         C510.Text = StrConv(C510.Text, vbNarrow)
-        If Not IsNumeric(C510.Text) Then
+        If Not Decimal.TryParse(C510.Text, Nothing) Then
             C510.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -262,7 +262,7 @@ Partial Public Class GC0画61
 
         '========項目「C511」========
         C511.Text = StrConv(C511.Text, vbNarrow)
-        If Not IsNumeric(C511.Text) Then
+        If Not Decimal.TryParse(C511.Text, Nothing) Then
             C511.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -274,7 +274,7 @@ Partial Public Class GC0画61
 
         '========項目「C512」========
         C512.Text = StrConv(C512.Text, vbNarrow)
-        If Not IsNumeric(C512.Text) Then
+        If Not Decimal.TryParse(C512.Text, Nothing) Then
             C512.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -286,7 +286,7 @@ Partial Public Class GC0画61
 
         '========項目「C514」========
         C514.Text = StrConv(C514.Text, vbNarrow)
-        If Not IsNumeric(C514.Text) Then
+        If Not Decimal.TryParse(C514.Text, Nothing) Then
             C514.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -298,7 +298,7 @@ Partial Public Class GC0画61
 
         '========項目「C515」========
         C515.Text = StrConv(C515.Text, vbNarrow)
-        If Not IsNumeric(C515.Text) Then
+        If Not Decimal.TryParse(C515.Text, Nothing) Then
             C515.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -310,7 +310,7 @@ Partial Public Class GC0画61
 
         '========項目「C516」========
         C516.Text = StrConv(C516.Text, vbNarrow)
-        If Not IsNumeric(C516.Text) Then
+        If Not Decimal.TryParse(C516.Text, Nothing) Then
             C516.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -322,7 +322,7 @@ Partial Public Class GC0画61
 
         '========項目「C517」========
         C517.Text = StrConv(C517.Text, vbNarrow)
-        If Not IsNumeric(C517.Text) Then
+        If Not Decimal.TryParse(C517.Text, Nothing) Then
             C517.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -334,7 +334,7 @@ Partial Public Class GC0画61
 
         '========項目「C519」========
         C519.Text = StrConv(C519.Text, vbNarrow)
-        If Not IsNumeric(C519.Text) Then
+        If Not Decimal.TryParse(C519.Text, Nothing) Then
             C519.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -346,7 +346,7 @@ Partial Public Class GC0画61
 
         '========項目「C520」========
         C520.Text = StrConv(C520.Text, vbNarrow)
-        If Not IsNumeric(C520.Text) Then
+        If Not Decimal.TryParse(C520.Text, Nothing) Then
             C520.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -358,7 +358,7 @@ Partial Public Class GC0画61
 
         '========項目「C521」========
         C521.Text = StrConv(C521.Text, vbNarrow)
-        If Not IsNumeric(C521.Text) Then
+        If Not Decimal.TryParse(C521.Text, Nothing) Then
             C521.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -370,7 +370,7 @@ Partial Public Class GC0画61
 
         '========項目「C522」========
         C522.Text = StrConv(C522.Text, vbNarrow)
-        If Not IsNumeric(C522.Text) Then
+        If Not Decimal.TryParse(C522.Text, Nothing) Then
             C522.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -382,7 +382,7 @@ Partial Public Class GC0画61
 
         '========項目「C524」========
         C524.Text = StrConv(C524.Text, vbNarrow)
-        If Not IsNumeric(C524.Text) Then
+        If Not Decimal.TryParse(C524.Text, Nothing) Then
             C524.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -394,7 +394,7 @@ Partial Public Class GC0画61
 
         '========項目「C525」========
         C525.Text = StrConv(C525.Text, vbNarrow)
-        If Not IsNumeric(C525.Text) Then
+        If Not Decimal.TryParse(C525.Text, Nothing) Then
             C525.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -406,7 +406,7 @@ Partial Public Class GC0画61
 
         '========項目「C526」========
         C526.Text = StrConv(C526.Text, vbNarrow)
-        If Not IsNumeric(C526.Text) Then
+        If Not Decimal.TryParse(C526.Text, Nothing) Then
             C526.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -418,7 +418,7 @@ Partial Public Class GC0画61
 
         '========項目「C527」========
         C527.Text = StrConv(C527.Text, vbNarrow)
-        If Not IsNumeric(C527.Text) Then
+        If Not Decimal.TryParse(C527.Text, Nothing) Then
             C527.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -430,7 +430,7 @@ Partial Public Class GC0画61
 
         '========項目「C529」========
         C529.Text = StrConv(C529.Text, vbNarrow)
-        If Not IsNumeric(C529.Text) Then
+        If Not Decimal.TryParse(C529.Text, Nothing) Then
             C529.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -442,7 +442,7 @@ Partial Public Class GC0画61
 
         '========項目「C013」========
         C013.Text = StrConv(C013.Text, vbNarrow)
-        If Not IsNumeric(C013.Text) Then
+        If Not Decimal.TryParse(C013.Text, Nothing) Then
             C013.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -454,7 +454,7 @@ Partial Public Class GC0画61
 
         '========項目「C014」========
         C014.Text = StrConv(C014.Text, vbNarrow)
-        If Not IsNumeric(C014.Text) Then
+        If Not Decimal.TryParse(C014.Text, Nothing) Then
             C014.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -466,7 +466,7 @@ Partial Public Class GC0画61
 
         '========項目「C015」========
         C015.Text = StrConv(C015.Text, vbNarrow)
-        If Not IsNumeric(C015.Text) Then
+        If Not Decimal.TryParse(C015.Text, Nothing) Then
             C015.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -478,7 +478,7 @@ Partial Public Class GC0画61
 
         '========項目「C018」========
         C018.Text = StrConv(C018.Text, vbNarrow)
-        If Not IsNumeric(C018.Text) Then
+        If Not Decimal.TryParse(C018.Text, Nothing) Then
             C018.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -490,7 +490,7 @@ Partial Public Class GC0画61
 
         '========項目「C144」========
         C144.Text = StrConv(C144.Text, vbNarrow)
-        If Not IsNumeric(C144.Text) Then
+        If Not Decimal.TryParse(C144.Text, Nothing) Then
             C144.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -502,7 +502,7 @@ Partial Public Class GC0画61
 
         '========項目「C145」========
         C145.Text = StrConv(C145.Text, vbNarrow)
-        If Not IsNumeric(C145.Text) Then
+        If Not Decimal.TryParse(C145.Text, Nothing) Then
             C145.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -516,7 +516,7 @@ Partial Public Class GC0画61
 
         '========項目「C146」========
         C146.Text = StrConv(C146.Text, vbNarrow)
-        If Not IsNumeric(C146.Text) Then
+        If Not Decimal.TryParse(C146.Text, Nothing) Then
             C146.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -528,7 +528,7 @@ Partial Public Class GC0画61
 
         '========項目「C150」========
         C150.Text = StrConv(C150.Text, vbNarrow)
-        If Not IsNumeric(C150.Text) Then
+        If Not Decimal.TryParse(C150.Text, Nothing) Then
             C150.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -540,7 +540,7 @@ Partial Public Class GC0画61
 
         '========項目「C099」========
         C099.Text = StrConv(C099.Text, vbNarrow)
-        If Not IsNumeric(C099.Text) Then
+        If Not Decimal.TryParse(C099.Text, Nothing) Then
             C099.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -553,7 +553,7 @@ Partial Public Class GC0画61
 
         '========項目「C100」========
         C100.Text = StrConv(C100.Text, vbNarrow)
-        If Not IsNumeric(C100.Text) Then
+        If Not Decimal.TryParse(C100.Text, Nothing) Then
             C100.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -568,7 +568,7 @@ Partial Public Class GC0画61
 
         '========項目「C101」========
         C101.Text = StrConv(C101.Text, vbNarrow)
-        If Not IsNumeric(C101.Text) Then
+        If Not Decimal.TryParse(C101.Text, Nothing) Then
             C101.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -580,7 +580,7 @@ Partial Public Class GC0画61
 
         '========項目「C104」========
         C104.Text = StrConv(C104.Text, vbNarrow)
-        If Not IsNumeric(C104.Text) Then
+        If Not Decimal.TryParse(C104.Text, Nothing) Then
             C104.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -592,7 +592,7 @@ Partial Public Class GC0画61
 
         '========項目「C530」========
         C530.Text = StrConv(C530.Text, vbNarrow)
-        If Not IsNumeric(C530.Text) Then
+        If Not Decimal.TryParse(C530.Text, Nothing) Then
             C530.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -605,7 +605,7 @@ Partial Public Class GC0画61
 
         '========項目「C531」========
         C531.Text = StrConv(C531.Text, vbNarrow)
-        If Not IsNumeric(C531.Text) Then
+        If Not Decimal.TryParse(C531.Text, Nothing) Then
             C531.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -621,7 +621,7 @@ Partial Public Class GC0画61
 
         '========項目「C532」========
         C532.Text = StrConv(C532.Text, vbNarrow)
-        If Not IsNumeric(C532.Text) Then
+        If Not Decimal.TryParse(C532.Text, Nothing) Then
             C532.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -633,7 +633,7 @@ Partial Public Class GC0画61
 
         '========項目「C534」========
         C534.Text = StrConv(C534.Text, vbNarrow)
-        If Not IsNumeric(C534.Text) Then
+        If Not Decimal.TryParse(C534.Text, Nothing) Then
             C534.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -645,7 +645,7 @@ Partial Public Class GC0画61
 
         '========項目「C535」========
         C535.Text = StrConv(C535.Text, vbNarrow)
-        If Not IsNumeric(C535.Text) Then
+        If Not Decimal.TryParse(C535.Text, Nothing) Then
             C535.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -657,7 +657,7 @@ Partial Public Class GC0画61
 
         '========項目「C536」========
         C536.Text = StrConv(C536.Text, vbNarrow)
-        If Not IsNumeric(C536.Text) Then
+        If Not Decimal.TryParse(C536.Text, Nothing) Then
             C536.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -670,7 +670,7 @@ Partial Public Class GC0画61
 
         '========項目「C537」========
         C537.Text = StrConv(C537.Text, vbNarrow)
-        If Not IsNumeric(C537.Text) Then
+        If Not Decimal.TryParse(C537.Text, Nothing) Then
             C537.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -682,7 +682,7 @@ Partial Public Class GC0画61
 
         '========項目「C539」========
         C539.Text = StrConv(C539.Text, vbNarrow)
-        If Not IsNumeric(C539.Text) Then
+        If Not Decimal.TryParse(C539.Text, Nothing) Then
             C539.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -694,7 +694,7 @@ Partial Public Class GC0画61
 
         '========項目「C540」========
         C540.Text = StrConv(C540.Text, vbNarrow)
-        If Not IsNumeric(C540.Text) Then
+        If Not Decimal.TryParse(C540.Text, Nothing) Then
             C540.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -706,7 +706,7 @@ Partial Public Class GC0画61
 
         '========項目「C541」========
         C541.Text = StrConv(C541.Text, vbNarrow)
-        If Not IsNumeric(C541.Text) Then
+        If Not Decimal.TryParse(C541.Text, Nothing) Then
             C541.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -720,7 +720,7 @@ Partial Public Class GC0画61
 
         '========項目「C543」========
         C543.Text = StrConv(C543.Text, vbNarrow)
-        If Not IsNumeric(C543.Text) Then
+        If Not Decimal.TryParse(C543.Text, Nothing) Then
             C543.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -732,7 +732,7 @@ Partial Public Class GC0画61
 
         '========項目「C544」========
         C544.Text = StrConv(C544.Text, vbNarrow)
-        If Not IsNumeric(C544.Text) Then
+        If Not Decimal.TryParse(C544.Text, Nothing) Then
             C544.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -744,7 +744,7 @@ Partial Public Class GC0画61
 
         '========項目「C545」========
         C545.Text = StrConv(C545.Text, vbNarrow)
-        If Not IsNumeric(C545.Text) Then
+        If Not Decimal.TryParse(C545.Text, Nothing) Then
             C545.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -756,7 +756,7 @@ Partial Public Class GC0画61
 
         '========項目「C546」========
         C546.Text = StrConv(C546.Text, vbNarrow)
-        If Not IsNumeric(C546.Text) Then
+        If Not Decimal.TryParse(C546.Text, Nothing) Then
             C546.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -768,7 +768,7 @@ Partial Public Class GC0画61
 
         '========項目「C548」========
         C548.Text = StrConv(C548.Text, vbNarrow)
-        If Not IsNumeric(C548.Text) Then
+        If Not Decimal.TryParse(C548.Text, Nothing) Then
             C548.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -780,7 +780,7 @@ Partial Public Class GC0画61
 
         '========項目「C627」========
         C627.Text = StrConv(C627.Text, vbNarrow)
-        If Not IsNumeric(C627.Text) Then
+        If Not Decimal.TryParse(C627.Text, Nothing) Then
             C627.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -792,7 +792,7 @@ Partial Public Class GC0画61
 
         '========項目「C628」========
         C628.Text = StrConv(C628.Text, vbNarrow)
-        If Not IsNumeric(C628.Text) Then
+        If Not Decimal.TryParse(C628.Text, Nothing) Then
             C628.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -805,7 +805,7 @@ Partial Public Class GC0画61
 
         '========項目「C629」========
         C629.Text = StrConv(C629.Text, vbNarrow)
-        If Not IsNumeric(C629.Text) Then
+        If Not Decimal.TryParse(C629.Text, Nothing) Then
             C629.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -817,7 +817,7 @@ Partial Public Class GC0画61
 
         '========項目「C631」========
         C631.Text = StrConv(C631.Text, vbNarrow)
-        If Not IsNumeric(C631.Text) Then
+        If Not Decimal.TryParse(C631.Text, Nothing) Then
             C631.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -829,7 +829,7 @@ Partial Public Class GC0画61
 
         '========項目「C549」========
         C549.Text = StrConv(C549.Text, vbNarrow)
-        If Not IsNumeric(C549.Text) Then
+        If Not Decimal.TryParse(C549.Text, Nothing) Then
             C549.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -841,7 +841,7 @@ Partial Public Class GC0画61
 
         '========項目「C550」========
         C550.Text = StrConv(C550.Text, vbNarrow)
-        If Not IsNumeric(C550.Text) Then
+        If Not Decimal.TryParse(C550.Text, Nothing) Then
             C550.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -853,7 +853,7 @@ Partial Public Class GC0画61
 
         '========項目「C551」========
         C551.Text = StrConv(C551.Text, vbNarrow)
-        If Not IsNumeric(C551.Text) Then
+        If Not Decimal.TryParse(C551.Text, Nothing) Then
             C551.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -865,7 +865,7 @@ Partial Public Class GC0画61
 
         '========項目「C553」========
         C553.Text = StrConv(C553.Text, vbNarrow)
-        If Not IsNumeric(C553.Text) Then
+        If Not Decimal.TryParse(C553.Text, Nothing) Then
             C553.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -877,7 +877,7 @@ Partial Public Class GC0画61
 
         '========項目「C187」========
         C187.Text = StrConv(C187.Text, vbNarrow)
-        If Not IsNumeric(C187.Text) Then
+        If Not Decimal.TryParse(C187.Text, Nothing) Then
             C187.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -890,7 +890,7 @@ Partial Public Class GC0画61
 
         '========項目「C188」========
         C188.Text = StrConv(C188.Text, vbNarrow)
-        If Not IsNumeric(C188.Text) Then
+        If Not Decimal.TryParse(C188.Text, Nothing) Then
             C188.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -906,7 +906,7 @@ Partial Public Class GC0画61
 
         '========項目「C189」========
         C189.Text = StrConv(C189.Text, vbNarrow)
-        If Not IsNumeric(C189.Text) Then
+        If Not Decimal.TryParse(C189.Text, Nothing) Then
             C189.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -918,7 +918,7 @@ Partial Public Class GC0画61
 
         '========項目「C192」========
         C192.Text = StrConv(C192.Text, vbNarrow)
-        If Not IsNumeric(C192.Text) Then
+        If Not Decimal.TryParse(C192.Text, Nothing) Then
             C192.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -930,7 +930,7 @@ Partial Public Class GC0画61
 
         '========項目「C193」========
         C193.Text = StrConv(C193.Text, vbNarrow)
-        If Not IsNumeric(C193.Text) Then
+        If Not Decimal.TryParse(C193.Text, Nothing) Then
             C193.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -942,7 +942,7 @@ Partial Public Class GC0画61
 
         '========項目「C194」========
         C194.Text = StrConv(C194.Text, vbNarrow)
-        If Not IsNumeric(C194.Text) Then
+        If Not Decimal.TryParse(C194.Text, Nothing) Then
             C194.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -955,7 +955,7 @@ Partial Public Class GC0画61
 
         '========項目「C195」========
         C195.Text = StrConv(C195.Text, vbNarrow)
-        If Not IsNumeric(C195.Text) Then
+        If Not Decimal.TryParse(C195.Text, Nothing) Then
             C195.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -967,7 +967,7 @@ Partial Public Class GC0画61
 
         '========項目「C198」========
         C198.Text = StrConv(C198.Text, vbNarrow)
-        If Not IsNumeric(C198.Text) Then
+        If Not Decimal.TryParse(C198.Text, Nothing) Then
             C198.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -979,7 +979,7 @@ Partial Public Class GC0画61
 
         '========項目「C199」========
         C199.Text = StrConv(C199.Text, vbNarrow)
-        If Not IsNumeric(C199.Text) Then
+        If Not Decimal.TryParse(C199.Text, Nothing) Then
             C199.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -991,7 +991,7 @@ Partial Public Class GC0画61
 
         '========項目「C200」========
         C200.Text = StrConv(C200.Text, vbNarrow)
-        If Not IsNumeric(C200.Text) Then
+        If Not Decimal.TryParse(C200.Text, Nothing) Then
             C200.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1005,7 +1005,7 @@ Partial Public Class GC0画61
 
         '========項目「C203」========
         C203.Text = StrConv(C203.Text, vbNarrow)
-        If Not IsNumeric(C203.Text) Then
+        If Not Decimal.TryParse(C203.Text, Nothing) Then
             C203.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1017,7 +1017,7 @@ Partial Public Class GC0画61
 
         '========項目「C216」========
         C216.Text = StrConv(C216.Text, vbNarrow)
-        If Not IsNumeric(C216.Text) Then
+        If Not Decimal.TryParse(C216.Text, Nothing) Then
             C216.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1029,7 +1029,7 @@ Partial Public Class GC0画61
 
         '========項目「C217」========
         C217.Text = StrConv(C217.Text, vbNarrow)
-        If Not IsNumeric(C217.Text) Then
+        If Not Decimal.TryParse(C217.Text, Nothing) Then
             C217.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1041,7 +1041,7 @@ Partial Public Class GC0画61
 
         '========項目「C218」========
         C218.Text = StrConv(C218.Text, vbNarrow)
-        If Not IsNumeric(C218.Text) Then
+        If Not Decimal.TryParse(C218.Text, Nothing) Then
             C218.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1053,7 +1053,7 @@ Partial Public Class GC0画61
 
         '========項目「C221」========
         C221.Text = StrConv(C221.Text, vbNarrow)
-        If Not IsNumeric(C221.Text) Then
+        If Not Decimal.TryParse(C221.Text, Nothing) Then
             C221.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1065,7 +1065,7 @@ Partial Public Class GC0画61
 
         '========項目「C222」========
         C222.Text = StrConv(C222.Text, vbNarrow)
-        If Not IsNumeric(C222.Text) Then
+        If Not Decimal.TryParse(C222.Text, Nothing) Then
             C222.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1077,7 +1077,7 @@ Partial Public Class GC0画61
 
         '========項目「C223」========
         C223.Text = StrConv(C223.Text, vbNarrow)
-        If Not IsNumeric(C223.Text) Then
+        If Not Decimal.TryParse(C223.Text, Nothing) Then
             C223.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1090,7 +1090,7 @@ Partial Public Class GC0画61
 
         '========項目「C224」========
         C224.Text = StrConv(C224.Text, vbNarrow)
-        If Not IsNumeric(C224.Text) Then
+        If Not Decimal.TryParse(C224.Text, Nothing) Then
             C224.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1102,7 +1102,7 @@ Partial Public Class GC0画61
 
         '========項目「C227」========
         C227.Text = StrConv(C227.Text, vbNarrow)
-        If Not IsNumeric(C227.Text) Then
+        If Not Decimal.TryParse(C227.Text, Nothing) Then
             C227.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1114,7 +1114,7 @@ Partial Public Class GC0画61
 
         '========項目「C228」========
         C228.Text = StrConv(C228.Text, vbNarrow)
-        If Not IsNumeric(C228.Text) Then
+        If Not Decimal.TryParse(C228.Text, Nothing) Then
             C228.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1126,7 +1126,7 @@ Partial Public Class GC0画61
 
         '========項目「C229」========
         C229.Text = StrConv(C229.Text, vbNarrow)
-        If Not IsNumeric(C229.Text) Then
+        If Not Decimal.TryParse(C229.Text, Nothing) Then
             C229.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1138,7 +1138,7 @@ Partial Public Class GC0画61
 
         '========項目「C230」========
         C230.Text = StrConv(C230.Text, vbNarrow)
-        If Not IsNumeric(C230.Text) Then
+        If Not Decimal.TryParse(C230.Text, Nothing) Then
             C230.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1150,7 +1150,7 @@ Partial Public Class GC0画61
 
         '========項目「C233」========
         C233.Text = StrConv(C233.Text, vbNarrow)
-        If Not IsNumeric(C233.Text) Then
+        If Not Decimal.TryParse(C233.Text, Nothing) Then
             C233.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1162,7 +1162,7 @@ Partial Public Class GC0画61
 
         '========項目「C241」========
         C241.Text = StrConv(C241.Text, vbNarrow)
-        If Not IsNumeric(C241.Text) Then
+        If Not Decimal.TryParse(C241.Text, Nothing) Then
             C241.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1175,7 +1175,7 @@ Partial Public Class GC0画61
 
         '========項目「C242」========
         C242.Text = StrConv(C242.Text, vbNarrow)
-        If Not IsNumeric(C242.Text) Then
+        If Not Decimal.TryParse(C242.Text, Nothing) Then
             C242.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1191,7 +1191,7 @@ Partial Public Class GC0画61
 
         '========項目「C243」========
         C243.Text = StrConv(C243.Text, vbNarrow)
-        If Not IsNumeric(C243.Text) Then
+        If Not Decimal.TryParse(C243.Text, Nothing) Then
             C243.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1203,7 +1203,7 @@ Partial Public Class GC0画61
 
         '========項目「C246」========
         C246.Text = StrConv(C246.Text, vbNarrow)
-        If Not IsNumeric(C246.Text) Then
+        If Not Decimal.TryParse(C246.Text, Nothing) Then
             C246.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1215,7 +1215,7 @@ Partial Public Class GC0画61
 
         '========項目「C247」========
         C247.Text = StrConv(C247.Text, vbNarrow)
-        If Not IsNumeric(C247.Text) Then
+        If Not Decimal.TryParse(C247.Text, Nothing) Then
             C247.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1227,7 +1227,7 @@ Partial Public Class GC0画61
 
         '========項目「C248」========
         C248.Text = StrConv(C248.Text, vbNarrow)
-        If Not IsNumeric(C248.Text) Then
+        If Not Decimal.TryParse(C248.Text, Nothing) Then
             C248.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1240,7 +1240,7 @@ Partial Public Class GC0画61
 
         '========項目「C249」========
         C249.Text = StrConv(C249.Text, vbNarrow)
-        If Not IsNumeric(C249.Text) Then
+        If Not Decimal.TryParse(C249.Text, Nothing) Then
             C249.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1252,7 +1252,7 @@ Partial Public Class GC0画61
 
         '========項目「C252」========
         C252.Text = StrConv(C252.Text, vbNarrow)
-        If Not IsNumeric(C252.Text) Then
+        If Not Decimal.TryParse(C252.Text, Nothing) Then
             C252.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1264,7 +1264,7 @@ Partial Public Class GC0画61
 
         '========項目「C253」========
         C253.Text = StrConv(C253.Text, vbNarrow)
-        If Not IsNumeric(C253.Text) Then
+        If Not Decimal.TryParse(C253.Text, Nothing) Then
             C253.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1276,7 +1276,7 @@ Partial Public Class GC0画61
 
         '========項目「C254」========
         C254.Text = StrConv(C254.Text, vbNarrow)
-        If Not IsNumeric(C254.Text) Then
+        If Not Decimal.TryParse(C254.Text, Nothing) Then
             C254.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1290,7 +1290,7 @@ Partial Public Class GC0画61
 
         '========項目「C257」========
         C257.Text = StrConv(C257.Text, vbNarrow)
-        If Not IsNumeric(C257.Text) Then
+        If Not Decimal.TryParse(C257.Text, Nothing) Then
             C257.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1302,7 +1302,7 @@ Partial Public Class GC0画61
 
         '========項目「C270」========
         C270.Text = StrConv(C270.Text, vbNarrow)
-        If Not IsNumeric(C270.Text) Then
+        If Not Decimal.TryParse(C270.Text, Nothing) Then
             C270.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1314,7 +1314,7 @@ Partial Public Class GC0画61
 
         '========項目「C271」========
         C271.Text = StrConv(C271.Text, vbNarrow)
-        If Not IsNumeric(C271.Text) Then
+        If Not Decimal.TryParse(C271.Text, Nothing) Then
             C271.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1326,7 +1326,7 @@ Partial Public Class GC0画61
 
         '========項目「C272」========
         C272.Text = StrConv(C272.Text, vbNarrow)
-        If Not IsNumeric(C272.Text) Then
+        If Not Decimal.TryParse(C272.Text, Nothing) Then
             C272.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1338,7 +1338,7 @@ Partial Public Class GC0画61
 
         '========項目「C275」========
         C275.Text = StrConv(C275.Text, vbNarrow)
-        If Not IsNumeric(C275.Text) Then
+        If Not Decimal.TryParse(C275.Text, Nothing) Then
             C275.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1350,7 +1350,7 @@ Partial Public Class GC0画61
 
         '========項目「C276」========
         C276.Text = StrConv(C276.Text, vbNarrow)
-        If Not IsNumeric(C276.Text) Then
+        If Not Decimal.TryParse(C276.Text, Nothing) Then
             C276.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1362,7 +1362,7 @@ Partial Public Class GC0画61
 
         '========項目「C277」========
         C277.Text = StrConv(C277.Text, vbNarrow)
-        If Not IsNumeric(C277.Text) Then
+        If Not Decimal.TryParse(C277.Text, Nothing) Then
             C277.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1375,7 +1375,7 @@ Partial Public Class GC0画61
 
         '========項目「C278」========
         C278.Text = StrConv(C278.Text, vbNarrow)
-        If Not IsNumeric(C278.Text) Then
+        If Not Decimal.TryParse(C278.Text, Nothing) Then
             C278.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1387,7 +1387,7 @@ Partial Public Class GC0画61
 
         '========項目「C281」========
         C281.Text = StrConv(C281.Text, vbNarrow)
-        If Not IsNumeric(C281.Text) Then
+        If Not Decimal.TryParse(C281.Text, Nothing) Then
             C281.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1399,7 +1399,7 @@ Partial Public Class GC0画61
 
         '========項目「C282」========
         C282.Text = StrConv(C282.Text, vbNarrow)
-        If Not IsNumeric(C282.Text) Then
+        If Not Decimal.TryParse(C282.Text, Nothing) Then
             C282.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1411,7 +1411,7 @@ Partial Public Class GC0画61
 
         '========項目「C283」========
         C283.Text = StrConv(C283.Text, vbNarrow)
-        If Not IsNumeric(C283.Text) Then
+        If Not Decimal.TryParse(C283.Text, Nothing) Then
             C283.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1423,7 +1423,7 @@ Partial Public Class GC0画61
 
         '========項目「C284」========
         C284.Text = StrConv(C284.Text, vbNarrow)
-        If Not IsNumeric(C284.Text) Then
+        If Not Decimal.TryParse(C284.Text, Nothing) Then
             C284.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1435,7 +1435,7 @@ Partial Public Class GC0画61
 
         '========項目「C287」========
         C287.Text = StrConv(C287.Text, vbNarrow)
-        If Not IsNumeric(C287.Text) Then
+        If Not Decimal.TryParse(C287.Text, Nothing) Then
             C287.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1447,7 +1447,7 @@ Partial Public Class GC0画61
 
         '========項目「C295」========
         C295.Text = StrConv(C295.Text, vbNarrow)
-        If Not IsNumeric(C295.Text) Then
+        If Not Decimal.TryParse(C295.Text, Nothing) Then
             C295.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1460,7 +1460,7 @@ Partial Public Class GC0画61
 
         '========項目「C296」========
         C296.Text = StrConv(C296.Text, vbNarrow)
-        If Not IsNumeric(C296.Text) Then
+        If Not Decimal.TryParse(C296.Text, Nothing) Then
             C296.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1476,7 +1476,7 @@ Partial Public Class GC0画61
 
         '========項目「C297」========
         C297.Text = StrConv(C297.Text, vbNarrow)
-        If Not IsNumeric(C297.Text) Then
+        If Not Decimal.TryParse(C297.Text, Nothing) Then
             C297.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1488,7 +1488,7 @@ Partial Public Class GC0画61
 
         '========項目「C300」========
         C300.Text = StrConv(C300.Text, vbNarrow)
-        If Not IsNumeric(C300.Text) Then
+        If Not Decimal.TryParse(C300.Text, Nothing) Then
             C300.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1500,7 +1500,7 @@ Partial Public Class GC0画61
 
         '========項目「C301」========
         C301.Text = StrConv(C301.Text, vbNarrow)
-        If Not IsNumeric(C301.Text) Then
+        If Not Decimal.TryParse(C301.Text, Nothing) Then
             C301.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1512,7 +1512,7 @@ Partial Public Class GC0画61
 
         '========項目「C302」========
         C302.Text = StrConv(C302.Text, vbNarrow)
-        If Not IsNumeric(C302.Text) Then
+        If Not Decimal.TryParse(C302.Text, Nothing) Then
             C302.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1525,7 +1525,7 @@ Partial Public Class GC0画61
 
         '========項目「C303」========
         C303.Text = StrConv(C303.Text, vbNarrow)
-        If Not IsNumeric(C303.Text) Then
+        If Not Decimal.TryParse(C303.Text, Nothing) Then
             C303.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1537,7 +1537,7 @@ Partial Public Class GC0画61
 
         '========項目「C306」========
         C306.Text = StrConv(C306.Text, vbNarrow)
-        If Not IsNumeric(C306.Text) Then
+        If Not Decimal.TryParse(C306.Text, Nothing) Then
             C306.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1549,7 +1549,7 @@ Partial Public Class GC0画61
 
         '========項目「C307」========
         C307.Text = StrConv(C307.Text, vbNarrow)
-        If Not IsNumeric(C307.Text) Then
+        If Not Decimal.TryParse(C307.Text, Nothing) Then
             C307.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1561,7 +1561,7 @@ Partial Public Class GC0画61
 
         '========項目「C308」========
         C308.Text = StrConv(C308.Text, vbNarrow)
-        If Not IsNumeric(C308.Text) Then
+        If Not Decimal.TryParse(C308.Text, Nothing) Then
             C308.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1575,7 +1575,7 @@ Partial Public Class GC0画61
 
         '========項目「C311」========
         C311.Text = StrConv(C311.Text, vbNarrow)
-        If Not IsNumeric(C311.Text) Then
+        If Not Decimal.TryParse(C311.Text, Nothing) Then
             C311.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1587,7 +1587,7 @@ Partial Public Class GC0画61
 
         '========項目「C324」========
         C324.Text = StrConv(C324.Text, vbNarrow)
-        If Not IsNumeric(C324.Text) Then
+        If Not Decimal.TryParse(C324.Text, Nothing) Then
             C324.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1599,7 +1599,7 @@ Partial Public Class GC0画61
 
         '========項目「C325」========
         C325.Text = StrConv(C325.Text, vbNarrow)
-        If Not IsNumeric(C325.Text) Then
+        If Not Decimal.TryParse(C325.Text, Nothing) Then
             C325.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1611,7 +1611,7 @@ Partial Public Class GC0画61
 
         '========項目「C326」========
         C326.Text = StrConv(C326.Text, vbNarrow)
-        If Not IsNumeric(C326.Text) Then
+        If Not Decimal.TryParse(C326.Text, Nothing) Then
             C326.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1623,7 +1623,7 @@ Partial Public Class GC0画61
 
         '========項目「C329」========
         C329.Text = StrConv(C329.Text, vbNarrow)
-        If Not IsNumeric(C329.Text) Then
+        If Not Decimal.TryParse(C329.Text, Nothing) Then
             C329.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1635,7 +1635,7 @@ Partial Public Class GC0画61
 
         '========項目「C330」========
         C330.Text = StrConv(C330.Text, vbNarrow)
-        If Not IsNumeric(C330.Text) Then
+        If Not Decimal.TryParse(C330.Text, Nothing) Then
             C330.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1647,7 +1647,7 @@ Partial Public Class GC0画61
 
         '========項目「C331」========
         C331.Text = StrConv(C331.Text, vbNarrow)
-        If Not IsNumeric(C331.Text) Then
+        If Not Decimal.TryParse(C331.Text, Nothing) Then
             C331.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1660,7 +1660,7 @@ Partial Public Class GC0画61
 
         '========項目「C332」========
         C332.Text = StrConv(C332.Text, vbNarrow)
-        If Not IsNumeric(C332.Text) Then
+        If Not Decimal.TryParse(C332.Text, Nothing) Then
             C332.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1672,7 +1672,7 @@ Partial Public Class GC0画61
 
         '========項目「C335」========
         C335.Text = StrConv(C335.Text, vbNarrow)
-        If Not IsNumeric(C335.Text) Then
+        If Not Decimal.TryParse(C335.Text, Nothing) Then
             C335.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1684,7 +1684,7 @@ Partial Public Class GC0画61
 
         '========項目「C336」========
         C336.Text = StrConv(C336.Text, vbNarrow)
-        If Not IsNumeric(C336.Text) Then
+        If Not Decimal.TryParse(C336.Text, Nothing) Then
             C336.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1696,7 +1696,7 @@ Partial Public Class GC0画61
 
         '========項目「C337」========
         C337.Text = StrConv(C337.Text, vbNarrow)
-        If Not IsNumeric(C337.Text) Then
+        If Not Decimal.TryParse(C337.Text, Nothing) Then
             C337.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1708,7 +1708,7 @@ Partial Public Class GC0画61
 
         '========項目「C338」========
         C338.Text = StrConv(C338.Text, vbNarrow)
-        If Not IsNumeric(C338.Text) Then
+        If Not Decimal.TryParse(C338.Text, Nothing) Then
             C338.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1720,7 +1720,7 @@ Partial Public Class GC0画61
 
         '========項目「C341」========
         C341.Text = StrConv(C341.Text, vbNarrow)
-        If Not IsNumeric(C341.Text) Then
+        If Not Decimal.TryParse(C341.Text, Nothing) Then
             C341.Text = 0
             If IsErr = False Then
                 IsErr = True
@@ -1728,7 +1728,7 @@ Partial Public Class GC0画61
             End If
         Else
             ' This is the last input. From here on only derived fields are written, and none of
-            ' them goes through IsNumeric, because each is rebuilt on every call from inputs
+            ' them goes through Decimal.TryParse, because each is rebuilt on every call from inputs
             ' already forced to a formatted number or "0". Any value typed into a derived field is
             ' always replaced. Some totals parse derived text written just before them, such as
             ' C019 into C025 and C022 into C028. A derived field must stay ahead of every total

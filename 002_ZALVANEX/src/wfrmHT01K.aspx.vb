@@ -533,13 +533,13 @@ Public Class HT01画9
         Dim objFocus As TextBox = Nothing   '初期フォーカス用
         Gamen_Check = False
 
-        ' StrConv Narrow turns full-width digits and signs into half-width ones, so IsNumeric and
+        ' StrConv Narrow turns full-width digits and signs into half-width ones, so Decimal.TryParse and
         ' Decimal.Parse accept them.
         H002.Text = StrConv(H002.Text, VbStrConv.Narrow, 0)
         ' An invalid entry is replaced with 0, and only the first invalid field gets focus. Every
         ' field is still checked and reformatted, so the totals below are always computed, using 0
         ' for bad entries.
-        If Not IsNumeric(H002.Text) Then
+        If Not Decimal.TryParse(H002.Text, Nothing) Then
             H002.Text = 0
             If te = False Then
                 te = True
@@ -552,7 +552,7 @@ Public Class HT01画9
         End If
 
         H003.Text = StrConv(H003.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H003.Text) Then
+        If Not Decimal.TryParse(H003.Text, Nothing) Then
             H003.Text = 0
             If te = False Then
                 te = True
@@ -563,7 +563,7 @@ Public Class HT01画9
         End If
 
         H012.Text = StrConv(H012.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H012.Text) Then
+        If Not Decimal.TryParse(H012.Text, Nothing) Then
             H012.Text = 0
             If te = False Then
                 te = True
@@ -574,7 +574,7 @@ Public Class HT01画9
         End If
 
         H013.Text = StrConv(H013.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H013.Text) Then
+        If Not Decimal.TryParse(H013.Text, Nothing) Then
             H013.Text = 0
             If te = False Then
                 te = True
@@ -585,7 +585,7 @@ Public Class HT01画9
         End If
 
         H101.Text = StrConv(H101.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H101.Text) Then
+        If Not Decimal.TryParse(H101.Text, Nothing) Then
             H101.Text = 0
             If te = False Then
                 te = True
@@ -596,7 +596,7 @@ Public Class HT01画9
         End If
 
         H105.Text = StrConv(H105.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H105.Text) Then
+        If Not Decimal.TryParse(H105.Text, Nothing) Then
             H105.Text = 0
             If te = False Then
                 te = True
@@ -607,7 +607,7 @@ Public Class HT01画9
         End If
 
         H102.Text = StrConv(H102.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H102.Text) Then
+        If Not Decimal.TryParse(H102.Text, Nothing) Then
             H102.Text = 0
             If te = False Then
                 te = True
@@ -618,7 +618,7 @@ Public Class HT01画9
         End If
 
         H103.Text = StrConv(H103.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H103.Text) Then
+        If Not Decimal.TryParse(H103.Text, Nothing) Then
             H103.Text = 0
             If te = False Then
                 te = True
@@ -630,7 +630,7 @@ Public Class HT01画9
 
         '基金
         H292.Text = StrConv(H292.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H292.Text) Then
+        If Not Decimal.TryParse(H292.Text, Nothing) Then
             H292.Text = 0
             If te = False Then
                 te = True
@@ -641,7 +641,7 @@ Public Class HT01画9
         End If
 
         H293.Text = StrConv(H293.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H293.Text) Then
+        If Not Decimal.TryParse(H293.Text, Nothing) Then
             H293.Text = 0
             If te = False Then
                 te = True
@@ -652,7 +652,7 @@ Public Class HT01画9
         End If
 
         H061.Text = StrConv(H061.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H061.Text) Then
+        If Not Decimal.TryParse(H061.Text, Nothing) Then
             H061.Text = 0
             If te = False Then
                 te = True
@@ -663,7 +663,7 @@ Public Class HT01画9
         End If
 
         H062.Text = StrConv(H062.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H062.Text) Then
+        If Not Decimal.TryParse(H062.Text, Nothing) Then
             H062.Text = 0
             If te = False Then
                 te = True
@@ -674,7 +674,7 @@ Public Class HT01画9
         End If
 
         H063.Text = StrConv(H063.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H063.Text) Then
+        If Not Decimal.TryParse(H063.Text, Nothing) Then
             H063.Text = 0
             If te = False Then
                 te = True
@@ -685,7 +685,7 @@ Public Class HT01画9
         End If
 
         H064.Text = StrConv(H064.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H064.Text) Then
+        If Not Decimal.TryParse(H064.Text, Nothing) Then
             H064.Text = 0
             If te = False Then
                 te = True
@@ -696,7 +696,7 @@ Public Class HT01画9
         End If
 
         H071.Text = StrConv(H071.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H071.Text) Then
+        If Not Decimal.TryParse(H071.Text, Nothing) Then
             H071.Text = 0
             If te = False Then
                 te = True
@@ -707,7 +707,7 @@ Public Class HT01画9
         End If
 
         H072.Text = StrConv(H072.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H072.Text) Then
+        If Not Decimal.TryParse(H072.Text, Nothing) Then
             H072.Text = 0
             If te = False Then
                 te = True
@@ -718,7 +718,7 @@ Public Class HT01画9
         End If
 
         H073.Text = StrConv(H073.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H073.Text) Then
+        If Not Decimal.TryParse(H073.Text, Nothing) Then
             H073.Text = 0
             If te = False Then
                 te = True
@@ -729,7 +729,7 @@ Public Class HT01画9
         End If
 
         H074.Text = StrConv(H074.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H074.Text) Then
+        If Not Decimal.TryParse(H074.Text, Nothing) Then
             H074.Text = 0
             If te = False Then
                 te = True
@@ -740,7 +740,7 @@ Public Class HT01画9
         End If
 
         H081.Text = StrConv(H081.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H081.Text) Then
+        If Not Decimal.TryParse(H081.Text, Nothing) Then
             H081.Text = 0
             If te = False Then
                 te = True
@@ -751,7 +751,7 @@ Public Class HT01画9
         End If
 
         H082.Text = StrConv(H082.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H082.Text) Then
+        If Not Decimal.TryParse(H082.Text, Nothing) Then
             H082.Text = 0
             If te = False Then
                 te = True
@@ -762,7 +762,7 @@ Public Class HT01画9
         End If
 
         H083.Text = StrConv(H083.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H083.Text) Then
+        If Not Decimal.TryParse(H083.Text, Nothing) Then
             H083.Text = 0
             If te = False Then
                 te = True
@@ -773,7 +773,7 @@ Public Class HT01画9
         End If
 
         H084.Text = StrConv(H084.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H084.Text) Then
+        If Not Decimal.TryParse(H084.Text, Nothing) Then
             H084.Text = 0
             If te = False Then
                 te = True
@@ -784,7 +784,7 @@ Public Class HT01画9
         End If
 
         H141.Text = StrConv(H141.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H141.Text) Then
+        If Not Decimal.TryParse(H141.Text, Nothing) Then
             H141.Text = 0
             If te = False Then
                 te = True
@@ -795,7 +795,7 @@ Public Class HT01画9
         End If
 
         H142.Text = StrConv(H142.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H142.Text) Then
+        If Not Decimal.TryParse(H142.Text, Nothing) Then
             H142.Text = 0
             If te = False Then
                 te = True
@@ -806,7 +806,7 @@ Public Class HT01画9
         End If
 
         H143.Text = StrConv(H143.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H143.Text) Then
+        If Not Decimal.TryParse(H143.Text, Nothing) Then
             H143.Text = 0
             If te = False Then
                 te = True
@@ -817,7 +817,7 @@ Public Class HT01画9
         End If
 
         H144.Text = StrConv(H144.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H144.Text) Then
+        If Not Decimal.TryParse(H144.Text, Nothing) Then
             H144.Text = 0
             If te = False Then
                 te = True
@@ -828,7 +828,7 @@ Public Class HT01画9
         End If
 
         H091.Text = StrConv(H091.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H091.Text) Then
+        If Not Decimal.TryParse(H091.Text, Nothing) Then
             H091.Text = 0
             If te = False Then
                 te = True
@@ -839,7 +839,7 @@ Public Class HT01画9
         End If
 
         H092.Text = StrConv(H092.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H092.Text) Then
+        If Not Decimal.TryParse(H092.Text, Nothing) Then
             H092.Text = 0
             If te = False Then
                 te = True
@@ -850,7 +850,7 @@ Public Class HT01画9
         End If
 
         H093.Text = StrConv(H093.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H093.Text) Then
+        If Not Decimal.TryParse(H093.Text, Nothing) Then
             H093.Text = 0
             If te = False Then
                 te = True
@@ -861,7 +861,7 @@ Public Class HT01画9
         End If
 
         H094.Text = StrConv(H094.Text, VbStrConv.Narrow, 0)
-        If Not IsNumeric(H094.Text) Then
+        If Not Decimal.TryParse(H094.Text, Nothing) Then
             H094.Text = 0
             If te = False Then
                 te = True
